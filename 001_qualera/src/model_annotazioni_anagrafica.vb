@@ -1,0 +1,25 @@
+''' <summary>
+''' Annotation for anagrafica records; same shape as the document-row one but a separate type.
+''' </summary>
+Public Class model_annotazioni_anagrafica
+    Private pid As Integer
+    Private pds As String
+
+    Public Property descrizione_annotazione() As String
+        Get
+            Return pds
+        End Get
+        Set(ByVal value As String)
+            pds = value
+        End Set
+    End Property
+
+    Public Property id_annotazione() As Integer
+        Get
+            Return pid
+        End Get
+        Set(ByVal value As Integer)
+            pid = value
+        End Set
+    End Property
+End Class

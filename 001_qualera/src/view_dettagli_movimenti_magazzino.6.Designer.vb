@@ -1,0 +1,53 @@
+Partial Class view_dettagli_movimenti_magazzino
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents txtorario As System.Windows.Forms.MaskedTextBox
+    Friend WithEvents ToolStripButton4 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents Label7 As System.Windows.Forms.Label
+    Friend WithEvents txtvariantecarico As System.Windows.Forms.TextBox
+    Friend WithEvents Panel24 As System.Windows.Forms.Panel
+    Friend WithEvents btnvariantecarico As System.Windows.Forms.Button
+    Friend WithEvents btnallullavariantecarico As System.Windows.Forms.Button
+    Friend WithEvents TableLayoutPanel5 As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents picscarico As System.Windows.Forms.PictureBox
+    Friend WithEvents Panel22 As System.Windows.Forms.Panel
+    Friend WithEvents LinkLabel9 As System.Windows.Forms.LinkLabel
+    Friend WithEvents LinkLabel10 As System.Windows.Forms.LinkLabel
+    Friend WithEvents Panel3 As System.Windows.Forms.Panel
+    Friend WithEvents Label18 As System.Windows.Forms.Label
+    Friend WithEvents cmbartscarico As System.Windows.Forms.TextBox
+    Friend WithEvents txtannatascarico As System.Windows.Forms.TextBox
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents txtvarietascarico As System.Windows.Forms.TextBox
+    Friend WithEvents Panel11 As System.Windows.Forms.Panel
+    Friend WithEvents btnaggprodscar As System.Windows.Forms.Button
+    Friend WithEvents btncercaartscarico As System.Windows.Forms.Button
+    Friend WithEvents Label29 As System.Windows.Forms.Label
+    Friend WithEvents Panel12 As System.Windows.Forms.Panel
+    Friend WithEvents btnannullannata As System.Windows.Forms.Button
+    Friend WithEvents btnannatt As System.Windows.Forms.Button
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents txtvariantescarico As System.Windows.Forms.TextBox
+    Friend WithEvents Panel23 As System.Windows.Forms.Panel
+    Friend WithEvents btnvariantescarico As System.Windows.Forms.Button
+    Friend WithEvents btnannullavariantescarico As System.Windows.Forms.Button
+    Friend WithEvents txtqtascarico As System.Windows.Forms.TextBox
+    Friend WithEvents Label26 As System.Windows.Forms.Label
+    Friend WithEvents txtcolliscarico As System.Windows.Forms.TextBox
+    Friend WithEvents Label15 As System.Windows.Forms.Label
+    Friend WithEvents Label41 As System.Windows.Forms.Label
+    Friend WithEvents txtcollicarico As System.Windows.Forms.TextBox
+    Friend WithEvents ToolStripSeparator10 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripButton6 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents chkaggimb As System.Windows.Forms.CheckBox
+    Friend WithEvents ContextMenuStrip3 As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents tlsinfoimballocarico As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ContextMenuStrip4 As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents tlsinfoimballoscarico As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TableLayoutPanel10 As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents Label43 As System.Windows.Forms.Label
+    Friend WithEvents txtdatacert As System.Windows.Forms.MaskedTextBox
+    Friend WithEvents txtnumcert As System.Windows.Forms.TextBox
+    Friend WithEvents Label44 As System.Windows.Forms.Label
+    Friend WithEvents Label45 As System.Windows.Forms.Label
+End Class

@@ -1,0 +1,65 @@
+Partial Class view_dettagli_testata_documento
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents CreaNuovoImballoToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CreaNuovoArticoloToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TabPage9 As System.Windows.Forms.TabPage
+    Friend WithEvents txtnumprot As System.Windows.Forms.TextBox
+    Friend WithEvents Label70 As System.Windows.Forms.Label
+    Friend WithEvents Label69 As System.Windows.Forms.Label
+    Friend WithEvents txtdataprot As System.Windows.Forms.TextBox
+    Friend WithEvents TabPage10 As System.Windows.Forms.TabPage
+
+    Friend WithEvents txtimpbollo As System.Windows.Forms.TextBox
+    Friend WithEvents Label71 As System.Windows.Forms.Label
+    Friend WithEvents tlstipopedane As System.Windows.Forms.ToolStripButton
+    Friend WithEvents chkcescomm As System.Windows.Forms.CheckBox
+    Friend WithEvents TabPage11 As System.Windows.Forms.TabPage
+    Friend WithEvents Label72 As System.Windows.Forms.Label
+    Friend WithEvents ToolStripButton5 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripButton6 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents txtbarcode As System.Windows.Forms.TextBox
+    Friend WithEvents Label73 As System.Windows.Forms.Label
+    Friend WithEvents chklotti As System.Windows.Forms.CheckBox
+    Friend WithEvents GeneraNumeroDiPosizioneToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents StampaCertificatoToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Button14 As System.Windows.Forms.Button
+    Friend WithEvents ToolStripSeparator6 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripButton7 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents Label75 As System.Windows.Forms.Label
+    Friend WithEvents txttrasp2 As System.Windows.Forms.TextBox
+    Friend WithEvents TableLayoutPanel24 As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents Button15 As System.Windows.Forms.Button
+    Friend WithEvents Button16 As System.Windows.Forms.Button
+    Friend WithEvents Panel4 As System.Windows.Forms.Panel
+    Friend WithEvents txtluogopartz As System.Windows.Forms.TextBox
+    Friend WithEvents Label76 As System.Windows.Forms.Label
+    Friend WithEvents ToolStripButton8 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripButton9 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator7 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripButton10 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents CaricavariantiToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents chkvarianti As System.Windows.Forms.CheckBox
+    Friend WithEvents ImportaDocumentiRaggruppatiToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents RigoBarcodeToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Label74 As System.Windows.Forms.Label
+    Friend WithEvents cmbesigibilita As System.Windows.Forms.ComboBox
+    Friend WithEvents ToolStripSeparator8 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents SottoimballoToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents chkopp As System.Windows.Forms.CheckBox
+    Friend WithEvents Label24 As System.Windows.Forms.Label
+    Friend WithEvents id As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents scadenza As System.Windows.Forms.DataGridViewLinkColumn
+    Friend WithEvents saldata As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents rata As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents salda As System.Windows.Forms.DataGridViewCheckBoxColumn
+    Friend WithEvents modalita As System.Windows.Forms.DataGridViewComboBoxColumn
+    Friend WithEvents risorsa As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents commento As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents fkrisorsa As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents ToolStripSeparator9 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripButton11 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents Label77 As System.Windows.Forms.Label
+    Friend WithEvents txtallegato As System.Windows.Forms.TextBox
+    Friend WithEvents btnallegtaodoc As System.Windows.Forms.Button
+End Class

@@ -1,0 +1,56 @@
+Partial Class view_dettagli_testata_documento
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents LinkLabel2 As System.Windows.Forms.LinkLabel
+    Friend WithEvents txtdtop As System.Windows.Forms.TextBox
+    Friend WithEvents RigoToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents btnimb As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ContextMenuStrip1 As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents NacsodiColonneToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents LottoToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents RecipienteToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents PesoLordoToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents AnnataToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CausaleToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ImballoToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripButton1 As System.Windows.Forms.ToolStripSplitButton
+    Friend WithEvents ImportaDocumentoToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents chkpgm As System.Windows.Forms.CheckBox
+    Friend WithEvents chkevaso As System.Windows.Forms.CheckBox
+    Friend WithEvents chkpziv As System.Windows.Forms.CheckBox
+    Friend WithEvents Panel5 As System.Windows.Forms.Panel
+    Friend WithEvents PedaneToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Label26 As System.Windows.Forms.Label
+    Friend WithEvents FruttiPendentiToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents btlnote As System.Windows.Forms.ToolStripButton
+    Friend WithEvents Label29 As System.Windows.Forms.Label
+    Friend WithEvents Label28 As System.Windows.Forms.Label
+    Friend WithEvents Label27 As System.Windows.Forms.Label
+    Friend WithEvents LinkLabel3 As System.Windows.Forms.LinkLabel
+    Friend WithEvents Label7 As System.Windows.Forms.Label
+    Friend WithEvents Label30 As System.Windows.Forms.Label
+    Friend WithEvents txttrasb As System.Windows.Forms.TextBox
+    Friend WithEvents Label31 As System.Windows.Forms.Label
+    Friend WithEvents txtpos As System.Windows.Forms.TextBox
+    Friend WithEvents chkdi As System.Windows.Forms.CheckBox
+    Friend WithEvents txtdest As System.Windows.Forms.TextBox
+    Friend WithEvents TabPage2 As System.Windows.Forms.TabPage
+    Friend WithEvents Label22 As System.Windows.Forms.Label
+    Friend WithEvents TableLayoutPanel1 As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents TableLayoutPanel7 As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents btndataora As System.Windows.Forms.Button
+    Friend WithEvents txtdataora As System.Windows.Forms.TextBox
+    Friend WithEvents TableLayoutPanel6 As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents txtcolli As System.Windows.Forms.TextBox
+    Friend WithEvents Label17 As System.Windows.Forms.Label
+    Friend WithEvents txtpeso As System.Windows.Forms.TextBox
+    Friend WithEvents TableLayoutPanel4 As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents Button1 As System.Windows.Forms.Button
+    Friend WithEvents btnaggtrasporto As System.Windows.Forms.Button
+    Friend WithEvents TableLayoutPanel3 As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents Button7 As System.Windows.Forms.Button
+    Friend WithEvents btnaggporto As System.Windows.Forms.Button
+    Friend WithEvents cmbaspetto As System.Windows.Forms.ComboBox
+    Friend WithEvents Label11 As System.Windows.Forms.Label
+    Friend WithEvents Label13 As System.Windows.Forms.Label
+End Class

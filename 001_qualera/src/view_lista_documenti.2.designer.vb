@@ -1,0 +1,56 @@
+Partial Class view_lista_documenti
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents Panel1 As System.Windows.Forms.Panel
+    Friend WithEvents dtgrid As qualera.custom_grid
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents txtal As System.Windows.Forms.DateTimePicker
+    Friend WithEvents txtdal As System.Windows.Forms.DateTimePicker
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents cmbtipodoc As System.Windows.Forms.ComboBox
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents btncercasoggetto As System.Windows.Forms.Button
+    Friend WithEvents btnfiltra As System.Windows.Forms.Button
+    Friend WithEvents cmbsoggetti As System.Windows.Forms.TextBox
+    Friend WithEvents Button1 As System.Windows.Forms.Button
+    Friend WithEvents Panel2 As System.Windows.Forms.Panel
+    Friend WithEvents lbltot As System.Windows.Forms.Label
+    Friend WithEvents ToolStrip1 As System.Windows.Forms.ToolStrip
+    Friend WithEvents chkpag As System.Windows.Forms.CheckBox
+    Friend WithEvents chkattpag As System.Windows.Forms.CheckBox
+    Friend WithEvents chkft As System.Windows.Forms.CheckBox
+    Friend WithEvents chkattft As System.Windows.Forms.CheckBox
+    Friend WithEvents cmbagente As System.Windows.Forms.ComboBox
+    Friend WithEvents ToolStripButton2 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents Label30 As System.Windows.Forms.Label
+    Friend WithEvents txttrasb As System.Windows.Forms.TextBox
+    Friend WithEvents Label31 As System.Windows.Forms.Label
+    Friend WithEvents txtpos As System.Windows.Forms.TextBox
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents txtndc As System.Windows.Forms.TextBox
+    Friend WithEvents Label7 As System.Windows.Forms.Label
+    Friend WithEvents txtlettera As System.Windows.Forms.TextBox
+    Friend WithEvents Label20 As System.Windows.Forms.Label
+    Friend WithEvents cmbaliquote As System.Windows.Forms.ComboBox
+    Friend WithEvents Label8 As System.Windows.Forms.Label
+    Friend WithEvents cmbimballi As System.Windows.Forms.ComboBox
+    Friend WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripButton1 As System.Windows.Forms.ToolStripSplitButton
+    Friend WithEvents StampaConUtileToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents StampaSenzaUtileToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripButton4 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripButton3 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents StampaSollecitoToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripButton5 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents StampaSollecitoFattureDaPagareToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents chksdi As System.Windows.Forms.CheckBox
+    Friend WithEvents chkinvsdi As System.Windows.Forms.CheckBox
+    Friend WithEvents ToolStripSeparator4 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripButton6 As System.Windows.Forms.ToolStripSplitButton
+    Friend WithEvents ScaricaFattureElettronicheToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents InviaSdiToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents GeneraFattureToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents chkpassive As System.Windows.Forms.CheckBox
+End Class

@@ -1,0 +1,49 @@
+Partial Class view_lista_documenti
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents chkfattureattive As System.Windows.Forms.CheckBox
+    Friend WithEvents chkcedi As System.Windows.Forms.CheckBox
+    Friend WithEvents ToolStripSeparator5 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripSeparator6 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ContextMenuStrip1 As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents RimuoviMovimentiInMagazzinoToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DuplicaDocumentoToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DuplicaConCambioSoggettoToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ApriDocumentiAllegatiToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Label9 As System.Windows.Forms.Label
+    Friend WithEvents Button2 As System.Windows.Forms.Button
+    Friend WithEvents chkdapag As System.Windows.Forms.CheckBox
+    Friend WithEvents InviaTramiteEmailToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DocumentoToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripButton7 As System.Windows.Forms.ToolStripSplitButton
+    Friend WithEvents ListaSollecitoDocumentoToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ListaSollecitiPagamentiToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DocumentiToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents chkgenerate As System.Windows.Forms.CheckBox
+    Friend WithEvents Label12 As System.Windows.Forms.Label
+    Friend WithEvents Label13 As System.Windows.Forms.Label
+    Friend WithEvents Label11 As System.Windows.Forms.Label
+    Friend WithEvents Label10 As System.Windows.Forms.Label
+    Friend WithEvents Label14 As System.Windows.Forms.Label
+    Friend WithEvents Label15 As System.Windows.Forms.Label
+    Friend WithEvents AssegnaAgenteToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SbloccaDocumentoToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DataGridView1 As qualera.custom_grid
+    Friend WithEvents CaricaStatoFattureElettronicheSSdiToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Label17 As System.Windows.Forms.Label
+    Friend WithEvents Label16 As System.Windows.Forms.Label
+    Friend WithEvents txtannumero As Windows.Forms.TextBox
+    Friend WithEvents Label18 As System.Windows.Forms.Label
+    Friend WithEvents ContextMenuStrip2 As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents StampaCertificatoAnalisiToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents AcquiisciRicevuteFattureElettronicheToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SpuntaLeRigheSelezionateToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DeselezionaLeRigheSelezionateToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DeselezionaTuttoToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ScaricaPdfToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CheckBox1 As System.Windows.Forms.CheckBox
+    Friend WithEvents VisualizzaAnnoEsercizioToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents EsportaInFormatoXmlDatiToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ImportaInFormatoXmlDatiToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ConNuovaIndicizzazioneToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+End Class

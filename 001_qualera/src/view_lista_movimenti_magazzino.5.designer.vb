@@ -1,0 +1,53 @@
+Partial Class view_lista_movimenti_magazzino
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents dtgrid As qualera.custom_grid
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents txtal As System.Windows.Forms.DateTimePicker
+    Friend WithEvents txtdal As System.Windows.Forms.DateTimePicker
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents btncercaprodotto As System.Windows.Forms.Button
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents btncercasoggetto As System.Windows.Forms.Button
+    Friend WithEvents txtlotto As System.Windows.Forms.TextBox
+    Friend WithEvents cmblistamagazzini As System.Windows.Forms.ComboBox
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents cmbrec As System.Windows.Forms.ComboBox
+    Friend WithEvents Label13 As System.Windows.Forms.Label
+    Friend WithEvents cmbregistro As System.Windows.Forms.ComboBox
+    Friend WithEvents Label7 As System.Windows.Forms.Label
+    Friend WithEvents btncerca_lotticonf As System.Windows.Forms.Button
+    Friend WithEvents Label8 As System.Windows.Forms.Label
+    Friend WithEvents Label9 As System.Windows.Forms.Label
+    Friend WithEvents btncercacausali As System.Windows.Forms.Button
+    Friend WithEvents btnfiltra As System.Windows.Forms.Button
+    Friend WithEvents chktrac As System.Windows.Forms.CheckBox
+    Friend WithEvents Panel2 As System.Windows.Forms.Panel
+    Friend WithEvents Label10 As System.Windows.Forms.Label
+    Friend WithEvents Button5 As System.Windows.Forms.Button
+    Friend WithEvents Button2 As System.Windows.Forms.Button
+    Friend WithEvents Button1 As System.Windows.Forms.Button
+    Friend WithEvents btnannullannata As System.Windows.Forms.Button
+    Friend WithEvents txtndc As System.Windows.Forms.TextBox
+    Friend WithEvents Label11 As System.Windows.Forms.Label
+    Friend WithEvents chksian As System.Windows.Forms.CheckBox
+    Friend WithEvents ContextMenuStrip1 As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents NascondiColonnaNOpzToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents clnop As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TipoDicumentoToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MagzzinoDestinazioneToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CommittenteToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TipologiaToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents AnnataToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents RecipienteToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents LottoToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents GiacenzaPrimaToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents GiacenzaDopoToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents UnitàDiMisuraToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents NoteToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents nopStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents prezzoStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents chkattft As System.Windows.Forms.CheckBox
+    Friend WithEvents chkpag As System.Windows.Forms.CheckBox
+End Class

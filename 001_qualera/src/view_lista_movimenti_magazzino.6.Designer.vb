@@ -1,0 +1,55 @@
+Partial Class view_lista_movimenti_magazzino
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents chkattpag As System.Windows.Forms.CheckBox
+    Friend WithEvents chkft As System.Windows.Forms.CheckBox
+    Friend WithEvents chkimballi As System.Windows.Forms.CheckBox
+    Friend WithEvents btnazzeraimb As System.Windows.Forms.Button
+    Friend WithEvents Label12 As System.Windows.Forms.Label
+    Friend WithEvents btncercaimb As System.Windows.Forms.Button
+    Friend WithEvents cmbtipodoc As System.Windows.Forms.ComboBox
+    Friend WithEvents Label14 As System.Windows.Forms.Label
+    Friend WithEvents Button4 As System.Windows.Forms.Button
+    Friend WithEvents Button6 As System.Windows.Forms.Button
+    Friend WithEvents chksoloscarico As System.Windows.Forms.CheckBox
+    Friend WithEvents chksolocarico As System.Windows.Forms.CheckBox
+    Friend WithEvents ToolStripButton2 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripButton1 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripButton4 As System.Windows.Forms.ToolStripSplitButton
+    Friend WithEvents InviaToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CercaToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripButton5 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator3 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents tlautoft As System.Windows.Forms.ToolStripSplitButton
+    Friend WithEvents AutofattureToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents FattureToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStrip2 As System.Windows.Forms.ToolStrip
+    Friend WithEvents chkattriccamp As System.Windows.Forms.CheckBox
+    Friend WithEvents tlssalva As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator4 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ScaricaOperazioneGeneraleSuRecipienteToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents NumerazioneOperazioniToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Panel4 As System.Windows.Forms.Panel
+    Friend WithEvents ComboBox2 As System.Windows.Forms.ComboBox
+    Friend WithEvents Label18 As System.Windows.Forms.Label
+    Friend WithEvents TextBox1 As System.Windows.Forms.TextBox
+    Friend WithEvents Button7 As System.Windows.Forms.Button
+    Friend WithEvents DocumentiToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Button8 As System.Windows.Forms.Button
+    Friend WithEvents clcausale As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents PosizioneToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ColliToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TargaToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents txtposizione As System.Windows.Forms.TextBox
+    Friend WithEvents Label16 As System.Windows.Forms.Label
+    Friend WithEvents ApriDocumentiAllegatiToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Button9 As System.Windows.Forms.Button
+    Friend WithEvents CheckBox1 As System.Windows.Forms.CheckBox
+    Friend WithEvents RicevutaDiPagamentoCumulativaToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents chkfatt As CheckBox
+    Friend WithEvents chkautofatt As CheckBox
+    Friend WithEvents chkmolite As CheckBox
+    Friend WithEvents chkattivamolito As CheckBox
+End Class

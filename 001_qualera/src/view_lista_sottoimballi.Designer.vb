@@ -1,0 +1,209 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class view_lista_sottoimballi
+    Inherits System.Windows.Forms.Form
+
+    'Form esegue l'override del metodo Dispose per pulire l'elenco dei componenti.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+    'Richiesto da Progettazione Windows Form
+    Private components As System.ComponentModel.IContainer
+
+    'NOTA: la procedura che segue è richiesta da Progettazione Windows Form
+    'Può essere modificata in Progettazione Windows Form.  
+    'Non modificarla nell'editor del codice.
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Dim DataGridViewCellStyle8 As System.Windows.Forms.DataGridViewCellStyle = New System.Windows.Forms.DataGridViewCellStyle()
+        Dim DataGridViewCellStyle10 As System.Windows.Forms.DataGridViewCellStyle = New System.Windows.Forms.DataGridViewCellStyle()
+        Dim DataGridViewCellStyle9 As System.Windows.Forms.DataGridViewCellStyle = New System.Windows.Forms.DataGridViewCellStyle()
+        Dim DataGridViewCellStyle6 As System.Windows.Forms.DataGridViewCellStyle = New System.Windows.Forms.DataGridViewCellStyle()
+        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(view_lista_sottoimballi))
+        Me.btnsalva = New System.Windows.Forms.ToolStripButton()
+        Me.btnelimina = New System.Windows.Forms.ToolStripButton()
+        Me.btnnuovo = New System.Windows.Forms.ToolStripButton()
+        Me.ToolStripSeparator1 = New System.Windows.Forms.ToolStripSeparator()
+        Me.dtgrid = New qualera.custom_grid()
+        Me.id = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.codice = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.Netto = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.Lordo = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.ToolStripSeparator2 = New System.Windows.Forms.ToolStripSeparator()
+        Me.ToolStrip1 = New System.Windows.Forms.ToolStrip()
+        Me.Panel1 = New System.Windows.Forms.Panel()
+        Me.Label1 = New System.Windows.Forms.Label()
+        CType(Me.dtgrid, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.ToolStrip1.SuspendLayout()
+        Me.Panel1.SuspendLayout()
+        Me.SuspendLayout()
+        '
+        'btnsalva
+        '
+        Me.btnsalva.Image = My.Resources.Resources.salva
+        Me.btnsalva.ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
+        Me.btnsalva.ImageTransparentColor = System.Drawing.Color.Magenta
+        Me.btnsalva.Name = "btnsalva"
+        Me.btnsalva.Padding = New System.Windows.Forms.Padding(5, 0, 5, 0)
+        Me.btnsalva.Size = New System.Drawing.Size(96, 52)
+        Me.btnsalva.Text = "Salva"
+        '
+        'btnelimina
+        '
+        Me.btnelimina.Image = My.Resources.Resources.elimina
+        Me.btnelimina.ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
+        Me.btnelimina.ImageTransparentColor = System.Drawing.Color.Magenta
+        Me.btnelimina.Name = "btnelimina"
+        Me.btnelimina.Padding = New System.Windows.Forms.Padding(5, 0, 5, 0)
+        Me.btnelimina.Size = New System.Drawing.Size(108, 52)
+        Me.btnelimina.Text = "Elimina"
+        '
+        'btnnuovo
+        '
+        Me.btnnuovo.Image = My.Resources.Resources.nuovo
+        Me.btnnuovo.ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
+        Me.btnnuovo.ImageTransparentColor = System.Drawing.Color.Magenta
+        Me.btnnuovo.Name = "btnnuovo"
+        Me.btnnuovo.Padding = New System.Windows.Forms.Padding(5, 0, 5, 0)
+        Me.btnnuovo.Size = New System.Drawing.Size(105, 52)
+        Me.btnnuovo.Text = "Nuovo"
+        '
+        'ToolStripSeparator1
+        '
+        Me.ToolStripSeparator1.Name = "ToolStripSeparator1"
+        Me.ToolStripSeparator1.Size = New System.Drawing.Size(6, 55)
+        '
+        'dtgrid
+        '
+        Me.dtgrid.AllowUserToAddRows = False
+        Me.dtgrid.AllowUserToDeleteRows = False
+        DataGridViewCellStyle8.BackColor = System.Drawing.Color.White
+        DataGridViewCellStyle8.WrapMode = System.Windows.Forms.DataGridViewTriState.[True]
+        Me.dtgrid.AlternatingRowsDefaultCellStyle = DataGridViewCellStyle8
+        Me.dtgrid.AutoSizeColumnsMode = System.Windows.Forms.DataGridViewAutoSizeColumnsMode.Fill
+        Me.dtgrid.AutoSizeRowsMode = System.Windows.Forms.DataGridViewAutoSizeRowsMode.AllCells
+        Me.dtgrid.BackgroundColor = System.Drawing.Color.White
+        Me.dtgrid.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
+        Me.dtgrid.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.id, Me.codice, Me.Netto, Me.Lordo})
+        DataGridViewCellStyle6.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleLeft
+        DataGridViewCellStyle6.BackColor = System.Drawing.SystemColors.Window
+        DataGridViewCellStyle6.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        DataGridViewCellStyle6.ForeColor = System.Drawing.SystemColors.ControlText
+        DataGridViewCellStyle6.SelectionBackColor = System.Drawing.SystemColors.Highlight
+        DataGridViewCellStyle6.SelectionForeColor = System.Drawing.SystemColors.HighlightText
+        DataGridViewCellStyle6.WrapMode = System.Windows.Forms.DataGridViewTriState.[True]
+        Me.dtgrid.DefaultCellStyle = DataGridViewCellStyle6
+        Me.dtgrid.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.dtgrid.GridColor = System.Drawing.Color.LightGray
+        Me.dtgrid.Location = New System.Drawing.Point(0, 49)
+        Me.dtgrid.Margin = New System.Windows.Forms.Padding(3, 2, 3, 2)
+        Me.dtgrid.Name = "dtgrid"
+        Me.dtgrid.RowHeadersVisible = False
+        Me.dtgrid.RowTemplate.Height = 24
+        Me.dtgrid.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.CellSelect
+        Me.dtgrid.Size = New System.Drawing.Size(352, 260)
+        Me.dtgrid.TabIndex = 31
+        '
+        'id
+        '
+        Me.id.HeaderText = "id"
+        Me.id.Name = "id"
+        Me.id.Visible = False
+        '
+        'codice
+        '
+        Me.codice.FillWeight = 120.0!
+        Me.codice.HeaderText = "Denominazione"
+        Me.codice.Name = "codice"
+        '
+        'Netto
+        '
+        DataGridViewCellStyle10.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleRight
+        Me.Netto.DefaultCellStyle = DataGridViewCellStyle10
+        Me.Netto.FillWeight = 30.0!
+        Me.Netto.HeaderText = "Netto"
+        Me.Netto.Name = "Netto"
+        '
+        'Lordo
+        '
+        DataGridViewCellStyle9.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleRight
+        Me.Lordo.DefaultCellStyle = DataGridViewCellStyle9
+        Me.Lordo.FillWeight = 30.0!
+        Me.Lordo.HeaderText = "Lordo"
+        Me.Lordo.Name = "Lordo"
+        '
+        'ToolStripSeparator2
+        '
+        Me.ToolStripSeparator2.Name = "ToolStripSeparator2"
+        Me.ToolStripSeparator2.Size = New System.Drawing.Size(6, 55)
+        '
+        'ToolStrip1
+        '
+        Me.ToolStrip1.Dock = System.Windows.Forms.DockStyle.Bottom
+        Me.ToolStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.btnnuovo, Me.btnsalva, Me.ToolStripSeparator1, Me.btnelimina, Me.ToolStripSeparator2})
+        Me.ToolStrip1.Location = New System.Drawing.Point(0, 309)
+        Me.ToolStrip1.Name = "ToolStrip1"
+        Me.ToolStrip1.Size = New System.Drawing.Size(352, 55)
+        Me.ToolStrip1.TabIndex = 32
+        Me.ToolStrip1.Text = "ToolStrip1"
+        '
+        'Panel1
+        '
+        Me.Panel1.Controls.Add(Me.Label1)
+        Me.Panel1.Dock = System.Windows.Forms.DockStyle.Top
+        Me.Panel1.Location = New System.Drawing.Point(0, 0)
+        Me.Panel1.Name = "Panel1"
+        Me.Panel1.Size = New System.Drawing.Size(352, 49)
+        Me.Panel1.TabIndex = 33
+        '
+        'Label1
+        '
+        Me.Label1.AutoSize = True
+        Me.Label1.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Label1.Location = New System.Drawing.Point(12, 22)
+        Me.Label1.Name = "Label1"
+        Me.Label1.Size = New System.Drawing.Size(0, 15)
+        Me.Label1.TabIndex = 0
+        '
+        'view_lista_sottoimballi
+        '
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.ClientSize = New System.Drawing.Size(352, 364)
+        Me.Controls.Add(Me.dtgrid)
+        Me.Controls.Add(Me.Panel1)
+        Me.Controls.Add(Me.ToolStrip1)
+        Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
+        Me.Name = "view_lista_sottoimballi"
+        Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
+        Me.Text = "Sottoimballi"
+        CType(Me.dtgrid, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.ToolStrip1.ResumeLayout(False)
+        Me.ToolStrip1.PerformLayout()
+        Me.Panel1.ResumeLayout(False)
+        Me.Panel1.PerformLayout()
+        Me.ResumeLayout(False)
+        Me.PerformLayout()
+
+    End Sub
+    Friend WithEvents btnsalva As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btnelimina As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btnnuovo As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents dtgrid As custom_grid
+    Friend WithEvents id As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents codice As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Netto As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Lordo As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents ToolStripSeparator2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStrip1 As System.Windows.Forms.ToolStrip
+    Friend WithEvents Panel1 As System.Windows.Forms.Panel
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+End Class

@@ -1,0 +1,52 @@
+Partial Class view_menu
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents MenuStrip1 As System.Windows.Forms.MenuStrip
+    Friend WithEvents UtilitiToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CambiaAziendaToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents AziendaToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents EmailToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TracciabilitàToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Timer2 As System.Windows.Forms.Timer
+    Friend WithEvents VenditaOlioToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSplitButton1 As System.Windows.Forms.ToolStripSplitButton
+    Friend WithEvents ToolStripanagdip As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStriptimbarature As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CorrispettiviToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Turni As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents LavorazioneLottiToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TutteToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents GiornaliereToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tlsuscitaolio As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tlsuscitabiogas As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tlsuscitaacua As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tlsspostadeclasaa As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tlssposta As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tlsdeclassa As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents StatisticheToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents toolstripsuperiperdite As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents toolstripsuperidisansa As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents toolstripperditecalioli As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tlsgestionerecipienti As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tlsuscitanocciolino As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tlstipopedane As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents RegoleMisceleOlioSfusoToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tlsvenditaolive As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TravasiDeclassamentiToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TravasaToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DeclassaToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents AiutoToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ScriviMessaggioToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents leggimessaggi As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Panel3 As System.Windows.Forms.Panel
+    Friend WithEvents lbldainsdi As System.Windows.Forms.Label
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents lblsogsenzapicf As System.Windows.Forms.Label
+    Friend WithEvents lblsogdacompl As System.Windows.Forms.Label
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents lblopzsiandainviare As System.Windows.Forms.Label
+    Friend WithEvents lblnuovisoggettisian As System.Windows.Forms.Label
+    Friend WithEvents lblautofa As System.Windows.Forms.Label
+    Friend WithEvents LogToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+End Class

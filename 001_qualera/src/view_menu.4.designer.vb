@@ -1,0 +1,50 @@
+Partial Class view_menu
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents SicurezzaToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CambiaPasswordToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CreaAccountToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ElencoAccountToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Timer3 As System.Windows.Forms.Timer
+    Friend WithEvents VenditaAlBancoToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SianToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents AccessoToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents FileToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tlsgestioneopportunita As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tlsuscitabiogassufondi As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ContoAcquistoToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ContoTerziToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MolituraCAcqusitoToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MolituraCTerziToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MagazzinoToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents FondiToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents RestituzioneImmediataToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents PresaincaricoToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsltrasfsansa As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tlsvendol As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tlstsferimentoterz As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tlstrassansaterz As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ManualeReleaseToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Panel4 As System.Windows.Forms.Panel
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents Panel5 As System.Windows.Forms.Panel
+    Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
+    Friend WithEvents RichTextBox1 As System.Windows.Forms.RichTextBox
+    Friend WithEvents ToolStrip2 As System.Windows.Forms.ToolStrip
+    Friend WithEvents ToolStripButton2 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents FontDialog1 As System.Windows.Forms.FontDialog
+    Friend WithEvents ToolStripButton3 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripButton4 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripButton5 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripMenuItem2 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem3 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ScadenziarioManutenzioniToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ValoreEMediaToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents IndiciToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tlsrestituzioneoliocontoterzi As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tlsacqolio As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tlsriepilogomoliture As System.Windows.Forms.ToolStripMenuItem
+End Class

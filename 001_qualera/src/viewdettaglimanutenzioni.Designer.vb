@@ -1,0 +1,168 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class viewdettaglimanutenzioni
+    Inherits System.Windows.Forms.Form
+
+    'Form esegue l'override del metodo Dispose per pulire l'elenco dei componenti.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+    'Richiesto da Progettazione Windows Form
+    Private components As System.ComponentModel.IContainer
+
+    'NOTA: la procedura che segue è richiesta da Progettazione Windows Form
+    'Può essere modificata in Progettazione Windows Form.  
+    'Non modificarla nell'editor del codice.
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Dim DataGridViewCellStyle4 As System.Windows.Forms.DataGridViewCellStyle = New System.Windows.Forms.DataGridViewCellStyle()
+        Dim DataGridViewCellStyle5 As System.Windows.Forms.DataGridViewCellStyle = New System.Windows.Forms.DataGridViewCellStyle()
+        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(viewdettaglimanutenzioni))
+        Me.ToolStrip1 = New System.Windows.Forms.ToolStrip()
+        Me.btnnuovo = New System.Windows.Forms.ToolStripButton()
+        Me.btnsalva = New System.Windows.Forms.ToolStripButton()
+        Me.ToolStripSeparator1 = New System.Windows.Forms.ToolStripSeparator()
+        Me.btnelimina = New System.Windows.Forms.ToolStripButton()
+        Me.ToolStripSeparator2 = New System.Windows.Forms.ToolStripSeparator()
+        Me.dtgrid = New qualera.custom_grid()
+        Me.id = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.codice = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.gg = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.ToolStrip1.SuspendLayout()
+        CType(Me.dtgrid, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.SuspendLayout()
+        '
+        'ToolStrip1
+        '
+        Me.ToolStrip1.Dock = System.Windows.Forms.DockStyle.Bottom
+        Me.ToolStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.btnnuovo, Me.btnsalva, Me.ToolStripSeparator1, Me.btnelimina, Me.ToolStripSeparator2})
+        Me.ToolStrip1.Location = New System.Drawing.Point(0, 250)
+        Me.ToolStrip1.Name = "ToolStrip1"
+        Me.ToolStrip1.Size = New System.Drawing.Size(436, 55)
+        Me.ToolStrip1.TabIndex = 32
+        Me.ToolStrip1.Text = "ToolStrip1"
+        '
+        'btnnuovo
+        '
+        Me.btnnuovo.Image = My.Resources.Resources.nuovo
+        Me.btnnuovo.ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
+        Me.btnnuovo.ImageTransparentColor = System.Drawing.Color.Magenta
+        Me.btnnuovo.Name = "btnnuovo"
+        Me.btnnuovo.Padding = New System.Windows.Forms.Padding(5, 0, 5, 0)
+        Me.btnnuovo.Size = New System.Drawing.Size(105, 52)
+        Me.btnnuovo.Text = "Nuovo"
+        '
+        'btnsalva
+        '
+        Me.btnsalva.Image = My.Resources.Resources.salva
+        Me.btnsalva.ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
+        Me.btnsalva.ImageTransparentColor = System.Drawing.Color.Magenta
+        Me.btnsalva.Name = "btnsalva"
+        Me.btnsalva.Padding = New System.Windows.Forms.Padding(5, 0, 5, 0)
+        Me.btnsalva.Size = New System.Drawing.Size(96, 52)
+        Me.btnsalva.Text = "Salva"
+        '
+        'ToolStripSeparator1
+        '
+        Me.ToolStripSeparator1.Name = "ToolStripSeparator1"
+        Me.ToolStripSeparator1.Size = New System.Drawing.Size(6, 55)
+        '
+        'btnelimina
+        '
+        Me.btnelimina.Image = My.Resources.Resources.elimina
+        Me.btnelimina.ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
+        Me.btnelimina.ImageTransparentColor = System.Drawing.Color.Magenta
+        Me.btnelimina.Name = "btnelimina"
+        Me.btnelimina.Padding = New System.Windows.Forms.Padding(5, 0, 5, 0)
+        Me.btnelimina.Size = New System.Drawing.Size(108, 52)
+        Me.btnelimina.Text = "Elimina"
+        '
+        'ToolStripSeparator2
+        '
+        Me.ToolStripSeparator2.Name = "ToolStripSeparator2"
+        Me.ToolStripSeparator2.Size = New System.Drawing.Size(6, 55)
+        '
+        'dtgrid
+        '
+        Me.dtgrid.AllowUserToAddRows = False
+        Me.dtgrid.AllowUserToDeleteRows = False
+        DataGridViewCellStyle4.BackColor = System.Drawing.Color.White
+        DataGridViewCellStyle4.WrapMode = System.Windows.Forms.DataGridViewTriState.[True]
+        Me.dtgrid.AlternatingRowsDefaultCellStyle = DataGridViewCellStyle4
+        Me.dtgrid.AutoSizeColumnsMode = System.Windows.Forms.DataGridViewAutoSizeColumnsMode.Fill
+        Me.dtgrid.AutoSizeRowsMode = System.Windows.Forms.DataGridViewAutoSizeRowsMode.AllCells
+        Me.dtgrid.BackgroundColor = System.Drawing.Color.White
+        Me.dtgrid.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
+        Me.dtgrid.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.id, Me.codice, Me.gg})
+        DataGridViewCellStyle5.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleLeft
+        DataGridViewCellStyle5.BackColor = System.Drawing.SystemColors.Window
+        DataGridViewCellStyle5.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        DataGridViewCellStyle5.ForeColor = System.Drawing.SystemColors.ControlText
+        DataGridViewCellStyle5.SelectionBackColor = System.Drawing.SystemColors.Highlight
+        DataGridViewCellStyle5.SelectionForeColor = System.Drawing.SystemColors.HighlightText
+        DataGridViewCellStyle5.WrapMode = System.Windows.Forms.DataGridViewTriState.[True]
+        Me.dtgrid.DefaultCellStyle = DataGridViewCellStyle5
+        Me.dtgrid.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.dtgrid.GridColor = System.Drawing.Color.LightGray
+        Me.dtgrid.Location = New System.Drawing.Point(0, 0)
+        Me.dtgrid.Margin = New System.Windows.Forms.Padding(3, 2, 3, 2)
+        Me.dtgrid.Name = "dtgrid"
+        Me.dtgrid.RowHeadersVisible = False
+        Me.dtgrid.RowTemplate.Height = 24
+        Me.dtgrid.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.CellSelect
+        Me.dtgrid.Size = New System.Drawing.Size(436, 250)
+        Me.dtgrid.TabIndex = 31
+        '
+        'id
+        '
+        Me.id.HeaderText = "id"
+        Me.id.Name = "id"
+        Me.id.Visible = False
+        '
+        'codice
+        '
+        Me.codice.FillWeight = 120.0!
+        Me.codice.HeaderText = "Denominazione"
+        Me.codice.Name = "codice"
+        '
+        'gg
+        '
+        Me.gg.FillWeight = 30.0!
+        Me.gg.HeaderText = "Giorni"
+        Me.gg.Name = "gg"
+        '
+        'viewdettaglimanutenzioni
+        '
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.ClientSize = New System.Drawing.Size(436, 305)
+        Me.Controls.Add(Me.dtgrid)
+        Me.Controls.Add(Me.ToolStrip1)
+        Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
+        Me.Name = "viewdettaglimanutenzioni"
+        Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
+        Me.ToolStrip1.ResumeLayout(False)
+        Me.ToolStrip1.PerformLayout()
+        CType(Me.dtgrid, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.ResumeLayout(False)
+        Me.PerformLayout()
+
+    End Sub
+    Friend WithEvents dtgrid As qualera.custom_grid
+    Friend WithEvents id As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents codice As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents gg As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents ToolStrip1 As System.Windows.Forms.ToolStrip
+    Friend WithEvents btnnuovo As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btnsalva As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents btnelimina As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator2 As System.Windows.Forms.ToolStripSeparator
+End Class
