@@ -130,11 +130,11 @@ Public Class view_analitica
             If IO.File.Exists("C:\dratezo_basedati\analitica_copia.xlsx") Then
 
                 IO.File.Delete("C:\dratezo_basedati\analitica_copia.xlsx")
-                IO.File.Copy("C:\dratezo_basedati\analitica.xlsx", "C:\dratezo_basedati\analitica_copia.xlsx")
+                IO.File.Copy("C:\dratezo_basedati\Analitica.xlsx", "C:\dratezo_basedati\analitica_copia.xlsx")
 
             Else
 
-                IO.File.Copy("C:\dratezo_basedati\analitica.xlsx", "C:\dratezo_basedati\analitica_copia.xlsx")
+                IO.File.Copy("C:\dratezo_basedati\Analitica.xlsx", "C:\dratezo_basedati\analitica_copia.xlsx")
 
             End If
 

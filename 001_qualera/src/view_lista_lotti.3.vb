@@ -325,9 +325,9 @@ Partial Public Class view_lista_lotti
         ' deleted first because File.Copy without overwrite throws when the target exists.
         If System.IO.File.Exists("C:\dratezo_basedati\lotti_copia.xlsx") = True Then
             System.IO.File.Delete("C:\dratezo_basedati\lotti_copia.xlsx")
-            System.IO.File.Copy("C:\dratezo_basedati\lotti.xlsx", "C:\dratezo_basedati\lotti_copia.xlsx")
+            System.IO.File.Copy("C:\dratezo_basedati\Lotti.xlsx", "C:\dratezo_basedati\lotti_copia.xlsx")
         Else
-            System.IO.File.Copy("C:\dratezo_basedati\lotti.xlsx", "C:\dratezo_basedati\lotti_copia.xlsx")
+            System.IO.File.Copy("C:\dratezo_basedati\Lotti.xlsx", "C:\dratezo_basedati\lotti_copia.xlsx")
         End If
         Dim myPathFile As String = "C:\dratezo_basedati\lotti_copia.xlsx"
         Dim x1xapp, x1xbook, vfoglio As Object
