@@ -1,0 +1,81 @@
+Imports System.IO
+Imports System.Text
+Imports iTextSharp.text.pdf
+Imports ixtelio
+Imports OfficeOpenXml
+Imports Xunit
+
+''' <summary>
+''' Print and Excel export jobs through the program's own routines in Module1, with the report
+''' viewer and Excel stand-ins behind them.
+''' </summary>
+Public Class ReportTests
+
+    Private Shared Function connessione_nuova() As String
+        Return "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & TestDb.NuovaCopia()
+    End Function
+
+    ''' <summary>All the text drawn on the PDF's pages (content streams, decoded).</summary>
+    Private Shared Function testo_pdf(percorso As String) As String
+        Dim lettore As New PdfReader(File.ReadAllBytes(percorso))
+        Dim testo As New StringBuilder
+        For pagina = 1 To lettore.NumberOfPages
+            testo.Append(Encoding.GetEncoding("ISO-8859-1").GetString(lettore.GetPageContent(pagina)))
+        Next
+        lettore.Close()
+        Return testo.ToString()
+    End Function
+
+    <Fact>
+    Public Sub Sollecito_in_pdf_contiene_i_documenti_e_il_destinatario()
+        qualera.Module1.stringa_di_connesione = connessione_nuova()
+        Dim documenti As New List(Of tabella_testata_documenti) From {
+            New tabella_testata_documenti With {.descrizione_tipodoc = "Fattura", .numero_documento = 12, .data_documento = New Date(2024, 11, 5),
+                                                .denominazione = "ROSSI MARIO", .totale_documento = 150.5},
+            New tabella_testata_documenti With {.descrizione_tipodoc = "Fattura", .numero_documento = 13, .data_documento = New Date(2024, 11, 9),
+                                                .denominazione = "BIANCHI ANNA", .totale_documento = 80}}
+        Dim pdf = "C:\dratezo_basedati\documento.pdf"
+        If File.Exists(pdf) Then File.Delete(pdf)
+
+        qualera.Module1.stampa_documenti_sollecti(documenti, "Agente Verdi", True)
+
+        Dim testo = testo_pdf(pdf)
+        Assert.Contains("(ROSSI MARIO)", testo)
+        Assert.Contains("(BIANCHI ANNA)", testo)
+        Assert.Contains("Agente Verdi", testo)
+    End Sub
+
+    <Fact>
+    Public Sub Cmr_scrive_il_documento_nel_modello_excel()
+        Dim cs = connessione_nuova()
+        qualera.Module1.stringa_di_connesione = cs
+        ' The plain template, where the program looks for it next to the running executable.
+        Dim modello = Application.StartupPath + "\report\cmr.xls"
+        Using pacchetto As New ExcelPackage()
+            pacchetto.Workbook.Worksheets.Add("Foglio1")
+            pacchetto.SaveAs(New FileInfo(modello))
+        End Using
+        ' The program opens the filled template with EXCEL.EXE: here a script that only records it.
+        Dim cartella = Path.Combine(Path.GetTempPath(), "excel_" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(cartella)
+        File.WriteAllText(Path.Combine(cartella, "EXCEL.EXE"), "#!/bin/sh" & vbLf & "echo ""$@"" > """ & cartella & "/aperto""" & vbLf)
+        Process.Start("chmod", "+x """ & Path.Combine(cartella, "EXCEL.EXE") & """").WaitForExit()
+        Environment.SetEnvironmentVariable("PATH", cartella & ":" & Environment.GetEnvironmentVariable("PATH"))
+
+        Dim man As New manager_tabella_testata_documenti(cs)
+        Dim doc As New tabella_testata_documenti With {.anno = 2024, .numero_documento = 31, .lettera = "B", .data_documento = New Date(2024, 11, 5),
+                                                       .dati_trasportatore = "TRASPORTI SUD SRL", .targa_motrice = "AB123CD"}
+        doc.id_testata = man.contatore_record(2024)
+        Assert.True(man.inserimento_record(doc))
+
+        qualera.Module1.stampa_cmr(doc.id_testata, 2024)
+
+        Using pacchetto As New ExcelPackage(New FileInfo(modello))
+            Dim foglio = pacchetto.Workbook.Worksheets(1)
+            Assert.Equal("31/B", foglio.Cells(10, 20).Text)
+            Assert.Equal("TRASPORTI SUD SRL", foglio.Cells(20, 13).Text)
+            Assert.Equal("AB123CD", foglio.Cells(85, 15).Text)
+        End Using
+    End Sub
+
+End Class
