@@ -1,3 +1,6 @@
+Imports System
+Imports System.Collections.Generic
+Imports System.Diagnostics
 Imports System.IO
 Imports System.Text
 Imports iTextSharp.text.pdf
@@ -50,7 +53,7 @@ Public Class ReportTests
         Dim cs = connessione_nuova()
         qualera.Module1.stringa_di_connesione = cs
         ' The plain template, where the program looks for it next to the running executable.
-        Dim modello = Application.StartupPath + "\report\cmr.xls"
+        Dim modello = System.Windows.Forms.Application.StartupPath + "\report\cmr.xls"
         Using pacchetto As New ExcelPackage()
             pacchetto.Workbook.Worksheets.Add("Foglio1")
             pacchetto.SaveAs(New FileInfo(modello))

@@ -14,9 +14,6 @@ Namespace Global.Microsoft.Reporting.WinForms
         Public ReadOnly Property Values As New StringCollection
         Public Property Visible As Boolean = True
 
-        Public Sub New()
-        End Sub
-
         Public Sub New(name As String, value As String)
             Me.Name = name
             Me.Values.Add(value)
@@ -34,9 +31,6 @@ Namespace Global.Microsoft.Reporting.WinForms
 
         Public Property Name As String
         Public Property Value As Object
-
-        Public Sub New()
-        End Sub
 
         Public Sub New(name As String, dataSourceValue As DataTable)
             Me.Name = name

@@ -9,7 +9,6 @@ Namespace Global.Microsoft.Reporting.WinForms
 
     Public Enum ProcessingMode
         Local = 0
-        Remote = 1
     End Enum
 
     Public Enum DisplayMode
@@ -39,7 +38,6 @@ Namespace Global.Microsoft.Reporting.WinForms
         Public ReadOnly Property LocalReport As New LocalReport
         Public Property ProcessingMode As ProcessingMode = ProcessingMode.Local
         Public Property ZoomMode As ZoomMode = ZoomMode.Percent
-        Public Property ZoomPercent As Integer = 100
         Public Property PrinterSettings As New PrinterSettings
 
         Public Event RenderingComplete As EventHandler(Of RenderingCompleteEventArgs)
