@@ -1,0 +1,36 @@
+''' <summary>
+''' Each test works on its own copy of the template database, made from the SQL that ships with the
+''' program (001_qualera/src/db_vuoto/db.sql), the same file the build turns into db_vuoto\db.mdb.
+''' </summary>
+Public Module TestDb
+
+    Public Function CartellaProgetto() As String
+        Dim d As New DirectoryInfo(AppDomain.CurrentDomain.BaseDirectory)
+        Do While d IsNot Nothing AndAlso Not Directory.Exists(Path.Combine(d.FullName, "001_qualera"))
+            d = d.Parent
+        Loop
+        Return d.FullName
+    End Function
+
+    ''' <summary>Path of a fresh copy of the template database in a folder of its own.</summary>
+    Public Function NuovaCopia() As String
+        Dim cartella = Path.Combine(Path.GetTempPath(), "qualera_test_" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(cartella)
+        Dim percorso = Path.Combine(cartella, "db.mdb")
+        Dim sql = File.ReadAllText(Path.Combine(CartellaProgetto(), "001_qualera", "src", "db_vuoto", "db.sql"))
+        Using cn As New Mono.Data.Sqlite.SqliteConnection("Data Source=" & percorso)
+            cn.Open()
+            Using cmd = cn.CreateCommand()
+                cmd.CommandText = sql
+                cmd.ExecuteNonQuery()
+            End Using
+        End Using
+        Return percorso
+    End Function
+
+    ''' <summary>The connection string the program builds for a database path (view_avvio).</summary>
+    Public Function Connessione(percorso As String) As String
+        Return "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & percorso & ";Jet OLEDB:Database Password=<DB_PASSWORD>"
+    End Function
+
+End Module
