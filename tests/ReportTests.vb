@@ -14,10 +14,6 @@ Imports Xunit
 ''' </summary>
 Public Class ReportTests
 
-    Private Shared Function connessione_nuova() As String
-        Return "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & TestDb.NuovaCopia()
-    End Function
-
     ''' <summary>All the text drawn on the PDF's pages (content streams, decoded).</summary>
     Private Shared Function testo_pdf(percorso As String) As String
         Dim lettore As New PdfReader(File.ReadAllBytes(percorso))
@@ -31,7 +27,7 @@ Public Class ReportTests
 
     <Fact>
     Public Sub Sollecito_in_pdf_contiene_i_documenti_e_il_destinatario()
-        qualera.Module1.stringa_di_connesione = connessione_nuova()
+        qualera.Module1.stringa_di_connesione = TestDb.Connessione(TestDb.NuovaCopia())
         Dim documenti As New List(Of tabella_testata_documenti) From {
             New tabella_testata_documenti With {.descrizione_tipodoc = "Fattura", .numero_documento = 12, .data_documento = New Date(2024, 11, 5),
                                                 .denominazione = "ROSSI MARIO", .totale_documento = 150.5},
@@ -50,7 +46,7 @@ Public Class ReportTests
 
     <Fact>
     Public Sub Cmr_scrive_il_documento_nel_modello_excel()
-        Dim cs = connessione_nuova()
+        Dim cs = TestDb.Connessione(TestDb.NuovaCopia())
         qualera.Module1.stringa_di_connesione = cs
         ' The plain template, where the program looks for it next to the running executable.
         Dim modello = System.Windows.Forms.Application.StartupPath + "\report\cmr.xls"
