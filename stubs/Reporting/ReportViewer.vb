@@ -69,8 +69,9 @@ Namespace Global.Microsoft.Reporting.WinForms
             ' Docked Top controls stack in reverse order of addition: the last added is on top.
             For i = LocalReport.DataSources.Count - 1 To 0 Step -1
                 Dim ds = LocalReport.DataSources(i)
+                Dim righe = If(TypeOf ds.Value Is DataTable, DirectCast(ds.Value, DataTable).Rows.Count, 0)
                 Dim griglia As New DataGridView With {
-                    .Dock = DockStyle.Top, .Height = 300, .ReadOnly = True, .AllowUserToAddRows = False,
+                    .Dock = DockStyle.Top, .Height = Math.Min(400, 30 + 22 * (righe + 1)), .ReadOnly = True, .AllowUserToAddRows = False,
                     .AllowUserToDeleteRows = False, .AutoSizeColumnsMode = DataGridViewAutoSizeColumnsMode.AllCells,
                     .DataSource = ds.Value}
                 pannello.Controls.Add(griglia)
