@@ -62,7 +62,6 @@ Public Class view_dettagli_rimuovi_annata
             .in_conversione = articolo.in_conversione
             .fk_cultivar = articolo.fk_cultivar
             .fk_registro = articolo.fkregistro
-            .disattiva_controllo_giacenza_articoli = True
         End With
         Return riga
     End Function
@@ -79,7 +78,15 @@ Public Class view_dettagli_rimuovi_annata
         Dim aziona As New manager_tabella_movimenti_magazzino(stringa_di_connesione)
         Dim anno As Integer = My.Settings.anno_esercizio_incorso
 
+        Dim azienda As New tabella_azienda
+        azienda.id_azienda = 1
+        Dim gestoreA As New manager_tabella_azienda(stringa_di_connesione)
+        azienda = gestoreA.dettagli_record(azienda)
+        gestoreA = Nothing
+
         Dim info_scarico As tabella_movimenti_magazzino = movimento(aziona, anno)
+        ' Come nel declassamento, il controllo giacenza segue l'impostazione dell'azienda.
+        info_scarico.disattiva_controllo_giacenza_articoli = azienda.disattiva_controllo_giacenze
         info_scarico.scarico = giacenza_rec
         info_scarico.carico = 0
         info_scarico.annata = annata_rec
