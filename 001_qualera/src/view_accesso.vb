@@ -32,7 +32,8 @@ Public Class view_accesso
 
         info_account = account_trovato
         Dim elenco As New view_lista_account
-        Me.Dispose()
+        Me.Hide()
         elenco.ShowDialog()
+        Me.Dispose()
     End Sub
 End Class
