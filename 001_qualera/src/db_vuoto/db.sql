@@ -6,7 +6,9 @@
 -- and view_avvio), plus the tables and columns that queries use and no code creates, typed from the
 -- OleDbType of the parameters that write them. Each table names the files its columns come from.
 -- testata_fondi and righe_fondi are absent: the upgrade step aggiornamento_03 (view_menu.6.vb:512,517)
--- drops them after copying them into testata_fondi1 and righe_fondi1.
+-- drops them after copying them into testata_fondi1 and righe_fondi1. account is absent on purpose: on
+-- "Avvia" view_avvio (view_avvio.vb:1487-1490) creates it with its first accounts only when
+-- SELECT COUNT(id) FROM account fails, i.e. when the table does not exist.
 --
 -- Types, as the OleDb stand-in reads them back by declared type:
 --   Jet AUTOINCREMENT key -> INTEGER PRIMARY KEY AUTOINCREMENT; INTEGER -> INTEGER;
@@ -20,19 +22,12 @@ BEGIN TRANSACTION;
 
 -- ===================== SCHEMA =====================
 
--- 002/manager_tabella_account.vb
-CREATE TABLE account (
-  id INTEGER PRIMARY KEY AUTOINCREMENT,
-  user1 TEXT COLLATE NOCASE UNIQUE,
-  password1 TEXT COLLATE NOCASE UNIQUE,
-  amministratore1 BIT DEFAULT 0
-);
-
 -- 001/view_menu.8.vb, 002/prileviaTableManager.vb
 CREATE TABLE agenti (
   id_agente INTEGER PRIMARY KEY,
   denominazione_agente TEXT COLLATE NOCASE,
   disattivaag BIT DEFAULT 0,
+  -- created by no code; named by the queries, typed from the parameters that write them
   codiceagente TEXT COLLATE NOCASE,
   predagente BIT DEFAULT 0
 );
@@ -51,6 +46,7 @@ CREATE TABLE aliquote_iva (
   descrizione_iva TEXT COLLATE NOCASE,
   pred BIT DEFAULT 0,
   nascondi BIT DEFAULT 0,
+  -- created by no code; named by the queries, typed from the parameters that write them
   reparto TEXT COLLATE NOCASE,
   dit BIT DEFAULT 0
 );
@@ -114,6 +110,7 @@ CREATE TABLE anagrafica (
   cciaa1 TEXT COLLATE NOCASE,
   disabilita BIT DEFAULT 0,
   disattivaanag BIT DEFAULT 0,
+  -- created by no code; named by the queries, typed from the parameters that write them
   annotazionecontratto TEXT COLLATE NOCASE,
   espsiancf BIT DEFAULT 0,
   fkartplafon INTEGER,
@@ -169,6 +166,7 @@ CREATE TABLE annata (
 CREATE TABLE anno_esercizio (
   id_anno INTEGER PRIMARY KEY,
   anno INTEGER,
+  -- created by no code; named by the queries, typed from the parameters that write them
   predanno BIT DEFAULT 0
 );
 
@@ -248,6 +246,7 @@ CREATE TABLE articoli (
   gczcash DOUBLE,
   disabilita BIT DEFAULT 0,
   disattivaart BIT DEFAULT 0,
+  -- created by no code; named by the queries, typed from the parameters that write them
   f2 BIT DEFAULT 0,
   f3 BIT DEFAULT 0,
   f4 BIT DEFAULT 0,
@@ -338,6 +337,7 @@ CREATE TABLE azienda (
   usacontsian BIT DEFAULT 0,
   ncontsian TEXT COLLATE NOCASE,
   dscmr1 TEXT COLLATE NOCASE,
+  -- created by no code; named by the queries, typed from the parameters that write them
   annatalav TEXT COLLATE NOCASE,
   cciaa TEXT COLLATE NOCASE,
   codattv TEXT COLLATE NOCASE,
@@ -398,6 +398,7 @@ CREATE TABLE citta_comuni (
   cap TEXT COLLATE NOCASE,
   citta TEXT COLLATE NOCASE,
   prov TEXT COLLATE NOCASE,
+  -- created by no code; named by the queries, typed from the parameters that write them
   codfisco TEXT COLLATE NOCASE,
   istat TEXT COLLATE NOCASE
 );
@@ -438,6 +439,7 @@ CREATE TABLE corrispettivi (
   data_corr DATETIME,
   importo_corr DOUBLE,
   fktipopag_corr INTEGER,
+  -- created by no code; named by the queries, typed from the parameters that write them
   entrate DOUBLE,
   uscite DOUBLE,
   fktipocorr INTEGER
@@ -498,6 +500,7 @@ CREATE TABLE fondi (
   capfd TEXT COLLATE NOCASE,
   cittafd TEXT COLLATE NOCASE,
   provfd TEXT COLLATE NOCASE,
+  -- created by no code; named by the queries, typed from the parameters that write them
   fkacqua1 INTEGER,
   fkbio1 INTEGER,
   fkdop1 INTEGER
@@ -535,6 +538,7 @@ CREATE TABLE imballi (
   tara DOUBLE,
   dscat TEXT COLLATE NOCASE,
   fkumimb INTEGER,
+  -- created by no code; named by the queries, typed from the parameters that write them
   bliv BIT DEFAULT 0,
   cdlt1 TEXT COLLATE NOCASE,
   um_imb TEXT COLLATE NOCASE,
@@ -585,6 +589,7 @@ CREATE TABLE invio_sian (
   progr INTEGER,
   dataop DATETIME,
   nomefile TEXT COLLATE NOCASE,
+  -- created by no code; named by the queries, typed from the parameters that write them
   notefile TEXT COLLATE NOCASE,
   tp TEXT COLLATE NOCASE,
   statofile BIT DEFAULT 0
@@ -612,6 +617,7 @@ CREATE TABLE linea_lavorazione (
   fk_olio INTEGER,
   fksansa INTEGER,
   fkacqua INTEGER,
+  -- created by no code; named by the queries, typed from the parameters that write them
   fkolive INTEGER,
   plafonlav DOUBLE
 );
@@ -641,6 +647,7 @@ CREATE TABLE lotti (
   disabilita BIT DEFAULT 0,
   testata_documenti BIT DEFAULT 0,
   disattivalt BIT DEFAULT 0,
+  -- created by no code; named by the queries, typed from the parameters that write them
   dtdoclt DATETIME,
   fkfondo_1 INTEGER,
   fkimballo_1 INTEGER,
@@ -745,6 +752,7 @@ CREATE TABLE magazzino (
   fkrgfdpend INTEGER,
   disabilita BIT DEFAULT 0,
   disattivamg BIT DEFAULT 0,
+  -- created by no code; named by the queries, typed from the parameters that write them
   annatamol TEXT COLLATE NOCASE,
   barcode1 TEXT COLLATE NOCASE,
   codusc TEXT COLLATE NOCASE,
@@ -811,6 +819,7 @@ CREATE TABLE nomeclatore_sian (
   opzprod BIT DEFAULT 0,
   annt TEXT COLLATE NOCASE,
   disattivans BIT DEFAULT 0,
+  -- created by no code; named by the queries, typed from the parameters that write them
   fktipodocnm INTEGER,
   generaacquisto BIT DEFAULT 0,
   generavendita BIT DEFAULT 0,
@@ -889,6 +898,7 @@ CREATE TABLE recipienti (
   blocco BIT DEFAULT 0,
   fkums INTEGER,
   disattivarc BIT DEFAULT 0,
+  -- created by no code; named by the queries, typed from the parameters that write them
   nascrec BIT DEFAULT 0
 );
 
@@ -962,6 +972,7 @@ CREATE TABLE riepilogo_scadenza_pagamento_documenti (
   dtinc DATETIME,
   ftsdi TEXT COLLATE NOCASE,
   disattivapag BIT DEFAULT 0,
+  -- created by no code; named by the queries, typed from the parameters that write them
   assn TEXT COLLATE NOCASE,
   modalitapag TEXT COLLATE NOCASE,
   fkcauspag INTEGER,
@@ -1041,6 +1052,7 @@ CREATE TABLE righe_documenti (
   speseac BIT DEFAULT 0,
   ritenuta BIT DEFAULT 0,
   disattivarg BIT DEFAULT 0,
+  -- created by no code; named by the queries, typed from the parameters that write them
   confezionatorg BIT DEFAULT 0,
   fkped INTEGER,
   fksottoimballo INTEGER,
@@ -1066,6 +1078,7 @@ CREATE TABLE righe_fondi1 (
   l1 TEXT COLLATE NOCASE,
   fklottoe INTEGER,
   dslottoe TEXT COLLATE NOCASE,
+  -- created by no code; named by the queries, typed from the parameters that write them
   annataf TEXT COLLATE NOCASE,
   fkimbf INTEGER,
   fkmag INTEGER
@@ -1084,6 +1097,7 @@ CREATE TABLE righe_opportunita (
   ivtrg BIT DEFAULT 0,
   utileeuro DOUBLE,
   utileperc DOUBLE,
+  -- created by no code; named by the queries, typed from the parameters that write them
   pzacqrg DOUBLE
 );
 
@@ -1247,6 +1261,7 @@ CREATE TABLE testata_documenti (
   disattivatst BIT DEFAULT 0,
   fktestatarifdoc INTEGER,
   annorifdoc INTEGER,
+  -- created by no code; named by the queries, typed from the parameters that write them
   artagric2 BIT DEFAULT 0,
   blmag BIT DEFAULT 0,
   blocca BIT DEFAULT 0,
@@ -1354,6 +1369,7 @@ CREATE TABLE tipi_documenti (
   ndoc1 INTEGER,
   aggpzqta BIT DEFAULT 0,
   disattivatd BIT DEFAULT 0,
+  -- created by no code; named by the queries, typed from the parameters that write them
   conai BIT DEFAULT 0,
   ftag BIT DEFAULT 0,
   fknommag INTEGER
@@ -1592,7 +1608,7 @@ INSERT INTO indici (idindice,tabellaindice,numeroindice,annoindice,contperanno) 
   (67,'fondiarticoli',1,2019,0);
 
 -- Changes the upgrade steps make to the seeded document types (in step order):
--- view_menu.5.vb:163-193, 361, 450 and view_menu.8.vb:23.
+-- view_menu.5.vb:163-193, 361, 450 and view_menu.8.vb:23 (true written as 1).
 UPDATE tipi_documenti SET tpdcfe='TD01' WHERE id_tipodoc=2;
 UPDATE tipi_documenti SET tpdcfe='TD01' WHERE id_tipodoc=3;
 UPDATE tipi_documenti SET tpdcfe='TD01' WHERE id_tipodoc=4;
@@ -1603,6 +1619,9 @@ UPDATE tipi_documenti SET tpdcfe='TD20' WHERE id_tipodoc=12;
 UPDATE tipi_documenti SET carico=1 WHERE id_tipodoc=12;
 UPDATE tipi_documenti SET tpdcfe='TD01' WHERE id_tipodoc=1;
 UPDATE tipi_documenti SET tpdcfe='TD24' WHERE id_tipodoc=3;
+-- manager_tabella_tipo_documenti.aggiorna_tipi_documenti_attive_e_passive (called by the step in view_menu.6.vb:367)
+UPDATE tipi_documenti SET attv=1 WHERE id_tipodoc=1 OR id_tipodoc=2 OR id_tipodoc=3 OR id_tipodoc=4 OR id_tipodoc=5 OR id_tipodoc=9 OR id_tipodoc=8 OR id_tipodoc=12;
+UPDATE tipi_documenti SET passv=1 WHERE id_tipodoc=18 OR id_tipodoc=19;
 
 -- Update-log markers (aggiornamenti): the template already holds the result of every upgrade step, so
 -- every marker the code reads or writes is present and none of the steps runs (view_menu.9.vb Form1_Load
