@@ -12,11 +12,6 @@ Public Class LookupTests
         Return oggetto.GetType().GetField(nome, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).GetValue(oggetto)
     End Function
 
-    ''' <summary>A designer control (Friend WithEvents, so reached by reflection).</summary>
-    Private Shared Function controllo(oggetto As Object, nome As String) As Object
-        Return oggetto.GetType().GetProperty(nome, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).GetValue(oggetto)
-    End Function
-
     Private Shared Sub esegui(oggetto As Object, nome As String, ParamArray argomenti() As Object)
         oggetto.GetType().GetMethod(nome, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).Invoke(oggetto, argomenti)
     End Sub
@@ -33,7 +28,7 @@ Public Class LookupTests
         Next
 
         Dim contatti As New qualera.view_contatti
-        controllo(contatti, "txtsoggetto").Text = "ROSSI"
+        contatti.txtsoggetto.Text = "ROSSI"
         ' While the caller waits on ShowDialog, the user double-clicks the row of the wanted subject.
         Dim utente As New Timer With {.Interval = 200}
         AddHandler utente.Tick,
@@ -41,7 +36,7 @@ Public Class LookupTests
                 For Each f As Form In Application.OpenForms
                     Dim lista = TryCast(f, qualera.viewanagrafica)
                     If lista Is Nothing Then Continue For
-                    Dim griglia As DataGridView = controllo(lista, "dtgrid")
+                    Dim griglia = lista.dtgrid
                     If griglia.RowCount > 0 Then
                         utente.Stop()
                         For r = 0 To griglia.RowCount - 1
@@ -59,7 +54,7 @@ Public Class LookupTests
         esegui(contatti, "carica_anagrafica")
         utente.Dispose()
 
-        Assert.Equal("OLEIFICIO ROSSI", controllo(contatti, "txtsoggetto").Text)
+        Assert.Equal("OLEIFICIO ROSSI", contatti.txtsoggetto.Text)
         Assert.Equal(scelto.id_anagrafica, CInt(membro(contatti, "info").fk_anagrafica))
         contatti.Dispose()
     End Sub
