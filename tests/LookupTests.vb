@@ -31,11 +31,19 @@ Public Class LookupTests
         contatti.txtsoggetto.Text = "ROSSI"
         ' While the caller waits on ShowDialog, the user double-clicks the row of the wanted subject.
         Dim utente As New Timer With {.Interval = 200}
+        Dim attese As Integer = 0
         AddHandler utente.Tick,
             Sub()
+                attese += 1
                 For Each f As Form In Application.OpenForms
                     Dim lista = TryCast(f, qualera.viewanagrafica)
                     If lista Is Nothing Then Continue For
+                    ' An empty list after 10 s closes the lookup, so the test fails instead of waiting.
+                    If attese > 50 Then
+                        utente.Stop()
+                        lista.DialogResult = DialogResult.Cancel
+                        Exit For
+                    End If
                     Dim griglia = lista.dtgrid
                     If griglia.RowCount > 0 Then
                         utente.Stop()
