@@ -53,6 +53,7 @@ Public Class LookupTests
                                 esegui(lista, "dtgrid_CellDoubleClick", griglia, New DataGridViewCellEventArgs(2, r))
                             End If
                         Next
+                        If lista.DialogResult <> DialogResult.OK Then lista.DialogResult = DialogResult.Cancel
                         Exit For
                     End If
                 Next
