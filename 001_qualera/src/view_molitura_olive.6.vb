@@ -11,7 +11,7 @@ Partial Public Class view_molitura_olive
         InitializeComponent()
     End Sub
 
-    Private Sub LinkLabel3_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs)
+    Private Sub LinkLabel3_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel3.LinkClicked
         Try
 
             Dim view_cal As New view_calendario
@@ -40,7 +40,7 @@ Partial Public Class view_molitura_olive
 
     End Sub
 
-    Private Sub tlsgeneralottorec_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub tlsgeneralottorec_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tlsgeneralottorec.Click
         ' Lot numbers can be assigned only for operation -8. With no container set (fk_recipiente
         ' 0), nothing happens.
         If idnomeclatore = -8 Then
@@ -69,7 +69,7 @@ Partial Public Class view_molitura_olive
 
     Private view_lst_1 As New view_lista_movimenti_magazzino
 
-    Private Sub AssegnaLottoManualeToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub AssegnaLottoManualeToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AssegnaLottoManualeToolStripMenuItem.Click
         If Me.idnomeclatore = -8 Then
             If Me.infcarolio.fk_recipiente <> 0 Then
                 Dim lotto As String
