@@ -1,0 +1,3 @@
+Public Class downloadFatturepassiveSdi
+    Public Property abilitaAruba As Boolean
+End Class

@@ -1,0 +1,3 @@
+Public Class viewFatturepassiveSdi
+
+End Class

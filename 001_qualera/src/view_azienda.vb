@@ -1,0 +1,3 @@
+Public Class view_azienda
+
+End Class

@@ -1,0 +1,3 @@
+Public Class view_dettagli_tabella_lavorazioni
+
+End Class

@@ -1,0 +1,3 @@
+Public Class view_esporta_sian
+
+End Class

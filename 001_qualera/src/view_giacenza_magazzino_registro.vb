@@ -1,0 +1,3 @@
+Public Class view_giacenza_magazzino_registro
+
+End Class

@@ -1,0 +1,3 @@
+Public Class view_imballo
+
+End Class

@@ -1,0 +1,3 @@
+Public Class view_lista_movimenti_righe
+
+End Class

@@ -1,0 +1,3 @@
+Public Class viewlotti
+
+End Class

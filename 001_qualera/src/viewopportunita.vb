@@ -1,0 +1,3 @@
+Public Class viewopportunita
+
+End Class

@@ -1,0 +1,3 @@
+Public Class viewrecipienti
+
+End Class
