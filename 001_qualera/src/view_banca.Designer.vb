@@ -172,14 +172,14 @@ Partial Class view_banca
         Me.AutoScaleDimensions = New System.Drawing.SizeF(7.0!, 15.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.ClientSize = New System.Drawing.Size(584, 402)
-        Me.Controls.Add(Me.ToolStrip1)
-        Me.Controls.Add(Me.Label1)
-        Me.Controls.Add(Me.txtdescrizione)
-        Me.Controls.Add(Me.Label2)
-        Me.Controls.Add(Me.txtiban)
-        Me.Controls.Add(Me.Label3)
-        Me.Controls.Add(Me.txtbic)
         Me.Controls.Add(Me.dtgrid)
+        Me.Controls.Add(Me.txtbic)
+        Me.Controls.Add(Me.Label3)
+        Me.Controls.Add(Me.txtiban)
+        Me.Controls.Add(Me.Label2)
+        Me.Controls.Add(Me.txtdescrizione)
+        Me.Controls.Add(Me.Label1)
+        Me.Controls.Add(Me.ToolStrip1)
         Me.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.Name = "view_banca"
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
