@@ -159,13 +159,13 @@ Public Class viewmenu
     Private Sub carica_recipienti()
         Try
             For Each modulo As Form In Application.OpenForms
-                If TypeOf modulo Is viewrecipienti Then
+                If TypeOf modulo Is view_dettagli_recipienti Then
                     modulo.WindowState = FormWindowState.Normal
                     modulo.BringToFront()
                     Exit Sub
                 End If
             Next
-            Dim recipienti As New viewrecipienti
+            Dim recipienti As New view_dettagli_recipienti
             recipienti.StartPosition = FormStartPosition.CenterScreen
             recipienti.MdiParent = Me
             recipienti.Show()
@@ -177,13 +177,13 @@ Public Class viewmenu
     Private Sub carica_lotti()
         Try
             For Each modulo As Form In Application.OpenForms
-                If TypeOf modulo Is viewlotti Then
+                If TypeOf modulo Is view_lotti Then
                     modulo.WindowState = FormWindowState.Normal
                     modulo.BringToFront()
                     Exit Sub
                 End If
             Next
-            Dim lotti As New viewlotti
+            Dim lotti As New view_lotti(0, 0, 0)
             lotti.StartPosition = FormStartPosition.CenterScreen
             lotti.MdiParent = Me
             lotti.Show()
@@ -231,13 +231,13 @@ Public Class viewmenu
     Private Sub carica_opportunita()
         Try
             For Each modulo As Form In Application.OpenForms
-                If TypeOf modulo Is viewopportunita Then
+                If TypeOf modulo Is view_lista_opportunita Then
                     modulo.WindowState = FormWindowState.Normal
                     modulo.BringToFront()
                     Exit Sub
                 End If
             Next
-            Dim opportunita As New viewopportunita
+            Dim opportunita As New view_lista_opportunita
             opportunita.StartPosition = FormStartPosition.CenterScreen
             opportunita.MdiParent = Me
             opportunita.Show()

@@ -1,3 +1,0 @@
-Public Class viewlotti
-
-End Class

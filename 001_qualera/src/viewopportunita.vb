@@ -1,3 +1,0 @@
-Public Class viewopportunita
-
-End Class

@@ -1,3 +1,0 @@
-Public Class viewrecipienti
-
-End Class
