@@ -477,7 +477,7 @@ Partial Class view_altriindirizzi
         '
         'btnsoggetto
         '
-        Me.btnsoggetto.Location = New System.Drawing.Point(424, 8)
+        Me.btnsoggetto.Location = New System.Drawing.Point(426, 8)
         Me.btnsoggetto.Name = "btnsoggetto"
         Me.btnsoggetto.Size = New System.Drawing.Size(30, 23)
         Me.btnsoggetto.UseVisualStyleBackColor = True

@@ -523,7 +523,7 @@ Partial Class view_anagrafica
         '
         'btncercacitta
         '
-        Me.btncercacitta.Location = New System.Drawing.Point(366, 170)
+        Me.btncercacitta.Location = New System.Drawing.Point(376, 170)
         Me.btncercacitta.Name = "btncercacitta"
         Me.btncercacitta.Size = New System.Drawing.Size(30, 23)
         Me.btncercacitta.UseVisualStyleBackColor = True

@@ -372,84 +372,84 @@ Partial Class view_azienda
         '
         'Label2
         '
-        Me.Label2.Location = New System.Drawing.Point(12, 41)
+        Me.Label2.Location = New System.Drawing.Point(12, 40)
         Me.Label2.Name = "Label2"
         Me.Label2.AutoSize = True
         Me.Label2.Text = "Sottointestazione"
         '
         'txtsottointestazione
         '
-        Me.txtsottointestazione.Location = New System.Drawing.Point(152, 38)
+        Me.txtsottointestazione.Location = New System.Drawing.Point(152, 37)
         Me.txtsottointestazione.Name = "txtsottointestazione"
         Me.txtsottointestazione.Size = New System.Drawing.Size(260, 23)
         Me.txtsottointestazione.TabIndex = 2
         '
         'Label3
         '
-        Me.Label3.Location = New System.Drawing.Point(12, 69)
+        Me.Label3.Location = New System.Drawing.Point(12, 67)
         Me.Label3.Name = "Label3"
         Me.Label3.AutoSize = True
         Me.Label3.Text = "Indirizzo"
         '
         'txtindirizzo
         '
-        Me.txtindirizzo.Location = New System.Drawing.Point(152, 66)
+        Me.txtindirizzo.Location = New System.Drawing.Point(152, 64)
         Me.txtindirizzo.Name = "txtindirizzo"
         Me.txtindirizzo.Size = New System.Drawing.Size(260, 23)
         Me.txtindirizzo.TabIndex = 3
         '
         'Label4
         '
-        Me.Label4.Location = New System.Drawing.Point(12, 97)
+        Me.Label4.Location = New System.Drawing.Point(12, 94)
         Me.Label4.Name = "Label4"
         Me.Label4.AutoSize = True
         Me.Label4.Text = "Cap"
         '
         'txtcap
         '
-        Me.txtcap.Location = New System.Drawing.Point(152, 94)
+        Me.txtcap.Location = New System.Drawing.Point(152, 91)
         Me.txtcap.Name = "txtcap"
         Me.txtcap.Size = New System.Drawing.Size(80, 23)
         Me.txtcap.TabIndex = 4
         '
         'Label5
         '
-        Me.Label5.Location = New System.Drawing.Point(12, 125)
+        Me.Label5.Location = New System.Drawing.Point(12, 121)
         Me.Label5.Name = "Label5"
         Me.Label5.AutoSize = True
         Me.Label5.Text = "Città"
         '
         'txtcitta
         '
-        Me.txtcitta.Location = New System.Drawing.Point(152, 122)
+        Me.txtcitta.Location = New System.Drawing.Point(152, 118)
         Me.txtcitta.Name = "txtcitta"
         Me.txtcitta.Size = New System.Drawing.Size(200, 23)
         Me.txtcitta.TabIndex = 5
         '
         'Label6
         '
-        Me.Label6.Location = New System.Drawing.Point(12, 153)
+        Me.Label6.Location = New System.Drawing.Point(12, 148)
         Me.Label6.Name = "Label6"
         Me.Label6.AutoSize = True
         Me.Label6.Text = "Provincia"
         '
         'txtprov
         '
-        Me.txtprov.Location = New System.Drawing.Point(152, 150)
+        Me.txtprov.Location = New System.Drawing.Point(152, 145)
         Me.txtprov.Name = "txtprov"
         Me.txtprov.Size = New System.Drawing.Size(50, 23)
         Me.txtprov.TabIndex = 6
         '
         'Label7
         '
-        Me.Label7.Location = New System.Drawing.Point(12, 181)
+        Me.Label7.Location = New System.Drawing.Point(12, 175)
         Me.Label7.Name = "Label7"
         Me.Label7.AutoSize = True
         Me.Label7.Text = "Partita iva"
         '
         'txtpartitaiva
         '
-        Me.txtpartitaiva.Location = New System.Drawing.Point(152, 178)
+        Me.txtpartitaiva.Location = New System.Drawing.Point(152, 172)
         Me.txtpartitaiva.Name = "txtpartitaiva"
         Me.txtpartitaiva.Size = New System.Drawing.Size(160, 23)
         Me.txtpartitaiva.TabIndex = 7
@@ -457,126 +457,126 @@ Partial Class view_azienda
         '
         'Label8
         '
-        Me.Label8.Location = New System.Drawing.Point(12, 209)
+        Me.Label8.Location = New System.Drawing.Point(12, 202)
         Me.Label8.Name = "Label8"
         Me.Label8.AutoSize = True
         Me.Label8.Text = "Codice fiscale"
         '
         'txtcodicefiscale
         '
-        Me.txtcodicefiscale.Location = New System.Drawing.Point(152, 206)
+        Me.txtcodicefiscale.Location = New System.Drawing.Point(152, 199)
         Me.txtcodicefiscale.Name = "txtcodicefiscale"
         Me.txtcodicefiscale.Size = New System.Drawing.Size(160, 23)
         Me.txtcodicefiscale.TabIndex = 8
         '
         'Label9
         '
-        Me.Label9.Location = New System.Drawing.Point(12, 237)
+        Me.Label9.Location = New System.Drawing.Point(12, 229)
         Me.Label9.Name = "Label9"
         Me.Label9.AutoSize = True
         Me.Label9.Text = "Telefono"
         '
         'txttelefono
         '
-        Me.txttelefono.Location = New System.Drawing.Point(152, 234)
+        Me.txttelefono.Location = New System.Drawing.Point(152, 226)
         Me.txttelefono.Name = "txttelefono"
         Me.txttelefono.Size = New System.Drawing.Size(160, 23)
         Me.txttelefono.TabIndex = 9
         '
         'Label10
         '
-        Me.Label10.Location = New System.Drawing.Point(12, 265)
+        Me.Label10.Location = New System.Drawing.Point(12, 256)
         Me.Label10.Name = "Label10"
         Me.Label10.AutoSize = True
         Me.Label10.Text = "Fax"
         '
         'txtfax
         '
-        Me.txtfax.Location = New System.Drawing.Point(152, 262)
+        Me.txtfax.Location = New System.Drawing.Point(152, 253)
         Me.txtfax.Name = "txtfax"
         Me.txtfax.Size = New System.Drawing.Size(160, 23)
         Me.txtfax.TabIndex = 10
         '
         'Label11
         '
-        Me.Label11.Location = New System.Drawing.Point(12, 293)
+        Me.Label11.Location = New System.Drawing.Point(12, 283)
         Me.Label11.Name = "Label11"
         Me.Label11.AutoSize = True
         Me.Label11.Text = "Cellulare"
         '
         'txtcellulare
         '
-        Me.txtcellulare.Location = New System.Drawing.Point(152, 290)
+        Me.txtcellulare.Location = New System.Drawing.Point(152, 280)
         Me.txtcellulare.Name = "txtcellulare"
         Me.txtcellulare.Size = New System.Drawing.Size(160, 23)
         Me.txtcellulare.TabIndex = 11
         '
         'Label12
         '
-        Me.Label12.Location = New System.Drawing.Point(12, 321)
+        Me.Label12.Location = New System.Drawing.Point(12, 310)
         Me.Label12.Name = "Label12"
         Me.Label12.AutoSize = True
         Me.Label12.Text = "Email"
         '
         'txtemail
         '
-        Me.txtemail.Location = New System.Drawing.Point(152, 318)
+        Me.txtemail.Location = New System.Drawing.Point(152, 307)
         Me.txtemail.Name = "txtemail"
         Me.txtemail.Size = New System.Drawing.Size(260, 23)
         Me.txtemail.TabIndex = 12
         '
         'Label13
         '
-        Me.Label13.Location = New System.Drawing.Point(12, 349)
+        Me.Label13.Location = New System.Drawing.Point(12, 337)
         Me.Label13.Name = "Label13"
         Me.Label13.AutoSize = True
         Me.Label13.Text = "Sito web"
         '
         'txtsitoweb
         '
-        Me.txtsitoweb.Location = New System.Drawing.Point(152, 346)
+        Me.txtsitoweb.Location = New System.Drawing.Point(152, 334)
         Me.txtsitoweb.Name = "txtsitoweb"
         Me.txtsitoweb.Size = New System.Drawing.Size(260, 23)
         Me.txtsitoweb.TabIndex = 13
         '
         'Label14
         '
-        Me.Label14.Location = New System.Drawing.Point(12, 377)
+        Me.Label14.Location = New System.Drawing.Point(12, 364)
         Me.Label14.Name = "Label14"
         Me.Label14.AutoSize = True
         Me.Label14.Text = "R.E.A."
         '
         'txtrea
         '
-        Me.txtrea.Location = New System.Drawing.Point(152, 374)
+        Me.txtrea.Location = New System.Drawing.Point(152, 361)
         Me.txtrea.Name = "txtrea"
         Me.txtrea.Size = New System.Drawing.Size(160, 23)
         Me.txtrea.TabIndex = 14
         '
         'Label15
         '
-        Me.Label15.Location = New System.Drawing.Point(12, 405)
+        Me.Label15.Location = New System.Drawing.Point(12, 391)
         Me.Label15.Name = "Label15"
         Me.Label15.AutoSize = True
         Me.Label15.Text = "C.C.I.A.A."
         '
         'txtcciaa
         '
-        Me.txtcciaa.Location = New System.Drawing.Point(152, 402)
+        Me.txtcciaa.Location = New System.Drawing.Point(152, 388)
         Me.txtcciaa.Name = "txtcciaa"
         Me.txtcciaa.Size = New System.Drawing.Size(160, 23)
         Me.txtcciaa.TabIndex = 15
         '
         'Label16
         '
-        Me.Label16.Location = New System.Drawing.Point(12, 433)
+        Me.Label16.Location = New System.Drawing.Point(12, 418)
         Me.Label16.Name = "Label16"
         Me.Label16.AutoSize = True
         Me.Label16.Text = "Legale rappresentante"
         '
         'txtlegalerappresentante
         '
-        Me.txtlegalerappresentante.Location = New System.Drawing.Point(152, 430)
+        Me.txtlegalerappresentante.Location = New System.Drawing.Point(152, 415)
         Me.txtlegalerappresentante.Name = "txtlegalerappresentante"
         Me.txtlegalerappresentante.Size = New System.Drawing.Size(260, 23)
         Me.txtlegalerappresentante.TabIndex = 16
@@ -958,7 +958,7 @@ Partial Class view_azienda
         '
         'btnpathsian
         '
-        Me.btnpathsian.Location = New System.Drawing.Point(590, 38)
+        Me.btnpathsian.Location = New System.Drawing.Point(586, 66)
         Me.btnpathsian.Name = "btnpathsian"
         Me.btnpathsian.Size = New System.Drawing.Size(40, 23)
         Me.btnpathsian.UseVisualStyleBackColor = True
@@ -967,7 +967,7 @@ Partial Class view_azienda
         '
         'btnpathesportasian
         '
-        Me.btnpathesportasian.Location = New System.Drawing.Point(590, 66)
+        Me.btnpathesportasian.Location = New System.Drawing.Point(586, 94)
         Me.btnpathesportasian.Name = "btnpathesportasian"
         Me.btnpathesportasian.Size = New System.Drawing.Size(40, 23)
         Me.btnpathesportasian.UseVisualStyleBackColor = True

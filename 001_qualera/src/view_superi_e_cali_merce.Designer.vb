@@ -257,7 +257,7 @@ Partial Class view_superi_e_cali_merce
         '
         'btnmagazzino
         '
-        Me.btnmagazzino.Location = New System.Drawing.Point(426, 178)
+        Me.btnmagazzino.Location = New System.Drawing.Point(436, 178)
         Me.btnmagazzino.Name = "btnmagazzino"
         Me.btnmagazzino.Size = New System.Drawing.Size(30, 23)
         Me.btnmagazzino.UseVisualStyleBackColor = True
@@ -266,7 +266,7 @@ Partial Class view_superi_e_cali_merce
         '
         'btnrecipiente
         '
-        Me.btnrecipiente.Location = New System.Drawing.Point(426, 206)
+        Me.btnrecipiente.Location = New System.Drawing.Point(436, 206)
         Me.btnrecipiente.Name = "btnrecipiente"
         Me.btnrecipiente.Size = New System.Drawing.Size(30, 23)
         Me.btnrecipiente.UseVisualStyleBackColor = True
@@ -275,7 +275,7 @@ Partial Class view_superi_e_cali_merce
         '
         'btnarticolo
         '
-        Me.btnarticolo.Location = New System.Drawing.Point(426, 262)
+        Me.btnarticolo.Location = New System.Drawing.Point(436, 262)
         Me.btnarticolo.Name = "btnarticolo"
         Me.btnarticolo.Size = New System.Drawing.Size(30, 23)
         Me.btnarticolo.UseVisualStyleBackColor = True
