@@ -208,10 +208,16 @@ Public Class view_anagrafica
 
     Private Sub tlssalva_Click(sender As System.Object, e As System.EventArgs) Handles tlssalva.Click
         Me.Validate()
-        ' The manager's own checks on the VAT number and the tax code (Italian subjects only).
+        ' The manager's own checks on the VAT number and the tax code (Italian subjects only). A
+        ' company's tax code is its 11-digit VAT number, so the 16-character check applies only to
+        ' a person's code.
         If cmbstatoditta.Text = "IT" Or cmbstatoditta.Text = "" Then
             If mng.controllo_partita_iva(txtpartitaiva.Text) = False Then Exit Sub
-            If mng.controllo_codicefiscale(txtcodicefiscale.Text) = False Then Exit Sub
+            If txtcodicefiscale.Text.Length = 16 Then
+                If mng.controllo_codicefiscale(txtcodicefiscale.Text) = False Then Exit Sub
+            ElseIf txtcodicefiscale.Text <> "" Then
+                If mng.controllo_partita_iva(txtcodicefiscale.Text) = False Then Exit Sub
+            End If
         End If
         If setta_oggetto() = False Then Exit Sub
 

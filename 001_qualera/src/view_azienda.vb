@@ -152,7 +152,6 @@ Public Class view_azienda
             MsgBox("Campo denominazione obbligatorio", MsgBoxStyle.Exclamation, "DrateZo")
             Exit Sub
         End If
-        If mng.controllo_codicefiscale(txtcodicefiscale.Text) = False Then Exit Sub
 
         With info
             .denominazione = txtdenominazione.Text
