@@ -338,7 +338,8 @@ Public Class view_anagrafica
     End Sub
 
     Private Sub btnbanca_Click(sender As System.Object, e As System.EventArgs) Handles btnbanca.Click
-        Dim lista As New view_lista_banca
+        Dim lista As New view_nostrebanche
+        lista.attivadoppoclick = True
         If lista.ShowDialog = Windows.Forms.DialogResult.OK Then
             info.fk_banca = lista.dtgrid.Item(0, lista.dtgrid.CurrentCell.RowIndex).Value
             txtbanca.Text = lista.dtgrid.Item(1, lista.dtgrid.CurrentCell.RowIndex).Value & ""

@@ -286,7 +286,8 @@ Partial Public Class view_dettagli_fondi_pendenti
     Private Sub btncercabanca_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btncercabanca.Click
         Try
 
-            Dim lista As New view_lista_banca
+            Dim lista As New view_nostrebanche
+            lista.attivadoppoclick = True
             If lista.ShowDialog = Windows.Forms.DialogResult.OK Then
                 Dim banca As New tabella_banche
                 Dim m_banca As New manager_tabella_banca(stringa_di_connesione)
@@ -325,7 +326,7 @@ Partial Public Class view_dettagli_fondi_pendenti
 
     Private Sub btnaggbanca_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnaggbanca.Click
         Try
-            Dim ins_banca As New view_banca
+            Dim ins_banca As New view_nostrebanche
 
             If ins_banca.ShowDialog = Windows.Forms.DialogResult.OK Then
                 carica_banche()

@@ -436,7 +436,7 @@ Public Class view_dettagli_scadenziario_pagamenti
 
     Private Sub btnaggbanca_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnaggbanca.Click
         Try
-            Dim finestra As New view_banca
+            Dim finestra As New view_nostrebanche
             If finestra.ShowDialog = Windows.Forms.DialogResult.OK Then
                 carica_banche()
                 ' After a bank is added, the list is rebuilt and the current choice is cleared, so

@@ -792,7 +792,8 @@ Public Class view_lista_scadenziario_pagamenti
     Private Sub ToolStripButton4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton4.Click
         Try
             Me.Validate()
-            Dim lista_banca As New view_lista_banca
+            Dim lista_banca As New view_nostrebanche
+            lista_banca.attivadoppoclick = True
             If lista_banca.ShowDialog = DialogResult.OK Then
                 For i As Integer = 0 To dtgridpag.RowCount - 1 Step 1
                     If dtgridpag.Item(12, i).Value = True Then

@@ -579,7 +579,7 @@ Partial Public Class view_menu
 
     Private Sub NsBancheToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles NsBancheToolStripMenuItem.Click
         ' Lookup windows like this one open a new instance on every click.
-        Dim bk As New view_banca
+        Dim bk As New view_nostrebanche
         bk.Show()
     End Sub
 

@@ -379,6 +379,8 @@ Public Class view_nostrebanche
     ''' mng is set to Nothing, so this form instance cannot work with the database after it closes.
     ''' </summary>
     Private Sub view_nostrebanche_FormClosed(sender As Object, e As FormClosedEventArgs) Handles Me.FormClosed
+        ' Opened to add a bank (not as a picker), closing returns OK so the caller reloads its list.
+        If attivadoppoclick = False Then Me.DialogResult = Windows.Forms.DialogResult.OK
         distruggi_oggetto_info()
         mng.chiudi_connessione()
         mng = Nothing
