@@ -49,7 +49,8 @@ Public Class view_esporta_sian
         Else
             testo = valore.ToString
         End If
-        testo = Replace(Replace(testo, ";", ","), vbNewLine, " ")
+        ' A ";" or a line break inside a value would split the record.
+        testo = Replace(Replace(Replace(testo, ";", ","), vbCr, " "), vbLf, " ")
 
         Dim l As Integer = larghezza(colonna)
         If l < 0 Then
