@@ -104,7 +104,7 @@ Module function_dll
         ' Every character added one extra through InStr, 7 + 8 = 15, so 15 is taken off. The
         ' remainder 0 to 25 is mapped to A to Z, e.g. a raw sum of 15 gives "A".
         d = 1 + (d - 15) Mod 26 + 64
-        sz_C = Chr$(d)
+        sz_C = Chr(d)
         ' Codice da codice letto
         chCarat = Mid$(sz_Codice, 16, 1)
         ' The 16th character is compared with the computed letter.

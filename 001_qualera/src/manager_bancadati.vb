@@ -102,7 +102,7 @@ Partial Public Class manager_bancadati
     ''' is not empty. It returns False when such a row exists or the query fails. The result is
     ''' always a Boolean, although the declared type is Object.
     ''' </summary>
-    Private Function verifica_indice(ByVal tabella As String, ByVal campoid As String, ByVal campoanno As String, ByVal id As Integer, ByVal anno As Integer, ByVal cccn As OleDbConnection, ByVal trrrr As OleDbTransaction) As Object
+    Private Function verifica_indice(ByVal tabella As String, ByVal campoid As String, Optional ByVal campoanno As String = "", Optional ByVal id As Integer = 0, Optional ByVal anno As Integer = 0, Optional ByVal cccn As OleDbConnection = Nothing, Optional ByVal trrrr As OleDbTransaction = Nothing) As Object
         Dim res As Object = False
         Try
             Dim sqlverifica As String

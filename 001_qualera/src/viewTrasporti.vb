@@ -119,8 +119,8 @@ Public Class viewTrasporti
                     Me.mng.inizia_transazione()
                     ' The new id comes from the table counter inside the open transaction and must
                     ' be confirmed before the record is written.
-                    Me.info.id_trasporto = Me.mng.recupera_ultimo_contatore_record(enum_tabelle.Trasporto)
-                    If Me.mng.conferma_ultimo_contatore_record(enum_tabelle.Trasporto, Me.info.id_trasporto) = False Then
+                    Me.info.id_trasporto = Me.mng.recupera_ultimo_contatore_record(ContatoreTabella.Trasporto)
+                    If Me.mng.conferma_ultimo_contatore_record(ContatoreTabella.Trasporto, Me.info.id_trasporto) = False Then
                         Me.mng.chiudi_connessione()
                         Me.distruggi_oggetto_info()
                         ProceduraKO()

@@ -209,8 +209,8 @@ Public Class view_agenti
 
                     ' The new id comes from the table counter and must be confirmed before the
                     ' insert. If confirmation fails, the window is disposed.
-                    info.id_gente = mng.recupera_ultimo_contatore_record(ck_tabella.A_agenti)
-                    If mng.conferma_ultimo_contatore_record(ck_tabella.A_agenti, info.id_gente) = False Then
+                    info.id_gente = mng.recupera_ultimo_contatore_record(ContatoreTabella.A_agenti)
+                    If mng.conferma_ultimo_contatore_record(ContatoreTabella.A_agenti, info.id_gente) = False Then
                         mng.chiudi_connessione()
                         distruggi_oggetto_info()
                         ProceduraKO()

@@ -122,7 +122,7 @@ Partial Public Class view_dettagli_testata_documento
                     ' file's line amount instead of the database.
                     If CDbl(codice_iva) = 34 Then
                         codice_iva = 22
-                        prezzo_unitario = Math.Round(importo_linea, info_azienda.decimali, MidpointRounding.AwayFromZero)
+                        prezzo_unitario = Math.Round(CDbl(importo_linea), info_azienda.decimali, MidpointRounding.AwayFromZero)
                     End If
                     Dim righe_ordine As New tabella_righe_documenti
                     With righe_ordine

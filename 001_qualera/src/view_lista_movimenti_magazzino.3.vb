@@ -2,7 +2,6 @@ Imports ixtelio
 Partial Public Class view_lista_movimenti_magazzino
     Inherits System.Windows.Forms.Form
 
-    Public Property disabilita_data_avvio As Boolean
 
     Private Sub carica_categorie_sian()
         Try

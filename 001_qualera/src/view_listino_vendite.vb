@@ -19,7 +19,7 @@ Public Class view_listino_vendite
                 lista = New List(Of model_listino_vendite)
 
 
-                lista = mng.elenco_record_tabella_listino_vendite(0)
+                lista = mng.elenco_record_tabella_listino_vendite()
                 mng.chiudi_connessione()
 
                 Dim i As Integer

@@ -114,8 +114,8 @@ Public Class view_targhemezzi
                     ' called.
                     mng.inizia_transazione()
                     'cerco l'ultimo contatore dei record
-                    info.id_targa = mng.recupera_ultimo_contatore_record(qualera.tabella.targhe_mezzi)
-                    If mng.conferma_ultimo_contatore_record(tabella.targhe_mezzi, info.id_targa) = False Then
+                    info.id_targa = mng.recupera_ultimo_contatore_record(ContatoreTabella.targhe_mezzi)
+                    If mng.conferma_ultimo_contatore_record(ContatoreTabella.targhe_mezzi, info.id_targa) = False Then
                         mng.chiudi_connessione()
                         distruggi_oggetto_info()
                         ProceduraKO()
