@@ -227,7 +227,7 @@ Partial Public Class view_dettagli_fondi_pendenti
             barcode.GenerateChecksum = True
             barcode.Code = stampalotto
             Dim img As System.Drawing.Image
-            img = barcode.CreateDrawingImage(Color.Black, Color.White)
+            img = Image.FromStream(New IO.MemoryStream(barcode.CreateDrawingImage(Color.Black, Color.White).Encode(SkiaSharp.SKEncodedImageFormat.Png, 100).ToArray()))
             e.Graphics.DrawImage(img, xa, xb)
         End If
     End Sub

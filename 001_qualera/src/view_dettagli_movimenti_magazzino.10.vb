@@ -188,7 +188,7 @@ Partial Public Class view_dettagli_movimenti_magazzino
             objBarcode.GenerateChecksum = True
             objBarcode.Code = txtlottocar.Text
             Dim drawing As Image
-            drawing = objBarcode.CreateDrawingImage(Color.Black, Color.White)
+            drawing = Image.FromStream(New IO.MemoryStream(objBarcode.CreateDrawingImage(Color.Black, Color.White).Encode(SkiaSharp.SKEncodedImageFormat.Png, 100).ToArray()))
             e.Graphics.DrawImage(drawing, margin_left, margin_top)
         End If
     End Sub

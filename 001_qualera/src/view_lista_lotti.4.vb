@@ -294,7 +294,7 @@ Partial Public Class view_lista_lotti
 
             Dim barcodeImage As Drawing.Image
             objbarcode.Code = stampalotto
-            barcodeImage = objbarcode.CreateDrawingImage(Color.Black, Color.White)
+            barcodeImage = Image.FromStream(New IO.MemoryStream(objbarcode.CreateDrawingImage(Color.Black, Color.White).Encode(SkiaSharp.SKEncodedImageFormat.Png, 100).ToArray()))
             e.Graphics.DrawImage(barcodeImage, x_pos_art, y_pos_art)
         End If
 

@@ -86,10 +86,10 @@ Partial Public Class view_lista_movimenti_magazzino
                 If dtgrid.Item(1, i).Value = True Then
                     Dim dat As Date
                     If chkabilitacolorestato.Checked = True Then
-                        If dtgrid.Rows(i).DefaultCellStyle.BackColor = Color.LightGreen Then fontst = New iTextSharp.text.Font(iTextSharp.text.Font.FontFamily.TIMES_ROMAN, 8, iTextSharp.text.Font.NORMAL, iTextSharp.text.BaseColor.GREEN)
-                        If dtgrid.Rows(i).DefaultCellStyle.BackColor = Color.OrangeRed Then fontst = New iTextSharp.text.Font(iTextSharp.text.Font.FontFamily.TIMES_ROMAN, 8, iTextSharp.text.Font.NORMAL, iTextSharp.text.BaseColor.RED)
+                        If dtgrid.Rows(i).DefaultCellStyle.BackColor = Color.LightGreen Then fontst = New iTextSharp.text.Font(iTextSharp.text.Font.TIMES_ROMAN, 8, iTextSharp.text.Font.NORMAL, iTextSharp.text.BaseColor.GREEN)
+                        If dtgrid.Rows(i).DefaultCellStyle.BackColor = Color.OrangeRed Then fontst = New iTextSharp.text.Font(iTextSharp.text.Font.TIMES_ROMAN, 8, iTextSharp.text.Font.NORMAL, iTextSharp.text.BaseColor.RED)
                     Else
-                        fontst = New iTextSharp.text.Font(iTextSharp.text.Font.FontFamily.TIMES_ROMAN, 8, iTextSharp.text.Font.NORMAL, iTextSharp.text.BaseColor.BLACK)
+                        fontst = New iTextSharp.text.Font(iTextSharp.text.Font.TIMES_ROMAN, 8, iTextSharp.text.Font.NORMAL, iTextSharp.text.BaseColor.BLACK)
                     End If
 
 

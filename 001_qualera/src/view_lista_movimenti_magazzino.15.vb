@@ -246,13 +246,13 @@ Partial Public Class view_lista_movimenti_magazzino
                 ' off, every row is printed in black.
                 If chkabilitacolorestato.Checked = True Then
                     If dtgrid.Rows.Item(iu).DefaultCellStyle.BackColor = Color.LightGreen Then
-                        NormalFont = New iTextSharp.text.Font(iTextSharp.text.Font.FontFamily.TIMES_ROMAN, 8, iTextSharp.text.Font.NORMAL, iTextSharp.text.BaseColor.GREEN)
+                        NormalFont = New iTextSharp.text.Font(iTextSharp.text.Font.TIMES_ROMAN, 8, iTextSharp.text.Font.NORMAL, iTextSharp.text.BaseColor.GREEN)
                     End If
                     If dtgrid.Rows.Item(iu).DefaultCellStyle.BackColor = Color.OrangeRed Then
-                        NormalFont = New iTextSharp.text.Font(iTextSharp.text.Font.FontFamily.TIMES_ROMAN, 8, iTextSharp.text.Font.NORMAL, iTextSharp.text.BaseColor.RED)
+                        NormalFont = New iTextSharp.text.Font(iTextSharp.text.Font.TIMES_ROMAN, 8, iTextSharp.text.Font.NORMAL, iTextSharp.text.BaseColor.RED)
                     End If
                 Else
-                    NormalFont = New iTextSharp.text.Font(iTextSharp.text.Font.FontFamily.TIMES_ROMAN, 8, iTextSharp.text.Font.NORMAL, iTextSharp.text.BaseColor.BLACK)
+                    NormalFont = New iTextSharp.text.Font(iTextSharp.text.Font.TIMES_ROMAN, 8, iTextSharp.text.Font.NORMAL, iTextSharp.text.BaseColor.BLACK)
                 End If
 
                 If My.Settings.ns_clnopg = False Then

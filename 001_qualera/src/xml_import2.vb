@@ -33,7 +33,7 @@ Public Class estrai_p7m
         estrai = esito
         Try
             Dim p7 As New Org.BouncyCastle.Cms.CmsSignedData(fileStream1)
-            Dim certs As Org.BouncyCastle.X509.Store.IX509Store = p7.GetCertificates("Collection")
+            Dim certs As Org.BouncyCastle.Utilities.Collections.IStore(Of Org.BouncyCastle.X509.X509Certificate) = p7.GetCertificates()
             Dim signerInfoStore As Org.BouncyCastle.Cms.SignerInformationStore = p7.GetSignerInfos
             Dim signers As ICollection = signerInfoStore.GetSigners()
             ' An envelope with no signers is rejected rather than passing the loop below
@@ -45,7 +45,7 @@ Public Class estrai_p7m
                 If signInf1 IsNot Nothing Then
                     ' A signer counts as verified once any certificate matching its SignerID
                     ' checks its signature; the loop stops at the first match.
-                    Dim crtList As ICollection = certs.GetMatches(signInf1.SignerID)
+                    Dim crtList As IEnumerable = certs.EnumerateMatches(signInf1.SignerID)
                     For Each crt1 As Object In crtList
                         Dim x509crt1 As Org.BouncyCastle.X509.X509Certificate = TryCast(crt1, Org.BouncyCastle.X509.X509Certificate)
                         If x509crt1 IsNot Nothing AndAlso signInf1.Verify(x509crt1.GetPublicKey) = True Then
