@@ -160,6 +160,7 @@ Partial Public Class manager_bancadati
                             .citta = rec("cit1").ToString
                             .prov = rec("pr1").ToString
                             .partita_iva = rec("pi1").ToString
+                            .codice_fiscale = rec("cf1").ToString
                             .codicefe = rec("codfe").ToString
                             .emailfe = rec("emailfe").ToString
                             .idpaesefe = rec("idpaesefe").ToString

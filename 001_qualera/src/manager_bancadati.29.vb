@@ -103,6 +103,7 @@ Partial Public Class manager_bancadati
                         .citta = myReader_testata.Item("cit1").ToString
                         .prov = myReader_testata.Item("pr1").ToString
                         .partita_iva = myReader_testata.Item("pi1").ToString
+                        .codice_fiscale = myReader_testata.Item("cf1").ToString
                         .codicefe = myReader_testata.Item("codfe").ToString
                         .emailfe = myReader_testata.Item("emailfe").ToString
                         .idpaesefe = myReader_testata.Item("idpaesefe").ToString
