@@ -1,0 +1,67 @@
+Imports qualera
+
+''' <summary>
+''' Document headers and lines saved and read back through manager_bancadati, the way the document
+''' screen (viewdocumentiGest) does: one transaction for the header and its lines, then a fresh
+''' manager for the reads.
+''' </summary>
+Public Class BancadatiTests
+
+    ''' <summary>
+    ''' manager_bancadati opens Module1.stringa_di_connesione, which view_avvio sets; Module1 is
+    ''' Friend, so the test sets it through reflection.
+    ''' </summary>
+    Private Shared Function Collega() As String
+        Dim percorso = TestDb.NuovaCopia()
+        Dim cs = TestDb.Connessione(percorso)
+        GetType(manager_bancadati).Assembly.GetType("qualera.Module1").GetField("stringa_di_connesione").SetValue(Nothing, cs)
+        Return cs
+    End Function
+
+    <Fact>
+    Public Sub SalvaERileggeTestataERigheDocumento()
+        Dim cs = Collega()
+        Dim tipo = New ixtelio.manager_tabella_tipo_documenti(cs).elenco_record()(0)
+
+        Dim testata As New model_testata_documento With {.id_testata = 1, .anno = 2024, .fk_tipodoc = tipo.id_tipodocumento,
+            .fk_anagrafica = 3, .data_operazione = New Date(2024, 3, 5), .data_documento = New Date(2024, 3, 5),
+            .numero_documento = 7, .lettera = "A", .totale_imponibile = 100, .totale_iva = 22, .totale = 122,
+            .totale_documento = 122, .pagato = True, .note_ddt = "consegna al mattino"}
+        Dim riga As New model_righeDocumenti With {.fk_testata = 1, .anno = 2024, .id_riga = 1, .fk_articolo = 4,
+            .codice_articolo = "EVO1", .descrizione_articolo = "Olio extravergine", .um = "LT", .colli = 2,
+            .peso_netto = 10, .peso_lordo = 10.5, .prezzo_netto = 10, .importo_netto = 100, .imposta = 22,
+            .iva = 22, .codice_iva = "22", .magazzino = True}
+
+        Dim mng As New manager_bancadati
+        Assert.True(mng.apri_connessione())
+        Assert.True(mng.inizia_transazione())
+        Assert.True(mng.inserimento_record_tabella_testataDocumento(testata))
+        Assert.True(mng.inserimento_record_tabella_righeDocumento(riga))
+        Assert.True(mng.conferma_transazione())
+        mng.chiudi_connessione()
+
+        Dim lettura As New manager_bancadati
+        Assert.True(lettura.apri_connessione())
+        Dim letta = lettura.dettagli_record_tabella_testataDocumento(New model_testata_documento With {.id_testata = 1, .anno = 2024})
+        Dim righe = lettura.elenco_record_tabella_righeDocumento(New model_righeDocumenti With {.fk_testata = 1, .anno = 2024})
+        lettura.chiudi_connessione()
+
+        Assert.NotNull(letta)
+        Assert.Equal(tipo.id_tipodocumento, letta.fk_tipodoc)
+        Assert.Equal(New Date(2024, 3, 5), letta.data_documento)
+        Assert.Equal(7, letta.numero_documento)
+        Assert.Equal("A", letta.lettera)
+        Assert.Equal(122.0, letta.totale_documento)
+        Assert.True(letta.pagato)
+        Assert.False(letta.inviata_sdi)
+        Assert.Equal("consegna al mattino", letta.note_ddt)
+
+        Assert.Equal(1, righe.Count)
+        Assert.Equal("EVO1", righe(0).codice_articolo)
+        Assert.Equal(4, righe(0).fk_articolo)
+        Assert.Equal(10.5, righe(0).peso_lordo)
+        Assert.Equal(100.0, righe(0).importo_netto)
+        Assert.True(righe(0).magazzino)
+    End Sub
+
+End Class
