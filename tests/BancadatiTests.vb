@@ -7,20 +7,11 @@ Imports qualera
 ''' </summary>
 Public Class BancadatiTests
 
-    ''' <summary>
-    ''' manager_bancadati opens Module1.stringa_di_connesione, which view_avvio sets; Module1 is
-    ''' Friend, so the test sets it through reflection.
-    ''' </summary>
-    Private Shared Function Collega() As String
-        Dim percorso = TestDb.NuovaCopia()
-        Dim cs = TestDb.Connessione(percorso)
-        GetType(manager_bancadati).Assembly.GetType("qualera.Module1").GetField("stringa_di_connesione").SetValue(Nothing, cs)
-        Return cs
-    End Function
-
     <Fact>
     Public Sub SalvaERileggeTestataERigheDocumento()
-        Dim cs = Collega()
+        Dim cs = TestDb.Connessione(TestDb.NuovaCopia())
+        ' manager_bancadati opens the connection string view_avvio sets.
+        qualera.Module1.stringa_di_connesione = cs
         Dim tipo = New ixtelio.manager_tabella_tipo_documenti(cs).elenco_record()(0)
 
         Dim testata As New model_testata_documento With {.id_testata = 1, .anno = 2024, .fk_tipodoc = tipo.id_tipodocumento,
