@@ -33,10 +33,12 @@ Partial Public Class view_molitura_olive
             End If
             manager_magazzini = Nothing
 
+            ' Loads to mill are looked for from the days set for the movement lists, or else from
+            ' the start of the financial year.
             If IsNumeric(My.Settings.visualizza_movimenti_dal) Then
                 txtdal.Value = Date.Today.AddDays(-My.Settings.visualizza_movimenti_dal)
-            Else
-                txtdal.Value = Date.Today
+            ElseIf My.Settings.anno_esercizio_incorso > 0 Then
+                txtdal.Value = New Date(My.Settings.anno_esercizio_incorso, 1, 1)
             End If
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")

@@ -1,0 +1,204 @@
+Imports System.Reflection
+Imports ixtelio
+
+''' <summary>
+''' The mill and sale jobs driven through the forms' own handlers (olive intake, milling trial,
+''' goods exit, product, counter sale), read back through the ixtelio managers. The message boxes
+''' the forms show are answered Yes/OK by a timer, as a user would.
+''' </summary>
+Public Class FrantoioTests
+
+    Private Shared Function membro(oggetto As Object, nome As String) As Object
+        Return oggetto.GetType().GetField(nome, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).GetValue(oggetto)
+    End Function
+
+    Private Shared Sub imposta(oggetto As Object, nome As String, valore As Object)
+        oggetto.GetType().GetField(nome, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).SetValue(oggetto, valore)
+    End Sub
+
+    Private Shared Function esegui(oggetto As Object, nome As String, ParamArray argomenti() As Object) As Object
+        Return oggetto.GetType().GetMethod(nome, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).Invoke(oggetto, argomenti)
+    End Function
+
+    ''' <summary>Answers every message box (Mono's MessageBoxForm) with Yes/OK while it runs.</summary>
+    Private Shared Function rispondi_ai_messaggi() As Timer
+        Dim utente As New Timer With {.Interval = 100}
+        AddHandler utente.Tick,
+            Sub()
+                For Each f As Form In Application.OpenForms
+                    If f.GetType().Name = "MessageBoxForm" Then
+                        f.DialogResult = DialogResult.Yes
+                        Exit For
+                    End If
+                Next
+            End Sub
+        utente.Start()
+        Return utente
+    End Function
+
+    Private Shared Function database() As String
+        Dim cs = TestDb.Connessione(TestDb.NuovaCopia())
+        qualera.Module1.stringa_di_connesione = cs
+        qualera.My.MySettings.Default.anno_esercizio_incorso = Date.Today.Year
+        Return cs
+    End Function
+
+    Private Shared Function nuovo_articolo(cs As String, descrizione As String) As tabella_articoli
+        Dim man As New manager_tabella_articoli(cs)
+        Dim articolo As New tabella_articoli With {.descrizione = descrizione, .codice = descrizione, .fk_idiva = 1, .prezzo1 = 2.2, .ivato_1 = True}
+        articolo.id_prodotto = man.contatore_record()
+        Assert.True(man.inserimento_record(articolo))
+        Return articolo
+    End Function
+
+    Private Shared Function nuovo_soggetto(cs As String) As tabella_anagrafica
+        Dim man As New manager_tabella_anagrafica(cs)
+        Dim soggetto As New tabella_anagrafica With {.codice = "IT001", .denominazione = "AZIENDA AGRICOLA VERDI", .fornitore = True, .cliente = True}
+        soggetto.id_anagrafica = man.contatore_record()
+        Assert.True(man.inserimento_record(soggetto))
+        Return soggetto
+    End Function
+
+    <Fact>
+    Public Sub Carico_olive_salvato_dal_form_si_rilegge_come_carico_A1()
+        Dim cs = database()
+        Dim olive = nuovo_articolo(cs, "Olive")
+        Dim soggetto = nuovo_soggetto(cs)
+
+        Dim form As New qualera.view_carico_olive With {.idnomclatore = -4}
+        esegui(form, "Form1_Load", form, EventArgs.Empty)
+        esegui(form, "carica_anagrafica_da_bins", soggetto.id_anagrafica)
+        Dim info = membro(form, "info_magazzino")
+        info.fk_articolo = olive.id_prodotto
+        form.txtqta.Text = "1250"
+        form.txtprezzo.Text = "0,55"
+        Dim utente = rispondi_ai_messaggi()
+        esegui(form, "btnsalva_Click", form, EventArgs.Empty)
+        utente.Dispose()
+
+        Dim letto = New manager_tabella_movimenti_magazzino(cs).dettagli_record(
+            New tabella_movimenti_magazzino With {.id_magazzino = CInt(membro(form, "ulnm")), .anno = CInt(membro(form, "uanno"))})
+        Assert.NotNull(letto)
+        Assert.Equal(-4, letto.fk_nomeclatore)
+        Assert.Equal(soggetto.id_anagrafica, letto.fk_anagrafica)
+        Assert.Equal(olive.id_prodotto, letto.fk_articolo)
+        Assert.Equal(1250.0, letto.carico)
+        Assert.Equal(0.55, letto.prezzo_netto)
+        form.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub Prova_molitura_calcola_l_olio_dei_carichi_filtrati_con_la_resa_della_linea()
+        Dim cs = database()
+        Dim olive = nuovo_articolo(cs, "Olive")
+        Dim olio = nuovo_articolo(cs, "Olio EVO")
+        Dim linee As New manager_tabella_linea_lavorazione(cs)
+        Dim linea As New tabella_linea_lavorazione With {.descrizione = "Linea 1", .fkolive = olive.id_prodotto, .fk_olio = olio.id_prodotto,
+            .resa_olio = 14, .predefinito = True, .plafon_lavorazione = 100000}
+        linea.id_linea = linee.contatore_record()
+        Assert.True(linee.inserimento_record(linea))
+        ' A delivery of yesterday, still to mill.
+        Dim movimenti As New manager_tabella_movimenti_magazzino(cs)
+        Dim carico As New tabella_movimenti_magazzino With {.fk_nomeclatore = -4, .fk_magazzino = 1, .fk_articolo = olive.id_prodotto,
+            .anno = Date.Today.Year, .data_operazione = Date.Today.AddDays(-1).AddHours(9), .carico = 1000, .qta_da_molire = 1000}
+        carico.id_magazzino = movimenti.contatore_record(Date.Today.Year)
+        Assert.True(movimenti.inserimento_record(Nothing, carico))
+
+        Dim form As New qualera.view_molitura_olive With {.idnomeclatore = -8}
+        esegui(form, "view_molitura_olive_Load", form, EventArgs.Empty)
+        Assert.Equal(14.0, CDbl(form.txtresa.Text))
+        esegui(form, "btnfiltra_Click", form, EventArgs.Empty)
+        Assert.Equal(1, form.dtgrid.RowCount)
+        esegui(form, "ToolStripButton3_Click", form, EventArgs.Empty)
+
+        Assert.Equal(1000.0, CDbl(form.txtqtaolive.Text))
+        Assert.Equal(140.0, CDbl(form.txtqtaolio.Text))
+        form.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub Uscita_olive_salvata_dal_form_scarica_il_magazzino_predefinito()
+        Dim cs = database()
+        Dim olive = nuovo_articolo(cs, "Olive")
+        Dim soggetto = nuovo_soggetto(cs)
+
+        Dim form As New qualera.view_uscita_merce(-25, "Uscita olive")
+        esegui(form, "view_uscita_merce_Load", form, EventArgs.Empty)
+        esegui(form, "dettaglio_articolo", olive.id_prodotto)
+        Dim info = membro(form, "info_magazzino")
+        info.fk_anagrafica = soggetto.id_anagrafica
+        form.txtidsoggetto.Text = soggetto.id_anagrafica
+        form.txtqta.Text = "300"
+        form.txtdtdoc.Text = Date.Today.ToString("dd/MM/yyyy")
+        Dim utente = rispondi_ai_messaggi()
+        esegui(form, "btnsalva_Click", form, EventArgs.Empty)
+        utente.Dispose()
+
+        Dim movimenti As New manager_tabella_movimenti_magazzino(cs)
+        Dim id = movimenti.ultimo_numero_id_da_magazzino1_e_nomeclatore(Date.Today.Year, -25)
+        Dim letto = movimenti.dettagli_record(New tabella_movimenti_magazzino With {.id_magazzino = id, .anno = Date.Today.Year})
+        Assert.NotNull(letto)
+        Assert.Equal(1, letto.fk_magazzino)
+        Assert.Equal(300.0, letto.scarico)
+        Assert.Equal(olive.id_prodotto, letto.fk_articolo)
+        form.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub Prodotto_salvato_dal_form_si_rilegge_con_aliquota_e_prezzi()
+        Dim cs = database()
+        Dim form As New qualera.view_prodotti
+        esegui(form, "view_prodotti_Load", form, EventArgs.Empty)
+        form.txtdescrzizione.Text = "Olio extravergine 1 l"
+        form.cmbaliquota.SelectedIndex = 1
+        esegui(form, "cmbaliquota_SelectionChangeCommitted", form.cmbaliquota, EventArgs.Empty)
+        form.txtpzacq.Text = "5,40"
+        form.dtgrid.Item(3, 0).Value = 9.5
+        Dim utente = rispondi_ai_messaggi()
+        esegui(form, "btnsalva_Click", form, EventArgs.Empty)
+        utente.Dispose()
+
+        Dim letto = New manager_tabella_articoli(cs).dettagli_record(New tabella_articoli With {.id_prodotto = form.info_articoli.id_prodotto})
+        Assert.NotNull(letto)
+        Assert.Equal("Olio extravergine 1 l", letto.descrizione)
+        Assert.Equal(1, letto.fk_idiva)
+        Assert.Equal(5.4, letto.prezzo_acquistonetto)
+        Assert.Equal(9.5, letto.prezzo1)
+        form.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub Vendita_al_banco_registrata_come_documento_con_righe_e_scarico()
+        Dim cs = database()
+        Dim olio = nuovo_articolo(cs, "Olio 1 l")
+        Dim tipo = New manager_tabella_tipo_documenti(cs).dettagli_record(New tabella_tipo_documenti With {.id_tipodocumento = 15})
+
+        Dim form As New qualera.view_vendita_al_banco
+        esegui(form, "view_vendita_al_banco_Load", form, EventArgs.Empty)
+        imposta(form, "info_tipodoc", tipo)
+        ' 3 X, then the article: three pieces at the list 1 price (2,20 with VAT).
+        esegui(form, "tasto_numerico_Click", form.btn3, EventArgs.Empty)
+        esegui(form, "btnper_Click", form.btnper, EventArgs.Empty)
+        esegui(form, "aggiungi_articolo", olio.id_prodotto, "", "", "")
+        Dim utente = rispondi_ai_messaggi()
+        Dim registrata = esegui(form, "registra_vendita")
+        utente.Dispose()
+        Assert.True(registrata)
+
+        Dim testata = CType(membro(form, "info_testata"), tabella_testata_documenti)
+        Dim letta = New manager_tabella_testata_documenti(cs).dettagli_record(New tabella_testata_documenti With {.id_testata = testata.id_testata, .anno = testata.anno})
+        Assert.NotNull(letta)
+        Assert.Equal(15, letta.fk_tipodoc)
+        Assert.Equal(6.6, letta.totale_documento, 2)
+        Assert.Equal(1, letta.numero_documento)
+        Dim righe = New manager_tabella_righe_documenti(cs).elenco_record(New tabella_righe_documenti With {.fk_testata = testata.id_testata, .anno = testata.anno})
+        Assert.Equal(1, righe.Count)
+        Assert.Equal(3.0, righe(0).qta)
+        Dim movimenti As New manager_tabella_movimenti_magazzino(cs)
+        Dim mov = movimenti.dettagli_record(New tabella_movimenti_magazzino With {.id_magazzino = movimenti.ultimo_numero_id_da_magazzino1_e_nomeclatore(testata.anno, 0), .anno = testata.anno})
+        Assert.Equal(3.0, mov.scarico)
+        Assert.Equal(olio.id_prodotto, mov.fk_articolo)
+        form.Dispose()
+    End Sub
+
+End Class
