@@ -133,8 +133,9 @@ Partial Public Class view_molitura_olive
         If MsgBox("Sei sicuro di voler eliminare il record selezionato", MsgBoxStyle.YesNo, "Elimina") = vbNo Then Exit Sub
         Try
             Dim manager_mov As New manager_tabella_movimenti_magazzino(stringa_di_connesione)
-            ' The olive unload is the record the oil load points back to, when the search left it unread.
-            If infscarolive.id_magazzino = 0 And infcarolio.id_operazione_precedente > 0 Then
+            ' The olive unload is the record the oil load points back to, when the search left it
+            ' unread (third-party milling finds its unload through the trace instead).
+            If idnomeclatore <> -30 And infscarolive.id_magazzino = 0 And infcarolio.id_operazione_precedente > 0 Then
                 infscarolive.id_magazzino = infcarolio.id_operazione_precedente
                 infscarolive.anno = infcarolio.anno
                 infscarolive = manager_mov.dettagli_record(infscarolive)
