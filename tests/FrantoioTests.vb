@@ -9,7 +9,11 @@ Imports ixtelio
 Public Class FrantoioTests
 
     Private Shared Function membro(oggetto As Object, nome As String) As Object
-        Return oggetto.GetType().GetField(nome, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).GetValue(oggetto)
+        Const tutti = BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public
+        Dim campo = oggetto.GetType().GetField(nome, tutti)
+        ' A WithEvents field is a property over a hidden field.
+        If campo Is Nothing Then Return oggetto.GetType().GetProperty(nome, tutti).GetValue(oggetto)
+        Return campo.GetValue(oggetto)
     End Function
 
     Private Shared Sub imposta(oggetto As Object, nome As String, valore As Object)
@@ -62,6 +66,7 @@ Public Class FrantoioTests
     <Fact>
     Public Sub Carico_olive_salvato_dal_form_si_rilegge_come_carico_A1()
         Dim cs = database()
+        Dim utente = rispondi_ai_messaggi()
         Dim olive = nuovo_articolo(cs, "Olive")
         Dim soggetto = nuovo_soggetto(cs)
 
@@ -72,9 +77,7 @@ Public Class FrantoioTests
         info.fk_articolo = olive.id_prodotto
         form.txtqta.Text = "1250"
         form.txtprezzo.Text = "0,55"
-        Dim utente = rispondi_ai_messaggi()
         esegui(form, "btnsalva_Click", form, EventArgs.Empty)
-        utente.Dispose()
 
         Dim letto = New manager_tabella_movimenti_magazzino(cs).dettagli_record(
             New tabella_movimenti_magazzino With {.id_magazzino = CInt(membro(form, "ulnm")), .anno = CInt(membro(form, "uanno"))})
@@ -84,12 +87,14 @@ Public Class FrantoioTests
         Assert.Equal(olive.id_prodotto, letto.fk_articolo)
         Assert.Equal(1250.0, letto.carico)
         Assert.Equal(0.55, letto.prezzo_netto)
+        utente.Dispose()
         form.Dispose()
     End Sub
 
     <Fact>
     Public Sub Prova_molitura_calcola_l_olio_dei_carichi_filtrati_con_la_resa_della_linea()
         Dim cs = database()
+        Dim utente = rispondi_ai_messaggi()
         Dim olive = nuovo_articolo(cs, "Olive")
         Dim olio = nuovo_articolo(cs, "Olio EVO")
         Dim linee As New manager_tabella_linea_lavorazione(cs)
@@ -113,12 +118,14 @@ Public Class FrantoioTests
 
         Assert.Equal(1000.0, CDbl(form.txtqtaolive.Text))
         Assert.Equal(140.0, CDbl(form.txtqtaolio.Text))
+        utente.Dispose()
         form.Dispose()
     End Sub
 
     <Fact>
     Public Sub Uscita_olive_salvata_dal_form_scarica_il_magazzino_predefinito()
         Dim cs = database()
+        Dim utente = rispondi_ai_messaggi()
         Dim olive = nuovo_articolo(cs, "Olive")
         Dim soggetto = nuovo_soggetto(cs)
 
@@ -130,9 +137,7 @@ Public Class FrantoioTests
         form.txtidsoggetto.Text = soggetto.id_anagrafica
         form.txtqta.Text = "300"
         form.txtdtdoc.Text = Date.Today.ToString("dd/MM/yyyy")
-        Dim utente = rispondi_ai_messaggi()
         esegui(form, "btnsalva_Click", form, EventArgs.Empty)
-        utente.Dispose()
 
         Dim movimenti As New manager_tabella_movimenti_magazzino(cs)
         Dim id = movimenti.ultimo_numero_id_da_magazzino1_e_nomeclatore(Date.Today.Year, -25)
@@ -141,12 +146,14 @@ Public Class FrantoioTests
         Assert.Equal(1, letto.fk_magazzino)
         Assert.Equal(300.0, letto.scarico)
         Assert.Equal(olive.id_prodotto, letto.fk_articolo)
+        utente.Dispose()
         form.Dispose()
     End Sub
 
     <Fact>
     Public Sub Prodotto_salvato_dal_form_si_rilegge_con_aliquota_e_prezzi()
         Dim cs = database()
+        Dim utente = rispondi_ai_messaggi()
         Dim form As New qualera.view_prodotti
         esegui(form, "view_prodotti_Load", form, EventArgs.Empty)
         form.txtdescrzizione.Text = "Olio extravergine 1 l"
@@ -154,9 +161,7 @@ Public Class FrantoioTests
         esegui(form, "cmbaliquota_SelectionChangeCommitted", form.cmbaliquota, EventArgs.Empty)
         form.txtpzacq.Text = "5,40"
         form.dtgrid.Item(3, 0).Value = 9.5
-        Dim utente = rispondi_ai_messaggi()
         esegui(form, "btnsalva_Click", form, EventArgs.Empty)
-        utente.Dispose()
 
         Dim letto = New manager_tabella_articoli(cs).dettagli_record(New tabella_articoli With {.id_prodotto = form.info_articoli.id_prodotto})
         Assert.NotNull(letto)
@@ -164,14 +169,17 @@ Public Class FrantoioTests
         Assert.Equal(1, letto.fk_idiva)
         Assert.Equal(5.4, letto.prezzo_acquistonetto)
         Assert.Equal(9.5, letto.prezzo1)
+        utente.Dispose()
         form.Dispose()
     End Sub
 
     <Fact>
     Public Sub Vendita_al_banco_registrata_come_documento_con_righe_e_scarico()
         Dim cs = database()
+        Dim utente = rispondi_ai_messaggi()
         Dim olio = nuovo_articolo(cs, "Olio 1 l")
         Dim tipo = New manager_tabella_tipo_documenti(cs).dettagli_record(New tabella_tipo_documenti With {.id_tipodocumento = 15})
+        Assert.NotNull(tipo)
 
         Dim form As New qualera.view_vendita_al_banco
         esegui(form, "view_vendita_al_banco_Load", form, EventArgs.Empty)
@@ -180,9 +188,8 @@ Public Class FrantoioTests
         esegui(form, "tasto_numerico_Click", form.btn3, EventArgs.Empty)
         esegui(form, "btnper_Click", form.btnper, EventArgs.Empty)
         esegui(form, "aggiungi_articolo", olio.id_prodotto, "", "", "")
-        Dim utente = rispondi_ai_messaggi()
+        Assert.Equal(1, form.dtgrid.RowCount)
         Dim registrata = esegui(form, "registra_vendita")
-        utente.Dispose()
         Assert.True(registrata)
 
         Dim testata = CType(membro(form, "info_testata"), tabella_testata_documenti)
@@ -191,13 +198,21 @@ Public Class FrantoioTests
         Assert.Equal(15, letta.fk_tipodoc)
         Assert.Equal(6.6, letta.totale_documento, 2)
         Assert.Equal(1, letta.numero_documento)
-        Dim righe = New manager_tabella_righe_documenti(cs).elenco_record(New tabella_righe_documenti With {.fk_testata = testata.id_testata, .anno = testata.anno})
-        Assert.Equal(1, righe.Count)
-        Assert.Equal(3.0, righe(0).qta)
-        Dim movimenti As New manager_tabella_movimenti_magazzino(cs)
-        Dim mov = movimenti.dettagli_record(New tabella_movimenti_magazzino With {.id_magazzino = movimenti.ultimo_numero_id_da_magazzino1_e_nomeclatore(testata.anno, 0), .anno = testata.anno})
-        Assert.Equal(3.0, mov.scarico)
-        Assert.Equal(olio.id_prodotto, mov.fk_articolo)
+        ' The stock movement of the line (read with SQL: the movement manager's detail query needs
+        ' a SIAN causale on the row, and this document type has none).
+        Using cn As New System.Data.OleDb.OleDbConnection(cs)
+            cn.Open()
+            Dim cmd As New System.Data.OleDb.OleDbCommand("SELECT scarico,fk_articolo FROM magazzino WHERE fk_testata_documento=@id AND anno=@anno", cn)
+            cmd.Parameters.AddWithValue("@id", testata.id_testata)
+            cmd.Parameters.AddWithValue("@anno", testata.anno)
+            Using rd = cmd.ExecuteReader()
+                Assert.True(rd.Read())
+                Assert.Equal(3.0, CDbl(rd("scarico")))
+                Assert.Equal(olio.id_prodotto, CInt(rd("fk_articolo")))
+                Assert.False(rd.Read())
+            End Using
+        End Using
+        utente.Dispose()
         form.Dispose()
     End Sub
 

@@ -117,7 +117,7 @@ Partial Public Class view_vendita_al_banco
     Private Sub categoria_Click(sender As Object, e As EventArgs)
         Try
             Dim comando As New OleDbCommand("SELECT id_prodotto,descrizione FROM articoli WHERE fk_categoria=@fk_categoria ORDER BY descrizione", New OleDbConnection(stringa_di_connesione))
-            aggiungi_parametro(comando, "@fk_categoria", OleDbType.Integer, CStr(CType(sender, Button).Tag))
+            comando.Parameters.AddWithValue("@fk_categoria", CInt(CType(sender, Button).Tag))
             Dim adapter As New OleDbDataAdapter(comando)
             dttab_articoli.Clear()
             adapter.Fill(dttab_articoli)
@@ -208,7 +208,7 @@ Partial Public Class view_vendita_al_banco
             Using connessione As New OleDbConnection(stringa_di_connesione)
                 connessione.Open()
                 Dim comando As New OleDbCommand("SELECT id_prodotto FROM articoli WHERE barcode=@barcode", connessione)
-                aggiungi_parametro(comando, "@barcode", OleDbType.VarChar, codice_letto)
+                comando.Parameters.AddWithValue("@barcode", codice_letto)
                 idarticolo = comando.ExecuteScalar()
             End Using
             If Not IsNothing(idarticolo) AndAlso Not IsDBNull(idarticolo) Then
