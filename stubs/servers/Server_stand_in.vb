@@ -22,10 +22,12 @@ Public Module Server_stand_in
     Private ftp As server_ftp
 
     ''' <summary>
-    ''' Starts every server on the folder cartella (created if missing). A server whose host name
-    ''' does not resolve to this machine only is not started, and a line says so.
+    ''' Starts every server on the folder cartella (created if missing), stopping those already
+    ''' started. A server whose host name does not resolve to this machine only is not started,
+    ''' and a line says so.
     ''' </summary>
     Public Sub Avvia(ByVal cartella As String)
+        Ferma()
         cartella_dati = Path.GetFullPath(cartella)
         Directory.CreateDirectory(cartella_dati)
 
