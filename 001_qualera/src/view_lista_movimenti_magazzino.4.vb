@@ -17,7 +17,7 @@ Partial Public Class view_lista_movimenti_magazzino
             With infmagacerca
                 .accorcianomeclatore = chksolodesccaus.Checked
                 .accorciaanagrafica = chksolodenanag.Checked
-                .modalita_frantoio = frantoiano
+                .modalita_frantoio = iazz.frantoiano
                 infmagacerca.fk_nomeclatore = txtnomcl.Text
                 infmagacerca.ordina_per_orario = chkorcar.Checked
                 infmagacerca.solo_esportati_al_sian = chksoloespsian.Checked
@@ -344,7 +344,7 @@ Partial Public Class view_lista_movimenti_magazzino
                 ' The price is rounded to decimali places with halves rounded away from zero, for
                 ' example 12.345 becomes 12.35 with two places. The value uses this rounded price,
                 ' not pzmedio.
-                pzmdogen = Math.Round(pzmedio, decimali, MidpointRounding.AwayFromZero)
+                pzmdogen = Math.Round(pzmedio, decimaliusati, MidpointRounding.AwayFromZero)
                 sompz = somca * pzmdogen
             Else
                 pzmedio = 0
@@ -355,9 +355,9 @@ Partial Public Class view_lista_movimenti_magazzino
             ' other value gives the standard line.
             If totmolite = -1 Then
                 Dim saldolavora As Double = totcargen - totmolite
-                Label10.Text = "Tot.Molite: " & totmolite.ToString("N" & decimaliqta) & "Saldo " & saldolavora & " - Tot.Carico: " & totcar.ToString("N" & decimaliqta) & " - Tot.Scarico: " & totscar.ToString("N" & decimaliqta) & " = " & somca.ToString("N" & decimaliqta) & " - Pz.Medio: " & pzmedio.ToString("N" & decimali) & " - Totale €.: " & sompz.ToString("N2")
+                Label10.Text = "Tot.Molite: " & totmolite.ToString("N" & decimaliqta) & "Saldo " & saldolavora & " - Tot.Carico: " & totcar.ToString("N" & decimaliqta) & " - Tot.Scarico: " & totscar.ToString("N" & decimaliqta) & " = " & somca.ToString("N" & decimaliqta) & " - Pz.Medio: " & pzmedio.ToString("N" & decimaliusati) & " - Totale €.: " & sompz.ToString("N2")
             Else
-                Label10.Text = "Tot.Carico: " & totcar.ToString("N" & decimaliqta) & " - Tot.Scarico: " & totscar.ToString("N" & decimaliqta) & " = " & somca.ToString("N" & decimaliqta) & " - Pz.Medio: " & pzmedio.ToString("N" & decimali) & " - Totale €.: " & sompz.ToString("N2")
+                Label10.Text = "Tot.Carico: " & totcar.ToString("N" & decimaliqta) & " - Tot.Scarico: " & totscar.ToString("N" & decimaliqta) & " = " & somca.ToString("N" & decimaliqta) & " - Pz.Medio: " & pzmedio.ToString("N" & decimaliusati) & " - Totale €.: " & sompz.ToString("N2")
             End If
         Else
             Label10.Text = ""
@@ -413,7 +413,7 @@ Partial Public Class view_lista_movimenti_magazzino
             ' With nothing ticked the net quantity is 0, so price and value show 0.
             If somca > 0 Then
                 pzmedio = somma_giorni / somca
-                pzmdogen = Math.Round(pzmedio, decimali, MidpointRounding.AwayFromZero)
+                pzmdogen = Math.Round(pzmedio, decimaliusati, MidpointRounding.AwayFromZero)
                 sompz = somca * pzmdogen
             Else
                 pzmedio = 0
@@ -422,9 +422,9 @@ Partial Public Class view_lista_movimenti_magazzino
             End If
             If totmolite = -1 Then
                 Dim saldolavora As Double = totcargen - totmolite
-                Label10.Text = "Tot.Molite: " & totmolite.ToString("N" & decimaliqta) & "Saldo " & saldolavora & " - Tot.Carico: " & totcar.ToString("N" & decimaliqta) & " - Tot.Scarico: " & totscar.ToString("N" & decimaliqta) & " = " & somca.ToString("N" & decimaliqta) & " - Pz.Medio: " & pzmedio.ToString("N" & decimali) & " - Totale €.: " & sompz.ToString("N2")
+                Label10.Text = "Tot.Molite: " & totmolite.ToString("N" & decimaliqta) & "Saldo " & saldolavora & " - Tot.Carico: " & totcar.ToString("N" & decimaliqta) & " - Tot.Scarico: " & totscar.ToString("N" & decimaliqta) & " = " & somca.ToString("N" & decimaliqta) & " - Pz.Medio: " & pzmedio.ToString("N" & decimaliusati) & " - Totale €.: " & sompz.ToString("N2")
             Else
-                Label10.Text = "Tot.Carico: " & totcar.ToString("N" & decimaliqta) & " - Tot.Scarico: " & totscar.ToString("N" & decimaliqta) & " = " & somca.ToString("N" & decimaliqta) & " - Pz.Medio: " & pzmedio.ToString("N" & decimali) & " - Totale €.: " & sompz.ToString("N2")
+                Label10.Text = "Tot.Carico: " & totcar.ToString("N" & decimaliqta) & " - Tot.Scarico: " & totscar.ToString("N" & decimaliqta) & " = " & somca.ToString("N" & decimaliqta) & " - Pz.Medio: " & pzmedio.ToString("N" & decimaliusati) & " - Totale €.: " & sompz.ToString("N2")
             End If
         Else
             Label10.Text = ""
