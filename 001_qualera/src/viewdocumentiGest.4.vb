@@ -113,7 +113,7 @@ Partial Public Class viewdocumentiGest
                                 dtgridcorpo.Item(29, i).Value = 0
                             End If
                             .prezzo_scontato = dtgridcorpo.Item(29, i).Value
-                            .tipologia = dtgridcorpo.Item(30, i).Value
+                            .note_rigo = dtgridcorpo.Item(30, i).Value
                             If Not IsNumeric(dtgridcorpo.Item(31, i).Value) Then
                                 dtgridcorpo.Item(31, i).Value = 0
                             End If

@@ -136,7 +136,7 @@ Partial Public Class viewdocumentiGest
 
     Dim attivaeliminazionePagagganciati As Boolean
 
-    Dim mng As manager_bancadati
+    Dim mng As New manager_bancadati
 
     ''' <summary>
     ''' Public, unlike the other state fields, so the caller can set it before the form is shown. It
