@@ -1,5 +1,4 @@
 Imports System.Data.OleDb
-Imports System.Data.OleDb.OleDbParameter
 Imports ixtelio
 
 Imports System.Data

@@ -1,0 +1,298 @@
+' Stand-in for System.Data.OleDb with the Microsoft Jet / MS Access provider (the .mdb database):
+' the data reader and the data adapter. Values come back typed by the column's declared Jet type
+' (YESNO as Boolean, DATETIME as Date, DOUBLE as Double, INTEGER as Integer, TEXT/MEMO as String).
+Imports System.Collections.Generic
+Imports System.Data.Common
+Imports Mono.Data.Sqlite
+
+Namespace Global.System.Data.OleDb
+
+    Public Class OleDbDataReader
+        Inherits DbDataReader
+
+        Private _sr As SqliteDataReader
+        Private _cn As OleDbConnection
+        Private ReadOnly _chiudiConnessione As Boolean
+        Private _tipi As JetTipo()
+
+        Friend Sub New(sr As SqliteDataReader, cn As OleDbConnection, chiudiConnessione As Boolean)
+            _sr = sr
+            _cn = cn
+            _chiudiConnessione = chiudiConnessione
+            If cn IsNot Nothing Then cn.AggiungiLettore(Me)
+        End Sub
+
+        Private ReadOnly Property Tipo(i As Integer) As JetTipo
+            Get
+                If _tipi Is Nothing Then
+                    Dim t(_sr.FieldCount - 1) As JetTipo
+                    For k = 0 To t.Length - 1
+                        t(k) = JetSql.TipoDichiarato(_sr.GetDataTypeName(k))
+                    Next
+                    _tipi = t
+                End If
+                Return _tipi(i)
+            End Get
+        End Property
+
+        Public Overrides Function Read() As Boolean
+            Verifica()
+            Return _sr.Read()
+        End Function
+
+        Public Overrides ReadOnly Property HasRows As Boolean
+            Get
+                Verifica()
+                Return _sr.HasRows
+            End Get
+        End Property
+
+        Public Overrides ReadOnly Property FieldCount As Integer
+            Get
+                Verifica()
+                Return _sr.FieldCount
+            End Get
+        End Property
+
+        Public Overrides ReadOnly Property IsClosed As Boolean
+            Get
+                Return _sr Is Nothing
+            End Get
+        End Property
+
+        Public Overrides ReadOnly Property RecordsAffected As Integer
+            Get
+                Return If(_sr Is Nothing, -1, _sr.RecordsAffected)
+            End Get
+        End Property
+
+        Public Overrides ReadOnly Property Depth As Integer
+            Get
+                Return 0
+            End Get
+        End Property
+
+        Public Overrides Function NextResult() As Boolean
+            Return False
+        End Function
+
+        Public Overrides Sub Close()
+            If _sr Is Nothing Then Return
+            _sr.Close()
+            _sr = Nothing
+            If _cn IsNot Nothing Then
+                _cn.TogliLettore(Me)
+                If _chiudiConnessione Then _cn.Close()
+                _cn = Nothing
+            End If
+        End Sub
+
+        Protected Overrides Sub Dispose(disposing As Boolean)
+            If disposing Then Close()
+            MyBase.Dispose(disposing)
+        End Sub
+
+        Private Sub Verifica()
+            If _sr Is Nothing Then Throw New InvalidOperationException("Invalid attempt to read when reader is closed.")
+        End Sub
+
+        Default Public Overrides ReadOnly Property Item(name As String) As Object
+            Get
+                Return GetValue(GetOrdinal(name))
+            End Get
+        End Property
+
+        Default Public Overrides ReadOnly Property Item(ordinal As Integer) As Object
+            Get
+                Return GetValue(ordinal)
+            End Get
+        End Property
+
+        Public Overrides Function GetOrdinal(name As String) As Integer
+            Verifica()
+            For i = 0 To _sr.FieldCount - 1
+                If String.Equals(_sr.GetName(i), name, StringComparison.OrdinalIgnoreCase) Then Return i
+            Next
+            Throw New IndexOutOfRangeException(name)
+        End Function
+
+        Public Overrides Function GetName(ordinal As Integer) As String
+            Verifica()
+            Return _sr.GetName(ordinal)
+        End Function
+
+        Public Overrides Function GetValue(ordinal As Integer) As Object
+            Verifica()
+            If _sr.IsDBNull(ordinal) Then Return DBNull.Value
+            Dim v As Object
+            Try
+                v = _sr.GetValue(ordinal)
+            Catch ex As FormatException
+                ' A date column holding text that is not in the stored form.
+                v = _sr.GetString(ordinal)
+            End Try
+            Return JetSql.Converti(v, Tipo(ordinal))
+        End Function
+
+        Public Overrides Function GetValues(values() As Object) As Integer
+            Dim n = Math.Min(values.Length, FieldCount)
+            For i = 0 To n - 1
+                values(i) = GetValue(i)
+            Next
+            Return n
+        End Function
+
+        Public Overrides Function IsDBNull(ordinal As Integer) As Boolean
+            Verifica()
+            Return _sr.IsDBNull(ordinal)
+        End Function
+
+        Public Overrides Function GetFieldType(ordinal As Integer) As Type
+            Verifica()
+            Select Case Tipo(ordinal)
+                Case JetTipo.Booleano : Return GetType(Boolean)
+                Case JetTipo.Data : Return GetType(Date)
+                Case JetTipo.Intero : Return GetType(Integer)
+                Case JetTipo.Doppio : Return GetType(Double)
+                Case JetTipo.Testo : Return GetType(String)
+                Case JetTipo.Binario : Return GetType(Byte())
+            End Select
+            Dim t = _sr.GetFieldType(ordinal)
+            If t Is GetType(Long) Then Return GetType(Integer)
+            Return t
+        End Function
+
+        Public Overrides Function GetDataTypeName(ordinal As Integer) As String
+            Return GetFieldType(ordinal).Name
+        End Function
+
+        Public Overrides Function GetSchemaTable() As DataTable
+            Verifica()
+            Dim t As New DataTable("SchemaTable")
+            t.Columns.Add("ColumnName", GetType(String))
+            t.Columns.Add("ColumnOrdinal", GetType(Integer))
+            t.Columns.Add("ColumnSize", GetType(Integer))
+            t.Columns.Add("NumericPrecision", GetType(Short))
+            t.Columns.Add("NumericScale", GetType(Short))
+            t.Columns.Add("DataType", GetType(Type))
+            t.Columns.Add("ProviderType", GetType(Integer))
+            t.Columns.Add("IsLong", GetType(Boolean))
+            t.Columns.Add("AllowDBNull", GetType(Boolean))
+            t.Columns.Add("IsReadOnly", GetType(Boolean))
+            t.Columns.Add("IsRowVersion", GetType(Boolean))
+            t.Columns.Add("IsUnique", GetType(Boolean))
+            t.Columns.Add("IsKey", GetType(Boolean))
+            t.Columns.Add("IsAutoIncrement", GetType(Boolean))
+            t.Columns.Add("BaseSchemaName", GetType(String))
+            t.Columns.Add("BaseCatalogName", GetType(String))
+            t.Columns.Add("BaseTableName", GetType(String))
+            t.Columns.Add("BaseColumnName", GetType(String))
+            t.Columns.Add("IsAliased", GetType(Boolean))
+            t.Columns.Add("IsExpression", GetType(Boolean))
+            t.Columns.Add("IsHidden", GetType(Boolean))
+            For i = 0 To FieldCount - 1
+                t.Rows.Add(GetName(i), i, -1, DBNull.Value, DBNull.Value, GetFieldType(i), 0, False, True, False, False, False, False, False,
+                           DBNull.Value, DBNull.Value, DBNull.Value, GetName(i), False, False, False)
+            Next
+            Return t
+        End Function
+
+        Public Overrides Function GetEnumerator() As IEnumerator
+            Return New DbEnumerator(Me)
+        End Function
+
+        Public Overrides Function GetBoolean(ordinal As Integer) As Boolean
+            Return CBool(GetValue(ordinal))
+        End Function
+
+        Public Overrides Function GetByte(ordinal As Integer) As Byte
+            Return CByte(GetValue(ordinal))
+        End Function
+
+        Public Overrides Function GetBytes(ordinal As Integer, dataOffset As Long, buffer() As Byte, bufferOffset As Integer, length As Integer) As Long
+            Dim b = DirectCast(GetValue(ordinal), Byte())
+            If buffer Is Nothing Then Return b.Length
+            Dim n = CInt(Math.Max(0, Math.Min(length, b.Length - dataOffset)))
+            Array.Copy(b, dataOffset, buffer, bufferOffset, n)
+            Return n
+        End Function
+
+        Public Overrides Function GetChar(ordinal As Integer) As Char
+            Return CStr(GetValue(ordinal))(0)
+        End Function
+
+        Public Overrides Function GetChars(ordinal As Integer, dataOffset As Long, buffer() As Char, bufferOffset As Integer, length As Integer) As Long
+            Dim s = CStr(GetValue(ordinal))
+            If buffer Is Nothing Then Return s.Length
+            Dim n = CInt(Math.Max(0, Math.Min(length, s.Length - dataOffset)))
+            s.CopyTo(CInt(dataOffset), buffer, bufferOffset, n)
+            Return n
+        End Function
+
+        Public Overrides Function GetDateTime(ordinal As Integer) As Date
+            Return CDate(GetValue(ordinal))
+        End Function
+
+        Public Overrides Function GetDecimal(ordinal As Integer) As Decimal
+            Return CDec(GetValue(ordinal))
+        End Function
+
+        Public Overrides Function GetDouble(ordinal As Integer) As Double
+            Return CDbl(GetValue(ordinal))
+        End Function
+
+        Public Overrides Function GetFloat(ordinal As Integer) As Single
+            Return CSng(GetValue(ordinal))
+        End Function
+
+        Public Overrides Function GetGuid(ordinal As Integer) As Guid
+            Return New Guid(CStr(GetValue(ordinal)))
+        End Function
+
+        Public Overrides Function GetInt16(ordinal As Integer) As Short
+            Return CShort(GetValue(ordinal))
+        End Function
+
+        Public Overrides Function GetInt32(ordinal As Integer) As Integer
+            Return CInt(GetValue(ordinal))
+        End Function
+
+        Public Overrides Function GetInt64(ordinal As Integer) As Long
+            Return CLng(GetValue(ordinal))
+        End Function
+
+        Public Overrides Function GetString(ordinal As Integer) As String
+            Return CStr(GetValue(ordinal))
+        End Function
+    End Class
+
+    ''' <summary>Fills DataTables and DataSets from a Jet SELECT.</summary>
+    Public Class OleDbDataAdapter
+        Inherits DbDataAdapter
+
+        Public Sub New()
+        End Sub
+
+        Public Sub New(selectCommand As OleDbCommand)
+            Me.SelectCommand = selectCommand
+        End Sub
+
+        Public Sub New(selectCommandText As String, selectConnection As OleDbConnection)
+            Me.SelectCommand = New OleDbCommand(selectCommandText, selectConnection)
+        End Sub
+
+        Public Sub New(selectCommandText As String, selectConnectionString As String)
+            Me.SelectCommand = New OleDbCommand(selectCommandText, New OleDbConnection(selectConnectionString))
+        End Sub
+
+        Public Shadows Property SelectCommand As OleDbCommand
+            Get
+                Return DirectCast(MyBase.SelectCommand, OleDbCommand)
+            End Get
+            Set(value As OleDbCommand)
+                MyBase.SelectCommand = value
+            End Set
+        End Property
+    End Class
+
+End Namespace
