@@ -20,7 +20,7 @@ Namespace Global.JRO
             sb.DataSource = origine
             sb.FailIfMissing = True
             sb.Pooling = False
-            Using cn As New SqliteConnection(sb.ToString())
+            Using cn As New SqliteConnection(sb.ToString() & ";Journal Mode=WAL")
                 cn.Open()
                 Using cmd As New SqliteCommand("PRAGMA busy_timeout=10000", cn)
                     cmd.ExecuteNonQuery()

@@ -59,9 +59,9 @@ Namespace Global.System.Data.OleDb
             sb.FailIfMissing = Not creare
             sb.Pooling = False
             sb.Version = 3
-            Dim c As New SqliteConnection(sb.ToString())
+            ' Mono.Data.Sqlite sets the journal mode at every Open (Delete unless told otherwise).
+            Dim c As New SqliteConnection(sb.ToString() & ";Journal Mode=WAL;Default Timeout=10")
             c.Open()
-            Diretto(c, "PRAGMA journal_mode=WAL")
             Diretto(c, "PRAGMA busy_timeout=10000")
             Return c
         End Function
@@ -107,24 +107,32 @@ Namespace Global.System.Data.OleDb
                 nomi = New List(Of String)(nomi)
             End SyncLock
             Dim tr = If(cmd.Transaction, cn.TransazioneAttiva)
+            Dim j = Traduci(sql, nomi)
             Do
-                Dim j = Traduci(sql, nomi)
                 Dim sc As New SqliteCommand(j.Testo, cn.Sqlite)
                 If tr IsNot Nothing AndAlso tr.Sqlite IsNot Nothing Then sc.Transaction = tr.Sqlite
                 sc.CommandTimeout = cmd.CommandTimeout
-                Lega(sc, cmd.Parameters, j.Segnaposti)
                 Try
+                    Lega(sc, cmd.Parameters, j.Segnaposti)
                     Dim r = azione(sc)
                     If nome <> "ExecuteReader" Then sc.Dispose()
                     Return r
                 Catch ex As SqliteException
                     sc.Dispose()
                     Dim m = Regex.Match(ex.Message, "no such column: ([A-Za-z_][A-Za-z0-9_]*)(?![\w.])")
-                    If Not m.Success OrElse nomi.Count > 50 OrElse nomi.Contains(m.Groups(1).Value) Then Throw
-                    nomi.Add(m.Groups(1).Value)
+                    If Not m.Success OrElse nomi.Contains(m.Groups(1).Value) Then Throw
+                    Dim altri As New List(Of String)(nomi)
+                    altri.Add(m.Groups(1).Value)
+                    Dim j2 = Traduci(sql, altri)
+                    If j2.Testo = j.Testo Then Throw
+                    nomi = altri
+                    j = j2
                     SyncLock Ignoti
                         Ignoti(sql) = New List(Of String)(nomi)
                     End SyncLock
+                Catch
+                    sc.Dispose()
+                    Throw
                 End Try
             Loop
         End Function
@@ -635,7 +643,7 @@ Namespace Global.System.Data.OleDb
             Using est = ApriSqlite(file, False)
                 Using cmd As New SqliteCommand("SELECT * FROM """ & origine & """", est)
                     Using sr = cmd.ExecuteReader()
-                        Dim dr As New OleDbDataReader(sr, Nothing, False)
+                        Dim dr As New OleDbDataReader(sr, Nothing, Nothing, False)
                         Dim indici As New List(Of Integer)
                         Dim nomi As New List(Of String)
                         For k = 0 To sr.FieldCount - 1

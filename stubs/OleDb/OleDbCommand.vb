@@ -144,11 +144,13 @@ Namespace Global.System.Data.OleDb
 
         Public Shadows Function ExecuteReader(behavior As CommandBehavior) As OleDbDataReader
             Dim sr As SqliteDataReader = Nothing
+            Dim sc As SqliteCommand = Nothing
             JetSql.Esegui(Me, "ExecuteReader", Function(c)
                                                    sr = c.ExecuteReader()
+                                                   sc = c
                                                    Return 0
                                                End Function)
-            Return New OleDbDataReader(sr, _cn, (behavior And CommandBehavior.CloseConnection) <> 0)
+            Return New OleDbDataReader(sr, sc, _cn, (behavior And CommandBehavior.CloseConnection) <> 0)
         End Function
 
         Protected Overrides Function ExecuteDbDataReader(behavior As CommandBehavior) As DbDataReader

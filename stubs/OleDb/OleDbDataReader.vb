@@ -11,12 +11,14 @@ Namespace Global.System.Data.OleDb
         Inherits DbDataReader
 
         Private _sr As SqliteDataReader
+        Private _sc As SqliteCommand
         Private _cn As OleDbConnection
         Private ReadOnly _chiudiConnessione As Boolean
         Private _tipi As JetTipo()
 
-        Friend Sub New(sr As SqliteDataReader, cn As OleDbConnection, chiudiConnessione As Boolean)
+        Friend Sub New(sr As SqliteDataReader, sc As SqliteCommand, cn As OleDbConnection, chiudiConnessione As Boolean)
             _sr = sr
+            _sc = sc
             _cn = cn
             _chiudiConnessione = chiudiConnessione
             If cn IsNot Nothing Then cn.AggiungiLettore(Me)
@@ -80,6 +82,8 @@ Namespace Global.System.Data.OleDb
             If _sr Is Nothing Then Return
             _sr.Close()
             _sr = Nothing
+            If _sc IsNot Nothing Then _sc.Dispose()
+            _sc = Nothing
             If _cn IsNot Nothing Then
                 _cn.TogliLettore(Me)
                 If _chiudiConnessione Then _cn.Close()
