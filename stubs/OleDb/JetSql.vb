@@ -87,8 +87,8 @@ Namespace Global.System.Data.OleDb
         ' ---------------------------------------------------------------- execution
 
         ''' <summary>
-        ''' Runs the command's Jet SQL. A name SQLite cannot resolve in a VALUES list or a WHERE
-        ''' clause is what Jet takes for a parameter: it is made a ? and the statement is run again.
+        ''' Runs the command's Jet SQL. A name SQLite cannot resolve in a VALUES list, a SET or a
+        ''' WHERE clause is what Jet takes for a parameter: it is made a ? and the statement is run again.
         ''' </summary>
         Friend Shared Function Esegui(cmd As OleDbCommand, nome As String, azione As Func(Of SqliteCommand, Integer)) As Integer
             Dim cn = cmd.Connection
@@ -324,14 +324,15 @@ Namespace Global.System.Data.OleDb
         ''' <summary>
         ''' Turns one Jet statement into SQLite: #MM/dd/yyyy [HH:mm[:ss]]# literals become stored date
         ''' text, SELECT [DISTINCT] TOP n becomes LIMIT n, @name / @table.column / ? placeholders and
-        ''' the names in nomi (in a VALUES list or after WHERE) become positional ? marks.
+        ''' the names in nomi (in a VALUES list, as a value after SET, or after WHERE) become
+        ''' positional ? marks.
         ''' </summary>
         Friend Shared Function Traduci(sql As String, nomi As ICollection(Of String)) As JetSql
             Dim sb As New StringBuilder(sql.Length + 16)
             Dim n = 0, i = 0, L = sql.Length
             Dim limite As String = Nothing
             Dim parolaPrec = ""
-            Dim dopoWhere = False, attesaValues = False, inValues = False
+            Dim dopoWhere = False, dopoSet = False, attesaValues = False, inValues = False
             Dim prof = 0, profValues = 0
             While i < L
                 Dim c = sql(i)
@@ -396,12 +397,13 @@ Namespace Global.System.Data.OleDb
                         End If
                     End If
                     If su = "WHERE" Then dopoWhere = True
+                    If su = "SET" Then dopoSet = True
                     If su = "VALUES" Then attesaValues = True
                     If nomi.Count > 0 AndAlso Contiene(nomi, parola) AndAlso UltimoSignificativo(sb) <> "."c Then
                         Dim succ = ProssimoSignificativo(sql, i)
                         Dim prec = UltimoSignificativo(sb)
                         If succ <> "."c AndAlso succ <> "("c AndAlso
-                           (dopoWhere OrElse (inValues AndAlso prof = profValues AndAlso (prec = "("c OrElse prec = ","c) AndAlso (succ = ","c OrElse succ = ")"c))) Then
+                           (dopoWhere OrElse (dopoSet AndAlso succ <> "="c) OrElse (inValues AndAlso prof = profValues AndAlso (prec = "("c OrElse prec = ","c) AndAlso (succ = ","c OrElse succ = ")"c))) Then
                             sb.Append("?"c)
                             n += 1
                             parolaPrec = ""
@@ -500,6 +502,10 @@ Namespace Global.System.Data.OleDb
                 Case "VARCHAR", "TEXT", "CHAR", "NVARCHAR", "NCHAR", "STRING", "ALPHANUMERIC"
                     Return nome & " " & m.Groups(2).Value & dimensione & SenzaMaiuscole(resto)
             End Select
+            If JetTipo.Booleano = TipoDichiarato(tipo) AndAlso Not Regex.IsMatch(resto, "\bDEFAULT\b", RegexOptions.IgnoreCase) Then
+                ' A Jet Yes/No column is never Null: No until set.
+                Return def.Trim() & " DEFAULT 0"
+            End If
             Return def.Trim()
         End Function
 
@@ -515,7 +521,10 @@ Namespace Global.System.Data.OleDb
         Private Shared Function DividiVirgole(s As String) As List(Of String)
             Dim r As New List(Of String)
             Dim prof = 0, inizio = 0
+            Dim stringa = False
             For k = 0 To s.Length - 1
+                If s(k) = "'"c Then stringa = Not stringa
+                If stringa Then Continue For
                 Select Case s(k)
                     Case "("c : prof += 1
                     Case ")"c : prof -= 1
@@ -593,7 +602,8 @@ Namespace Global.System.Data.OleDb
             If crea Is Nothing OrElse TypeOf crea Is DBNull Then
                 Throw New Exception("The Microsoft Jet database engine cannot find the input table or query '" & nomeTab & "'.")
             End If
-            Dim testo = CStr(crea)
+            ' The stored CREATE TABLE may carry comments; they would spoil the split into columns.
+            Dim testo = Regex.Replace(CStr(crea), "--[^\n]*|/\*.*?\*/", "", RegexOptions.Singleline)
             Dim a = testo.IndexOf("("c), b = testo.LastIndexOf(")"c)
             Dim defs = DividiVirgole(testo.Substring(a + 1, b - a - 1))
             Dim trovata = -1
