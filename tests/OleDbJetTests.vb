@@ -1,28 +1,17 @@
-' Jet SQL the program sends, run on the Jet/OleDb stand-in (stubs/OleDb, SQLite underneath):
-' through ixtelio's managers where a manager runs the statement without a message box, otherwise
-' with the statement copied from the code. Each test works on its own new database file.
+' Jet SQL the program sends, run on the Jet/OleDb stand-in (stubs/OleDb, SQLite underneath) over a
+' fresh copy of the template database: through ixtelio's managers where a manager runs the
+' statement without a message box, otherwise with the statement copied from the code.
 Imports System.Data.OleDb
 Imports System.Globalization
-Imports System.IO
 Imports Xunit
 
 Public Class OleDbJetTests
-    Implements IDisposable
 
-    Private ReadOnly file As String
     Private ReadOnly cs As String
 
     Public Sub New()
         Threading.Thread.CurrentThread.CurrentCulture = New CultureInfo("it-IT")
-        file = Path.Combine(Path.GetTempPath(), "jet_" & Guid.NewGuid().ToString("N") & ".mdb")
-        Mono.Data.Sqlite.SqliteConnection.CreateFile(file)
-        cs = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & file & ";Jet OLEDB:Database Password=x"
-    End Sub
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        For Each f In {file, file & "-wal", file & "-shm"}
-            If IO.File.Exists(f) Then IO.File.Delete(f)
-        Next
+        cs = TestDb.Connessione(TestDb.NuovaCopia())
     End Sub
 
     ''' <summary>Runs sql; p holds name, OleDbType, value (as String, like aggiungi_parametro) triples.</summary>
@@ -50,7 +39,6 @@ Public Class OleDbJetTests
 
     <Fact>
     Public Sub Intervallo_di_date_con_letterali_jet()
-        Esegui("CREATE TABLE magazzino (id_magazzino INTEGER PRIMARY KEY, data_operazione DATETIME, scarico DOUBLE, fk_nomeclatore INTEGER)")
         Dim ins = "INSERT INTO magazzino (id_magazzino,data_operazione,scarico,fk_nomeclatore) VALUES (@id,@data_operazione,@scarico,@fk)"
         Esegui(ins, "@id", OleDbType.Integer, "1", "@data_operazione", OleDbType.Date, "28/02/2021 23:59:00", "@scarico", OleDbType.Double, "1000", "@fk", OleDbType.Integer, "-8")
         Esegui(ins, "@id", OleDbType.Integer, "2", "@data_operazione", OleDbType.Date, "02/03/2021 08:00:00", "@scarico", OleDbType.Double, "100,5", "@fk", OleDbType.Integer, "-8")
@@ -64,7 +52,6 @@ Public Class OleDbJetTests
 
     <Fact>
     Public Sub Contatore_con_top_1()
-        Esegui("CREATE TABLE magazzino (id_magazzino INTEGER PRIMARY KEY, anno INTEGER, nop INTEGER)")
         Esegui("INSERT INTO magazzino (id_magazzino,anno,nop) VALUES (1,2021,5)")
         Esegui("INSERT INTO magazzino (id_magazzino,anno,nop) VALUES (2,2021,41)")
         Esegui("INSERT INTO magazzino (id_magazzino,anno,nop) VALUES (3,2021,7)")
@@ -78,7 +65,6 @@ Public Class OleDbJetTests
     <Fact>
     Public Sub Inserimento_con_nome_nudo_preso_per_parametro()
         ' ixtelio/manager_tabella_banca.vb: "bic" in VALUES is not a column Jet can see, so it is a parameter.
-        Esegui("CREATE TABLE banca (id_banca INTEGER PRIMARY KEY, descrizione_banca VARCHAR(50), iban VARCHAR(50), bic VARCHAR(50))")
         Esegui("INSERT INTO banca (id_banca,descrizione_banca,iban,bic)" & " VALUES (@id_banca,@descrizione_banca,@iban,bic)",
                "@id_banca", OleDbType.Integer, "3", "@descrizione_banca", OleDbType.VarChar, "Banca di Bari",
                "@iban", OleDbType.VarChar, "IT60X0542811101000000123456", "@bic", OleDbType.VarChar, "BPBAIT3B")
@@ -88,7 +74,6 @@ Public Class OleDbJetTests
     <Fact>
     Public Sub Transazione_annullata_lascia_i_dati()
         ' qualera/sincronizzaanagrafica.vb: the copy from another file fails, the DELETE is rolled back.
-        Esegui("CREATE TABLE anagrafica (id_anagrafica INTEGER PRIMARY KEY, denominazione VARCHAR(250))")
         Esegui("INSERT INTO anagrafica (id_anagrafica,denominazione) VALUES (1,'Rossi')")
         Esegui("INSERT INTO anagrafica (id_anagrafica,denominazione) VALUES (2,'Bianchi')")
         Using conn As New OleDbConnection(cs)
@@ -97,7 +82,7 @@ Public Class OleDbJetTests
             Dim cmd4 As New OleDbCommand("DELETE FROM anagrafica", conn)
             cmd4.Transaction = tx
             Assert.Equal(2, cmd4.ExecuteNonQuery())
-            Dim cmd As New OleDbCommand("INSERT INTO anagrafica Select * From anagrafica IN '' [;DATABASE=" & file & ".manca;PWD=YOUR_DB_PASSWORD];", conn)
+            Dim cmd As New OleDbCommand("INSERT INTO anagrafica Select * From anagrafica IN '' [;DATABASE=" & IO.Path.GetTempFileName() & ".manca;PWD=YOUR_DB_PASSWORD];", conn)
             cmd.Transaction = tx
             Assert.ThrowsAny(Of Exception)(Function() cmd.ExecuteNonQuery())
             tx.Rollback()
@@ -108,11 +93,11 @@ Public Class OleDbJetTests
     <Fact>
     Public Sub Alter_che_aggiunge_una_colonna_esistente_fallisce()
         ' qualera/view_menu.5.vb: the upgrade steps rely on this error; Jet adds none of the columns.
-        Esegui("CREATE TABLE righe_documenti (id_rigo INTEGER PRIMARY KEY, annoddt INTEGER)")
         Assert.ThrowsAny(Of Exception)(Function() Esegui("ALTER TABLE righe_documenti ADD COLUMN rigoddt INTEGER,testataddt INTEGER,annoddt INTEGER"))
-        Assert.ThrowsAny(Of Exception)(Function() Scalare("SELECT rigoddt FROM righe_documenti"))
-        Esegui("ALTER TABLE righe_documenti ADD COLUMN rigoddt INTEGER,testataddt INTEGER")
-        Assert.Equal(0, Scalare("SELECT COUNT(testataddt) FROM righe_documenti"))
+        Assert.ThrowsAny(Of Exception)(Function() Esegui("ALTER TABLE righe_documenti ADD COLUMN nuova1 INTEGER,annoddt INTEGER"))
+        Assert.ThrowsAny(Of Exception)(Function() Scalare("SELECT nuova1 FROM righe_documenti"))
+        Esegui("ALTER TABLE righe_documenti ADD COLUMN nuova1 INTEGER,nuova2 YESNO")
+        Assert.Equal(0, Scalare("SELECT COUNT(nuova2) FROM righe_documenti"))
     End Sub
 
     <Fact>
