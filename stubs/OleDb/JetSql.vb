@@ -265,6 +265,8 @@ Namespace Global.System.Data.OleDb
                 Case JetTipo.Data
                     If TypeOf v Is Date Then Return v
                     If TypeOf v Is String Then
+                        ' An empty text is no date: Jet would hold Null there.
+                        If CStr(v).Trim() = "" Then Return DBNull.Value
                         Dim d = DataDa(v)
                         If d.HasValue Then Return d.Value
                         Return v

@@ -147,8 +147,7 @@ Namespace Global.System.Data.OleDb
         End Function
 
         Public Overrides Function IsDBNull(ordinal As Integer) As Boolean
-            Verifica()
-            Return _sr.IsDBNull(ordinal)
+            Return TypeOf GetValue(ordinal) Is DBNull
         End Function
 
         Public Overrides Function GetFieldType(ordinal As Integer) As Type
