@@ -53,10 +53,14 @@ Namespace Global.System.Data.OleDb
             Return ""
         End Function
 
-        Friend Shared Function ApriSqlite(percorso As String, creare As Boolean) As SqliteConnection
+        ''' <summary>
+        ''' Opens a SQLite file in WAL mode with a 10 s wait on locks, so readers and a writer on
+        ''' other connections can work beside each other.
+        ''' </summary>
+        Friend Shared Function ApriSqlite(percorso As String) As SqliteConnection
             Dim sb As New SqliteConnectionStringBuilder()
             sb.DataSource = percorso
-            sb.FailIfMissing = Not creare
+            sb.FailIfMissing = True
             sb.Pooling = False
             sb.Version = 3
             ' Mono.Data.Sqlite sets the journal mode at every Open (Delete unless told otherwise).
@@ -111,7 +115,6 @@ Namespace Global.System.Data.OleDb
             Do
                 Dim sc As New SqliteCommand(j.Testo, cn.Sqlite)
                 If tr IsNot Nothing AndAlso tr.Sqlite IsNot Nothing Then sc.Transaction = tr.Sqlite
-                sc.CommandTimeout = cmd.CommandTimeout
                 Try
                     Lega(sc, cmd.Parameters, j.Segnaposti)
                     Dim r = azione(sc)
@@ -651,34 +654,33 @@ Namespace Global.System.Data.OleDb
         Private Shared Function CopiaEsterna(c As SqliteConnection, destinazione As String, origine As String, file As String) As Integer
             If Not IO.File.Exists(file) Then Throw New Exception("Could not find file '" & file & "'.")
             Dim colDest = Colonne(c, destinazione)
-            Dim righe = 0
-            Using est = ApriSqlite(file, False)
+            Dim dr As OleDbDataReader
+            Using est = ApriSqlite(file)
                 Using cmd As New SqliteCommand("SELECT * FROM """ & origine & """", est)
-                    Using sr = cmd.ExecuteReader()
-                        Dim dr As New OleDbDataReader(sr, Nothing, Nothing, False)
-                        Dim indici As New List(Of Integer)
-                        Dim nomi As New List(Of String)
-                        For k = 0 To sr.FieldCount - 1
-                            If Contiene(colDest, sr.GetName(k)) Then
-                                indici.Add(k)
-                                nomi.Add("""" & sr.GetName(k) & """")
-                            End If
-                        Next
-                        Dim ins = "INSERT INTO """ & destinazione & """ (" & String.Join(",", nomi) & ") VALUES (" & String.Join(",", nomi.ConvertAll(Function(x) "?")) & ")"
-                        While dr.Read()
-                            Dim valori(indici.Count - 1) As Object
-                            For k = 0 To indici.Count - 1
-                                Dim v = dr.GetValue(indici(k))
-                                If TypeOf v Is Date Then v = DirectCast(v, Date).ToString(FormatoData, CultureInfo.InvariantCulture)
-                                If TypeOf v Is Boolean Then v = If(CBool(v), 1, 0)
-                                valori(k) = v
-                            Next
-                            righe += Diretto(c, ins, valori)
-                        End While
-                    End Using
+                    dr = New OleDbDataReader(cmd.ExecuteReader(), Nothing, Nothing, False)
                 End Using
                 est.Close()
             End Using
+            Dim indici As New List(Of Integer)
+            Dim nomi As New List(Of String)
+            For k = 0 To dr.FieldCount - 1
+                If Contiene(colDest, dr.GetName(k)) Then
+                    indici.Add(k)
+                    nomi.Add("""" & dr.GetName(k) & """")
+                End If
+            Next
+            Dim ins = "INSERT INTO """ & destinazione & """ (" & String.Join(",", nomi) & ") VALUES (" & String.Join(",", nomi.ConvertAll(Function(x) "?")) & ")"
+            Dim righe = 0
+            While dr.Read()
+                Dim valori(indici.Count - 1) As Object
+                For k = 0 To indici.Count - 1
+                    Dim v = dr.GetValue(indici(k))
+                    If TypeOf v Is Date Then v = DirectCast(v, Date).ToString(FormatoData, CultureInfo.InvariantCulture)
+                    If TypeOf v Is Boolean Then v = If(CBool(v), 1, 0)
+                    valori(k) = v
+                Next
+                righe += Diretto(c, ins, valori)
+            End While
             Return righe
         End Function
     End Class

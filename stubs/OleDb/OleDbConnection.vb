@@ -18,7 +18,6 @@ Namespace Global.System.Data.OleDb
 
         Private _stringa As String = ""
         Private _sq As SqliteConnection
-        Private ReadOnly _lettori As New List(Of OleDbDataReader)
         Friend TransazioneAttiva As OleDbTransaction
 
         Shared Sub New()
@@ -84,14 +83,10 @@ Namespace Global.System.Data.OleDb
                 ' Jet cannot create a database by opening it.
                 Throw New Exception("Could not find file '" & percorso & "'.")
             End If
-            _sq = JetSql.ApriSqlite(percorso, False)
+            _sq = JetSql.ApriSqlite(percorso)
         End Sub
 
         Public Overrides Sub Close()
-            For Each r In _lettori.ToArray()
-                r.Close()
-            Next
-            _lettori.Clear()
             If TransazioneAttiva IsNot Nothing Then
                 ' Jet rolls back what was not committed when the connection closes.
                 Try
@@ -142,14 +137,6 @@ Namespace Global.System.Data.OleDb
         Protected Overrides Function CreateDbCommand() As DbCommand
             Return CreateCommand()
         End Function
-
-        Friend Sub AggiungiLettore(r As OleDbDataReader)
-            _lettori.Add(r)
-        End Sub
-
-        Friend Sub TogliLettore(r As OleDbDataReader)
-            _lettori.Remove(r)
-        End Sub
     End Class
 
     ''' <summary>A Jet transaction on one OleDbConnection.</summary>

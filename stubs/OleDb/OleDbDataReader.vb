@@ -7,64 +7,106 @@ Imports Mono.Data.Sqlite
 
 Namespace Global.System.Data.OleDb
 
+    ''' <summary>
+    ''' The rows of a SELECT. They are all read when the command runs and the SQLite statement is
+    ''' finished at once, so no reader holds the file: other readers, writes on the same or on
+    ''' another connection and closing the connection work as with Jet.
+    ''' </summary>
     Public Class OleDbDataReader
         Inherits DbDataReader
 
-        Private _sr As SqliteDataReader
-        Private _sc As SqliteCommand
+        Private ReadOnly _nomi As String()
+        Private ReadOnly _tipi As Type()
+        Private ReadOnly _righe As New List(Of Object())
+        Private ReadOnly _modificati As Integer
+        Private _pos As Integer = -1
+        Private _chiuso As Boolean
         Private _cn As OleDbConnection
-        Private ReadOnly _chiudiConnessione As Boolean
-        Private _tipi As JetTipo()
 
         Friend Sub New(sr As SqliteDataReader, sc As SqliteCommand, cn As OleDbConnection, chiudiConnessione As Boolean)
-            _sr = sr
-            _sc = sc
-            _cn = cn
-            _chiudiConnessione = chiudiConnessione
-            If cn IsNot Nothing Then cn.AggiungiLettore(Me)
+            If chiudiConnessione Then _cn = cn
+            Try
+                Dim n = sr.FieldCount
+                ReDim _nomi(n - 1)
+                ReDim _tipi(n - 1)
+                Dim jet(n - 1) As JetTipo
+                For k = 0 To n - 1
+                    _nomi(k) = sr.GetName(k)
+                    jet(k) = JetSql.TipoDichiarato(sr.GetDataTypeName(k))
+                    _tipi(k) = TipoNet(jet(k))
+                Next
+                While sr.Read()
+                    Dim riga(n - 1) As Object
+                    For k = 0 To n - 1
+                        riga(k) = Valore(sr, k, jet(k))
+                        ' An expression has no declared type: it takes the type of its first value.
+                        If _tipi(k) Is Nothing AndAlso Not TypeOf riga(k) Is DBNull Then _tipi(k) = riga(k).GetType()
+                    Next
+                    _righe.Add(riga)
+                End While
+                _modificati = sr.RecordsAffected
+            Finally
+                sr.Close()
+                If sc IsNot Nothing Then sc.Dispose()
+            End Try
+            For k = 0 To _tipi.Length - 1
+                If _tipi(k) Is Nothing Then _tipi(k) = GetType(Object)
+            Next
         End Sub
 
-        Private ReadOnly Property Tipo(i As Integer) As JetTipo
-            Get
-                If _tipi Is Nothing Then
-                    Dim t(_sr.FieldCount - 1) As JetTipo
-                    For k = 0 To t.Length - 1
-                        t(k) = JetSql.TipoDichiarato(_sr.GetDataTypeName(k))
-                    Next
-                    _tipi = t
-                End If
-                Return _tipi(i)
-            End Get
-        End Property
+        Private Shared Function TipoNet(t As JetTipo) As Type
+            Select Case t
+                Case JetTipo.Booleano : Return GetType(Boolean)
+                Case JetTipo.Data : Return GetType(Date)
+                Case JetTipo.Intero : Return GetType(Integer)
+                Case JetTipo.Doppio : Return GetType(Double)
+                Case JetTipo.Testo : Return GetType(String)
+                Case JetTipo.Binario : Return GetType(Byte())
+            End Select
+            Return Nothing
+        End Function
+
+        Private Shared Function Valore(sr As SqliteDataReader, k As Integer, t As JetTipo) As Object
+            If sr.IsDBNull(k) Then Return DBNull.Value
+            Dim v As Object
+            Try
+                v = sr.GetValue(k)
+            Catch ex As FormatException
+                ' A date column holding text that is not in the stored form.
+                v = sr.GetString(k)
+            End Try
+            Return JetSql.Converti(v, t)
+        End Function
 
         Public Overrides Function Read() As Boolean
             Verifica()
-            Return _sr.Read()
+            If _pos < _righe.Count Then _pos += 1
+            Return _pos < _righe.Count
         End Function
 
         Public Overrides ReadOnly Property HasRows As Boolean
             Get
                 Verifica()
-                Return _sr.HasRows
+                Return _righe.Count > 0
             End Get
         End Property
 
         Public Overrides ReadOnly Property FieldCount As Integer
             Get
                 Verifica()
-                Return _sr.FieldCount
+                Return _nomi.Length
             End Get
         End Property
 
         Public Overrides ReadOnly Property IsClosed As Boolean
             Get
-                Return _sr Is Nothing
+                Return _chiuso
             End Get
         End Property
 
         Public Overrides ReadOnly Property RecordsAffected As Integer
             Get
-                Return If(_sr Is Nothing, -1, _sr.RecordsAffected)
+                Return _modificati
             End Get
         End Property
 
@@ -79,16 +121,10 @@ Namespace Global.System.Data.OleDb
         End Function
 
         Public Overrides Sub Close()
-            If _sr Is Nothing Then Return
-            _sr.Close()
-            _sr = Nothing
-            If _sc IsNot Nothing Then _sc.Dispose()
-            _sc = Nothing
-            If _cn IsNot Nothing Then
-                _cn.TogliLettore(Me)
-                If _chiudiConnessione Then _cn.Close()
-                _cn = Nothing
-            End If
+            If _chiuso Then Return
+            _chiuso = True
+            If _cn IsNot Nothing Then _cn.Close()
+            _cn = Nothing
         End Sub
 
         Protected Overrides Sub Dispose(disposing As Boolean)
@@ -97,7 +133,7 @@ Namespace Global.System.Data.OleDb
         End Sub
 
         Private Sub Verifica()
-            If _sr Is Nothing Then Throw New InvalidOperationException("Invalid attempt to read when reader is closed.")
+            If _chiuso Then Throw New InvalidOperationException("Invalid attempt to read when reader is closed.")
         End Sub
 
         Default Public Overrides ReadOnly Property Item(name As String) As Object
@@ -114,28 +150,21 @@ Namespace Global.System.Data.OleDb
 
         Public Overrides Function GetOrdinal(name As String) As Integer
             Verifica()
-            For i = 0 To _sr.FieldCount - 1
-                If String.Equals(_sr.GetName(i), name, StringComparison.OrdinalIgnoreCase) Then Return i
+            For i = 0 To _nomi.Length - 1
+                If String.Equals(_nomi(i), name, StringComparison.OrdinalIgnoreCase) Then Return i
             Next
             Throw New IndexOutOfRangeException(name)
         End Function
 
         Public Overrides Function GetName(ordinal As Integer) As String
             Verifica()
-            Return _sr.GetName(ordinal)
+            Return _nomi(ordinal)
         End Function
 
         Public Overrides Function GetValue(ordinal As Integer) As Object
             Verifica()
-            If _sr.IsDBNull(ordinal) Then Return DBNull.Value
-            Dim v As Object
-            Try
-                v = _sr.GetValue(ordinal)
-            Catch ex As FormatException
-                ' A date column holding text that is not in the stored form.
-                v = _sr.GetString(ordinal)
-            End Try
-            Return JetSql.Converti(v, Tipo(ordinal))
+            If _pos < 0 OrElse _pos >= _righe.Count Then Throw New InvalidOperationException("No data exists for the row/column.")
+            Return _righe(_pos)(ordinal)
         End Function
 
         Public Overrides Function GetValues(values() As Object) As Integer
@@ -152,17 +181,7 @@ Namespace Global.System.Data.OleDb
 
         Public Overrides Function GetFieldType(ordinal As Integer) As Type
             Verifica()
-            Select Case Tipo(ordinal)
-                Case JetTipo.Booleano : Return GetType(Boolean)
-                Case JetTipo.Data : Return GetType(Date)
-                Case JetTipo.Intero : Return GetType(Integer)
-                Case JetTipo.Doppio : Return GetType(Double)
-                Case JetTipo.Testo : Return GetType(String)
-                Case JetTipo.Binario : Return GetType(Byte())
-            End Select
-            Dim t = _sr.GetFieldType(ordinal)
-            If t Is GetType(Long) Then Return GetType(Integer)
-            Return t
+            Return _tipi(ordinal)
         End Function
 
         Public Overrides Function GetDataTypeName(ordinal As Integer) As String
