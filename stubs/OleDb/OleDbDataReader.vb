@@ -72,8 +72,12 @@ Namespace Global.System.Data.OleDb
             Try
                 v = sr.GetValue(k)
             Catch ex As FormatException
-                ' A date column holding text that is not in the stored form.
-                v = sr.GetString(k)
+                ' A date column holding something else than a date in the stored form.
+                Try
+                    v = sr.GetString(k)
+                Catch ex2 As InvalidCastException
+                    v = sr.GetDouble(k)
+                End Try
             End Try
             Return JetSql.Converti(v, t)
         End Function
