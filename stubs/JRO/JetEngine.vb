@@ -19,6 +19,8 @@ Namespace Global.JRO
             If destinazione = "" Then Throw New ArgumentException("Data Source missing in the connection string.")
             If IO.File.Exists(destinazione) Then Throw New Exception("Database already exists.")
             Using cn = JetSql.ApriSqlite(origine)
+                JetSql.Riversa(cn)
+                JetSql.Diretto(cn, "PRAGMA busy_timeout=10000")
                 JetSql.Diretto(cn, "VACUUM INTO ?", destinazione)
                 cn.Close()
             End Using

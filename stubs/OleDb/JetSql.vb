@@ -70,6 +70,19 @@ Namespace Global.System.Data.OleDb
             Return c
         End Function
 
+        ''' <summary>
+        ''' Moves what the WAL file holds into the database file and empties it, when no other
+        ''' connection is reading (no waiting), so the .mdb file alone is whole: the program copies
+        ''' it for backups and replaces it on restore and compaction.
+        ''' </summary>
+        Friend Shared Sub Riversa(c As SqliteConnection)
+            Try
+                Diretto(c, "PRAGMA busy_timeout=0")
+                Scalare(c, "PRAGMA wal_checkpoint(TRUNCATE)")
+            Catch ex As SqliteException
+            End Try
+        End Sub
+
         Friend Shared Function Diretto(c As SqliteConnection, sql As String, ParamArray valori As Object()) As Integer
             Using cmd As New SqliteCommand(sql, c)
                 For Each v In valori
@@ -100,6 +113,7 @@ Namespace Global.System.Data.OleDb
                 Throw New InvalidOperationException(nome & " requires an open and available Connection. The connection's current state is closed.")
             End If
             Dim sql = cmd.CommandText.Trim()
+            If nome <> "ExecuteReader" Then cn.Scritto = True
             Dim speciale = EseguiSpeciale(cn, sql)
             If speciale.HasValue Then
                 If nome = "ExecuteReader" Then sql = "SELECT 1 WHERE 0" Else Return speciale.Value

@@ -19,6 +19,8 @@ Namespace Global.System.Data.OleDb
         Private _stringa As String = ""
         Private _sq As SqliteConnection
         Friend TransazioneAttiva As OleDbTransaction
+        ' Set once a statement that may write has run on this connection.
+        Friend Scritto As Boolean
 
         Shared Sub New()
             JetSql.RegistraFunzioni()
@@ -96,6 +98,7 @@ Namespace Global.System.Data.OleDb
                 TransazioneAttiva = Nothing
             End If
             If _sq IsNot Nothing Then
+                If Scritto Then JetSql.Riversa(_sq)
                 _sq.Close()
                 _sq.Dispose()
                 _sq = Nothing
