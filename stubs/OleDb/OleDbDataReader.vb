@@ -193,34 +193,7 @@ Namespace Global.System.Data.OleDb
         End Function
 
         Public Overrides Function GetSchemaTable() As DataTable
-            Verifica()
-            Dim t As New DataTable("SchemaTable")
-            t.Columns.Add("ColumnName", GetType(String))
-            t.Columns.Add("ColumnOrdinal", GetType(Integer))
-            t.Columns.Add("ColumnSize", GetType(Integer))
-            t.Columns.Add("NumericPrecision", GetType(Short))
-            t.Columns.Add("NumericScale", GetType(Short))
-            t.Columns.Add("DataType", GetType(Type))
-            t.Columns.Add("ProviderType", GetType(Integer))
-            t.Columns.Add("IsLong", GetType(Boolean))
-            t.Columns.Add("AllowDBNull", GetType(Boolean))
-            t.Columns.Add("IsReadOnly", GetType(Boolean))
-            t.Columns.Add("IsRowVersion", GetType(Boolean))
-            t.Columns.Add("IsUnique", GetType(Boolean))
-            t.Columns.Add("IsKey", GetType(Boolean))
-            t.Columns.Add("IsAutoIncrement", GetType(Boolean))
-            t.Columns.Add("BaseSchemaName", GetType(String))
-            t.Columns.Add("BaseCatalogName", GetType(String))
-            t.Columns.Add("BaseTableName", GetType(String))
-            t.Columns.Add("BaseColumnName", GetType(String))
-            t.Columns.Add("IsAliased", GetType(Boolean))
-            t.Columns.Add("IsExpression", GetType(Boolean))
-            t.Columns.Add("IsHidden", GetType(Boolean))
-            For i = 0 To FieldCount - 1
-                t.Rows.Add(GetName(i), i, -1, DBNull.Value, DBNull.Value, GetFieldType(i), 0, False, True, False, False, False, False, False,
-                           DBNull.Value, DBNull.Value, DBNull.Value, GetName(i), False, False, False)
-            Next
-            Return t
+            Throw New NotSupportedException()
         End Function
 
         Public Overrides Function GetEnumerator() As IEnumerator
