@@ -99,7 +99,7 @@ Public Class view_lista_scadenziario_pagamenti
             cerca__entrate_uscite_anche_saldati = False
         End If
 
-        elenco_lista = manager_riepcilogo_scadenza_pagamento_documenti.elenco_record(txtdal.Text, txtal.Text, inf_pag, manager_tabella_riepilogo_scadenza_pagamento_documenti.voci.Solo_saldati, cerca__entrate_uscite_anche_saldati)
+        elenco_lista = manager_riepcilogo_scadenza_pagamento_documenti.elenco_record(txtdal.Text, txtal.Text, inf_pag, manager_tabella_riepilogo_scadenza_pagamento_documenti.voci.tutti, cerca__entrate_uscite_anche_saldati)
 
         ' With "Continua Ricerca" ticked, the new results are appended to the rows already shown.
         ' A record returned by two searches then appears twice and is counted twice in every
@@ -199,7 +199,7 @@ Public Class view_lista_scadenziario_pagamenti
             cerca__entrate_uscite_anche_saldati = False
         End If
         Dim manager_riepcilogo_scadenza_pagamento_documenti As New manager_tabella_riepilogo_scadenza_pagamento_documenti(stringa_di_connesione)
-        elenco_lista = manager_riepcilogo_scadenza_pagamento_documenti.elenco_record(txtdal.Text, txtal.Text, inf_pag, manager_tabella_riepilogo_scadenza_pagamento_documenti.voci.Solo_non_saldati, cerca__entrate_uscite_anche_saldati)
+        elenco_lista = manager_riepcilogo_scadenza_pagamento_documenti.elenco_record(txtdal.Text, txtal.Text, inf_pag, manager_tabella_riepilogo_scadenza_pagamento_documenti.voci.saldati, cerca__entrate_uscite_anche_saldati)
 
         If CheckBox1.Checked = False Then
             dtgridpag.Rows.Clear()
@@ -282,7 +282,7 @@ Public Class view_lista_scadenziario_pagamenti
             cerca__entrate_uscite_anche_saldati = False
         End If
         Dim manager_riepcilogo_scadenza_pagamento_documenti As New manager_tabella_riepilogo_scadenza_pagamento_documenti(stringa_di_connesione)
-        elenco_lista = manager_riepcilogo_scadenza_pagamento_documenti.elenco_record(txtdal.Text, txtal.Text, inf_pag, manager_tabella_riepilogo_scadenza_pagamento_documenti.voci.Entrambi, cerca__entrate_uscite_anche_saldati)
+        elenco_lista = manager_riepcilogo_scadenza_pagamento_documenti.elenco_record(txtdal.Text, txtal.Text, inf_pag, manager_tabella_riepilogo_scadenza_pagamento_documenti.voci.da_saldare, cerca__entrate_uscite_anche_saldati)
 
         If CheckBox1.Checked = False Then
             dtgridpag.Rows.Clear()

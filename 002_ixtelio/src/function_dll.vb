@@ -1,5 +1,5 @@
 Imports System.Data.OleDb
-Module function_dll
+Public Module function_dll
     Public titolo_libreria As String = "dratezo"
 
     ''' <summary>

@@ -1044,6 +1044,7 @@ Public Class manager_tabella_anagrafica
         citta
         partita_iva
         codice_fiscale
+        partitaiva = partita_iva
     End Enum
     ''' <summary>
     ''' Decides where the wildcard goes: iniziano gives "text%", contegono gives "%text%", finiscono
@@ -1053,6 +1054,11 @@ Public Class manager_tabella_anagrafica
         iniziano
         contegono
         finiscono
+        inizia = iniziano
+        contiene = contegono
+        copertura = contegono
+        termina = finiscono
+        finisce = finiscono
     End Enum
     ''' <summary>
     ''' Adds one extra condition to the search. entrambi adds none, dacompletare selects completa =
@@ -1066,6 +1072,16 @@ Public Class manager_tabella_anagrafica
         entrambi
         dacompletare
         daesportare
+        clienti = cliente
+        solo_clienti = cliente
+        fornitori = fornitore
+        trasportatori = trasportatore
+        tecnici = tecnico
+        tecnici_installatori = tecnico
+        datovalidare = dacompletare
+        davalidare = dacompletare
+        da_esportare = daesportare
+        da_esportare_SIAN = daesportare
     End Enum
     ''' <summary>
     ''' Returns the matching subjects ordered by denominazione. It returns Nothing when no row

@@ -118,6 +118,13 @@ Partial Public Class manager_tabella_articoli
         contegono = 1
         finiscono = 2
         nessuno = 3
+        inizia_con = iniziano
+        contiene_in_qualsiasi_posizione = contegono
+        finisce_con = finiscono
+        elem_che_iniziano = iniziano
+        elem_che_contengono = contegono
+        elem_che_finiscono = finiscono
+        articoli_analoghi = nessuno
     End Enum
     Public Enum cerca_per
         codice = 0

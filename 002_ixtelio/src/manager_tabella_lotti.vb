@@ -31,6 +31,9 @@ Public Class manager_tabella_lotti
         iniziano
         contegono
         finiscono
+        inizia_per = iniziano
+        contenga = contegono
+        finisce_per = finiscono
 
     End Enum
 

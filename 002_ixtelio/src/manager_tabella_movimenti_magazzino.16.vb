@@ -6,7 +6,7 @@ Partial Public Class manager_tabella_movimenti_magazzino
     ''' number for register operations, running container stock when obj.tracciabilita is set, and
     ''' money totals. Returns Nothing if anything inside the Try fails.
     ''' </summary>
-    Public Function elenco_record(ByVal dal As Date, ByVal al As Date, ByVal obj As tabella_movimenti_magazzino, ByVal stato_ricerca As stato, ByVal sian As Boolean) As List(Of tabella_movimenti_magazzino)
+    Public Function elenco_record(ByVal dal As Date, ByVal al As Date, ByVal obj As tabella_movimenti_magazzino, Optional ByVal stato_ricerca As stato = stato.undefined, Optional ByVal sian As Boolean = False) As List(Of tabella_movimenti_magazzino)
         Dim data_operazione_confronto As Date
         Dim cnt As Integer
         Dim giacenza_progressiva As Double

@@ -85,6 +85,93 @@ Partial Public Class manager_tabella_movimenti_magazzino
         Return lista
     End Function
 
+    ''' <summary>
+    ''' Sums loads and unloads per article and customer between dal and al, like riepilogo_imballi
+    ''' does per packaging. A filter field of 0 or less is not applied. Returns an empty list when
+    ''' nothing matches and Nothing on error.
+    ''' </summary>
+    Public Function riepilogo_articoli(dal As Date, al As Date, obj As tabella_movimenti_magazzino) As List(Of tabella_movimenti_magazzino)
+        query = ""
+        Dim connessione As OleDb.OleDbConnection
+        Dim lista As List(Of tabella_movimenti_magazzino) = Nothing
+        connessione = New OleDbConnection
+        connessione.ConnectionString = stringa_di_connesione
+        connessione.Open()
+
+        Try
+            Dim comando As OleDbCommand = New OleDbCommand
+            query = "SELECT magazzino.fk_articolo AS fkart,articoli.descrizione AS artds,cultivar.descrizione_cultivar AS dsclt,magazzino.fk_anagrafica AS fkanag,anagrafica.denominazione AS dnanag,SUM(carico) AS C,SUM(scarico) AS S FROM ((magazzino  INNER JOIN articoli ON articoli.id_prodotto=magazzino.fk_articolo) LEFT JOIN cultivar ON articoli.fkcultivar=cultivar.id_cultivar) INNER JOIN anagrafica ON anagrafica.id_anagrafica=magazzino.fk_anagrafica WHERE data_operazione BETWEEN @dal AND @al"
+            aggiungi_parametro(comando, "@dal", OleDbType.Date, dal)
+            aggiungi_parametro(comando, "@al", OleDbType.Date, al)
+            If obj.fk_magazzino > 0 Then
+                query += " AND magazzino.fk_magazzino=@fk_magazzino"
+                aggiungi_parametro(comando, "@fk_magazzino", OleDbType.Integer, obj.fk_magazzino)
+            End If
+            If obj.fk_anagrafica > 0 Then
+                query += " AND magazzino.fk_anagrafica=@fk_anagrafica"
+                aggiungi_parametro(comando, "@fk_anagrafica", OleDbType.Integer, obj.fk_anagrafica)
+            End If
+            If obj.fk_articolo > 0 Then
+                query += " AND magazzino.fk_articolo=@fk_articolo"
+                aggiungi_parametro(comando, "@fk_articolo", OleDbType.Integer, obj.fk_articolo)
+            End If
+            If obj.fk_registro > 0 Then
+                query += " AND magazzino.fk_registro=@fk_registro"
+                aggiungi_parametro(comando, "@fk_registro", OleDbType.Integer, obj.fk_registro)
+            End If
+            If obj.fkimballo > 0 Then
+                query += " AND magazzino.fkimballo=@fkimballo"
+                aggiungi_parametro(comando, "@fkimballo", OleDbType.Integer, obj.fkimballo)
+            End If
+            If obj.solo_carico = True Then
+                query += " AND carico >0"
+            End If
+            If obj.solo_scarico = True Then
+                query += " AND scarico >0"
+            End If
+            query += "  GROUP BY magazzino.fk_articolo,magazzino.fk_anagrafica,articoli.descrizione,cultivar.descrizione_cultivar,anagrafica.denominazione HAVING magazzino.fk_articolo>0"
+            comando.Connection = connessione
+            comando.CommandText = query
+            Dim reader As OleDbDataReader
+            Dim riga As tabella_movimenti_magazzino
+            Dim lista_appoggio As List(Of tabella_movimenti_magazzino) = New List(Of tabella_movimenti_magazzino)
+
+            reader = comando.ExecuteReader()
+
+            If reader.HasRows Then
+                While reader.Read = True
+                    riga = New tabella_movimenti_magazzino
+
+                    riga.carico = reader("C")
+                    riga.scarico = reader("S")
+                    riga.fk_articolo = reader("fkart")
+                    riga.fk_anagrafica = reader("fkanag")
+                    riga.descrizione_articolo = reader("artds").ToString
+                    riga.descrizione_cultivar = reader("dsclt").ToString
+                    riga.denominazione_anagrafica = reader("dnanag").ToString
+
+                    lista_appoggio.Add(riga)
+
+                End While
+            End If
+
+            reader.Close()
+            reader = Nothing
+
+            lista = lista_appoggio
+            comando.Dispose()
+            comando = Nothing
+            connessione.Close()
+            connessione = Nothing
+        Catch ex As Exception
+            lista = Nothing
+            connessione.Close()
+            connessione = Nothing
+
+        End Try
+        Return lista
+    End Function
+
     Public Function giacenza_articoli_per_fondi(obj As tabella_movimenti_magazzino, riferimentoplafonfondi As Integer) As List(Of tabella_movimenti_magazzino)
         query = ""
         Dim connessione As OleDb.OleDbConnection

@@ -5,6 +5,8 @@ Partial Public Class manager_tabella_movimenti_magazzino
         tutti
         solo_carichi
         solo_scarichi
+        undefined
+        SENZASCARTIALMAXRACCOLTA
     End Enum
 
     ''' <summary>

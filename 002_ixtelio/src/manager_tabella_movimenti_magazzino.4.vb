@@ -541,5 +541,202 @@ Partial Public Class manager_tabella_movimenti_magazzino
         End Try
         Return qtagiacenza
     End Function
+    ''' <summary>
+    ''' Stock before one operation, the opening balance of a running-stock list: loads minus unloads
+    ''' of the rows with the same container (the milling container when obj gives one), packaged
+    ''' lot, register, article and vintage that come before it in the lists' order, that is dated
+    ''' earlier, or at the same date and time with a lower nop. A key of 0 or an empty vintage is
+    ''' not applied. Runs on the caller's open connection, which stays open.
+    ''' </summary>
+    Public Function giacenza_prima_recipiente(ByVal conn As OleDbConnection, ByVal obj As tabella_movimenti_magazzino) As Double
+        Dim qtagiacenza As Double = 0
+        Try
+            Dim cmd As New OleDbCommand
+            cmd.Connection = conn
+            ' A local text, not the class-level query, because the callers are still reading the
+            ' result of their own query.
+            Dim sql_giacenza As String = "SELECT SUM(carico)-SUM(scarico) AS GIAC FROM magazzino WHERE (data_operazione<@data_operazione OR (data_operazione=@data_operazione1 AND nop<@nop))"
+            aggiungi_parametro(cmd, "@data_operazione", OleDbType.Date, obj.data_operazione)
+            aggiungi_parametro(cmd, "@data_operazione1", OleDbType.Date, obj.data_operazione)
+            aggiungi_parametro(cmd, "@nop", OleDbType.Integer, obj.numero_operazione)
+            If obj.fk_recipiente > 0 And obj.fkrecipiente_per_molitura > 0 Then
+                sql_giacenza &= " AND fkrecmol=@fkrecmol"
+                aggiungi_parametro(cmd, "@fkrecmol", OleDbType.Integer, obj.fkrecipiente_per_molitura)
+            ElseIf obj.fk_recipiente > 0 Then
+                sql_giacenza &= " AND fk_recipiente=@fk_recipiente"
+                aggiungi_parametro(cmd, "@fk_recipiente", OleDbType.Integer, obj.fk_recipiente)
+            End If
+            If obj.fk_lotto_confezionato > 0 Then
+                sql_giacenza &= " AND fk_lotto_confezionato=@fk_lotto_confezionato"
+                aggiungi_parametro(cmd, "@fk_lotto_confezionato", OleDbType.Integer, obj.fk_lotto_confezionato)
+            End If
+            If obj.fk_registro > 0 Then
+                sql_giacenza &= " AND fk_registro=@fk_registro"
+                aggiungi_parametro(cmd, "@fk_registro", OleDbType.Integer, obj.fk_registro)
+            End If
+            If obj.fk_articolo > 0 Then
+                sql_giacenza &= " AND fk_articolo=@fk_articolo"
+                aggiungi_parametro(cmd, "@fk_articolo", OleDbType.Integer, obj.fk_articolo)
+            End If
+            If obj.annata <> "" Then
+                sql_giacenza &= " AND annata=@annata"
+                aggiungi_parametro(cmd, "@annata", OleDbType.VarChar, obj.annata)
+            End If
+            cmd.CommandText = sql_giacenza
+            ' With no matching rows the sum is Null, which counts as 0.
+            Dim risultato As Object = cmd.ExecuteScalar
+            If IsNumeric(risultato) Then qtagiacenza = risultato
+            cmd.Dispose()
+            cmd = Nothing
+        Catch ex As Exception
+            qtagiacenza = 0
+            MsgBox(ex.Message)
+        End Try
+        Return qtagiacenza
+    End Function
+    ''' <summary>
+    ''' Writes the price edited in the movement list on the movement matched by id and year, in a
+    ''' transaction that is rolled back on error.
+    ''' </summary>
+    Public Function aggiornamento_prezzo(ByVal objmag As tabella_movimenti_magazzino) As Boolean
+        query = ""
+        Dim riuscito As Boolean = False
+        Dim conn As New OleDbConnection
+        Dim tr As OleDbTransaction = Nothing
+        conn.ConnectionString = stringa_di_connesione
+        conn.Open()
+        Try
+            tr = conn.BeginTransaction
+            Dim cmdafr As New OleDbCommand
+            cmdafr.Connection = conn
+            query = "UPDATE magazzino SET prezzo_netto=@prezzo_netto WHERE id_magazzino=@id_magazzino AND anno=@anno"
+            function_dll.aggiungi_parametro(cmdafr, "@prezzo_netto", OleDbType.Double, objmag.prezzo_netto)
+            function_dll.aggiungi_parametro(cmdafr, "@id_magazzino", OleDbType.Integer, objmag.id_magazzino)
+            function_dll.aggiungi_parametro(cmdafr, "@anno", OleDbType.Integer, objmag.anno)
+            cmdafr.CommandText = query
+            cmdafr.Transaction = tr
+            cmdafr.ExecuteNonQuery()
+            tr.Commit()
+            cmdafr.Dispose()
+            cmdafr = Nothing
+            tr.Dispose()
+            tr = Nothing
+            conn.Close()
+            conn.Dispose()
+            conn = Nothing
+            riuscito = True
+        Catch ex As Exception
+            tr.Rollback()
+            conn.Close()
+            conn.Dispose()
+            conn = Nothing
+            riuscito = False
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
+        End Try
+
+        Return riuscito
+    End Function
+    ''' <summary>
+    ''' Writes position, total packages and plate on every movement of one document row (header,
+    ''' row and year), in a transaction that is rolled back on error.
+    ''' </summary>
+    Public Function aggiornamento_posizione_colli_targa(ByVal objmag As tabella_movimenti_magazzino) As Boolean
+        query = ""
+        Dim riuscito As Boolean = False
+        Dim conn As New OleDbConnection
+        Dim tr As OleDbTransaction = Nothing
+        conn.ConnectionString = stringa_di_connesione
+        conn.Open()
+        Try
+            tr = conn.BeginTransaction
+            Dim cmdafr As New OleDbCommand
+            cmdafr.Connection = conn
+            query = "UPDATE magazzino SET poszn=@poszn,collitot=@collitot,targa=@targa WHERE fk_testata_documento=@fk_testata_documento AND fk_rigo_documento=@fk_rigo_documento AND anno=@anno"
+            function_dll.aggiungi_parametro(cmdafr, "@poszn", OleDbType.VarChar, objmag.posizione & "")
+            function_dll.aggiungi_parametro(cmdafr, "@collitot", OleDbType.Double, objmag.colli_totali)
+            function_dll.aggiungi_parametro(cmdafr, "@targa", OleDbType.VarChar, objmag.targa & "")
+            function_dll.aggiungi_parametro(cmdafr, "@fk_testata_documento", OleDbType.Integer, objmag.fk_testata_documento)
+            function_dll.aggiungi_parametro(cmdafr, "@fk_rigo_documento", OleDbType.Integer, objmag.fk_rigo_documento)
+            function_dll.aggiungi_parametro(cmdafr, "@anno", OleDbType.Integer, objmag.anno)
+            cmdafr.CommandText = query
+            cmdafr.Transaction = tr
+            cmdafr.ExecuteNonQuery()
+            tr.Commit()
+            cmdafr.Dispose()
+            cmdafr = Nothing
+            tr.Dispose()
+            tr = Nothing
+            conn.Close()
+            conn.Dispose()
+            conn = Nothing
+            riuscito = True
+        Catch ex As Exception
+            tr.Rollback()
+            conn.Close()
+            conn.Dispose()
+            conn = Nothing
+            riuscito = False
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
+        End Try
+
+        Return riuscito
+    End Function
+    ''' <summary>
+    ''' Writes the annual and SIAN operation numbers of one movement and, like
+    ''' aggiornamento_magazzino_solo_numerzioni, the same numbers on its linked operation, in one
+    ''' transaction that is rolled back on error.
+    ''' </summary>
+    Public Function aggiornamento_nop_nopsian(ByVal objmag As tabella_movimenti_magazzino) As Boolean
+        query = ""
+        Dim riuscito As Boolean = False
+        Dim conn As New OleDbConnection
+        Dim tr As OleDbTransaction = Nothing
+        conn.ConnectionString = stringa_di_connesione
+        conn.Open()
+        Try
+            tr = conn.BeginTransaction
+            Dim cmdafr As New OleDbCommand
+            cmdafr.Connection = conn
+            query = "UPDATE magazzino SET nop=@nop,nopsian=@nopsian WHERE id_magazzino=@id_magazzino AND anno=@anno"
+            function_dll.aggiungi_parametro(cmdafr, "@nop", OleDbType.Integer, objmag.numero_operazione)
+            function_dll.aggiungi_parametro(cmdafr, "@nopsian", OleDbType.Integer, objmag.numero_operazioni_sian)
+            function_dll.aggiungi_parametro(cmdafr, "@id_magazzino", OleDbType.Integer, objmag.id_magazzino)
+            function_dll.aggiungi_parametro(cmdafr, "@anno", OleDbType.Integer, objmag.anno)
+            cmdafr.CommandText = query
+            cmdafr.Transaction = tr
+            cmdafr.ExecuteNonQuery()
+            cmdafr.Dispose()
+            cmdafr = Nothing
+            If objmag.id_operazione_precedente > 0 Then
+                Dim cmdmr As New OleDbCommand
+                cmdmr.Connection = conn
+                function_dll.aggiungi_parametro(cmdmr, "@nop", OleDbType.Integer, objmag.numero_operazione)
+                function_dll.aggiungi_parametro(cmdmr, "@nopsian", OleDbType.Integer, objmag.numero_operazioni_sian)
+                function_dll.aggiungi_parametro(cmdmr, "@id_magazzino", OleDbType.Integer, objmag.id_operazione_precedente)
+                function_dll.aggiungi_parametro(cmdmr, "@anno", OleDbType.Integer, objmag.anno)
+                cmdmr.CommandText = query
+                cmdmr.Transaction = tr
+                cmdmr.ExecuteNonQuery()
+                cmdmr.Dispose()
+                cmdmr = Nothing
+            End If
+            tr.Commit()
+            tr.Dispose()
+            tr = Nothing
+            conn.Close()
+            conn.Dispose()
+            conn = Nothing
+            riuscito = True
+        Catch ex As Exception
+            tr.Rollback()
+            conn.Close()
+            conn.Dispose()
+            conn = Nothing
+            riuscito = False
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
+        End Try
+
+        Return riuscito
+    End Function
 
 End Class

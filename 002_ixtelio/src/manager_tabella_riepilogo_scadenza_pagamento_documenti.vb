@@ -7,6 +7,9 @@ Public Class manager_tabella_riepilogo_scadenza_pagamento_documenti
         da_saldare
         saldati
         tutti
+        scadenza = tutti
+        fatture = tutti
+        voce_4 = da_saldare
     End Enum
 
     Function conta_documenti() As Integer
