@@ -370,12 +370,11 @@ Public Class managerSDI
 
                 Dim estrai1 As New estrai_p7m
                 ' Same steps for the asso copy. The only difference is the last riscrivi_xmlAruba
-                ' argument, True here and False above. The "/" separator is accepted by Windows
-                ' paths just like "\".
-                If Not estrai1.estrai(filexml, percorso & "/asso", False) Then
-                    estrai1.riscrivi_xmlAruba(percorso & "/asso", filexml, False, True)
+                ' argument, True here and False above.
+                If Not estrai1.estrai(filexml, percorso & "\asso", False) Then
+                    estrai1.riscrivi_xmlAruba(percorso & "\asso", filexml, False, True)
                 Else
-                    estrai1.riscrivi_xmlAruba(percorso & "/asso", estrai1.nome_nuovo_file, False, True)
+                    estrai1.riscrivi_xmlAruba(percorso & "\asso", estrai1.nome_nuovo_file, False, True)
                 End If
                 estrai1 = Nothing
 

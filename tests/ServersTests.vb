@@ -1,0 +1,192 @@
+Imports System.Reflection
+Imports ixtelio
+Imports qualera
+Imports Xunit
+
+' The program keeps its connection string and settings in shared fields (Module1, My.Settings), so
+' test classes that set them must not run at the same time.
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>
+''' The jobs that call outside servers by name, run through the program's own code against the
+''' stand-ins of stubs/servers, started on a fresh folder for each test (loopback, with the host
+''' names mapped to 127.0.0.1 and the e-invoice certificate set up as .ci/run does). The program's
+''' message boxes are answered by a timer, the way a user would, and their texts kept.
+''' </summary>
+Public Class ServersTests
+    Implements IDisposable
+
+    Private Const piva As String = "01234567890"
+    Private ReadOnly dati As String = Path.Combine(Path.GetTempPath(), "qualera_server_" & Guid.NewGuid().ToString("N"))
+    Private ReadOnly percorso_db As String
+    Private ReadOnly cs As String
+    Private ReadOnly messaggi As New List(Of String)
+    Private risposta As DialogResult = DialogResult.OK
+    Private WithEvents utente As New Timer With {.Interval = 100}
+
+    Public Sub New()
+        servers.Server_stand_in.Avvia(dati)
+        percorso_db = TestDb.NuovaCopia()
+        cs = TestDb.Connessione(percorso_db)
+        qualera.Module1.stringa_di_connesione = cs
+        ' The company record 1 with its VAT number and e-invoice account.
+        Using cn As New Mono.Data.Sqlite.SqliteConnection("Data Source=" & percorso_db)
+            cn.Open()
+            Using cmd = cn.CreateCommand()
+                cmd.CommandText = "UPDATE azienda SET denominazione='FRANTOIO ROSSI', partita_iva='" & piva & "', puserfe='frantoio', ppassfe='segreta&1' WHERE id_azienda=1"
+                cmd.ExecuteNonQuery()
+            End Using
+        End Using
+        Directory.CreateDirectory(Path.Combine(dati, "sdi"))
+        File.WriteAllText(Path.Combine(dati, "sdi", "utenti.txt"), "frantoio;segreta&1" & vbLf)
+        utente.Start()
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        utente.Stop()
+        servers.Server_stand_in.Ferma()
+    End Sub
+
+    Private Sub utente_Tick(sender As Object, e As EventArgs) Handles utente.Tick
+        For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
+            If f.GetType().Name = "MessageBoxForm" Then
+                messaggi.Add(CStr(f.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(f)))
+                f.DialogResult = risposta
+            End If
+        Next
+    End Sub
+
+    Private Shared Function esegui(oggetto As Object, nome As String, ParamArray argomenti() As Object) As Object
+        Return oggetto.GetType().GetMethod(nome, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).Invoke(oggetto, argomenti)
+    End Function
+
+    Private Shared Function fattura_xml(cedente As String, cessionario As String, numero As String) As String
+        Return "<?xml version=""1.0"" encoding=""UTF-8""?><p:FatturaElettronica versione=""FPR12"" xmlns:p=""http://ivaservizi.agenziaentrate.gov.it/docs/xsd/fatture/v1.2"">" &
+            "<FatturaElettronicaHeader><DatiTrasmissione><IdTrasmittente><IdPaese>IT</IdPaese><IdCodice>" & cedente & "</IdCodice></IdTrasmittente></DatiTrasmissione>" &
+            "<CedentePrestatore><DatiAnagrafici><IdFiscaleIVA><IdPaese>IT</IdPaese><IdCodice>" & cedente & "</IdCodice></IdFiscaleIVA><Anagrafica><Denominazione>OLEIFICIO " & cedente & "</Denominazione></Anagrafica></DatiAnagrafici></CedentePrestatore>" &
+            "<CessionarioCommittente><DatiAnagrafici><IdFiscaleIVA><IdPaese>IT</IdPaese><IdCodice>" & cessionario & "</IdCodice></IdFiscaleIVA><Anagrafica><Denominazione>CLIENTE</Denominazione></Anagrafica></DatiAnagrafici></CessionarioCommittente>" &
+            "</FatturaElettronicaHeader><FatturaElettronicaBody><DatiGenerali><DatiGeneraliDocumento><TipoDocumento>TD01</TipoDocumento><Data>2024-03-05</Data><Numero>" & numero & "</Numero></DatiGeneraliDocumento></DatiGenerali></FatturaElettronicaBody></p:FatturaElettronica>"
+    End Function
+
+    <Fact>
+    Public Sub Il_messaggio_scritto_al_fornitore_si_rilegge_nell_elenco()
+        Dim scrivi As New crea_notifica
+        scrivi.Show()
+        scrivi.TextBox1.Text = "Richiesta di assistenza sulle moliture"
+        esegui(scrivi, "Button1_Click", scrivi.Button1, EventArgs.Empty)
+        Assert.Equal({"Messaggio inviato correttamente"}, messaggi)
+
+        Dim elenco As New view_elenco_notifiche
+        elenco.Show()
+        Assert.Equal(1, elenco.dtgrid.RowCount)
+        Assert.Equal("Richiesta di assistenza sulle moliture", elenco.dtgrid.Item(1, 0).Value)
+        Assert.Equal(Date.Today, CDate(elenco.dtgrid.Item(0, 0).Value).Date)
+        elenco.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub La_email_parte_verso_ogni_destinatario_col_profilo_smtp()
+        Dim mng As New manager_tabella_email(cs)
+        Dim profilo As New tabella_email With {.id_email = 1, .mittente = "frantoio@example.it", .password = "pw", .porta = CStr(servers.Server_stand_in.porta_smtp),
+                                               .hostsmtp = "127.0.0.1", .ssl = False, .credenziali = False}
+        Assert.True(mng.inserimento_record(profilo))
+        Dim email As tabella_email = mng.dettagli_record(New tabella_email With {.id_email = 1})
+        email.destinatario = "a@example.it;b@example.it;"
+        email.oggetto = "Fattura 7"
+        email.corpo = "In allegato la fattura."
+
+        Assert.True(mng.invia_email(email))
+
+        Dim posta = Directory.GetFiles(Path.Combine(dati, "posta")).Select(Function(f) File.ReadAllText(f)).ToList()
+        Assert.Equal(2, posta.Count)
+        Assert.Contains(posta, Function(m) m.Contains("To: a@example.it") AndAlso m.Contains("Subject: Fattura 7"))
+        Assert.Contains(posta, Function(m) m.Contains("To: b@example.it") AndAlso m.Contains("From: frantoio@example.it"))
+    End Sub
+
+    <Fact>
+    Public Sub Il_database_zippato_arriva_al_server_ftp()
+        qualera.My.Settings.path_db = percorso_db
+        Dim menu As New view_menu
+        risposta = DialogResult.Yes
+        esegui(menu, "InviaDatabaseFtpToolStripMenuItem_Click", menu, EventArgs.Empty)
+
+        Dim locale As String = "C:\dratezo_basedati\" & piva & ".zip"
+        Dim remoto As String = Path.Combine(dati, "ftp", "archivio", "ftbdb", piva & ".zip")
+        Dim fine As Date = Date.Now.AddSeconds(20)
+        Do While Date.Now < fine AndAlso Not (File.Exists(remoto) AndAlso New FileInfo(remoto).Length = New FileInfo(locale).Length)
+            Application.DoEvents()
+            Threading.Thread.Sleep(50)
+        Loop
+        Assert.Equal({"Sei sicuro di voler procedere?"}, messaggi)
+        Assert.Equal(File.ReadAllBytes(locale), File.ReadAllBytes(remoto))
+        menu.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub La_versione_corrente_si_scarica_dal_server_degli_aggiornamenti()
+        Directory.CreateDirectory(Path.Combine(dati, "aggiornamenti", "app"))
+        File.WriteAllText(Path.Combine(dati, "aggiornamenti", "app", "versionecorrente.txt"), "4.2.1")
+        Dim avvio As New view_avvio
+
+        Assert.True(esegui(avvio, "dowload_aggiornamento_versione"))
+        Assert.Equal("4.2.1", File.ReadAllText("C:\dratezo_basedati\versionecorrente.txt"))
+        avvio.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub La_fattura_elettronica_inviata_segna_la_testata_e_se_ne_legge_lo_stato()
+        Dim mng As New manager_bancadati
+        Assert.True(mng.apri_connessione())
+        Dim tipo = New manager_tabella_tipo_documenti(cs).elenco_record()(0)
+        Assert.True(mng.inserimento_record_tabella_testataDocumento(New model_testata_documento With {.id_testata = 1, .anno = 2024, .fk_tipodoc = tipo.id_tipodocumento,
+                    .fk_anagrafica = 3, .numero_documento = 7, .data_documento = New Date(2024, 3, 5), .data_operazione = New Date(2024, 3, 5)}))
+        mng.chiudi_connessione()
+        Dim file_xml As String = Path.Combine(dati, "IT" & piva & "_00007.xml")
+        File.WriteAllText(file_xml, fattura_xml(piva, "09876543210", "7"))
+
+        Dim json As New json_date
+        Dim token As String = json.chiama_token("frantoio", "segreta&1")
+        Assert.True(json.invia_fattura(token, file_xml, 1, 2024, Path.GetFileName(file_xml)))
+
+        Dim nome_sdi As String
+        Using cn As New Mono.Data.Sqlite.SqliteConnection("Data Source=" & percorso_db)
+            cn.Open()
+            Using cmd = cn.CreateCommand()
+                cmd.CommandText = "SELECT idfe FROM testata_documenti WHERE id_testata=1 AND anno=2024 AND inviatasdi=1"
+                nome_sdi = CStr(cmd.ExecuteScalar())
+            End Using
+        End Using
+        Assert.StartsWith("IT" & piva & "_", nome_sdi)
+        Assert.Equal("Inviata", json.stato_fattura_inviata_sdi(token, nome_sdi))
+        Assert.Empty(messaggi)
+    End Sub
+
+    <Fact>
+    Public Sub Con_la_password_errata_il_token_e_vuoto_e_si_mostra_l_errore_del_servizio()
+        Dim token As String = New json_date().chiama_token("frantoio", "sbagliata")
+        Assert.Equal("", token)
+        Assert.Equal({"Utente, password o token di rinnovo non validi"}, messaggi)
+    End Sub
+
+    <Fact>
+    Public Sub Le_fatture_passive_ricevute_si_scaricano_una_volta_sola()
+        Dim ricevute As String = Path.Combine(dati, "sdi", "ricevute")
+        Directory.CreateDirectory(ricevute)
+        File.WriteAllText(Path.Combine(ricevute, "IT11111111111_00001.xml"), fattura_xml("11111111111", piva, "A1"))
+        File.WriteAllText(Path.Combine(ricevute, "IT22222222222_00001.xml"), fattura_xml("22222222222", piva, "B1"))
+        File.WriteAllText(Path.Combine(ricevute, "IT33333333333_00001.xml"), fattura_xml("33333333333", "55555555555", "C1"))
+        Dim cartella As String = Path.Combine(dati, "xmlPassive")
+
+        Dim forma As New downloadFatturepassiveSdi With {.abilitaAruba = True}
+        forma.Show()
+        forma.txtpath.Text = cartella
+        esegui(forma, "scarica")
+        esegui(forma, "scarica")
+
+        Assert.Equal({"Fatture scaricate: 2", "Fatture scaricate: 0"}, messaggi)
+        Assert.True(File.Exists(cartella & "\IT11111111111_00001.xml"))
+        Assert.True(File.Exists(cartella & "\IT22222222222_00001.xml"))
+        forma.Dispose()
+    End Sub
+
+End Class
