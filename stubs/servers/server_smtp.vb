@@ -44,74 +44,78 @@ Friend Class server_smtp
     End Sub
 
     Private Sub sessione(ByVal stato As Object)
-        ' Latin-1 keeps every byte of the message as it came.
-        Dim latin1 As Encoding = Encoding.GetEncoding("ISO-8859-1")
-        Using client As TcpClient = stato, flusso As NetworkStream = client.GetStream(),
-              r As New StreamReader(flusso, latin1), w As New StreamWriter(flusso, latin1)
-            w.NewLine = vbCrLf
-            w.AutoFlush = True
-            w.WriteLine("220 localhost SMTP sostitutivo")
-            Dim destinatari As New List(Of String)
-            Do
-                Dim riga As String = r.ReadLine()
-                If IsNothing(riga) Then Exit Do
-                Dim comando As String = riga.Split(" "c)(0).ToUpperInvariant()
-                Dim argomento As String = If(riga.Length > comando.Length, riga.Substring(comando.Length + 1), "")
-                Select Case comando
-                    Case "EHLO"
-                        w.WriteLine("250-localhost")
-                        w.WriteLine("250-AUTH LOGIN PLAIN")
-                        w.WriteLine("250 8BITMIME")
-                    Case "HELO", "NOOP"
-                        w.WriteLine("250 OK")
-                    Case "AUTH"
-                        Dim parti() As String = argomento.Split(" "c)
-                        If parti(0).ToUpperInvariant() = "LOGIN" Then
-                            If parti.Length = 1 Then
-                                w.WriteLine("334 VXNlcm5hbWU6")
+        Try
+            ' Latin-1 keeps every byte of the message as it came.
+            Dim latin1 As Encoding = Encoding.GetEncoding("ISO-8859-1")
+            Using client As TcpClient = stato, flusso As NetworkStream = client.GetStream(),
+                  r As New StreamReader(flusso, latin1), w As New StreamWriter(flusso, latin1)
+                w.NewLine = vbCrLf
+                w.AutoFlush = True
+                w.WriteLine("220 localhost SMTP sostitutivo")
+                Dim destinatari As New List(Of String)
+                Do
+                    Dim riga As String = r.ReadLine()
+                    If IsNothing(riga) Then Exit Do
+                    Dim comando As String = riga.Split(" "c)(0).ToUpperInvariant()
+                    Dim argomento As String = If(riga.Length > comando.Length, riga.Substring(comando.Length + 1), "")
+                    Select Case comando
+                        Case "EHLO"
+                            w.WriteLine("250-localhost")
+                            w.WriteLine("250-AUTH LOGIN PLAIN")
+                            w.WriteLine("250 8BITMIME")
+                        Case "HELO", "NOOP"
+                            w.WriteLine("250 OK")
+                        Case "AUTH"
+                            Dim parti() As String = argomento.Split(" "c)
+                            If parti(0).ToUpperInvariant() = "LOGIN" Then
+                                If parti.Length = 1 Then
+                                    w.WriteLine("334 VXNlcm5hbWU6")
+                                    r.ReadLine()
+                                End If
+                                w.WriteLine("334 UGFzc3dvcmQ6")
+                                r.ReadLine()
+                            ElseIf parti.Length = 1 Then
+                                w.WriteLine("334 ")
                                 r.ReadLine()
                             End If
-                            w.WriteLine("334 UGFzc3dvcmQ6")
-                            r.ReadLine()
-                        ElseIf parti.Length = 1 Then
-                            w.WriteLine("334 ")
-                            r.ReadLine()
-                        End If
-                        w.WriteLine("235 2.7.0 Autenticato")
-                    Case "MAIL"
-                        destinatari.Clear()
-                        w.WriteLine("250 OK")
-                    Case "RCPT"
-                        destinatari.Add(argomento)
-                        w.WriteLine("250 OK")
-                    Case "DATA"
-                        If destinatari.Count = 0 Then
-                            w.WriteLine("503 5.5.1 Nessun destinatario")
-                        Else
-                            w.WriteLine("354 Fine con <CRLF>.<CRLF>")
-                            Dim messaggio As New StringBuilder
-                            Do
-                                Dim l As String = r.ReadLine()
-                                If IsNothing(l) OrElse l = "." Then Exit Do
-                                If l.StartsWith(".") Then l = l.Substring(1)
-                                messaggio.Append(l).Append(vbCrLf)
-                            Loop
-                            Dim nome As String = Date.Now.ToString("yyyyMMdd_HHmmss_fff") & "_" & Interlocked.Increment(contatore) & ".eml"
-                            File.WriteAllText(Path.Combine(cartella, nome), messaggio.ToString(), latin1)
+                            w.WriteLine("235 2.7.0 Autenticato")
+                        Case "MAIL"
                             destinatari.Clear()
-                            w.WriteLine("250 OK " & nome)
-                        End If
-                    Case "RSET"
-                        destinatari.Clear()
-                        w.WriteLine("250 OK")
-                    Case "QUIT"
-                        w.WriteLine("221 Arrivederci")
-                        Exit Do
-                    Case Else
-                        w.WriteLine("502 5.5.2 Comando non servito")
-                End Select
-            Loop
-        End Using
+                            w.WriteLine("250 OK")
+                        Case "RCPT"
+                            destinatari.Add(argomento)
+                            w.WriteLine("250 OK")
+                        Case "DATA"
+                            If destinatari.Count = 0 Then
+                                w.WriteLine("503 5.5.1 Nessun destinatario")
+                            Else
+                                w.WriteLine("354 Fine con <CRLF>.<CRLF>")
+                                Dim messaggio As New StringBuilder
+                                Do
+                                    Dim l As String = r.ReadLine()
+                                    If IsNothing(l) OrElse l = "." Then Exit Do
+                                    If l.StartsWith(".") Then l = l.Substring(1)
+                                    messaggio.Append(l).Append(vbCrLf)
+                                Loop
+                                Dim nome As String = Date.Now.ToString("yyyyMMdd_HHmmss_fff") & "_" & Interlocked.Increment(contatore) & ".eml"
+                                File.WriteAllText(Path.Combine(cartella, nome), messaggio.ToString(), latin1)
+                                destinatari.Clear()
+                                w.WriteLine("250 OK " & nome)
+                            End If
+                        Case "RSET"
+                            destinatari.Clear()
+                            w.WriteLine("250 OK")
+                        Case "QUIT"
+                            w.WriteLine("221 Arrivederci")
+                            Exit Do
+                        Case Else
+                            w.WriteLine("502 5.5.2 Comando non servito")
+                    End Select
+                Loop
+            End Using
+        Catch ex As Exception
+            ' The client dropped the connection: the session ends.
+        End Try
     End Sub
 
 End Class
