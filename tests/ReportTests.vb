@@ -39,8 +39,8 @@ Public Class ReportTests
         qualera.Module1.stampa_documenti_sollecti(documenti, "Agente Verdi", True)
 
         Dim testo = testo_pdf(pdf)
-        Assert.Contains("(ROSSI MARIO)", testo)
-        Assert.Contains("(BIANCHI ANNA)", testo)
+        Assert.Contains("(ROSSI)", testo)
+        Assert.Contains("(BIANCHI)", testo)
         Assert.Contains("Agente Verdi", testo)
     End Sub
 

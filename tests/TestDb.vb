@@ -14,6 +14,7 @@ Public Module TestDb
 
     ''' <summary>Path of a fresh copy of the template database in a folder of its own.</summary>
     Public Function NuovaCopia() As String
+        Dialoghi.Avvia()
         Dim cartella = Path.Combine(Path.GetTempPath(), "qualera_test_" & Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(cartella)
         Dim percorso = Path.Combine(cartella, "db.mdb")

@@ -1,0 +1,43 @@
+Imports System.Threading
+
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>
+''' The program reports errors with message boxes. Under Xvfb nobody would press OK, so a watch closes
+''' every message box a test opens and keeps its text: a test that expects none asserts on Messaggi.
+''' </summary>
+Public Module Dialoghi
+
+    Public ReadOnly Messaggi As New List(Of String)
+    Private _guardia As Timer
+
+    Public Sub Avvia()
+        SyncLock Messaggi
+            Messaggi.Clear()
+            If _guardia Is Nothing Then _guardia = New Timer(AddressOf Controlla, Nothing, 500, 500)
+        End SyncLock
+    End Sub
+
+    Private Sub Controlla(stato As Object)
+        Try
+            For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
+                If f.GetType().Name.Contains("MessageBox") Then
+                    SyncLock Messaggi
+                        Messaggi.Add(TestoDi(f))
+                    End SyncLock
+                    f.BeginInvoke(New MethodInvoker(AddressOf f.Close))
+                End If
+            Next
+        Catch
+        End Try
+    End Sub
+
+    Private Function TestoDi(f As Control) As String
+        Dim testi As New List(Of String)
+        For Each c As Control In f.Controls
+            If Not TypeOf c Is Button AndAlso c.Text <> "" Then testi.Add(c.Text)
+        Next
+        Return f.Text & ": " & String.Join(" ", testi)
+    End Function
+
+End Module
