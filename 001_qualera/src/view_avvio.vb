@@ -1499,7 +1499,7 @@ Public Class view_avvio
 
                     Else
                         Dim d_inf As FileInfo = My.Computer.FileSystem.GetFileInfo(My.Settings.path_db)
-                        Dim pth As String = d_inf.DirectoryName
+                        Dim pth As String = System.IO.Path.GetDirectoryName(My.Settings.path_db)
                         Dim nome_file As String = d_inf.Name
                         Dim solo_nome_file As String = System.IO.Path.GetFileNameWithoutExtension(nome_file)
 
@@ -1575,7 +1575,7 @@ Public Class view_avvio
                 If crea_copia_di_avvio() = True Then
                     Dim d_inf As FileInfo = My.Computer.FileSystem.GetFileInfo(My.Settings.path_db)
 
-                    Dim pth As String = d_inf.DirectoryName
+                    Dim pth As String = System.IO.Path.GetDirectoryName(My.Settings.path_db)
                     Dim nome_file As String = d_inf.Name
 
                     If Dir(pth & "\" & "dbNews_.mdb", FileAttribute.Normal) <> "" Then
