@@ -43,20 +43,15 @@ Namespace Global.Microsoft.Office.Interop.Outlook
             nomi.Add(nome)
             pitem.aggiorna()
         End Sub
-
-        Public ReadOnly Property Count As Integer
-            Get
-                Return nomi.Count
-            End Get
-        End Property
     End Class
 
     Public Class MailItem
         Private pto, psubject, pbody As String
         Private ReadOnly pallegati As Attachments
+        ' The draft's .eml file, Nothing until Display.
         Private pfile As String
 
-        Public Shared ReadOnly Property cartella_bozze As String
+        Private Shared ReadOnly Property cartella_bozze As String
             Get
                 Return Path.Combine(Path.GetTempPath(), "outlook_bozze")
             End Get
@@ -99,13 +94,6 @@ Namespace Global.Microsoft.Office.Interop.Outlook
         Public ReadOnly Property Attachments As Attachments
             Get
                 Return pallegati
-            End Get
-        End Property
-
-        ''' <summary>The .eml file of the draft, Nothing until Display.</summary>
-        Public ReadOnly Property file_bozza As String
-            Get
-                Return pfile
             End Get
         End Property
 
