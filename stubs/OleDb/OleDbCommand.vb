@@ -278,7 +278,7 @@ Namespace Global.System.Data.OleDb
         End Function
 
         Public Overrides Sub CopyTo(array As Array, index As Integer)
-            DirectCast(_lista, ICollection).CopyTo(array, index)
+            DirectCast(_lista, Collections.ICollection).CopyTo(array, index)
         End Sub
 
         Public Overrides ReadOnly Property Count As Integer
@@ -287,7 +287,7 @@ Namespace Global.System.Data.OleDb
             End Get
         End Property
 
-        Public Overrides Function GetEnumerator() As IEnumerator
+        Public Overrides Function GetEnumerator() As Collections.IEnumerator
             Return _lista.GetEnumerator()
         End Function
 

@@ -196,7 +196,7 @@ Namespace Global.System.Data.OleDb
             Throw New NotSupportedException()
         End Function
 
-        Public Overrides Function GetEnumerator() As IEnumerator
+        Public Overrides Function GetEnumerator() As Collections.IEnumerator
             Return New DbEnumerator(Me)
         End Function
 
