@@ -32,10 +32,11 @@ Public Module Dialoghi
         End Try
     End Sub
 
-    Private Function TestoDi(f As Control) As String
+    ''' <summary>Title and text of Mono's message box form (the text is a private field of it).</summary>
+    Private Function TestoDi(f As Form) As String
         Dim testi As New List(Of String)
-        For Each c As Control In f.Controls
-            If Not TypeOf c Is Button AndAlso c.Text <> "" Then testi.Add(c.Text)
+        For Each campo In f.GetType().GetFields(Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+            If campo.FieldType Is GetType(String) AndAlso TryCast(campo.GetValue(f), String) <> "" Then testi.Add(CStr(campo.GetValue(f)))
         Next
         Return f.Text & ": " & String.Join(" ", testi)
     End Function

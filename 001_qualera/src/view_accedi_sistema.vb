@@ -39,7 +39,12 @@ Public Class view_accedi_sistema
         ' Il menu è l'istanza predefinita, la stessa a cui le finestre figlie si agganciano con
         ' MdiParent = view_menu.
         view_mn = view_menu
-        view_mn.Show()
+        ' Senza codice di attivazione il menu si chiude da sé mentre si carica e apre la finestra di
+        ' attivazione: la sua apertura finisce lì.
+        Try
+            view_mn.Show()
+        Catch ex As ObjectDisposedException
+        End Try
         Me.Cursor = Cursors.Default
         Me.Dispose()
     End Sub
