@@ -3,15 +3,11 @@ Imports ixtelio
 Imports qualera
 Imports Xunit
 
-' The program keeps its connection string and settings in shared fields (Module1, My.Settings), so
-' test classes that set them must not run at the same time.
-<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
-
 ''' <summary>
 ''' The jobs that call outside servers by name, run through the program's own code against the
 ''' stand-ins of stubs/servers, started on a fresh folder for each test (loopback, with the host
 ''' names mapped to 127.0.0.1 and the e-invoice certificate set up as .ci/run does). The program's
-''' message boxes are answered by a timer, the way a user would, and their texts kept.
+''' message boxes are closed by Dialoghi, which keeps their texts.
 ''' </summary>
 Public Class ServersTests
     Implements IDisposable
@@ -20,9 +16,6 @@ Public Class ServersTests
     Private ReadOnly dati As String = Path.Combine(Path.GetTempPath(), "qualera_server_" & Guid.NewGuid().ToString("N"))
     Private ReadOnly percorso_db As String
     Private ReadOnly cs As String
-    Private ReadOnly messaggi As New List(Of String)
-    Private risposta As DialogResult = DialogResult.OK
-    Private WithEvents utente As New Timer With {.Interval = 100}
 
     Public Sub New()
         servers.Server_stand_in.Avvia(dati)
@@ -39,22 +32,18 @@ Public Class ServersTests
         End Using
         Directory.CreateDirectory(Path.Combine(dati, "sdi"))
         File.WriteAllText(Path.Combine(dati, "sdi", "utenti.txt"), "frantoio;segreta&1" & vbLf)
-        utente.Start()
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
-        utente.Stop()
         servers.Server_stand_in.Ferma()
     End Sub
 
-    Private Sub utente_Tick(sender As Object, e As EventArgs) Handles utente.Tick
-        For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
-            If f.GetType().Name = "MessageBoxForm" Then
-                messaggi.Add(CStr(f.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(f)))
-                f.DialogResult = risposta
-            End If
-        Next
-    End Sub
+    ''' <summary>The texts of the message boxes shown so far, one line each.</summary>
+    Private Shared Function messaggi() As List(Of String)
+        SyncLock Dialoghi.Messaggi
+            Return Dialoghi.Messaggi.ToList()
+        End SyncLock
+    End Function
 
     Private Shared Function esegui(oggetto As Object, nome As String, ParamArray argomenti() As Object) As Object
         Return oggetto.GetType().GetMethod(nome, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).Invoke(oggetto, argomenti)
@@ -74,7 +63,7 @@ Public Class ServersTests
         scrivi.Show()
         scrivi.TextBox1.Text = "Richiesta di assistenza sulle moliture"
         esegui(scrivi, "Button1_Click", scrivi.Button1, EventArgs.Empty)
-        Assert.Equal({"Messaggio inviato correttamente"}, messaggi)
+        Assert.Collection(messaggi(), Sub(m) Assert.Contains("Messaggio inviato correttamente", m))
 
         Dim elenco As New view_elenco_notifiche
         elenco.Show()
@@ -107,7 +96,6 @@ Public Class ServersTests
     Public Sub Il_database_zippato_arriva_al_server_ftp()
         qualera.My.Settings.path_db = percorso_db
         Dim menu As New view_menu
-        risposta = DialogResult.Yes
         esegui(menu, "InviaDatabaseFtpToolStripMenuItem_Click", menu, EventArgs.Empty)
 
         Dim locale As String = "C:\dratezo_basedati\" & piva & ".zip"
@@ -117,7 +105,7 @@ Public Class ServersTests
             Application.DoEvents()
             Threading.Thread.Sleep(50)
         Loop
-        Assert.Equal({"Sei sicuro di voler procedere?"}, messaggi)
+        Assert.Collection(messaggi(), Sub(m) Assert.Contains("Sei sicuro di voler procedere?", m))
         Assert.Equal(File.ReadAllBytes(locale), File.ReadAllBytes(remoto))
         menu.Dispose()
     End Sub
@@ -158,14 +146,14 @@ Public Class ServersTests
         End Using
         Assert.StartsWith("IT" & piva & "_", nome_sdi)
         Assert.Equal("Inviata", json.stato_fattura_inviata_sdi(token, nome_sdi))
-        Assert.Empty(messaggi)
+        Assert.Empty(messaggi())
     End Sub
 
     <Fact>
     Public Sub Con_la_password_errata_il_token_e_vuoto_e_si_mostra_l_errore_del_servizio()
         Dim token As String = New json_date().chiama_token("frantoio", "sbagliata")
         Assert.Equal("", token)
-        Assert.Equal({"Utente, password o token di rinnovo non validi"}, messaggi)
+        Assert.Collection(messaggi(), Sub(m) Assert.Contains("Utente, password o token di rinnovo non validi", m))
     End Sub
 
     <Fact>
@@ -183,7 +171,7 @@ Public Class ServersTests
         esegui(forma, "scarica")
         esegui(forma, "scarica")
 
-        Assert.Equal({"Fatture scaricate: 2", "Fatture scaricate: 0"}, messaggi)
+        Assert.Collection(messaggi(), Sub(m) Assert.Contains("Fatture scaricate: 2", m), Sub(m) Assert.Contains("Fatture scaricate: 0", m))
         Assert.True(File.Exists(cartella & "\IT11111111111_00001.xml"))
         Assert.True(File.Exists(cartella & "\IT22222222222_00001.xml"))
         forma.Dispose()
