@@ -97,4 +97,104 @@ Public Class MagazzinoTests
         form.Dispose()
     End Sub
 
+    ''' <summary>A purchase of 1000 kg into container S1, through the movement manager.</summary>
+    Private Shared Sub acquisto(cs As String)
+        Dim mng As New manager_tabella_movimenti_magazzino(cs)
+        Dim mov As New tabella_movimenti_magazzino With {.fk_nomeclatore = -36, .fk_magazzino = 1, .fk_articolo = 1, .fk_anagrafica = 1,
+            .fk_recipiente = 1, .anno = Date.Today.Year, .data_operazione = Date.Today.AddHours(7), .carico = 1000, .numero_operazioni_sian = 1}
+        mov.id_magazzino = mng.contatore_record(Date.Today.Year)
+        Assert.True(mng.inserimento_record(Nothing, mov))
+    End Sub
+
+    <Fact>
+    Public Sub Vendita_olio_scarica_il_recipiente()
+        Dim cs = database()
+        Dim utente = rispondi_ai_messaggi()
+        anagrafiche(cs)
+        acquisto(cs)
+        Dim form = movimento_olio(-9, "Uscita olio", False, "300", "09:00")
+
+        Dim letto = New manager_tabella_movimenti_magazzino(cs).dettagli_record(New tabella_movimenti_magazzino With {.id_magazzino = CInt(membro(form, "ulnm")), .anno = Date.Today.Year})
+        Assert.NotNull(letto)
+        Assert.Equal(-9, letto.fk_nomeclatore)
+        Assert.Equal(300.0, letto.scarico)
+        Assert.Equal(700.0, giacenza(cs, 1))
+        utente.Dispose()
+        form.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub Travaso_sposta_olio_da_un_recipiente_all_altro()
+        Dim cs = database()
+        Dim utente = rispondi_ai_messaggi()
+        anagrafiche(cs)
+        acquisto(cs)
+        ' As the container list opens it on S1, with its whole stock proposed.
+        Dim form As New qualera.view_sposta("S1", 1, 1, "Magazzino", "Olio extravergine sfuso", "", "", 1000, 1, "")
+        esegui(form, "view_sposta_Load", form, EventArgs.Empty)
+        Dim scarico = membro(form, "info_scarico")
+        Dim carico = membro(form, "info_carico")
+        ' The load container S2 (empty: it takes the unload article) and the transfer causal.
+        form.txtreccarico.Text = "S2"
+        carico.fk_recipiente = 2
+        carico.fk_articolo = 1
+        scarico.fk_nomeclatore = -12
+        carico.fk_nomeclatore = -12
+        esegui(form, "suggerisci_contatore_generale")
+        form.txtora.Text = "10:00"
+        form.txtqtascarico.Text = "400"
+        esegui(form, "btnsalva_Click", form, EventArgs.Empty)
+
+        Assert.Equal(600.0, giacenza(cs, 1))
+        Assert.Equal(400.0, giacenza(cs, 2))
+        utente.Dispose()
+        form.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub Declassamento_cambia_articolo_nello_stesso_recipiente()
+        Dim cs = database()
+        Dim utente = rispondi_ai_messaggi()
+        anagrafiche(cs)
+        acquisto(cs)
+        Assert.True(New manager_tabella_articoli(cs).inserimento_record(New tabella_articoli With {.id_prodotto = 2,
+            .codice = "OV", .descrizione = "Olio vergine sfuso", .fk_idiva = 1, .fkregistro = 1}))
+        Dim form As New qualera.view_declassa("S1", 1, 1, "Magazzino", "Olio extravergine sfuso", "", "", 1000, 1, "")
+        esegui(form, "view_declassa_Load", form, EventArgs.Empty)
+        esegui(form, "dettaglio_articolo_carico", 2)
+        Dim scarico = membro(form, "info_scarico")
+        Dim carico = membro(form, "info_carico")
+        scarico.fk_nomeclatore = -15
+        carico.fk_nomeclatore = -15
+        esegui(form, "suggerisci_contatore_generale")
+        form.txtora.Text = "11:00"
+        esegui(form, "btnsalva_Click", form, EventArgs.Empty)
+
+        Dim r = New manager_tabella_recipienti(cs).dettagli_giacenza_al(Date.Today.AddHours(23), 1, False)
+        Assert.Equal(2, r.fk_articolo)
+        Assert.Equal(1000.0, r.giacenza)
+        utente.Dispose()
+        form.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub Perdita_olio_scarica_il_recipiente()
+        Dim cs = database()
+        Dim utente = rispondi_ai_messaggi()
+        anagrafiche(cs)
+        acquisto(cs)
+        Dim form As New qualera.view_superi_e_cali_merce(-11, "Perdite cali olio")
+        esegui(form, "view_superi_e_cali_merce_Load", form, EventArgs.Empty)
+        Dim info = membro(form, "info_magazzino")
+        info.fk_recipiente = 1
+        esegui(form, "dettaglio_articolo", 1)
+        form.txtora.Text = "12:00"
+        form.txtqta.Text = "50"
+        esegui(form, "btnsalva_Click", form, EventArgs.Empty)
+
+        Assert.Equal(950.0, giacenza(cs, 1))
+        utente.Dispose()
+        form.Dispose()
+    End Sub
+
 End Class
