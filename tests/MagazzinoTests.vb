@@ -45,7 +45,7 @@ Public Class MagazzinoTests
     ''' <summary>Bulk oil (register 1, containers allowed), a tank of 5000 kg and a subject.</summary>
     Private Shared Sub anagrafiche(cs As String)
         Assert.True(New manager_tabella_articoli(cs).inserimento_record(New tabella_articoli With {.id_prodotto = 1,
-            .codice = "OEVO", .descrizione = "Olio extravergine sfuso", .fk_idiva = 1, .fkregistro = 1}))
+            .codice = "OEVO", .descrizione = "Olio extravergine sfuso", .fk_idiva = 1, .fkregistro = 1, .sian = True}))
         Assert.True(New manager_tabella_recipienti(cs).inserimento_record(New tabella_recipienti With {.id_recipiente = 1,
             .codice_recipiente = "S1", .fk_magazzino = 1, .capacita = 5000, .data_registrazione = Date.Today.AddDays(-30)}))
         Assert.True(New manager_tabella_recipienti(cs).inserimento_record(New tabella_recipienti With {.id_recipiente = 2,
@@ -195,6 +195,67 @@ Public Class MagazzinoTests
         Assert.Equal(950.0, giacenza(cs, 1))
         utente.Dispose()
         form.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub Esportazione_sian_scrive_il_file_delle_operazioni_e_le_segna_esportate()
+        Dim cs = database()
+        anagrafiche(cs)
+        acquisto(cs)
+        Dim cartella = IO.Path.Combine(IO.Path.GetTempPath(), "sian_" & Guid.NewGuid().ToString("N"))
+        IO.Directory.CreateDirectory(cartella)
+        Using cn As New System.Data.OleDb.OleDbConnection(cs)
+            cn.Open()
+            Dim cmd As New System.Data.OleDb.OleDbCommand("UPDATE azienda SET pathsian=@p, partita_iva=@v WHERE id_azienda=1", cn)
+            cmd.Parameters.AddWithValue("@p", cartella)
+            cmd.Parameters.AddWithValue("@v", "01234567890")
+            cmd.ExecuteNonQuery()
+            ' The register code the user gives the purchase operation (Tabelle ▸ Nomeclatore magazzino).
+            Dim nom As New System.Data.OleDb.OleDbCommand("UPDATE nomeclatore_sian SET codsian=@c WHERE id_nomeclatore=-36", cn)
+            nom.Parameters.AddWithValue("@c", "C2")
+            nom.ExecuteNonQuery()
+        End Using
+        ' The user: Yes/OK to every message, "Crea file Sian" on the export window when it opens.
+        Dim esportato As Boolean = False
+        Dim utente As New Timer With {.Interval = 100}
+        AddHandler utente.Tick,
+            Sub()
+                For Each f As Form In Application.OpenForms
+                    If f.GetType().Name = "MessageBoxForm" AndAlso esportato Then
+                        f.DialogResult = DialogResult.Yes
+                        Exit For
+                    End If
+                    If TypeOf f Is qualera.view_esporta_sian AndAlso Not esportato Then
+                        esportato = True
+                        Dim esporta = f
+                        f.BeginInvoke(New MethodInvoker(
+                            Sub()
+                                esegui(esporta, "tlsesporta_Click", esporta, EventArgs.Empty)
+                                esporta.Close()
+                            End Sub))
+                        Exit For
+                    End If
+                Next
+            End Sub
+        utente.Start()
+
+        Dim lista As New qualera.view_lista_movimenti_magazzino
+        esegui(lista, "view_lista_magazzino_Load", lista, EventArgs.Empty)
+        Assert.Equal(1, lista.dtgrid.RowCount)
+        esegui(lista, "InviaToolStripMenuItem_Click", lista, EventArgs.Empty)
+
+        Assert.True(esportato, String.Join(" | ", Dialoghi.Messaggi))
+        ' The path as the code joins it (a backslash is part of the file name under Mono).
+        Dim file = cartella & "\" & "01234567890_" & Date.Today.ToString("yyyyMMdd") & "_00001_OPERREGI.txt"
+        Assert.True(IO.File.Exists(file), String.Join(" | ", Dialoghi.Messaggi))
+        Dim campi = IO.File.ReadAllText(file).Split(";"c)
+        Assert.Equal("01234567890".PadRight(16), campi(0))
+        Assert.Equal(Date.Today.ToString("ddMMyyyy"), campi(3))
+        Assert.Equal("I", campi(48))
+        Dim letto = New manager_tabella_movimenti_magazzino(cs).dettagli_record(New tabella_movimenti_magazzino With {.id_magazzino = 1, .anno = Date.Today.Year})
+        Assert.True(letto.esportasian)
+        utente.Dispose()
+        lista.Dispose()
     End Sub
 
 End Class

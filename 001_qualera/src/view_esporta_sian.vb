@@ -49,8 +49,9 @@ Public Class view_esporta_sian
         Else
             testo = valore.ToString
         End If
-        ' A ";" or a line break inside a value would split the record.
-        testo = Replace(Replace(Replace(testo, ";", ","), vbCr, " "), vbLf, " ")
+        ' A ";" or a line break inside a value would split the record. Replace gives Nothing for an
+        ' empty value, hence the & "".
+        testo = Replace(Replace(Replace(testo, ";", ","), vbCr, " "), vbLf, " ") & ""
 
         Dim l As Integer = larghezza(colonna)
         If l < 0 Then
