@@ -258,4 +258,19 @@ Public Class MagazzinoTests
         lista.Dispose()
     End Sub
 
+    <Fact>
+    Public Sub Giacenze_tutte_mostra_la_giacenza_per_articolo()
+        Dim cs = database()
+        Dim utente = rispondi_ai_messaggi()
+        anagrafiche(cs)
+        acquisto(cs)
+        Dim form As New qualera.view_giacenza_magazzino_registro
+        esegui(form, "view_giacenza_magazzino_registro_Load", form, EventArgs.Empty)
+        Assert.Equal(1, form.dtgrid.RowCount)
+        Assert.Equal(1, CInt(form.dtgrid.Item(0, 0).Value))
+        Assert.Equal(1000.0, CDbl(form.dtgrid.Item(4, 0).Value))
+        utente.Dispose()
+        form.Dispose()
+    End Sub
+
 End Class
