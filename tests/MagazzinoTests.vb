@@ -101,7 +101,7 @@ Public Class MagazzinoTests
     Private Shared Sub acquisto(cs As String)
         Dim mng As New manager_tabella_movimenti_magazzino(cs)
         Dim mov As New tabella_movimenti_magazzino With {.fk_nomeclatore = -36, .fk_magazzino = 1, .fk_articolo = 1, .fk_anagrafica = 1,
-            .fk_recipiente = 1, .anno = Date.Today.Year, .data_operazione = Date.Today.AddHours(7), .carico = 1000, .numero_operazioni_sian = 1}
+            .fk_recipiente = 1, .anno = Date.Today.Year, .data_operazione = Date.Today, .carico = 1000, .numero_operazioni_sian = 1}
         mov.id_magazzino = mng.contatore_record(Date.Today.Year)
         Assert.True(mng.inserimento_record(Nothing, mov))
     End Sub
@@ -269,6 +269,36 @@ Public Class MagazzinoTests
         Assert.Equal(1, form.dtgrid.RowCount)
         Assert.Equal(1, CInt(form.dtgrid.Item(0, 0).Value))
         Assert.Equal(1000.0, CDbl(form.dtgrid.Item(4, 0).Value))
+        utente.Dispose()
+        form.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub Valore_e_media_degli_acquisti_nel_periodo()
+        Dim cs = database()
+        Dim utente = rispondi_ai_messaggi()
+        anagrafiche(cs)
+        Dim mng As New manager_tabella_movimenti_magazzino(cs)
+        Dim mov As New tabella_movimenti_magazzino With {.fk_nomeclatore = -36, .fk_magazzino = 1, .fk_articolo = 1, .fk_anagrafica = 1,
+            .fk_recipiente = 1, .anno = Date.Today.Year, .data_operazione = Date.Today.AddHours(7), .carico = 1000, .prezzo_netto = 4.5}
+        mov.id_magazzino = mng.contatore_record(Date.Today.Year)
+        Assert.True(mng.inserimento_record(Nothing, mov))
+        ' The purchase operation counts as a purchase (Tabelle ▸ Nomeclatore magazzino, "genera acquisto").
+        Using cn As New System.Data.OleDb.OleDbConnection(cs)
+            cn.Open()
+            Dim nom As New System.Data.OleDb.OleDbCommand("UPDATE nomeclatore_sian SET generaacquisto=@g WHERE id_nomeclatore=-36", cn)
+            nom.Parameters.AddWithValue("@g", True)
+            nom.ExecuteNonQuery()
+        End Using
+        Dim form As New qualera.view_valore_e_media
+        form.txtdal.Value = Date.Today
+        form.txtal.Value = Date.Today.AddDays(1)
+        form.rbacquisti.Checked = True
+        form.rbdettagliato.Checked = True
+        esegui(form, "btnfiltra_Click", form, EventArgs.Empty)
+        Assert.Equal(1, form.dtgrid_rag.RowCount)
+        Assert.Equal(1000.0, CDbl(form.dtgrid_rag.Item(1, 0).Value))
+        Assert.Equal(4500.0, CDbl(form.dtgrid_rag.Item(2, 0).Value), 2)
         utente.Dispose()
         form.Dispose()
     End Sub
