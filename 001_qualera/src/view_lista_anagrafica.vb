@@ -332,6 +332,11 @@ Public Class view_lista_anagrafica
         End Try
     End Sub
 
+    Private Sub rbdaexsp_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles rbdaexsp.CheckedChanged
+        ' The hidden "Esporta Sian" panel exports every listed row, so it shows with the subjects still to export.
+        Panel5.Visible = rbdaexsp.Checked
+    End Sub
+
     Private Sub rbtrasportatori_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles rbtrasportatori.Click
 
     End Sub
