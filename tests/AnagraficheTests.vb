@@ -12,6 +12,10 @@ Public Class AnagraficheTests
         oggetto.GetType().GetMethod(nome, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).Invoke(oggetto, argomenti)
     End Sub
 
+    Private Shared Function campo(oggetto As Object, nome As String) As Object
+        Return oggetto.GetType().GetField(nome, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).GetValue(oggetto)
+    End Function
+
     Private Shared Function nuovo_database() As String
         Dim cs = TestDb.Connessione(TestDb.NuovaCopia())
         qualera.Module1.stringa_di_connesione = cs
@@ -103,6 +107,166 @@ Public Class AnagraficheTests
         Assert.StartsWith("01234567897     ;IT;01234567897     ;0000000042;ROSSI MARIO", riga)
         Assert.EndsWith(";072;006;", riga)
         Assert.True(man.dettagli_record(New tabella_anagrafica With {.id_anagrafica = soggetto.id_anagrafica}).esportato)
+    End Sub
+
+    ''' <summary>J19: an analysis row of the product is saved with its limits.</summary>
+    <Fact>
+    Public Sub Analitica_salva_i_parametri_del_prodotto()
+        Dim cs = nuovo_database()
+        Dim f As New qualera.view_analitica(5, "OLIO EVO", "100", "ROSSI MARIO")
+        f.Show()
+        f.btnnuovo.PerformClick()
+        Dim r = f.dtgrid.RowCount - 1
+        f.dtgrid.Item(4, r).Value = "0,3"
+        f.dtgrid.Item(5, r).Value = "0,8"
+
+        f.btnsalva.PerformClick()
+
+        Dim righe = New manager_tabella_analitica(cs).elenco_record(5)
+        Assert.Equal(1, righe.Count)
+        Assert.Equal("0,3", righe(0).acidita)
+        Assert.Equal("0,8", righe(0).aciditalimite)
+        f.Dispose()
+    End Sub
+
+    ''' <summary>J20: a bin with its sub-packaging rows is stored and reopened by Cerca's loader.</summary>
+    <Fact>
+    Public Sub Imballo_salva_bins_con_sotto_imballi()
+        Dim cs = nuovo_database()
+        Dim f As New qualera.view_imballo
+        f.Show()
+        f.txtdescrizione.Text = "BINS 300"
+        f.txtpesonetto.Text = "300"
+        f.txtpesolordo.Text = "320,5"
+        f.dtgridsotto.Rows.Add("CASSA", "10", "11")
+
+        f.tlssalva.PerformClick()
+
+        Dim id = CType(campo(f, "info"), tabella_imballi).id_imballo
+        Dim letto = New manager_tabella_imballi(cs).dettagli_record(New tabella_imballi With {.id_imballo = id})
+        Assert.Equal("BINS 300", letto.descrizione_imballo)
+        Assert.Equal(320.5, letto.peso_lordo)
+        Assert.Equal("CASSA#10#11", letto.descrizione_sotto_imballo)
+        f.Dispose()
+    End Sub
+
+    ''' <summary>J21: a new container is stored with its code and capacity.</summary>
+    <Fact>
+    Public Sub Recipiente_nuovo_salvato()
+        Dim cs = nuovo_database()
+        Dim f As New qualera.view_dettagli_recipienti
+        f.Show()
+        f.txtcod.Text = "SILO1"
+        f.txtcapacita.Text = "1500"
+
+        f.btnsalva.PerformClick()
+
+        Dim id = CType(campo(f, "inforec"), tabella_recipienti).id_recipiente
+        Dim letto = New manager_tabella_recipienti(cs).dettagli_record(New tabella_recipienti With {.id_recipiente = id})
+        Assert.Equal("SILO1", letto.codice_recipiente)
+        Assert.Equal(1500.0, letto.capacita)
+        Assert.Contains(Dialoghi.Messaggi, Function(m) m.Contains("Inserimento avvenuto con successo"))
+        f.Dispose()
+    End Sub
+
+    ''' <summary>J22: a packaging lot opened from the menu is stored with its upper-case code in the current year.</summary>
+    <Fact>
+    Public Sub Lotto_confezionamento_salvato_in_maiuscolo()
+        Dim cs = nuovo_database()
+        qualera.My.MySettings.Default.anno_esercizio_incorso = 2026
+        Dim f As New qualera.view_lotti(0, 0, 0)
+        f.Show()
+        f.txtcodice.Text = "l26a"
+
+        f.btnsalva.PerformClick()
+
+        Dim lotto = New manager_tabella_lotti(cs).dettagli_record_per_codice_lotto("L26A")
+        Assert.NotNull(lotto)
+        Assert.Equal(2026, lotto.anno)
+        Assert.Contains(Dialoghi.Messaggi, Function(m) m.Contains("Inserimento avvenuto con successo"))
+        f.Dispose()
+    End Sub
+
+    ''' <summary>J23: a warehouse operation (nomenclature) is stored with its SIAN code.</summary>
+    <Fact>
+    Public Sub Nomeclatore_sian_salvato()
+        Dim cs = nuovo_database()
+        Dim f As New qualera.view_dettagli_nomeclatore_sian
+        f.Show()
+        f.txtds.Text = "CARICO PROVA"
+        f.txtcodice.Text = "CP"
+        f.txtcodsian.Text = "A1"
+        f.chkcar.Checked = True
+        f.chksian_carico.Checked = True
+
+        f.btnsalva.PerformClick()
+
+        Dim id = CType(campo(f, "info"), tabella_nomeclatore_magazzino).id_nomeclatore
+        Dim letto = New manager_tabella_nomeclatore_magazzino(cs).dettagli_record(New tabella_nomeclatore_magazzino With {.id_nomeclatore = id})
+        Assert.Equal("CARICO PROVA", letto.descrizione)
+        Assert.Equal("A1", letto.codice_sian)
+        Assert.True(letto.sian_carico)
+        Assert.Contains(Dialoghi.Messaggi, Function(m) m.Contains("Inserimento avvenuto con successo"))
+        f.Dispose()
+    End Sub
+
+    ''' <summary>J26: a new warehouse ticked as default becomes the default the other forms load.</summary>
+    <Fact>
+    Public Sub Magazzino_predefinito_salvato()
+        Dim cs = nuovo_database()
+        Dim f As New qualera.view_lista_magazzini
+        f.Show()
+        ' Only the current row is saved: the seeded default is unticked and saved first.
+        f.dtgrid.Item(3, 0).Value = False
+        f.dtgrid.CurrentCell = f.dtgrid.Item(1, 0)
+        f.btnsalva.PerformClick()
+        f.btnnuovo.PerformClick()
+        Dim riga = f.dtgrid.RowCount - 1
+        f.dtgrid.Item(1, riga).Value = "DEPOSITO NORD"
+        f.dtgrid.Item(2, riga).Value = "123"
+        f.dtgrid.Item(3, riga).Value = True
+
+        f.btnsalva.PerformClick()
+
+        Dim pred = New manager_tabella_magazzini(cs).record_predefinito()
+        Assert.Equal("DEPOSITO NORD", pred.denominazione)
+        f.Dispose()
+    End Sub
+
+    ''' <summary>J27: a bank typed in Ns. Banche is inserted and listed again.</summary>
+    <Fact>
+    Public Sub Banca_inserita_e_in_elenco()
+        nuovo_database()
+        Dim f As New qualera.view_nostrebanche
+        f.Show()
+        f.tlsnuovo.PerformClick()
+        f.txtdenominazione.Text = "BANCA PROVA"
+        f.txtiban.Text = "IT60X0542811101000000123456"
+
+        f.tlsinserisci.PerformClick()
+        f.Dispose()
+
+        Dim lista As New qualera.view_nostrebanche
+        lista.Show()
+        Assert.Contains("BANCA PROVA", Enumerable.Range(0, lista.dtgrid.RowCount).Select(Function(r) CStr(lista.dtgrid.Item(1, r).Value)))
+        lista.Dispose()
+    End Sub
+
+    ''' <summary>J28: an edited counter number is written back to indici.</summary>
+    <Fact>
+    Public Sub Indice_modificato_salvato()
+        Dim cs = nuovo_database()
+        Dim f As New qualera.view_lista_indici
+        f.Show()
+        Dim id = CInt(f.dtgrid.Item(0, 0).Value)
+        f.dtgrid.CurrentCell = f.dtgrid.Item(2, 0)
+        f.dtgrid.Item(2, 0).Value = 77
+        esegui(f, "dtgrid_CellEndEdit", f.dtgrid, New DataGridViewCellEventArgs(2, 0))
+
+        f.tlssalva.PerformClick()
+
+        Assert.Equal(77, New manager_tabella_indici(cs).dettagli_record(New tabella_indici With {.id = id}).numero)
+        f.Dispose()
     End Sub
 
 End Class
