@@ -22,6 +22,14 @@ Public Class AnagraficheTests
         Return cs
     End Function
 
+    Private Shared Function articolo(cs As String, descrizione As String, netto As Double) As Integer
+        Dim m As New manager_tabella_articoli(cs)
+        Dim a As New tabella_articoli With {.descrizione = descrizione, .codice = descrizione, .prezzo_acquistonetto = netto, .fk_idiva = 1}
+        a.id_prodotto = m.contatore_record()
+        Assert.True(m.inserimento_record(a))
+        Return a.id_prodotto
+    End Function
+
     Private Shared Function azienda(cs As String) As tabella_azienda
         Return New manager_tabella_azienda(cs).dettagli_record(New tabella_azienda With {.id_azienda = 1})
     End Function
@@ -267,6 +275,87 @@ Public Class AnagraficheTests
 
         Assert.Equal(77, New manager_tabella_indici(cs).dettagli_record(New tabella_indici With {.id = id}).numero)
         f.Dispose()
+    End Sub
+
+    ''' <summary>J24: the letter typed in a document type's row is written when the cell is left.</summary>
+    <Fact>
+    Public Sub Tipo_documento_lettera_modificata()
+        Dim cs = nuovo_database()
+        Dim f As New qualera.view_lista_tipo_doc
+        f.Show()
+        Dim id = CInt(f.dtgrid.Item(0, 0).Value)
+        f.dtgrid.CurrentCell = f.dtgrid.Item(3, 0)
+        esegui(f, "dtgrid_CellClick", f.dtgrid, New DataGridViewCellEventArgs(3, 0))
+        f.dtgrid.Item(3, 0).Value = "Z"
+
+        esegui(f, "dtgrid_CellEndEdit", f.dtgrid, New DataGridViewCellEventArgs(3, 0))
+
+        Assert.Equal("Z", New manager_tabella_tipo_documenti(cs).dettagli_record(New tabella_tipo_documenti With {.id_tipodocumento = id}).lettera)
+        f.Dispose()
+    End Sub
+
+    ''' <summary>J25: a 25% markup on price list 1 sets the articles' first sale price from their net cost.</summary>
+    <Fact>
+    Public Sub Listino_elabora_prezzi_di_vendita()
+        Dim cs = nuovo_database()
+        Dim id = articolo(cs, "OLIO EVO", 80)
+        Dim f As New qualera.view_lista_listino_vendite
+        f.Show()
+        f.dtgrid.CurrentCell = f.dtgrid.Item(2, 0)
+        f.dtgrid.Item(2, 0).Value = 25
+        esegui(f, "dtgrid_CellEndEdit", f.dtgrid, New DataGridViewCellEventArgs(2, 0))
+
+        f.ElaboraPrezziDiVenditaToolStripMenuItem.PerformClick()
+
+        Assert.Equal(100.0, New manager_tabella_articoli(cs).dettagli_record(New tabella_articoli With {.id_prodotto = id}).prezzo1, 6)
+        Assert.Contains(Dialoghi.Messaggi, Function(m) m.Contains("Operazione avvenuta con successo"))
+        f.Dispose()
+    End Sub
+
+    ''' <summary>J29: a milling line with its oil article and yield is stored.</summary>
+    <Fact>
+    Public Sub Linea_lavorazione_salvata()
+        Dim cs = nuovo_database()
+        Dim olio = articolo(cs, "OLIO EVO", 0)
+        Dim f As New qualera.view_linea_lavorazione
+        f.Show()
+        f.btnnuovo.PerformClick()
+        Dim r = f.dtgrid.RowCount - 1
+        f.dtgrid.Item(1, r).Value = "LINEA 2"
+        f.dtgrid.Item(5, r).Value = olio
+        f.dtgrid.Item(8, r).Value = "15"
+
+        f.btnsalva.PerformClick()
+
+        Dim linea = New manager_tabella_linea_lavorazione(cs).elenco_record().Single(Function(l) l.descrizione = "LINEA 2")
+        Assert.Equal(olio, linea.fk_olio)
+        Assert.Equal(15.0, linea.resa_olio)
+        f.Dispose()
+    End Sub
+
+    ''' <summary>J30: a bulk-oil blend rule is stored and listed again.</summary>
+    <Fact>
+    Public Sub Regola_olio_sfuso_salvata()
+        Dim cs = nuovo_database()
+        Dim scarico = articolo(cs, "OLIO A", 0)
+        Dim carico = articolo(cs, "OLIO B", 0)
+        Dim f As New qualera.view_lista_regole_olio_sfuso
+        f.Show()
+        f.btnnuovo.PerformClick()
+        Dim r = f.dtgrid.RowCount - 1
+        f.dtgrid.Item(1, r).Value = "="
+        f.dtgrid.Item(2, r).Value = scarico
+        f.dtgrid.Item(7, r).Value = carico
+        f.dtgrid.Item(12, r).Value = -8
+
+        f.btnsalva.PerformClick()
+        f.Dispose()
+
+        Dim lista As New qualera.view_lista_regole_olio_sfuso
+        lista.Show()
+        Assert.Equal(1, lista.dtgrid.RowCount)
+        Assert.Equal(carico, CInt(lista.dtgrid.Item(7, 0).Value))
+        lista.Dispose()
     End Sub
 
 End Class
