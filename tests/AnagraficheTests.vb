@@ -117,23 +117,36 @@ Public Class AnagraficheTests
         Assert.True(man.dettagli_record(New tabella_anagrafica With {.id_anagrafica = soggetto.id_anagrafica}).esportato)
     End Sub
 
-    ''' <summary>J19: an analysis row of the product is saved with its limits.</summary>
+    ''' <summary>
+    ''' J19: an analysis row of the product is saved, and its certificate is filled in the copy of the
+    ''' Analitica.xlsx template the menu puts in the data folder (opening it in Excel is left to the host).
+    ''' </summary>
     <Fact>
-    Public Sub Analitica_salva_i_parametri_del_prodotto()
+    Public Sub Analitica_salva_e_compila_il_certificato()
         Dim cs = nuovo_database()
+        IO.Directory.CreateDirectory("C:\dratezo_basedati")
+        IO.File.Copy(IO.Path.Combine(TestDb.CartellaProgetto(), "001_qualera", "src", "report", "Analitica.xlsx"), "C:\dratezo_basedati\Analitica.xlsx", True)
         Dim f As New qualera.view_analitica(5, "OLIO EVO", "100", "ROSSI MARIO")
         f.Show()
         f.btnnuovo.PerformClick()
         Dim r = f.dtgrid.RowCount - 1
         f.dtgrid.Item(4, r).Value = "0,3"
-        f.dtgrid.Item(5, r).Value = "0,8"
-
+        f.dtgrid.Item(6, r).Value = "12"
+        f.dtgrid.Item(7, r).Value = "20"
         f.btnsalva.PerformClick()
+
+        f.ToolStripButton1.PerformClick()
 
         Dim righe = New manager_tabella_analitica(cs).elenco_record(5)
         Assert.Equal(1, righe.Count)
         Assert.Equal("0,3", righe(0).acidita)
-        Assert.Equal("0,8", righe(0).aciditalimite)
+        Using certificato As New OfficeOpenXml.ExcelPackage(New IO.FileInfo("C:\dratezo_basedati\analitica_copia.xlsx"))
+            Dim foglio = certificato.Workbook.Worksheets("Foglio1")
+            Assert.Equal("OLIO EVO", foglio.Cells(6, 2).Text)
+            Assert.Equal("ROSSI MARIO", foglio.Cells(8, 2).Text)
+            Assert.Equal("12", foglio.Cells(14, 8).Text)
+            Assert.Equal("20", foglio.Cells(14, 10).Text)
+        End Using
         f.Dispose()
     End Sub
 
