@@ -115,6 +115,8 @@ Public Class AnagraficheTests
         Assert.StartsWith("01234567897     ;IT;01234567897     ;0000000042;ROSSI MARIO", riga)
         Assert.EndsWith(";072;006;", riga)
         Assert.True(man.dettagli_record(New tabella_anagrafica With {.id_anagrafica = soggetto.id_anagrafica}).esportato)
+        IO.File.Delete(nome)
+        IO.Directory.Delete(cartella)
     End Sub
 
     ''' <summary>
