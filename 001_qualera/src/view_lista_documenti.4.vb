@@ -162,7 +162,7 @@ Partial Public Class view_lista_documenti
 
     End Sub
 
-    Private Sub CaricaStatoFattureElettronicheSSdiToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles CaricaStatoFattureElettronicheSSdiToolStripMenuItem.Click
+    Private Sub CaricaStatoFattureElettronicheSSdiToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles CaricaStatoFattureElettronicheSSdiToolStripMenuItem.Click, ToolStripButton5.Click
         Me.Validate()
         Try
             Dim conta As Integer

@@ -23,13 +23,13 @@ Partial Public Class view_lista_documenti
     End Sub
 
 
-    Private Sub ComeCopiaToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ComeCopiaToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ComeCopiaToolStripMenuItem.Click
 
         Call importainformatoXml(False)
 
     End Sub
 
-    Private Sub AnnoDiEsercizioToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub AnnoDiEsercizioToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AnnoDiEsercizioToolStripMenuItem.Click
         If dtgrid.Columns(9).Visible = True Then
             dtgrid.Columns(9).Visible = False
         Else
@@ -37,7 +37,7 @@ Partial Public Class view_lista_documenti
         End If
 
     End Sub
-    Private Sub IndiciToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub IndiciToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles IndiciToolStripMenuItem.Click
         If dtgrid.Columns(0).Visible = True Then
             dtgrid.Columns(0).Visible = False
 
@@ -55,12 +55,12 @@ Partial Public Class view_lista_documenti
 
         End If
     End Sub
-    Private Sub XmlToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub XmlToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles XmlToolStripMenuItem.Click
         ' This only ever shows the XML column and never hides it.
         dtgrid.Columns(23).Visible = True
     End Sub
 
-    Private Sub VisualizzaFileAllegatoToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub VisualizzaFileAllegatoToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles VisualizzaFileAllegatoToolStripMenuItem.Click
         Try
             Dim rec_testata As New tabella_testata_documenti
             ' The record is looked up by id (column 0) and fiscal year (column 9). Hidden columns
