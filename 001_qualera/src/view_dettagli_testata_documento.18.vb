@@ -375,10 +375,15 @@ Partial Public Class view_dettagli_testata_documento
         info_testata.descrizione_magazzino = cmblistamagazzini.Text
     End Sub
 
-    'Rimuove il file allegato al documento
+    'File da allegare al documento
     Private Sub btnallegtaodoc_Click(sender As Object, e As EventArgs) Handles btnallegtaodoc.Click
-        txtallegato.Text = ""
-        info_testata.pathallegatofile = ""
+        Dim file_allegato As New OpenFileDialog
+        file_allegato.Filter = "pdf files (*.pdf)|*.pdf|All files (*.*)|*.*"
+        file_allegato.RestoreDirectory = True
+        If file_allegato.ShowDialog() = DialogResult.OK Then
+            txtallegato.Text = file_allegato.FileName
+            info_testata.pathallegatofile = file_allegato.FileName
+        End If
     End Sub
 
     Private Sub btntotcoliipeso_Click(sender As Object, e As EventArgs) Handles btntotcoliipeso.Click

@@ -342,7 +342,7 @@ Partial Public Class viewdocumentiGest
 
     End Sub
 
-    Private Sub carica_allegatipdf()
+    Private Sub carica_allegatipdf() Handles lnkcaricapdf.LinkClicked
 
         Try
 
@@ -395,7 +395,7 @@ Partial Public Class viewdocumentiGest
 
 
 
-    Private Sub aggiungi()
+    Private Sub aggiungi() Handles tlsnuovo.Click
         Try
 
             ' Existing state is torn down and fields, grids and the flag are reset before the

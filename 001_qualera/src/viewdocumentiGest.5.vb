@@ -1,7 +1,7 @@
 Imports ixtelio
 Partial Public Class viewdocumentiGest
     Inherits System.Windows.Forms.Form
-    Private Sub carica_filtri_generale()
+    Private Sub carica_filtri_generale() Handles GeneraleToolStripMenuItem.Click
         Try
             Dim frmfiltro As New viewfiltraDocumenti()
             ' The header object only carries the filter to carica_documenti, and it is destroyed
@@ -327,7 +327,7 @@ Partial Public Class viewdocumentiGest
             Me.Dispose()
         End Try
     End Sub
-    Private Sub eliminarigoDocumento()
+    Private Sub eliminarigoDocumento() Handles tlseliminarigodoc.Click
         Try
             ' CurrentCell must be set, otherwise RowIndex throws and the Catch closes the form.
             If dtgridcorpo.Rows(dtgridcorpo.CurrentCell.RowIndex).IsNewRow = False Then
@@ -371,7 +371,7 @@ Partial Public Class viewdocumentiGest
             Me.Dispose()
         End Try
     End Sub
-    Private Sub eliminarigoPagamento()
+    Private Sub eliminarigoPagamento() Handles tlseliminapag.Click
         Try
             If dtgridpag.Rows(dtgridpag.CurrentCell.RowIndex).IsNewRow = False Then
                 If dtgridpag.RowCount > 0 Then
@@ -417,7 +417,7 @@ Partial Public Class viewdocumentiGest
             Me.Dispose()
         End Try
     End Sub
-    Private Sub confornta_prezzi()
+    Private Sub confornta_prezzi() Handles tlsconfrontaprezzi.Click
         Try
             ' Column 15 of the body grid holds the article id. A comparison needs both the article
             ' and the customer.
@@ -437,7 +437,7 @@ Partial Public Class viewdocumentiGest
 
         End Try
     End Sub
-    Private Sub infodocumentoAgganciato()
+    Private Sub infodocumentoAgganciato() Handles DocumentoAgganciatoToolStripMenuItem.Click
         Try
             Dim risp As DialogResult
             Dim msg As String
