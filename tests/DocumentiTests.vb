@@ -1,0 +1,136 @@
+Imports System.Reflection
+Imports ixtelio
+Imports Xunit
+
+''' <summary>
+''' The document editor, the document list and the movement register driven through their own
+''' handlers, as the user drives them.
+''' </summary>
+Public Class DocumentiTests
+
+    Private Shared Function membro(oggetto As Object, nome As String) As Object
+        Return oggetto.GetType().GetField(nome, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).GetValue(oggetto)
+    End Function
+
+    Private Shared Function esegui(oggetto As Object, nome As String, ParamArray argomenti() As Object) As Object
+        Return oggetto.GetType().GetMethod(nome, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).Invoke(oggetto, argomenti)
+    End Function
+
+    Private Shared Function nuovo_documento(cs As String, tipo As Integer, numero As Integer) As tabella_testata_documenti
+        Dim anno As Integer = qualera.My.Settings.anno_esercizio_incorso
+        Dim man As New manager_tabella_testata_documenti(cs)
+        Dim tst As New tabella_testata_documenti With {.id_testata = man.contatore_record(anno), .anno = anno, .fk_tipodoc = tipo,
+                                                        .data_documento = Date.Today, .data_operazione = Date.Now, .numero_documento = numero}
+        Assert.True(man.inserimento_record(tst))
+        Return tst
+    End Function
+
+    <Fact>
+    Public Sub Fattura_di_vendita_con_due_righe_totali_e_iva_salvati()
+        Dim cs = TestDb.Connessione(TestDb.NuovaCopia())
+        qualera.Module1.stringa_di_connesione = cs
+        Dim tst = nuovo_documento(cs, 2, 1)
+
+        Dim f As New qualera.view_dettagli_testata_documento(tst.id_testata, tst.anno, True)
+        esegui(f, "view_dettagli_testata_documento_Load", f, EventArgs.Empty)
+        ' 10 kg at 5,00 with VAT 22% and 2 pieces at 3,50 with VAT 10%, each typed on a new line.
+        For Each rigo In {New Double() {10, 5, 22}, New Double() {2, 3.5, 10}}
+            esegui(f, "RigoToolStripMenuItem1_Click", f, EventArgs.Empty)
+            Dim r = f.DataGridView1.CurrentCell.RowIndex
+            f.DataGridView1(18, r).Value = rigo(0)
+            f.DataGridView1(19, r).Value = rigo(1)
+            f.DataGridView1(25, r).Value = rigo(2)
+            esegui(f, "DataGridView1_CellEndEdit", f.DataGridView1, New DataGridViewCellEventArgs(19, r))
+        Next
+        Assert.Equal(57.0, CDbl(f.txttotimponibile.Text))
+        Assert.Equal(11.7, CDbl(f.txttotale_iva.Text))
+        Assert.Equal(68.7, CDbl(f.txttotale_documento.Text))
+
+        esegui(f, "salva_tutto")
+        Dim letto = New manager_tabella_testata_documenti(cs).dettagli_record(New tabella_testata_documenti With {.id_testata = tst.id_testata, .anno = tst.anno})
+        Assert.Equal(68.7, letto.totale_documento, 2)
+        Assert.Equal(11.7, letto.totale_iva, 2)
+        Assert.Equal(2, New manager_tabella_righe_documenti(cs).elenco_record(New tabella_righe_documenti With {.fk_testata = tst.id_testata, .anno = tst.anno}).Count)
+        f.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub Elenco_documenti_filtrato_per_tipo()
+        Dim cs = TestDb.Connessione(TestDb.NuovaCopia())
+        qualera.Module1.stringa_di_connesione = cs
+        nuovo_documento(cs, 2, 1)
+        nuovo_documento(cs, 6, 1)
+
+        Dim lista As New qualera.view_lista_documenti
+        esegui(lista, "view_lista_documenti_Load", lista, EventArgs.Empty)
+        For i = 0 To lista.cmbtipodoc.Items.Count - 1
+            If lista.cmbtipodoc.Items(i).value = 6 Then lista.cmbtipodoc.SelectedIndex = i
+        Next
+        esegui(lista, "btnfiltra_Click", lista.btnfiltra, EventArgs.Empty)
+
+        Assert.Equal(1, lista.dtgrid.RowCount)
+        Assert.Equal("Documento di trasporto", CStr(lista.dtgrid.Item(2, 0).Value))
+        lista.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub Registro_movimenti_filtrato_per_trasportatore_scelto()
+        Dim cs = TestDb.Connessione(TestDb.NuovaCopia())
+        qualera.Module1.stringa_di_connesione = cs
+        Dim anno As Integer = qualera.My.Settings.anno_esercizio_incorso
+        Dim anagrafica As New manager_tabella_anagrafica(cs)
+        Dim vettore As New tabella_anagrafica With {.codice = "T1", .denominazione = "TRASPORTI VERDI", .trasportatore = True}
+        vettore.id_anagrafica = anagrafica.contatore_record()
+        Assert.True(anagrafica.inserimento_record(vettore))
+        Dim deposito = New manager_tabella_magazzini(cs).record_predefinito()
+        Dim movimenti As New manager_tabella_movimenti_magazzino(cs)
+        For Each trasportatore In {0, vettore.id_anagrafica}
+            Dim carico As New tabella_movimenti_magazzino With {.id_magazzino = movimenti.contatore_record(anno), .anno = anno, .carico = 100,
+                                                               .data_operazione = Date.Now, .fk_magazzino = deposito.id_magazzino, .fk_trasportatore = trasportatore}
+            Assert.True(movimenti.inserimento_record(Nothing, carico))
+        Next
+
+        Dim registro As New qualera.view_lista_movimenti_magazzino
+        esegui(registro, "view_lista_magazzino_Load", registro, EventArgs.Empty)
+        Assert.Equal(2, registro.dtgrid.RowCount)
+
+        ' While the carrier search waits on ShowDialog, the user looks the carrier up and double-clicks it.
+        Dim utente As New Timer With {.Interval = 200}
+        Dim attese As Integer = 0
+        AddHandler utente.Tick,
+            Sub()
+                attese += 1
+                For Each f As Form In Application.OpenForms
+                    Dim scelta = TryCast(f, qualera.view_lista_anagrafica)
+                    If scelta Is Nothing Then Continue For
+                    utente.Stop()
+                    scelta.rbentrambi.Checked = True
+                    scelta.rbdenominazione.Checked = True
+                    scelta.rbcontengono.Checked = True
+                    scelta.txtcerca.Text = "VERDI"
+                    esegui(scelta, "carica_anagrafica")
+                    If scelta.dtgrid.RowCount > 0 Then
+                        scelta.dtgrid.CurrentCell = scelta.dtgrid.Item(1, 0)
+                        esegui(scelta, "dtgrid_CellDoubleClick", scelta.dtgrid, New DataGridViewCellEventArgs(1, 0))
+                    End If
+                    If scelta.DialogResult <> DialogResult.OK Then scelta.DialogResult = DialogResult.Cancel
+                    Exit For
+                Next
+                If attese > 50 Then utente.Stop()
+            End Sub
+        utente.Start()
+        esegui(registro, "Button3_Click", registro.Button3, EventArgs.Empty)
+        utente.Dispose()
+        Assert.Equal("TRASPORTI VERDI", registro.txttrasp.Text)
+
+        ' Filtra runs filtra_movimenti once the filter tab is shown.
+        esegui(registro, "filtra_movimenti")
+        Assert.Equal(1, registro.dtgrid.RowCount)
+        ' Clearing the carrier lists both movements again.
+        esegui(registro, "Button10_Click", registro.Button10, EventArgs.Empty)
+        esegui(registro, "filtra_movimenti")
+        Assert.Equal(2, registro.dtgrid.RowCount)
+        registro.Dispose()
+    End Sub
+
+End Class
