@@ -82,11 +82,16 @@ Public Class DocumentiTests
         Dim vettore As New tabella_anagrafica With {.codice = "T1", .denominazione = "TRASPORTI VERDI", .trasportatore = True}
         vettore.id_anagrafica = anagrafica.contatore_record()
         Assert.True(anagrafica.inserimento_record(vettore))
+        Dim articoli As New manager_tabella_articoli(cs)
+        Dim olio As New tabella_articoli With {.codice = "OL1", .descrizione = "OLIO EVO", .fk_idiva = 1}
+        olio.id_prodotto = articoli.contatore_record()
+        Assert.True(articoli.inserimento_record(olio))
         Dim deposito = New manager_tabella_magazzini(cs).record_predefinito()
         Dim movimenti As New manager_tabella_movimenti_magazzino(cs)
         For Each trasportatore In {0, vettore.id_anagrafica}
             Dim carico As New tabella_movimenti_magazzino With {.id_magazzino = movimenti.contatore_record(anno), .anno = anno, .carico = 100,
-                                                               .data_operazione = Date.Now, .fk_magazzino = deposito.id_magazzino, .fk_trasportatore = trasportatore}
+                                                               .data_operazione = Date.Now, .fk_magazzino = deposito.id_magazzino, .fk_articolo = olio.id_prodotto,
+                                                               .fk_trasportatore = trasportatore}
             Assert.True(movimenti.inserimento_record(Nothing, carico))
         Next
 
