@@ -941,13 +941,14 @@ CREATE TABLE regoleoliosfuso (
   fknomeclatore2 INTEGER
 );
 
--- 002/database.vb
+-- 002/database.vb (iva: TEXT there, but every writer binds a Double and every reader takes a Double;
+-- a number kept as text would read back in the it-IT culture as another number, so it is DOUBLE here)
 CREATE TABLE riepilogo_iva_documenti (
   fk_testata INTEGER,
   fk_iva INTEGER,
   codice_iva TEXT COLLATE NOCASE,
   descrizione_iva TEXT COLLATE NOCASE,
-  iva TEXT COLLATE NOCASE,
+  iva DOUBLE,
   totale_imponibile DOUBLE,
   totale_imposta DOUBLE,
   anno INTEGER
