@@ -33,13 +33,15 @@ Public Class DocumentiTests
 
         Dim f As New qualera.view_dettagli_testata_documento(tst.id_testata, tst.anno, True)
         esegui(f, "view_dettagli_testata_documento_Load", f, EventArgs.Empty)
-        ' 10 kg at 5,00 with VAT 22% and 2 pieces at 3,50 with VAT 10%, each typed on a new line.
-        For Each rigo In {New Double() {10, 5, 22}, New Double() {2, 3.5, 10}}
+        ' 10 kg at 5,00 with VAT 22% (rate id 1) and 2 pieces at 3,50 with VAT 10% (rate id 2), each
+        ' typed on a new line.
+        For Each rigo In {New Double() {10, 5, 1, 22}, New Double() {2, 3.5, 2, 10}}
             esegui(f, "RigoToolStripMenuItem1_Click", f, EventArgs.Empty)
             Dim r = f.DataGridView1.CurrentCell.RowIndex
             f.DataGridView1(18, r).Value = rigo(0)
             f.DataGridView1(19, r).Value = rigo(1)
-            f.DataGridView1(25, r).Value = rigo(2)
+            f.DataGridView1(24, r).Value = CInt(rigo(2))
+            f.DataGridView1(25, r).Value = rigo(3)
             esegui(f, "DataGridView1_CellEndEdit", f.DataGridView1, New DataGridViewCellEventArgs(19, r))
         Next
         Assert.Equal(57.0, CDbl(f.txttotimponibile.Text))
