@@ -141,6 +141,55 @@ Partial Public Class viewdocumentiGest
             MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
         End Try
     End Sub
+    'File xml (FatturaPA) delle fatture spuntate, nella cartella scelta, con il nome già assegnato o il successivo della numerazione aziendale
+    Private Sub GeneraFileXmlToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles GeneraFileXmlToolStripMenuItem.Click
+        Try
+            Me.Validate()
+            Dim spuntati As New List(Of Integer)
+            For i = 0 To dtgrid.RowCount - 1
+                If dtgrid.Item(0, i).Value = True Then spuntati.Add(i)
+            Next
+            If spuntati.Count = 0 Then
+                MsgBox("Spuntare le fatture da esportare", MsgBoxStyle.Exclamation, "DrateZo")
+                Exit Sub
+            End If
+            Dim cartella As New FolderBrowserDialog
+            If cartella.ShowDialog() <> Windows.Forms.DialogResult.OK Then Exit Sub
+            Dim azienda As New tabella_azienda
+            azienda.id_azienda = 1
+            Dim mng_azienda As New manager_tabella_azienda(stringa_di_connesione)
+            azienda = mng_azienda.dettagli_record(azienda)
+            Dim mng_testata As New manager_tabella_testata_documenti(stringa_di_connesione)
+            Me.Cursor = Cursors.WaitCursor
+            For Each r In spuntati
+                Dim tst As New tabella_testata_documenti
+                tst.id_testata = dtgrid.Item(1, r).Value
+                tst.anno = dtgrid.Item(2, r).Value
+                tst = mng_testata.dettagli_record(tst)
+                If IsNothing(tst) Then Continue For
+                Dim nuovo As Boolean = (tst.nome_fattura_elettronica = "")
+                If nuovo Then
+                    azienda.numerazione_fattura_elettronica += 1
+                    If azienda.lettera_numero_fattura_elettronica = "" Then
+                        tst.nome_fattura_elettronica = "IT" & azienda.partita_iva & "_" & azienda.numerazione_fattura_elettronica.ToString("00000") & ".xml"
+                    Else
+                        tst.nome_fattura_elettronica = "IT" & azienda.partita_iva & "_" & azienda.numerazione_fattura_elettronica.ToString("0000") & azienda.lettera_numero_fattura_elettronica & ".xml"
+                    End If
+                End If
+                If stampa_fattura_elettronica1(tst.id_testata, tst.anno, tst.nome_fattura_elettronica, cartella.SelectedPath, azienda.numerazione_fattura_elettronica, tst.pathallegatofilefe) = True Then
+                    mng_testata.aggiornamento_record_file_fattura_elettronica(tst)
+                    If nuovo Then mng_azienda.aggiornamento_record(azienda)
+                ElseIf nuovo Then
+                    azienda.numerazione_fattura_elettronica -= 1
+                End If
+            Next
+            Me.Cursor = Cursors.Default
+            MsgBox("Fatture elettroniche esportate", MsgBoxStyle.Information, "Fatture elettroniche")
+        Catch ex As Exception
+            Me.Cursor = Cursors.Default
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
+        End Try
+    End Sub
 #End Region
 
 #Region "DETTAGLIO DOCUMENTO"
@@ -604,6 +653,48 @@ Partial Public Class viewdocumentiGest
         infoTestatadocumento.percentuale_iva_cassa = infoivacassa.iva
         txtaliquotacassa.Text = infoivacassa.codice_iva
         calcola_totale()
+    End Sub
+
+    'Indirizzo aggiuntivo del soggetto scelto dalla sua lista; Nothing se annullato
+    Private Function indirizzo_scelto() As model_altriindirizzi
+        If infoTestatadocumento.fk_anagrafica = 0 Then
+            MsgBox("Specificare prima il soggetto", MsgBoxStyle.Exclamation, "DrateZo")
+            Return Nothing
+        End If
+        Dim info As model_altriindirizzi = Nothing
+        Dim vista As New view_lista_indirizzi_aggiuntivi(infoTestatadocumento.fk_anagrafica)
+        If vista.ShowDialog() = Windows.Forms.DialogResult.OK Then
+            info = New model_altriindirizzi
+            info.id_indirizzo_aggiuntivo = vista.dtgrid.Item(0, vista.dtgrid.CurrentCell.RowIndex).Value
+            avvia_connesione_database()
+            info = mng.dettagli_record_tabella_altriindirizzi(info)
+            avvia_chiusura_connesione_database()
+        End If
+        vista.Close()
+        Return info
+    End Function
+
+    Private Sub lnkdestinazione_LinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles lnkdestinazione.LinkClicked
+        infodestinazioni = indirizzo_scelto()
+        If IsNothing(infodestinazioni) Then Exit Sub
+        With infoTestatadocumento
+            .fk_destinazione = infodestinazioni.id_indirizzo_aggiuntivo
+            .denominazione_dest = infodestinazioni.denominazione
+            .indirizzo_dest = infodestinazioni.indirizzo
+            .cap_dest = infodestinazioni.cap
+            .citta_dest = infodestinazioni.citta
+            .prov_dest = infodestinazioni.prov
+            txtdestinazionemerce.Text = .denominazione_dest & ControlChars.NewLine & .indirizzo_dest & ControlChars.NewLine & .cap_dest & " " & .citta_dest & " " & .prov_dest
+        End With
+    End Sub
+
+    Private Sub lnkdestinazioneagg_LinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles lnkdestinazioneagg.LinkClicked
+        Dim info As model_altriindirizzi = indirizzo_scelto()
+        If IsNothing(info) Then Exit Sub
+        infoTestatadocumento.fk_destinazione1 = info.id_indirizzo_aggiuntivo
+        ' The second destination is kept as text (nazione_destinazione), as setta_campi shows it.
+        infoTestatadocumento.nazione_destinazione = info.denominazione & ControlChars.NewLine & info.indirizzo & ControlChars.NewLine & info.cap & " " & info.citta & " " & info.prov
+        txtdestaggiuntiva.Text = infoTestatadocumento.nazione_destinazione
     End Sub
 
     Private Sub lnkdataora_LinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles lnkdataora.LinkClicked
