@@ -586,7 +586,7 @@ Partial Public Class view_lista_documenti
     End Sub
 
 #Region "INVIO DIRETTO O ATTACCATO AD UN INVIO POSTA OUTLOOK"
-    Private Sub DocumentiToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DocumentiToolStripMenuItem.Click, ToolStripButton7.Click
+    Private Sub DocumentiToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DocumentiToolStripMenuItem.Click
         Me.Validate()
 
         Dim numero_record_da_inviare As Integer = 0

@@ -241,8 +241,19 @@ Partial Public Class view_lista_documenti
         Next
     End Sub
 
-    Private Sub StampaSenzaUtileToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles StampaSenzaUtileToolStripMenuItem.Click, ToolStripButton1.Click
+    Private Sub StampaSenzaUtileToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles StampaSenzaUtileToolStripMenuItem.Click
         stampa_documenti(lststampa, False, "")
+    End Sub
+
+    ' The split buttons: the arrow only opens the menu, the button part runs the plain choice.
+    Private Sub ToolStripButton1_Click(sender As Object, e As EventArgs) Handles ToolStripButton1.Click
+        If ToolStripButton1.DropDown.Visible Then Exit Sub
+        StampaSenzaUtileToolStripMenuItem.PerformClick()
+    End Sub
+
+    Private Sub ToolStripButton7_Click(sender As Object, e As EventArgs) Handles ToolStripButton7.Click
+        If ToolStripButton7.DropDown.Visible Then Exit Sub
+        DocumentiToolStripMenuItem.PerformClick()
     End Sub
 
     Private Sub StampaConUtileToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles StampaConUtileToolStripMenuItem.Click
