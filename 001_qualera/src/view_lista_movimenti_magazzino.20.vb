@@ -325,10 +325,16 @@ Partial Public Class view_lista_movimenti_magazzino
                 pacchetto.Save()
             End Using
             Me.Cursor = Cursors.Default
-            Process.Start(nome_file)
         Catch ex As Exception
             Me.Cursor = Cursors.Default
             MsgBox(ex.Message & vbNewLine & nome_file, MsgBoxStyle.Critical, "DrateZo")
+            Exit Sub
+        End Try
+        ' The sheet opens in the program the system gives to .xlsx files; without one its path is shown.
+        Try
+            Process.Start(nome_file)
+        Catch ex As Exception
+            MsgBox("File esportato: " & nome_file, MsgBoxStyle.Information, "DrateZo")
         End Try
     End Sub
 

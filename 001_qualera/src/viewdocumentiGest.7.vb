@@ -329,7 +329,8 @@ Partial Public Class viewdocumentiGest
                 esegui_comando_testata_documento()
             End If
             esegui_comando_righe_documento()
-            If dtgridpag.RowCount = 0 Then crea_scadenziario_pagamento()
+            ' A document saved without instalments gets the schedule of its payment type.
+            If dtgridpag.Rows.Cast(Of DataGridViewRow)().All(Function(x) x.IsNewRow) Then crea_scadenziario_pagamento()
             esegui_comando_righe_pagamento()
             For Each doc In documentiDaTrasformare
                 doc.fkrifdoc = infoTestatadocumento.id_testata
