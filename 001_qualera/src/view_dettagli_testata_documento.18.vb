@@ -151,6 +151,10 @@ Partial Public Class view_dettagli_testata_documento
                         For c As Integer = 1 To DataGridView1.ColumnCount - 1
                             DataGridView1(c, n).Value = DataGridView1(c, r).Value
                         Next
+                        ' A new line of its own: no delivery-note link, its own barcode.
+                        DataGridView1(42, n).Value = 0
+                        DataGridView1(43, n).Value = 0
+                        DataGridView1(44, n).Value = 0
                         DataGridView1(2, n).Value = ""
                         If Not IsNothing(lista_taglie_colori) Then
                             For Each tc In lista_taglie_colori
