@@ -140,4 +140,26 @@ Public Class DocumentiTests
         registro.Dispose()
     End Sub
 
+    <Fact>
+    Public Sub Gestione_documenti_apre_il_documento_scelto_nell_elenco()
+        Dim cs = TestDb.Connessione(TestDb.NuovaCopia())
+        qualera.Module1.stringa_di_connesione = cs
+        nuovo_documento(cs, 2, 7)
+
+        Dim gestione As New qualera.viewdocumentiGest
+        ' The period the Generale filter proposes: the whole current year.
+        Dim filtro As New qualera.model_testata_documento With {.dal = New Date(Date.Today.Year, 1, 1), .al = New Date(Date.Today.Year, 12, 31)}
+        gestione.GetType().GetField("infoTestatadocumento", BindingFlags.Instance Or BindingFlags.NonPublic).SetValue(gestione, filtro)
+        esegui(gestione, "carica_documenti")
+        Assert.Equal(1, gestione.dtgrid.RowCount)
+        gestione.dtgrid.CurrentCell = gestione.dtgrid.Item(1, 0)
+        esegui(gestione, "tlsdettagli_Click", gestione.tlsdettagli, EventArgs.Empty)
+
+        Assert.Equal("7", gestione.txtnum.Text)
+        ' An opened document is updated, not inserted again.
+        Assert.False(gestione.tlsinserisci.Available)
+        Assert.True(gestione.tlsmodifica.Available)
+        gestione.Dispose()
+    End Sub
+
 End Class
