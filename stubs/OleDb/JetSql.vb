@@ -125,9 +125,12 @@ Namespace Global.System.Data.OleDb
                 nomi = New List(Of String)(nomi)
             End SyncLock
             Dim tr = If(cmd.Transaction, cn.TransazioneAttiva)
+            ' Another connection may hold the file's transaction: run inside it, as Jet would let it write.
+            If tr Is Nothing Then tr = cn.TransazioneAltrui()
+            Dim sq = If(tr IsNot Nothing AndAlso tr.Connection IsNot Nothing, tr.SqliteConnessione, cn.Sqlite)
             Dim j = Traduci(sql, nomi)
             Do
-                Dim sc As New SqliteCommand(j.Testo, cn.Sqlite)
+                Dim sc As New SqliteCommand(j.Testo, sq)
                 If tr IsNot Nothing AndAlso tr.Sqlite IsNot Nothing Then sc.Transaction = tr.Sqlite
                 Try
                     Lega(sc, cmd.Parameters, j.Segnaposti)

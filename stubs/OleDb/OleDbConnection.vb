@@ -21,6 +21,32 @@ Namespace Global.System.Data.OleDb
         Friend TransazioneAttiva As OleDbTransaction
         ' Set once a statement that may write has run on this connection.
         Friend Scritto As Boolean
+        ' The open transaction of each database file in this process. Jet lets another connection
+        ' write beside it (it locks pages, not the file); SQLite has one writer per file, so a
+        ' command on a connection without a transaction of its own runs inside that one.
+        Private Shared ReadOnly Transazioni As New Dictionary(Of String, OleDbTransaction)(StringComparer.Ordinal)
+
+        Friend ReadOnly Property Chiave As String
+            Get
+                Return IO.Path.GetFullPath(JetSql.PercorsoDa(_stringa))
+            End Get
+        End Property
+
+        ''' <summary>The open transaction of another connection on the same file, if any.</summary>
+        Friend Function TransazioneAltrui() As OleDbTransaction
+            SyncLock Transazioni
+                Dim t As OleDbTransaction = Nothing
+                If Transazioni.TryGetValue(Chiave, t) AndAlso t.Connection IsNot Nothing AndAlso t.Connection IsNot Me Then Return t
+            End SyncLock
+            Return Nothing
+        End Function
+
+        Friend Shared Sub TogliTransazione(t As OleDbTransaction, chiave As String)
+            SyncLock Transazioni
+                Dim registrata As OleDbTransaction = Nothing
+                If Transazioni.TryGetValue(chiave, registrata) AndAlso registrata Is t Then Transazioni.Remove(chiave)
+            End SyncLock
+        End Sub
 
         Shared Sub New()
             JetSql.RegistraFunzioni()
@@ -128,8 +154,17 @@ Namespace Global.System.Data.OleDb
             End If
             ' A deferred BEGIN: the write lock is taken at the first write, so a second
             ' connection may still read (Jet's ReadUncommitted is served the same way).
+            Dim altra = TransazioneAltrui()
+            If altra IsNot Nothing Then
+                ' Another connection holds the file's transaction: this one is a savepoint inside it.
+                TransazioneAttiva = New OleDbTransaction(Me, altra, isolationLevel)
+                Return TransazioneAttiva
+            End If
             Dim t As New OleDbTransaction(Me, _sq.BeginTransaction(IsolationLevel.ReadCommitted), isolationLevel)
             TransazioneAttiva = t
+            SyncLock Transazioni
+                If Not Transazioni.ContainsKey(Chiave) Then Transazioni(Chiave) = t
+            End SyncLock
             Return t
         End Function
 
@@ -149,6 +184,10 @@ Namespace Global.System.Data.OleDb
         Private _cn As OleDbConnection
         Private _tr As SqliteTransaction
         Private ReadOnly _livello As IsolationLevel
+        ' A transaction begun beside another connection's open one is a savepoint inside it.
+        Private _ospite As OleDbTransaction
+        Private _punto As String
+        Private Shared _punti As Integer
 
         Friend Sub New(cn As OleDbConnection, tr As SqliteTransaction, livello As IsolationLevel)
             _cn = cn
@@ -156,9 +195,33 @@ Namespace Global.System.Data.OleDb
             _livello = livello
         End Sub
 
+        Friend Sub New(cn As OleDbConnection, ospite As OleDbTransaction, livello As IsolationLevel)
+            _cn = cn
+            _ospite = ospite
+            _livello = livello
+            _punti += 1
+            _punto = "jet_" & _punti
+            Punto("SAVEPOINT " & _punto)
+        End Sub
+
+        Private Sub Punto(sql As String)
+            Using c As New SqliteCommand(sql, _ospite.SqliteConnessione)
+                c.ExecuteNonQuery()
+            End Using
+        End Sub
+
         Friend ReadOnly Property Sqlite As SqliteTransaction
             Get
+                If _ospite IsNot Nothing Then Return _ospite.Sqlite
                 Return _tr
+            End Get
+        End Property
+
+        ''' <summary>The SQLite connection the transaction's commands run on.</summary>
+        Friend ReadOnly Property SqliteConnessione As SqliteConnection
+            Get
+                If _ospite IsNot Nothing Then Return _ospite.SqliteConnessione
+                Return _cn.Sqlite
             End Get
         End Property
 
@@ -181,35 +244,43 @@ Namespace Global.System.Data.OleDb
         End Property
 
         Private Sub Verifica()
-            If _tr Is Nothing Then
+            If _tr Is Nothing AndAlso _punto Is Nothing Then
                 Throw New InvalidOperationException("This OleDbTransaction has completed; it is no longer usable.")
             End If
         End Sub
 
         Public Overrides Sub Commit()
             Verifica()
-            _tr.Commit()
+            If _punto IsNot Nothing Then Punto("RELEASE " & _punto) Else _tr.Commit()
             Fine()
         End Sub
 
         Public Overrides Sub Rollback()
             Verifica()
             Try
-                _tr.Rollback()
+                If _punto IsNot Nothing Then
+                    Punto("ROLLBACK TO " & _punto)
+                    Punto("RELEASE " & _punto)
+                Else
+                    _tr.Rollback()
+                End If
             Finally
                 Fine()
             End Try
         End Sub
 
         Private Sub Fine()
-            _tr.Dispose()
+            If _tr IsNot Nothing Then _tr.Dispose()
             _tr = Nothing
+            _punto = Nothing
+            _ospite = Nothing
+            If _cn IsNot Nothing Then OleDbConnection.TogliTransazione(Me, _cn.Chiave)
             If _cn IsNot Nothing AndAlso _cn.TransazioneAttiva Is Me Then _cn.TransazioneAttiva = Nothing
             _cn = Nothing
         End Sub
 
         Protected Overrides Sub Dispose(disposing As Boolean)
-            If disposing AndAlso _tr IsNot Nothing Then
+            If disposing AndAlso (_tr IsNot Nothing OrElse _punto IsNot Nothing) Then
                 Try
                     Rollback()
                 Catch
