@@ -31,6 +31,11 @@ Public Class ContabilitaTests
         Return doc
     End Function
 
+    ''' <summary>Runs a form's own private handler, as the control it Handles would.</summary>
+    Private Shared Sub esegui(oggetto As Object, nome As String, ParamArray argomenti() As Object)
+        oggetto.GetType().GetMethod(nome, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance Or Reflection.BindingFlags.Public).Invoke(oggetto, argomenti)
+    End Sub
+
     <Fact>
     Public Sub Fatturato_mensile_mostra_due_fatture_in_mesi_diversi()
         Dim cs = nuovo_db()
@@ -50,6 +55,41 @@ Public Class ContabilitaTests
         Assert.True(f.Chart1.Visible)
         Assert.Empty(Dialoghi.Messaggi)
         f.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub Pagamento_registrato_e_poi_segnato_saldato_e_incassato()
+        Dim cs = nuovo_db()
+        qualera.My.MySettings.Default.anno_esercizio_incorso = 2024
+        Dim dettagli As New qualera.view_dettagli_scadenziario_pagamenti
+        dettagli.Show()
+        dettagli.txtdatadocumento.Text = "10/12/2024"
+        dettagli.txtds.Text = "Affitto locale"
+        dettagli.txtentrate.Text = "150,5"
+        dettagli.btnsalva.PerformClick()
+        Assert.Contains(Dialoghi.Messaggi, Function(m) m.Contains("Inserimento avvenuto con successo"))
+
+        ' The list the details form searches with (it hands the list its filter), on the period of the due date: Tutti, then the paid box and the collection date of the row.
+        Dim lista = CType(dettagli.GetType().GetField("view_lst", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(dettagli), qualera.view_lista_scadenziario_pagamenti)
+        lista.Show()
+        lista.txtdal.Value = New Date(2024, 12, 1)
+        lista.txtal.Value = New Date(2024, 12, 31)
+        esegui(lista, "LinkLabel1_LinkClicked", lista.LinkLabel1, Nothing)
+        Assert.Equal(1, lista.dtgridpag.RowCount)
+        Assert.Contains("Affitto locale", CStr(lista.dtgridpag.Item(5, 0).Value))
+        Assert.Equal(150.5, CDbl(lista.dtgridpag.Item(11, 0).Value))
+        lista.dtgridpag.Item(12, 0).Value = True
+        esegui(lista, "dtgridpag_CellEndEdit", lista.dtgridpag, New DataGridViewCellEventArgs(12, 0))
+        lista.dtgridpag.Item(2, 0).Value = "15/12/2024"
+        esegui(lista, "dtgridpag_CellEndEdit", lista.dtgridpag, New DataGridViewCellEventArgs(2, 0))
+        dettagli.Close()
+
+        Dim man As New manager_tabella_riepilogo_scadenza_pagamento_documenti(cs)
+        Dim letto = man.elenco_record("01/12/2024", "31/12/2024", New tabella_riepilogo_scadenza_pagamenti_documenti, manager_tabella_riepilogo_scadenza_pagamento_documenti.voci.saldati, True)
+        Assert.Equal(1, letto.Count)
+        Assert.Equal(150.5, letto(0).acconto)
+        Assert.Equal(New Date(2024, 12, 15), CDate(letto(0).data_incasso))
+        Assert.DoesNotContain(Dialoghi.Messaggi, Function(m) m.Contains("Aggiornamento record"))
     End Sub
 
 End Class

@@ -796,7 +796,7 @@ Public Class view_dettagli_scadenziario_pagamenti
     End Sub
 
 
-    Private Sub txtdatadocumento_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub txtdatadocumento_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtdatadocumento.KeyDown
         If e.KeyCode = Keys.F1 Then
             Try
                 Dim finestra As New view_calendario
