@@ -92,4 +92,38 @@ Public Class ContabilitaTests
         Assert.DoesNotContain(Dialoghi.Messaggi, Function(m) m.Contains("Aggiornamento record"))
     End Sub
 
+    <Fact>
+    Public Sub Pedane_di_un_documento_sommate_per_tipo()
+        Dim cs = nuovo_db()
+        Assert.True(New manager_tabella_pedane(cs).inserimento_record(New tabella_pedane With {.id = 1, .descrizione = "EPAL 80x120"}))
+        ' A delivery note with two lines on the same pallet type, saved as the document screen saves it.
+        Dim testata As New qualera.model_testata_documento With {.id_testata = 1, .anno = 2024, .fk_tipodoc = 6, .data_documento = New Date(2024, 5, 20),
+            .data_operazione = New Date(2024, 5, 20), .numero_documento = 4, .denominazione = "OLEIFICIO SUD", .totale_documento = 900}
+        Dim mng As New qualera.manager_bancadati
+        Assert.True(mng.apri_connessione())
+        Assert.True(mng.inizia_transazione())
+        Assert.True(mng.inserimento_record_tabella_testataDocumento(testata))
+        For riga = 1 To 2
+            Assert.True(mng.inserimento_record_tabella_righeDocumento(New qualera.model_righeDocumenti With {.fk_testata = 1, .anno = 2024, .id_riga = riga,
+                .descrizione_articolo = "Olio in latta", .fk_pedana = 1, .pedane = riga + 1}))
+        Next
+        Assert.True(mng.conferma_transazione())
+        mng.chiudi_connessione()
+        Dialoghi.Messaggi.Clear()
+
+        Dim f As New qualera.view_lista_tipo_pedane
+        f.Show()
+        f.txtdal.Text = "01/05/2024"
+        f.txtal.Text = "31/05/2024"
+        f.btnfiltra.PerformClick()
+
+        Assert.Equal(1, f.dtgrid.RowCount)
+        Assert.Equal(4, CInt(f.dtgrid.Item(4, 0).Value))
+        Assert.Contains("Tipo pedana: EPAL 80x120", CStr(f.dtgrid.Item(6, 0).Value))
+        Assert.Equal(5.0, CDbl(f.dtgrid.Item(10, 0).Value))
+        Assert.Equal("Totale pedane 5", f.lbltot.Text)
+        Assert.Empty(Dialoghi.Messaggi)
+        f.Dispose()
+    End Sub
+
 End Class
