@@ -126,4 +126,34 @@ Public Class ContabilitaTests
         f.Dispose()
     End Sub
 
+    <Fact>
+    Public Sub Corrispettivi_di_due_giorni_danno_lordo_e_netto()
+        nuovo_db()
+        qualera.My.MySettings.Default.anno_esercizio_incorso = 2024
+        Dim f As New qualera.view_dettagli_corrispettivi
+        f.Show()
+        f.txtdata.Text = "02/09/2024"
+        f.txtimporto.Text = "100"
+        f.txtentrate.Text = "100"
+        f.btnsalva.PerformClick()
+        f.btnnuovo.PerformClick()
+        f.txtdata.Text = "03/09/2024"
+        f.txtuscite.Text = "30,5"
+        f.btnsalva.PerformClick()
+        f.Dispose()
+
+        Dim lista As New qualera.view_lista_corrispettivi
+        lista.Show()
+        lista.txtdal.Text = "01/09/2024"
+        lista.txtal.Text = "30/09/2024"
+        lista.btnfiltra.PerformClick()
+
+        Assert.Equal(2, lista.dtgrid.RowCount)
+        Assert.Equal(New Date(2024, 9, 2), CDate(lista.dtgrid.Item(1, 0).Value))
+        Assert.Equal("Corrispettivi= " & 100.ToString("N2") & " Totale Lordo= " & 130.5.ToString("N2") & " Totale Netto= " & 69.5.ToString("N2"), lista.Label4.Text)
+        Assert.Equal(2, Dialoghi.Messaggi.Count)
+        Assert.All(Dialoghi.Messaggi, Sub(m) Assert.Contains("Inserimento avvenuto con successo", m))
+        lista.Dispose()
+    End Sub
+
 End Class
