@@ -156,4 +156,36 @@ Public Class ContabilitaTests
         lista.Dispose()
     End Sub
 
+    <Fact>
+    Public Sub Statistiche_righe_di_una_fattura_con_saldo_progressivo()
+        Dim cs = nuovo_db()
+        ' An invoice header, and two lines saved as viewdocumentiGest saves them (no packaging text on its lines).
+        Dim doc = documento(cs, 2, 9, New Date(2024, 6, 3), "ROSSI MARIO", 183)
+        Dim mng As New qualera.manager_bancadati
+        Assert.True(mng.apri_connessione())
+        Assert.True(mng.inizia_transazione())
+        Assert.True(mng.inserimento_record_tabella_righeDocumento(New qualera.model_righeDocumenti With {.fk_testata = doc.id_testata, .anno = 2024, .id_riga = 1, .fk_articolo = 1,
+            .descrizione_articolo = "Olio EVO 5 lt", .um = "PZ", .colli = 2, .prezzo_netto = 50, .importo_netto = 100, .imposta = 22, .importo_ivato = 122}))
+        Assert.True(mng.inserimento_record_tabella_righeDocumento(New qualera.model_righeDocumenti With {.fk_testata = doc.id_testata, .anno = 2024, .id_riga = 2, .fk_articolo = 2,
+            .descrizione_articolo = "Olio EVO 1 lt", .um = "PZ", .colli = 5, .prezzo_netto = 10, .importo_netto = 50, .imposta = 11, .importo_ivato = 61}))
+        Assert.True(mng.conferma_transazione())
+        mng.chiudi_connessione()
+
+        Dim f As New qualera.view_lista_movimenti_righe
+        f.Show()
+        f.txtdal.Value = New Date(2024, 6, 1)
+        f.txtal.Value = New Date(2024, 6, 30)
+        f.chksaldoeuro.Checked = True
+        f.tlsfiltra.PerformClick()
+
+        Assert.Equal(2, f.dtgrid.RowCount)
+        Assert.Equal("03/06/2024", f.dtgrid.Item(0, 0).Value)
+        Assert.Equal("ROSSI MARIO", f.dtgrid.Item(4, 0).Value)
+        Assert.Equal({"Olio EVO 1 lt", "Olio EVO 5 lt"}, {CStr(f.dtgrid.Item(5, 0).Value), CStr(f.dtgrid.Item(5, 1).Value)}.OrderBy(Function(d) d).ToArray())
+        Assert.Equal(183.0, CDbl(f.dtgrid.Item(15, 1).Value))
+        Assert.Equal("Totale ivato: " & FormatNumber(183, 2) & "   ", f.lbltotale.Text)
+        Assert.Empty(Dialoghi.Messaggi)
+        f.Dispose()
+    End Sub
+
 End Class

@@ -920,7 +920,7 @@ Public Class manager_tabella_righe_documenti
                             .descrizione_articolo = rd("dsart").ToString()
                         End If
 
-                        If rd("fkart1") = 0 And rd("fk_tipoimballo") > 0 And rd("descrizione_imballo") <> "" Then
+                        If rd("fkart1") = 0 And rd("fk_tipoimballo") > 0 And rd("descrizione_imballo").ToString <> "" Then
                             .descrizione_articolo = rd("descrizione_imballo").ToString
                             If IsNumeric(rd("colli")) Then
                                 If rd("colli") > 0 Then
@@ -931,7 +931,7 @@ Public Class manager_tabella_righe_documenti
                                 End If
                             End If
                         End If
-                        If rd("fkart1") > 0 And rd("dsart").ToString <> "" And rd("fk_tipoimballo") > 0 And rd("descrizione_imballo") <> "" Then
+                        If rd("fkart1") > 0 And rd("dsart").ToString <> "" And rd("fk_tipoimballo") > 0 And rd("descrizione_imballo").ToString <> "" Then
                             .descrizione_articolo = rd("dsart").ToString()
                             .descrizione_articolo = .descrizione_articolo & vbCrLf & "Imballo: " & rd("descrizione_imballo").ToString()
                         End If
