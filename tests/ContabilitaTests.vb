@@ -188,4 +188,25 @@ Public Class ContabilitaTests
         f.Dispose()
     End Sub
 
+    <Fact>
+    Public Sub Documenti_con_totali_nota_di_credito_in_negativo()
+        Dim cs = nuovo_db()
+        documento(cs, 2, 5, New Date(2024, 4, 8), "ROSSI MARIO", 122)
+        documento(cs, 8, 1, New Date(2024, 4, 20), "ROSSI MARIO", 61)
+        Dim f As New qualera.viewlistadocumenti_contotali
+        f.Show()
+        f.txtdal.Text = "01/04/2024"
+        f.txtal.Text = "30/04/2024"
+        f.btnfiltra.PerformClick()
+
+        ' Two documents and the totals row; the credit note counts against the invoice.
+        Assert.Equal(3, f.dtgrid.RowCount)
+        Assert.Equal("Voci trovate 2", f.Label9.Text)
+        Assert.Equal(-61.0, CDbl(f.dtgrid.Item(12, 1).Value))
+        Assert.Equal(61.ToString("N2"), f.dtgrid.Item(12, 2).Value)
+        Assert.Equal(50.ToString("N2"), f.dtgrid.Item(7, 2).Value)
+        Assert.Empty(Dialoghi.Messaggi)
+        f.Dispose()
+    End Sub
+
 End Class
