@@ -1,3 +1,4 @@
+Imports System.IO
 Imports ixtelio
 
 ''' <summary>
@@ -205,6 +206,73 @@ Public Class ContabilitaTests
         Assert.Equal(-61.0, CDbl(f.dtgrid.Item(12, 1).Value))
         Assert.Equal(61.ToString("N2"), f.dtgrid.Item(12, 2).Value)
         Assert.Equal(50.ToString("N2"), f.dtgrid.Item(7, 2).Value)
+        Assert.Empty(Dialoghi.Messaggi)
+        f.Dispose()
+    End Sub
+
+    ''' <summary>Runs SQL on the test database (data the program reads but this job does not write).</summary>
+    Private Shared Sub sql(cs As String, testo As String)
+        Using cn As New System.Data.OleDb.OleDbConnection(cs)
+            cn.Open()
+            Using cmd As New System.Data.OleDb.OleDbCommand(testo, cn)
+                cmd.ExecuteNonQuery()
+            End Using
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Intrastat_raggruppa_le_cessioni_e_genera_scambi_cee()
+        Dim cs = nuovo_db()
+        sql(cs, "UPDATE azienda SET partita_iva='01234567890',prov='BA' WHERE id_azienda=1")
+        sql(cs, "INSERT INTO anagrafica (id_anagrafica,denominazione,partita_iva,prov) VALUES (7,'OELMUEHLE GMBH','DE123456789','DE')")
+        sql(cs, "INSERT INTO articoli (id_prodotto,descrizione,nmcl) VALUES (3,'Olio extravergine','15091020')")
+        Dim doc = documento(cs, 2, 12, New Date(2024, 3, 14), "OELMUEHLE GMBH", 1220)
+        sql(cs, "UPDATE testata_documenti SET fk_anagrafica=7 WHERE id_testata=" & doc.id_testata)
+        Dim mng As New qualera.manager_bancadati
+        Assert.True(mng.apri_connessione())
+        Assert.True(mng.inizia_transazione())
+        Assert.True(mng.inserimento_record_tabella_righeDocumento(New qualera.model_righeDocumenti With {.fk_testata = doc.id_testata, .anno = 2024, .id_riga = 1,
+            .fk_articolo = 3, .descrizione_articolo = "Olio extravergine", .um = "KG", .peso_netto = 91.6, .importo_netto = 1000}))
+        Assert.True(mng.conferma_transazione())
+        mng.chiudi_connessione()
+
+        Dim f As New qualera.view_lista_intrastat
+        f.Show()
+        f.txtdal.Text = "01/03/2024"
+        f.txtal.Text = "31/03/2024"
+        f.chkraggruppa.Checked = True
+        esegui(f, "chkraggruppa_Click", f.chkraggruppa, EventArgs.Empty)
+        f.btnfiltra.PerformClick()
+        Assert.Equal(1, f.dtgrid_rag.RowCount)
+        Assert.Equal("DE123456789", f.dtgrid_rag.Item(1, 0).Value)
+        Assert.Equal("15091020", f.dtgrid_rag.Item(4, 0).Value)
+        Assert.Equal(1000, CInt(f.dtgrid_rag.Item(6, 0).Value))
+
+        ' "Genera file": the folder chosen in the folder dialog receives scambi.cee (the code joins it with "\", which under
+        ' Mono is part of the file name, as every path of the program).
+        Dim cartella = Path.Combine(Path.GetTempPath(), "intra_" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(cartella)
+        Dim scelta As New Timer With {.Interval = 200}
+        AddHandler scelta.Tick, Sub()
+                                    For Each dialogo In Application.OpenForms.Cast(Of Form)().Where(Function(d) d.GetType().Name = "DialogForm").ToList()
+                                        Dim campo = dialogo.GetType().GetFields(Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).First(Function(c) GetType(CommonDialog).IsAssignableFrom(c.FieldType))
+                                        Dim cartelle = CType(campo.GetValue(dialogo), FolderBrowserDialog)
+                                        GetType(FolderBrowserDialog).GetField("selectedPath", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(cartelle, cartella)
+                                        scelta.Stop()
+                                        dialogo.DialogResult = DialogResult.OK
+                                    Next
+                                End Sub
+        scelta.Start()
+        f.ToolStripButton1.PerformClick()
+
+        Dim righe = File.ReadAllText(cartella & "\scambi.cee").Split({vbCrLf}, StringSplitOptions.RemoveEmptyEntries)
+        Assert.Equal(2, righe.Length)
+        ' Header: company VAT number, declaration 000001, March 2024 monthly, one invoice of 1000 euro, no adjustments.
+        Assert.Equal("EUROY01234567890000001000000C24M03012345678900000000000000000010000000001000000000000000000000000000000000000000000000000000000000", righe(0))
+        ' Detail: the German customer, 1000 euro, nomenclature 15091020, 92 kg, the company's province.
+        Assert.Equal("EUROY01234567890000001100001DEDE123456789 0000000001000115091020000000009200000000000000000000000 0DEBA", righe(1))
+        Assert.Equal("1", f.txtintra.Text)
+        Assert.Equal(1, New manager_tabella_azienda(cs).dettagli_intra())
         Assert.Empty(Dialoghi.Messaggi)
         f.Dispose()
     End Sub
