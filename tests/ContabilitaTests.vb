@@ -277,4 +277,63 @@ Public Class ContabilitaTests
         f.Dispose()
     End Sub
 
+    ''' <summary>Reads one value from the test database.</summary>
+    Private Shared Function valore(cs As String, testo As String) As Object
+        Using cn As New System.Data.OleDb.OleDbConnection(cs)
+            cn.Open()
+            Using cmd As New System.Data.OleDb.OleDbCommand(testo, cn)
+                Return cmd.ExecuteScalar()
+            End Using
+        End Using
+    End Function
+
+    ''' <summary>
+    ''' A pending-fruit contract through its own form: the header saved first, then a delivery line
+    ''' (what the seller and article pickers hand over is put where they put it).
+    ''' </summary>
+    Private Shared Function contratto_fondo(cs As String) As qualera.view_dettagli_fondi_pendenti
+        qualera.My.MySettings.Default.anno_esercizio_incorso = 2024
+        sql(cs, "INSERT INTO anagrafica (id_anagrafica,denominazione) VALUES (7,'BIANCHI ANNA')")
+        Assert.True(New manager_tabella_articoli(cs).inserimento_record(New tabella_articoli With {.id_prodotto = 3, .descrizione = "Olive Coratina", .fk_idiva = 1}))
+        Dialoghi.Messaggi.Clear()
+        Dim f As New qualera.view_dettagli_fondi_pendenti
+        f.Show()
+        Dim testata = CType(f.GetType().GetField("info_testata", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f), tabella_testata_fondi)
+        testata.fksoggetto = 7
+        testata.fkarticolo = 3
+        f.txtcod.Text = "FP1"
+        f.txtdataacquisto.Text = "10/10/2024"
+        f.txtvalore.Text = "500"
+        f.btnsalva.PerformClick()
+        f.btnnuovopag.PerformClick()
+        f.dtgrid.Rows(0).SetValues("", "12/10/2024", "5", "", "10", "250", "", False, False, "", "", "", "", "", "")
+        f.btnsalva.PerformClick()
+        Return f
+    End Function
+
+    <Fact>
+    Public Sub Frutti_pendenti_contratto_e_consegna_caricano_il_magazzino()
+        Dim cs = nuovo_db()
+        Dim f = contratto_fondo(cs)
+
+        Assert.Equal({"Inserimento avvenuto con successo", "Salvataggio avvenuto con successo"}, Dialoghi.Messaggi.Select(Function(m) m.Substring(m.IndexOf(": ") + 2)).ToArray())
+        Assert.Equal("FP1", valore(cs, "SELECT contatore FROM testata_fondi1"))
+        Assert.Equal(250.0, valore(cs, "SELECT qta FROM righe_fondi1"))
+        ' The delivery is a stock load of the article in the default warehouse, for the seller, tied to the line.
+        Assert.Equal(250.0, valore(cs, "SELECT carico FROM magazzino WHERE fk_articolo=3 AND fk_anagrafica=7 AND fk_nomeclatore=-7"))
+        Assert.Equal(2.0, CDbl(f.txtpzmd.Text))
+        f.Dispose()
+
+        ' The list finds the contract with its quantity and value.
+        Dim lista As New qualera.view_lista_fondi_pendenti
+        lista.Show()
+        lista.txtdal.Text = "01/01/2024"
+        lista.txtal.Text = "31/12/2024"
+        lista.btnfiltra.PerformClick()
+        Assert.Equal(1, lista.dtgrid.RowCount)
+        Assert.Equal("FP1", lista.dtgrid.Item(2, 0).Value)
+        Assert.Contains("Totale Qta. 250", lista.Label8.Text)
+        lista.Dispose()
+    End Sub
+
 End Class

@@ -21,6 +21,12 @@ Namespace Global.System.Data.OleDb
         Friend TransazioneAttiva As OleDbTransaction
         ' Set once a statement that may write has run on this connection.
         Friend Scritto As Boolean
+        ' Jet lets another connection of the program write beside an open transaction (the managers
+        ' take their counters so while a document is being saved); SQLite has one writer. A
+        ' connection opened on a file while another holds a transaction on it works on that
+        ' transaction's SQLite connection (its own transactions nest in it).
+        Private Shared ReadOnly _inTransazione As New Dictionary(Of String, OleDbConnection)(StringComparer.Ordinal)
+        Private _prestata As Boolean
 
         Shared Sub New()
             JetSql.RegistraFunzioni()
@@ -85,6 +91,14 @@ Namespace Global.System.Data.OleDb
                 ' Jet cannot create a database by opening it.
                 Throw New Exception("Could not find file '" & percorso & "'.")
             End If
+            SyncLock _inTransazione
+                Dim aperta As OleDbConnection = Nothing
+                If _inTransazione.TryGetValue(percorso, aperta) AndAlso aperta.State = ConnectionState.Open Then
+                    _sq = aperta._sq
+                    _prestata = True
+                    Return
+                End If
+            End SyncLock
             _sq = JetSql.ApriSqlite(percorso)
         End Sub
 
@@ -96,6 +110,10 @@ Namespace Global.System.Data.OleDb
                 Catch
                 End Try
                 TransazioneAttiva = Nothing
+            End If
+            If _prestata Then
+                _sq = Nothing
+                _prestata = False
             End If
             If _sq IsNot Nothing Then
                 If Scritto Then JetSql.Riversa(_sq)
@@ -130,8 +148,20 @@ Namespace Global.System.Data.OleDb
             ' connection may still read (Jet's ReadUncommitted is served the same way).
             Dim t As New OleDbTransaction(Me, _sq.BeginTransaction(IsolationLevel.ReadCommitted), isolationLevel)
             TransazioneAttiva = t
+            If Not _prestata Then
+                SyncLock _inTransazione
+                    _inTransazione(DataSource) = Me
+                End SyncLock
+            End If
             Return t
         End Function
+
+        Friend Sub FineTransazione()
+            SyncLock _inTransazione
+                Dim aperta As OleDbConnection = Nothing
+                If _inTransazione.TryGetValue(DataSource, aperta) AndAlso aperta Is Me Then _inTransazione.Remove(DataSource)
+            End SyncLock
+        End Sub
 
         Public Shadows Function CreateCommand() As OleDbCommand
             Return New OleDbCommand("", Me)
@@ -205,6 +235,7 @@ Namespace Global.System.Data.OleDb
             _tr.Dispose()
             _tr = Nothing
             If _cn IsNot Nothing AndAlso _cn.TransazioneAttiva Is Me Then _cn.TransazioneAttiva = Nothing
+            If _cn IsNot Nothing Then _cn.FineTransazione()
             _cn = Nothing
         End Sub
 
