@@ -336,4 +336,21 @@ Public Class ContabilitaTests
         lista.Dispose()
     End Sub
 
+    <Fact>
+    Public Sub Riepilogo_frutti_pendenti_somma_casse_e_quantita_del_periodo()
+        Dim cs = nuovo_db()
+        contratto_fondo(cs).Dispose()
+
+        Dim f As New qualera.view_riepilogo_frutti_pendeti
+        f.Show()
+        f.txtdal.Text = "01/10/2024"
+        f.txtal.Text = "31/10/2024"
+        f.btnfiltra.PerformClick()
+
+        Assert.Equal(1, f.dtgrid2.RowCount)
+        Assert.Equal(New Date(2024, 10, 12), CDate(f.dtgrid2.Item(2, 0).Value))
+        Assert.Equal("Totale casse= 10 Totale Qtà= 250", f.TextBox1.Text)
+        f.Dispose()
+    End Sub
+
 End Class
