@@ -154,6 +154,21 @@ Public Class ContabilitaTests
         Assert.Equal("Corrispettivi= " & 100.ToString("N2") & " Totale Lordo= " & 130.5.ToString("N2") & " Totale Netto= " & 69.5.ToString("N2"), lista.Label4.Text)
         Assert.Equal(2, Dialoghi.Messaggi.Count)
         Assert.All(Dialoghi.Messaggi, Sub(m) Assert.Contains("Inserimento avvenuto con successo", m))
+
+        ' "Stampa": the preview gets the two takings and the totals line.
+        Dim righe_stampate As Integer = -1
+        Dim anteprima As New Timer With {.Interval = 200}
+        AddHandler anteprima.Tick, Sub()
+                                       Dim v = Application.OpenForms.OfType(Of qualera.view_anteprima)().FirstOrDefault()
+                                       If v Is Nothing Then Return
+                                       anteprima.Stop()
+                                       Dim rapporto = v.Controls.OfType(Of Microsoft.Reporting.WinForms.ReportViewer)().First().LocalReport
+                                       righe_stampate = CType(rapporto.DataSources(0).Value, DataTable).Rows.Count
+                                       v.Close()
+                                   End Sub
+        anteprima.Start()
+        lista.ToolStripButton1.PerformClick()
+        Assert.Equal(2, righe_stampate)
         lista.Dispose()
     End Sub
 
