@@ -123,6 +123,66 @@ Public Class FrantoioTests
     End Sub
 
     <Fact>
+    Public Sub Molitura_c_acquisto_scarica_le_olive_e_carica_olio_sansa_acqua_nel_recipiente()
+        Dim cs = database()
+        Dim utente = rispondi_ai_messaggi()
+        Dim olive = nuovo_articolo(cs, "Olive")
+        Dim olio = nuovo_articolo(cs, "Olio EVO")
+        Dim sansa = nuovo_articolo(cs, "Sansa")
+        Dim acqua = nuovo_articolo(cs, "Acqua di vegetazione")
+        Dim linea As New tabella_linea_lavorazione With {.descrizione = "Linea 1", .fkolive = olive.id_prodotto, .fk_olio = olio.id_prodotto,
+            .fksansa = sansa.id_prodotto, .fkacqua = acqua.id_prodotto, .resa_olio = 14, .resa_sansa = 50, .resa_acqua = 30,
+            .predefinito = True, .plafon_lavorazione = 100000}
+        linea.id_linea = New manager_tabella_linea_lavorazione(cs).contatore_record()
+        Assert.True(New manager_tabella_linea_lavorazione(cs).inserimento_record(linea))
+        Assert.True(New manager_tabella_recipienti(cs).inserimento_record(New tabella_recipienti With {.id_recipiente = 1,
+            .codice_recipiente = "S1", .fk_magazzino = 1, .capacita = 5000, .data_registrazione = Date.Today.AddDays(-10)}))
+        Dim movimenti As New manager_tabella_movimenti_magazzino(cs)
+        Dim carico As New tabella_movimenti_magazzino With {.fk_nomeclatore = -4, .fk_magazzino = 1, .fk_articolo = olive.id_prodotto,
+            .anno = Date.Today.Year, .data_operazione = Date.Today.AddDays(-1).AddHours(9), .carico = 1000, .qta_da_molire = 1000}
+        carico.id_magazzino = movimenti.contatore_record(Date.Today.Year)
+        Assert.True(movimenti.inserimento_record(Nothing, carico))
+
+        Dim form As New qualera.view_molitura_olive With {.idnomeclatore = -8}
+        esegui(form, "view_molitura_olive_Load", form, EventArgs.Empty)
+        esegui(form, "Timer1_Tick", form, EventArgs.Empty)
+        esegui(form, "btnfiltra_Click", form, EventArgs.Empty)
+        ' The container S1, as its lookup (Button6) leaves it: empty, 5000 free.
+        Dim olio_caricato = membro(form, "infcarolio")
+        olio_caricato.fk_recipiente = 1
+        olio_caricato.lottorecipiente = ""
+        form.txtdisprec.Text = "5000"
+        esegui(form, "ToolStripButton1_Click", form, EventArgs.Empty)
+
+        ' The last -8 with an unload is the olive side; the oil load points back to it.
+        Dim id_olive = movimenti.ultimo_numero_id_da_magazzino1_e_nomeclatore(Date.Today.Year, -8)
+        Dim letto_olive = movimenti.dettagli_record(New tabella_movimenti_magazzino With {.id_magazzino = id_olive, .anno = Date.Today.Year})
+        Assert.NotNull(letto_olive)
+        Assert.Equal(1000.0, letto_olive.scarico)
+        Assert.Equal(olive.id_prodotto, letto_olive.fk_articolo)
+        Dim letto_olio = movimenti.dettagli_record(New tabella_movimenti_magazzino With {.id_magazzino = letto_olive.id_operazione_precedente, .anno = Date.Today.Year})
+        Assert.Equal(140.0, letto_olio.carico)
+        Assert.Equal(1, letto_olio.fk_recipiente)
+        Dim molito = movimenti.dettagli_record(New tabella_movimenti_magazzino With {.id_magazzino = carico.id_magazzino, .anno = carico.anno})
+        Assert.True(molito.molite)
+        Assert.Equal(140.0, New manager_tabella_recipienti(cs).dettagli_giacenza_al(Date.Now.AddDays(1), 1, False).giacenza)
+        Using cn As New System.Data.OleDb.OleDbConnection(cs)
+            cn.Open()
+            Dim cmd As New System.Data.OleDb.OleDbCommand("SELECT fk_nomeclatore,carico FROM magazzino WHERE idtracciamol=@t AND fk_nomeclatore IN (-16,-17) ORDER BY fk_nomeclatore", cn)
+            cmd.Parameters.AddWithValue("@t", letto_olio.id_traccia_molitura)
+            Using rd = cmd.ExecuteReader()
+                Assert.True(rd.Read())
+                Assert.Equal(300.0, CDbl(rd("carico")))
+                Assert.True(rd.Read())
+                Assert.Equal(500.0, CDbl(rd("carico")))
+            End Using
+        End Using
+        Assert.Equal(1, New manager_tabella_nomeclatore_magazzino(cs).contatore_numero_operazione(-8) - 1)
+        utente.Dispose()
+        form.Dispose()
+    End Sub
+
+    <Fact>
     Public Sub Uscita_olive_salvata_dal_form_scarica_il_magazzino_predefinito()
         Dim cs = database()
         Dim utente = rispondi_ai_messaggi()
