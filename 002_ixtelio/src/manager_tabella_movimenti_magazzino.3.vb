@@ -47,12 +47,12 @@ Partial Public Class manager_tabella_movimenti_magazzino
                     risultato = False
                     Exit Function
                 Else
-                    ' When verifica_id returns True for this id_magazzino/anno pair, the Else
-                    ' branch shows "Indice già inserito" and stops; only a False result lets the
-                    ' insert run. Each record is checked just before its own insert. So a stop on
+                    ' verifica_id returns True when this id_magazzino/anno pair is free, and only
+                    ' then does the insert run; a taken pair shows "Indice già inserito" and
+                    ' stops. Each record is checked just before its own insert. So a stop on
                     ' a later record happens after the earlier inserts have already run in the
                     ' uncommitted transaction.
-                    If verifica_id("magazzino", "id_magazzino", "anno", objscarico_olive.id_magazzino, objscarico_olive.anno, conn, trans) = False Then
+                    If verifica_id("magazzino", "id_magazzino", "anno", objscarico_olive.id_magazzino, objscarico_olive.anno, conn, trans) = True Then
                         Dim cmd As New OleDbCommand
                         cmd.Connection = conn
 
@@ -201,7 +201,7 @@ Partial Public Class manager_tabella_movimenti_magazzino
                     risultato = False
                     Exit Function
                 Else
-                    If verifica_id("magazzino", "id_magazzino", "anno", objcarico_olio.id_magazzino, objcarico_olio.anno, conn, trans) = False Then
+                    If verifica_id("magazzino", "id_magazzino", "anno", objcarico_olio.id_magazzino, objcarico_olio.anno, conn, trans) = True Then
                         Dim cmd As New OleDbCommand
                         cmd.Connection = conn
 
@@ -334,7 +334,7 @@ Partial Public Class manager_tabella_movimenti_magazzino
                 Else
 
                     'IMPLEMENTO INSERIMENTO SANSA
-                    If verifica_id("magazzino", "id_magazzino", "anno", objcarico_sansa.id_magazzino, objcarico_sansa.anno, conn, trans) = False Then
+                    If verifica_id("magazzino", "id_magazzino", "anno", objcarico_sansa.id_magazzino, objcarico_sansa.anno, conn, trans) = True Then
                         Dim cmd As New OleDbCommand
                         cmd.Connection = conn
 
@@ -464,7 +464,7 @@ Partial Public Class manager_tabella_movimenti_magazzino
                 Else
 
                     ' IMPLEMENTO INSERIMENTO ACQUA
-                    If verifica_id("magazzino", "id_magazzino", "anno", objcarico_acqua.id_magazzino, objcarico_acqua.anno, conn, trans) = False Then
+                    If verifica_id("magazzino", "id_magazzino", "anno", objcarico_acqua.id_magazzino, objcarico_acqua.anno, conn, trans) = True Then
                         Dim cmd As New OleDbCommand
                         cmd.Connection = conn
 
