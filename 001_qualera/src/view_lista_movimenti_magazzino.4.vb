@@ -180,8 +180,8 @@ Partial Public Class view_lista_movimenti_magazzino
 
             ' The range runs from midnight on the first day to 23:59:59 on the last day, so every
             ' movement on the last day is included.
-            Dim dal_tutto As Date = txtdal.Value & " 00:00:00"
-            Dim tutto_al As Date = txtal.Value & " 23:59:59"
+            Dim dal_tutto As Date = txtdal.Value.Date & " 00:00:00"
+            Dim tutto_al As Date = txtal.Value.Date & " 23:59:59"
             listamov = manager_magazzino.elenco_record(dal_tutto, tutto_al, infmagacerca, manager_tabella_movimenti_magazzino.stato.undefined, chksian.Checked)
             ' With CheckBox3 ticked the new rows are appended to what is already in the grid. The
             ' totals and the anomaly check then cover the old rows as well.
