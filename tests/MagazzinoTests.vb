@@ -1,0 +1,276 @@
+Imports System.Reflection
+Imports ixtelio
+
+''' <summary>
+''' The warehouse jobs (containers, oil purchase and exits, transfers, declassing, losses, stock,
+''' SIAN register) driven through the forms' own handlers and the managers they call, on a fresh
+''' copy of the template database. Message boxes are answered Yes/OK as a user would.
+''' </summary>
+Public Class MagazzinoTests
+
+    Private Shared Function membro(oggetto As Object, nome As String) As Object
+        Const tutti = BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public
+        Dim campo = oggetto.GetType().GetField(nome, tutti)
+        If campo Is Nothing Then Return oggetto.GetType().GetProperty(nome, tutti).GetValue(oggetto)
+        Return campo.GetValue(oggetto)
+    End Function
+
+    Private Shared Function esegui(oggetto As Object, nome As String, ParamArray argomenti() As Object) As Object
+        Return oggetto.GetType().GetMethod(nome, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).Invoke(oggetto, argomenti)
+    End Function
+
+    ''' <summary>Answers every message box (Mono's MessageBoxForm) with Yes/OK while it runs.</summary>
+    Private Shared Function rispondi_ai_messaggi() As Timer
+        Dim utente As New Timer With {.Interval = 100}
+        AddHandler utente.Tick,
+            Sub()
+                For Each f As Form In Application.OpenForms
+                    If f.GetType().Name = "MessageBoxForm" Then
+                        f.DialogResult = DialogResult.Yes
+                        Exit For
+                    End If
+                Next
+            End Sub
+        utente.Start()
+        Return utente
+    End Function
+
+    Private Shared Function database() As String
+        Dim cs = TestDb.Connessione(TestDb.NuovaCopia())
+        qualera.Module1.stringa_di_connesione = cs
+        qualera.My.MySettings.Default.anno_esercizio_incorso = Date.Today.Year
+        Return cs
+    End Function
+
+    ''' <summary>Bulk oil (register 1, containers allowed), a tank of 5000 kg and a subject.</summary>
+    Private Shared Sub anagrafiche(cs As String)
+        Assert.True(New manager_tabella_articoli(cs).inserimento_record(New tabella_articoli With {.id_prodotto = 1,
+            .codice = "OEVO", .descrizione = "Olio extravergine sfuso", .fk_idiva = 1, .fkregistro = 1, .sian = True}))
+        Assert.True(New manager_tabella_recipienti(cs).inserimento_record(New tabella_recipienti With {.id_recipiente = 1,
+            .codice_recipiente = "S1", .fk_magazzino = 1, .capacita = 5000, .data_registrazione = Date.Today.AddDays(-30)}))
+        Assert.True(New manager_tabella_recipienti(cs).inserimento_record(New tabella_recipienti With {.id_recipiente = 2,
+            .codice_recipiente = "S2", .fk_magazzino = 1, .capacita = 5000, .data_registrazione = Date.Today.AddDays(-30)}))
+        Dim sogg As New tabella_anagrafica With {.id_anagrafica = 1, .codice = "IT001", .denominazione = "OLEIFICIO ROSSI", .fornitore = True, .cliente = True}
+        Assert.True(New manager_tabella_anagrafica(cs).inserimento_record(sogg))
+    End Sub
+
+    ''' <summary>Fills and saves view_uscita_merce as the menu opens it, from container 1.</summary>
+    Private Shared Function movimento_olio(idnomeclatore As Integer, titolo As String, carico As Boolean, qta As String, ora As String) As qualera.view_uscita_merce
+        Dim form As New qualera.view_uscita_merce(idnomeclatore, titolo)
+        form.carico = carico
+        esegui(form, "view_uscita_merce_Load", form, EventArgs.Empty)
+        esegui(form, "dettaglio_articolo", 1)
+        Dim info = membro(form, "info_magazzino")
+        info.fk_anagrafica = 1
+        info.fk_recipiente = 1
+        form.txtidsoggetto.Text = "1"
+        form.txtrecscarico.Text = "S1"
+        form.txtora.Text = ora
+        form.txtqta.Text = qta
+        form.txtprezzo.Text = "4,5"
+        form.txtdtdoc.Text = Date.Today.ToString("dd/MM/yyyy")
+        esegui(form, "btnsalva_Click", form, EventArgs.Empty)
+        Return form
+    End Function
+
+    Private Shared Function giacenza(cs As String, recipiente As Integer) As Double
+        Dim r = New manager_tabella_recipienti(cs).dettagli_giacenza_al(Date.Today.AddHours(23), recipiente, False)
+        Assert.NotNull(r)
+        Return r.giacenza
+    End Function
+
+    <Fact>
+    Public Sub Acquisto_olio_carica_il_recipiente()
+        Dim cs = database()
+        Dim utente = rispondi_ai_messaggi()
+        anagrafiche(cs)
+        Dim form = movimento_olio(-36, "Acquisto olio da ditta italiana", True, "1000", "08:00")
+
+        Dim movimenti As New manager_tabella_movimenti_magazzino(cs)
+        Dim letto = movimenti.dettagli_record(New tabella_movimenti_magazzino With {.id_magazzino = CInt(membro(form, "ulnm")), .anno = Date.Today.Year})
+        Assert.NotNull(letto)
+        Assert.Equal(-36, letto.fk_nomeclatore)
+        Assert.Equal(1000.0, letto.carico)
+        Assert.Equal(1, letto.fk_recipiente)
+        Assert.Equal(1000.0, giacenza(cs, 1))
+        utente.Dispose()
+        form.Dispose()
+    End Sub
+
+    ''' <summary>A purchase of 1000 kg into container S1, through the movement manager.</summary>
+    Private Shared Sub acquisto(cs As String)
+        Dim mng As New manager_tabella_movimenti_magazzino(cs)
+        Dim mov As New tabella_movimenti_magazzino With {.fk_nomeclatore = -36, .fk_magazzino = 1, .fk_articolo = 1, .fk_anagrafica = 1,
+            .fk_recipiente = 1, .anno = Date.Today.Year, .data_operazione = Date.Today.AddHours(7), .carico = 1000, .numero_operazioni_sian = 1}
+        mov.id_magazzino = mng.contatore_record(Date.Today.Year)
+        Assert.True(mng.inserimento_record(Nothing, mov))
+    End Sub
+
+    <Fact>
+    Public Sub Vendita_olio_scarica_il_recipiente()
+        Dim cs = database()
+        Dim utente = rispondi_ai_messaggi()
+        anagrafiche(cs)
+        acquisto(cs)
+        Dim form = movimento_olio(-9, "Uscita olio", False, "300", "09:00")
+
+        Dim letto = New manager_tabella_movimenti_magazzino(cs).dettagli_record(New tabella_movimenti_magazzino With {.id_magazzino = CInt(membro(form, "ulnm")), .anno = Date.Today.Year})
+        Assert.NotNull(letto)
+        Assert.Equal(-9, letto.fk_nomeclatore)
+        Assert.Equal(300.0, letto.scarico)
+        Assert.Equal(700.0, giacenza(cs, 1))
+        utente.Dispose()
+        form.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub Travaso_sposta_olio_da_un_recipiente_all_altro()
+        Dim cs = database()
+        Dim utente = rispondi_ai_messaggi()
+        anagrafiche(cs)
+        acquisto(cs)
+        ' As the container list opens it on S1, with its whole stock proposed.
+        Dim form As New qualera.view_sposta("S1", 1, 1, "Magazzino", "Olio extravergine sfuso", "", "", 1000, 1, "")
+        esegui(form, "view_sposta_Load", form, EventArgs.Empty)
+        Dim scarico = membro(form, "info_scarico")
+        Dim carico = membro(form, "info_carico")
+        ' The load container S2 (empty: it takes the unload article) and the transfer causal.
+        form.txtreccarico.Text = "S2"
+        carico.fk_recipiente = 2
+        carico.fk_articolo = 1
+        scarico.fk_nomeclatore = -12
+        carico.fk_nomeclatore = -12
+        esegui(form, "suggerisci_contatore_generale")
+        form.txtora.Text = "10:00"
+        form.txtqtascarico.Text = "400"
+        esegui(form, "btnsalva_Click", form, EventArgs.Empty)
+
+        Assert.Equal(600.0, giacenza(cs, 1))
+        Assert.Equal(400.0, giacenza(cs, 2))
+        utente.Dispose()
+        form.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub Declassamento_cambia_articolo_nello_stesso_recipiente()
+        Dim cs = database()
+        Dim utente = rispondi_ai_messaggi()
+        anagrafiche(cs)
+        acquisto(cs)
+        Assert.True(New manager_tabella_articoli(cs).inserimento_record(New tabella_articoli With {.id_prodotto = 2,
+            .codice = "OV", .descrizione = "Olio vergine sfuso", .fk_idiva = 1, .fkregistro = 1}))
+        Dim form As New qualera.view_declassa("S1", 1, 1, "Magazzino", "Olio extravergine sfuso", "", "", 1000, 1, "")
+        esegui(form, "view_declassa_Load", form, EventArgs.Empty)
+        esegui(form, "dettaglio_articolo_carico", 2)
+        Dim scarico = membro(form, "info_scarico")
+        Dim carico = membro(form, "info_carico")
+        scarico.fk_nomeclatore = -15
+        carico.fk_nomeclatore = -15
+        esegui(form, "suggerisci_contatore_generale")
+        form.txtora.Text = "11:00"
+        esegui(form, "btnsalva_Click", form, EventArgs.Empty)
+
+        Dim r = New manager_tabella_recipienti(cs).dettagli_giacenza_al(Date.Today.AddHours(23), 1, False)
+        Assert.Equal(2, r.fk_articolo)
+        Assert.Equal(1000.0, r.giacenza)
+        utente.Dispose()
+        form.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub Perdita_olio_scarica_il_recipiente()
+        Dim cs = database()
+        Dim utente = rispondi_ai_messaggi()
+        anagrafiche(cs)
+        acquisto(cs)
+        Dim form As New qualera.view_superi_e_cali_merce(-11, "Perdite cali olio")
+        esegui(form, "view_superi_e_cali_merce_Load", form, EventArgs.Empty)
+        Dim info = membro(form, "info_magazzino")
+        info.fk_recipiente = 1
+        esegui(form, "dettaglio_articolo", 1)
+        form.txtora.Text = "12:00"
+        form.txtqta.Text = "50"
+        esegui(form, "btnsalva_Click", form, EventArgs.Empty)
+
+        Assert.Equal(950.0, giacenza(cs, 1))
+        utente.Dispose()
+        form.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub Esportazione_sian_scrive_il_file_delle_operazioni_e_le_segna_esportate()
+        Dim cs = database()
+        anagrafiche(cs)
+        acquisto(cs)
+        Dim cartella = IO.Path.Combine(IO.Path.GetTempPath(), "sian_" & Guid.NewGuid().ToString("N"))
+        IO.Directory.CreateDirectory(cartella)
+        Using cn As New System.Data.OleDb.OleDbConnection(cs)
+            cn.Open()
+            Dim cmd As New System.Data.OleDb.OleDbCommand("UPDATE azienda SET pathsian=@p, partita_iva=@v WHERE id_azienda=1", cn)
+            cmd.Parameters.AddWithValue("@p", cartella)
+            cmd.Parameters.AddWithValue("@v", "01234567890")
+            cmd.ExecuteNonQuery()
+            ' The register code the user gives the purchase operation (Tabelle ▸ Nomeclatore magazzino).
+            Dim nom As New System.Data.OleDb.OleDbCommand("UPDATE nomeclatore_sian SET codsian=@c WHERE id_nomeclatore=-36", cn)
+            nom.Parameters.AddWithValue("@c", "C2")
+            nom.ExecuteNonQuery()
+        End Using
+        ' The user: Yes/OK to every message, "Crea file Sian" on the export window when it opens.
+        Dim esportato As Boolean = False
+        Dim utente As New Timer With {.Interval = 100}
+        AddHandler utente.Tick,
+            Sub()
+                For Each f As Form In Application.OpenForms
+                    If f.GetType().Name = "MessageBoxForm" AndAlso esportato Then
+                        f.DialogResult = DialogResult.Yes
+                        Exit For
+                    End If
+                    If TypeOf f Is qualera.view_esporta_sian AndAlso Not esportato Then
+                        esportato = True
+                        Dim esporta = f
+                        f.BeginInvoke(New MethodInvoker(
+                            Sub()
+                                esegui(esporta, "tlsesporta_Click", esporta, EventArgs.Empty)
+                                esporta.Close()
+                            End Sub))
+                        Exit For
+                    End If
+                Next
+            End Sub
+        utente.Start()
+
+        Dim lista As New qualera.view_lista_movimenti_magazzino
+        esegui(lista, "view_lista_magazzino_Load", lista, EventArgs.Empty)
+        Assert.Equal(1, lista.dtgrid.RowCount)
+        esegui(lista, "InviaToolStripMenuItem_Click", lista, EventArgs.Empty)
+
+        Assert.True(esportato, String.Join(" | ", Dialoghi.Messaggi))
+        ' The path as the code joins it (a backslash is part of the file name under Mono).
+        Dim file = cartella & "\" & "01234567890_" & Date.Today.ToString("yyyyMMdd") & "_00001_OPERREGI.txt"
+        Assert.True(IO.File.Exists(file), String.Join(" | ", Dialoghi.Messaggi))
+        Dim campi = IO.File.ReadAllText(file).Split(";"c)
+        Assert.Equal("01234567890".PadRight(16), campi(0))
+        Assert.Equal(Date.Today.ToString("ddMMyyyy"), campi(3))
+        Assert.Equal("I", campi(48))
+        Dim letto = New manager_tabella_movimenti_magazzino(cs).dettagli_record(New tabella_movimenti_magazzino With {.id_magazzino = 1, .anno = Date.Today.Year})
+        Assert.True(letto.esportasian)
+        utente.Dispose()
+        lista.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub Giacenze_tutte_mostra_la_giacenza_per_articolo()
+        Dim cs = database()
+        Dim utente = rispondi_ai_messaggi()
+        anagrafiche(cs)
+        acquisto(cs)
+        Dim form As New qualera.view_giacenza_magazzino_registro
+        esegui(form, "view_giacenza_magazzino_registro_Load", form, EventArgs.Empty)
+        Assert.Equal(1, form.dtgrid.RowCount)
+        Assert.Equal(1, CInt(form.dtgrid.Item(0, 0).Value))
+        Assert.Equal(1000.0, CDbl(form.dtgrid.Item(4, 0).Value))
+        utente.Dispose()
+        form.Dispose()
+    End Sub
+
+End Class
