@@ -81,13 +81,14 @@ Public Class PersonaleTests
 
         Dim scheda As New view_dettagli_dipendenti
         scheda.Show()
+        Dim righe As New List(Of String)
         al_dialogo(Of view_lista_dipendenti)(Sub(elenco)
-                                                  Assert.Equal(1, elenco.dtgrid.RowCount)
-                                                  Assert.Equal("MARIO BIANCHI", elenco.dtgrid.Item(1, 0).Value)
+                                                  righe.AddRange(elenco.dtgrid.Rows.Cast(Of DataGridViewRow)().Select(Function(r) CStr(r.Cells(1).Value)))
                                                   elenco.dtgrid.CurrentCell = elenco.dtgrid.Item(1, 0)
                                                   esegui(elenco, "dtgrid_CellDoubleClick", elenco.dtgrid, doppio_clic(0))
                                               End Sub)
         esegui(scheda, "btncerca_Click", scheda.btncerca, EventArgs.Empty)
+        Assert.Equal({"MARIO BIANCHI"}, righe)
         Assert.Equal("MARIO BIANCHI", scheda.txtdenominazione.Text)
         Assert.Equal("08:00", scheda.txtore.Text)
         Assert.Collection(messaggi(), Sub(m) Assert.Contains("Inserimento avvenuto con successo", m))
@@ -109,11 +110,12 @@ Public Class PersonaleTests
         Assert.Equal(31, lista.dtgrid.RowCount)
 
         ' 3 March: 08:00-12:00 and 13:00-17:30 (half an hour over); 4 March: 08:00-12:00 only.
+        Dim previste As New List(Of String)
         Dim giorni = {({"08:00", "12:00", "13:00", "17:30"}), ({"08:00", "12:00", "", ""})}
         For g As Integer = 0 To 1
             Dim orari = giorni(g)
             al_dialogo(Of view_dettagli_timbrature)(Sub(giorno)
-                                                         Assert.Equal("08:00", giorno.txtore.Text)
+                                                         previste.Add(giorno.txtore.Text)
                                                          giorno.txte1.Text = orari(0)
                                                          giorno.txtu1.Text = orari(1)
                                                          giorno.txte2.Text = orari(2)
@@ -123,6 +125,7 @@ Public Class PersonaleTests
             esegui(lista, "dtgrid_CellDoubleClick", lista.dtgrid, doppio_clic(2 + g))
         Next
         esegui(lista, "Button2_Click", lista.Button2, EventArgs.Empty)
+        Assert.Equal({"08:00", "08:00"}, previste)
 
         Assert.Equal({"08:00", "12:00", "13:00", "17:30", "08:00", "00:30", "00:00"},
                      {2, 3, 4, 5, 10, 11, 12}.Select(Function(c) CStr(lista.dtgrid.Item(c, 2).Value)).ToArray())
@@ -132,6 +135,98 @@ Public Class PersonaleTests
         Assert.Equal("04:00", lista.txttotass.Text)
         Assert.Collection(messaggi(), Sub(m) Assert.Contains("Inserimento avvenuto con successo", m))
         lista.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub J82_la_manutenzione_salvata_col_suo_tipo_si_trova_nell_elenco_con_la_scadenza()
+        Dim scheda As New viewdettagligestionemanutenzione
+        scheda.Show()
+        ' The type is made and picked in the plan form the type button opens.
+        al_dialogo(Of viewdettaglimanutenzioni)(Sub(tipi)
+                                                      esegui(tipi, "btnnuovo_Click", tipi.btnnuovo, EventArgs.Empty)
+                                                      tipi.dtgrid.Item(1, 0).Value = "Revisione annuale"
+                                                      tipi.dtgrid.Item(2, 0).Value = "365"
+                                                      esegui(tipi, "btnsalva_Click", tipi.btnsalva, EventArgs.Empty)
+                                                      esegui(tipi, "dtgrid_CellDoubleClick", tipi.dtgrid, doppio_clic(0))
+                                                  End Sub)
+        esegui(scheda, "Button6_Click", scheda.Button6, EventArgs.Empty)
+        Assert.Equal("Revisione annuale", scheda.txtmanutenzione.Text)
+        scheda.txtdtop.Text = "10/03/" & Date.Today.Year
+        scheda.txtseriale.Text = "SN-123"
+        scheda.txtannotazione.Text = "Frangitore"
+        esegui(scheda, "btnsalva_Click", scheda.btnsalva, EventArgs.Empty)
+        Assert.Equal("", scheda.txtseriale.Text)
+
+        Dim righe As Integer
+        Dim trovata() As String = Nothing
+        al_dialogo(Of viewelencomanutenzioni)(Sub(elenco)
+                                                    righe = elenco.dtgrid.RowCount
+                                                    trovata = {3, 2, 6, 8, 13}.Select(Function(c) CStr(elenco.dtgrid.Item(c, 0).Value)).ToArray()
+                                                    elenco.dtgrid.CurrentCell = elenco.dtgrid.Item(3, 0)
+                                                    esegui(elenco, "dtgrid_CellDoubleClick", elenco.dtgrid, doppio_clic(0))
+                                                End Sub)
+        esegui(scheda, "ElencoToolStripMenuItem_Click", scheda.ElencoToolStripMenuItem, EventArgs.Empty)
+        Assert.Equal(1, righe)
+        Assert.Equal({"10/03/" & Date.Today.Year, "10/03/" & (Date.Today.Year + 1), "Revisione annuale", "SN-123", "Frangitore"}, trovata)
+        Assert.Equal("SN-123", scheda.txtseriale.Text)
+        Assert.Equal("Revisione annuale", scheda.txtmanutenzione.Text)
+        Assert.Equal(New Date(Date.Today.Year, 3, 10), CDate(scheda.txtdtop.Text))
+        Assert.Collection(messaggi(), Sub(m) Assert.Contains("Inserimento avvenuto con successo", m), Sub(m) Assert.Contains("Inserimento avvenuto con successo", m))
+        scheda.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub J83_la_email_col_documento_allegato_arriva_al_server_smtp()
+        servers.Server_stand_in.Avvia(dati)
+        Dim mng As New manager_tabella_email(cs)
+        Assert.True(mng.inserimento_record(New tabella_email With {.id_email = 1, .mittente = "frantoio@example.it", .password = "pw", .porta = CStr(servers.Server_stand_in.porta_smtp),
+                                                                   .hostsmtp = "127.0.0.1", .ssl = False, .credenziali = False}))
+        Directory.CreateDirectory("C:\dratezo_basedati")
+        File.WriteAllText("C:\dratezo_basedati\documento.pdf", "%PDF-1.4 fattura 7")
+
+        ' As the document preview opens it (J62): the generated PDF comes attached.
+        Dim invio As New view_invio_email(True)
+        invio.Show()
+        Assert.Equal("documento.pdf;", invio.txtallegato.Text)
+        invio.cmbmittente.SelectedIndex = 1
+        esegui(invio, "cmbmittente_SelectionChangeCommitted", invio.cmbmittente, EventArgs.Empty)
+        invio.txtdestinario.Text = "cliente@example.it;"
+        invio.txtoggetto.Text = "Fattura 7"
+        invio.txtcorpo.Text = "In allegato la fattura."
+        esegui(invio, "btnsalva_Click", invio.btnsalva, EventArgs.Empty)
+
+        Assert.Equal("", invio.txtdestinario.Text)
+        Dim posta = Directory.GetFiles(Path.Combine(dati, "posta")).Select(Function(f) File.ReadAllText(f)).ToList()
+        Assert.Equal(1, posta.Count)
+        Assert.Contains("To: cliente@example.it", posta(0))
+        Assert.Contains("Subject: Fattura 7", posta(0))
+        Assert.Contains("documento.pdf", posta(0))
+        Assert.Contains(Convert.ToBase64String(Text.Encoding.ASCII.GetBytes("%PDF-1.4 fattura 7")), posta(0))
+        invio.Dispose()
+        Assert.Collection(messaggi(), Sub(m) Assert.Contains("Inserimento avvenuto con successo", m))
+    End Sub
+
+    <Fact>
+    Public Sub J84_l_account_creato_dall_amministratore_accede_al_sistema()
+        Dim conti As New manager_tabella_account(cs)
+        If conti.conta_account() = -1 Then conti.crea_tabella()
+        qualera.Module1.info_account = New tabella_account With {.user = "admin", .amministratore = True}
+        Dim menu As New view_menu
+        al_dialogo(Of view_crea_account)(Sub(crea)
+                                               crea.txtuser.Text = "oleificio"
+                                               crea.txtpassword.Text = "Olio2024"
+                                               crea.txtconfpassword.Text = "Olio2024"
+                                               esegui(crea, "Button1_Click", crea.Button1, EventArgs.Empty)
+                                           End Sub)
+        esegui(menu, "CreaAccountToolStripMenuItem_Click", menu, EventArgs.Empty)
+        menu.Dispose()
+
+        Dim accesso As New view_accedi_sistema
+        Dim trovato As tabella_account = accesso.verifica_account("oleificio", "Olio2024")
+        Assert.NotNull(trovato)
+        Assert.False(trovato.amministratore)
+        Assert.Null(accesso.verifica_account("oleificio", "olio2024x"))
+        accesso.Dispose()
     End Sub
 
 End Class
