@@ -28,6 +28,7 @@ Public Class PersonaleTests
         qualera.Module1.demo_licenza = ""
         qualera.Module1.abbonamento_licenza = ""
         qualera.Module1.piva_licenza = ""
+        qualera.Module1.scadenza_licenza = ""
     End Sub
 
     Private Shared Function messaggi() As List(Of String)
@@ -46,7 +47,7 @@ Public Class PersonaleTests
 
     ''' <summary>
     ''' When the code opens a modal form of type T, the action fills it as a user would (its loop
-    ''' runs the timer on the same thread).
+    ''' runs the timer on the same thread); one left open is closed after five seconds.
     ''' </summary>
     Private Shared Sub al_dialogo(Of T As Form)(azione As Action(Of T))
         Dim orologio As New Windows.Forms.Timer With {.Interval = 100}
@@ -56,6 +57,13 @@ Public Class PersonaleTests
                                       orologio.Stop()
                                       orologio.Dispose()
                                       azione(f)
+                                      ' A form the action could not close is closed later, so the test fails instead of waiting.
+                                      Dim scorta As New Windows.Forms.Timer With {.Interval = 5000}
+                                      AddHandler scorta.Tick, Sub()
+                                                                  scorta.Dispose()
+                                                                  If Not f.IsDisposed AndAlso f.Visible Then f.Close()
+                                                              End Sub
+                                      scorta.Start()
                                   End Sub
         orologio.Start()
     End Sub
@@ -227,6 +235,134 @@ Public Class PersonaleTests
         Assert.False(trovato.amministratore)
         Assert.Null(accesso.verifica_account("oleificio", "olio2024x"))
         accesso.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub J80_il_riepilogo_elenca_le_timbrature_di_tutti_i_dipendenti_nel_periodo()
+        salva_dipendente("MARIO BIANCHI", "08:00")
+        salva_dipendente("ANNA VERDI", "06:00")
+        Dim mng As New manager_tabella_timbratura_dipendenti(cs)
+        Dim anno As Integer = Date.Today.Year
+        For Each t In {New tabella_timbratura_dipendenti With {.fk_dipendente = 1, .data = New Date(anno, 3, 3), .entrata_1 = CDate("07:30"), .uscita_1 = CDate("12:00")},
+                       New tabella_timbratura_dipendenti With {.fk_dipendente = 2, .data = New Date(anno, 3, 4), .entrata_1 = CDate("14:00"), .uscita_1 = CDate("20:15")},
+                       New tabella_timbratura_dipendenti With {.fk_dipendente = 1, .data = New Date(anno, 4, 1), .entrata_1 = CDate("08:00"), .uscita_1 = CDate("12:00")}}
+            t.id_timbratura = mng.contatore_record()
+            t.anno = anno
+            Assert.True(mng.inserimento_record(t))
+        Next
+
+        Dim riepilogo As New view_lista_turno
+        riepilogo.Show()
+        riepilogo.txtdal.Value = New Date(anno, 3, 1)
+        riepilogo.txtal.Value = New Date(anno, 3, 31)
+        esegui(riepilogo, "btnfiltra_Click", riepilogo.btnfiltra, EventArgs.Empty)
+
+        Assert.Equal(2, riepilogo.dtgrid.RowCount)
+        Assert.Equal({"MARIO BIANCHI", "07:30", "12:00", ""}, {2, 3, 4, 5}.Select(Function(c) CStr(riepilogo.dtgrid.Rows(0).Cells(c).FormattedValue)).ToArray())
+        Assert.Equal({"ANNA VERDI", "14:00", "20:15", ""}, {2, 3, 4, 5}.Select(Function(c) CStr(riepilogo.dtgrid.Rows(1).Cells(c).FormattedValue)).ToArray())
+        riepilogo.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub J81_l_opportunita_salvata_si_rilegge_alla_riapertura()
+        Dim lista As New view_lista_opportunita
+        lista.Show()
+        esegui(lista, "btnnuovo_Click", lista.btnnuovo, EventArgs.Empty)
+        lista.dtgrid.Item(2, 0).Value = "Offerta olio nuovo"
+        lista.dtgrid.Item(3, 0).Value = New Date(Date.Today.Year, 11, 1)
+        lista.dtgrid.Item(4, 0).Value = New Date(Date.Today.Year, 12, 31)
+        esegui(lista, "btnsalva_Click", lista.btnsalva, EventArgs.Empty)
+        lista.Dispose()
+
+        Dim riaperta As New view_lista_opportunita
+        riaperta.Show()
+        Assert.Equal(1, riaperta.dtgrid.RowCount)
+        Assert.True(CInt(riaperta.dtgrid.Item(0, 0).Value) > 0)
+        Assert.Equal(Date.Today.Year, CInt(riaperta.dtgrid.Item(1, 0).Value))
+        Assert.Equal("Offerta olio nuovo", riaperta.dtgrid.Item(2, 0).Value)
+        Assert.Equal(New Date(Date.Today.Year, 11, 1), CDate(riaperta.dtgrid.Item(3, 0).Value))
+        Assert.Equal(New Date(Date.Today.Year, 12, 31), CDate(riaperta.dtgrid.Item(4, 0).Value))
+        riaperta.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub J86_i_messaggi_al_fornitore_si_rifiutano_in_demo_e_oltre_la_licenza_si_scrivono_e_si_leggono()
+        servers.Server_stand_in.Avvia(dati)
+        Using cn As New Mono.Data.Sqlite.SqliteConnection("Data Source=" & percorso_db)
+            cn.Open()
+            Using cmd = cn.CreateCommand()
+                cmd.CommandText = "UPDATE azienda SET denominazione='FRANTOIO ROSSI', partita_iva='01234567890' WHERE id_azienda=1"
+                cmd.ExecuteNonQuery()
+            End Using
+        End Using
+        Dim menu As New view_menu
+        qualera.Module1.demo_licenza = "SI"
+        esegui(menu, "ScriviMessaggioToolStripMenuItem_Click", menu, EventArgs.Empty)
+        Assert.Collection(messaggi(), Sub(m) Assert.Contains("in modalità demo non puoi eseguire questa operazione", m))
+
+        ' What a valid subscription code leaves in the licence globals (set here, in the test only).
+        qualera.Module1.demo_licenza = ""
+        qualera.Module1.abbonamento_licenza = "SI"
+        qualera.Module1.piva_licenza = "01234567890"
+        qualera.Module1.scadenza_licenza = "31/12/" & (Date.Today.Year + 1)
+        Dim elenco As New List(Of String)
+        al_dialogo(Of crea_notifica)(Sub(scrivi)
+                                           scrivi.TextBox1.Text = "Il frangitore si blocca"
+                                           esegui(scrivi, "Button1_Click", scrivi.Button1, EventArgs.Empty)
+                                       End Sub)
+        esegui(menu, "ScriviMessaggioToolStripMenuItem_Click", menu, EventArgs.Empty)
+        al_dialogo(Of view_elenco_notifiche)(Sub(leggi)
+                                                   elenco.AddRange(leggi.dtgrid.Rows.Cast(Of DataGridViewRow)().Select(Function(r) CStr(r.Cells(1).Value)))
+                                                   leggi.Close()
+                                               End Sub)
+        esegui(menu, "leggimessaggi_Click", menu, EventArgs.Empty)
+        menu.Dispose()
+
+        Assert.Equal({"Il frangitore si blocca"}, elenco)
+        Assert.Contains("Messaggio inviato correttamente", messaggi().Last())
+    End Sub
+
+    <Fact>
+    Public Sub J88_la_situazione_duplicati_indici_mostra_l_indice_ripetuto_nell_anno()
+        Using cn As New Mono.Data.Sqlite.SqliteConnection("Data Source=" & percorso_db)
+            cn.Open()
+            Using cmd = cn.CreateCommand()
+                cmd.CommandText = "INSERT INTO magazzino (id_magazzino, anno) VALUES (7, " & Date.Today.Year & "), (7, " & Date.Today.Year & "), (8, " & Date.Today.Year & "), (9, " & (Date.Today.Year - 1) & "), (9, " & (Date.Today.Year - 1) & ")"
+                cmd.ExecuteNonQuery()
+            End Using
+        End Using
+        Dim menu As New view_menu
+        menu.txtanno.Text = CStr(Date.Today.Year)
+        esegui(menu, "SituazioneDuplicatiIndiciToolStripMenuItem_Click", menu, EventArgs.Empty)
+        menu.Dispose()
+
+        Dim testi = messaggi()
+        Assert.Equal(6, testi.Count)
+        Assert.EndsWith("Duplicati indice magazzino= 7", testi(0).TrimEnd())
+        Assert.All(testi.Skip(1), Sub(m) Assert.EndsWith("=", m.TrimEnd()))
+    End Sub
+
+    <Fact>
+    Public Sub J88_l_offerta_di_aggiornamento_scarica_ed_estrae_il_pacchetto_dal_server()
+        servers.Server_stand_in.Avvia(dati)
+        Dim cartella As String = Path.Combine(dati, "aggiornamenti", "app")
+        Directory.CreateDirectory(cartella)
+        Using pacchetto As New Ionic.Zip.ZipFile()
+            pacchetto.AddEntry("installazioni/setup.exe", "MZ setup 4.2.1")
+            pacchetto.Save(Path.Combine(cartella, "aggiornamento.zip"))
+        End Using
+
+        Dim offerta As New view_aggiornamenti("4.2.1")
+        offerta.Show()
+        Assert.Equal("E' disponibile la versione 4.2.1", offerta.lblversione.Text)
+        ' The steps of "Scarica" before it hands over to the installer and ends the program.
+        Assert.True(esegui(offerta, "scarica_aggiornamento"))
+        Assert.True(esegui(offerta, "estrai_aggiornamento"))
+        offerta.Dispose()
+
+        Assert.Equal(File.ReadAllBytes(Path.Combine(cartella, "aggiornamento.zip")), File.ReadAllBytes("C:\dratezo_basedati\aggiornamento.zip"))
+        Assert.Equal("MZ setup 4.2.1", File.ReadAllText(Path.Combine("C:\dratezo_basedati\aggiornamento", "installazioni", "setup.exe")))
+        Assert.Empty(messaggi())
     End Sub
 
 End Class
