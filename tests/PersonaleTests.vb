@@ -211,6 +211,7 @@ Public Class PersonaleTests
         Assert.Contains("documento.pdf", posta(0))
         Assert.Contains(Convert.ToBase64String(Text.Encoding.ASCII.GetBytes("%PDF-1.4 fattura 7")), posta(0))
         invio.Dispose()
+        File.Delete("C:\dratezo_basedati\documento.pdf")
         Assert.Collection(messaggi(), Sub(m) Assert.Contains("Inserimento avvenuto con successo", m))
     End Sub
 
@@ -362,6 +363,8 @@ Public Class PersonaleTests
 
         Assert.Equal(File.ReadAllBytes(Path.Combine(cartella, "aggiornamento.zip")), File.ReadAllBytes("C:\dratezo_basedati\aggiornamento.zip"))
         Assert.Equal("MZ setup 4.2.1", File.ReadAllText(Path.Combine("C:\dratezo_basedati\aggiornamento", "installazioni", "setup.exe")))
+        File.Delete("C:\dratezo_basedati\aggiornamento.zip")
+        Directory.Delete("C:\dratezo_basedati\aggiornamento", True)
         Assert.Empty(messaggi())
     End Sub
 
