@@ -368,4 +368,23 @@ Public Class PersonaleTests
         Assert.Empty(messaggi())
     End Sub
 
+    <Fact>
+    Public Sub J85_il_rilevamento_anomalie_conta_i_movimenti_senza_riga_di_documento_o_di_fondo()
+        Using cn As New Mono.Data.Sqlite.SqliteConnection("Data Source=" & percorso_db)
+            cn.Open()
+            Using cmd = cn.CreateCommand()
+                ' Two stock movements of a document line whose document is gone, one of a pending-fruit line.
+                cmd.CommandText = "INSERT INTO magazzino (id_magazzino, anno, fk_testata_documento, fk_rigo_documento, fk_articolo, fkimballo, fkfondipendenti) VALUES " &
+                                  "(1, 2024, 3, 9, 5, 0, 0), (2, 2024, 3, 10, 0, 4, 0), (3, 2024, 0, 0, 5, 0, 2)"
+                cmd.ExecuteNonQuery()
+            End Using
+        End Using
+        Dim log As New view_logsistema
+        log.Show()
+        Assert.Equal("Anomalie tra Magazzino e Documenti= 1 - Imballi= 1", log.lblanmlmag.Text)
+        Assert.Equal("Anomalie tra Magazzino e Fondi pendenti= 1", log.anmlfped.Text)
+        Assert.Empty(messaggi())
+        log.Dispose()
+    End Sub
+
 End Class
