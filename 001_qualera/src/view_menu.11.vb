@@ -559,7 +559,8 @@ Partial Public Class view_menu
     End Sub
 
     Private Sub ToolStripSplitButton1_ButtonClick(sender As System.Object, e As System.EventArgs) Handles ToolStripSplitButton1.ButtonClick
-
+        ' The button part opens the staff menu too: under Mono the arrow of a split button below the top of the vertical strip is never hit.
+        ToolStripSplitButton1.ShowDropDown()
     End Sub
 
     ''' <summary>
