@@ -287,40 +287,28 @@ Public Class PersonaleTests
     End Sub
 
     <Fact>
-    Public Sub J86_i_messaggi_al_fornitore_si_rifiutano_in_demo_e_oltre_la_licenza_si_scrivono_e_si_leggono()
-        servers.Server_stand_in.Avvia(dati)
-        Using cn As New Mono.Data.Sqlite.SqliteConnection("Data Source=" & percorso_db)
-            cn.Open()
-            Using cmd = cn.CreateCommand()
-                cmd.CommandText = "UPDATE azienda SET denominazione='FRANTOIO ROSSI', partita_iva='01234567890' WHERE id_azienda=1"
-                cmd.ExecuteNonQuery()
-            End Using
-        End Using
+    Public Sub J86_i_messaggi_al_fornitore_si_rifiutano_in_demo_e_si_aprono_con_la_licenza_in_abbonamento()
         Dim menu As New view_menu
         qualera.Module1.demo_licenza = "SI"
         esegui(menu, "ScriviMessaggioToolStripMenuItem_Click", menu, EventArgs.Empty)
         Assert.Collection(messaggi(), Sub(m) Assert.Contains("in modalità demo non puoi eseguire questa operazione", m))
 
         ' What a valid subscription code leaves in the licence globals (set here, in the test only).
+        ' Sending and listing against the vendor service are in ServersTests.
         qualera.Module1.demo_licenza = ""
         qualera.Module1.abbonamento_licenza = "SI"
         qualera.Module1.piva_licenza = "01234567890"
         qualera.Module1.scadenza_licenza = "31/12/" & (Date.Today.Year + 1)
-        Dim elenco As New List(Of String)
-        al_dialogo(Of crea_notifica)(Sub(scrivi)
-                                           scrivi.TextBox1.Text = "Il frangitore si blocca"
-                                           esegui(scrivi, "Button1_Click", scrivi.Button1, EventArgs.Empty)
-                                       End Sub)
+        Dim aperta As Form = Nothing
+        al_dialogo(Of crea_notifica)(Sub(f)
+                                         aperta = f
+                                         f.Close()
+                                     End Sub)
         esegui(menu, "ScriviMessaggioToolStripMenuItem_Click", menu, EventArgs.Empty)
-        al_dialogo(Of view_elenco_notifiche)(Sub(leggi)
-                                                   elenco.AddRange(leggi.dtgrid.Rows.Cast(Of DataGridViewRow)().Select(Function(r) CStr(r.Cells(1).Value)))
-                                                   leggi.Close()
-                                               End Sub)
-        esegui(menu, "leggimessaggi_Click", menu, EventArgs.Empty)
         menu.Dispose()
 
-        Assert.Equal({"Il frangitore si blocca"}, elenco)
-        Assert.Contains("Messaggio inviato correttamente", messaggi().Last())
+        Assert.IsType(Of crea_notifica)(aperta)
+        Assert.Equal(1, messaggi().Count)
     End Sub
 
     <Fact>
