@@ -558,9 +558,9 @@ Partial Public Class view_menu
         End If
     End Sub
 
-    Private Sub ToolStripSplitButton1_ButtonClick(sender As System.Object, e As System.EventArgs) Handles ToolStripSplitButton1.ButtonClick
-        ' The button part opens the staff menu too: under Mono the arrow of a split button below the top of the vertical strip is never hit.
-        ToolStripSplitButton1.ShowDropDown()
+    Private Sub ToolStripSplitButton1_ButtonClick(sender As System.Object, e As System.EventArgs) Handles ToolStripSplitButton1.ButtonClick, toolstripcontabilita.ButtonClick, ToolStripButton1.ButtonClick, btnmagazzino.ButtonClick, btnfruttipendenti.ButtonClick
+        ' The button part opens its menu too: under Mono the arrow of a split button below the top of the vertical strip is never hit.
+        CType(sender, ToolStripSplitButton).ShowDropDown()
     End Sub
 
     ''' <summary>
