@@ -1,0 +1,376 @@
+Imports System.Reflection
+Imports ixtelio
+Imports Xunit
+
+''' <summary>
+''' Master-data jobs (J15-J30) driven through their forms as the menu opens them: fill the
+''' controls, press the form's own button, read the record back through the manager.
+''' </summary>
+Public Class AnagraficheTests
+
+    Private Shared Sub esegui(oggetto As Object, nome As String, ParamArray argomenti() As Object)
+        oggetto.GetType().GetMethod(nome, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).Invoke(oggetto, argomenti)
+    End Sub
+
+    Private Shared Function campo(oggetto As Object, nome As String) As Object
+        Return oggetto.GetType().GetField(nome, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).GetValue(oggetto)
+    End Function
+
+    Private Shared Function nuovo_database() As String
+        Dim cs = TestDb.Connessione(TestDb.NuovaCopia())
+        qualera.Module1.stringa_di_connesione = cs
+        Return cs
+    End Function
+
+    Private Shared Function articolo(cs As String, descrizione As String, netto As Double) As Integer
+        Dim m As New manager_tabella_articoli(cs)
+        Dim a As New tabella_articoli With {.descrizione = descrizione, .codice = descrizione, .prezzo_acquistonetto = netto, .fk_idiva = 1}
+        a.id_prodotto = m.contatore_record()
+        Assert.True(m.inserimento_record(a))
+        Return a.id_prodotto
+    End Function
+
+    Private Shared Function azienda(cs As String) As tabella_azienda
+        Return New manager_tabella_azienda(cs).dettagli_record(New tabella_azienda With {.id_azienda = 1})
+    End Function
+
+    ''' <summary>J15: the company settings are saved on the azienda row 1.</summary>
+    <Fact>
+    Public Sub Azienda_salva_denominazione_e_cartella_sian()
+        Dim cs = nuovo_database()
+        Dim f As New qualera.view_azienda
+        f.Show()
+        f.txtdenominazione.Text = "OLEIFICIO PROVA SRL"
+        f.txtcitta.Text = "BARI"
+        f.txtpathsian.Text = "/tmp/sian"
+        f.txtusersian.Text = "utente1"
+
+        f.tlssalva.PerformClick()
+
+        Dim letta = azienda(cs)
+        Assert.Equal("OLEIFICIO PROVA SRL", letta.denominazione)
+        Assert.Equal("BARI", letta.citta)
+        Assert.Equal("/tmp/sian", letta.pathsian)
+        Assert.Equal("utente1", letta.usersian)
+        Assert.Contains(Dialoghi.Messaggi, Function(m) m.Contains("Aggiornamento avvenuto con successo"))
+        f.Dispose()
+    End Sub
+
+    ''' <summary>J16: a new subject typed in view_anagrafica is stored with its flags and SIAN codes.</summary>
+    <Fact>
+    Public Sub Anagrafica_inserisce_un_nuovo_soggetto()
+        Dim cs = nuovo_database()
+        Dim f As New qualera.view_anagrafica
+        f.Show()
+        f.txtcodice.Text = "C001"
+        f.txtdenominazione.Text = "ROSSI MARIO"
+        f.txtcitta.Text = "BARI"
+        f.txtpartitaiva.Text = "01234567897"
+        f.txtcodprovincia.Text = "072"
+        f.txtcodcomune.Text = "006"
+        f.chkcliente.Checked = True
+
+        f.tlssalva.PerformClick()
+
+        Assert.True(f.id_anagrafica > 0)
+        Dim letto = New manager_tabella_anagrafica(cs).dettagli_record(New tabella_anagrafica With {.id_anagrafica = f.id_anagrafica})
+        Assert.Equal("ROSSI MARIO", letto.denominazione)
+        Assert.Equal("01234567897", letto.partita_iva)
+        Assert.Equal("072", letto.codice_provincia)
+        Assert.True(letto.cliente)
+        Assert.False(letto.fornitore)
+        Assert.Contains(Dialoghi.Messaggi, Function(m) m.Contains("Inserimento avvenuto con successo"))
+        f.Dispose()
+    End Sub
+
+    ''' <summary>J17: the subjects still to export are written to the SIAN ANAGFCTO file and marked exported.</summary>
+    <Fact>
+    Public Sub Esporta_sian_scrive_il_file_anagfcto()
+        Dim cs = nuovo_database()
+        Dim cartella = IO.Path.Combine(IO.Path.GetTempPath(), "sian_" & Guid.NewGuid().ToString("N"))
+        IO.Directory.CreateDirectory(cartella)
+        Dim mng_az As New manager_tabella_azienda(cs)
+        Dim az = azienda(cs)
+        az.partita_iva = "01234567897"
+        az.pathsian = cartella
+        az.path_immagine = ""
+        Assert.True(mng_az.aggiornamento_record(az))
+        Dim man As New manager_tabella_anagrafica(cs)
+        Dim soggetto As New tabella_anagrafica With {.codice = "42", .denominazione = "ROSSI MARIO", .indirizzo = "VIA ROMA 1", .partita_iva = "01234567897", .stato_ditta = "IT", .id_paese = "IT", .codice_provincia = "072", .codice_comune = "006", .cliente = True}
+        soggetto.id_anagrafica = man.contatore_record()
+        Assert.True(man.inserimento_record(soggetto))
+
+        Dim lista As New qualera.view_lista_anagrafica
+        lista.Show()
+        lista.rbdaexsp.Checked = True
+        Assert.True(lista.Button1.Visible)
+        esegui(lista, "carica_anagrafica")
+        Assert.Equal(1, lista.dtgrid.RowCount)
+        lista.Button1.PerformClick()
+
+        Dim oggi = Date.Today
+        Dim nome = cartella & "\01234567897_" & oggi.ToString("yyyyMMdd") & "_00001_ANAGFCTO.txt"
+        Assert.True(IO.File.Exists(nome), String.Join(" | ", Dialoghi.Messaggi))
+        Dim riga = IO.File.ReadAllText(nome)
+        Assert.StartsWith("01234567897     ;IT;01234567897     ;0000000042;ROSSI MARIO", riga)
+        Assert.EndsWith(";072;006;", riga)
+        Assert.True(man.dettagli_record(New tabella_anagrafica With {.id_anagrafica = soggetto.id_anagrafica}).esportato)
+        IO.File.Delete(nome)
+        IO.Directory.Delete(cartella)
+    End Sub
+
+    ''' <summary>
+    ''' J19: an analysis row of the product is saved, and its certificate is filled in the copy of the
+    ''' Analitica.xlsx template the menu puts in the data folder (opening it in Excel is left to the host).
+    ''' </summary>
+    <Fact>
+    Public Sub Analitica_salva_e_compila_il_certificato()
+        Dim cs = nuovo_database()
+        IO.Directory.CreateDirectory("C:\dratezo_basedati")
+        IO.File.Copy(IO.Path.Combine(TestDb.CartellaProgetto(), "001_qualera", "src", "report", "Analitica.xlsx"), "C:\dratezo_basedati\Analitica.xlsx", True)
+        Dim f As New qualera.view_analitica(5, "OLIO EVO", "100", "ROSSI MARIO")
+        f.Show()
+        f.btnnuovo.PerformClick()
+        Dim r = f.dtgrid.RowCount - 1
+        f.dtgrid.Item(4, r).Value = "0,3"
+        f.dtgrid.Item(6, r).Value = "12"
+        f.dtgrid.Item(7, r).Value = "20"
+        f.btnsalva.PerformClick()
+
+        f.ToolStripButton1.PerformClick()
+
+        Dim righe = New manager_tabella_analitica(cs).elenco_record(5)
+        Assert.Equal(1, righe.Count)
+        Assert.Equal("0,3", righe(0).acidita)
+        Using certificato As New OfficeOpenXml.ExcelPackage(New IO.FileInfo("C:\dratezo_basedati\analitica_copia.xlsx"))
+            Dim foglio = certificato.Workbook.Worksheets("Foglio1")
+            Assert.Equal("OLIO EVO", foglio.Cells(6, 2).Text)
+            Assert.Equal("ROSSI MARIO", foglio.Cells(8, 2).Text)
+            Assert.Equal("12", foglio.Cells(14, 8).Text)
+            Assert.Equal("20", foglio.Cells(14, 10).Text)
+        End Using
+        f.Dispose()
+    End Sub
+
+    ''' <summary>J20: a bin with its sub-packaging rows is stored and reopened by Cerca's loader.</summary>
+    <Fact>
+    Public Sub Imballo_salva_bins_con_sotto_imballi()
+        Dim cs = nuovo_database()
+        Dim f As New qualera.view_imballo
+        f.Show()
+        f.txtdescrizione.Text = "BINS 300"
+        f.txtpesonetto.Text = "300"
+        f.txtpesolordo.Text = "320,5"
+        f.dtgridsotto.Rows.Add("CASSA", "10", "11")
+
+        f.tlssalva.PerformClick()
+
+        Dim id = CType(campo(f, "info"), tabella_imballi).id_imballo
+        Dim letto = New manager_tabella_imballi(cs).dettagli_record(New tabella_imballi With {.id_imballo = id})
+        Assert.Equal("BINS 300", letto.descrizione_imballo)
+        Assert.Equal(320.5, letto.peso_lordo)
+        Assert.Equal("CASSA#10#11", letto.descrizione_sotto_imballo)
+        f.Dispose()
+    End Sub
+
+    ''' <summary>J21: a new container is stored with its code and capacity.</summary>
+    <Fact>
+    Public Sub Recipiente_nuovo_salvato()
+        Dim cs = nuovo_database()
+        Dim f As New qualera.view_dettagli_recipienti
+        f.Show()
+        f.txtcod.Text = "SILO1"
+        f.txtcapacita.Text = "1500"
+
+        f.btnsalva.PerformClick()
+
+        Dim id = CType(campo(f, "inforec"), tabella_recipienti).id_recipiente
+        Dim letto = New manager_tabella_recipienti(cs).dettagli_record(New tabella_recipienti With {.id_recipiente = id})
+        Assert.Equal("SILO1", letto.codice_recipiente)
+        Assert.Equal(1500.0, letto.capacita)
+        Assert.Contains(Dialoghi.Messaggi, Function(m) m.Contains("Inserimento avvenuto con successo"))
+        f.Dispose()
+    End Sub
+
+    ''' <summary>J22: a packaging lot opened from the menu is stored with its upper-case code in the current year.</summary>
+    <Fact>
+    Public Sub Lotto_confezionamento_salvato_in_maiuscolo()
+        Dim cs = nuovo_database()
+        qualera.My.MySettings.Default.anno_esercizio_incorso = 2026
+        Dim f As New qualera.view_lotti(0, 0, 0)
+        f.Show()
+        f.txtcodice.Text = "l26a"
+
+        f.btnsalva.PerformClick()
+
+        Dim lotto = New manager_tabella_lotti(cs).dettagli_record_per_codice_lotto("L26A")
+        Assert.NotNull(lotto)
+        Assert.Equal(2026, lotto.anno)
+        Assert.Contains(Dialoghi.Messaggi, Function(m) m.Contains("Inserimento avvenuto con successo"))
+        f.Dispose()
+    End Sub
+
+    ''' <summary>J23: a warehouse operation (nomenclature) is stored with its SIAN code.</summary>
+    <Fact>
+    Public Sub Nomeclatore_sian_salvato()
+        Dim cs = nuovo_database()
+        Dim f As New qualera.view_dettagli_nomeclatore_sian
+        f.Show()
+        f.txtds.Text = "CARICO PROVA"
+        f.txtcodice.Text = "CP"
+        f.txtcodsian.Text = "A1"
+        f.chkcar.Checked = True
+        f.chksian_carico.Checked = True
+
+        f.btnsalva.PerformClick()
+
+        Dim id = CType(campo(f, "info"), tabella_nomeclatore_magazzino).id_nomeclatore
+        Dim letto = New manager_tabella_nomeclatore_magazzino(cs).dettagli_record(New tabella_nomeclatore_magazzino With {.id_nomeclatore = id})
+        Assert.Equal("CARICO PROVA", letto.descrizione)
+        Assert.Equal("A1", letto.codice_sian)
+        Assert.True(letto.sian_carico)
+        Assert.Contains(Dialoghi.Messaggi, Function(m) m.Contains("Inserimento avvenuto con successo"))
+        f.Dispose()
+    End Sub
+
+    ''' <summary>J26: a new warehouse ticked as default becomes the default the other forms load.</summary>
+    <Fact>
+    Public Sub Magazzino_predefinito_salvato()
+        Dim cs = nuovo_database()
+        Dim f As New qualera.view_lista_magazzini
+        f.Show()
+        ' Only the current row is saved: the seeded default is unticked and saved first.
+        f.dtgrid.Item(3, 0).Value = False
+        f.dtgrid.CurrentCell = f.dtgrid.Item(1, 0)
+        f.btnsalva.PerformClick()
+        f.btnnuovo.PerformClick()
+        Dim riga = f.dtgrid.RowCount - 1
+        f.dtgrid.Item(1, riga).Value = "DEPOSITO NORD"
+        f.dtgrid.Item(2, riga).Value = "123"
+        f.dtgrid.Item(3, riga).Value = True
+
+        f.btnsalva.PerformClick()
+
+        Dim pred = New manager_tabella_magazzini(cs).record_predefinito()
+        Assert.Equal("DEPOSITO NORD", pred.denominazione)
+        f.Dispose()
+    End Sub
+
+    ''' <summary>J27: a bank typed in Ns. Banche is inserted and listed again.</summary>
+    <Fact>
+    Public Sub Banca_inserita_e_in_elenco()
+        nuovo_database()
+        Dim f As New qualera.view_nostrebanche
+        f.Show()
+        f.tlsnuovo.PerformClick()
+        f.txtdenominazione.Text = "BANCA PROVA"
+        f.txtiban.Text = "IT60X0542811101000000123456"
+
+        f.tlsinserisci.PerformClick()
+        f.Dispose()
+
+        Dim lista As New qualera.view_nostrebanche
+        lista.Show()
+        Assert.Contains("BANCA PROVA", Enumerable.Range(0, lista.dtgrid.RowCount).Select(Function(r) CStr(lista.dtgrid.Item(1, r).Value)))
+        lista.Dispose()
+    End Sub
+
+    ''' <summary>J28: an edited counter number is written back to indici.</summary>
+    <Fact>
+    Public Sub Indice_modificato_salvato()
+        Dim cs = nuovo_database()
+        Dim f As New qualera.view_lista_indici
+        f.Show()
+        Dim id = CInt(f.dtgrid.Item(0, 0).Value)
+        f.dtgrid.CurrentCell = f.dtgrid.Item(2, 0)
+        f.dtgrid.Item(2, 0).Value = 77
+        esegui(f, "dtgrid_CellEndEdit", f.dtgrid, New DataGridViewCellEventArgs(2, 0))
+
+        f.tlssalva.PerformClick()
+
+        Assert.Equal(77, New manager_tabella_indici(cs).dettagli_record(New tabella_indici With {.id = id}).numero)
+        f.Dispose()
+    End Sub
+
+    ''' <summary>J24: the letter typed in a document type's row is written when the cell is left.</summary>
+    <Fact>
+    Public Sub Tipo_documento_lettera_modificata()
+        Dim cs = nuovo_database()
+        Dim f As New qualera.view_lista_tipo_doc
+        f.Show()
+        Dim id = CInt(f.dtgrid.Item(0, 0).Value)
+        f.dtgrid.CurrentCell = f.dtgrid.Item(3, 0)
+        esegui(f, "dtgrid_CellClick", f.dtgrid, New DataGridViewCellEventArgs(3, 0))
+        f.dtgrid.Item(3, 0).Value = "Z"
+
+        esegui(f, "dtgrid_CellEndEdit", f.dtgrid, New DataGridViewCellEventArgs(3, 0))
+
+        Assert.Equal("Z", New manager_tabella_tipo_documenti(cs).dettagli_record(New tabella_tipo_documenti With {.id_tipodocumento = id}).lettera)
+        f.Dispose()
+    End Sub
+
+    ''' <summary>J25: a 25% markup on price list 1 sets the articles' first sale price from their net cost.</summary>
+    <Fact>
+    Public Sub Listino_elabora_prezzi_di_vendita()
+        Dim cs = nuovo_database()
+        Dim id = articolo(cs, "OLIO EVO", 80)
+        Dim f As New qualera.view_lista_listino_vendite
+        f.Show()
+        f.dtgrid.CurrentCell = f.dtgrid.Item(2, 0)
+        f.dtgrid.Item(2, 0).Value = 25
+        esegui(f, "dtgrid_CellEndEdit", f.dtgrid, New DataGridViewCellEventArgs(2, 0))
+
+        f.ElaboraPrezziDiVenditaToolStripMenuItem.PerformClick()
+
+        Assert.Equal(100.0, New manager_tabella_articoli(cs).dettagli_record(New tabella_articoli With {.id_prodotto = id}).prezzo1, 6)
+        Assert.Contains(Dialoghi.Messaggi, Function(m) m.Contains("Operazione avvenuta con successo"))
+        f.Dispose()
+    End Sub
+
+    ''' <summary>J29: a milling line with its oil article and yield is stored.</summary>
+    <Fact>
+    Public Sub Linea_lavorazione_salvata()
+        Dim cs = nuovo_database()
+        Dim olio = articolo(cs, "OLIO EVO", 0)
+        Dim f As New qualera.view_linea_lavorazione
+        f.Show()
+        f.btnnuovo.PerformClick()
+        Dim r = f.dtgrid.RowCount - 1
+        f.dtgrid.Item(1, r).Value = "LINEA 2"
+        f.dtgrid.Item(5, r).Value = olio
+        f.dtgrid.Item(8, r).Value = "15"
+
+        f.btnsalva.PerformClick()
+
+        Dim linea = New manager_tabella_linea_lavorazione(cs).elenco_record().Single(Function(l) l.descrizione = "LINEA 2")
+        Assert.Equal(olio, linea.fk_olio)
+        Assert.Equal(15.0, linea.resa_olio)
+        f.Dispose()
+    End Sub
+
+    ''' <summary>J30: a bulk-oil blend rule is stored and listed again.</summary>
+    <Fact>
+    Public Sub Regola_olio_sfuso_salvata()
+        Dim cs = nuovo_database()
+        Dim scarico = articolo(cs, "OLIO A", 0)
+        Dim carico = articolo(cs, "OLIO B", 0)
+        Dim f As New qualera.view_lista_regole_olio_sfuso
+        f.Show()
+        f.btnnuovo.PerformClick()
+        Dim r = f.dtgrid.RowCount - 1
+        f.dtgrid.Item(1, r).Value = "="
+        f.dtgrid.Item(2, r).Value = scarico
+        f.dtgrid.Item(7, r).Value = carico
+        f.dtgrid.Item(12, r).Value = -8
+
+        f.btnsalva.PerformClick()
+        f.Dispose()
+
+        Dim lista As New qualera.view_lista_regole_olio_sfuso
+        lista.Show()
+        Assert.Equal(1, lista.dtgrid.RowCount)
+        Assert.Equal(carico, CInt(lista.dtgrid.Item(7, 0).Value))
+        lista.Dispose()
+    End Sub
+
+End Class
