@@ -668,7 +668,6 @@ Partial Public Class view_menu
     End Sub
 
     Private Sub btnmagazzino_ButtonClick(sender As Object, e As EventArgs) Handles btnmagazzino.ButtonClick
-        ' The button part opens the warehouse menu too: under Mono the arrow of a split button below the top of the vertical strip is never hit.
-        btnmagazzino.ShowDropDown()
+
     End Sub
 End Class
