@@ -182,6 +182,80 @@ Public Class FrantoioTests
         form.Dispose()
     End Sub
 
+    ''' <summary>Olives of a third party, milled on the conto terzi line with the form's causale.</summary>
+    Private Shared Function molitura_conto_terzi(causale As Integer, ByRef cs As String, ByRef soggetto As tabella_anagrafica) As qualera.view_molitura_olive
+        cs = database()
+        Dim olive = nuovo_articolo(cs, "Olive CT")
+        Dim olio = nuovo_articolo(cs, "Olio CT")
+        soggetto = nuovo_soggetto(cs)
+        Dim linea As New tabella_linea_lavorazione With {.descrizione = "Linea CT", .fkolive = olive.id_prodotto, .fk_olio = olio.id_prodotto,
+            .resa_olio = 15, .predefinito = True, .plafon_lavorazione = 100000}
+        linea.id_linea = New manager_tabella_linea_lavorazione(cs).contatore_record()
+        Assert.True(New manager_tabella_linea_lavorazione(cs).inserimento_record(linea))
+        Dim movimenti As New manager_tabella_movimenti_magazzino(cs)
+        Dim carico As New tabella_movimenti_magazzino With {.fk_nomeclatore = -28, .fk_magazzino = 1, .fk_articolo = olive.id_prodotto, .fk_anagrafica = soggetto.id_anagrafica,
+            .anno = Date.Today.Year, .data_operazione = Date.Today.AddDays(-1).AddHours(9), .carico = 800, .qta_da_molire = 800}
+        carico.id_magazzino = movimenti.contatore_record(Date.Today.Year)
+        Assert.True(movimenti.inserimento_record(Nothing, carico))
+        Dim form As New qualera.view_molitura_olive With {.idnomeclatore = causale}
+        esegui(form, "view_molitura_olive_Load", form, EventArgs.Empty)
+        esegui(form, "Timer1_Tick", form, EventArgs.Empty)
+        form.txtidanaga.Text = soggetto.id_anagrafica
+        esegui(form, "Button10_Click", form, EventArgs.Empty)
+        esegui(form, "btnfiltra_Click", form, EventArgs.Empty)
+        Return form
+    End Function
+
+    <Fact>
+    Public Sub Molitura_conto_terzi_con_presa_in_carico_carica_l_olio_del_soggetto_nel_recipiente()
+        Dim cs As String = Nothing, soggetto As tabella_anagrafica = Nothing
+        Dim utente = rispondi_ai_messaggi()
+        Dim form = molitura_conto_terzi(-31, cs, soggetto)
+        Assert.True(New manager_tabella_recipienti(cs).inserimento_record(New tabella_recipienti With {.id_recipiente = 1,
+            .codice_recipiente = "CT1", .fk_magazzino = 1, .capacita = 5000, .data_registrazione = Date.Today.AddDays(-10)}))
+        Dim olio_caricato = membro(form, "infcarolio")
+        olio_caricato.fk_recipiente = 1
+        olio_caricato.lottorecipiente = ""
+        form.txtdisprec.Text = "5000"
+        esegui(form, "ToolStripButton1_Click", form, EventArgs.Empty)
+
+        Using cn As New System.Data.OleDb.OleDbConnection(cs)
+            cn.Open()
+            Dim cmd As New System.Data.OleDb.OleDbCommand("SELECT carico,fk_recipiente,fk_anagrafica FROM magazzino WHERE fk_nomeclatore=-31", cn)
+            Using rd = cmd.ExecuteReader()
+                Assert.True(rd.Read())
+                Assert.Equal(120.0, CDbl(rd("carico")))
+                Assert.Equal(1, CInt(rd("fk_recipiente")))
+                Assert.Equal(soggetto.id_anagrafica, CInt(rd("fk_anagrafica")))
+            End Using
+        End Using
+        Assert.Equal(120.0, New manager_tabella_recipienti(cs).dettagli_giacenza_al(Date.Now.AddDays(1), 1, False).giacenza)
+        utente.Dispose()
+        form.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub Molitura_conto_terzi_con_restituzione_immediata_senza_recipiente_restituisce_l_olio()
+        Dim cs As String = Nothing, soggetto As tabella_anagrafica = Nothing
+        Dim utente = rispondi_ai_messaggi()
+        Dim form = molitura_conto_terzi(-30, cs, soggetto)
+        ' No container: the menu disables its lookup for the immediate return.
+        esegui(form, "ToolStripButton1_Click", form, EventArgs.Empty)
+
+        Using cn As New System.Data.OleDb.OleDbConnection(cs)
+            cn.Open()
+            Dim cmd As New System.Data.OleDb.OleDbCommand("SELECT SUM(carico),SUM(scarico) FROM magazzino WHERE fk_nomeclatore=-30 AND fk_anagrafica=@a", cn)
+            cmd.Parameters.AddWithValue("@a", soggetto.id_anagrafica)
+            Using rd = cmd.ExecuteReader()
+                Assert.True(rd.Read())
+                Assert.Equal(120.0, CDbl(rd(0)))
+                Assert.Equal(120.0, CDbl(rd(1)))
+            End Using
+        End Using
+        utente.Dispose()
+        form.Dispose()
+    End Sub
+
     <Fact>
     Public Sub Uscita_olive_salvata_dal_form_scarica_il_magazzino_predefinito()
         Dim cs = database()

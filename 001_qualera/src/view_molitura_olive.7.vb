@@ -17,13 +17,13 @@ Partial Public Class view_molitura_olive
         Button3.Enabled = True
         Button4.Enabled = True
         Button5.Enabled = True
-        Button6.Enabled = True
+        Button6.Enabled = (idnomeclatore <> -30)
         txtqtaolive.Text = 0
         txtqtaolio.Text = 0
         txtqtasansa.Text = 0
         txtqtaacqua.Text = 0
         txtrec.Text = ""
-        txtdisprec.Text = ""
+        txtdisprec.Text = 0
         infmagacerca.fkimballo = 0
     End Sub
 
