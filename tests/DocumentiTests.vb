@@ -25,6 +25,32 @@ Public Class DocumentiTests
         Return tst
     End Function
 
+    ''' <summary>A sale document of the given type with two lines typed in the editor and saved.</summary>
+    Private Shared Function documento_con_due_righe(cs As String, tipo As Integer) As tabella_testata_documenti
+        Dim tst = nuovo_documento(cs, tipo, 1)
+        Dim f As New qualera.view_dettagli_testata_documento(tst.id_testata, tst.anno, True)
+        esegui(f, "view_dettagli_testata_documento_Load", f, EventArgs.Empty)
+        For Each rigo In {New Object() {"OL1", "OLIO EVO LATTA", 10.0, 5.0, 1, 22.0}, New Object() {"SA2", "SANSA VERGINE", 2.0, 3.5, 2, 10.0}}
+            esegui(f, "RigoToolStripMenuItem1_Click", f, EventArgs.Empty)
+            Dim r = f.DataGridView1.CurrentCell.RowIndex
+            f.DataGridView1(1, r).Value = rigo(0)
+            f.DataGridView1(9, r).Value = rigo(1)
+            f.DataGridView1(18, r).Value = rigo(2)
+            f.DataGridView1(19, r).Value = rigo(3)
+            f.DataGridView1(24, r).Value = rigo(4)
+            f.DataGridView1(25, r).Value = rigo(5)
+            esegui(f, "DataGridView1_CellEndEdit", f.DataGridView1, New DataGridViewCellEventArgs(19, r))
+        Next
+        ' Salva counts the VAT summary and writes it with the document; its question is answered.
+        esegui(f, "ToolStripButton2_Click", f, EventArgs.Empty)
+        f.Dispose()
+        SyncLock Dialoghi.Messaggi
+            Assert.All(Dialoghi.Messaggi, Sub(m) Assert.Contains("Sei sicuro di voler uscire", m))
+            Dialoghi.Messaggi.Clear()
+        End SyncLock
+        Return tst
+    End Function
+
     <Fact>
     Public Sub Fattura_di_vendita_con_due_righe_totali_e_iva_salvati()
         Dim cs = TestDb.Connessione(TestDb.NuovaCopia())
@@ -160,6 +186,51 @@ Public Class DocumentiTests
         Assert.False(gestione.tlsinserisci.Available)
         Assert.True(gestione.tlsmodifica.Available)
         gestione.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub Fattura_accompagnatoria_stampata_in_pdf_con_le_sue_righe()
+        Dim cs = TestDb.Connessione(TestDb.NuovaCopia())
+        qualera.Module1.stringa_di_connesione = cs
+        Dim tst = documento_con_due_righe(cs, 4)
+        Dim pdf = "C:\dratezo_basedati\documento.pdf"
+        If File.Exists(pdf) Then File.Delete(pdf)
+
+        qualera.Module1.avvia_stampa_documento(tst.id_testata, tst.anno, True)
+
+        Assert.Empty(Dialoghi.Messaggi)
+        Dim lettore As New iTextSharp.text.pdf.PdfReader(File.ReadAllBytes(pdf))
+        Dim testo As New System.Text.StringBuilder
+        For pagina = 1 To lettore.NumberOfPages
+            testo.Append(System.Text.Encoding.GetEncoding("ISO-8859-1").GetString(lettore.GetPageContent(pagina)))
+        Next
+        lettore.Close()
+        ' The table of lines (the stand-in wraps the descriptions in their narrow column) and the VAT summary.
+        For Each atteso In {"(OL1)", "(OLIO EVO)", "(50)", "(SA2)", "(SANSA)", "(7)", "(tipodoc: Fattura accompagnatoria )", "(totapagare: 68,7)", "(impst1: 11)"}
+            Assert.Contains(atteso, testo.ToString())
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub Fattura_elettronica_xml_con_righe_e_totali()
+        Dim cs = TestDb.Connessione(TestDb.NuovaCopia())
+        qualera.Module1.stringa_di_connesione = cs
+        Dim tst = documento_con_due_righe(cs, 2)
+        qualera.Module1.idaziendagenerale = New manager_tabella_azienda(cs).dettagli_record(New tabella_azienda With {.id_azienda = 1})
+        Dim cartella = Path.Combine(Path.GetTempPath(), "fe_" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(cartella)
+
+        ' The stylesheet the program copies beside the invoice, where it looks for it next to the running executable.
+        Dim foglio = "Schema_del_file_xml_FatturaPA_versione_1.2.xsl"
+        File.Copy(Path.Combine(TestDb.CartellaProgetto(), "001_qualera", "src", "report", foglio), Application.StartupPath & "\report\" & foglio, True)
+        Assert.True(qualera.Module1.stampa_fattura_elettronica1(tst.id_testata, tst.anno, "IT01234567890_00001.xml", cartella, 1, ""))
+
+        Assert.Empty(Dialoghi.Messaggi)
+        Dim x = XDocument.Parse(File.ReadAllText(cartella & "\IT01234567890_00001.xml"))
+        Dim righe = x.Descendants("DettaglioLinee").ToList()
+        Assert.Equal({"OLIO EVO LATTA", "SANSA VERGINE"}, righe.Select(Function(r) r.Element("Descrizione").Value))
+        Assert.Equal({"50.00", "7.00"}, righe.Select(Function(r) r.Element("PrezzoTotale").Value))
+        Assert.Equal("68.70", x.Descendants("ImportoTotaleDocumento").Single().Value)
     End Sub
 
 End Class
