@@ -26,7 +26,7 @@ Public Class DocumentiTests
     End Function
 
     ''' <summary>A sale document of the given type with two lines typed in the editor and saved.</summary>
-    Private Shared Function documento_con_due_righe(cs As String, tipo As Integer) As tabella_testata_documenti
+    Friend Shared Function documento_con_due_righe(cs As String, tipo As Integer) As tabella_testata_documenti
         Dim tst = nuovo_documento(cs, tipo, 1)
         Dim f As New qualera.view_dettagli_testata_documento(tst.id_testata, tst.anno, True)
         esegui(f, "view_dettagli_testata_documento_Load", f, EventArgs.Empty)

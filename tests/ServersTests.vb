@@ -177,4 +177,30 @@ Public Class ServersTests
         forma.Dispose()
     End Sub
 
+    <Fact>
+    Public Sub La_fattura_spuntata_nell_elenco_documenti_si_invia_allo_sdi()
+        Dim tst = DocumentiTests.documento_con_due_righe(cs, 2)
+        qualera.Module1.idaziendagenerale = New manager_tabella_azienda(cs).dettagli_record(New tabella_azienda With {.id_azienda = 1})
+        ' The stylesheet the program copies beside the invoice, where it looks for it next to the running executable.
+        Dim foglio = "Schema_del_file_xml_FatturaPA_versione_1.2.xsl"
+        File.Copy(Path.Combine(TestDb.CartellaProgetto(), "001_qualera", "src", "report", foglio), Application.StartupPath & "\report\" & foglio, True)
+
+        Dim lista As New view_lista_documenti
+        esegui(lista, "view_lista_documenti_Load", lista, EventArgs.Empty)
+        esegui(lista, "btnfiltra_Click", lista.btnfiltra, EventArgs.Empty)
+        Assert.Equal(1, lista.dtgrid.RowCount)
+        lista.dtgrid.Item(1, 0).Value = True
+        esegui(lista, "InviaSdiToolStripMenuItem_Click", lista, EventArgs.Empty)
+
+        Assert.Collection(messaggi(), Sub(m) Assert.Contains("Sei sicuro di voler inviare le fatture", m), Sub(m) Assert.Contains("Fatture inviate: 1", m))
+        Dim nome As String = "IT" & piva & "_00001.xml"
+        Dim inviata As String = File.ReadAllText(Path.Combine(dati, "sdi", "inviate", nome))
+        Assert.Contains("OLIO EVO LATTA", inviata)
+        Assert.Contains("SANSA VERGINE", inviata)
+        Dim letto = New manager_tabella_testata_documenti(cs).dettagli_record(New tabella_testata_documenti With {.id_testata = tst.id_testata, .anno = tst.anno})
+        Assert.True(letto.inviata_sdi)
+        Assert.Equal(nome, letto.nome_fattura_elettronica)
+        lista.Dispose()
+    End Sub
+
 End Class

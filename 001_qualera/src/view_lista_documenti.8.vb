@@ -394,6 +394,7 @@ Partial Public Class view_lista_documenti
         itc.id_azienda = 1
         Dim mngt As New manager_tabella_azienda(stringa_di_connesione)
         itc = mngt.dettagli_record(itc)
+        Dim mngdc As New manager_tabella_testata_documenti(stringa_di_connesione)
         Dim josn As New json_date
         Dim path As String = "C:\dratezo_basedati"
         Dim inviate As Integer = 0
@@ -408,6 +409,7 @@ Partial Public Class view_lista_documenti
                 If stampa_fattura_elettronica1(itst.id_testata, itst.anno, nome, path, itc.numerazione_fattura_elettronica, "") = True Then
                     If josn.invia_fattura(tokenid, path & "\" & nome, itst.id_testata, itst.anno, nome) = True Then
                         inviate += 1
+                        If nuovo Then mngdc.aggiornamento_record_file_fattura_elettronica(itst)
                         If nuovo Then mngt.aggiornamento_record(itc)
                         If System.IO.File.Exists(path & "\" & nome) Then System.IO.File.Delete(path & "\" & nome)
                         Continue For
