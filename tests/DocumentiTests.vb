@@ -162,4 +162,85 @@ Public Class DocumentiTests
         gestione.Dispose()
     End Sub
 
+    ''' <summary>While the form waits on ShowDialog, the user double-clicks the row of <paramref name="id"/> in the lookup of type T.</summary>
+    Private Shared Function scegli(Of T As Form)(id As Integer) As Timer
+        Dim utente As New Timer With {.Interval = 200}
+        AddHandler utente.Tick,
+            Sub()
+                Dim vista = Application.OpenForms.OfType(Of T)().FirstOrDefault()
+                If vista Is Nothing Then Exit Sub
+                utente.Stop()
+                Dim griglia As DataGridView = vista.Controls.Find("dtgrid", True)(0)
+                For r = 0 To griglia.RowCount - 1
+                    If CInt(griglia(0, r).Value) = id Then
+                        griglia.CurrentCell = griglia(1, r)
+                        esegui(vista, "dtgrid_CellDoubleClick", griglia, New DataGridViewCellEventArgs(1, r))
+                    End If
+                Next
+                If vista.DialogResult <> DialogResult.OK Then vista.DialogResult = DialogResult.Cancel
+            End Sub
+        utente.Start()
+        Return utente
+    End Function
+
+    <Fact>
+    Public Sub Gestione_documenti_inserisce_un_documento_nuovo_con_il_suo_rigo()
+        Dim cs = TestDb.Connessione(TestDb.NuovaCopia())
+        qualera.Module1.stringa_di_connesione = cs
+        Dim cliente As New tabella_anagrafica With {.codice = "C1", .denominazione = "OLEIFICIO ROSSI", .cliente = True}
+        cliente.id_anagrafica = New manager_tabella_anagrafica(cs).contatore_record()
+        Assert.True(New manager_tabella_anagrafica(cs).inserimento_record(cliente))
+        Dim olio As New tabella_articoli With {.codice = "OL1", .descrizione = "OLIO EVO", .fk_idiva = 1}
+        olio.id_prodotto = New manager_tabella_articoli(cs).contatore_record()
+        Assert.True(New manager_tabella_articoli(cs).inserimento_record(olio))
+        SyncLock Dialoghi.Messaggi
+            Dialoghi.Messaggi.Clear()
+        End SyncLock
+
+        Dim menu As New qualera.viewmenu
+        menu.Show()
+        menu.DocumentiToolStripMenuItem.PerformClick()
+        Dim gestione = Application.OpenForms.OfType(Of qualera.viewdocumentiGest)().Single()
+        gestione.tlsnuovo.PerformClick()
+        ' Fattura di vendita (type 2) and the customer, picked in their lookups.
+        Using scegli(Of qualera.view_tipodocumento)(2)
+            esegui(gestione, "lnktipodocumento_LinkClicked", gestione.lnktipodocumento, Nothing)
+        End Using
+        Using scegli(Of qualera.viewanagrafica)(cliente.id_anagrafica)
+            esegui(gestione, "lnksoggetto_LinkClicked", gestione.lnksoggetto, Nothing)
+        End Using
+        ' The article as tlsarticoli puts it on a new line once picked, then 10 at 5,00.
+        Dim r As Integer = esegui(gestione, "riga_corpo")
+        esegui(gestione, "avvia_connesione_database")
+        esegui(gestione, "crea_oggetto_infocercaArticolo")
+        membro(gestione, "infoartcerca").id_prodotto = olio.id_prodotto
+        esegui(gestione, "esegui_comandi_dettagli_articoli")
+        esegui(gestione, "carica_informazioni_articolo_su_griglia", r)
+        esegui(gestione, "avvia_chiusura_connesione_database")
+        gestione.dtgridcorpo(24, r).Value = 10
+        gestione.dtgridcorpo(26, r).Value = 5
+        esegui(gestione, "dtgridcorpo_CellEndEdit", gestione.dtgridcorpo, New DataGridViewCellEventArgs(26, r))
+        gestione.tlsinserisci.PerformClick()
+
+        SyncLock Dialoghi.Messaggi
+            Assert.Contains("Operazione avvenuta con successo", Assert.Single(Dialoghi.Messaggi))
+        End SyncLock
+        Using cn As New OleDb.OleDbConnection(cs)
+            cn.Open()
+            Dim cmd As New OleDb.OleDbCommand("SELECT t.fk_tipodocumento, t.fk_anagrafica, t.totale_imponibile, r.fk_articolo, r.peso_netto, r.prezzo_netto, r.importo_netto FROM testata_documenti t INNER JOIN righe_documenti r ON r.fk_testata = t.id_testata AND r.anno = t.anno", cn)
+            Using dr = cmd.ExecuteReader()
+                Assert.True(dr.Read())
+                Assert.Equal(2, CInt(dr("fk_tipodocumento")))
+                Assert.Equal(cliente.id_anagrafica, CInt(dr("fk_anagrafica")))
+                Assert.Equal(50.0, CDbl(dr("totale_imponibile")), 2)
+                Assert.Equal(olio.id_prodotto, CInt(dr("fk_articolo")))
+                Assert.Equal(10.0, CDbl(dr("peso_netto")), 2)
+                Assert.Equal(5.0, CDbl(dr("prezzo_netto")), 2)
+                Assert.Equal(50.0, CDbl(dr("importo_netto")), 2)
+                Assert.False(dr.Read())
+            End Using
+        End Using
+        menu.Close()
+    End Sub
+
 End Class

@@ -450,7 +450,9 @@ Partial Public Class viewdocumentiGest
         Dim id As Integer = 0
         vista.attivadoppoclick = True
         If vista.ShowDialog() = Windows.Forms.DialogResult.OK Then
-            id = vista.dtgrid(0, vista.dtgrid.CurrentCell.RowIndex).Value
+            ' dtgrid is Friend: late binding sees only Public members, so the grid is found by name.
+            Dim griglia As DataGridView = vista.Controls.Find("dtgrid", True)(0)
+            id = griglia(0, griglia.CurrentCell.RowIndex).Value
         End If
         vista.Close()
         Return id
