@@ -303,4 +303,24 @@ Public Class MagazzinoTests
         form.Dispose()
     End Sub
 
+    <Fact>
+    Public Sub Situazione_codici_di_uscita_elenca_i_movimenti_con_codice()
+        Dim cs = database()
+        anagrafiche(cs)
+        acquisto(cs)
+        Dim mng As New manager_tabella_movimenti_magazzino(cs)
+        Dim mov As New tabella_movimenti_magazzino With {.fk_nomeclatore = -9, .fk_magazzino = 1, .fk_articolo = 1, .fk_anagrafica = 1,
+            .fk_recipiente = 1, .anno = Date.Today.Year, .data_operazione = Date.Today, .data_documento = Date.Today, .scarico = 200, .numero_documento = "15",
+            .codice_uscita_operzione_da_magazzino = "U7"}
+        mov.id_magazzino = mng.contatore_record(Date.Today.Year)
+        Assert.True(mng.inserimento_record(Nothing, mov))
+        Dim form As New qualera.Form1
+        esegui(form, "Form1_Load", form, EventArgs.Empty)
+        Assert.Equal(1, form.dtgrid.RowCount - If(form.dtgrid.AllowUserToAddRows, 1, 0))
+        Assert.Equal("U7", form.dtgrid.Item(0, 0).Value.ToString)
+        Assert.Equal("S1", form.dtgrid.Item(2, 0).Value.ToString)
+        Assert.Equal(200.0, CDbl(form.dtgrid.Item(6, 0).Value))
+        form.Dispose()
+    End Sub
+
 End Class
