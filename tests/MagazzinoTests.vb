@@ -304,6 +304,48 @@ Public Class MagazzinoTests
     End Sub
 
     <Fact>
+    Public Sub Tracciabilita_frantoio_associa_le_moliture_alla_vendita()
+        Dim cs = database()
+        Dim utente = rispondi_ai_messaggi()
+        anagrafiche(cs)
+        Dim mng As New manager_tabella_movimenti_magazzino(cs)
+        ' A milling of 1500 kg of olives giving 300 kg of oil into S1, then a sale of 200 kg from S1.
+        Dim molitura As New tabella_movimenti_magazzino With {.fk_nomeclatore = -4, .fk_magazzino = 1, .fk_articolo = 1, .fk_anagrafica = 1,
+            .fk_recipiente = 1, .fkrecipiente_per_molitura = 1, .anno = Date.Today.Year, .data_operazione = Date.Today.AddHours(8), .carico = 1500, .qta_olio = 300}
+        molitura.id_magazzino = mng.contatore_record(Date.Today.Year)
+        Assert.True(mng.inserimento_record(Nothing, molitura))
+        Dim vendita As New tabella_movimenti_magazzino With {.fk_nomeclatore = -9, .fk_magazzino = 1, .fk_articolo = 1, .fk_anagrafica = 1,
+            .fk_recipiente = 1, .anno = Date.Today.Year, .data_operazione = Date.Today.AddHours(18), .scarico = 200, .numero_documento = "15"}
+        vendita.id_magazzino = mng.contatore_record(Date.Today.Year)
+        Assert.True(mng.inserimento_record(Nothing, vendita))
+        Dim form As New qualera.view_lista_tracciabilità_frantoio
+        esegui(form, "view_lista_tracciabilità_frantoio_Load", form, EventArgs.Empty)
+        ' The state the document pick (a modal list) leaves: the sale, its container, quantity and key.
+        Dim infvendita = mng.dettagli_record(New tabella_movimenti_magazzino With {.id_magazzino = vendita.id_magazzino, .anno = vendita.anno})
+        form.GetType().GetField("infvendita", BindingFlags.Instance Or BindingFlags.NonPublic).SetValue(form, infvendita)
+        membro(form, "infrecdest").id_recipiente = 1
+        form.TextBox1.Text = "200"
+        form.txtal.Value = Date.Today
+        form.txtorario.Text = "18:00"
+        Dim rif = "0@15@" & Date.Today.ToString("dd/MM/yyyy") & "@" & Date.Today.Year
+        form.GetType().GetField("rifdoctrac", BindingFlags.Instance Or BindingFlags.NonPublic).SetValue(form, rif)
+        esegui(form, "btnfiltra_Click", form, EventArgs.Empty)
+        Assert.Equal(1, form.dtgrid.RowCount)
+        Assert.Equal(300.0, CDbl(form.dtgrid.Item(6, 0).Value))
+        form.dtgrid.Item(12, 0).Value = True
+        esegui(form, "btnsalva_Click", form, EventArgs.Empty)
+
+        Dim tracciate = New manager_tabella_tracciabilita_frantoio(cs).elenco_record(rif)
+        Assert.NotNull(tracciate)
+        Assert.Equal(molitura.id_magazzino, tracciate.Single().id_magazzino)
+        ' The traced milling no longer appears among those still to trace.
+        esegui(form, "btnfiltra_Click", form, EventArgs.Empty)
+        Assert.Equal(0, form.dtgrid.RowCount)
+        utente.Dispose()
+        form.Dispose()
+    End Sub
+
+    <Fact>
     Public Sub Situazione_codici_di_uscita_elenca_i_movimenti_con_codice()
         Dim cs = database()
         anagrafiche(cs)
