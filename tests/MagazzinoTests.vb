@@ -124,6 +124,24 @@ Public Class MagazzinoTests
     End Sub
 
     <Fact>
+    Public Sub Restituzione_olio_conto_terzi_scarica_il_recipiente_del_soggetto()
+        Dim cs = database()
+        Dim utente = rispondi_ai_messaggi()
+        anagrafiche(cs)
+        acquisto(cs)
+        ' S1 holds the subject's oil, so it is the container the return may come from.
+        Dim form = movimento_olio(-32, "Restituzione olio conto terzi", False, "300", "09:00")
+
+        Dim letto = New manager_tabella_movimenti_magazzino(cs).dettagli_record(New tabella_movimenti_magazzino With {.id_magazzino = CInt(membro(form, "ulnm")), .anno = Date.Today.Year})
+        Assert.NotNull(letto)
+        Assert.Equal(-32, letto.fk_nomeclatore)
+        Assert.Equal(300.0, letto.scarico)
+        Assert.Equal(700.0, giacenza(cs, 1))
+        utente.Dispose()
+        form.Dispose()
+    End Sub
+
+    <Fact>
     Public Sub Travaso_sposta_olio_da_un_recipiente_all_altro()
         Dim cs = database()
         Dim utente = rispondi_ai_messaggi()
