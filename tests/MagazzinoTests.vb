@@ -142,6 +142,41 @@ Public Class MagazzinoTests
     End Sub
 
     <Fact>
+    Public Sub Trasferimento_sansa_altro_deposito_scarica_e_carica_il_magazzino_di_destinazione()
+        Dim cs = database()
+        Dim utente = rispondi_ai_messaggi()
+        anagrafiche(cs)
+        Assert.True(New manager_tabella_magazzini(cs).inserimento_record(New tabella_magazzini With {.id_magazzino = 2, .denominazione = "Deposito sansa"}))
+        Assert.True(New manager_tabella_articoli(cs).inserimento_record(New tabella_articoli With {.id_prodotto = 3,
+            .codice = "SANSA", .descrizione = "Sansa vergine", .fk_idiva = 1}))
+        Dim form As New qualera.view_uscita_merce(-33, "Trasferimento sansa altro deposito")
+        esegui(form, "view_uscita_merce_Load", form, EventArgs.Empty)
+        esegui(form, "dettaglio_articolo", 3)
+        membro(form, "info_magazzino").fk_anagrafica = 1
+        form.txtidsoggetto.Text = "1"
+        form.txtidmagcarico.Text = "2"
+        form.txtora.Text = "10:00"
+        form.txtqta.Text = "2000"
+        form.txtprezzo.Text = "0"
+        form.txtdtdoc.Text = Date.Today.ToString("dd/MM/yyyy")
+        esegui(form, "btnsalva_Click", form, EventArgs.Empty)
+
+        Dim mng As New manager_tabella_movimenti_magazzino(cs)
+        Dim scarico = mng.dettagli_record(New tabella_movimenti_magazzino With {.id_magazzino = CInt(membro(form, "ulnm")), .anno = Date.Today.Year})
+        Assert.True(scarico IsNot Nothing, String.Join(" | ", Dialoghi.Messaggi))
+        Assert.Equal(-33, scarico.fk_nomeclatore)
+        Assert.Equal(2000.0, scarico.scarico)
+        Assert.Equal(1, scarico.fk_magazzino)
+        Dim carico = mng.dettagli_record(New tabella_movimenti_magazzino With {.id_magazzino = scarico.id_operazione_precedente, .anno = Date.Today.Year})
+        Assert.NotNull(carico)
+        Assert.Equal(2000.0, carico.carico)
+        Assert.Equal(2, carico.fk_magazzino)
+        Assert.Equal(3, carico.fk_articolo)
+        utente.Dispose()
+        form.Dispose()
+    End Sub
+
+    <Fact>
     Public Sub Travaso_sposta_olio_da_un_recipiente_all_altro()
         Dim cs = database()
         Dim utente = rispondi_ai_messaggi()
