@@ -251,6 +251,42 @@ Public Class MagazzinoTests
     End Sub
 
     <Fact>
+    Public Sub Movimentazione_generale_carica_il_recipiente()
+        Dim cs = database()
+        Dim utente = rispondi_ai_messaggi()
+        anagrafiche(cs)
+        Dim form As New qualera.view_dettagli_movimenti_magazzino
+        esegui(form, "view_dettagli_movimenti_magazzino_Load", form, EventArgs.Empty)
+        ' The state the nomenclature code (F1) and the product/container lookups leave.
+        Dim nomeclatore = New manager_tabella_nomeclatore_magazzino(cs).dettagli_record(New tabella_nomeclatore_magazzino With {.id_nomeclatore = -36})
+        form.GetType().GetField("info_nomeclatore", BindingFlags.Instance Or BindingFlags.NonPublic).SetValue(form, nomeclatore)
+        esegui(form, "suggerisci_contatore_generale", -36)
+        Dim carico = membro(form, "info_magazzino_carico")
+        carico.fk_nomeclatore = -36
+        carico.fk_magazzino = 1
+        carico.fk_articolo = 1
+        carico.fk_registro = 1
+        carico.fk_recipiente = 1
+        carico.fk_anagrafica = 1
+        form.txtcercaanagrafica.Text = "OLEIFICIO ROSSI"
+        form.txtnum.Text = "7"
+        form.txtdatadocumento.Text = Date.Today.ToString("dd/MM/yyyy")
+        form.txtdtop.Text = Date.Today.ToString("dd/MM/yyyy")
+        form.txtorario.Text = "08:30"
+        form.txtqtacarico.Text = "800"
+        esegui(form, "Button1_Click", form, EventArgs.Empty)
+
+        Dim letto = New manager_tabella_movimenti_magazzino(cs).dettagli_record(New tabella_movimenti_magazzino With {.id_magazzino = 1, .anno = Date.Today.Year})
+        Assert.True(letto IsNot Nothing, String.Join(" | ", Dialoghi.Messaggi))
+        Assert.Equal(-36, letto.fk_nomeclatore)
+        Assert.Equal(800.0, letto.carico)
+        Assert.Equal("7", letto.numero_documento)
+        Assert.Equal(800.0, giacenza(cs, 1))
+        utente.Dispose()
+        form.Dispose()
+    End Sub
+
+    <Fact>
     Public Sub Esportazione_sian_scrive_il_file_delle_operazioni_e_le_segna_esportate()
         Dim cs = database()
         anagrafiche(cs)
