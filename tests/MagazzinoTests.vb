@@ -348,6 +348,35 @@ Public Class MagazzinoTests
     End Sub
 
     <Fact>
+    Public Sub Registro_movimenti_esporta_la_lista_in_pdf()
+        Dim cs = database()
+        Dim utente = rispondi_ai_messaggi()
+        anagrafiche(cs)
+        acquisto(cs)
+        Dim pdf = Application.StartupPath & "/lista_movimenti.pdf"
+        If IO.File.Exists(pdf) Then IO.File.Delete(pdf)
+        Dim lista As New qualera.view_lista_movimenti_magazzino
+        esegui(lista, "view_lista_magazzino_Load", lista, EventArgs.Empty)
+        Assert.Equal(1, lista.dtgrid.RowCount)
+        esegui(lista, "PdfToolStripMenuItem_Click", lista, EventArgs.Empty)
+
+        Assert.True(IO.File.Exists(pdf), String.Join(" | ", Dialoghi.Messaggi))
+        ' Under Mono the export's FileStream (FileShare.None) stays open until collected.
+        GC.Collect() : GC.WaitForPendingFinalizers()
+        Dim lettore As New iTextSharp.text.pdf.PdfReader(IO.File.ReadAllBytes(pdf))
+        Dim testo = Text.Encoding.GetEncoding("ISO-8859-1").GetString(lettore.GetPageContent(1))
+        lettore.Close()
+        ' Cells wrap word by word: one text run per word.
+        Assert.Contains("(Codice: IT001)Tj", testo)
+        Assert.Contains("(OLEIFICIO)Tj", testo)
+        Assert.Contains("(extravergine)Tj", testo)
+        Assert.Contains("(S1)Tj", testo)
+        Assert.Contains("Tot.Carico: 1.000 - Tot.Scarico: 0 = 1.000", testo)
+        utente.Dispose()
+        lista.Dispose()
+    End Sub
+
+    <Fact>
     Public Sub Giacenze_tutte_mostra_la_giacenza_per_articolo()
         Dim cs = database()
         Dim utente = rispondi_ai_messaggi()
