@@ -377,6 +377,39 @@ Public Class MagazzinoTests
     End Sub
 
     <Fact>
+    Public Sub Genera_documento_dal_movimento_crea_fattura_e_la_collega()
+        Dim cs = database()
+        Dim utente = rispondi_ai_messaggi()
+        anagrafiche(cs)
+        Dim mng As New manager_tabella_movimenti_magazzino(cs)
+        Dim mov As New tabella_movimenti_magazzino With {.fk_nomeclatore = -36, .fk_magazzino = 1, .fk_articolo = 1, .fk_anagrafica = 1,
+            .fk_recipiente = 1, .anno = Date.Today.Year, .data_operazione = Date.Today, .carico = 1000, .prezzo_netto = 4.5}
+        mov.id_magazzino = mng.contatore_record(Date.Today.Year)
+        Assert.True(mng.inserimento_record(Nothing, mov))
+        Dim lista As New qualera.view_lista_movimenti_magazzino
+        esegui(lista, "view_lista_magazzino_Load", lista, EventArgs.Empty)
+        Assert.Equal(1, lista.dtgrid.RowCount)
+        ' Ticked movement, "Documenti" panel with the purchase invoice type, "Genera".
+        lista.dtgrid.Item(1, 0).Value = True
+        lista.TextBox1.Text = "1"
+        esegui(lista, "Button7_Click", lista, EventArgs.Empty)
+
+        Using cn As New System.Data.OleDb.OleDbConnection(cs)
+            cn.Open()
+            Dim rd = New System.Data.OleDb.OleDbCommand("SELECT fk_tipodocumento,fk_anagrafica,totale_imponibile FROM testata_documenti", cn).ExecuteReader()
+            Assert.True(rd.Read(), String.Join(" | ", Dialoghi.Messaggi))
+            Assert.Equal(1, CInt(rd("fk_tipodocumento")))
+            Assert.Equal(1, CInt(rd("fk_anagrafica")))
+            Assert.Equal(4500.0, CDbl(rd("totale_imponibile")), 2)
+            Assert.False(rd.Read())
+        End Using
+        Dim letto = mng.dettagli_record(New tabella_movimenti_magazzino With {.id_magazzino = mov.id_magazzino, .anno = mov.anno})
+        Assert.True(letto.fk_testata_documento > 0)
+        utente.Dispose()
+        lista.Dispose()
+    End Sub
+
+    <Fact>
     Public Sub Giacenze_tutte_mostra_la_giacenza_per_articolo()
         Dim cs = database()
         Dim utente = rispondi_ai_messaggi()
