@@ -35,6 +35,29 @@ Public Class MagazzinoTests
         Return utente
     End Function
 
+    ''' <summary>As rispondi_ai_messaggi, and picks <paramref name="percorso"/> in a file or folder dialog (OK).</summary>
+    Private Shared Function rispondi_con_percorso(percorso As String) As Timer
+        Dim utente As New Timer With {.Interval = 100}
+        AddHandler utente.Tick,
+            Sub()
+                For Each f As Form In Application.OpenForms
+                    If f.GetType().Name = "MessageBoxForm" Then
+                        f.DialogResult = DialogResult.Yes
+                        Exit For
+                    End If
+                    If f.GetType().Name = "DialogForm" Then
+                        Dim dialogo = f.GetType().GetField("owner", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(f)
+                        If TypeOf dialogo Is FolderBrowserDialog Then CType(dialogo, FolderBrowserDialog).SelectedPath = percorso
+                        If TypeOf dialogo Is FileDialog Then CType(dialogo, FileDialog).FileName = percorso
+                        f.DialogResult = DialogResult.OK
+                        Exit For
+                    End If
+                Next
+            End Sub
+        utente.Start()
+        Return utente
+    End Function
+
     Private Shared Function database() As String
         Dim cs = TestDb.Connessione(TestDb.NuovaCopia())
         qualera.Module1.stringa_di_connesione = cs
@@ -405,6 +428,31 @@ Public Class MagazzinoTests
         End Using
         Dim letto = mng.dettagli_record(New tabella_movimenti_magazzino With {.id_magazzino = mov.id_magazzino, .anno = mov.anno})
         Assert.True(letto.fk_testata_documento > 0)
+        utente.Dispose()
+        lista.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub Esporta_movimenti_in_xml_scrive_le_righe_spuntate()
+        Dim cs = database()
+        anagrafiche(cs)
+        acquisto(cs)
+        Dim cartella = IO.Path.Combine(IO.Path.GetTempPath(), "xml_" & Guid.NewGuid().ToString("N"))
+        IO.Directory.CreateDirectory(cartella)
+        Dim utente = rispondi_con_percorso(cartella)
+        Dim lista As New qualera.view_lista_movimenti_magazzino
+        esegui(lista, "view_lista_magazzino_Load", lista, EventArgs.Empty)
+        lista.dtgrid.Item(1, 0).Value = True
+        esegui(lista, "EsportaInXmlToolStripMenuItem_Click", lista, EventArgs.Empty)
+
+        Dim file = cartella & "/Movimenti_magazzino.xml"
+        Assert.True(IO.File.Exists(file), String.Join(" | ", Dialoghi.Messaggi))
+        Dim ds As New DataSet
+        ds.ReadXml(file)
+        Assert.Equal(1, ds.Tables("magazzino").Rows.Count)
+        Assert.Equal("1", ds.Tables("magazzino").Rows(0)("id_magazzino").ToString)
+        Assert.Equal(-36, CInt(ds.Tables("magazzino").Rows(0)("fk_nomeclatore")))
+        Assert.Equal(1000.0, CDbl(ds.Tables("magazzino").Rows(0)("carico")))
         utente.Dispose()
         lista.Dispose()
     End Sub
