@@ -458,6 +458,37 @@ Public Class MagazzinoTests
     End Sub
 
     <Fact>
+    Public Sub Elenco_file_sian_elimina_il_file_e_la_registrazione()
+        Dim cs = database()
+        Dim utente = rispondi_ai_messaggi()
+        Dim cartella = IO.Path.Combine(IO.Path.GetTempPath(), "sian_" & Guid.NewGuid().ToString("N"))
+        IO.Directory.CreateDirectory(cartella)
+        Using cn As New System.Data.OleDb.OleDbConnection(cs)
+            cn.Open()
+            Dim cmd As New System.Data.OleDb.OleDbCommand("UPDATE azienda SET pathsian=@p WHERE id_azienda=1", cn)
+            cmd.Parameters.AddWithValue("@p", cartella)
+            cmd.ExecuteNonQuery()
+        End Using
+        ' A file sent to the register, as the SIAN export records it.
+        Dim nome = "01234567890_" & Date.Today.ToString("yyyyMMdd") & "_00001_OPERREGI.txt"
+        Dim file = cartella & "\" & nome
+        IO.File.WriteAllText(file, "x")
+        Dim mng As New manager_tabella_invio_sian(cs)
+        Assert.True(mng.inserimento_record(New tabella_invio_sian With {.progressivo = 1, .data = Date.Today, .nome_file = nome, .tipo = ""}))
+        Dim form As New qualera.view_elenco_invi_sian
+        esegui(form, "view_elenco_invi_sian_Load", form, EventArgs.Empty)
+        Assert.Equal(nome, form.dtgrid.Item(2, 0).Value.ToString)
+        form.dtgrid.CurrentCell = form.dtgrid.Item(2, 0)
+        esegui(form, "ToolStripButton1_Click", form, EventArgs.Empty)
+
+        Dim resto = mng.elenco_record("", "", "")
+        Assert.True(resto Is Nothing OrElse resto.Count = 0, String.Join(" | ", Dialoghi.Messaggi))
+        Assert.False(IO.File.Exists(file))
+        utente.Dispose()
+        form.Dispose()
+    End Sub
+
+    <Fact>
     Public Sub Giacenze_tutte_mostra_la_giacenza_per_articolo()
         Dim cs = database()
         Dim utente = rispondi_ai_messaggi()
