@@ -489,6 +489,46 @@ Public Class MagazzinoTests
     End Sub
 
     <Fact>
+    Public Sub Lavorazione_con_resa_scarica_il_grezzo_e_carica_prodotto_e_residuo()
+        Dim cs = database()
+        Dim utente = rispondi_ai_messaggi()
+        anagrafiche(cs)
+        Dim articoli As New manager_tabella_articoli(cs)
+        Assert.True(articoli.inserimento_record(New tabella_articoli With {.id_prodotto = 3, .codice = "OLIVE", .descrizione = "Olive", .fk_idiva = 1}))
+        Assert.True(articoli.inserimento_record(New tabella_articoli With {.id_prodotto = 4, .codice = "SANSA", .descrizione = "Sansa", .fk_idiva = 1}))
+        ' The job: olives in, 20% oil and the rest pomace (the article lookups leave their ids).
+        Dim dettagli As New qualera.view_dettagli_tabella_lavorazioni
+        esegui(dettagli, "view_dettagli_tabella_lavorazioni_Load", dettagli, EventArgs.Empty)
+        Dim info = membro(dettagli, "info")
+        info.fkarticolo_grezzo = 3
+        info.fkarticolo_prodotto = 1
+        info.fkarticolo_prodotto_1 = 4
+        dettagli.txtdescrizione.Text = "Molitura olive"
+        dettagli.txtresa.Text = "20"
+        esegui(dettagli, "tlssalva_Click", dettagli, EventArgs.Empty)
+        Assert.Equal(1, dettagli.dtgrid.RowCount)
+        ' "Avvia lavorazioni": 1000 kg of olives.
+        Dim lista As New qualera.view_lista_lavorazioni
+        esegui(lista, "view_lista_lavorazioni_Load", lista, EventArgs.Empty)
+        Assert.Equal(20.0, CDbl(lista.dtgrid.Item(3, 0).Value))
+        lista.dtgrid.Item(2, 0).Value = 1000
+        esegui(lista, "dtgrid_CellClick", lista, New DataGridViewCellEventArgs(4, 0))
+
+        Dim movimenti As New List(Of String)
+        Using cn As New System.Data.OleDb.OleDbConnection(cs)
+            cn.Open()
+            Dim rd = New System.Data.OleDb.OleDbCommand("SELECT fk_nomeclatore,fk_articolo,carico,scarico FROM magazzino ORDER BY id_magazzino", cn).ExecuteReader()
+            While rd.Read()
+                movimenti.Add(rd(0).ToString & "/" & rd(1).ToString & "/" & CDbl(rd(2)).ToString & "/" & CDbl(rd(3)).ToString)
+            End While
+        End Using
+        Assert.Equal(New String() {"-1/3/0/1000", "-2/1/200/0", "-3/4/800/0"}, movimenti.ToArray())
+        utente.Dispose()
+        lista.Dispose()
+        dettagli.Dispose()
+    End Sub
+
+    <Fact>
     Public Sub Giacenze_tutte_mostra_la_giacenza_per_articolo()
         Dim cs = database()
         Dim utente = rispondi_ai_messaggi()
