@@ -574,6 +574,42 @@ Public Class MagazzinoTests
     End Sub
 
     <Fact>
+    Public Sub Riporto_giacenze_chiude_l_anno_e_riapre_il_recipiente()
+        Dim cs = database()
+        Dim utente = rispondi_ai_messaggi()
+        anagrafiche(cs)
+        Dim anno = Date.Today.Year
+        Dim mng As New manager_tabella_movimenti_magazzino(cs)
+        Dim mov As New tabella_movimenti_magazzino With {.fk_nomeclatore = -36, .fk_magazzino = 1, .fk_articolo = 1, .fk_anagrafica = 1,
+            .fk_recipiente = 1, .anno = anno - 1, .data_operazione = New Date(anno - 1, 12, 15), .carico = 1000}
+        mov.id_magazzino = mng.contatore_record(anno - 1)
+        Assert.True(mng.inserimento_record(Nothing, mov))
+        ' Containers of the default warehouse at 31/12 of last year, then "Riporto Giacenze".
+        Dim form As New qualera.view_lista_recipienti(1, "Magazzino")
+        ' The date picker gives its text once it has a window, as on screen.
+        Dim finestra = form.txtdtop.Handle
+        esegui(form, "view_lista_recipienti_Load", form, EventArgs.Empty)
+        form.txtdtop.Value = New Date(anno - 1, 12, 31)
+        form.txtora.Text = "00:00"
+        esegui(form, "btnfiltra_Click", form, EventArgs.Empty)
+        Dim riga = form.dtgrid.Rows.Cast(Of DataGridViewRow)().Single(Function(r) r.Cells(1).Value.ToString = "S1")
+        Assert.Equal(1000.0, CDbl(riga.Cells(8).Value))
+        esegui(form, "ToolStripButton4_Click", form, EventArgs.Empty)
+
+        Dim movimenti As New List(Of String)
+        Using cn As New System.Data.OleDb.OleDbConnection(cs)
+            cn.Open()
+            Dim rd = New System.Data.OleDb.OleDbCommand("SELECT anno,data_operazione,fk_recipiente,carico,scarico,fk_articolo FROM magazzino WHERE annotazione LIKE '%RIPORTO GIACENZA' ORDER BY anno", cn).ExecuteReader()
+            While rd.Read()
+                movimenti.Add(rd(0).ToString & " " & CDate(rd(1)).ToString("dd/MM/yyyy") & " " & rd(2).ToString & " " & CDbl(rd(3)).ToString & "/" & CDbl(rd(4)).ToString & " art " & rd(5).ToString)
+            End While
+        End Using
+        Assert.Equal(New String() {(anno - 1) & " 31/12/" & (anno - 1) & " 1 0/1000 art 1", anno & " 01/01/" & anno & " 1 1000/0 art 1"}, movimenti.ToArray())
+        utente.Dispose()
+        form.Dispose()
+    End Sub
+
+    <Fact>
     Public Sub Tracciabilita_frantoio_associa_le_moliture_alla_vendita()
         Dim cs = database()
         Dim utente = rispondi_ai_messaggi()

@@ -282,7 +282,7 @@ Partial Public Class view_lista_recipienti
                                 lista_recipienti.Item(i).descrizione_cultivar, lista_recipienti.Item(i).annata, _
                                 lista_recipienti.Item(i).capacita, lista_recipienti.Item(i).disponibilità, lista_recipienti.Item(i).data_ultima_operazione, _
                                 lista_recipienti.Item(i).giacenza, _
-                                lista_recipienti.Item(i).um, lista_recipienti.Item(i).tipo_errore, lista_recipienti.Item(i).posizione)
+                                lista_recipienti.Item(i).um, lista_recipienti.Item(i).tipo_errore, lista_recipienti.Item(i).posizione, lista_recipienti.Item(i).fk_articolo, "", lista_recipienti.Item(i).codice_recipiente)
                 totale_giacenza = totale_giacenza + lista_recipienti.Item(i).giacenza
             Next
         Else
