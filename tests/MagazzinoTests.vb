@@ -574,6 +574,56 @@ Public Class MagazzinoTests
     End Sub
 
     <Fact>
+    Public Sub Lista_lotti_stampa_la_giacenza_del_lotto()
+        Dim cs = database()
+        anagrafiche(cs)
+        Assert.True(New manager_tabella_lotti(cs).inserimento_record(New tabella_lotti With {.id_lotto_indice = 1, .codice_lotto = "L001",
+            .fk_articolo = 1, .anno = Date.Today.Year, .data_creazione = Date.Today, .annata = "2025/2026"}))
+        Dim mng As New manager_tabella_movimenti_magazzino(cs)
+        Dim mov As New tabella_movimenti_magazzino With {.fk_nomeclatore = -36, .fk_magazzino = 1, .fk_articolo = 1, .fk_anagrafica = 1,
+            .fk_recipiente = 1, .fk_lotto_confezionato = 1, .anno = Date.Today.Year, .data_operazione = Date.Today, .carico = 250}
+        mov.id_magazzino = mng.contatore_record(Date.Today.Year)
+        Assert.True(mng.inserimento_record(Nothing, mov))
+        ' The user: Yes/OK to messages; the print preview is read (as PDF) and closed.
+        Dim stampa As String = Nothing
+        Dim utente As New Timer With {.Interval = 100}
+        AddHandler utente.Tick,
+            Sub()
+                For Each f As Form In Application.OpenForms
+                    If f.GetType().Name = "MessageBoxForm" Then
+                        f.DialogResult = DialogResult.Yes
+                        Exit For
+                    End If
+                    If TypeOf f Is qualera.view_anteprima Then
+                        Dim viewer = f.Controls.OfType(Of Microsoft.Reporting.WinForms.ReportViewer)().First()
+                        Dim lettore As New iTextSharp.text.pdf.PdfReader(viewer.LocalReport.Render("PDF"))
+                        stampa = Text.Encoding.GetEncoding("ISO-8859-1").GetString(lettore.GetPageContent(1))
+                        lettore.Close()
+                        f.Close()
+                        Exit For
+                    End If
+                Next
+            End Sub
+        utente.Start()
+        Dim lista As New qualera.view_lista_lotti
+        Dim finestra = lista.txtdtop.Handle
+        esegui(lista, "view_lista_lotti_Load", lista, EventArgs.Empty)
+        lista.txtcerca.Text = "L001"
+        esegui(lista, "Button1_Click", lista, EventArgs.Empty)
+        Assert.True(lista.dtgrid.RowCount = 1, String.Join(" | ", Dialoghi.Messaggi))
+        Assert.Equal(250.0, CDbl(lista.dtgrid.Item(8, 0).Value))
+        esegui(lista, "ListaToolStripMenuItem_Click", lista, EventArgs.Empty)
+
+        Assert.NotNull(stampa)
+        Assert.Contains("(L001)", stampa)
+        Assert.Contains("(extravergine)Tj", stampa)
+        Assert.Contains("(Giacenza al: " & Date.Today.ToString("dd/MM/yyyy") & ")Tj", stampa.Replace("giacenzaal: ", ""))
+        Assert.Contains("(250)Tj", stampa)
+        utente.Dispose()
+        lista.Dispose()
+    End Sub
+
+    <Fact>
     Public Sub Riporto_giacenze_chiude_l_anno_e_riapre_il_recipiente()
         Dim cs = database()
         Dim utente = rispondi_ai_messaggi()
