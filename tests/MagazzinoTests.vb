@@ -48,7 +48,12 @@ Public Class MagazzinoTests
                     If f.GetType().Name = "DialogForm" Then
                         Dim dialogo = f.GetType().GetField("owner", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(f)
                         If TypeOf dialogo Is FolderBrowserDialog Then CType(dialogo, FolderBrowserDialog).SelectedPath = percorso
-                        If TypeOf dialogo Is FileDialog Then CType(dialogo, FileDialog).FileName = percorso
+                        If TypeOf dialogo Is FileDialog Then
+                            ' Types the name in the file name box and presses Open.
+                            CType(GetType(FileDialog).GetField("fileNameComboBox", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(dialogo), ComboBox).Text = percorso
+                            GetType(FileDialog).GetMethod("OnClickOpenSaveButton", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(dialogo, New Object() {dialogo, EventArgs.Empty})
+                            Exit For
+                        End If
                         f.DialogResult = DialogResult.OK
                         Exit For
                     End If
@@ -368,6 +373,41 @@ Public Class MagazzinoTests
         Assert.True(letto.esportasian)
         utente.Dispose()
         lista.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub Fattura_danea_scarica_i_lotti_venduti()
+        Dim cs = database()
+        anagrafiche(cs)
+        Assert.True(New manager_tabella_lotti(cs).inserimento_record(New tabella_lotti With {.id_lotto_indice = 1, .codice_lotto = "L001",
+            .fk_articolo = 1, .anno = Date.Today.Year, .data_creazione = Date.Today, .annata = "2025/2026"}))
+        ' A Danea invoice: one row of 4 cartons of 6 bottles of lot L001.
+        Dim xml = IO.Path.Combine(IO.Path.GetTempPath(), "danea_" & Guid.NewGuid().ToString("N") & ".xml")
+        IO.File.WriteAllText(xml, "<?xml version=""1.0""?><EasyfattDocuments><Documents><Document>" &
+            "<date>" & Date.Today.ToString("yyyy-MM-dd") & "</date><number>15</number><numbering>/A</numbering><CustomerName>OLEIFICIO ROSSI</CustomerName>" &
+            "<Rows><Row><Description>Olio EVO cartone 6</Description><qty>4</qty><lot>L001 scad.2027</lot></Row></Rows>" &
+            "</Document></Documents></EasyfattDocuments>")
+        Dim utente = rispondi_con_percorso(xml)
+        Dim form As New qualera.view_scarica_fattura_danea
+        esegui(form, "view_scarica_fattura_danea_Load", form, EventArgs.Empty)
+        esegui(form, "Button1_Click", form, EventArgs.Empty)
+        Assert.True(form.dtgrid.RowCount = 1, String.Join(" | ", Dialoghi.Messaggi))
+        Assert.Equal("15/A", form.txtndoc.Text)
+        Assert.Equal(24.0, CDbl(form.dtgrid.Item(4, 0).Value))
+        ' Ticked row, the sale causal (F1), the operation date; "Salva".
+        form.dtgrid.Item(0, 0).Value = True
+        membro(form, "infoscar").fk_nomeclatore = -9
+        form.txtdtop.Text = Date.Today.ToString("dd/MM/yyyy")
+        esegui(form, "btnsalva_Click", form, EventArgs.Empty)
+
+        Dim letto = New manager_tabella_movimenti_magazzino(cs).dettagli_record(New tabella_movimenti_magazzino With {.id_magazzino = 1, .anno = Date.Today.Year})
+        Assert.True(letto IsNot Nothing, String.Join(" | ", Dialoghi.Messaggi))
+        Assert.Equal(24.0, letto.scarico)
+        Assert.Equal(1, letto.fk_lotto_confezionato)
+        Assert.Equal(1, letto.fk_anagrafica)
+        Assert.Equal("15/A", letto.numero_documento)
+        utente.Dispose()
+        form.Dispose()
     End Sub
 
     <Fact>

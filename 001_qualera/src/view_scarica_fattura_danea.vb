@@ -93,6 +93,9 @@ Public Class view_scarica_fattura_danea
                     Dim lotto As New ixtelio.tabella_lotti
 
                     lotto.codice_lotto = cod_lotto
+                    ' The lot is looked up by its exact code; an unknown code adds no row.
+                    lotto = man_lotto.dettagli_record_per_codice_lotto(lotto.codice_lotto)
+                    If IsNothing(lotto) Then ls_lotto = Nothing Else ls_lotto.Add(lotto)
                     If Not IsNothing(ls_lotto) Then
                         descr = ls_lotto.Item(0).descrizione_articolo
                         Dim index As Integer = ls_lotto.Item(0).id_lotto_indice
