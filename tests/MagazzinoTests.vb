@@ -614,6 +614,48 @@ Public Class MagazzinoTests
     End Sub
 
     <Fact>
+    Public Sub Lavorazione_lotti_scarica_il_lotto_e_carica_il_nuovo()
+        Dim cs = database()
+        Dim utente = rispondi_ai_messaggi()
+        anagrafiche(cs)
+        Dim lotti As New manager_tabella_lotti(cs)
+        Assert.True(lotti.inserimento_record(New tabella_lotti With {.id_lotto_indice = 1, .codice_lotto = "L001", .fk_articolo = 1, .anno = Date.Today.Year, .data_creazione = Date.Today}))
+        Assert.True(lotti.inserimento_record(New tabella_lotti With {.id_lotto_indice = 2, .codice_lotto = "L002", .fk_articolo = 1, .anno = Date.Today.Year, .data_creazione = Date.Today}))
+        Dim mng As New manager_tabella_movimenti_magazzino(cs)
+        Dim mov As New tabella_movimenti_magazzino With {.fk_nomeclatore = -36, .fk_magazzino = 1, .fk_articolo = 1, .fk_anagrafica = 1,
+            .fk_lotto_confezionato = 1, .anno = Date.Today.Year, .data_operazione = Date.Today.AddHours(7), .carico = 100}
+        mov.id_magazzino = mng.contatore_record(Date.Today.Year)
+        Assert.True(mng.inserimento_record(Nothing, mov))
+        Dim form As New qualera.view_avvio_per_lavorazioni
+        esegui(form, "view_avvio_per_lavorazioni_Load", form, EventArgs.Empty)
+        ' The state the causal (F1), product (F11), new lot and lot search leave: 100 of L001 into L002.
+        form.cmbnomeclatore.Text = "Lavorazione"
+        Dim carico = membro(form, "info_magazzino_carico")
+        Dim scarico = membro(form, "info_magazzino_scarico")
+        carico.fk_nomeclatore = -12
+        scarico.fk_nomeclatore = -12
+        carico.fk_articolo = 1
+        carico.fk_lotto_confezionato = 2
+        form.txtlottocar.Text = "L002"
+        form.dtgrid.Rows.Add(1, Date.Today, "L001", "Olio extravergine sfuso", "", "", Nothing, Nothing, 100, "KG", "", 1, "L001", 1, 0, 0, 100, 0, "", Nothing)
+        esegui(form, "Button2_Click", form, EventArgs.Empty)
+
+        Dim movimenti As New List(Of String)
+        Using cn As New System.Data.OleDb.OleDbConnection(cs)
+            cn.Open()
+            Dim rd = New System.Data.OleDb.OleDbCommand("SELECT fk_lotto_confezionato,carico,scarico FROM magazzino WHERE fk_nomeclatore=-12 ORDER BY id_magazzino", cn).ExecuteReader()
+            While rd.Read()
+                movimenti.Add(rd(0).ToString & " " & CDbl(rd(1)).ToString & "/" & CDbl(rd(2)).ToString)
+            End While
+        End Using
+        Assert.True(movimenti.Count = 2, String.Join(" | ", Dialoghi.Messaggi))
+        Assert.Contains("1 0/100", movimenti)
+        Assert.Contains("2 100/0", movimenti)
+        utente.Dispose()
+        form.Dispose()
+    End Sub
+
+    <Fact>
     Public Sub Lista_lotti_stampa_la_giacenza_del_lotto()
         Dim cs = database()
         anagrafiche(cs)
