@@ -19,9 +19,10 @@ Public Class MagazzinoTests
         Return oggetto.GetType().GetMethod(nome, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).Invoke(oggetto, argomenti)
     End Function
 
-    ''' <summary>Answers every message box (Mono's MessageBoxForm) with Yes/OK while it runs.</summary>
+    ''' <summary>Answers every message box (Mono's MessageBoxForm) with Yes/OK while it runs, well before
+    ''' Dialoghi's watch (every 500 ms) would close it as Cancel.</summary>
     Private Shared Function rispondi_ai_messaggi() As Timer
-        Dim utente As New Timer With {.Interval = 100}
+        Dim utente As New Timer With {.Interval = 10}
         AddHandler utente.Tick,
             Sub()
                 For Each f As Form In Application.OpenForms
@@ -37,7 +38,7 @@ Public Class MagazzinoTests
 
     ''' <summary>As rispondi_ai_messaggi, and picks <paramref name="percorso"/> in a file or folder dialog (OK).</summary>
     Private Shared Function rispondi_con_percorso(percorso As String) As Timer
-        Dim utente As New Timer With {.Interval = 100}
+        Dim utente As New Timer With {.Interval = 10}
         AddHandler utente.Tick,
             Sub()
                 For Each f As Form In Application.OpenForms
@@ -334,7 +335,7 @@ Public Class MagazzinoTests
         End Using
         ' The user: Yes/OK to every message, "Crea file Sian" on the export window when it opens.
         Dim esportato As Boolean = False
-        Dim utente As New Timer With {.Interval = 100}
+        Dim utente As New Timer With {.Interval = 10}
         AddHandler utente.Tick,
             Sub()
                 For Each f As Form In Application.OpenForms
@@ -668,7 +669,7 @@ Public Class MagazzinoTests
         Assert.True(mng.inserimento_record(Nothing, mov))
         ' The user: Yes/OK to messages; the print preview is read (as PDF) and closed.
         Dim stampa As String = Nothing
-        Dim utente As New Timer With {.Interval = 100}
+        Dim utente As New Timer With {.Interval = 10}
         AddHandler utente.Tick,
             Sub()
                 For Each f As Form In Application.OpenForms
