@@ -19,14 +19,43 @@ Public Class MagazzinoTests
         Return oggetto.GetType().GetMethod(nome, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).Invoke(oggetto, argomenti)
     End Function
 
-    ''' <summary>Answers every message box (Mono's MessageBoxForm) with Yes/OK while it runs.</summary>
+    ''' <summary>Answers every message box (Mono's MessageBoxForm) with Yes/OK while it runs, well before
+    ''' Dialoghi's watch (every 500 ms) would close it as Cancel.</summary>
     Private Shared Function rispondi_ai_messaggi() As Timer
-        Dim utente As New Timer With {.Interval = 100}
+        Dim utente As New Timer With {.Interval = 10}
         AddHandler utente.Tick,
             Sub()
                 For Each f As Form In Application.OpenForms
                     If f.GetType().Name = "MessageBoxForm" Then
                         f.DialogResult = DialogResult.Yes
+                        Exit For
+                    End If
+                Next
+            End Sub
+        utente.Start()
+        Return utente
+    End Function
+
+    ''' <summary>As rispondi_ai_messaggi, and picks <paramref name="percorso"/> in a file or folder dialog (OK).</summary>
+    Private Shared Function rispondi_con_percorso(percorso As String) As Timer
+        Dim utente As New Timer With {.Interval = 10}
+        AddHandler utente.Tick,
+            Sub()
+                For Each f As Form In Application.OpenForms
+                    If f.GetType().Name = "MessageBoxForm" Then
+                        f.DialogResult = DialogResult.Yes
+                        Exit For
+                    End If
+                    If f.GetType().Name = "DialogForm" Then
+                        Dim dialogo = f.GetType().GetField("owner", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(f)
+                        If TypeOf dialogo Is FolderBrowserDialog Then CType(dialogo, FolderBrowserDialog).SelectedPath = percorso
+                        If TypeOf dialogo Is FileDialog Then
+                            ' Types the name in the file name box and presses Open.
+                            CType(GetType(FileDialog).GetField("fileNameComboBox", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(dialogo), ComboBox).Text = percorso
+                            GetType(FileDialog).GetMethod("OnClickOpenSaveButton", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(dialogo, New Object() {dialogo, EventArgs.Empty})
+                            Exit For
+                        End If
+                        f.DialogResult = DialogResult.OK
                         Exit For
                     End If
                 Next
@@ -124,6 +153,59 @@ Public Class MagazzinoTests
     End Sub
 
     <Fact>
+    Public Sub Restituzione_olio_conto_terzi_scarica_il_recipiente_del_soggetto()
+        Dim cs = database()
+        Dim utente = rispondi_ai_messaggi()
+        anagrafiche(cs)
+        acquisto(cs)
+        ' S1 holds the subject's oil, so it is the container the return may come from.
+        Dim form = movimento_olio(-32, "Restituzione olio conto terzi", False, "300", "09:00")
+
+        Dim letto = New manager_tabella_movimenti_magazzino(cs).dettagli_record(New tabella_movimenti_magazzino With {.id_magazzino = CInt(membro(form, "ulnm")), .anno = Date.Today.Year})
+        Assert.NotNull(letto)
+        Assert.Equal(-32, letto.fk_nomeclatore)
+        Assert.Equal(300.0, letto.scarico)
+        Assert.Equal(700.0, giacenza(cs, 1))
+        utente.Dispose()
+        form.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub Trasferimento_sansa_altro_deposito_scarica_e_carica_il_magazzino_di_destinazione()
+        Dim cs = database()
+        Dim utente = rispondi_ai_messaggi()
+        anagrafiche(cs)
+        Assert.True(New manager_tabella_magazzini(cs).inserimento_record(New tabella_magazzini With {.id_magazzino = 2, .denominazione = "Deposito sansa"}))
+        Assert.True(New manager_tabella_articoli(cs).inserimento_record(New tabella_articoli With {.id_prodotto = 3,
+            .codice = "SANSA", .descrizione = "Sansa vergine", .fk_idiva = 1}))
+        Dim form As New qualera.view_uscita_merce(-33, "Trasferimento sansa altro deposito")
+        esegui(form, "view_uscita_merce_Load", form, EventArgs.Empty)
+        esegui(form, "dettaglio_articolo", 3)
+        membro(form, "info_magazzino").fk_anagrafica = 1
+        form.txtidsoggetto.Text = "1"
+        form.txtidmagcarico.Text = "2"
+        form.txtora.Text = "10:00"
+        form.txtqta.Text = "2000"
+        form.txtprezzo.Text = "0"
+        form.txtdtdoc.Text = Date.Today.ToString("dd/MM/yyyy")
+        esegui(form, "btnsalva_Click", form, EventArgs.Empty)
+
+        Dim mng As New manager_tabella_movimenti_magazzino(cs)
+        Dim scarico = mng.dettagli_record(New tabella_movimenti_magazzino With {.id_magazzino = CInt(membro(form, "ulnm")), .anno = Date.Today.Year})
+        Assert.True(scarico IsNot Nothing, String.Join(" | ", Dialoghi.Messaggi))
+        Assert.Equal(-33, scarico.fk_nomeclatore)
+        Assert.Equal(2000.0, scarico.scarico)
+        Assert.Equal(1, scarico.fk_magazzino)
+        Dim carico = mng.dettagli_record(New tabella_movimenti_magazzino With {.id_magazzino = scarico.id_operazione_precedente, .anno = Date.Today.Year})
+        Assert.NotNull(carico)
+        Assert.Equal(2000.0, carico.carico)
+        Assert.Equal(2, carico.fk_magazzino)
+        Assert.Equal(3, carico.fk_articolo)
+        utente.Dispose()
+        form.Dispose()
+    End Sub
+
+    <Fact>
     Public Sub Travaso_sposta_olio_da_un_recipiente_all_altro()
         Dim cs = database()
         Dim utente = rispondi_ai_messaggi()
@@ -198,6 +280,42 @@ Public Class MagazzinoTests
     End Sub
 
     <Fact>
+    Public Sub Movimentazione_generale_carica_il_recipiente()
+        Dim cs = database()
+        Dim utente = rispondi_ai_messaggi()
+        anagrafiche(cs)
+        Dim form As New qualera.view_dettagli_movimenti_magazzino
+        esegui(form, "view_dettagli_movimenti_magazzino_Load", form, EventArgs.Empty)
+        ' The state the nomenclature code (F1) and the product/container lookups leave.
+        Dim nomeclatore = New manager_tabella_nomeclatore_magazzino(cs).dettagli_record(New tabella_nomeclatore_magazzino With {.id_nomeclatore = -36})
+        form.GetType().GetField("info_nomeclatore", BindingFlags.Instance Or BindingFlags.NonPublic).SetValue(form, nomeclatore)
+        esegui(form, "suggerisci_contatore_generale", -36)
+        Dim carico = membro(form, "info_magazzino_carico")
+        carico.fk_nomeclatore = -36
+        carico.fk_magazzino = 1
+        carico.fk_articolo = 1
+        carico.fk_registro = 1
+        carico.fk_recipiente = 1
+        carico.fk_anagrafica = 1
+        form.txtcercaanagrafica.Text = "OLEIFICIO ROSSI"
+        form.txtnum.Text = "7"
+        form.txtdatadocumento.Text = Date.Today.ToString("dd/MM/yyyy")
+        form.txtdtop.Text = Date.Today.ToString("dd/MM/yyyy")
+        form.txtorario.Text = "08:30"
+        form.txtqtacarico.Text = "800"
+        esegui(form, "Button1_Click", form, EventArgs.Empty)
+
+        Dim letto = New manager_tabella_movimenti_magazzino(cs).dettagli_record(New tabella_movimenti_magazzino With {.id_magazzino = 1, .anno = Date.Today.Year})
+        Assert.True(letto IsNot Nothing, String.Join(" | ", Dialoghi.Messaggi))
+        Assert.Equal(-36, letto.fk_nomeclatore)
+        Assert.Equal(800.0, letto.carico)
+        Assert.Equal("7", letto.numero_documento)
+        Assert.Equal(800.0, giacenza(cs, 1))
+        utente.Dispose()
+        form.Dispose()
+    End Sub
+
+    <Fact>
     Public Sub Esportazione_sian_scrive_il_file_delle_operazioni_e_le_segna_esportate()
         Dim cs = database()
         anagrafiche(cs)
@@ -217,7 +335,7 @@ Public Class MagazzinoTests
         End Using
         ' The user: Yes/OK to every message, "Crea file Sian" on the export window when it opens.
         Dim esportato As Boolean = False
-        Dim utente As New Timer With {.Interval = 100}
+        Dim utente As New Timer With {.Interval = 10}
         AddHandler utente.Tick,
             Sub()
                 For Each f As Form In Application.OpenForms
@@ -256,6 +374,199 @@ Public Class MagazzinoTests
         Assert.True(letto.esportasian)
         utente.Dispose()
         lista.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub Fattura_danea_scarica_i_lotti_venduti()
+        Dim cs = database()
+        anagrafiche(cs)
+        Assert.True(New manager_tabella_lotti(cs).inserimento_record(New tabella_lotti With {.id_lotto_indice = 1, .codice_lotto = "L001",
+            .fk_articolo = 1, .anno = Date.Today.Year, .data_creazione = Date.Today, .annata = "2025/2026"}))
+        ' A Danea invoice: one row of 4 cartons of 6 bottles of lot L001.
+        Dim xml = IO.Path.Combine(IO.Path.GetTempPath(), "danea_" & Guid.NewGuid().ToString("N") & ".xml")
+        IO.File.WriteAllText(xml, "<?xml version=""1.0""?><EasyfattDocuments><Documents><Document>" &
+            "<date>" & Date.Today.ToString("yyyy-MM-dd") & "</date><number>15</number><numbering>/A</numbering><CustomerName>OLEIFICIO ROSSI</CustomerName>" &
+            "<Rows><Row><Description>Olio EVO cartone 6</Description><qty>4</qty><lot>L001 scad.2027</lot></Row></Rows>" &
+            "</Document></Documents></EasyfattDocuments>")
+        Dim utente = rispondi_con_percorso(xml)
+        Dim form As New qualera.view_scarica_fattura_danea
+        esegui(form, "view_scarica_fattura_danea_Load", form, EventArgs.Empty)
+        esegui(form, "Button1_Click", form, EventArgs.Empty)
+        Assert.True(form.dtgrid.RowCount = 1, String.Join(" | ", Dialoghi.Messaggi))
+        Assert.Equal("15/A", form.txtndoc.Text)
+        Assert.Equal(24.0, CDbl(form.dtgrid.Item(4, 0).Value))
+        ' Ticked row, the sale causal (F1), the operation date; "Salva".
+        form.dtgrid.Item(0, 0).Value = True
+        membro(form, "infoscar").fk_nomeclatore = -9
+        form.txtdtop.Text = Date.Today.ToString("dd/MM/yyyy")
+        esegui(form, "btnsalva_Click", form, EventArgs.Empty)
+
+        Dim letto = New manager_tabella_movimenti_magazzino(cs).dettagli_record(New tabella_movimenti_magazzino With {.id_magazzino = 1, .anno = Date.Today.Year})
+        Assert.True(letto IsNot Nothing, String.Join(" | ", Dialoghi.Messaggi))
+        Assert.Equal(24.0, letto.scarico)
+        Assert.Equal(1, letto.fk_lotto_confezionato)
+        Assert.Equal(1, letto.fk_anagrafica)
+        Assert.Equal("15/A", letto.numero_documento)
+        utente.Dispose()
+        form.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub Registro_movimenti_esporta_la_lista_in_pdf()
+        Dim cs = database()
+        Dim utente = rispondi_ai_messaggi()
+        anagrafiche(cs)
+        acquisto(cs)
+        Dim pdf = Application.StartupPath & "/lista_movimenti.pdf"
+        If IO.File.Exists(pdf) Then IO.File.Delete(pdf)
+        Dim lista As New qualera.view_lista_movimenti_magazzino
+        esegui(lista, "view_lista_magazzino_Load", lista, EventArgs.Empty)
+        Assert.Equal(1, lista.dtgrid.RowCount)
+        esegui(lista, "PdfToolStripMenuItem_Click", lista, EventArgs.Empty)
+
+        Assert.True(IO.File.Exists(pdf), String.Join(" | ", Dialoghi.Messaggi))
+        ' Under Mono the export's FileStream (FileShare.None) stays open until collected.
+        GC.Collect() : GC.WaitForPendingFinalizers()
+        Dim lettore As New iTextSharp.text.pdf.PdfReader(IO.File.ReadAllBytes(pdf))
+        Dim testo = Text.Encoding.GetEncoding("ISO-8859-1").GetString(lettore.GetPageContent(1))
+        lettore.Close()
+        ' Cells wrap word by word: one text run per word.
+        Assert.Contains("(Codice: IT001)Tj", testo)
+        Assert.Contains("(OLEIFICIO)Tj", testo)
+        Assert.Contains("(extravergine)Tj", testo)
+        Assert.Contains("(S1)Tj", testo)
+        Assert.Contains("Tot.Carico: 1.000 - Tot.Scarico: 0 = 1.000", testo)
+        utente.Dispose()
+        lista.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub Genera_documento_dal_movimento_crea_fattura_e_la_collega()
+        Dim cs = database()
+        Dim utente = rispondi_ai_messaggi()
+        anagrafiche(cs)
+        Dim mng As New manager_tabella_movimenti_magazzino(cs)
+        Dim mov As New tabella_movimenti_magazzino With {.fk_nomeclatore = -36, .fk_magazzino = 1, .fk_articolo = 1, .fk_anagrafica = 1,
+            .fk_recipiente = 1, .anno = Date.Today.Year, .data_operazione = Date.Today, .carico = 1000, .prezzo_netto = 4.5}
+        mov.id_magazzino = mng.contatore_record(Date.Today.Year)
+        Assert.True(mng.inserimento_record(Nothing, mov))
+        Dim lista As New qualera.view_lista_movimenti_magazzino
+        esegui(lista, "view_lista_magazzino_Load", lista, EventArgs.Empty)
+        Assert.Equal(1, lista.dtgrid.RowCount)
+        ' Ticked movement, "Documenti" panel with the purchase invoice type, "Genera".
+        lista.dtgrid.Item(1, 0).Value = True
+        lista.TextBox1.Text = "1"
+        esegui(lista, "Button7_Click", lista, EventArgs.Empty)
+
+        Using cn As New System.Data.OleDb.OleDbConnection(cs)
+            cn.Open()
+            Dim rd = New System.Data.OleDb.OleDbCommand("SELECT fk_tipodocumento,fk_anagrafica,totale_imponibile FROM testata_documenti", cn).ExecuteReader()
+            Assert.True(rd.Read(), String.Join(" | ", Dialoghi.Messaggi))
+            Assert.Equal(1, CInt(rd("fk_tipodocumento")))
+            Assert.Equal(1, CInt(rd("fk_anagrafica")))
+            Assert.Equal(4500.0, CDbl(rd("totale_imponibile")), 2)
+            Assert.False(rd.Read())
+        End Using
+        Dim letto = mng.dettagli_record(New tabella_movimenti_magazzino With {.id_magazzino = mov.id_magazzino, .anno = mov.anno})
+        Assert.True(letto.fk_testata_documento > 0)
+        utente.Dispose()
+        lista.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub Esporta_movimenti_in_xml_scrive_le_righe_spuntate()
+        Dim cs = database()
+        anagrafiche(cs)
+        acquisto(cs)
+        Dim cartella = IO.Path.Combine(IO.Path.GetTempPath(), "xml_" & Guid.NewGuid().ToString("N"))
+        IO.Directory.CreateDirectory(cartella)
+        Dim utente = rispondi_con_percorso(cartella)
+        Dim lista As New qualera.view_lista_movimenti_magazzino
+        esegui(lista, "view_lista_magazzino_Load", lista, EventArgs.Empty)
+        lista.dtgrid.Item(1, 0).Value = True
+        esegui(lista, "EsportaInXmlToolStripMenuItem_Click", lista, EventArgs.Empty)
+
+        Dim file = cartella & "/Movimenti_magazzino.xml"
+        Assert.True(IO.File.Exists(file), String.Join(" | ", Dialoghi.Messaggi))
+        Dim ds As New DataSet
+        ds.ReadXml(file)
+        Assert.Equal(1, ds.Tables("magazzino").Rows.Count)
+        Assert.Equal("1", ds.Tables("magazzino").Rows(0)("id_magazzino").ToString)
+        Assert.Equal(-36, CInt(ds.Tables("magazzino").Rows(0)("fk_nomeclatore")))
+        Assert.Equal(1000.0, CDbl(ds.Tables("magazzino").Rows(0)("carico")))
+        utente.Dispose()
+        lista.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub Elenco_file_sian_elimina_il_file_e_la_registrazione()
+        Dim cs = database()
+        Dim utente = rispondi_ai_messaggi()
+        Dim cartella = IO.Path.Combine(IO.Path.GetTempPath(), "sian_" & Guid.NewGuid().ToString("N"))
+        IO.Directory.CreateDirectory(cartella)
+        Using cn As New System.Data.OleDb.OleDbConnection(cs)
+            cn.Open()
+            Dim cmd As New System.Data.OleDb.OleDbCommand("UPDATE azienda SET pathsian=@p WHERE id_azienda=1", cn)
+            cmd.Parameters.AddWithValue("@p", cartella)
+            cmd.ExecuteNonQuery()
+        End Using
+        ' A file sent to the register, as the SIAN export records it.
+        Dim nome = "01234567890_" & Date.Today.ToString("yyyyMMdd") & "_00001_OPERREGI.txt"
+        Dim file = cartella & "\" & nome
+        IO.File.WriteAllText(file, "x")
+        Dim mng As New manager_tabella_invio_sian(cs)
+        Assert.True(mng.inserimento_record(New tabella_invio_sian With {.progressivo = 1, .data = Date.Today, .nome_file = nome, .tipo = ""}))
+        Dim form As New qualera.view_elenco_invi_sian
+        esegui(form, "view_elenco_invi_sian_Load", form, EventArgs.Empty)
+        Assert.Equal(nome, form.dtgrid.Item(2, 0).Value.ToString)
+        form.dtgrid.CurrentCell = form.dtgrid.Item(2, 0)
+        esegui(form, "ToolStripButton1_Click", form, EventArgs.Empty)
+
+        Dim resto = mng.elenco_record("", "", "")
+        Assert.True(resto Is Nothing OrElse resto.Count = 0, String.Join(" | ", Dialoghi.Messaggi))
+        Assert.False(IO.File.Exists(file))
+        utente.Dispose()
+        form.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub Lavorazione_con_resa_scarica_il_grezzo_e_carica_prodotto_e_residuo()
+        Dim cs = database()
+        Dim utente = rispondi_ai_messaggi()
+        anagrafiche(cs)
+        Dim articoli As New manager_tabella_articoli(cs)
+        Assert.True(articoli.inserimento_record(New tabella_articoli With {.id_prodotto = 3, .codice = "OLIVE", .descrizione = "Olive", .fk_idiva = 1}))
+        Assert.True(articoli.inserimento_record(New tabella_articoli With {.id_prodotto = 4, .codice = "SANSA", .descrizione = "Sansa", .fk_idiva = 1}))
+        ' The job: olives in, 20% oil and the rest pomace (the article lookups leave their ids).
+        Dim dettagli As New qualera.view_dettagli_tabella_lavorazioni
+        esegui(dettagli, "view_dettagli_tabella_lavorazioni_Load", dettagli, EventArgs.Empty)
+        Dim info = membro(dettagli, "info")
+        info.fkarticolo_grezzo = 3
+        info.fkarticolo_prodotto = 1
+        info.fkarticolo_prodotto_1 = 4
+        dettagli.txtdescrizione.Text = "Molitura olive"
+        dettagli.txtresa.Text = "20"
+        esegui(dettagli, "tlssalva_Click", dettagli, EventArgs.Empty)
+        Assert.Equal(1, dettagli.dtgrid.RowCount)
+        ' "Avvia lavorazioni": 1000 kg of olives.
+        Dim lista As New qualera.view_lista_lavorazioni
+        esegui(lista, "view_lista_lavorazioni_Load", lista, EventArgs.Empty)
+        Assert.Equal(20.0, CDbl(lista.dtgrid.Item(3, 0).Value))
+        lista.dtgrid.Item(2, 0).Value = 1000
+        esegui(lista, "dtgrid_CellClick", lista, New DataGridViewCellEventArgs(4, 0))
+
+        Dim movimenti As New List(Of String)
+        Using cn As New System.Data.OleDb.OleDbConnection(cs)
+            cn.Open()
+            Dim rd = New System.Data.OleDb.OleDbCommand("SELECT fk_nomeclatore,fk_articolo,carico,scarico FROM magazzino ORDER BY id_magazzino", cn).ExecuteReader()
+            While rd.Read()
+                movimenti.Add(rd(0).ToString & "/" & rd(1).ToString & "/" & CDbl(rd(2)).ToString & "/" & CDbl(rd(3)).ToString)
+            End While
+        End Using
+        Assert.Equal(New String() {"-1/3/0/1000", "-2/1/200/0", "-3/4/800/0"}, movimenti.ToArray())
+        utente.Dispose()
+        lista.Dispose()
+        dettagli.Dispose()
     End Sub
 
     <Fact>
@@ -300,6 +611,196 @@ Public Class MagazzinoTests
         Assert.Equal(1000.0, CDbl(form.dtgrid_rag.Item(1, 0).Value))
         Assert.Equal(4500.0, CDbl(form.dtgrid_rag.Item(2, 0).Value), 2)
         utente.Dispose()
+        form.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub Lavorazione_lotti_scarica_il_lotto_e_carica_il_nuovo()
+        Dim cs = database()
+        Dim utente = rispondi_ai_messaggi()
+        anagrafiche(cs)
+        Dim lotti As New manager_tabella_lotti(cs)
+        Assert.True(lotti.inserimento_record(New tabella_lotti With {.id_lotto_indice = 1, .codice_lotto = "L001", .fk_articolo = 1, .anno = Date.Today.Year, .data_creazione = Date.Today}))
+        Assert.True(lotti.inserimento_record(New tabella_lotti With {.id_lotto_indice = 2, .codice_lotto = "L002", .fk_articolo = 1, .anno = Date.Today.Year, .data_creazione = Date.Today}))
+        Dim mng As New manager_tabella_movimenti_magazzino(cs)
+        Dim mov As New tabella_movimenti_magazzino With {.fk_nomeclatore = -36, .fk_magazzino = 1, .fk_articolo = 1, .fk_anagrafica = 1,
+            .fk_lotto_confezionato = 1, .anno = Date.Today.Year, .data_operazione = Date.Today.AddHours(7), .carico = 100}
+        mov.id_magazzino = mng.contatore_record(Date.Today.Year)
+        Assert.True(mng.inserimento_record(Nothing, mov))
+        Dim form As New qualera.view_avvio_per_lavorazioni
+        esegui(form, "view_avvio_per_lavorazioni_Load", form, EventArgs.Empty)
+        ' The state the causal (F1), product (F11), new lot and lot search leave: 100 of L001 into L002.
+        form.cmbnomeclatore.Text = "Lavorazione"
+        Dim carico = membro(form, "info_magazzino_carico")
+        Dim scarico = membro(form, "info_magazzino_scarico")
+        carico.fk_nomeclatore = -12
+        scarico.fk_nomeclatore = -12
+        carico.fk_articolo = 1
+        carico.fk_lotto_confezionato = 2
+        form.txtlottocar.Text = "L002"
+        form.dtgrid.Rows.Add(1, Date.Today, "L001", "Olio extravergine sfuso", "", "", Nothing, Nothing, 100, "KG", "", 1, "L001", 1, 0, 0, 100, 0, "", Nothing)
+        esegui(form, "Button2_Click", form, EventArgs.Empty)
+
+        Dim movimenti As New List(Of String)
+        Using cn As New System.Data.OleDb.OleDbConnection(cs)
+            cn.Open()
+            Dim rd = New System.Data.OleDb.OleDbCommand("SELECT fk_lotto_confezionato,carico,scarico FROM magazzino WHERE fk_nomeclatore=-12 ORDER BY id_magazzino", cn).ExecuteReader()
+            While rd.Read()
+                movimenti.Add(rd(0).ToString & " " & CDbl(rd(1)).ToString & "/" & CDbl(rd(2)).ToString)
+            End While
+        End Using
+        Assert.True(movimenti.Count = 2, String.Join(" | ", Dialoghi.Messaggi))
+        Assert.Contains("1 0/100", movimenti)
+        Assert.Contains("2 100/0", movimenti)
+        utente.Dispose()
+        form.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub Lista_lotti_stampa_la_giacenza_del_lotto()
+        Dim cs = database()
+        anagrafiche(cs)
+        Assert.True(New manager_tabella_lotti(cs).inserimento_record(New tabella_lotti With {.id_lotto_indice = 1, .codice_lotto = "L001",
+            .fk_articolo = 1, .anno = Date.Today.Year, .data_creazione = Date.Today, .annata = "2025/2026"}))
+        Dim mng As New manager_tabella_movimenti_magazzino(cs)
+        Dim mov As New tabella_movimenti_magazzino With {.fk_nomeclatore = -36, .fk_magazzino = 1, .fk_articolo = 1, .fk_anagrafica = 1,
+            .fk_recipiente = 1, .fk_lotto_confezionato = 1, .anno = Date.Today.Year, .data_operazione = Date.Today, .carico = 250}
+        mov.id_magazzino = mng.contatore_record(Date.Today.Year)
+        Assert.True(mng.inserimento_record(Nothing, mov))
+        ' The user: Yes/OK to messages; the print preview is read (as PDF) and closed.
+        Dim stampa As String = Nothing
+        Dim utente As New Timer With {.Interval = 10}
+        AddHandler utente.Tick,
+            Sub()
+                For Each f As Form In Application.OpenForms
+                    If f.GetType().Name = "MessageBoxForm" Then
+                        f.DialogResult = DialogResult.Yes
+                        Exit For
+                    End If
+                    If TypeOf f Is qualera.view_anteprima Then
+                        Dim viewer = f.Controls.OfType(Of Microsoft.Reporting.WinForms.ReportViewer)().First()
+                        Dim lettore As New iTextSharp.text.pdf.PdfReader(viewer.LocalReport.Render("PDF"))
+                        stampa = Text.Encoding.GetEncoding("ISO-8859-1").GetString(lettore.GetPageContent(1))
+                        lettore.Close()
+                        f.Close()
+                        Exit For
+                    End If
+                Next
+            End Sub
+        utente.Start()
+        Dim lista As New qualera.view_lista_lotti
+        Dim finestra = lista.txtdtop.Handle
+        esegui(lista, "view_lista_lotti_Load", lista, EventArgs.Empty)
+        lista.txtcerca.Text = "L001"
+        esegui(lista, "Button1_Click", lista, EventArgs.Empty)
+        Assert.True(lista.dtgrid.RowCount = 1, String.Join(" | ", Dialoghi.Messaggi))
+        Assert.Equal(250.0, CDbl(lista.dtgrid.Item(8, 0).Value))
+        esegui(lista, "ListaToolStripMenuItem_Click", lista, EventArgs.Empty)
+
+        Assert.NotNull(stampa)
+        Assert.Contains("(L001)", stampa)
+        Assert.Contains("(extravergine)Tj", stampa)
+        Assert.Contains("(Giacenza al: " & Date.Today.ToString("dd/MM/yyyy") & ")Tj", stampa.Replace("giacenzaal: ", ""))
+        Assert.Contains("(250)Tj", stampa)
+        utente.Dispose()
+        lista.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub Riporto_giacenze_chiude_l_anno_e_riapre_il_recipiente()
+        Dim cs = database()
+        Dim utente = rispondi_ai_messaggi()
+        anagrafiche(cs)
+        Dim anno = Date.Today.Year
+        Dim mng As New manager_tabella_movimenti_magazzino(cs)
+        Dim mov As New tabella_movimenti_magazzino With {.fk_nomeclatore = -36, .fk_magazzino = 1, .fk_articolo = 1, .fk_anagrafica = 1,
+            .fk_recipiente = 1, .anno = anno - 1, .data_operazione = New Date(anno - 1, 12, 15), .carico = 1000}
+        mov.id_magazzino = mng.contatore_record(anno - 1)
+        Assert.True(mng.inserimento_record(Nothing, mov))
+        ' Containers of the default warehouse at 31/12 of last year, then "Riporto Giacenze".
+        Dim form As New qualera.view_lista_recipienti(1, "Magazzino")
+        ' The date picker gives its text once it has a window, as on screen.
+        Dim finestra = form.txtdtop.Handle
+        esegui(form, "view_lista_recipienti_Load", form, EventArgs.Empty)
+        form.txtdtop.Value = New Date(anno - 1, 12, 31)
+        form.txtora.Text = "00:00"
+        esegui(form, "btnfiltra_Click", form, EventArgs.Empty)
+        Dim riga = form.dtgrid.Rows.Cast(Of DataGridViewRow)().Single(Function(r) r.Cells(1).Value.ToString = "S1")
+        Assert.Equal(1000.0, CDbl(riga.Cells(8).Value))
+        esegui(form, "ToolStripButton4_Click", form, EventArgs.Empty)
+
+        Dim movimenti As New List(Of String)
+        Using cn As New System.Data.OleDb.OleDbConnection(cs)
+            cn.Open()
+            Dim rd = New System.Data.OleDb.OleDbCommand("SELECT anno,data_operazione,fk_recipiente,carico,scarico,fk_articolo FROM magazzino WHERE annotazione LIKE '%RIPORTO GIACENZA' ORDER BY anno", cn).ExecuteReader()
+            While rd.Read()
+                movimenti.Add(rd(0).ToString & " " & CDate(rd(1)).ToString("dd/MM/yyyy") & " " & rd(2).ToString & " " & CDbl(rd(3)).ToString & "/" & CDbl(rd(4)).ToString & " art " & rd(5).ToString)
+            End While
+        End Using
+        Assert.Equal(New String() {(anno - 1) & " 31/12/" & (anno - 1) & " 1 0/1000 art 1", anno & " 01/01/" & anno & " 1 1000/0 art 1"}, movimenti.ToArray())
+        utente.Dispose()
+        form.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub Tracciabilita_frantoio_associa_le_moliture_alla_vendita()
+        Dim cs = database()
+        Dim utente = rispondi_ai_messaggi()
+        anagrafiche(cs)
+        Dim mng As New manager_tabella_movimenti_magazzino(cs)
+        ' A milling of 1500 kg of olives giving 300 kg of oil into S1, then a sale of 200 kg from S1.
+        Dim molitura As New tabella_movimenti_magazzino With {.fk_nomeclatore = -4, .fk_magazzino = 1, .fk_articolo = 1, .fk_anagrafica = 1,
+            .fk_recipiente = 1, .fkrecipiente_per_molitura = 1, .anno = Date.Today.Year, .data_operazione = Date.Today.AddHours(8), .carico = 1500, .qta_olio = 300}
+        molitura.id_magazzino = mng.contatore_record(Date.Today.Year)
+        Assert.True(mng.inserimento_record(Nothing, molitura))
+        Dim vendita As New tabella_movimenti_magazzino With {.fk_nomeclatore = -9, .fk_magazzino = 1, .fk_articolo = 1, .fk_anagrafica = 1,
+            .fk_recipiente = 1, .anno = Date.Today.Year, .data_operazione = Date.Today.AddHours(18), .scarico = 200, .numero_documento = "15"}
+        vendita.id_magazzino = mng.contatore_record(Date.Today.Year)
+        Assert.True(mng.inserimento_record(Nothing, vendita))
+        Dim form As New qualera.view_lista_tracciabilità_frantoio
+        esegui(form, "view_lista_tracciabilità_frantoio_Load", form, EventArgs.Empty)
+        ' The state the document pick (a modal list) leaves: the sale, its container, quantity and key.
+        Dim infvendita = mng.dettagli_record(New tabella_movimenti_magazzino With {.id_magazzino = vendita.id_magazzino, .anno = vendita.anno})
+        form.GetType().GetField("infvendita", BindingFlags.Instance Or BindingFlags.NonPublic).SetValue(form, infvendita)
+        membro(form, "infrecdest").id_recipiente = 1
+        form.TextBox1.Text = "200"
+        form.txtal.Value = Date.Today
+        form.txtorario.Text = "18:00"
+        Dim rif = "0@15@" & Date.Today.ToString("dd/MM/yyyy") & "@" & Date.Today.Year
+        form.GetType().GetField("rifdoctrac", BindingFlags.Instance Or BindingFlags.NonPublic).SetValue(form, rif)
+        esegui(form, "btnfiltra_Click", form, EventArgs.Empty)
+        Assert.Equal(1, form.dtgrid.RowCount)
+        Assert.Equal(300.0, CDbl(form.dtgrid.Item(6, 0).Value))
+        form.dtgrid.Item(12, 0).Value = True
+        esegui(form, "btnsalva_Click", form, EventArgs.Empty)
+
+        Dim tracciate = New manager_tabella_tracciabilita_frantoio(cs).elenco_record(rif)
+        Assert.NotNull(tracciate)
+        Assert.Equal(molitura.id_magazzino, tracciate.Single().id_magazzino)
+        ' The traced milling no longer appears among those still to trace.
+        esegui(form, "btnfiltra_Click", form, EventArgs.Empty)
+        Assert.Equal(0, form.dtgrid.RowCount)
+        utente.Dispose()
+        form.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub Situazione_codici_di_uscita_elenca_i_movimenti_con_codice()
+        Dim cs = database()
+        anagrafiche(cs)
+        acquisto(cs)
+        Dim mng As New manager_tabella_movimenti_magazzino(cs)
+        Dim mov As New tabella_movimenti_magazzino With {.fk_nomeclatore = -9, .fk_magazzino = 1, .fk_articolo = 1, .fk_anagrafica = 1,
+            .fk_recipiente = 1, .anno = Date.Today.Year, .data_operazione = Date.Today, .data_documento = Date.Today, .scarico = 200, .numero_documento = "15",
+            .codice_uscita_operzione_da_magazzino = "U7"}
+        mov.id_magazzino = mng.contatore_record(Date.Today.Year)
+        Assert.True(mng.inserimento_record(Nothing, mov))
+        Dim form As New qualera.Form1
+        esegui(form, "Form1_Load", form, EventArgs.Empty)
+        Assert.Equal(1, form.dtgrid.RowCount - If(form.dtgrid.AllowUserToAddRows, 1, 0))
+        Assert.Equal("U7", form.dtgrid.Item(0, 0).Value.ToString)
+        Assert.Equal("S1", form.dtgrid.Item(2, 0).Value.ToString)
+        Assert.Equal(200.0, CDbl(form.dtgrid.Item(6, 0).Value))
         form.Dispose()
     End Sub
 
