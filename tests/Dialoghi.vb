@@ -18,16 +18,20 @@ Public Module Dialoghi
         End SyncLock
     End Sub
 
+    ' Message boxes seen at the previous look: a box is closed only once it has stayed open that long,
+    ' so a test that answers a question itself (Yes/No) is not overtaken by the watch.
+    Private _visti As New HashSet(Of Form)
+
     Private Sub Controlla(stato As Object)
         Try
-            For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
-                If f.GetType().Name.Contains("MessageBox") Then
-                    SyncLock Messaggi
-                        Messaggi.Add(TestoDi(f))
-                    End SyncLock
-                    f.BeginInvoke(New MethodInvoker(AddressOf f.Close))
-                End If
+            Dim aperti = Application.OpenForms.Cast(Of Form)().Where(Function(f) f.GetType().Name.Contains("MessageBox")).ToList()
+            For Each f In aperti.Where(Function(x) _visti.Contains(x))
+                SyncLock Messaggi
+                    Messaggi.Add(TestoDi(f))
+                End SyncLock
+                f.BeginInvoke(New MethodInvoker(AddressOf f.Close))
             Next
+            _visti = New HashSet(Of Form)(aperti.Where(Function(x) Not _visti.Contains(x)))
         Catch
         End Try
     End Sub
