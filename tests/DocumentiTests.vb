@@ -30,11 +30,13 @@ Public Class DocumentiTests
         Dim tst = nuovo_documento(cs, tipo, 1)
         Dim f As New qualera.view_dettagli_testata_documento(tst.id_testata, tst.anno, True)
         esegui(f, "view_dettagli_testata_documento_Load", f, EventArgs.Empty)
-        For Each rigo In {New Object() {"OL1", "OLIO EVO LATTA", 10.0, 5.0, 1, 22.0}, New Object() {"SA2", "SANSA VERGINE", 2.0, 3.5, 2, 10.0}}
+        For Each rigo In {New Object() {"OL1", "OLIO EVO LATTA", 10.0, 5.0, 1, 22.0, 1}, New Object() {"SA2", "SANSA VERGINE", 2.0, 3.5, 2, 10.0, 2}}
             esegui(f, "RigoToolStripMenuItem1_Click", f, EventArgs.Empty)
             Dim r = f.DataGridView1.CurrentCell.RowIndex
             f.DataGridView1(1, r).Value = rigo(0)
             f.DataGridView1(9, r).Value = rigo(1)
+            ' The article id the article list fills in when the user picks the article.
+            f.DataGridView1(11, r).Value = rigo(6)
             f.DataGridView1(18, r).Value = rigo(2)
             f.DataGridView1(19, r).Value = rigo(3)
             f.DataGridView1(24, r).Value = rigo(4)
@@ -312,6 +314,36 @@ Public Class DocumentiTests
             End Using
         End Using
         menu.Close()
+    End Sub
+
+    <Fact>
+    Public Sub Ddt_con_due_righe_scarica_il_magazzino()
+        Dim cs = TestDb.Connessione(TestDb.NuovaCopia())
+        qualera.Module1.stringa_di_connesione = cs
+        Using cn As New System.Data.OleDb.OleDbConnection(cs)
+            cn.Open()
+            Using cmd As New System.Data.OleDb.OleDbCommand("INSERT INTO articoli (id_prodotto,codice,descrizione) VALUES (1,'OL1','OLIO EVO LATTA'),(2,'SA2','SANSA VERGINE')", cn)
+                cmd.ExecuteNonQuery()
+            End Using
+        End Using
+        ' Type 6, the transport document, moves the warehouse as an unloading (magazzino=1, scarico=1).
+        Dim tst = documento_con_due_righe(cs, 6)
+
+        Dim movimenti As New List(Of String)
+        Using cn As New System.Data.OleDb.OleDbConnection(cs)
+            cn.Open()
+            Using cmd As New System.Data.OleDb.OleDbCommand("SELECT fk_articolo, scarico, carico FROM magazzino WHERE fk_testata_documento=? AND anno=? ORDER BY fk_articolo", cn)
+                cmd.Parameters.AddWithValue("@id", tst.id_testata)
+                cmd.Parameters.AddWithValue("@anno", tst.anno)
+                Using r = cmd.ExecuteReader()
+                    While r.Read()
+                        movimenti.Add(r(0) & " " & CDbl(r(1)) & " " & CDbl(If(IsDBNull(r(2)), 0, r(2))))
+                    End While
+                End Using
+            End Using
+        End Using
+        ' One unloading per line, by the article id the line carries, for the net weight typed.
+        Assert.Equal({"1 10 0", "2 2 0"}, movimenti)
     End Sub
 
 End Class
