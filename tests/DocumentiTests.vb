@@ -346,4 +346,38 @@ Public Class DocumentiTests
         Assert.Equal({"1 10 0", "2 2 0"}, movimenti)
     End Sub
 
+    <Fact>
+    Public Sub Ordini_del_portale_letti_dal_file_degli_ordini()
+        Dim cs = TestDb.Connessione(TestDb.NuovaCopia())
+        qualera.Module1.stringa_di_connesione = cs
+        ' The portal's orders file, another Access file (here a SQLite file), with one order of today.
+        Dim ordini = Path.Combine(Path.GetTempPath(), "ordini_" & Guid.NewGuid().ToString("N") & ".mdb")
+        Using cn As New Mono.Data.Sqlite.SqliteConnection("Data Source=" & ordini)
+            cn.Open()
+            Using cmd As New Mono.Data.Sqlite.SqliteCommand("CREATE TABLE testata (id INTEGER, data DATETIME, numero TEXT, idfiscale TEXT, denominazione TEXT, totfattura DOUBLE, indirizzo TEXT, cap TEXT, citta TEXT, prov TEXT);" &
+                    "INSERT INTO testata VALUES (1, '" & Date.Today.ToString("yyyy-MM-dd") & " 00:00:00', 'W-17', 'ORD-01234567890', 'FRANTOIO ROSSI', 122.5, 'VIA ULIVI 1', '70100', 'BARI', 'BA')", cn)
+                cmd.ExecuteNonQuery()
+            End Using
+        End Using
+        Using cn As New System.Data.OleDb.OleDbConnection(cs)
+            cn.Open()
+            Using cmd As New System.Data.OleDb.OleDbCommand("UPDATE azienda SET pathordini=? WHERE id_azienda=1", cn)
+                cmd.Parameters.AddWithValue("@pathordini", ordini)
+                cmd.ExecuteNonQuery()
+            End Using
+        End Using
+
+        ' Opened as the document header opens it: the current month, then Filtra.
+        Dim f As New qualera.view_lista_ordini_portale
+        f.Show()
+        esegui(f, "btnfiltra_Click", f, EventArgs.Empty)
+
+        Assert.Empty(Dialoghi.Messaggi)
+        Assert.Equal(1, f.dtgrid.Rows.Cast(Of DataGridViewRow)().Count(Function(r) Not r.IsNewRow))
+        Assert.Equal("W-17", f.dtgrid.Item(2, 0).Value)
+        Assert.Equal("FRANTOIO ROSSI", f.dtgrid.Item(4, 0).Value)
+        Assert.Equal(122.5, f.dtgrid.Item(5, 0).Value)
+        f.Dispose()
+    End Sub
+
 End Class
