@@ -595,46 +595,11 @@ Partial Public Class manager_tabella_movimenti_magazzino
         Return qtagiacenza
     End Function
     ''' <summary>
-    ''' Writes the price edited in the movement list on the movement matched by id and year, in a
-    ''' transaction that is rolled back on error.
+    ''' Writes the price edited in the movement list on the movement matched by id and year: the same
+    ''' update as aggiorna_singolo_prezzo, which does the work.
     ''' </summary>
     Public Function aggiornamento_prezzo(ByVal objmag As tabella_movimenti_magazzino) As Boolean
-        query = ""
-        Dim riuscito As Boolean = False
-        Dim conn As New OleDbConnection
-        Dim tr As OleDbTransaction = Nothing
-        conn.ConnectionString = stringa_di_connesione
-        conn.Open()
-        Try
-            tr = conn.BeginTransaction
-            Dim cmdafr As New OleDbCommand
-            cmdafr.Connection = conn
-            query = "UPDATE magazzino SET prezzo_netto=@prezzo_netto WHERE id_magazzino=@id_magazzino AND anno=@anno"
-            function_dll.aggiungi_parametro(cmdafr, "@prezzo_netto", OleDbType.Double, objmag.prezzo_netto)
-            function_dll.aggiungi_parametro(cmdafr, "@id_magazzino", OleDbType.Integer, objmag.id_magazzino)
-            function_dll.aggiungi_parametro(cmdafr, "@anno", OleDbType.Integer, objmag.anno)
-            cmdafr.CommandText = query
-            cmdafr.Transaction = tr
-            cmdafr.ExecuteNonQuery()
-            tr.Commit()
-            cmdafr.Dispose()
-            cmdafr = Nothing
-            tr.Dispose()
-            tr = Nothing
-            conn.Close()
-            conn.Dispose()
-            conn = Nothing
-            riuscito = True
-        Catch ex As Exception
-            tr.Rollback()
-            conn.Close()
-            conn.Dispose()
-            conn = Nothing
-            riuscito = False
-            MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
-        End Try
-
-        Return riuscito
+        Return aggiorna_singolo_prezzo(objmag)
     End Function
     ''' <summary>
     ''' Writes position, total packages and plate on every movement of one document row (header,
