@@ -543,6 +543,9 @@ Partial Public Class view_dettagli_testata_documento
     Private Sub carica_lotti()
         Try
             Dim lista_lotti As New view_lista_lotti
+            ' A barcode read with chklotti on opens the list on the lots of that article.
+            lista_lotti.barcode = txtbarcode.Text
+            lista_lotti.caricadabarcode = (txtbarcode.Text <> "")
             If lista_lotti.ShowDialog() = DialogResult.OK Then
                 Dim tabella_lotto As New tabella_lotti
                 Dim manlotto As New manager_tabella_lotti(stringa_di_connesione)
