@@ -257,6 +257,67 @@ Public Class DocumentiTests
     End Function
 
     <Fact>
+    Public Sub Nuova_testata_dal_menu_numerata_dal_contatore_del_tipo_apre_il_documento()
+        Dim cs = TestDb.Connessione(TestDb.NuovaCopia())
+        qualera.Module1.stringa_di_connesione = cs
+        Dim cliente As New tabella_anagrafica With {.codice = "C1", .denominazione = "OLEIFICIO ROSSI", .cliente = True}
+        cliente.id_anagrafica = New manager_tabella_anagrafica(cs).contatore_record()
+        Assert.True(New manager_tabella_anagrafica(cs).inserimento_record(cliente))
+        ' Type 2 has already numbered 41 documents.
+        Dim tipi As New manager_tabella_tipo_documenti(cs)
+        Dim tipo = tipi.dettagli_record(New tabella_tipo_documenti With {.id_tipodocumento = 2})
+        tipo.numero_documento = 41
+        Assert.True(tipi.aggiornamento_record(tipo))
+
+        Dim menu As New qualera.view_menu
+        esegui(menu, "btndocumenti_Click", menu.btndocumenti, EventArgs.Empty)
+        Dim testata = Application.OpenForms.OfType(Of qualera.view_testata_documento)().Single()
+        testata.cmbtipodoc.SelectedIndex = Enumerable.Range(0, testata.cmbtipodoc.Items.Count).First(Function(i) testata.cmbtipodoc.Items(i).value = 2)
+        esegui(testata, "cmbtipodoc_SelectionChangeCommitted", testata.cmbtipodoc, EventArgs.Empty)
+        ' The user looks the customer up and double-clicks it; Salva opens the new document, left with Esci.
+        Dim aperto As String = Nothing
+        Dim utente As New Timer With {.Interval = 200}
+        AddHandler utente.Tick,
+            Sub()
+                utente.Stop()
+                Dim scelta = Application.OpenForms.OfType(Of qualera.view_lista_anagrafica)().FirstOrDefault(Function(f) f.Visible)
+                Dim editor = Application.OpenForms.OfType(Of qualera.view_dettagli_testata_documento)().FirstOrDefault(Function(f) f.Visible)
+                If scelta IsNot Nothing Then
+                    scelta.rbentrambi.Checked = True
+                    scelta.rbdenominazione.Checked = True
+                    scelta.txtcerca.Text = "OLEIFICIO ROSSI"
+                    esegui(scelta, "carica_anagrafica")
+                    If scelta.dtgrid.RowCount > 0 Then esegui(scelta, "dtgrid_CellDoubleClick", scelta.dtgrid, New DataGridViewCellEventArgs(1, 0))
+                    If scelta.DialogResult <> DialogResult.OK Then scelta.DialogResult = DialogResult.Cancel
+                ElseIf editor IsNot Nothing Then
+                    aperto = editor.txtnum.Text & " " & editor.txtanagrafica.Text
+                    esegui(editor, "ToolStripButton10_Click", editor.ToolStripButton10, EventArgs.Empty)
+                    Return
+                End If
+                utente.Start()
+            End Sub
+        utente.Start()
+        esegui(testata, "btnlista_listino_Click", testata.btnlista_listino, EventArgs.Empty)
+        esegui(testata, "btnsalva_Click", testata.btnsalva, EventArgs.Empty)
+        utente.Dispose()
+        menu.Dispose()
+
+        Assert.Equal("42 OLEIFICIO ROSSI", aperto)
+        Using cn As New OleDb.OleDbConnection(cs)
+            cn.Open()
+            Using dr = New OleDb.OleDbCommand("SELECT fk_tipodocumento, fk_anagrafica, denominazione, numero_documento FROM testata_documenti", cn).ExecuteReader()
+                Assert.True(dr.Read())
+                Assert.Equal({"2", CStr(cliente.id_anagrafica), "OLEIFICIO ROSSI", "42"}, {CStr(dr(0)), CStr(dr(1)), CStr(dr(2)), CStr(dr(3))})
+                Assert.False(dr.Read())
+            End Using
+        End Using
+        Assert.Equal(42, tipi.dettagli_record(New tabella_tipo_documenti With {.id_tipodocumento = 2}).numero_documento)
+        SyncLock Dialoghi.Messaggi
+            Assert.Contains("Sei sicuro di voler uscire dal documento", Assert.Single(Dialoghi.Messaggi))
+        End SyncLock
+    End Sub
+
+    <Fact>
     Public Sub Gestione_documenti_inserisce_un_documento_nuovo_con_il_suo_rigo()
         Dim cs = TestDb.Connessione(TestDb.NuovaCopia())
         qualera.Module1.stringa_di_connesione = cs
