@@ -380,4 +380,58 @@ Public Class DocumentiTests
         f.Dispose()
     End Sub
 
+    <Fact>
+    Public Sub Stampa_documento_invia_il_pdf_tramite_outlook_e_tramite_email()
+        Dim cs = TestDb.Connessione(TestDb.NuovaCopia())
+        qualera.Module1.stringa_di_connesione = cs
+        Dim tst = documento_con_due_righe(cs, 2)
+        ' The customer the header form puts on the document, with one contact marked for mailing.
+        Dim cliente As New tabella_anagrafica With {.codice = "C1", .denominazione = "OLEIFICIO ROSSI", .cliente = True}
+        cliente.id_anagrafica = New manager_tabella_anagrafica(cs).contatore_record()
+        Assert.True(New manager_tabella_anagrafica(cs).inserimento_record(cliente))
+        Dim testate As New manager_tabella_testata_documenti(cs)
+        Dim testata = testate.dettagli_record(tst)
+        testata.fk_anagrafica = cliente.id_anagrafica
+        Assert.True(testate.aggiornamento_record(testata, Nothing))
+        Dim contatti As New manager_tabella_contatti(cs)
+        Assert.True(contatti.inserimento_record(New tabella_contatti With {.id_contatto = contatti.contatore_record(), .fk_anagrafica = cliente.id_anagrafica,
+                                                                           .referente = "ACQUISTI", .email = "acquisti@example.it", .seleziona = True}))
+        Dim bozze = Path.Combine(Path.GetTempPath(), "outlook_bozze")
+        Directory.CreateDirectory(bozze)
+        Dim prima = Directory.GetFiles(bozze)
+        SyncLock Dialoghi.Messaggi
+            Dialoghi.Messaggi.Clear()
+        End SyncLock
+
+        ' Opened as the editor's Stampa opens it, then "Invia tramite Outlook".
+        Dim f As New qualera.view_stampa_documento(tst.id_testata, tst.anno, "")
+        f.Show()
+        esegui(f, "Button4_Click", f.Button4, EventArgs.Empty)
+
+        Dim bozza = File.ReadAllText(Directory.GetFiles(bozze).Except(prima).Single())
+        Assert.Contains("To: acquisti@example.it;" & vbCrLf, bozza)
+        Assert.Contains("Subject: Fattura vendita" & vbCrLf, bozza)
+        Assert.Contains("documento.pdf""" & vbCrLf, bozza)
+        ' The body part and the attachment part, each base64 after its headers.
+        Dim parti = bozza.Split({"------=_bozza_"}, StringSplitOptions.None).Skip(1).Take(2).Select(Function(p) Convert.FromBase64String(p.Substring(p.IndexOf(vbCrLf & vbCrLf)).Replace(vbCrLf, ""))).ToList()
+        Assert.StartsWith("Vi inviamo in allegato Fattura vendita del " & Date.Today & " n. 1", Text.Encoding.UTF8.GetString(parti(0)))
+        Assert.StartsWith("%PDF-", Text.Encoding.ASCII.GetString(parti(1)))
+        Assert.False(File.Exists("C:\dratezo_basedati\documento.pdf"))
+
+        ' "Invia tramite Email": the e-mail form, a child of the main window, filled; its Load (run when
+        ' the open main window shows it) attaches the PDF.
+        esegui(f, "Button5_Click", f.Button5, EventArgs.Empty)
+        Dim menu = qualera.My.MyProject.Forms.view_menu
+        Dim invio = menu.MdiChildren.OfType(Of qualera.view_invio_email)().Single()
+        esegui(invio, "view_invio_email_Load", invio, EventArgs.Empty)
+        Assert.Equal("acquisti@example.it;", invio.txtdestinario.Text)
+        Assert.Equal("Fattura vendita", invio.txtoggetto.Text)
+        Assert.Equal(Text.Encoding.UTF8.GetString(parti(0)), invio.txtcorpo.Text)
+        Assert.Equal("documento.pdf;", invio.txtallegato.Text)
+        Assert.Empty(Dialoghi.Messaggi)
+        menu.Dispose()
+        f.Dispose()
+        File.Delete("C:\dratezo_basedati\documento.pdf")
+    End Sub
+
 End Class
