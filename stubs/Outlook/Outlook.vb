@@ -37,7 +37,8 @@ Namespace Global.Microsoft.Office.Interop.Outlook
         ''' </summary>
         Public Sub Add(ByVal Source As Object, Optional ByVal Type As Object = Nothing, Optional ByVal Position As Object = Nothing, Optional ByVal DisplayName As Object = Nothing)
             Dim percorso As String = CStr(Source)
-            Dim nome As String = Path.GetFileName(percorso)
+            ' The program writes Windows paths: the file's name follows the last backslash, as in Outlook.
+            Dim nome As String = Path.GetFileName(percorso.Replace("\"c, "/"c))
             If DisplayName IsNot Nothing AndAlso CStr(DisplayName) <> "" Then nome = CStr(DisplayName)
             contenuti.Add(File.ReadAllBytes(percorso))
             nomi.Add(nome)
