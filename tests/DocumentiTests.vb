@@ -257,6 +257,67 @@ Public Class DocumentiTests
     End Function
 
     <Fact>
+    Public Sub Nuova_testata_dal_menu_numerata_dal_contatore_del_tipo_apre_il_documento()
+        Dim cs = TestDb.Connessione(TestDb.NuovaCopia())
+        qualera.Module1.stringa_di_connesione = cs
+        Dim cliente As New tabella_anagrafica With {.codice = "C1", .denominazione = "OLEIFICIO ROSSI", .cliente = True}
+        cliente.id_anagrafica = New manager_tabella_anagrafica(cs).contatore_record()
+        Assert.True(New manager_tabella_anagrafica(cs).inserimento_record(cliente))
+        ' Type 2 has already numbered 41 documents.
+        Dim tipi As New manager_tabella_tipo_documenti(cs)
+        Dim tipo = tipi.dettagli_record(New tabella_tipo_documenti With {.id_tipodocumento = 2})
+        tipo.numero_documento = 41
+        Assert.True(tipi.aggiornamento_record(tipo))
+
+        Dim menu As New qualera.view_menu
+        esegui(menu, "btndocumenti_Click", menu.btndocumenti, EventArgs.Empty)
+        Dim testata = Application.OpenForms.OfType(Of qualera.view_testata_documento)().Single()
+        testata.cmbtipodoc.SelectedIndex = Enumerable.Range(0, testata.cmbtipodoc.Items.Count).First(Function(i) testata.cmbtipodoc.Items(i).value = 2)
+        esegui(testata, "cmbtipodoc_SelectionChangeCommitted", testata.cmbtipodoc, EventArgs.Empty)
+        ' The user looks the customer up and double-clicks it; Salva opens the new document, left with Esci.
+        Dim aperto As String = Nothing
+        Dim utente As New Timer With {.Interval = 200}
+        AddHandler utente.Tick,
+            Sub()
+                utente.Stop()
+                Dim scelta = Application.OpenForms.OfType(Of qualera.view_lista_anagrafica)().FirstOrDefault(Function(f) f.Visible)
+                Dim editor = Application.OpenForms.OfType(Of qualera.view_dettagli_testata_documento)().FirstOrDefault(Function(f) f.Visible)
+                If scelta IsNot Nothing Then
+                    scelta.rbentrambi.Checked = True
+                    scelta.rbdenominazione.Checked = True
+                    scelta.txtcerca.Text = "OLEIFICIO ROSSI"
+                    esegui(scelta, "carica_anagrafica")
+                    If scelta.dtgrid.RowCount > 0 Then esegui(scelta, "dtgrid_CellDoubleClick", scelta.dtgrid, New DataGridViewCellEventArgs(1, 0))
+                    If scelta.DialogResult <> DialogResult.OK Then scelta.DialogResult = DialogResult.Cancel
+                ElseIf editor IsNot Nothing Then
+                    aperto = editor.txtnum.Text & " " & editor.txtanagrafica.Text
+                    esegui(editor, "ToolStripButton10_Click", editor.ToolStripButton10, EventArgs.Empty)
+                    Return
+                End If
+                utente.Start()
+            End Sub
+        utente.Start()
+        esegui(testata, "btnlista_listino_Click", testata.btnlista_listino, EventArgs.Empty)
+        esegui(testata, "btnsalva_Click", testata.btnsalva, EventArgs.Empty)
+        utente.Dispose()
+        menu.Dispose()
+
+        Assert.Equal("42 OLEIFICIO ROSSI", aperto)
+        Using cn As New OleDb.OleDbConnection(cs)
+            cn.Open()
+            Using dr = New OleDb.OleDbCommand("SELECT fk_tipodocumento, fk_anagrafica, denominazione, numero_documento FROM testata_documenti", cn).ExecuteReader()
+                Assert.True(dr.Read())
+                Assert.Equal({"2", CStr(cliente.id_anagrafica), "OLEIFICIO ROSSI", "42"}, {CStr(dr(0)), CStr(dr(1)), CStr(dr(2)), CStr(dr(3))})
+                Assert.False(dr.Read())
+            End Using
+        End Using
+        Assert.Equal(42, tipi.dettagli_record(New tabella_tipo_documenti With {.id_tipodocumento = 2}).numero_documento)
+        SyncLock Dialoghi.Messaggi
+            Assert.Contains("Sei sicuro di voler uscire dal documento", Assert.Single(Dialoghi.Messaggi))
+        End SyncLock
+    End Sub
+
+    <Fact>
     Public Sub Gestione_documenti_inserisce_un_documento_nuovo_con_il_suo_rigo()
         Dim cs = TestDb.Connessione(TestDb.NuovaCopia())
         qualera.Module1.stringa_di_connesione = cs
@@ -378,6 +439,60 @@ Public Class DocumentiTests
         Assert.Equal("FRANTOIO ROSSI", f.dtgrid.Item(4, 0).Value)
         Assert.Equal(122.5, f.dtgrid.Item(5, 0).Value)
         f.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub Stampa_documento_invia_il_pdf_tramite_outlook_e_tramite_email()
+        Dim cs = TestDb.Connessione(TestDb.NuovaCopia())
+        qualera.Module1.stringa_di_connesione = cs
+        Dim tst = documento_con_due_righe(cs, 2)
+        ' The customer the header form puts on the document, with one contact marked for mailing.
+        Dim cliente As New tabella_anagrafica With {.codice = "C1", .denominazione = "OLEIFICIO ROSSI", .cliente = True}
+        cliente.id_anagrafica = New manager_tabella_anagrafica(cs).contatore_record()
+        Assert.True(New manager_tabella_anagrafica(cs).inserimento_record(cliente))
+        Dim testate As New manager_tabella_testata_documenti(cs)
+        Dim testata = testate.dettagli_record(tst)
+        testata.fk_anagrafica = cliente.id_anagrafica
+        Assert.True(testate.aggiornamento_record(testata, Nothing))
+        Dim contatti As New manager_tabella_contatti(cs)
+        Assert.True(contatti.inserimento_record(New tabella_contatti With {.id_contatto = contatti.contatore_record(), .fk_anagrafica = cliente.id_anagrafica,
+                                                                           .referente = "ACQUISTI", .email = "acquisti@example.it", .seleziona = True}))
+        Dim bozze = Path.Combine(Path.GetTempPath(), "outlook_bozze")
+        Directory.CreateDirectory(bozze)
+        Dim prima = Directory.GetFiles(bozze)
+        SyncLock Dialoghi.Messaggi
+            Dialoghi.Messaggi.Clear()
+        End SyncLock
+
+        ' Opened as the editor's Stampa opens it, then "Invia tramite Outlook".
+        Dim f As New qualera.view_stampa_documento(tst.id_testata, tst.anno, "")
+        f.Show()
+        esegui(f, "Button4_Click", f.Button4, EventArgs.Empty)
+
+        Dim bozza = File.ReadAllText(Directory.GetFiles(bozze).Except(prima).Single())
+        Assert.Contains("To: acquisti@example.it;" & vbCrLf, bozza)
+        Assert.Contains("Subject: Fattura vendita" & vbCrLf, bozza)
+        Assert.Contains("documento.pdf""" & vbCrLf, bozza)
+        ' The body part and the attachment part, each base64 after its headers.
+        Dim parti = bozza.Split({"------=_bozza_"}, StringSplitOptions.None).Skip(1).Take(2).Select(Function(p) Convert.FromBase64String(p.Substring(p.IndexOf(vbCrLf & vbCrLf)).Replace(vbCrLf, ""))).ToList()
+        Assert.StartsWith("Vi inviamo in allegato Fattura vendita del " & Date.Today & " n. 1", Text.Encoding.UTF8.GetString(parti(0)))
+        Assert.StartsWith("%PDF-", Text.Encoding.ASCII.GetString(parti(1)))
+        Assert.False(File.Exists("C:\dratezo_basedati\documento.pdf"))
+
+        ' "Invia tramite Email": the e-mail form, a child of the main window, filled; its Load (run when
+        ' the open main window shows it) attaches the PDF.
+        esegui(f, "Button5_Click", f.Button5, EventArgs.Empty)
+        Dim menu = qualera.My.MyProject.Forms.view_menu
+        Dim invio = menu.MdiChildren.OfType(Of qualera.view_invio_email)().Single()
+        esegui(invio, "view_invio_email_Load", invio, EventArgs.Empty)
+        Assert.Equal("acquisti@example.it;", invio.txtdestinario.Text)
+        Assert.Equal("Fattura vendita", invio.txtoggetto.Text)
+        Assert.Equal(Text.Encoding.UTF8.GetString(parti(0)), invio.txtcorpo.Text)
+        Assert.Equal("documento.pdf;", invio.txtallegato.Text)
+        Assert.Empty(Dialoghi.Messaggi)
+        menu.Dispose()
+        f.Dispose()
+        File.Delete("C:\dratezo_basedati\documento.pdf")
     End Sub
 
 End Class
