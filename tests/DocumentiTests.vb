@@ -25,6 +25,13 @@ Public Class DocumentiTests
         Return tst
     End Function
 
+    Private Shared Function nuovo_cliente(cs As String) As tabella_anagrafica
+        Dim cliente As New tabella_anagrafica With {.codice = "C1", .denominazione = "OLEIFICIO ROSSI", .cliente = True}
+        cliente.id_anagrafica = New manager_tabella_anagrafica(cs).contatore_record()
+        Assert.True(New manager_tabella_anagrafica(cs).inserimento_record(cliente))
+        Return cliente
+    End Function
+
     ''' <summary>A sale document of the given type with two lines typed in the editor and saved.</summary>
     Friend Shared Function documento_con_due_righe(cs As String, tipo As Integer) As tabella_testata_documenti
         Dim tst = nuovo_documento(cs, tipo, 1)
@@ -260,9 +267,7 @@ Public Class DocumentiTests
     Public Sub Nuova_testata_dal_menu_numerata_dal_contatore_del_tipo_apre_il_documento()
         Dim cs = TestDb.Connessione(TestDb.NuovaCopia())
         qualera.Module1.stringa_di_connesione = cs
-        Dim cliente As New tabella_anagrafica With {.codice = "C1", .denominazione = "OLEIFICIO ROSSI", .cliente = True}
-        cliente.id_anagrafica = New manager_tabella_anagrafica(cs).contatore_record()
-        Assert.True(New manager_tabella_anagrafica(cs).inserimento_record(cliente))
+        Dim cliente = nuovo_cliente(cs)
         ' Type 2 has already numbered 41 documents.
         Dim tipi As New manager_tabella_tipo_documenti(cs)
         Dim tipo = tipi.dettagli_record(New tabella_tipo_documenti With {.id_tipodocumento = 2})
@@ -321,9 +326,7 @@ Public Class DocumentiTests
     Public Sub Gestione_documenti_inserisce_un_documento_nuovo_con_il_suo_rigo()
         Dim cs = TestDb.Connessione(TestDb.NuovaCopia())
         qualera.Module1.stringa_di_connesione = cs
-        Dim cliente As New tabella_anagrafica With {.codice = "C1", .denominazione = "OLEIFICIO ROSSI", .cliente = True}
-        cliente.id_anagrafica = New manager_tabella_anagrafica(cs).contatore_record()
-        Assert.True(New manager_tabella_anagrafica(cs).inserimento_record(cliente))
+        Dim cliente = nuovo_cliente(cs)
         Dim olio As New tabella_articoli With {.codice = "OL1", .descrizione = "OLIO EVO", .fk_idiva = 1}
         olio.id_prodotto = New manager_tabella_articoli(cs).contatore_record()
         Assert.True(New manager_tabella_articoli(cs).inserimento_record(olio))
@@ -447,9 +450,7 @@ Public Class DocumentiTests
         qualera.Module1.stringa_di_connesione = cs
         Dim tst = documento_con_due_righe(cs, 2)
         ' The customer the header form puts on the document, with one contact marked for mailing.
-        Dim cliente As New tabella_anagrafica With {.codice = "C1", .denominazione = "OLEIFICIO ROSSI", .cliente = True}
-        cliente.id_anagrafica = New manager_tabella_anagrafica(cs).contatore_record()
-        Assert.True(New manager_tabella_anagrafica(cs).inserimento_record(cliente))
+        Dim cliente = nuovo_cliente(cs)
         Dim testate As New manager_tabella_testata_documenti(cs)
         Dim testata = testate.dettagli_record(tst)
         testata.fk_anagrafica = cliente.id_anagrafica
