@@ -33,19 +33,6 @@ Partial Public Class view_dettagli_testata_documento
     End Sub
 
     ''' <summary>
-    ''' The editor leaves by disposing itself, also while the header form waits on it with
-    ''' ShowDialog. Mono keeps every other window disabled after a modal form is disposed without
-    ''' being closed, so a modal editor first closes, past the handler that refuses closing.
-    ''' </summary>
-    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
-        If disposing AndAlso Modal Then
-            RemoveHandler Me.FormClosing, AddressOf view_dettagli_testata_documento_FormClosing
-            Close()
-        End If
-        MyBase.Dispose(disposing)
-    End Sub
-
-    ''' <summary>
     ''' Shown when a step of the save transaction fails.
     ''' </summary>
     Private Sub messaggio()
