@@ -804,4 +804,28 @@ Public Class MagazzinoTests
         form.Dispose()
     End Sub
 
+    <Fact>
+    Public Sub J51_accesso_sian_apre_il_portale_con_utente_e_pin_dell_azienda()
+        Dim cs = database()
+        Using cn As New OleDb.OleDbConnection(cs)
+            cn.Open()
+            Dim cmd As New OleDb.OleDbCommand("UPDATE azienda SET ussian=?, passian=? WHERE id_azienda=1", cn)
+            cmd.Parameters.AddWithValue("@ussian", "RSSMRA70A01A662X")
+            cmd.Parameters.AddWithValue("@passian", "12345678")
+            cmd.ExecuteNonQuery()
+        End Using
+        Dim menu As New qualera.view_menu
+        esegui(menu, "AccessoToolStripMenuItem1_Click", menu, EventArgs.Empty)
+        Dim portale = Application.OpenForms.OfType(Of qualera.view_webbroswer)().Single()
+        ' The user and PIN the timer types into the portal's login page.
+        Assert.Equal("RSSMRA70A01A662X", membro(portale, "infaz").usersian)
+        Assert.Equal("12345678", membro(portale, "infaz").passwordsian)
+        ' No browser engine and no portal here: the page never has the fields, and the timer stops.
+        esegui(portale, "Timer1_Tick", portale.Timer1, EventArgs.Empty)
+        Assert.False(portale.Timer1.Enabled)
+        Assert.Empty(Dialoghi.Messaggi)
+        portale.Dispose()
+        menu.Dispose()
+    End Sub
+
 End Class
