@@ -54,12 +54,7 @@ Public Class ReportTests
             pacchetto.Workbook.Worksheets.Add("Foglio1")
             pacchetto.SaveAs(New FileInfo(modello))
         End Using
-        ' The program opens the filled template with EXCEL.EXE: here a script that only records it.
-        Dim cartella = Path.Combine(Path.GetTempPath(), "excel_" & Guid.NewGuid().ToString("N"))
-        Directory.CreateDirectory(cartella)
-        File.WriteAllText(Path.Combine(cartella, "EXCEL.EXE"), "#!/bin/sh" & vbLf & "echo ""$@"" > """ & cartella & "/aperto""" & vbLf)
-        Process.Start("chmod", "+x """ & Path.Combine(cartella, "EXCEL.EXE") & """").WaitForExit()
-        Environment.SetEnvironmentVariable("PATH", cartella & ":" & Environment.GetEnvironmentVariable("PATH"))
+        ' The program then opens it with EXCEL.EXE: the stand-in in stubs/Excel, on the PATH of the test run.
 
         Dim man As New manager_tabella_testata_documenti(cs)
         Dim doc As New tabella_testata_documenti With {.anno = 2024, .numero_documento = 31, .lettera = "B", .data_documento = New Date(2024, 11, 5),
