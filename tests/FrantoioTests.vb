@@ -92,7 +92,7 @@ Public Class FrantoioTests
     End Sub
 
     <Fact>
-    Public Sub Prova_molitura_calcola_l_olio_dei_carichi_filtrati_con_la_resa_della_linea()
+    Public Sub Prova_molitura_calcola_l_olio_dei_soli_carichi_c_acquisto_con_la_resa_della_linea()
         Dim cs = database()
         Dim utente = rispondi_ai_messaggi()
         Dim olive = nuovo_articolo(cs, "Olive")
@@ -102,12 +102,14 @@ Public Class FrantoioTests
             .resa_olio = 14, .predefinito = True, .plafon_lavorazione = 100000}
         linea.id_linea = linee.contatore_record()
         Assert.True(linee.inserimento_record(linea))
-        ' A delivery of yesterday, still to mill.
+        ' A delivery of yesterday, still to mill, and a third party's (Conto Terzi) of the same olives, not for this milling.
         Dim movimenti As New manager_tabella_movimenti_magazzino(cs)
-        Dim carico As New tabella_movimenti_magazzino With {.fk_nomeclatore = -4, .fk_magazzino = 1, .fk_articolo = olive.id_prodotto,
-            .anno = Date.Today.Year, .data_operazione = Date.Today.AddDays(-1).AddHours(9), .carico = 1000, .qta_da_molire = 1000}
-        carico.id_magazzino = movimenti.contatore_record(Date.Today.Year)
-        Assert.True(movimenti.inserimento_record(Nothing, carico))
+        For Each causale In {-4, -28}
+            Dim carico As New tabella_movimenti_magazzino With {.fk_nomeclatore = causale, .fk_magazzino = 1, .fk_articolo = olive.id_prodotto,
+                .anno = Date.Today.Year, .data_operazione = Date.Today.AddDays(-1).AddHours(9), .carico = 1000, .qta_da_molire = 1000}
+            carico.id_magazzino = movimenti.contatore_record(Date.Today.Year)
+            Assert.True(movimenti.inserimento_record(Nothing, carico))
+        Next
 
         Dim form As New qualera.view_molitura_olive With {.idnomeclatore = -8}
         esegui(form, "view_molitura_olive_Load", form, EventArgs.Empty)

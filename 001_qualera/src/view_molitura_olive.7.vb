@@ -40,6 +40,8 @@ Partial Public Class view_molitura_olive
             Dim data_dal As Date = txtdal.Value.Date
             Dim data_al As Date = CDate(txtal.Value.ToString("dd/MM/yyyy") & " " & txtora1.Text)
             If info_magazzino.id_magazzino > 0 Then infmagacerca.fk_magazzino = info_magazzino.id_magazzino
+            ' The purchase milling (-8) mills the purchase loads (-4), the third-party millings the Conto Terzi ones (-28).
+            infmagacerca.fk_nomeclatore = If(idnomeclatore = -8, -4, -28)
             Dim manager_mov As New manager_tabella_movimenti_magazzino(stringa_di_connesione)
             Dim lista_mov As List(Of tabella_movimenti_magazzino)
             lista_mov = manager_mov.elenco_record(data_dal, data_al, infmagacerca, manager_tabella_movimenti_magazzino.stato.solo_carichi, False)
