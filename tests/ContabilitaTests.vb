@@ -235,9 +235,8 @@ Public Class ContabilitaTests
         End Using
     End Sub
 
-    <Fact>
-    Public Sub Intrastat_raggruppa_le_cessioni_e_genera_scambi_cee()
-        Dim cs = nuovo_db()
+    ''' <summary>An invoice of March 2024 to a German customer, its line saved as the document editor saves it.</summary>
+    Private Shared Sub cessione_intra(cs As String)
         sql(cs, "UPDATE azienda SET partita_iva='01234567890',prov='BA' WHERE id_azienda=1")
         sql(cs, "INSERT INTO anagrafica (id_anagrafica,denominazione,partita_iva,prov) VALUES (7,'OELMUEHLE GMBH','DE123456789','DE')")
         sql(cs, "INSERT INTO articoli (id_prodotto,descrizione,nmcl) VALUES (3,'Olio extravergine','15091020')")
@@ -247,10 +246,28 @@ Public Class ContabilitaTests
         Assert.True(mng.apri_connessione())
         Assert.True(mng.inizia_transazione())
         Assert.True(mng.inserimento_record_tabella_righeDocumento(New qualera.model_righeDocumenti With {.fk_testata = doc.id_testata, .anno = 2024, .id_riga = 1,
-            .fk_articolo = 3, .descrizione_articolo = "Olio extravergine", .um = "KG", .peso_netto = 91.6, .importo_netto = 1000}))
+            .fk_articolo = 3, .descrizione_articolo = "Olio extravergine", .um = "KG", .peso_netto = 91.6, .importo_netto = 1000, .fk_iva = 1}))
         Assert.True(mng.conferma_transazione())
         mng.chiudi_connessione()
+    End Sub
 
+    <Fact>
+    Public Sub Intrastat_elenca_le_righe_con_l_articolo()
+        Dim cs = nuovo_db()
+        cessione_intra(cs)
+        Dim f As New qualera.view_lista_intrastat
+        f.Show()
+        f.txtdal.Text = "01/03/2024"
+        f.txtal.Text = "31/03/2024"
+        f.btnfiltra.PerformClick()
+        Assert.Equal("Olio extravergine", f.dtgrid.Item(4, 0).Value)
+        f.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub Intrastat_raggruppa_le_cessioni_e_genera_scambi_cee()
+        Dim cs = nuovo_db()
+        cessione_intra(cs)
         Dim f As New qualera.view_lista_intrastat
         f.Show()
         f.txtdal.Text = "01/03/2024"

@@ -1267,6 +1267,7 @@ Public Class manager_tabella_righe_documenti
                         .numero = rd("nmdoc")
                         .lettera = rd("ltdoc").ToString()
                         .descrizione_anagrafica = rd("dnanag").ToString()
+                        .descrizione_articolo = rd("dsart").ToString()
                         .codice_nomeclatore = rd("nmcl1").ToString()
                         If IsNumeric(rd("pslrd")) Then
                             .peso_lordo = rd("pslrd")
