@@ -1,6 +1,6 @@
 ' Stand-in for the outside servers the program calls by name, which can't be had here: the
 ' vendor's notification SOAP service, the SMTP server of the e-mail profile, the backup FTP server,
-' the update file server, the e-invoice exchange REST API and the geocoding web service.
+' the update file server and the e-invoice exchange REST API.
 ' Avvia starts them all in this process, on loopback only, keeping their data under one folder;
 ' Ferma stops them. The program's host names are pointed at 127.0.0.1 through /etc/hosts.
 Imports System.IO
@@ -34,8 +34,6 @@ Public Module Server_stand_in
         ascoltatore = New HttpListener
         aggiungi_prefisso("http", "localhost", porta_notifiche, "/dratezo/")
         aggiungi_prefisso("http", "www.updates.example", 80, "/")
-        aggiungi_prefisso("http", "maps.googleapis.com", 80, "/maps/api/geocode/")
-        aggiungi_prefisso("http", "maps.google.com", 80, "/maps/api/geocode/")
         For Each host In server_sdi.host_serviti
             aggiungi_prefisso("https", host, 443, "/")
         Next
@@ -107,8 +105,6 @@ Public Module Server_stand_in
                 servizio_notifiche.rispondi(ctx)
             ElseIf host = "www.updates.example" Then
                 server_aggiornamenti.rispondi(ctx)
-            ElseIf host.StartsWith("maps.") Then
-                server_geocodifica.rispondi(ctx)
             Else
                 server_sdi.rispondi(ctx)
             End If
