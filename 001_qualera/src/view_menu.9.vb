@@ -372,14 +372,6 @@ Partial Public Class view_menu
                 info_aziende = Nothing
 
 
-                idaziendagenerale.id_azienda = 1
-                Dim manager_idaziendagenerale As New ixtelio.manager_tabella_azienda(stringa_di_connesione)
-                idaziendagenerale = manager_idaziendagenerale.dettagli_record(idaziendagenerale)
-
-
-                manager_idaziendagenerale = Nothing
-
-
             Catch ex As Exception
                 MsgBox("Attenzione licenza non valida", MsgBoxStyle.Critical, "DrateZo")
                 Enabled = True
@@ -392,6 +384,10 @@ Partial Public Class view_menu
         Else
             lblnotpag.Text = lblnotpag.Text & " - Modalità dimostrativa"
         End If
+        idaziendagenerale.id_azienda = 1
+        Dim manager_idaziendagenerale As New ixtelio.manager_tabella_azienda(stringa_di_connesione)
+        idaziendagenerale = manager_idaziendagenerale.dettagli_record(idaziendagenerale)
+        manager_idaziendagenerale = Nothing
 
 
         Dim record_anno_di_esercizio As New ixtelio.tabella_anno_esercizio
