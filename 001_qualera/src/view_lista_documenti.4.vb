@@ -177,7 +177,7 @@ Partial Public Class view_lista_documenti
                 Exit Sub
             End If
 
-            dtgrid.Columns(22).Visible = True
+            dtgrid.Columns(21).Visible = True
             Dim json As New json_date
             Dim rec As New tabella_azienda
             ' The e-invoicing credentials are always read from the company record with id 1.
@@ -189,7 +189,7 @@ Partial Public Class view_lista_documenti
             recjson = json.chiama_token(rec.user_fattura_elettronica, rec.password_fattura_elettronica)
             rec = Nothing
 
-            ' An empty token string skips every row without any message. Column 22 still stays
+            ' An empty token string skips every row without any message. Column 21 still stays
             ' visible.
             If recjson <> "" Then
                 For t = 0 To dtgrid.RowCount - 1
@@ -199,7 +199,7 @@ Partial Public Class view_lista_documenti
                             statofattura = json.stato_fattura_inviata_sdi(recjson, dtgrid.Item(15, t).Value)
                             ' The status is written only into the grid cell and is not stored. The
                             ' receipts action below stores it.
-                            dtgrid.Item(22, t).Value = statofattura
+                            dtgrid.Item(21, t).Value = statofattura
                         End If
                     End If
                 Next
@@ -207,8 +207,8 @@ Partial Public Class view_lista_documenti
             json = Nothing
         Catch ex As Exception
             MsgBox(ex.Message, vbCritical, "DrateZo")
-            ' Column 22 is hidden again on any error. A successful run leaves it visible.
-            dtgrid.Columns(22).Visible = False
+            ' Column 21 is hidden again on any error. A successful run leaves it visible.
+            dtgrid.Columns(21).Visible = False
         End Try
 
     End Sub
