@@ -443,9 +443,9 @@ Partial Public Class view_lista_documenti
             End If
             Dim numero As String
             If itc.lettera_numero_fattura_elettronica = "" Then
-                numero = Mid(itst.nome_fattura_elettronica, 15, 5)
+                numero = Mid(itst.nome_fattura_elettronica, InStr(itst.nome_fattura_elettronica, "_") + 1, 5)
             Else
-                numero = Mid(itst.nome_fattura_elettronica, 15, 4)
+                numero = Mid(itst.nome_fattura_elettronica, InStr(itst.nome_fattura_elettronica, "_") + 1, 4)
             End If
             stampa_fattura_elettronica1(itst.id_testata, itst.anno, itst.nome_fattura_elettronica, folder.SelectedPath, CInt(numero), "")
         Next

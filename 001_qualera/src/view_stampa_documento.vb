@@ -295,15 +295,15 @@ Public Class view_stampa_documento
                 mngt = Nothing
                 nome = itst.nome_fattura_elettronica
                 If itc.lettera_numero_fattura_elettronica = "" Then
-                    ' The counter is read back from the stored name. "IT", an 11-character
-                    ' partita_iva and "_" take 14 characters, so the digits start at character 15.
+                    ' The counter is read back from the stored name: the digits start after the
+                    ' "_" that follows "IT" and the partita_iva (empty until activation, in demo mode).
                     ' Example: "IT" & 11 digits & "_00042.xml" gives "00042". The four-digit form
                     ' is taken when the company has a letter set, so the current company setting
                     ' decides the form, not the stored name.
-                    itc.numerazione_fattura_elettronica = Mid(nome, 15, 5)
+                    itc.numerazione_fattura_elettronica = Mid(nome, InStr(nome, "_") + 1, 5)
                     nome = "IT" & itc.partita_iva & "_" & itc.numerazione_fattura_elettronica.ToString("00000") & ".xml"
                 Else
-                    itc.numerazione_fattura_elettronica = Mid(nome, 15, 4)
+                    itc.numerazione_fattura_elettronica = Mid(nome, InStr(nome, "_") + 1, 4)
                     nome = "IT" & itc.partita_iva & "_" & itc.numerazione_fattura_elettronica.ToString("0000") & itc.lettera_numero_fattura_elettronica & ".xml"
                 End If
                 Dim folderDialog1 As System.Windows.Forms.FolderBrowserDialog = New System.Windows.Forms.FolderBrowserDialog()
