@@ -1814,14 +1814,16 @@ INSERT INTO codiceuscita (id) VALUES (0);
 --   -35: view_menu.12.vb:223
 --   -36: view_menu.12.vb:310
 -- carico_mov/scarico_mov follow what the code writes under the id (unload, load, or both for the milling,
--- transfer and reclassification pairs). The SIAN code (codsian) of these rows is in no file, so it stays
--- empty; codice_nom is UNIQUE, so rows without a code from the code keep it Null.
+-- transfer and reclassification pairs). The SIAN code (codsian) is the one the code looks a row up by: "M1",
+-- the causal view_sposta.carica_art finds for a transfer between containers of the same oil (-12); the
+-- other rows' codes are in no file, so they stay empty. codice_nom is UNIQUE, so rows without a code from
+-- the code keep it Null.
 INSERT INTO nomeclatore_sian (id_nomeclatore,descrizione_mov,scarico_mov,fk_registro_scarico,carico_mov,fk_registro_carico,codsian,codice_nom) VALUES
   (-8,'Molitura C/Acquisto',1,0,1,0,'',NULL),
   (-9,'Uscita olio',1,0,0,0,'',NULL),
   (-10,'Uscita biogas',1,0,0,0,'',NULL),
   (-11,'Perdite e cali olio',1,0,0,0,'',NULL),
-  (-12,'Travasa',1,0,1,0,'',NULL),
+  (-12,'Travasa',1,0,1,0,'M1',NULL),
   (-13,'N-Cambio origine/declassamento DOP',1,0,1,0,'','N'),
   (-14,'Superi di sansa',0,0,1,0,'',NULL),
   (-15,'O1-Cambio categoria/Qualifica',1,0,1,0,'','O1'),
