@@ -10,16 +10,16 @@ Public Class AvvioTests
         Return Application.OpenForms.OfType(Of T)().FirstOrDefault(Function(f) Not f.IsDisposed)
     End Function
 
-    Private Shared Sub Chiudi_tutto()
+    Friend Shared Sub Chiudi_tutto()
         For Each f In Application.OpenForms.Cast(Of Form)().ToList()
             f.Dispose()
         Next
     End Sub
 
-    ''' <summary>Avvia on a new database, then Accedi with the admin/admin the start pre-fills.</summary>
-    Private Shared Sub Avvia_e_accedi(demo As Boolean)
+    ''' <summary>Avvia on a new database (or the one given), then Accedi with the admin/admin the start pre-fills.</summary>
+    Friend Shared Sub Avvia_e_accedi(demo As Boolean, Optional percorso As String = Nothing)
         Chiudi_tutto()
-        qualera.My.MySettings.Default.path_db = TestDb.NuovaCopia()
+        qualera.My.MySettings.Default.path_db = If(percorso, TestDb.NuovaCopia())
         Dim avvio As New qualera.view_avvio
         avvio.chkdim.Checked = demo
         Dim maniglia = avvio.ListView1.Handle
@@ -31,6 +31,17 @@ Public Class AvvioTests
         Assert.NotNull(accesso)
         Assert.Equal("admin", accesso.txtuser.Text)
         accesso.btnaccedi.PerformClick()
+    End Sub
+
+    ''' <summary>The menu's own start in demo mode on the given database, in a fresh process (no company record loaded yet).</summary>
+    Friend Shared Sub Menu_in_demo(percorso As String)
+        qualera.Module1.idaziendagenerale = New ixtelio.tabella_azienda
+        Avvia_e_accedi(True, percorso)
+        Assert.NotNull(Aperta(Of qualera.view_menu)())
+        Chiudi_tutto()
+        SyncLock Dialoghi.Messaggi
+            Dialoghi.Messaggi.Clear()
+        End SyncLock
     End Sub
 
     <Fact>

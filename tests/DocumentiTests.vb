@@ -222,10 +222,15 @@ Public Class DocumentiTests
 
     <Fact>
     Public Sub Fattura_elettronica_xml_con_righe_e_totali()
-        Dim cs = TestDb.Connessione(TestDb.NuovaCopia())
-        qualera.Module1.stringa_di_connesione = cs
+        Dim percorso = TestDb.NuovaCopia()
+        Dim cs = TestDb.Connessione(percorso)
+        ' The company saved in Azienda, then the menu's own start in demo mode, which loads it for the invoice.
+        Dim aziende As New manager_tabella_azienda(cs)
+        Dim azienda = aziende.dettagli_record(New tabella_azienda With {.id_azienda = 1})
+        azienda.regime_fiscale = "RF01"
+        Assert.True(aziende.aggiornamento_record(azienda))
+        AvvioTests.Menu_in_demo(percorso)
         Dim tst = documento_con_due_righe(cs, 2)
-        qualera.Module1.idaziendagenerale = New manager_tabella_azienda(cs).dettagli_record(New tabella_azienda With {.id_azienda = 1})
         Dim cartella = Path.Combine(Path.GetTempPath(), "fe_" & Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(cartella)
 
@@ -240,10 +245,38 @@ Public Class DocumentiTests
         Assert.Equal({"OLIO EVO LATTA", "SANSA VERGINE"}, righe.Select(Function(r) r.Element("Descrizione").Value))
         Assert.Equal({"50.00", "7.00"}, righe.Select(Function(r) r.Element("PrezzoTotale").Value))
         Assert.Equal("68.70", x.Descendants("ImportoTotaleDocumento").Single().Value)
+        Assert.Equal("RF01", x.Descendants("RegimeFiscale").Single().Value)
+    End Sub
+
+    <Fact>
+    Public Sub Scarica_riscrive_la_fattura_elettronica_generata_in_demo()
+        Dim percorso = TestDb.NuovaCopia()
+        Dim cs = TestDb.Connessione(percorso)
+        AvvioTests.Menu_in_demo(percorso)
+        ' Generated in demo mode, where the company has no VAT number until activation: the name is IT_00001.xml.
+        Dim tst = documento_con_due_righe(cs, 2)
+        tst.nome_fattura_elettronica = "IT_00001.xml"
+        Assert.True(New manager_tabella_testata_documenti(cs).aggiornamento_record_file_fattura_elettronica(tst))
+        Dim foglio = "Schema_del_file_xml_FatturaPA_versione_1.2.xsl"
+        File.Copy(Path.Combine(TestDb.CartellaProgetto(), "001_qualera", "src", "report", foglio), Application.StartupPath & "\report\" & foglio, True)
+        Dim cartella = Path.Combine(Path.GetTempPath(), "fe_" & Guid.NewGuid().ToString("N"))
+
+        Dim lista As New qualera.view_lista_documenti
+        esegui(lista, "view_lista_documenti_Load", lista, EventArgs.Empty)
+        esegui(lista, "btnfiltra_Click", lista.btnfiltra, EventArgs.Empty)
+        lista.dtgrid.Item(1, 0).Value = True
+        Using MagazzinoTests.rispondi_con_percorso(cartella)
+            esegui(lista, "ScaricaFattureElettronicheToolStripMenuItem_Click", lista, EventArgs.Empty)
+        End Using
+
+        Dim x = XDocument.Parse(File.ReadAllText(cartella & "\IT_00001.xml"))
+        Assert.Equal("00001", x.Descendants("ProgressivoInvio").Single().Value)
+        Assert.Equal("68.70", x.Descendants("ImportoTotaleDocumento").Single().Value)
+        lista.Dispose()
     End Sub
 
     ''' <summary>While the form waits on ShowDialog, the user double-clicks the row of <paramref name="id"/> in the lookup of type T.</summary>
-    Private Shared Function scegli(Of T As Form)(id As Integer) As Timer
+    Friend Shared Function scegli(Of T As Form)(id As Integer) As Timer
         Dim utente As New Timer With {.Interval = 200}
         AddHandler utente.Tick,
             Sub()

@@ -37,7 +37,7 @@ Public Class MagazzinoTests
     End Function
 
     ''' <summary>As rispondi_ai_messaggi, and picks <paramref name="percorso"/> in a file or folder dialog (OK).</summary>
-    Private Shared Function rispondi_con_percorso(percorso As String) As Timer
+    Friend Shared Function rispondi_con_percorso(percorso As String) As Timer
         Dim utente As New Timer With {.Interval = 10}
         AddHandler utente.Tick,
             Sub()
@@ -214,21 +214,18 @@ Public Class MagazzinoTests
         ' As the container list opens it on S1, with its whole stock proposed.
         Dim form As New qualera.view_sposta("S1", 1, 1, "Magazzino", "Olio extravergine sfuso", "", "", 1000, 1, "")
         esegui(form, "view_sposta_Load", form, EventArgs.Empty)
-        Dim scarico = membro(form, "info_scarico")
-        Dim carico = membro(form, "info_carico")
-        ' The load container S2 (empty: it takes the unload article) and the transfer causal.
-        form.txtreccarico.Text = "S2"
-        carico.fk_recipiente = 2
-        carico.fk_articolo = 1
-        scarico.fk_nomeclatore = -12
-        carico.fk_nomeclatore = -12
-        esegui(form, "suggerisci_contatore_generale")
         form.txtora.Text = "10:00"
-        form.txtqtascarico.Text = "400"
+        ' The load container S2, picked in the container list (empty: it takes the unload article, so the
+        ' transfer causal is the template's one with SIAN code M1).
+        Using DocumentiTests.scegli(Of qualera.view_lista_recipienti)(2)
+            esegui(form, "Button1_Click", form.Button1, EventArgs.Empty)
+        End Using
+        Assert.Equal("S2", form.txtreccarico.Text)
+        form.txtqtascarico.Text = "100"
         esegui(form, "btnsalva_Click", form, EventArgs.Empty)
 
-        Assert.Equal(600.0, giacenza(cs, 1))
-        Assert.Equal(400.0, giacenza(cs, 2))
+        Assert.Equal(900.0, giacenza(cs, 1))
+        Assert.Equal(100.0, giacenza(cs, 2))
         utente.Dispose()
         form.Dispose()
     End Sub

@@ -179,8 +179,8 @@ Public Class ServersTests
 
     <Fact>
     Public Sub La_fattura_spuntata_nell_elenco_documenti_si_invia_allo_sdi()
+        AvvioTests.Menu_in_demo(percorso_db)
         Dim tst = DocumentiTests.documento_con_due_righe(cs, 2)
-        qualera.Module1.idaziendagenerale = New manager_tabella_azienda(cs).dettagli_record(New tabella_azienda With {.id_azienda = 1})
         ' The stylesheet the program copies beside the invoice, where it looks for it next to the running executable.
         Dim foglio = "Schema_del_file_xml_FatturaPA_versione_1.2.xsl"
         File.Copy(Path.Combine(TestDb.CartellaProgetto(), "001_qualera", "src", "report", foglio), Application.StartupPath & "\report\" & foglio, True)
@@ -200,6 +200,10 @@ Public Class ServersTests
         Dim letto = New manager_tabella_testata_documenti(cs).dettagli_record(New tabella_testata_documenti With {.id_testata = tst.id_testata, .anno = tst.anno})
         Assert.True(letto.inviata_sdi)
         Assert.Equal(nome, letto.nome_fattura_elettronica)
+        ' Stato asks the exchange service for the state of the checked invoice and shows it in the Stato column.
+        lista.dtgrid.Item(1, 0).Value = True
+        esegui(lista, "CaricaStatoFattureElettronicheSSdiToolStripMenuItem_Click", lista, EventArgs.Empty)
+        Assert.Equal("Inviata", lista.dtgrid.Item("stato", 0).Value)
         lista.Dispose()
     End Sub
 
