@@ -12,6 +12,21 @@ Namespace My
 
         Private Sub MyApplication_Startup(sender As Object, e As ApplicationServices.StartupEventArgs) Handles Me.Startup
             If Type.GetType("Mono.Runtime") IsNot Nothing Then AddHandler System.Windows.Forms.Application.Idle, AddressOf riabilita_dopo_dialogo
+            If Type.GetType("Mono.Runtime") IsNot Nothing Then AddHandler System.Windows.Forms.Application.Idle, AddressOf chiudi_dopo_ultima_finestra
+        End Sub
+
+        ''' <summary>
+        ''' Many windows leave by disposing themselves and then showing the next one (start screen >
+        ''' Aziende, Log file; menu > File > Home). Mono's application context ends the program the moment
+        ''' its main form is disposed while no other form is open yet, and keeps the disposed form as main
+        ''' form, whose handle Mono's drop-down menus then ask for (ObjectDisposedException). On .NET the
+        ''' context moves to the first open form, at that moment the disposing form itself, and goes on. So,
+        ''' under Mono, the context holds no main form once the first one is up, and the program ends, as
+        ''' ShutdownMode AfterAllFormsClose says, when no form is open as it goes idle.
+        ''' </summary>
+        Private Sub chiudi_dopo_ultima_finestra(sender As Object, e As EventArgs)
+            If ApplicationContext.MainForm IsNot Nothing Then ApplicationContext.MainForm = Nothing
+            If OpenForms.Count = 0 Then ApplicationContext.ExitThread()
         End Sub
 
         Private Sub riabilita_dopo_dialogo(sender As Object, e As EventArgs)
