@@ -349,13 +349,14 @@ Partial Public Class view_dettagli_testata_documento
             ' the form stays open on a document that is already unlocked.
             mng_sblocco.sblocca_documento_da_utente(info_testata)
             If Not anomalie Then
-                ' The form is disposed before the question, so choosing No still closes it.
-                Me.Dispose()
+                ' The question is asked, and the new document opened, before the form is disposed,
+                ' so either answer closes it.
                 Dim dom As Integer = MsgBox("Vuoi creare un nuovo documento?", MsgBoxStyle.YesNo, "DrateZo")
                 If dom = vbYes Then
                     Dim view As New view_testata_documento
                     view.Show()
                 End If
+                Me.Dispose()
             End If
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
