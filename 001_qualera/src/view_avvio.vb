@@ -18,12 +18,14 @@ Public Class view_avvio
 
 
             Dim col_percorso As DataColumn = dt_datatable.Columns.Add("percorso", GetType(String))
+            Dim col_nasc As DataColumn = dt_datatable.Columns.Add("nasc", GetType(Boolean))
 
             dt_dataset.Tables.Add(dt_datatable)
 
             Dim dr_tipo As DataRow = dt_dataset.Tables("aziende").NewRow()
             dr_tipo("tipo") = "Azienda predefinita"
             dr_tipo("percorso") = "C:\dratezo_basedati\db.mdb"
+            dr_tipo("nasc") = False
 
 
             dt_dataset.Tables("aziende").Rows.Add(dr_tipo)
@@ -40,12 +42,14 @@ Public Class view_avvio
 
 
                 Dim col_percorso As DataColumn = dt_datatable.Columns.Add("percorso", GetType(String))
+                Dim col_nasc As DataColumn = dt_datatable.Columns.Add("nasc", GetType(Boolean))
 
                 dt_dataset.Tables.Add(dt_datatable)
 
                 Dim dr_tipo As DataRow = dt_dataset.Tables("aziende").NewRow()
                 dr_tipo("tipo") = "Azienda predefinita"
                 dr_tipo("percorso") = "C:\dratezo_basedati\db.mdb"
+                dr_tipo("nasc") = False
 
 
                 dt_dataset.Tables("aziende").Rows.Add(dr_tipo)
