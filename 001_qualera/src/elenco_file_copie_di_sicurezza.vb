@@ -21,7 +21,9 @@ Public Class elenco_file_copie_di_sicurezza
     ''' </summary>
     Private Function ListaFiles(ByVal Cartella As String, ByVal Estensione As String) As String()
         Dim result() As String
-        result = Directory.GetFiles(Cartella, Estensione)
+        ' The files are looked up as "folder\pattern" in the folder's parent, so under Mono, where a backslash
+        ' path is one file name in the working folder, the backups crea_copia_di_avvio wrote are found too.
+        result = Directory.GetFiles(Path.GetDirectoryName(Path.GetFullPath(Cartella)), Path.GetFileName(Cartella) & "\" & Estensione)
         For z = 0 To result.Length - 1
             result(z) = result(z).Substring(result(z).LastIndexOf("\") + 1)
         Next
