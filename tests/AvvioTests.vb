@@ -16,19 +16,39 @@ Public Class AvvioTests
         Next
     End Sub
 
-    ''' <summary>A double-click on the start screen's icon at that index (0 Avvia, 8 Aziende, 9 Log file).</summary>
+    Private Shared Sub esegui(oggetto As Object, nome As String, ParamArray argomenti() As Object)
+        oggetto.GetType().GetMethod(nome, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(oggetto, argomenti)
+    End Sub
+
+    ''' <summary>A double-click on the start screen's icon at that index (0 Avvia, 7 Imposta, 8 Aziende, 9 Log file).</summary>
     Private Shared Sub Doppio_clic(avvio As qualera.view_avvio, indice As Integer)
         Dim maniglia = avvio.ListView1.Handle
+        avvio.ListView1.SelectedItems.Clear()
         avvio.ListView1.Items(indice).Selected = True
-        GetType(qualera.view_avvio).GetMethod("ListView1_MouseDoubleClick", BindingFlags.NonPublic Or BindingFlags.Instance).
-            Invoke(avvio, New Object() {avvio.ListView1, Nothing})
+        esegui(avvio, "ListView1_MouseDoubleClick", avvio.ListView1, Nothing)
+    End Sub
+
+    ''' <summary>
+    ''' A new database where the start screen keeps it: C:\dratezo_basedati\db.mdb, under Mono a file of that
+    ''' name in the working folder, beside the azienda.xml and the backups the start screen makes.
+    ''' </summary>
+    Private Shared Sub Cartella_di_lavoro()
+        Chiudi_tutto()
+        Directory.CreateDirectory("C:\dratezo_basedati")
+        File.Copy(TestDb.NuovaCopia(), "C:\dratezo_basedati\db.mdb", True)
+        qualera.My.MySettings.Default.path_db = "C:\dratezo_basedati\db.mdb"
+        ' The start screen's Load writes this setting into a number column of configura.xml.
+        qualera.My.MySettings.Default.versione = "0"
     End Sub
 
     ''' <summary>Avvia on a new database, then Accedi with the admin/admin the start pre-fills.</summary>
     Private Shared Sub Avvia_e_accedi(demo As Boolean)
         Chiudi_tutto()
         qualera.My.MySettings.Default.path_db = TestDb.NuovaCopia()
-        Dim avvio As New qualera.view_avvio
+        Accedi(New qualera.view_avvio, demo)
+    End Sub
+
+    Private Shared Sub Accedi(avvio As qualera.view_avvio, demo As Boolean)
         avvio.chkdim.Checked = demo
         Doppio_clic(avvio, 0)
 
@@ -69,12 +89,7 @@ Public Class AvvioTests
     ''' </summary>
     <Fact>
     Public Sub Aziende_apre_l_elenco_e_la_scelta_torna_all_avvio()
-        Chiudi_tutto()
-        Directory.CreateDirectory("C:\dratezo_basedati")
-        File.Copy(TestDb.NuovaCopia(), "C:\dratezo_basedati\db.mdb", True)
-        qualera.My.MySettings.Default.path_db = "C:\dratezo_basedati\db.mdb"
-        ' The start screen's Load writes this setting into a number column of configura.xml.
-        qualera.My.MySettings.Default.versione = "0"
+        Cartella_di_lavoro()
         Dim visti As New List(Of String)
         Dim su As EventHandler = Sub() If visti.Count = 0 Then visti.Add("avvio")
         AddHandler Application.Idle, su
@@ -99,6 +114,56 @@ Public Class AvvioTests
         utente.Dispose()
         Chiudi_tutto()
         Assert.Equal({"avvio", "elenco", "view_avvio"}, visti)
+    End Sub
+
+    ''' <summary>Imposta saves two names in the azienda.xml the start screen made; Aziende lists both.</summary>
+    <Fact>
+    Public Sub Imposta_salva_due_nomi_e_aziende_li_elenca()
+        Cartella_di_lavoro()
+        File.Delete("C:\dratezo_basedati\azienda.xml")
+        Dim avvio As New qualera.view_avvio
+        avvio.Show()
+        Doppio_clic(avvio, 7)
+        Dim imposta = Aperta(Of qualera.view_imposta_azienda)()
+        For Each nome In {"Frantoio Duplica Srl", "Oleificio Secondo Sas"}
+            imposta.txtdenominazione.Text = nome
+            imposta.btnsalva.PerformClick()
+        Next
+        Doppio_clic(avvio, 8)
+        Dim elenco = Aperta(Of qualera.view_cerca_aziende)()
+        Assert.Equal({"Azienda predefinita", "Frantoio Duplica Srl", "Oleificio Secondo Sas"},
+                     elenco.dtgrid.Rows.Cast(Of DataGridViewRow)().Select(Function(r) CStr(r.Cells(0).Value)))
+        Chiudi_tutto()
+    End Sub
+
+    ''' <summary>
+    ''' Log file lists the backups of two starts; Elimina file deletes the ticked one; a double-click makes
+    ''' the other the working database, and Avvia logs into it.
+    ''' </summary>
+    <Fact>
+    Public Sub Log_file_elenca_le_copie_di_avvio_ne_elimina_una_e_apre_l_altra()
+        Cartella_di_lavoro()
+        For Each f In Directory.GetFiles(".", "C:\dratezo_basedati\copiesicurezza\*.mdb")
+            File.Delete(f)
+        Next
+        Dim avvio As New qualera.view_avvio
+        avvio.Show()
+        Assert.True(avvio.crea_copia_di_avvio())
+        ' The backup is named after the time, to the second.
+        Threading.Thread.Sleep(1000)
+        Assert.True(avvio.crea_copia_di_avvio())
+        Doppio_clic(avvio, 9)
+        Dim lista = Aperta(Of qualera.elenco_file_copie_di_sicurezza)()
+        Dim nomi = lista.dtgrid.Rows.Cast(Of DataGridViewRow)().Select(Function(r) CStr(r.Cells(1).Value)).ToList()
+        Assert.Equal(2, nomi.Count)
+        lista.dtgrid(0, 1).Value = True
+        lista.EliminaFileToolStripMenuItem.PerformClick()
+        Assert.False(File.Exists("C:\dratezo_basedati\copiesicurezza\" & nomi(1) & ".mdb"))
+        Assert.Equal(1, lista.dtgrid.RowCount)
+        esegui(lista, "dtgrid_CellDoubleClick", lista.dtgrid, New DataGridViewCellEventArgs(1, 0))
+        Accedi(Aperta(Of qualera.view_avvio)(), True)
+        Assert.EndsWith("Database: C:\dratezo_basedati\copiesicurezza\" & nomi(0) & ".mdb", Aperta(Of qualera.view_menu)().Text)
+        Chiudi_tutto()
     End Sub
 
 End Class
