@@ -163,8 +163,9 @@ Public Class view_dettagli_dipendenti
                 Else
                     txtore.Text = ""
                 End If
-                txtdatainiz.Text = info.data_inizio
-                txtdatafine.Text = info.data_fine
+                ' An empty date comes as Nothing, which Mono's MaskedTextBox refuses as Text.
+                txtdatainiz.Text = info.data_inizio & ""
+                txtdatafine.Text = info.data_fine & ""
             End If
 
             viwr.Close()
