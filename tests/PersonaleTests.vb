@@ -184,7 +184,7 @@ Public Class PersonaleTests
     End Sub
 
     <Fact>
-    Public Sub J83_la_email_col_documento_allegato_arriva_al_server_smtp()
+    Public Sub J83_la_email_col_documento_allegato_arriva_intera_a_ogni_destinatario()
         servers.Server_stand_in.Avvia(dati)
         Dim mng As New manager_tabella_email(cs)
         Assert.True(mng.inserimento_record(New tabella_email With {.id_email = 1, .mittente = "frantoio@example.it", .password = "pw", .porta = CStr(servers.Server_stand_in.porta_smtp),
@@ -198,18 +198,19 @@ Public Class PersonaleTests
         Assert.Equal("documento.pdf;", invio.txtallegato.Text)
         invio.cmbmittente.SelectedIndex = 1
         esegui(invio, "cmbmittente_SelectionChangeCommitted", invio.cmbmittente, EventArgs.Empty)
-        invio.txtdestinario.Text = "cliente@example.it;"
+        invio.txtdestinario.Text = "cliente@example.it;commercialista@example.it;"
         invio.txtoggetto.Text = "Fattura 7"
         invio.txtcorpo.Text = "In allegato la fattura."
         esegui(invio, "btnsalva_Click", invio.btnsalva, EventArgs.Empty)
 
         Assert.Equal("", invio.txtdestinario.Text)
         Dim posta = Directory.GetFiles(Path.Combine(dati, "posta")).Select(Function(f) File.ReadAllText(f)).ToList()
-        Assert.Equal(1, posta.Count)
-        Assert.Contains("To: cliente@example.it", posta(0))
-        Assert.Contains("Subject: Fattura 7", posta(0))
-        Assert.Contains("documento.pdf", posta(0))
-        Assert.Contains(Convert.ToBase64String(Text.Encoding.ASCII.GetBytes("%PDF-1.4 fattura 7")), posta(0))
+        ' One message per recipient, each with the whole attachment.
+        Assert.Equal(2, posta.Count)
+        Assert.Contains(posta, Function(m) m.Contains("To: cliente@example.it"))
+        Assert.Contains(posta, Function(m) m.Contains("To: commercialista@example.it"))
+        Assert.All(posta, Sub(m) Assert.Contains("Subject: Fattura 7", m))
+        Assert.All(posta, Sub(m) Assert.Contains(Convert.ToBase64String(Text.Encoding.ASCII.GetBytes("%PDF-1.4 fattura 7")), m))
         invio.Dispose()
         File.Delete("C:\dratezo_basedati\documento.pdf")
         Assert.Collection(messaggi(), Sub(m) Assert.Contains("Inserimento avvenuto con successo", m))

@@ -485,6 +485,8 @@ Public Class manager_tabella_email
             ' returns False.
             For Each partial_string As String In whole_array
                 myMessage.To.Add(partial_string)
+                ' Each send reads the attachments to their end; under Mono the next send does not rewind them.
+                For Each allegato As System.Net.Mail.Attachment In myMessage.Attachments : allegato.ContentStream.Position = 0 : Next
                 myClient.Send(myMessage)
                 myMessage.To.Clear()
             Next
