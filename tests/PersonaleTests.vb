@@ -84,7 +84,7 @@ Public Class PersonaleTests
     End Sub
 
     <Fact>
-    Public Sub J78_il_dipendente_salvato_si_ritrova_nell_elenco_e_si_riapre()
+    Public Sub J78_il_dipendente_salvato_senza_data_fine_si_ritrova_nell_elenco_e_si_riapre()
         salva_dipendente("MARIO BIANCHI", "08:00")
 
         Dim scheda As New view_dettagli_dipendenti
@@ -99,6 +99,10 @@ Public Class PersonaleTests
         Assert.Equal({"MARIO BIANCHI"}, righe)
         Assert.Equal("MARIO BIANCHI", scheda.txtdenominazione.Text)
         Assert.Equal("08:00", scheda.txtore.Text)
+        ' Saved with no end date: the form stays open with the end date empty.
+        Assert.False(scheda.IsDisposed)
+        Assert.Equal("01/01/" & Date.Today.Year, scheda.txtdatainiz.Text)
+        Assert.Equal("  /  /", scheda.txtdatafine.Text)
         Assert.Collection(messaggi(), Sub(m) Assert.Contains("Inserimento avvenuto con successo", m))
         scheda.Dispose()
     End Sub
