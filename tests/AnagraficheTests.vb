@@ -373,4 +373,37 @@ Public Class AnagraficheTests
         lista.Dispose()
     End Sub
 
+    ''' <summary>
+    ''' A grid click, as the mouse makes it: on the middle of the cell's content. The program's
+    ''' Startup hooks every grid of a form once the form is up (Application.Idle); here it is called
+    ''' in its place.
+    ''' </summary>
+    Private Shared ReadOnly programma As New qualera.My.MyApplication()
+
+    Private Shared Sub clic(griglia As DataGridView, colonna As Integer, riga As Integer)
+        esegui(programma, "aggancia_griglie", Nothing, EventArgs.Empty)
+        griglia.CurrentCell = griglia(colonna, riga)
+        Dim cella = griglia.GetCellDisplayRectangle(colonna, riga, False)
+        Dim contenuto = griglia(colonna, riga).ContentBounds
+        esegui(griglia, "OnMouseClick", New MouseEventArgs(MouseButtons.Left, 1, cella.X + contenuto.X + contenuto.Width \ 2, cella.Y + contenuto.Y + contenuto.Height \ 2, 0))
+    End Sub
+
+    ''' <summary>Status bar > Anno di esercizio: a new year, ticked as default, is saved and started by its Avvia link.</summary>
+    <Fact>
+    Public Sub Anno_di_esercizio_spuntato_si_salva_e_si_avvia_col_clic()
+        Dim cs = nuovo_database()
+        Dim f As New qualera.view_lista_anno_esercizio
+        f.Show()
+        f.btnnuovo.PerformClick()
+        f.dtgrid(1, 0).Value = "2026"
+        clic(f.dtgrid, 2, 0)
+        f.btnsalva.PerformClick()
+        Dim anni = New manager_tabella_anno_esercizio(cs).elenco_record()
+        Assert.True(anni IsNot Nothing AndAlso anni.Single().predefinisci_anno, String.Join(" | ", Dialoghi.Messaggi))
+
+        clic(f.dtgrid, 3, 0)
+        Assert.Equal(DialogResult.OK, f.DialogResult)
+        f.Dispose()
+    End Sub
+
 End Class

@@ -12,6 +12,56 @@ Namespace My
 
         Private Sub MyApplication_Startup(sender As Object, e As ApplicationServices.StartupEventArgs) Handles Me.Startup
             If Type.GetType("Mono.Runtime") IsNot Nothing Then AddHandler System.Windows.Forms.Application.Idle, AddressOf riabilita_dopo_dialogo
+            If Type.GetType("Mono.Runtime") IsNot Nothing Then AddHandler System.Windows.Forms.Application.Idle, AddressOf aggancia_griglie
+        End Sub
+
+        ''' <summary>
+        ''' Two grid behaviours of Mono that the forms rely on, mended once for every grid of every
+        ''' open form, when it is first seen: Mono gives each new row's link cell no column text
+        ''' (UseColumnTextForLinkValue is not copied from the column), so "Avvia" and the like are
+        ''' neither drawn nor clickable; and Validate does nothing, so a ticked checkbox cell stays
+        ''' an uncommitted edit while the code reads its Value (Mono raises no
+        ''' CurrentCellDirtyStateChanged either). The tick is committed as soon as it is made, before
+        ''' the form's own CellContentClick handlers run, since several of them read it there.
+        ''' </summary>
+        Private griglie_agganciate As New HashSet(Of DataGridView)
+
+        Private Sub aggancia_griglie(sender As Object, e As EventArgs)
+            For Each griglia In OpenForms.Cast(Of Form)().SelectMany(Function(f) controlli_di(f)).OfType(Of DataGridView)().Where(Function(g) Not griglie_agganciate.Contains(g)).ToList()
+                griglie_agganciate.Add(griglia)
+                AddHandler griglia.Disposed, Sub() griglie_agganciate.Remove(griglia)
+                AddHandler griglia.RowsAdded, AddressOf testo_link_di_colonna
+                testo_link_di_colonna(griglia, New DataGridViewRowsAddedEventArgs(0, griglia.RowCount))
+                ' Mono toggles the box just before the CellContentClick handlers: this one goes first.
+                Dim eventi As System.ComponentModel.EventHandlerList = GetType(System.ComponentModel.Component).GetProperty("Events", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(griglia)
+                Dim chiave = GetType(DataGridView).GetField("CellContentClickEvent", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).GetValue(Nothing)
+                eventi(chiave) = [Delegate].Combine(New DataGridViewCellEventHandler(AddressOf conferma_spunta), eventi(chiave))
+            Next
+        End Sub
+
+        Private Iterator Function controlli_di(contenitore As Control) As IEnumerable(Of Control)
+            For Each controllo As Control In contenitore.Controls
+                Yield controllo
+                For Each figlio In controlli_di(controllo)
+                    Yield figlio
+                Next
+            Next
+        End Function
+
+        Private Sub testo_link_di_colonna(sender As Object, e As DataGridViewRowsAddedEventArgs)
+            Dim griglia = DirectCast(sender, DataGridView)
+            For Each colonna In griglia.Columns.OfType(Of DataGridViewLinkColumn)().Where(Function(c) c.UseColumnTextForLinkValue)
+                ' As on .NET the row for new entries shows no text; the row before the added ones is taken
+                ' too, as it may be the former new-entry row that the user has just filled.
+                For riga = Math.Max(e.RowIndex - 1, 0) To e.RowIndex + e.RowCount - 1
+                    If riga <> griglia.NewRowIndex Then DirectCast(griglia(colonna.Index, riga), DataGridViewLinkCell).UseColumnTextForLinkValue = True
+                Next
+            Next
+        End Sub
+
+        Private Sub conferma_spunta(sender As Object, e As DataGridViewCellEventArgs)
+            Dim griglia = DirectCast(sender, DataGridView)
+            If TypeOf griglia.CurrentCell Is DataGridViewCheckBoxCell AndAlso griglia.IsCurrentCellInEditMode Then griglia.CommitEdit(DataGridViewDataErrorContexts.Commit)
         End Sub
 
         Private Sub riabilita_dopo_dialogo(sender As Object, e As EventArgs)
