@@ -44,6 +44,8 @@ Public Class FrantoioTests
         Dim cs = TestDb.Connessione(TestDb.NuovaCopia())
         qualera.Module1.stringa_di_connesione = cs
         qualera.My.MySettings.Default.anno_esercizio_incorso = Date.Today.Year
+        ' The milling lists loads from this many days back; other lists set it (the container list to 0).
+        qualera.My.MySettings.Default.visualizza_movimenti_dal = ""
         Return cs
     End Function
 
