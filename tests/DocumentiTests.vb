@@ -322,47 +322,62 @@ Public Class DocumentiTests
         End SyncLock
     End Sub
 
-    <Fact>
-    Public Sub Gestione_documenti_inserisce_un_documento_nuovo_con_il_suo_rigo()
+    ''' <summary>Gestione documenti as the second menu opens it, on a database with a customer and two articles (OL1, SA2).</summary>
+    Private Shared Function gestione_da_menu(ByRef cliente As tabella_anagrafica, ByRef articoli As Integer()) As qualera.viewdocumentiGest
         Dim cs = TestDb.Connessione(TestDb.NuovaCopia())
         qualera.Module1.stringa_di_connesione = cs
-        Dim cliente = nuovo_cliente(cs)
-        Dim olio As New tabella_articoli With {.codice = "OL1", .descrizione = "OLIO EVO", .fk_idiva = 1}
-        olio.id_prodotto = New manager_tabella_articoli(cs).contatore_record()
-        Assert.True(New manager_tabella_articoli(cs).inserimento_record(olio))
+        cliente = nuovo_cliente(cs)
+        Dim id As New List(Of Integer)
+        For Each articolo In {New tabella_articoli With {.codice = "OL1", .descrizione = "OLIO EVO", .fk_idiva = 1}, New tabella_articoli With {.codice = "SA2", .descrizione = "SANSA VERGINE", .fk_idiva = 1}}
+            articolo.id_prodotto = New manager_tabella_articoli(cs).contatore_record()
+            Assert.True(New manager_tabella_articoli(cs).inserimento_record(articolo))
+            id.Add(articolo.id_prodotto)
+        Next
+        articoli = id.ToArray()
         SyncLock Dialoghi.Messaggi
             Dialoghi.Messaggi.Clear()
         End SyncLock
-
         Dim menu As New qualera.viewmenu
         menu.Show()
         menu.DocumentiToolStripMenuItem.PerformClick()
-        Dim gestione = Application.OpenForms.OfType(Of qualera.viewdocumentiGest)().Single()
+        Return Application.OpenForms.OfType(Of qualera.viewdocumentiGest)().Single()
+    End Function
+
+    ''' <summary>Nuovo, Fattura di vendita (type 2) for the customer, each article on a new line at 10 x 5,00 (as tlsarticoli puts it once picked), Inserisci.</summary>
+    Private Shared Sub nuova_fattura(gestione As qualera.viewdocumentiGest, cliente As Integer, ParamArray articoli() As Integer)
         gestione.tlsnuovo.PerformClick()
-        ' Fattura di vendita (type 2) and the customer, picked in their lookups.
         Using scegli(Of qualera.view_tipodocumento)(2)
             esegui(gestione, "lnktipodocumento_LinkClicked", gestione.lnktipodocumento, Nothing)
         End Using
-        Using scegli(Of qualera.viewanagrafica)(cliente.id_anagrafica)
+        Using scegli(Of qualera.viewanagrafica)(cliente)
             esegui(gestione, "lnksoggetto_LinkClicked", gestione.lnksoggetto, Nothing)
         End Using
-        ' The article as tlsarticoli puts it on a new line once picked, then 10 at 5,00.
-        Dim r As Integer = esegui(gestione, "riga_corpo")
-        esegui(gestione, "avvia_connesione_database")
-        esegui(gestione, "crea_oggetto_infocercaArticolo")
-        membro(gestione, "infoartcerca").id_prodotto = olio.id_prodotto
-        esegui(gestione, "esegui_comandi_dettagli_articoli")
-        esegui(gestione, "carica_informazioni_articolo_su_griglia", r)
-        esegui(gestione, "avvia_chiusura_connesione_database")
-        gestione.dtgridcorpo(24, r).Value = 10
-        gestione.dtgridcorpo(26, r).Value = 5
-        esegui(gestione, "dtgridcorpo_CellEndEdit", gestione.dtgridcorpo, New DataGridViewCellEventArgs(26, r))
+        For Each articolo In articoli
+            gestione.dtgridcorpo.CurrentCell = gestione.dtgridcorpo(1, gestione.dtgridcorpo.NewRowIndex)
+            Dim r As Integer = esegui(gestione, "riga_corpo")
+            esegui(gestione, "avvia_connesione_database")
+            esegui(gestione, "crea_oggetto_infocercaArticolo")
+            membro(gestione, "infoartcerca").id_prodotto = articolo
+            esegui(gestione, "esegui_comandi_dettagli_articoli")
+            esegui(gestione, "carica_informazioni_articolo_su_griglia", r)
+            esegui(gestione, "avvia_chiusura_connesione_database")
+            gestione.dtgridcorpo(24, r).Value = 10
+            gestione.dtgridcorpo(26, r).Value = 5
+            esegui(gestione, "dtgridcorpo_CellEndEdit", gestione.dtgridcorpo, New DataGridViewCellEventArgs(26, r))
+        Next
         gestione.tlsinserisci.PerformClick()
+    End Sub
+
+    <Fact>
+    Public Sub Gestione_documenti_inserisce_un_documento_nuovo_con_il_suo_rigo()
+        Dim cliente As tabella_anagrafica = Nothing, articoli As Integer() = Nothing
+        Dim gestione = gestione_da_menu(cliente, articoli)
+        nuova_fattura(gestione, cliente.id_anagrafica, articoli(0))
 
         SyncLock Dialoghi.Messaggi
             Assert.Contains("Operazione avvenuta con successo", Assert.Single(Dialoghi.Messaggi))
         End SyncLock
-        Using cn As New OleDb.OleDbConnection(cs)
+        Using cn As New OleDb.OleDbConnection(qualera.Module1.stringa_di_connesione)
             cn.Open()
             Dim cmd As New OleDb.OleDbCommand("SELECT t.fk_tipodocumento, t.fk_anagrafica, t.totale_imponibile, r.fk_articolo, r.peso_netto, r.prezzo_netto, r.importo_netto FROM testata_documenti t INNER JOIN righe_documenti r ON r.fk_testata = t.id_testata AND r.anno = t.anno", cn)
             Using dr = cmd.ExecuteReader()
@@ -370,14 +385,73 @@ Public Class DocumentiTests
                 Assert.Equal(2, CInt(dr("fk_tipodocumento")))
                 Assert.Equal(cliente.id_anagrafica, CInt(dr("fk_anagrafica")))
                 Assert.Equal(50.0, CDbl(dr("totale_imponibile")), 2)
-                Assert.Equal(olio.id_prodotto, CInt(dr("fk_articolo")))
+                Assert.Equal(articoli(0), CInt(dr("fk_articolo")))
                 Assert.Equal(10.0, CDbl(dr("peso_netto")), 2)
                 Assert.Equal(5.0, CDbl(dr("prezzo_netto")), 2)
                 Assert.Equal(50.0, CDbl(dr("importo_netto")), 2)
                 Assert.False(dr.Read())
             End Using
         End Using
-        menu.Close()
+        gestione.MdiParent.Close()
+    End Sub
+
+    <Fact>
+    Public Sub Gestione_documenti_numera_le_fatture_una_dopo_l_altra()
+        Dim cliente As tabella_anagrafica = Nothing, articoli As Integer() = Nothing
+        Dim gestione = gestione_da_menu(cliente, articoli)
+        nuova_fattura(gestione, cliente.id_anagrafica, articoli(0))
+        nuova_fattura(gestione, cliente.id_anagrafica, articoli(1))
+        ' Back to the list, loaded again for the current year as the Generale filter proposes.
+        gestione.tlsindietro.PerformClick()
+        gestione.tlspulisci.PerformClick()
+        gestione.GetType().GetField("infoTestatadocumento", BindingFlags.Instance Or BindingFlags.NonPublic).SetValue(gestione, New qualera.model_testata_documento With {.dal = New Date(Date.Today.Year, 1, 1), .al = New Date(Date.Today.Year, 12, 31)})
+        esegui(gestione, "carica_documenti")
+
+        Assert.Equal({1, 2}, gestione.dtgrid.Rows.Cast(Of DataGridViewRow)().Select(Function(r) CInt(r.Cells(5).Value)).OrderBy(Function(n) n))
+        ' The waiting panel (over Elimina, Filtra, Annulla) is gone once the list has loaded.
+        Assert.False(gestione.Panel7.Visible)
+        gestione.MdiParent.Close()
+    End Sub
+
+    <Fact>
+    Public Sub Gestione_documenti_genera_l_xml_della_fattura_spuntata_con_le_sue_righe()
+        Dim cliente As tabella_anagrafica = Nothing, articoli As Integer() = Nothing
+        Dim gestione = gestione_da_menu(cliente, articoli)
+        qualera.Module1.idaziendagenerale = New manager_tabella_azienda(qualera.Module1.stringa_di_connesione).dettagli_record(New tabella_azienda With {.id_azienda = 1})
+        nuova_fattura(gestione, cliente.id_anagrafica, articoli)
+        Dim cartella = Path.Combine(Path.GetTempPath(), "fe_" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(cartella)
+        Dim foglio = "Schema_del_file_xml_FatturaPA_versione_1.2.xsl"
+        File.Copy(Path.Combine(TestDb.CartellaProgetto(), "001_qualera", "src", "report", foglio), Application.StartupPath & "\report\" & foglio, True)
+
+        gestione.dtgrid.Item(0, 0).Value = True
+        Using MagazzinoTests.rispondi_con_percorso(cartella, False)
+            gestione.GeneraFileXmlToolStripMenuItem.PerformClick()
+        End Using
+
+        Dim x = XDocument.Parse(File.ReadAllText(cartella & "\IT_00001.xml"))
+        Assert.Equal({"OLIO EVO", "SANSA VERGINE"}, x.Descendants("DettaglioLinee").Select(Function(r) r.Element("Descrizione").Value))
+        Assert.Equal("122.00", x.Descendants("ImportoTotaleDocumento").Single().Value)
+        gestione.MdiParent.Close()
+    End Sub
+
+    <Fact>
+    Public Sub Gestione_documenti_F3_mette_l_articolo_trovato_su_una_riga_sola()
+        Dim cliente As tabella_anagrafica = Nothing, articoli As Integer() = Nothing
+        Dim gestione = gestione_da_menu(cliente, articoli)
+        gestione.tlsnuovo.PerformClick()
+        ' On the empty line the user types part of the code, F3, and Enter on the article found.
+        gestione.dtgridcorpo.CurrentCell = gestione.dtgridcorpo(1, 0)
+        gestione.dtgridcorpo.BeginEdit(True)
+        gestione.dtgridcorpo.EditingControl.Text = "SA"
+        esegui(gestione, "avvia_ricerca_articoli", gestione.dtgridcorpo.EditingControl, New PreviewKeyDownEventArgs(Keys.F3))
+        Assert.Equal(1, gestione.dtgridarticolitrovati.RowCount)
+        gestione.dtgridarticolitrovati.CurrentCell = gestione.dtgridarticolitrovati(1, 0)
+        esegui(gestione, "dtgridarticolitrovati_KeyDown", gestione.dtgridarticolitrovati, New KeyEventArgs(Keys.Enter))
+        gestione.dtgridcorpo.EndEdit()
+
+        Assert.Equal({"SA2"}, gestione.dtgridcorpo.Rows.Cast(Of DataGridViewRow)().Where(Function(r) Not r.IsNewRow).Select(Function(r) CStr(r.Cells(1).Value)))
+        gestione.MdiParent.Close()
     End Sub
 
     <Fact>

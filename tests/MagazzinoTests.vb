@@ -36,13 +36,13 @@ Public Class MagazzinoTests
         Return utente
     End Function
 
-    ''' <summary>As rispondi_ai_messaggi, and picks <paramref name="percorso"/> in a file or folder dialog (OK).</summary>
-    Private Shared Function rispondi_con_percorso(percorso As String) As Timer
+    ''' <summary>As rispondi_ai_messaggi (unless <paramref name="messaggi"/> is False: Dialoghi keeps them), and picks <paramref name="percorso"/> in a file or folder dialog (OK).</summary>
+    Friend Shared Function rispondi_con_percorso(percorso As String, Optional messaggi As Boolean = True) As Timer
         Dim utente As New Timer With {.Interval = 10}
         AddHandler utente.Tick,
             Sub()
                 For Each f As Form In Application.OpenForms
-                    If f.GetType().Name = "MessageBoxForm" Then
+                    If f.GetType().Name = "MessageBoxForm" And messaggi Then
                         f.DialogResult = DialogResult.Yes
                         Exit For
                     End If

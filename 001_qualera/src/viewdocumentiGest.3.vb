@@ -386,6 +386,7 @@ Partial Public Class viewdocumentiGest
 
         TableLayoutPanel10.Visible = True
         TableLayoutPanel10.Dock = DockStyle.Fill
+        nascondi_colonne_corpo()
 
     End Sub
 

@@ -441,6 +441,10 @@ Partial Public Class viewdocumentiGest
     Private Sub carica_documenti()
         Try
             Me.Cursor = Cursors.WaitCursor
+            ' The waiting panel covers the list while it loads.
+            Panel7.Visible = True
+            Panel7.BringToFront()
+            Panel7.Refresh()
             If mng.apri_connessione Then
                 Dim lista_record_testata_documento As New List(Of model_testata_documento)
                 If IsNothing(infoTestatadocumento) Then
@@ -476,6 +480,7 @@ Partial Public Class viewdocumentiGest
 
             dtgrid.Focus()
             visualizza_totale_record_trovati()
+            Panel7.Visible = False
             Me.Cursor = Cursors.Default
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")

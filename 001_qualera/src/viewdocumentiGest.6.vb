@@ -474,6 +474,10 @@ Partial Public Class viewdocumentiGest
         Try
             If e.KeyCode <> Keys.F3 Then Exit Sub
             Dim testo As String = CType(sender, TextBox).Text
+            ' The text typed on the new row makes it a line once the edit ends (Mono then moves to the new row): the article found goes on that line.
+            Dim riga As Integer = dtgridcorpo.CurrentCell.RowIndex
+            dtgridcorpo.EndEdit()
+            dtgridcorpo.CurrentCell = dtgridcorpo(dtgridcorpo.CurrentCell.ColumnIndex, riga)
             crea_oggetto_infocercaArticolo()
             infoartcerca.vocichecontengono = True
             Select Case dtgridcorpo.CurrentCell.ColumnIndex

@@ -167,16 +167,8 @@ Partial Public Class viewdocumentiGest
                 tst.anno = dtgrid.Item(2, r).Value
                 tst = mng_testata.dettagli_record(tst)
                 If IsNothing(tst) Then Continue For
-                Dim nuovo As Boolean = (tst.nome_fattura_elettronica = "")
-                If nuovo Then
-                    azienda.numerazione_fattura_elettronica += 1
-                    If azienda.lettera_numero_fattura_elettronica = "" Then
-                        tst.nome_fattura_elettronica = "IT" & azienda.partita_iva & "_" & azienda.numerazione_fattura_elettronica.ToString("00000") & ".xml"
-                    Else
-                        tst.nome_fattura_elettronica = "IT" & azienda.partita_iva & "_" & azienda.numerazione_fattura_elettronica.ToString("0000") & azienda.lettera_numero_fattura_elettronica & ".xml"
-                    End If
-                End If
-                If stampa_fattura_elettronica1(tst.id_testata, tst.anno, tst.nome_fattura_elettronica, cartella.SelectedPath, azienda.numerazione_fattura_elettronica, tst.pathallegatofilefe) = True Then
+                Dim nuovo As Boolean = assegna_nome_fattura_elettronica(azienda, tst)
+                If scrivi_fattura_elettronica(tst.id_testata, tst.anno, tst.nome_fattura_elettronica, cartella.SelectedPath, foglio_stile_1) = True Then
                     mng_testata.aggiornamento_record_file_fattura_elettronica(tst)
                     If nuovo Then mng_azienda.aggiornamento_record(azienda)
                 ElseIf nuovo Then
@@ -324,6 +316,13 @@ Partial Public Class viewdocumentiGest
                     mng.chiudi_connessione()
                     ProceduraKO()
                     Exit Sub
+                End If
+                ' The number used becomes the type's counter (or that of the type whose counter it shares), so the next one proposes it + 1.
+                If infotipodoc.disattiva_numerazione = False Then
+                    Dim numerazione As New model_tipodocumento
+                    numerazione.id_tipodocumento = If(infotipodoc.contatore_documento_numero > 0, infotipodoc.contatore_documento_numero, infotipodoc.id_tipodocumento)
+                    numerazione.numero_documento = infoTestatadocumento.numero_documento
+                    mng.aggiornamento_record_tabella_tipodocumento_numero_documento(numerazione)
                 End If
             Else
                 esegui_comando_testata_documento()

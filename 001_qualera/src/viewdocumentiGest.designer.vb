@@ -2624,6 +2624,7 @@ Partial Class viewdocumentiGest
         Me.Panel6.Name = "Panel6"
         Me.Panel6.Size = New System.Drawing.Size(504, 88)
         Me.Panel6.TabIndex = 55
+        Me.Panel6.Visible = False
         '
         'lblattesa
         '
@@ -2650,6 +2651,7 @@ Partial Class viewdocumentiGest
         Me.Panel7.Name = "Panel7"
         Me.Panel7.Size = New System.Drawing.Size(629, 71)
         Me.Panel7.TabIndex = 56
+        Me.Panel7.Visible = False
         '
         'Label34
         '
