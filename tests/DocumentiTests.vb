@@ -454,6 +454,146 @@ Public Class DocumentiTests
         gestione.MdiParent.Close()
     End Sub
 
+    ''' <summary>A received FatturaPA of FRANTOIO VERDI (VAT 09876543210), number 42, with two lines, in a file of its own.</summary>
+    Private Shared Function fattura_passiva() As String
+        Dim cartella = Path.Combine(Path.GetTempPath(), "fp_" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(cartella)
+        Dim xml = Path.Combine(cartella, "IT09876543210_00042.xml")
+        File.WriteAllText(xml, "<?xml version=""1.0"" encoding=""UTF-8""?><p:FatturaElettronica versione=""FPR12"" xmlns:p=""http://ivaservizi.agenziaentrate.gov.it/docs/xsd/fatture/v1.2"">" &
+            "<FatturaElettronicaHeader><CedentePrestatore><DatiAnagrafici><IdFiscaleIVA><IdPaese>IT</IdPaese><IdCodice>09876543210</IdCodice></IdFiscaleIVA><Anagrafica><Denominazione>FRANTOIO VERDI</Denominazione></Anagrafica></DatiAnagrafici>" &
+            "<Sede><Indirizzo>VIA DEGLI ULIVI 1</Indirizzo><CAP>70100</CAP><Comune>BARI</Comune><Provincia>BA</Provincia></Sede></CedentePrestatore></FatturaElettronicaHeader>" &
+            "<FatturaElettronicaBody><DatiGenerali><DatiGeneraliDocumento><TipoDocumento>TD01</TipoDocumento><Data>2026-03-05</Data><Numero>42</Numero></DatiGeneraliDocumento></DatiGenerali><DatiBeniServizi>" &
+            "<DettaglioLinee><NumeroLinea>1</NumeroLinea><Descrizione>MOLITURA OLIVE</Descrizione><Quantita>100.00</Quantita><PrezzoUnitario>0.80</PrezzoUnitario><AliquotaIVA>22.00</AliquotaIVA></DettaglioLinee>" &
+            "<DettaglioLinee><NumeroLinea>2</NumeroLinea><Descrizione>TRASPORTO</Descrizione><Quantita>1.00</Quantita><PrezzoUnitario>20.00</PrezzoUnitario><AliquotaIVA>22.00</AliquotaIVA></DettaglioLinee>" &
+            "</DatiBeniServizi></FatturaElettronicaBody></p:FatturaElettronica>")
+        Return xml
+    End Function
+
+    <Fact>
+    Public Sub Gestione_documenti_importa_la_fattura_passiva_xml_col_suo_fornitore()
+        Dim cliente As tabella_anagrafica = Nothing, articoli As Integer() = Nothing
+        Dim gestione = gestione_da_menu(cliente, articoli)
+        Using MagazzinoTests.rispondi_con_percorso(fattura_passiva(), False)
+            gestione.ImportaFilexmlToolStripMeniItem.PerformClick()
+        End Using
+        ' The user picks Fattura acquisto and saves: the invoice keeps its supplier's number.
+        Using scegli(Of qualera.view_tipodocumento)(1)
+            esegui(gestione, "lnktipodocumento_LinkClicked", gestione.lnktipodocumento, Nothing)
+        End Using
+        Assert.Equal("42", gestione.txtnum.Text)
+        gestione.tlsinserisci.PerformClick()
+
+        Using cn As New OleDb.OleDbConnection(qualera.Module1.stringa_di_connesione)
+            cn.Open()
+            Dim cmd As New OleDb.OleDbCommand("SELECT t.numero_documento, t.totale_imponibile, t.xmlfp, a.denominazione, a.fornitore, (SELECT COUNT(*) FROM righe_documenti r WHERE r.fk_testata = t.id_testata) AS righe FROM testata_documenti t INNER JOIN anagrafica a ON a.id_anagrafica = t.fk_anagrafica", cn)
+            Using dr = cmd.ExecuteReader()
+                Assert.True(dr.Read())
+                Assert.Equal(42, CInt(dr("numero_documento")))
+                Assert.Equal(100.0, CDbl(dr("totale_imponibile")), 2)
+                Assert.Equal("IT09876543210_00042.xml", CStr(dr("xmlfp")))
+                Assert.Equal("FRANTOIO VERDI", CStr(dr("denominazione")))
+                Assert.True(CBool(dr("fornitore")))
+                Assert.Equal(2, CInt(dr("righe")))
+            End Using
+        End Using
+        gestione.MdiParent.Close()
+    End Sub
+
+    <Fact>
+    Public Sub Gestione_documenti_mostra_la_fattura_passiva_nei_due_formati_e_il_suo_pdf()
+        Dim cliente As tabella_anagrafica = Nothing, articoli As Integer() = Nothing
+        Dim gestione = gestione_da_menu(cliente, articoli)
+        ' The passive invoice as downloaded from the SDI (its register row and its PDF beside the XML) and imported as a document.
+        Dim xml = fattura_passiva()
+        Dim mng As New qualera.manager_bancadati
+        Assert.True(mng.apri_connessione())
+        Assert.True(mng.inserimento_record_tabella_fatture_passive(New qualera.modelFatturePassive With {.id = "FP42", .idsdi = "1042", .xmlname = Path.GetFileName(xml), .pathXml = "C:\dratezo_basedati\xmlPassive", .datacreazione = Date.Today, .data = Date.Today, .anno = Date.Today.Year}))
+        Assert.True(mng.inserimento_record_tabella_testataDocumento(New qualera.model_testata_documento With {.id_testata = 1, .anno = Date.Today.Year, .fk_tipodoc = 1, .fk_anagrafica = cliente.id_anagrafica,
+                    .numero_documento = 42, .data_documento = Date.Today, .data_operazione = Date.Today, .pathfp = xml, .xmlfp = Path.GetFileName(xml)}))
+        mng.chiudi_connessione()
+        File.WriteAllText("C:\dratezo_basedati\xmlPassive\FP42.pdf", "%PDF-1.4")
+        File.Copy(Path.Combine(TestDb.CartellaProgetto(), "001_qualera", "src", "report", "Schema_del_file_xml_FatturaPA_versione_1.2.xsl"), Application.StartupPath & "\report\Schema_del_file_xml_FatturaPA_versione_1.2.xsl", True)
+        File.Copy(Path.Combine(TestDb.CartellaProgetto(), "001_qualera", "src", "report", "Schema_del_file_xml_FatturaPA_versione_1.2_1.xsl"), Application.StartupPath & "\report\Schema_del_file_xml_FatturaPA_versione_1.2_1.xsl", True)
+        gestione.GetType().GetField("infoTestatadocumento", BindingFlags.Instance Or BindingFlags.NonPublic).SetValue(gestione, New qualera.model_testata_documento With {.dal = New Date(Date.Today.Year, 1, 1), .al = New Date(Date.Today.Year, 12, 31)})
+        esegui(gestione, "carica_documenti")
+        gestione.dtgrid.Item(0, 0).Value = True
+
+        ' Each view writes the invoice, with the stylesheet it names, in the data folder and opens it (a program Mono can't start here).
+        For Each vista In {Tuple.Create(gestione.VisualizzaInFormatoEgnziaEntrateToolStripMenuItem, "versione_1.2.xsl"), Tuple.Create(gestione.VisualizzaInFormatoAssosoftwareToolStripMenuItem, "versione_1.2_1.xsl")}
+            vista.Item1.PerformClick()
+            Dim visto = File.ReadAllText("C:\dratezo_basedati\IT09876543210_00042.xml")
+            Assert.Contains(vista.Item2, visto)
+            Assert.Contains("MOLITURA OLIVE", visto)
+            Assert.True(File.Exists("C:\dratezo_basedati\Schema_del_file_xml_FatturaPA_" & vista.Item2))
+        Next
+        SyncLock Dialoghi.Messaggi
+            Dialoghi.Messaggi.Clear()
+        End SyncLock
+        gestione.VisualizzaInFormatoPdfToolStripMenuItem.PerformClick()
+        Threading.Thread.Sleep(700)
+        Application.DoEvents()
+        SyncLock Dialoghi.Messaggi
+            Assert.DoesNotContain(Dialoghi.Messaggi, Function(m) m.Contains("File non trovato"))
+        End SyncLock
+        gestione.MdiParent.Close()
+    End Sub
+
+    <Fact>
+    Public Sub Gestione_documenti_nasconde_le_colonne_scelte_e_le_ricorda()
+        Dim cliente As tabella_anagrafica = Nothing, articoli As Integer() = Nothing
+        Dim gestione = gestione_da_menu(cliente, articoli)
+        gestione.tlsnuovo.PerformClick()
+        ' In the column list the user ticks Barcode and Utile % and closes it.
+        Dim utente As New Timer With {.Interval = 100}
+        AddHandler utente.Tick, Sub()
+                                    Dim scelta = Application.OpenForms.OfType(Of qualera.viewnascondicolonnedocumento)().FirstOrDefault()
+                                    If scelta Is Nothing Then Exit Sub
+                                    utente.Stop()
+                                    scelta.CheckedListBox1.SetItemChecked(0, True)
+                                    scelta.CheckedListBox1.SetItemChecked(17, True)
+                                    scelta.Close()
+                                End Sub
+        utente.Start()
+        gestione.NacondiColonneToolStripMenuItem.PerformClick()
+        utente.Dispose()
+        Try
+            Assert.False(gestione.dtgridcorpo.Columns(2).Visible)
+            Assert.False(gestione.dtgridcorpo.Columns(35).Visible)
+            Assert.True(gestione.dtgridcorpo.Columns(1).Visible)
+            Assert.True(qualera.mdlvariabilidiconfigurazione.NascColBarcodeDoc)
+            Assert.Contains("<NascColBarcodeDoc>true</NascColBarcodeDoc>", File.ReadAllText("C:\dratezo_basedati\configura.xml"))
+        Finally
+            qualera.mdlvariabilidiconfigurazione.NascColBarcodeDoc = False
+            qualera.mdlvariabilidiconfigurazione.NascColUtilepercDoc = False
+            gestione.MdiParent.Close()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Gestione_documenti_causale_di_dichiarazione_d_intento_e_ritenuta_nei_totali()
+        Dim cliente As tabella_anagrafica = Nothing, articoli As Integer() = Nothing
+        Dim gestione = gestione_da_menu(cliente, articoli)
+        Dim mng As New qualera.manager_bancadati
+        Assert.True(mng.apri_connessione())
+        Assert.True(mng.inserimento_record_tabella_annotazione_anagrafica(New qualera.model_annotazioni_anagrafica With {.id_annotazione = 1, .descrizione_annotazione = "DICHIARAZIONE D'INTENTO N. 12/2026"}))
+        mng.chiudi_connessione()
+        nuova_fattura(gestione, cliente.id_anagrafica, articoli(0))
+
+        Using scegli(Of qualera.view_annotazioneanagrafica)(1)
+            esegui(gestione, "lnkdichintendo_LinkClicked", gestione.lnkdichintendo, Nothing)
+        End Using
+        Assert.Equal("DICHIARAZIONE D'INTENTO N. 12/2026", gestione.txtannotazioneanagrafica.Text)
+
+        ' The line (50,00) is subject to withholding on all of it: typing 20% the totals follow.
+        gestione.dtgridcorpo(49, 0).Value = True
+        gestione.txtpercimpcalcolo.Text = "100"
+        gestione.txtpercritacc.Focus()
+        gestione.txtpercritacc.Text = "20"
+        Assert.Equal(10.0, CDbl(gestione.txttotritenuta.Text))
+        Assert.Equal(51.0, CDbl(gestione.txtnettoapagare.Text))
+        gestione.MdiParent.Close()
+    End Sub
+
     <Fact>
     Public Sub Ddt_con_due_righe_scarica_il_magazzino()
         Dim cs = TestDb.Connessione(TestDb.NuovaCopia())

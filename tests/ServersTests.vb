@@ -203,4 +203,30 @@ Public Class ServersTests
         lista.Dispose()
     End Sub
 
+    <Fact>
+    Public Sub Le_fatture_spuntate_in_gestione_documenti_si_inviano_allo_sdi_una_per_volta()
+        Dim tst = DocumentiTests.documento_con_due_righe(cs, 2)
+        Dim gestione As New viewdocumentiGest
+        gestione.Show()
+        gestione.GetType().GetField("infoTestatadocumento", BindingFlags.Instance Or BindingFlags.NonPublic).SetValue(gestione, New model_testata_documento With {.dal = New Date(Date.Today.Year, 1, 1), .al = New Date(Date.Today.Year, 12, 31)})
+        esegui(gestione, "carica_documenti")
+        gestione.dtgrid.Item(0, 0).Value = True
+        gestione.InviaPortaleSdiToolStripMenuItem.PerformClick()
+        ' The form's timers sign in and send, behind the waiting panel, until the summary.
+        Dim limite As Date = Date.Now.AddSeconds(30)
+        Do While gestione.Panel7.Visible And Date.Now < limite
+            Application.DoEvents()
+            Threading.Thread.Sleep(20)
+        Loop
+
+        Assert.Collection(messaggi(), Sub(m) Assert.Contains("Sei sicuro di voler inviare le fatture", m), Sub(m) Assert.Contains("Fatture inviate: 1 - con errori: 0", m))
+        Dim inviata As String = File.ReadAllText(Directory.GetFiles(Path.Combine(dati, "sdi", "inviate"), "*.xml").Single())
+        Assert.Contains("OLIO EVO LATTA", inviata)
+        Assert.Contains("SANSA VERGINE", inviata)
+        Dim letto = New manager_tabella_testata_documenti(cs).dettagli_record(New tabella_testata_documenti With {.id_testata = tst.id_testata, .anno = tst.anno})
+        Assert.True(letto.inviata_sdi)
+        Assert.Equal("IT" & piva & "_00001.xml", letto.nome_fattura_elettronica)
+        gestione.Dispose()
+    End Sub
+
 End Class

@@ -404,6 +404,7 @@ Partial Public Class viewdocumentiGest
             distruggi_oggetti_settati()
 
             attivaeliminazionePagagganciati = False
+            caricoDaImportazioneXML = False
 
             azzera_campi()
             pulisci_griglia_corpo()

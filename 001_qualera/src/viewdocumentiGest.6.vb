@@ -444,8 +444,8 @@ Partial Public Class viewdocumentiGest
                 txtnomeclatore.Text = infotipodoc.descrizione_nomeclatore
                 infoTestatadocumento.annotazione_documento = infotipodoc.annotazione_documento
                 txtannotazionedoc.Text = infotipodoc.annotazione_documento
-                ' Only a document not yet saved gets a proposed number.
-                If infoTestatadocumento.id_testata = 0 And Not IsNothing(numerazione) Then
+                ' Only a document not yet saved gets a proposed number; an imported invoice keeps its own.
+                If infoTestatadocumento.id_testata = 0 And Not IsNothing(numerazione) And Not caricoDaImportazioneXML Then
                     If numerazione.disattiva_numerazione = False Then
                         txtnum.Text = numerazione.numero_documento + 1
                         cmblettera.Text = numerazione.lettera

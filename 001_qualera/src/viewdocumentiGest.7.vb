@@ -317,8 +317,9 @@ Partial Public Class viewdocumentiGest
                     ProceduraKO()
                     Exit Sub
                 End If
-                ' The number used becomes the type's counter (or that of the type whose counter it shares), so the next one proposes it + 1.
-                If infotipodoc.disattiva_numerazione = False Then
+                ' The number used becomes the type's counter (or that of the type whose counter it shares), so the next one proposes it + 1;
+                ' an imported invoice's number is its supplier's.
+                If infotipodoc.disattiva_numerazione = False And Not caricoDaImportazioneXML Then
                     Dim numerazione As New model_tipodocumento
                     numerazione.id_tipodocumento = If(infotipodoc.contatore_documento_numero > 0, infotipodoc.contatore_documento_numero, infotipodoc.id_tipodocumento)
                     numerazione.numero_documento = infoTestatadocumento.numero_documento

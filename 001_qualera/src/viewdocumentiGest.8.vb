@@ -79,7 +79,9 @@ Partial Public Class viewdocumentiGest
             aggiungi()
             Dim testata As New model_testata_documento
             If importa_xml(filexml.FileName, infoazienda, infoanagrafica, testata, lstrigo, lstpagamenti) = False Then Exit Sub
+            ' Texts setta_campi shows where Nothing is refused (the DDT references, the protocol date box).
             testata.note_ddt &= ""
+            testata.data_protocollo &= ""
             testata.data_operazione = infoTestatadocumento.data_operazione
             testata.fk_magazzino = infoTestatadocumento.fk_magazzino
             testata.descrizione_magazzino = infoTestatadocumento.descrizione_magazzino
