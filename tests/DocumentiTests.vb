@@ -355,47 +355,62 @@ Public Class DocumentiTests
         End SyncLock
     End Sub
 
-    <Fact>
-    Public Sub Gestione_documenti_inserisce_un_documento_nuovo_con_il_suo_rigo()
+    ''' <summary>Gestione documenti as the second menu opens it, on a database with a customer and two articles (OL1, SA2).</summary>
+    Private Shared Function gestione_da_menu(ByRef cliente As tabella_anagrafica, ByRef articoli As Integer()) As qualera.viewdocumentiGest
         Dim cs = TestDb.Connessione(TestDb.NuovaCopia())
         qualera.Module1.stringa_di_connesione = cs
-        Dim cliente = nuovo_cliente(cs)
-        Dim olio As New tabella_articoli With {.codice = "OL1", .descrizione = "OLIO EVO", .fk_idiva = 1}
-        olio.id_prodotto = New manager_tabella_articoli(cs).contatore_record()
-        Assert.True(New manager_tabella_articoli(cs).inserimento_record(olio))
+        cliente = nuovo_cliente(cs)
+        Dim id As New List(Of Integer)
+        For Each articolo In {New tabella_articoli With {.codice = "OL1", .descrizione = "OLIO EVO", .fk_idiva = 1}, New tabella_articoli With {.codice = "SA2", .descrizione = "SANSA VERGINE", .fk_idiva = 1}}
+            articolo.id_prodotto = New manager_tabella_articoli(cs).contatore_record()
+            Assert.True(New manager_tabella_articoli(cs).inserimento_record(articolo))
+            id.Add(articolo.id_prodotto)
+        Next
+        articoli = id.ToArray()
         SyncLock Dialoghi.Messaggi
             Dialoghi.Messaggi.Clear()
         End SyncLock
-
         Dim menu As New qualera.viewmenu
         menu.Show()
         menu.DocumentiToolStripMenuItem.PerformClick()
-        Dim gestione = Application.OpenForms.OfType(Of qualera.viewdocumentiGest)().Single()
+        Return Application.OpenForms.OfType(Of qualera.viewdocumentiGest)().Single()
+    End Function
+
+    ''' <summary>Nuovo, Fattura di vendita (type 2) for the customer, each article on a new line at 10 x 5,00 (as tlsarticoli puts it once picked), Inserisci.</summary>
+    Private Shared Sub nuova_fattura(gestione As qualera.viewdocumentiGest, cliente As Integer, ParamArray articoli() As Integer)
         gestione.tlsnuovo.PerformClick()
-        ' Fattura di vendita (type 2) and the customer, picked in their lookups.
         Using scegli(Of qualera.view_tipodocumento)(2)
             esegui(gestione, "lnktipodocumento_LinkClicked", gestione.lnktipodocumento, Nothing)
         End Using
-        Using scegli(Of qualera.viewanagrafica)(cliente.id_anagrafica)
+        Using scegli(Of qualera.viewanagrafica)(cliente)
             esegui(gestione, "lnksoggetto_LinkClicked", gestione.lnksoggetto, Nothing)
         End Using
-        ' The article as tlsarticoli puts it on a new line once picked, then 10 at 5,00.
-        Dim r As Integer = esegui(gestione, "riga_corpo")
-        esegui(gestione, "avvia_connesione_database")
-        esegui(gestione, "crea_oggetto_infocercaArticolo")
-        membro(gestione, "infoartcerca").id_prodotto = olio.id_prodotto
-        esegui(gestione, "esegui_comandi_dettagli_articoli")
-        esegui(gestione, "carica_informazioni_articolo_su_griglia", r)
-        esegui(gestione, "avvia_chiusura_connesione_database")
-        gestione.dtgridcorpo(24, r).Value = 10
-        gestione.dtgridcorpo(26, r).Value = 5
-        esegui(gestione, "dtgridcorpo_CellEndEdit", gestione.dtgridcorpo, New DataGridViewCellEventArgs(26, r))
+        For Each articolo In articoli
+            gestione.dtgridcorpo.CurrentCell = gestione.dtgridcorpo(1, gestione.dtgridcorpo.NewRowIndex)
+            Dim r As Integer = esegui(gestione, "riga_corpo")
+            esegui(gestione, "avvia_connesione_database")
+            esegui(gestione, "crea_oggetto_infocercaArticolo")
+            membro(gestione, "infoartcerca").id_prodotto = articolo
+            esegui(gestione, "esegui_comandi_dettagli_articoli")
+            esegui(gestione, "carica_informazioni_articolo_su_griglia", r)
+            esegui(gestione, "avvia_chiusura_connesione_database")
+            gestione.dtgridcorpo(24, r).Value = 10
+            gestione.dtgridcorpo(26, r).Value = 5
+            esegui(gestione, "dtgridcorpo_CellEndEdit", gestione.dtgridcorpo, New DataGridViewCellEventArgs(26, r))
+        Next
         gestione.tlsinserisci.PerformClick()
+    End Sub
+
+    <Fact>
+    Public Sub Gestione_documenti_inserisce_un_documento_nuovo_con_il_suo_rigo()
+        Dim cliente As tabella_anagrafica = Nothing, articoli As Integer() = Nothing
+        Dim gestione = gestione_da_menu(cliente, articoli)
+        nuova_fattura(gestione, cliente.id_anagrafica, articoli(0))
 
         SyncLock Dialoghi.Messaggi
             Assert.Contains("Operazione avvenuta con successo", Assert.Single(Dialoghi.Messaggi))
         End SyncLock
-        Using cn As New OleDb.OleDbConnection(cs)
+        Using cn As New OleDb.OleDbConnection(qualera.Module1.stringa_di_connesione)
             cn.Open()
             Dim cmd As New OleDb.OleDbCommand("SELECT t.fk_tipodocumento, t.fk_anagrafica, t.totale_imponibile, r.fk_articolo, r.peso_netto, r.prezzo_netto, r.importo_netto FROM testata_documenti t INNER JOIN righe_documenti r ON r.fk_testata = t.id_testata AND r.anno = t.anno", cn)
             Using dr = cmd.ExecuteReader()
@@ -403,14 +418,213 @@ Public Class DocumentiTests
                 Assert.Equal(2, CInt(dr("fk_tipodocumento")))
                 Assert.Equal(cliente.id_anagrafica, CInt(dr("fk_anagrafica")))
                 Assert.Equal(50.0, CDbl(dr("totale_imponibile")), 2)
-                Assert.Equal(olio.id_prodotto, CInt(dr("fk_articolo")))
+                Assert.Equal(articoli(0), CInt(dr("fk_articolo")))
                 Assert.Equal(10.0, CDbl(dr("peso_netto")), 2)
                 Assert.Equal(5.0, CDbl(dr("prezzo_netto")), 2)
                 Assert.Equal(50.0, CDbl(dr("importo_netto")), 2)
                 Assert.False(dr.Read())
             End Using
         End Using
-        menu.Close()
+        gestione.MdiParent.Close()
+    End Sub
+
+    <Fact>
+    Public Sub Gestione_documenti_numera_le_fatture_una_dopo_l_altra()
+        Dim cliente As tabella_anagrafica = Nothing, articoli As Integer() = Nothing
+        Dim gestione = gestione_da_menu(cliente, articoli)
+        nuova_fattura(gestione, cliente.id_anagrafica, articoli(0))
+        nuova_fattura(gestione, cliente.id_anagrafica, articoli(1))
+        ' Back to the list, loaded again for the current year as the Generale filter proposes.
+        gestione.tlsindietro.PerformClick()
+        gestione.tlspulisci.PerformClick()
+        gestione.GetType().GetField("infoTestatadocumento", BindingFlags.Instance Or BindingFlags.NonPublic).SetValue(gestione, New qualera.model_testata_documento With {.dal = New Date(Date.Today.Year, 1, 1), .al = New Date(Date.Today.Year, 12, 31)})
+        esegui(gestione, "carica_documenti")
+
+        Assert.Equal({1, 2}, gestione.dtgrid.Rows.Cast(Of DataGridViewRow)().Select(Function(r) CInt(r.Cells(5).Value)).OrderBy(Function(n) n))
+        ' The waiting panel (over Elimina, Filtra, Annulla) is gone once the list has loaded.
+        Assert.False(gestione.Panel7.Visible)
+        gestione.MdiParent.Close()
+    End Sub
+
+    <Fact>
+    Public Sub Gestione_documenti_genera_l_xml_della_fattura_spuntata_con_le_sue_righe()
+        Dim cliente As tabella_anagrafica = Nothing, articoli As Integer() = Nothing
+        Dim gestione = gestione_da_menu(cliente, articoli)
+        qualera.Module1.idaziendagenerale = New manager_tabella_azienda(qualera.Module1.stringa_di_connesione).dettagli_record(New tabella_azienda With {.id_azienda = 1})
+        nuova_fattura(gestione, cliente.id_anagrafica, articoli)
+        Dim cartella = Path.Combine(Path.GetTempPath(), "fe_" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(cartella)
+        Dim foglio = "Schema_del_file_xml_FatturaPA_versione_1.2.xsl"
+        File.Copy(Path.Combine(TestDb.CartellaProgetto(), "001_qualera", "src", "report", foglio), Application.StartupPath & "\report\" & foglio, True)
+
+        gestione.dtgrid.Item(0, 0).Value = True
+        Using MagazzinoTests.rispondi_con_percorso(cartella, False)
+            gestione.GeneraFileXmlToolStripMenuItem.PerformClick()
+        End Using
+
+        Dim x = XDocument.Parse(File.ReadAllText(cartella & "\IT_00001.xml"))
+        Assert.Equal({"OLIO EVO", "SANSA VERGINE"}, x.Descendants("DettaglioLinee").Select(Function(r) r.Element("Descrizione").Value))
+        Assert.Equal("122.00", x.Descendants("ImportoTotaleDocumento").Single().Value)
+        gestione.MdiParent.Close()
+    End Sub
+
+    <Fact>
+    Public Sub Gestione_documenti_F3_mette_l_articolo_trovato_su_una_riga_sola()
+        Dim cliente As tabella_anagrafica = Nothing, articoli As Integer() = Nothing
+        Dim gestione = gestione_da_menu(cliente, articoli)
+        gestione.tlsnuovo.PerformClick()
+        ' On the empty line the user types part of the code, F3, and Enter on the article found.
+        gestione.dtgridcorpo.CurrentCell = gestione.dtgridcorpo(1, 0)
+        gestione.dtgridcorpo.BeginEdit(True)
+        gestione.dtgridcorpo.EditingControl.Text = "SA"
+        esegui(gestione, "avvia_ricerca_articoli", gestione.dtgridcorpo.EditingControl, New PreviewKeyDownEventArgs(Keys.F3))
+        Assert.Equal(1, gestione.dtgridarticolitrovati.RowCount)
+        gestione.dtgridarticolitrovati.CurrentCell = gestione.dtgridarticolitrovati(1, 0)
+        esegui(gestione, "dtgridarticolitrovati_KeyDown", gestione.dtgridarticolitrovati, New KeyEventArgs(Keys.Enter))
+        gestione.dtgridcorpo.EndEdit()
+
+        Assert.Equal({"SA2"}, gestione.dtgridcorpo.Rows.Cast(Of DataGridViewRow)().Where(Function(r) Not r.IsNewRow).Select(Function(r) CStr(r.Cells(1).Value)))
+        gestione.MdiParent.Close()
+    End Sub
+
+    ''' <summary>A received FatturaPA of FRANTOIO VERDI (VAT 09876543210), number 42, with two lines, in a file of its own.</summary>
+    Private Shared Function fattura_passiva() As String
+        Dim cartella = Path.Combine(Path.GetTempPath(), "fp_" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(cartella)
+        Dim xml = Path.Combine(cartella, "IT09876543210_00042.xml")
+        File.WriteAllText(xml, "<?xml version=""1.0"" encoding=""UTF-8""?><p:FatturaElettronica versione=""FPR12"" xmlns:p=""http://ivaservizi.agenziaentrate.gov.it/docs/xsd/fatture/v1.2"">" &
+            "<FatturaElettronicaHeader><CedentePrestatore><DatiAnagrafici><IdFiscaleIVA><IdPaese>IT</IdPaese><IdCodice>09876543210</IdCodice></IdFiscaleIVA><Anagrafica><Denominazione>FRANTOIO VERDI</Denominazione></Anagrafica></DatiAnagrafici>" &
+            "<Sede><Indirizzo>VIA DEGLI ULIVI 1</Indirizzo><CAP>70100</CAP><Comune>BARI</Comune><Provincia>BA</Provincia></Sede></CedentePrestatore></FatturaElettronicaHeader>" &
+            "<FatturaElettronicaBody><DatiGenerali><DatiGeneraliDocumento><TipoDocumento>TD01</TipoDocumento><Data>2026-03-05</Data><Numero>42</Numero></DatiGeneraliDocumento></DatiGenerali><DatiBeniServizi>" &
+            "<DettaglioLinee><NumeroLinea>1</NumeroLinea><Descrizione>MOLITURA OLIVE</Descrizione><Quantita>100.00</Quantita><PrezzoUnitario>0.80</PrezzoUnitario><AliquotaIVA>22.00</AliquotaIVA></DettaglioLinee>" &
+            "<DettaglioLinee><NumeroLinea>2</NumeroLinea><Descrizione>TRASPORTO</Descrizione><Quantita>1.00</Quantita><PrezzoUnitario>20.00</PrezzoUnitario><AliquotaIVA>22.00</AliquotaIVA></DettaglioLinee>" &
+            "</DatiBeniServizi></FatturaElettronicaBody></p:FatturaElettronica>")
+        Return xml
+    End Function
+
+    <Fact>
+    Public Sub Gestione_documenti_importa_la_fattura_passiva_xml_col_suo_fornitore()
+        Dim cliente As tabella_anagrafica = Nothing, articoli As Integer() = Nothing
+        Dim gestione = gestione_da_menu(cliente, articoli)
+        Using MagazzinoTests.rispondi_con_percorso(fattura_passiva(), False)
+            gestione.ImportaFilexmlToolStripMeniItem.PerformClick()
+        End Using
+        ' The user picks Fattura acquisto and saves: the invoice keeps its supplier's number.
+        Using scegli(Of qualera.view_tipodocumento)(1)
+            esegui(gestione, "lnktipodocumento_LinkClicked", gestione.lnktipodocumento, Nothing)
+        End Using
+        Assert.Equal("42", gestione.txtnum.Text)
+        gestione.tlsinserisci.PerformClick()
+
+        Using cn As New OleDb.OleDbConnection(qualera.Module1.stringa_di_connesione)
+            cn.Open()
+            Dim cmd As New OleDb.OleDbCommand("SELECT t.numero_documento, t.totale_imponibile, t.xmlfp, a.denominazione, a.fornitore, (SELECT COUNT(*) FROM righe_documenti r WHERE r.fk_testata = t.id_testata) AS righe FROM testata_documenti t INNER JOIN anagrafica a ON a.id_anagrafica = t.fk_anagrafica", cn)
+            Using dr = cmd.ExecuteReader()
+                Assert.True(dr.Read())
+                Assert.Equal(42, CInt(dr("numero_documento")))
+                Assert.Equal(100.0, CDbl(dr("totale_imponibile")), 2)
+                Assert.Equal("IT09876543210_00042.xml", CStr(dr("xmlfp")))
+                Assert.Equal("FRANTOIO VERDI", CStr(dr("denominazione")))
+                Assert.True(CBool(dr("fornitore")))
+                Assert.Equal(2, CInt(dr("righe")))
+            End Using
+        End Using
+        gestione.MdiParent.Close()
+    End Sub
+
+    <Fact>
+    Public Sub Gestione_documenti_mostra_la_fattura_passiva_nei_due_formati_e_il_suo_pdf()
+        Dim cliente As tabella_anagrafica = Nothing, articoli As Integer() = Nothing
+        Dim gestione = gestione_da_menu(cliente, articoli)
+        ' The passive invoice as downloaded from the SDI (its register row and its PDF beside the XML) and imported as a document.
+        Dim xml = fattura_passiva()
+        Dim mng As New qualera.manager_bancadati
+        Assert.True(mng.apri_connessione())
+        Assert.True(mng.inserimento_record_tabella_fatture_passive(New qualera.modelFatturePassive With {.id = "FP42", .idsdi = "1042", .xmlname = Path.GetFileName(xml), .pathXml = "C:\dratezo_basedati\xmlPassive", .datacreazione = Date.Today, .data = Date.Today, .anno = Date.Today.Year}))
+        Assert.True(mng.inserimento_record_tabella_testataDocumento(New qualera.model_testata_documento With {.id_testata = 1, .anno = Date.Today.Year, .fk_tipodoc = 1, .fk_anagrafica = cliente.id_anagrafica,
+                    .numero_documento = 42, .data_documento = Date.Today, .data_operazione = Date.Today, .pathfp = xml, .xmlfp = Path.GetFileName(xml)}))
+        mng.chiudi_connessione()
+        File.WriteAllText("C:\dratezo_basedati\xmlPassive\FP42.pdf", "%PDF-1.4")
+        File.Copy(Path.Combine(TestDb.CartellaProgetto(), "001_qualera", "src", "report", "Schema_del_file_xml_FatturaPA_versione_1.2.xsl"), Application.StartupPath & "\report\Schema_del_file_xml_FatturaPA_versione_1.2.xsl", True)
+        File.Copy(Path.Combine(TestDb.CartellaProgetto(), "001_qualera", "src", "report", "Schema_del_file_xml_FatturaPA_versione_1.2_1.xsl"), Application.StartupPath & "\report\Schema_del_file_xml_FatturaPA_versione_1.2_1.xsl", True)
+        gestione.GetType().GetField("infoTestatadocumento", BindingFlags.Instance Or BindingFlags.NonPublic).SetValue(gestione, New qualera.model_testata_documento With {.dal = New Date(Date.Today.Year, 1, 1), .al = New Date(Date.Today.Year, 12, 31)})
+        esegui(gestione, "carica_documenti")
+        gestione.dtgrid.Item(0, 0).Value = True
+
+        ' Each view writes the invoice, with the stylesheet it names, in the data folder and opens it (a program Mono can't start here).
+        For Each vista In {Tuple.Create(gestione.VisualizzaInFormatoEgnziaEntrateToolStripMenuItem, "versione_1.2.xsl"), Tuple.Create(gestione.VisualizzaInFormatoAssosoftwareToolStripMenuItem, "versione_1.2_1.xsl")}
+            vista.Item1.PerformClick()
+            Dim visto = File.ReadAllText("C:\dratezo_basedati\IT09876543210_00042.xml")
+            Assert.Contains(vista.Item2, visto)
+            Assert.Contains("MOLITURA OLIVE", visto)
+            Assert.True(File.Exists("C:\dratezo_basedati\Schema_del_file_xml_FatturaPA_" & vista.Item2))
+        Next
+        SyncLock Dialoghi.Messaggi
+            Dialoghi.Messaggi.Clear()
+        End SyncLock
+        gestione.VisualizzaInFormatoPdfToolStripMenuItem.PerformClick()
+        Threading.Thread.Sleep(700)
+        Application.DoEvents()
+        SyncLock Dialoghi.Messaggi
+            Assert.DoesNotContain(Dialoghi.Messaggi, Function(m) m.Contains("File non trovato"))
+        End SyncLock
+        gestione.MdiParent.Close()
+    End Sub
+
+    <Fact>
+    Public Sub Gestione_documenti_nasconde_le_colonne_scelte_e_le_ricorda()
+        Dim cliente As tabella_anagrafica = Nothing, articoli As Integer() = Nothing
+        Dim gestione = gestione_da_menu(cliente, articoli)
+        gestione.tlsnuovo.PerformClick()
+        ' In the column list the user ticks Barcode and Utile % and closes it.
+        Dim utente As New Timer With {.Interval = 100}
+        AddHandler utente.Tick, Sub()
+                                    Dim scelta = Application.OpenForms.OfType(Of qualera.viewnascondicolonnedocumento)().FirstOrDefault()
+                                    If scelta Is Nothing Then Exit Sub
+                                    utente.Stop()
+                                    scelta.CheckedListBox1.SetItemChecked(0, True)
+                                    scelta.CheckedListBox1.SetItemChecked(17, True)
+                                    scelta.Close()
+                                End Sub
+        utente.Start()
+        gestione.NacondiColonneToolStripMenuItem.PerformClick()
+        utente.Dispose()
+        Try
+            Assert.False(gestione.dtgridcorpo.Columns(2).Visible)
+            Assert.False(gestione.dtgridcorpo.Columns(35).Visible)
+            Assert.True(gestione.dtgridcorpo.Columns(1).Visible)
+            Assert.True(qualera.mdlvariabilidiconfigurazione.NascColBarcodeDoc)
+            Assert.Contains("<NascColBarcodeDoc>true</NascColBarcodeDoc>", File.ReadAllText("C:\dratezo_basedati\configura.xml"))
+        Finally
+            qualera.mdlvariabilidiconfigurazione.NascColBarcodeDoc = False
+            qualera.mdlvariabilidiconfigurazione.NascColUtilepercDoc = False
+            gestione.MdiParent.Close()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Gestione_documenti_causale_di_dichiarazione_d_intento_e_ritenuta_nei_totali()
+        Dim cliente As tabella_anagrafica = Nothing, articoli As Integer() = Nothing
+        Dim gestione = gestione_da_menu(cliente, articoli)
+        Dim mng As New qualera.manager_bancadati
+        Assert.True(mng.apri_connessione())
+        Assert.True(mng.inserimento_record_tabella_annotazione_anagrafica(New qualera.model_annotazioni_anagrafica With {.id_annotazione = 1, .descrizione_annotazione = "DICHIARAZIONE D'INTENTO N. 12/2026"}))
+        mng.chiudi_connessione()
+        nuova_fattura(gestione, cliente.id_anagrafica, articoli(0))
+
+        Using scegli(Of qualera.view_annotazioneanagrafica)(1)
+            esegui(gestione, "lnkdichintendo_LinkClicked", gestione.lnkdichintendo, Nothing)
+        End Using
+        Assert.Equal("DICHIARAZIONE D'INTENTO N. 12/2026", gestione.txtannotazioneanagrafica.Text)
+
+        ' The line (50,00) is subject to withholding on all of it: typing 20% the totals follow.
+        gestione.dtgridcorpo(49, 0).Value = True
+        gestione.txtpercimpcalcolo.Text = "100"
+        gestione.txtpercritacc.Focus()
+        gestione.txtpercritacc.Text = "20"
+        Assert.Equal(10.0, CDbl(gestione.txttotritenuta.Text))
+        Assert.Equal(51.0, CDbl(gestione.txtnettoapagare.Text))
+        gestione.MdiParent.Close()
     End Sub
 
     <Fact>

@@ -386,6 +386,7 @@ Partial Public Class viewdocumentiGest
 
         TableLayoutPanel10.Visible = True
         TableLayoutPanel10.Dock = DockStyle.Fill
+        nascondi_colonne_corpo()
 
     End Sub
 
@@ -403,6 +404,7 @@ Partial Public Class viewdocumentiGest
             distruggi_oggetti_settati()
 
             attivaeliminazionePagagganciati = False
+            caricoDaImportazioneXML = False
 
             azzera_campi()
             pulisci_griglia_corpo()

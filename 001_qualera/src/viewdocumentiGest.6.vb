@@ -444,8 +444,8 @@ Partial Public Class viewdocumentiGest
                 txtnomeclatore.Text = infotipodoc.descrizione_nomeclatore
                 infoTestatadocumento.annotazione_documento = infotipodoc.annotazione_documento
                 txtannotazionedoc.Text = infotipodoc.annotazione_documento
-                ' Only a document not yet saved gets a proposed number.
-                If infoTestatadocumento.id_testata = 0 And Not IsNothing(numerazione) Then
+                ' Only a document not yet saved gets a proposed number; an imported invoice keeps its own.
+                If infoTestatadocumento.id_testata = 0 And Not IsNothing(numerazione) And Not caricoDaImportazioneXML Then
                     If numerazione.disattiva_numerazione = False Then
                         txtnum.Text = numerazione.numero_documento + 1
                         cmblettera.Text = numerazione.lettera
@@ -474,6 +474,10 @@ Partial Public Class viewdocumentiGest
         Try
             If e.KeyCode <> Keys.F3 Then Exit Sub
             Dim testo As String = CType(sender, TextBox).Text
+            ' The text typed on the new row makes it a line once the edit ends (Mono then moves to the new row): the article found goes on that line.
+            Dim riga As Integer = dtgridcorpo.CurrentCell.RowIndex
+            dtgridcorpo.EndEdit()
+            dtgridcorpo.CurrentCell = dtgridcorpo(dtgridcorpo.CurrentCell.ColumnIndex, riga)
             crea_oggetto_infocercaArticolo()
             infoartcerca.vocichecontengono = True
             Select Case dtgridcorpo.CurrentCell.ColumnIndex
