@@ -587,6 +587,9 @@ Public Class DocumentiTests
                                     scelta.Close()
                                 End Sub
         utente.Start()
+        ' The choice is saved with the whole configuration, which writes this setting into a number column of
+        ' configura.xml; in the test host the settings' Reload (which the forms call) leaves it empty.
+        qualera.My.MySettings.Default.versione = "0"
         gestione.NacondiColonneToolStripMenuItem.PerformClick()
         utente.Dispose()
         Try
