@@ -326,6 +326,19 @@ Public Class ContabilitaTests
         Return f
     End Function
 
+    ''' <summary>At the form's own size the Prodotto row lies inside its table and the labels are one line each.</summary>
+    <Fact>
+    Public Sub Frutti_pendenti_mostra_il_prodotto_alla_misura_della_finestra()
+        nuovo_db()
+        Dim f As New qualera.view_dettagli_fondi_pendenti
+        f.Show()
+        For Each etichetta As Label In {f.LinkLabel3, f.Label21}
+            Assert.True(etichetta.Height = etichetta.PreferredHeight AndAlso etichetta.Bottom <= etichetta.Parent.ClientSize.Height, etichetta.Text & " " & etichetta.Bounds.ToString())
+        Next
+        Assert.True(f.cmbartcarico.Top < f.cmbartcarico.Parent.ClientSize.Height, f.cmbartcarico.Bounds.ToString())
+        f.Dispose()
+    End Sub
+
     <Fact>
     Public Sub Frutti_pendenti_contratto_e_consegna_caricano_il_magazzino()
         Dim cs = nuovo_db()

@@ -135,6 +135,23 @@ Public Class MagazzinoTests
         Assert.True(mng.inserimento_record(Nothing, mov))
     End Sub
 
+    ''' <summary>While the focus is in another window (as after a lookup has closed), a click on the Data Doc box
+    ''' gives it the focus, so the typed date lands there.</summary>
+    <Fact>
+    Public Sub Uscita_merce_la_data_documento_prende_il_fuoco_al_clic()
+        database()
+        Dim form As New qualera.view_uscita_merce(-9, "Uscita olio")
+        form.Show()
+        caselle_come_all_avvio()
+        Dim altra As New Form
+        altra.Show()
+        altra.Focus()
+        esegui(form.txtdtdoc, "WndProc", Message.Create(form.txtdtdoc.Handle, &H201, New IntPtr(1), New IntPtr(5 + (5 << 16))))
+        Assert.True(form.txtdtdoc.Focused)
+        altra.Dispose()
+        form.Dispose()
+    End Sub
+
     <Fact>
     Public Sub Vendita_olio_scarica_il_recipiente()
         Dim cs = database()
@@ -276,6 +293,18 @@ Public Class MagazzinoTests
 
         Assert.Equal(950.0, giacenza(cs, 1))
         utente.Dispose()
+        form.Dispose()
+    End Sub
+
+    ''' <summary>At the form's own size the product row of DATI DI SCARICO and DATI DI CARICO lies inside its table.</summary>
+    <Fact>
+    Public Sub Movimentazioni_mostra_la_riga_del_prodotto()
+        database()
+        Dim form As New qualera.view_dettagli_movimenti_magazzino
+        form.Show()
+        For Each casella As Control In {form.cmbartscarico, form.txtqtascarico, form.cmbartcarico, form.txtqtacarico}
+            Assert.True(casella.Height > 0 AndAlso casella.Bottom <= casella.Parent.ClientSize.Height, casella.Name & " " & casella.Bounds.ToString())
+        Next
         form.Dispose()
     End Sub
 
@@ -611,6 +640,26 @@ Public Class MagazzinoTests
         Assert.Equal(1000.0, CDbl(form.dtgrid_rag.Item(1, 0).Value))
         Assert.Equal(4500.0, CDbl(form.dtgrid_rag.Item(2, 0).Value), 2)
         utente.Dispose()
+        form.Dispose()
+    End Sub
+
+    ''' <summary>What the program's Startup does under Mono to the text boxes of each newly opened form.</summary>
+    Private Shared Sub caselle_come_all_avvio()
+        esegui(New qualera.My.MyApplication, "caselle_delle_finestre", Nothing, EventArgs.Empty)
+    End Sub
+
+    ''' <summary>A right click on the read-only Lotto box opens the form's lot menu (generate / assign / search lot).</summary>
+    <Fact>
+    Public Sub Lavorazione_lotti_il_tasto_destro_sul_lotto_apre_il_menu_dei_lotti()
+        database()
+        Dim form As New qualera.view_avvio_per_lavorazioni
+        form.Show()
+        caselle_come_all_avvio()
+        ' Mono's own Undo/Cut/Copy menu, were it still there, would open instead and wait for a choice.
+        Assert.Null(GetType(Control).GetField("context_menu", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(form.txtlottocar))
+        esegui(form.txtlottocar, "WndProc", Message.Create(form.txtlottocar.Handle, &H7B, form.txtlottocar.Handle, New IntPtr(-1)))
+        Assert.True(form.ContextMenuStrip2.Visible)
+        form.ContextMenuStrip2.Close()
         form.Dispose()
     End Sub
 
