@@ -37,7 +37,9 @@ Public Class AvvioTests
         Directory.CreateDirectory("C:\dratezo_basedati")
         File.Copy(TestDb.NuovaCopia(), "C:\dratezo_basedati\db.mdb", True)
         qualera.My.MySettings.Default.path_db = "C:\dratezo_basedati\db.mdb"
-        ' The start screen's Load writes this setting into a number column of configura.xml.
+        ' The start screen's Load reads the settings back from configura.xml, which an earlier test may have left
+        ' naming its own database: without the file it writes them anew, this setting into one of its number columns.
+        File.Delete("C:\dratezo_basedati\configura.xml")
         qualera.My.MySettings.Default.versione = "0"
     End Sub
 
