@@ -2,6 +2,18 @@ Imports System.Xml
 Imports ixtelio
 Partial Module Module1
 #Region "Fatturazione elettronica"
+    'Nome del file xml: quello già assegnato al documento (elenco e gestione documenti) o il successivo della numerazione aziendale
+    Function nome_fattura_elettronica(ByVal itc As tabella_azienda, ByVal itst As tabella_testata_documenti) As String
+        If itst.nome_fattura_elettronica <> "" Then Return itst.nome_fattura_elettronica
+        itc.numerazione_fattura_elettronica += 1
+        If itc.lettera_numero_fattura_elettronica = "" Then
+            itst.nome_fattura_elettronica = "IT" & itc.partita_iva & "_" & itc.numerazione_fattura_elettronica.ToString("00000") & ".xml"
+        Else
+            itst.nome_fattura_elettronica = "IT" & itc.partita_iva & "_" & itc.numerazione_fattura_elettronica.ToString("0000") & itc.lettera_numero_fattura_elettronica & ".xml"
+        End If
+        Return itst.nome_fattura_elettronica
+    End Function
+
 
     ''' <summary>
     ''' Writes the FatturaPA 1.2 XML for document iddoc of year anno to path\nomefattura. It also

@@ -329,18 +329,6 @@ Partial Public Class view_lista_documenti
 #End Region
 
 #Region "FATTURE ELETTRONICHE"
-    'Nome del file xml: quello già assegnato al documento o il successivo della numerazione aziendale
-    Private Function nome_fattura_elettronica(ByVal itc As tabella_azienda, ByVal itst As tabella_testata_documenti) As String
-        If itst.nome_fattura_elettronica <> "" Then Return itst.nome_fattura_elettronica
-        itc.numerazione_fattura_elettronica += 1
-        If itc.lettera_numero_fattura_elettronica = "" Then
-            itst.nome_fattura_elettronica = "IT" & itc.partita_iva & "_" & itc.numerazione_fattura_elettronica.ToString("00000") & ".xml"
-        Else
-            itst.nome_fattura_elettronica = "IT" & itc.partita_iva & "_" & itc.numerazione_fattura_elettronica.ToString("0000") & itc.lettera_numero_fattura_elettronica & ".xml"
-        End If
-        Return itst.nome_fattura_elettronica
-    End Function
-
     Private Function documenti_spuntati() As List(Of tabella_testata_documenti)
         Me.Validate()
         Dim lst As New List(Of tabella_testata_documenti)

@@ -167,7 +167,8 @@ Partial Public Class viewdocumentiGest
                 tst.anno = dtgrid.Item(2, r).Value
                 tst = mng_testata.dettagli_record(tst)
                 If IsNothing(tst) Then Continue For
-                Dim nuovo As Boolean = assegna_nome_fattura_elettronica(azienda, tst)
+                Dim nuovo As Boolean = (tst.nome_fattura_elettronica = "")
+                nome_fattura_elettronica(azienda, tst)
                 If scrivi_fattura_elettronica(tst.id_testata, tst.anno, tst.nome_fattura_elettronica, cartella.SelectedPath, foglio_stile_1) = True Then
                     mng_testata.aggiornamento_record_file_fattura_elettronica(tst)
                     If nuovo Then mng_azienda.aggiornamento_record(azienda)

@@ -40,18 +40,6 @@ Partial Public Class viewdocumentiGest
         Return genera_Xmlperfatturaelettronica(azienda, testata, lista_righe, lista_pagamenti, cartella, stileAsso)
     End Function
 
-    'Nome del file della fattura: quello già assegnato, o il successivo della numerazione aziendale (True: nuovo, da salvare con l'azienda)
-    Private Function assegna_nome_fattura_elettronica(ByVal azienda As tabella_azienda, ByVal tst As tabella_testata_documenti) As Boolean
-        If tst.nome_fattura_elettronica <> "" Then Return False
-        azienda.numerazione_fattura_elettronica += 1
-        If azienda.lettera_numero_fattura_elettronica = "" Then
-            tst.nome_fattura_elettronica = "IT" & azienda.partita_iva & "_" & azienda.numerazione_fattura_elettronica.ToString("00000") & ".xml"
-        Else
-            tst.nome_fattura_elettronica = "IT" & azienda.partita_iva & "_" & azienda.numerazione_fattura_elettronica.ToString("0000") & azienda.lettera_numero_fattura_elettronica & ".xml"
-        End If
-        Return True
-    End Function
-
     'Testate (dal database) dei documenti spuntati nell'elenco
     Private Function documenti_spuntati() As List(Of model_testata_documento)
         Dim lista As New List(Of model_testata_documento)
@@ -255,7 +243,8 @@ Partial Public Class viewdocumentiGest
         tst.id_testata = dtgrid.Item(1, posizioneFattura).Value
         tst.anno = dtgrid.Item(2, posizioneFattura).Value
         tst = mng_testata.dettagli_record(tst)
-        Dim nuovo As Boolean = assegna_nome_fattura_elettronica(azienda, tst)
+        Dim nuovo As Boolean = (tst.nome_fattura_elettronica = "")
+        nome_fattura_elettronica(azienda, tst)
         Dim cartella As String = "C:\dratezo_basedati"
         If scrivi_fattura_elettronica(tst.id_testata, tst.anno, tst.nome_fattura_elettronica, cartella, foglio_stile_1) AndAlso New json_date().invia_fattura(aruba.NumeroToken, cartella & "\" & tst.nome_fattura_elettronica, tst.id_testata, tst.anno, tst.nome_fattura_elettronica) Then
             mng_testata.aggiornamento_record_file_fattura_elettronica(tst)
