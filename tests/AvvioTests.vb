@@ -129,6 +129,28 @@ Public Class AvvioTests
         Assert.Equal({"avvio", "elenco", "view_avvio"}, visti)
     End Sub
 
+    ''' <summary>
+    ''' A database picked in a folder of its own: the second Avvia compacts it (due once it has accounts) and
+    ''' Compatta again; it stays in its folder and nothing is left in the folder's parent.
+    ''' </summary>
+    <Fact>
+    Public Sub Avvia_e_Compatta_lasciano_il_database_scelto_nella_sua_cartella()
+        Dim padre = Path.GetDirectoryName(TestDb.NuovaCopia())
+        Dim percorso = Path.Combine(Directory.CreateDirectory(Path.Combine(padre, "bianchi")).FullName, "bianchi.mdb")
+        File.Move(Path.Combine(padre, "db.mdb"), percorso)
+        Avvia_e_accedi(True, percorso)
+        Chiudi_tutto()
+        Dim avvio As New qualera.view_avvio
+        avvio.chkdim.Checked = True
+        Doppio_clic(avvio, 0)
+        Assert.NotNull(Aperta(Of qualera.view_accedi_sistema)())
+        Doppio_clic(New qualera.view_avvio, 5)
+        Assert.Contains(Dialoghi.Messaggi, Function(m) m.Contains("avvenuto con successo"))
+        Assert.True(File.Exists(percorso))
+        Assert.Empty(Directory.GetFiles(padre))
+        Chiudi_tutto()
+    End Sub
+
     ''' <summary>Imposta saves two names in the azienda.xml the start screen made; Aziende lists both.</summary>
     <Fact>
     Public Sub Imposta_salva_due_nomi_e_aziende_li_elenca()

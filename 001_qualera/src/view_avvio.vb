@@ -1507,7 +1507,7 @@ Public Class view_avvio
                         Dim nome_file As String = d_inf.Name
                         Dim solo_nome_file As String = System.IO.Path.GetFileNameWithoutExtension(nome_file)
 
-                        Dim compiledfilepath As String = pth & "\" & solo_nome_file & ".ldb"
+                        Dim compiledfilepath As String = System.IO.Path.Combine(pth, solo_nome_file & ".ldb")
 
                         If Dir(compiledfilepath, FileAttribute.Normal) <> "" Then
 
@@ -1520,13 +1520,13 @@ Public Class view_avvio
                         If crea_copia_di_avvio() = True Then
                             If aggiornamento_95() = True Then
                                 If stato_compattazione() = False Then
-                                    If Dir(pth & "\" & "dbNews_.mdb", FileAttribute.Normal) <> "" Then
-                                        Kill(pth & "\" & "dbNews_.mdb")
+                                    If Dir(System.IO.Path.Combine(pth, "dbNews_.mdb"), FileAttribute.Normal) <> "" Then
+                                        Kill(System.IO.Path.Combine(pth, "dbNews_.mdb"))
                                     End If
 
-                                    If CompattaDB(My.Settings.path_db, pth & "\" & "dbNews_.mdb", False) = True Then
+                                    If CompattaDB(My.Settings.path_db, System.IO.Path.Combine(pth, "dbNews_.mdb"), False) = True Then
                                         Kill(My.Settings.path_db)
-                                        My.Computer.FileSystem.RenameFile(pth & "\" & "dbNews_.mdb", nome_file)
+                                        My.Computer.FileSystem.RenameFile(System.IO.Path.Combine(pth, "dbNews_.mdb"), nome_file)
                                         compattazione()
                                     End If
 
@@ -1582,14 +1582,14 @@ Public Class view_avvio
                     Dim pth As String = System.IO.Path.GetDirectoryName(My.Settings.path_db)
                     Dim nome_file As String = d_inf.Name
 
-                    If Dir(pth & "\" & "dbNews_.mdb", FileAttribute.Normal) <> "" Then
-                        Kill(pth & "\" & "dbNews_.mdb")
+                    If Dir(System.IO.Path.Combine(pth, "dbNews_.mdb"), FileAttribute.Normal) <> "" Then
+                        Kill(System.IO.Path.Combine(pth, "dbNews_.mdb"))
                     End If
 
 
-                    If CompattaDB(My.Settings.path_db, pth & "\" & "dbNews_.mdb", True) = True Then
+                    If CompattaDB(My.Settings.path_db, System.IO.Path.Combine(pth, "dbNews_.mdb"), True) = True Then
                         Kill(My.Settings.path_db)
-                        My.Computer.FileSystem.RenameFile(pth & "\" & "dbNews_.mdb", nome_file)
+                        My.Computer.FileSystem.RenameFile(System.IO.Path.Combine(pth, "dbNews_.mdb"), nome_file)
                     End If
 
                 End If
