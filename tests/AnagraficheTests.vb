@@ -109,7 +109,7 @@ Public Class AnagraficheTests
         lista.Button1.PerformClick()
 
         Dim oggi = Date.Today
-        Dim nome = cartella & "\01234567897_" & oggi.ToString("yyyyMMdd") & "_00001_ANAGFCTO.txt"
+        Dim nome = cartella & "/01234567897_" & oggi.ToString("yyyyMMdd") & "_00001_ANAGFCTO.txt"
         Assert.True(IO.File.Exists(nome), String.Join(" | ", Dialoghi.Messaggi))
         Dim riga = IO.File.ReadAllText(nome)
         Assert.StartsWith("01234567897     ;IT;01234567897     ;0000000042;ROSSI MARIO", riga)

@@ -280,8 +280,7 @@ Public Class ContabilitaTests
         Assert.Equal("15091020", f.dtgrid_rag.Item(4, 0).Value)
         Assert.Equal(1000, CInt(f.dtgrid_rag.Item(6, 0).Value))
 
-        ' "Genera file": the folder chosen in the folder dialog receives scambi.cee (the code joins it with "\", which under
-        ' Mono is part of the file name, as every path of the program).
+        ' "Genera file": the folder chosen in the folder dialog receives scambi.cee.
         Dim cartella = Path.Combine(Path.GetTempPath(), "intra_" & Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(cartella)
         Dim scelta As New Timer With {.Interval = 200}
@@ -297,7 +296,7 @@ Public Class ContabilitaTests
         scelta.Start()
         f.ToolStripButton1.PerformClick()
 
-        Dim righe = File.ReadAllText(cartella & "\scambi.cee").Split({vbCrLf}, StringSplitOptions.RemoveEmptyEntries)
+        Dim righe = File.ReadAllText(cartella & "/scambi.cee").Split({vbCrLf}, StringSplitOptions.RemoveEmptyEntries)
         Assert.Equal(2, righe.Length)
         ' Header: company VAT number, declaration 000001, March 2024 monthly, one invoice of 1000 euro, no adjustments.
         Assert.Equal("EUROY01234567890000001000000C24M03012345678900000000000000000010000000001000000000000000000000000000000000000000000000000000000000", righe(0))

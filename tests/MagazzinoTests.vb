@@ -389,9 +389,9 @@ Public Class MagazzinoTests
         esegui(lista, "InviaToolStripMenuItem_Click", lista, EventArgs.Empty)
 
         Assert.True(esportato, String.Join(" | ", Dialoghi.Messaggi))
-        ' The path as the code joins it (a backslash is part of the file name under Mono).
-        Dim file = cartella & "\" & "01234567890_" & Date.Today.ToString("yyyyMMdd") & "_00001_OPERREGI.txt"
-        Assert.True(IO.File.Exists(file), String.Join(" | ", Dialoghi.Messaggi))
+        ' The file is inside the company's SIAN folder.
+        Dim file = IO.Path.Combine(cartella, "01234567890_" & Date.Today.ToString("yyyyMMdd") & "_00001_OPERREGI.txt")
+        Assert.Equal({file}, IO.Directory.GetFiles(cartella))
         Dim campi = IO.File.ReadAllText(file).Split(";"c)
         Assert.Equal("01234567890".PadRight(16), campi(0))
         Assert.Equal(Date.Today.ToString("ddMMyyyy"), campi(3))
@@ -538,7 +538,7 @@ Public Class MagazzinoTests
         End Using
         ' A file sent to the register, as the SIAN export records it.
         Dim nome = "01234567890_" & Date.Today.ToString("yyyyMMdd") & "_00001_OPERREGI.txt"
-        Dim file = cartella & "\" & nome
+        Dim file = IO.Path.Combine(cartella, nome)
         IO.File.WriteAllText(file, "x")
         Dim mng As New manager_tabella_invio_sian(cs)
         Assert.True(mng.inserimento_record(New tabella_invio_sian With {.progressivo = 1, .data = Date.Today, .nome_file = nome, .tipo = ""}))

@@ -412,7 +412,7 @@ Partial Module Module1
                     ' The name depends only on the type description and the document number, so
                     ' saving the same document again replaces the earlier file. A character that
                     ' is not allowed in a file name in either value makes the save fail.
-                    filename = path_destination_file & "\" & info_testata.descrizione_tipodoc & "_" & info_testata.numero_documento & ".pdf"
+                    filename = path_destination_file & "/" & info_testata.descrizione_tipodoc & "_" & info_testata.numero_documento & ".pdf"
                 End If
                 If File.Exists(filename) = True Then
                     File.Delete(filename)

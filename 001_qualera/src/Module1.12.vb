@@ -406,7 +406,7 @@ Partial Module Module1
                 Else
                     ' The name is built from the document type and number only. Two documents with
                     ' the same type and number in different years write the same file.
-                    nome_pdf = path_destination_file & "\" & info_testata.descrizione_tipodoc & "_" & info_testata.numero_documento & ".pdf"
+                    nome_pdf = path_destination_file & "/" & info_testata.descrizione_tipodoc & "_" & info_testata.numero_documento & ".pdf"
                 End If
                 ' Any existing file with the same name is deleted before the new one is written.
                 If System.IO.File.Exists(nome_pdf) = True Then System.IO.File.Delete(nome_pdf)

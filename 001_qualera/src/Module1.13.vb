@@ -252,7 +252,7 @@ Partial Module Module1
                 Else
                     ' E.g. a folder, tipodoc "Ordine" and number 15 give "Ordine_15.pdf" in that
                     ' folder.
-                    dest_path = path_destination_file & "\" & info_testata.descrizione_tipodoc & "_" & info_testata.numero_documento & ".pdf"
+                    dest_path = path_destination_file & "/" & info_testata.descrizione_tipodoc & "_" & info_testata.numero_documento & ".pdf"
                 End If
 
                 ' Any existing file with the same name is replaced.

@@ -160,7 +160,7 @@ Partial Module Module1
                 If path_destination_file = "" Then
                     file_destinazione = "C:\dratezo_basedati\documento.pdf"
                 Else
-                    file_destinazione = path_destination_file & "\" & info_testata.descrizione_tipodoc & "_" & info_testata.numero_documento & ".pdf"
+                    file_destinazione = path_destination_file & "/" & info_testata.descrizione_tipodoc & "_" & info_testata.numero_documento & ".pdf"
                 End If
                 If File.Exists(file_destinazione) Then File.Delete(file_destinazione)
                 Dim bytes As Byte() = mio_report.LocalReport.Render("PDF")

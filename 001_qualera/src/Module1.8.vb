@@ -322,13 +322,13 @@ Partial Module Module1
             If pdf = True Then
                 Dim file_destinazione As String = ""
                 ' Without a destination folder the PDF always goes to the fixed default file.
-                ' Otherwise the name is folder\tipodoc_numero.pdf, for example "D:\out", "DDT" and
-                ' 15 give "D:\out\DDT_15.pdf".
+                ' Otherwise the name is folder/tipodoc_numero.pdf, for example "D:\out", "DDT" and
+                ' 15 give "D:\out/DDT_15.pdf".
                 If path_destination_file = "" Then
                     file_destinazione = "C:\dratezo_basedati\documento.pdf"
                 Else
                     file_destinazione = path_destination_file
-                    file_destinazione = file_destinazione & "\" & info_testata.descrizione_tipodoc & "_" & info_testata.numero_documento & ".pdf"
+                    file_destinazione = file_destinazione & "/" & info_testata.descrizione_tipodoc & "_" & info_testata.numero_documento & ".pdf"
                 End If
                 ' Any existing file with that name is removed and replaced.
                 If File.Exists(file_destinazione) Then

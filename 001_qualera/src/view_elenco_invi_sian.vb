@@ -66,7 +66,7 @@ Public Class view_elenco_invi_sian
                 tb_azi = mtb_azi.dettagli_record(tb_azi)
                 If tb_azi.pathsian <> "" Then
                     ' Process.Start opens the file with its default Windows association.
-                    Process.Start(tb_azi.pathsian & "\" & dtgrid.Item(2, e.RowIndex).Value)
+                    Process.Start(tb_azi.pathsian & "/" & dtgrid.Item(2, e.RowIndex).Value)
                 End If
             End If
         Catch ex As Exception
@@ -90,8 +90,8 @@ Public Class view_elenco_invi_sian
             Dim mtb As New ixtelio.manager_tabella_invio_sian(stringa_di_connesione)
             tb.nome_file = dtgrid.Item(2, dtgrid.CurrentCell.RowIndex).Value
             If mtb.elimina_record(tb) = True Then
-                If System.IO.File.Exists(tb_azi.pathsian & "\" & dtgrid.Item(2, dtgrid.CurrentCell.RowIndex).Value) = True Then
-                    System.IO.File.Delete(tb_azi.pathsian & "\" & dtgrid.Item(2, dtgrid.CurrentCell.RowIndex).Value)
+                If System.IO.File.Exists(tb_azi.pathsian & "/" & dtgrid.Item(2, dtgrid.CurrentCell.RowIndex).Value) = True Then
+                    System.IO.File.Delete(tb_azi.pathsian & "/" & dtgrid.Item(2, dtgrid.CurrentCell.RowIndex).Value)
                 End If
                 ' The reload uses the current filter, not the unfiltered carica.
                 carica1()
@@ -144,7 +144,7 @@ Public Class view_elenco_invi_sian
 
                 Dim str As String
                 Dim percorso As String
-                percorso = tb_azi.pathsian & "\" & dtgrid.Item(2, dtgrid.CurrentCell.RowIndex).Value
+                percorso = tb_azi.pathsian & "/" & dtgrid.Item(2, dtgrid.CurrentCell.RowIndex).Value
                 Dim stream1 As System.IO.StreamReader
                 stream1 = New System.IO.StreamReader(percorso)
                 str = ""
@@ -223,7 +223,7 @@ Public Class view_elenco_invi_sian
                     ' Each file is read through to the end, once per row, on every reload.
                     For f = 0 To dtgrid.Rows.Count - 1
                         Dim percorso As String
-                        percorso = tb_azi.pathsian & "\" & dtgrid.Item(2, f).Value
+                        percorso = tb_azi.pathsian & "/" & dtgrid.Item(2, f).Value
                         If System.IO.File.Exists(percorso) = True Then
                             Dim str As String
                             Dim stream1 As System.IO.StreamReader
@@ -370,7 +370,7 @@ Public Class view_elenco_invi_sian
             tb_azi.id_azienda = 1
             tb_azi = mtb_azi.dettagli_record(tb_azi)
             If tb_azi.pathsian <> "" And tb_azi.path_esporta_sian <> "" Then
-                FileSystem.FileCopy(tb_azi.pathsian & "\" & dtgrid.Item(2, dtgrid.CurrentCell.RowIndex).Value, tb_azi.path_esporta_sian & "\" & dtgrid.Item(2, dtgrid.CurrentCell.RowIndex).Value)
+                FileSystem.FileCopy(tb_azi.pathsian & "/" & dtgrid.Item(2, dtgrid.CurrentCell.RowIndex).Value, tb_azi.path_esporta_sian & "/" & dtgrid.Item(2, dtgrid.CurrentCell.RowIndex).Value)
                 MsgBox("Esportazione avvenuta con successo", MsgBoxStyle.Information, "DrateZo")
             Else
                 MsgBox("Specificare il percorso di scarico file", MsgBoxStyle.Exclamation, "DrateZo")
@@ -394,8 +394,8 @@ Public Class view_elenco_invi_sian
             Dim tb As New ixtelio.tabella_invio_sian
             Dim mtb As New ixtelio.manager_tabella_invio_sian(stringa_di_connesione)
             tb.nome_file = dtgrid.Item(2, dtgrid.CurrentCell.RowIndex).Value
-            If System.IO.File.Exists(tb_azi.path_esporta_sian & "\" & dtgrid.Item(2, dtgrid.CurrentCell.RowIndex).Value) = True Then
-                System.IO.File.Delete(tb_azi.path_esporta_sian & "\" & dtgrid.Item(2, dtgrid.CurrentCell.RowIndex).Value)
+            If System.IO.File.Exists(tb_azi.path_esporta_sian & "/" & dtgrid.Item(2, dtgrid.CurrentCell.RowIndex).Value) = True Then
+                System.IO.File.Delete(tb_azi.path_esporta_sian & "/" & dtgrid.Item(2, dtgrid.CurrentCell.RowIndex).Value)
                 MsgBox("Eliminazione avvenuta con successo", MsgBoxStyle.Information, "DrateZo")
             Else
                 MsgBox("File non trovato", MsgBoxStyle.Exclamation, "DrateZo")
@@ -493,8 +493,8 @@ Public Class view_elenco_invi_sian
                 ' This uses elimina_record_elenco, not the elimina_record used by the toolbar
                 ' button.
                 If mtb.elimina_record_elenco(tb) = True Then
-                    If System.IO.File.Exists(tb_azi.pathsian & "\" & dtgrid.SelectedRows(f).Cells(2).Value) = True Then
-                        System.IO.File.Delete(tb_azi.pathsian & "\" & dtgrid.SelectedRows(f).Cells(2).Value)
+                    If System.IO.File.Exists(tb_azi.pathsian & "/" & dtgrid.SelectedRows(f).Cells(2).Value) = True Then
+                        System.IO.File.Delete(tb_azi.pathsian & "/" & dtgrid.SelectedRows(f).Cells(2).Value)
                     End If
                 End If
                 tb = Nothing

@@ -6,7 +6,7 @@ Imports ixtelio
 ''' the operation date as ddMMyyyy, column 49 "I" or "C"), and columns 50-52 (movement id, linked
 ''' previous operation, year) stay hidden and only serve to flag the movements once the file is
 ''' written. "Crea file Sian" writes the ticked rows as ";"-separated lines to
-''' &lt;pathsian&gt;\&lt;VAT&gt;_&lt;yyyyMMdd&gt;_&lt;nnnnn&gt;_OPERREGI.txt, records the file in invio_sian and sets
+''' &lt;pathsian&gt;/&lt;VAT&gt;_&lt;yyyyMMdd&gt;_&lt;nnnnn&gt;_OPERREGI.txt, records the file in invio_sian and sets
 ''' esportasian on the movements.
 ''' </summary>
 Public Class view_esporta_sian
@@ -131,7 +131,7 @@ Public Class view_esporta_sian
 
             ' Same writing as the subjects' export: lines joined without a trailing line break,
             ' UTF-8 without a byte-order mark.
-            Dim fs As IO.FileStream = IO.File.Create(tazienda.pathsian & "\" & nome_file)
+            Dim fs As IO.FileStream = IO.File.Create(tazienda.pathsian & "/" & nome_file)
             Dim contenuto As Byte() = New System.Text.UTF8Encoding(True).GetBytes(String.Join(vbNewLine, righe.ToArray))
             fs.Write(contenuto, 0, contenuto.Length)
             fs.Close()

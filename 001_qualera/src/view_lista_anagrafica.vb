@@ -318,7 +318,7 @@ Public Class view_lista_anagrafica
             Next
 
             ' File.Create overwrites a file of the same name in the company's pathsian folder.
-            Dim fs As IO.FileStream = IO.File.Create(tazienda.pathsian & "\" & nome_file)
+            Dim fs As IO.FileStream = IO.File.Create(tazienda.pathsian & "/" & nome_file)
             ' GetBytes does not emit the preamble, so the file has no byte-order mark even though
             ' the encoding is built with True.
             Dim info As Byte() = New System.Text.UTF8Encoding(True).GetBytes(nuovocontenuto)

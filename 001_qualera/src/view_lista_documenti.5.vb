@@ -52,7 +52,7 @@ Partial Public Class view_lista_documenti
                     Dim xmlFile As XmlReader
                     ' The path is built from the chosen folder and the file name, which gives the
                     ' same file as filex.FullName.
-                    xmlFile = XmlReader.Create(dirfolder.SelectedPath & "\" & filex.Name, New XmlReaderSettings())
+                    xmlFile = XmlReader.Create(dirfolder.SelectedPath & "/" & filex.Name, New XmlReaderSettings())
                     ' DataSet reads the XML schema 
                     ' from the beginning of the XML document.
                     set1.ReadXml(xmlFile)

@@ -91,7 +91,7 @@ Partial Public Class view_lista_intrastat
             tabella_az.idintrasta = tabella_az.idintrasta + 1
 
             ' File.Create overwrites any scambi.cee already in the chosen folder.
-            Dim file_scambi As FileStream = File.Create(dialog_cartella2.SelectedPath & "\" & "scambi.cee")
+            Dim file_scambi As FileStream = File.Create(dialog_cartella2.SelectedPath & "/" & "scambi.cee")
 
             Dim data_scambi As String
             data_scambi = ""

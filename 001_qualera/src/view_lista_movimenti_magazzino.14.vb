@@ -49,7 +49,7 @@ Partial Public Class view_lista_movimenti_magazzino
                     Dim di_prodotto As New DataSet
                     ' The reader uses default XmlReaderSettings, which in .NET 4.0 prohibit DTD
                     ' processing. A file with a DOCTYPE throws and cancels the whole import.
-                    Dim xr As XmlReader = XmlReader.Create(fdl.SelectedPath + "\" + file.Name, New XmlReaderSettings)
+                    Dim xr As XmlReader = XmlReader.Create(fdl.SelectedPath + "/" + file.Name, New XmlReaderSettings)
 
                     di_prodotto.ReadXml(xr)
 

@@ -41,7 +41,7 @@ Partial Public Class view_lista_movimenti_magazzino
                 For Each fi In aryFi
                     Dim ds As New DataSet
                     Dim xmlFile As System.Xml.XmlReader
-                    xmlFile = System.Xml.XmlReader.Create(dialog.SelectedPath & "\" & fi.Name, New System.Xml.XmlReaderSettings())
+                    xmlFile = System.Xml.XmlReader.Create(dialog.SelectedPath & "/" & fi.Name, New System.Xml.XmlReaderSettings())
                     ' When a file carries no inline schema, ReadXml infers one and every column
                     ' arrives as a string. That is why most numbers and dates below go through
                     ' IsNumeric and IsDate rather than straight to the parameter. A file that

@@ -58,7 +58,7 @@ Partial Public Class view_lista_movimenti_magazzino
 
                     ' The path is built from the selected folder and the file name, which names
                     ' the same file as xmlFile.FullName.
-                    xmlFile_da_aprire = XmlReader.Create(FolderBrowserDialog1.SelectedPath & "\" & xmlFile.Name, New XmlReaderSettings())
+                    xmlFile_da_aprire = XmlReader.Create(FolderBrowserDialog1.SelectedPath & "/" & xmlFile.Name, New XmlReaderSettings())
 
 
                     ' When the file has no inline schema, ReadXml infers one, and inferred columns

@@ -264,11 +264,11 @@ Partial Public Class view_prodotti
                 apriFile.Filter = "png |*.png"
                 If apriFile.ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
                     ' The stored name is the product id plus the chosen file's extension. For
-                    ' example, folder C:\img, product 42 and file foto.png give C:\img\42.png. The
+                    ' example, folder C:\img, product 42 and file foto.png give C:\img/42.png. The
                     ' original file name is not kept.
                     Dim nomefile As String = Path.GetFileName(apriFile.FileName)
                     Dim estensione As String = Path.GetExtension(nomefile)
-                    info_articoli.path_articolo = az.patharticoli & "\" & info_articoli.id_prodotto & estensione
+                    info_articoli.path_articolo = az.patharticoli & "/" & info_articoli.id_prodotto & estensione
                     az = Nothing
                     Dim mng_articoli As New manager_tabella_articoli(stringa_di_connesione)
                     ' The database is updated first, and the file is copied only when that update
