@@ -233,4 +233,51 @@ Public Class ServersTests
         gestione.Dispose()
     End Sub
 
+    <Fact>
+    Public Sub Le_fatture_generate_e_poi_inviate_dall_elenco_portano_il_progressivo_del_loro_nome()
+        AvvioTests.Menu_in_demo(percorso_db)
+        DocumentiTests.documento_con_due_righe(cs, 2)
+        DocumentiTests.documento_con_due_righe(cs, 2)
+        Dim foglio = "Schema_del_file_xml_FatturaPA_versione_1.2.xsl"
+        File.Copy(Path.Combine(TestDb.CartellaProgetto(), "001_qualera", "src", "report", foglio), Application.StartupPath & "\report\" & foglio, True)
+        Dim lista As New view_lista_documenti
+        esegui(lista, "view_lista_documenti_Load", lista, EventArgs.Empty)
+        esegui(lista, "btnfiltra_Click", lista.btnfiltra, EventArgs.Empty)
+
+        ' Genera xml names both (_00001, _00002), then Sdi sends them, each with the number of its name.
+        For Each voce In {"GeneraFattureToolStripMenuItem_Click", "InviaSdiToolStripMenuItem_Click"}
+            lista.dtgrid.Item(1, 0).Value = True
+            lista.dtgrid.Item(1, 1).Value = True
+            Using MagazzinoTests.rispondi_con_percorso(dati)
+                esegui(lista, voce, lista, EventArgs.Empty)
+            End Using
+        Next
+        For Each numero In {"00001", "00002"}
+            Dim inviata = XDocument.Load(Path.Combine(dati, "sdi", "inviate", "IT" & piva & "_" & numero & ".xml"))
+            Assert.Equal(numero, inviata.Descendants("ProgressivoInvio").Single().Value)
+        Next
+        lista.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub La_fattura_inviata_dalla_stampa_documento_tiene_il_nome_del_file()
+        AvvioTests.Menu_in_demo(percorso_db)
+        Dim tst = DocumentiTests.documento_con_due_righe(cs, 2)
+        Dim foglio = "Schema_del_file_xml_FatturaPA_versione_1.2.xsl"
+        File.Copy(Path.Combine(TestDb.CartellaProgetto(), "001_qualera", "src", "report", foglio), Application.StartupPath & "\report\" & foglio, True)
+
+        ' Stampa documento ▸ Invio fattura elettronica Sdi, answered Yes.
+        Dim f As New view_stampa_documento(tst.id_testata, tst.anno, "")
+        f.Show()
+        Using MagazzinoTests.rispondi_con_percorso(dati)
+            esegui(f, "Button7_Click", f.Button7, EventArgs.Empty)
+        End Using
+
+        Dim nome As String = "IT" & piva & "_00001.xml"
+        Assert.True(File.Exists(Path.Combine(dati, "sdi", "inviate", nome)))
+        ' The header keeps the name, which the list's Scarica needs.
+        Assert.Equal(nome, New manager_tabella_testata_documenti(cs).dettagli_record(tst).nome_fattura_elettronica)
+        f.Dispose()
+    End Sub
+
 End Class

@@ -13,6 +13,10 @@ Partial Module Module1
         End If
         Return itst.nome_fattura_elettronica
     End Function
+    'Numero del file per ProgressivoInvio: quello nel suo nome, come in Scarica (per un nome nuovo è il contatore appena avanzato)
+    Function numero_fattura_elettronica(ByVal itc As tabella_azienda, ByVal nome As String) As Integer
+        Return CInt(Mid(nome, InStr(nome, "_") + 1, If(itc.lettera_numero_fattura_elettronica = "", 5, 4)))
+    End Function
 
 
     ''' <summary>

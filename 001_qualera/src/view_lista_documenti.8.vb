@@ -362,7 +362,7 @@ Partial Public Class view_lista_documenti
             If itst.inviata_sdi = True Then Continue For
             Dim nuovo As Boolean = (itst.nome_fattura_elettronica = "")
             Dim nome As String = nome_fattura_elettronica(itc, itst)
-            If stampa_fattura_elettronica1(itst.id_testata, itst.anno, nome, folder.SelectedPath, itc.numerazione_fattura_elettronica, "") = True Then
+            If stampa_fattura_elettronica1(itst.id_testata, itst.anno, nome, folder.SelectedPath, numero_fattura_elettronica(itc, nome), "") = True Then
                 mngdc.aggiornamento_record_file_fattura_elettronica(itst)
                 If nuovo Then mngt.aggiornamento_record(itc)
             ElseIf nuovo Then
@@ -394,7 +394,7 @@ Partial Public Class view_lista_documenti
                 Dim nuovo As Boolean = (itst.nome_fattura_elettronica = "")
                 Dim nome As String = nome_fattura_elettronica(itc, itst)
                 If System.IO.File.Exists(path & "\" & nome) Then System.IO.File.Delete(path & "\" & nome)
-                If stampa_fattura_elettronica1(itst.id_testata, itst.anno, nome, path, itc.numerazione_fattura_elettronica, "") = True Then
+                If stampa_fattura_elettronica1(itst.id_testata, itst.anno, nome, path, numero_fattura_elettronica(itc, nome), "") = True Then
                     If josn.invia_fattura(tokenid, path & "\" & nome, itst.id_testata, itst.anno, nome) = True Then
                         inviate += 1
                         If nuovo Then mngdc.aggiornamento_record_file_fattura_elettronica(itst)

@@ -102,7 +102,7 @@ Public Class view_stampa_documento
 
             Dim folderDialog1 As System.Windows.Forms.FolderBrowserDialog = New System.Windows.Forms.FolderBrowserDialog()
             If folderDialog1.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
-                If stampa_fattura_elettronica1(itst.id_testata, itst.anno, nome, folderDialog1.SelectedPath, itc.numerazione_fattura_elettronica, pathallegato) = True Then
+                If stampa_fattura_elettronica1(itst.id_testata, itst.anno, nome, folderDialog1.SelectedPath, numero_fattura_elettronica(itc, nome), pathallegato) = True Then
                     MsgBox("Fattura elettronica esportata", MsgBoxStyle.Information, "Fatture elettroiche")
                     ' Both records are written only after a successful export. A cancelled folder
                     ' dialog or a failed export leaves the stored counter and file name unchanged.
@@ -227,7 +227,7 @@ Public Class view_stampa_documento
                 If System.IO.File.Exists(path & "\" & nome) Then
                     System.IO.File.Delete(path & "\" & nome)
                 End If
-                If stampa_fattura_elettronica1(itst.id_testata, itst.anno, nome, path, itc.numerazione_fattura_elettronica, pathallegato) = True Then
+                If stampa_fattura_elettronica1(itst.id_testata, itst.anno, nome, path, numero_fattura_elettronica(itc, nome), pathallegato) = True Then
                     Dim josn As New json_date
                     ' A token is requested with the company credentials before every send. The
                     ' send call receives that token and the full file path.
@@ -235,8 +235,9 @@ Public Class view_stampa_documento
                     Dim path1 As String = path & "\" & nome
                     If josn.invia_fattura(tokenid, path1, itst.id_testata, itst.anno, nome) = True Then
                         MsgBox("Invio avvenuto con successo", MsgBoxStyle.Information, "Invio fatture")
-                        ' The counter is saved only after the service accepts the invoice. On a
-                        ' send error it is not saved and the exported file stays in the folder.
+                        ' The file name and the counter are saved only after the service accepts the
+                        ' invoice. On a send error they are not saved and the exported file stays in the folder.
+                        mngdc.aggiornamento_record_file_fattura_elettronica(itst)
                         mngt.aggiornamento_record(itc)
                         If System.IO.File.Exists(path & "\" & nome) Then
                             System.IO.File.Delete(path & "\" & nome)
