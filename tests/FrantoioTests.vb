@@ -234,6 +234,11 @@ Public Class FrantoioTests
             End Using
         End Using
         Assert.Equal(120.0, New manager_tabella_recipienti(cs).dettagli_giacenza_al(Date.Now.AddDays(1), 1, False).giacenza)
+        ' The line has no water article: no empty water row (id 0, anno 0) is written.
+        Using cn As New System.Data.OleDb.OleDbConnection(cs)
+            cn.Open()
+            Assert.Equal(0, CInt(New System.Data.OleDb.OleDbCommand("SELECT COUNT(*) FROM magazzino WHERE anno=0", cn).ExecuteScalar()))
+        End Using
         utente.Dispose()
         form.Dispose()
     End Sub

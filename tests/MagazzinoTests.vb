@@ -341,6 +341,22 @@ Public Class MagazzinoTests
         form.Dispose()
     End Sub
 
+    ''' <summary>Ultima op. reopens a saved movement with no certificate date whole: the empty date reaches the masked box as "".</summary>
+    <Fact>
+    Public Sub Ultima_operazione_riapre_il_movimento_senza_data_certificato()
+        Dim cs = database()
+        anagrafiche(cs)
+        acquisto(cs)
+        Dim form As New qualera.view_dettagli_movimenti_magazzino
+        esegui(form, "view_dettagli_movimenti_magazzino_Load", form, EventArgs.Empty)
+        esegui(form, "btnultimaop_Click", form, EventArgs.Empty)
+        Assert.Equal("1000", form.txtqtacarico.Text)
+        Assert.Equal("", form.txtdatacert.Text.Replace("/", "").Trim())
+        ' The handler locks the movement type only once the loader has run to its end.
+        Assert.False(form.cmbnomeclatore.Enabled)
+        form.Dispose()
+    End Sub
+
     <Fact>
     Public Sub Esportazione_sian_scrive_il_file_delle_operazioni_e_le_segna_esportate()
         Dim cs = database()

@@ -214,7 +214,7 @@ Partial Public Class view_dettagli_movimenti_magazzino
                         If .colore <> "" Then
                             txtvariantescarico.Text = .colore + "-" + .taglia
                         End If
-                        txtdatacert.Text = .data_certificato
+                        txtdatacert.Text = .data_certificato & ""
                         txtnumcert.Text = .numero_certificato
                         txtcoldal.Text = .serie_collarini_dal
                         txtcolal.Text = .serie_collarini_al
@@ -281,7 +281,7 @@ Partial Public Class view_dettagli_movimenti_magazzino
                         If .colore <> "" Then
                             txtvariantecarico.Text = .colore + "-" + .taglia
                         End If
-                        txtdatacert.Text = .data_certificato
+                        txtdatacert.Text = .data_certificato & ""
                         txtnumcert.Text = .numero_certificato
                         txtcoldal.Text = .serie_collarini_dal
                         txtcolal.Text = .serie_collarini_al
@@ -347,7 +347,7 @@ Partial Public Class view_dettagli_movimenti_magazzino
                         If .colore <> "" Then
                             txtvariantescarico.Text = .colore + "-" + .taglia
                         End If
-                        txtdatacert.Text = .data_certificato
+                        txtdatacert.Text = .data_certificato & ""
                         txtnumcert.Text = .numero_certificato
                         txtcoldal.Text = .serie_collarini_dal
                         txtcolal.Text = .serie_collarini_al
@@ -441,7 +441,7 @@ Partial Public Class view_dettagli_movimenti_magazzino
                         If .colore <> "" Then
                             txtvariantecarico.Text = .colore + "-" + .taglia
                         End If
-                        txtdatacert.Text = .data_certificato
+                        txtdatacert.Text = .data_certificato & ""
                         txtnumcert.Text = .numero_certificato
                         txtcoldal.Text = .serie_collarini_dal
                         txtcolal.Text = .serie_collarini_al

@@ -175,7 +175,7 @@ Partial Public Class view_dettagli_movimenti_magazzino
                                     txtvariantescarico.Text = .colore & "-" & .taglia
                                 End If
 
-                                txtdatacert.Text = .data_certificato
+                                txtdatacert.Text = .data_certificato & ""
                                 txtnumcert.Text = .numero_certificato
 
                                 txtcoldal.Text = .serie_collarini_dal
@@ -243,7 +243,7 @@ Partial Public Class view_dettagli_movimenti_magazzino
                                     txtvariantecarico.Text = .colore & "-" & .taglia
                                 End If
 
-                                txtdatacert.Text = .data_certificato
+                                txtdatacert.Text = .data_certificato & ""
                                 txtnumcert.Text = .numero_certificato
 
                                 txtcoldal.Text = .serie_collarini_dal
@@ -308,7 +308,7 @@ Partial Public Class view_dettagli_movimenti_magazzino
                                     txtvariantescarico.Text = .colore & "-" & .taglia
                                 End If
 
-                                txtdatacert.Text = .data_certificato
+                                txtdatacert.Text = .data_certificato & ""
                                 txtnumcert.Text = .numero_certificato
 
                                 txtcoldal.Text = .serie_collarini_dal
@@ -421,7 +421,7 @@ Partial Public Class view_dettagli_movimenti_magazzino
                                     txtvariantecarico.Text = .colore & "-" & .taglia
                                 End If
 
-                                txtdatacert.Text = .data_certificato
+                                txtdatacert.Text = .data_certificato & ""
                                 txtnumcert.Text = .numero_certificato
 
                                 txtcoldal.Text = .serie_collarini_dal

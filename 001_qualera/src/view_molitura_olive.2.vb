@@ -1093,9 +1093,9 @@ Partial Public Class view_molitura_olive
                                 .fk_linea_lavorazione = idlinea
                                 .id_traccia_molitura = infcarolio.id_traccia_molitura
                             End With
+                        Else
+                            infcaracqua = Nothing
                         End If
-                    Else
-                        infcaracqua = Nothing
                     End If
 
 
