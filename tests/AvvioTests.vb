@@ -129,6 +129,60 @@ Public Class AvvioTests
         Assert.Equal({"avvio", "elenco", "view_avvio"}, visti)
     End Sub
 
+    ''' <summary>
+    ''' Molitura C/Terzi > Presa in carico on a default line that is not conto terzi opens the line list; its
+    ''' Avvia disposes the list and opens the milling; once that is closed the menu is there and opens
+    ''' Anagrafica (as qualera.exe runs it: My.Application and its Mono mends).
+    ''' </summary>
+    <Fact>
+    Public Sub Avvia_della_lista_linee_apre_la_molitura_e_poi_torna_il_menu()
+        Cartella_di_lavoro()
+        Dim cs = TestDb.Connessione("C:\dratezo_basedati\db.mdb")
+        Dim articoli As New ixtelio.manager_tabella_articoli(cs)
+        Dim articolo = Function(nome As String)
+                           Dim a As New ixtelio.tabella_articoli With {.descrizione = nome, .codice = nome, .fk_idiva = 1}
+                           a.id_prodotto = articoli.contatore_record()
+                           Assert.True(articoli.inserimento_record(a))
+                           Return a.id_prodotto
+                       End Function
+        Dim linea As New ixtelio.tabella_linea_lavorazione With {.descrizione = "Linea 1", .fkolive = articolo("Olive"), .fk_olio = articolo("Olio EVO"),
+            .resa_olio = 15, .predefinito = True, .plafon_lavorazione = 100000}
+        linea.id_linea = New ixtelio.manager_tabella_linea_lavorazione(cs).contatore_record()
+        Assert.True(New ixtelio.manager_tabella_linea_lavorazione(cs).inserimento_record(linea))
+        Dim visti As New List(Of String)
+        Dim utente As New Timer With {.Interval = 300}
+        AddHandler utente.Tick,
+            Sub()
+                Dim menu = Aperta(Of qualera.view_menu)(), linee = Aperta(Of qualera.view_linea_lavorazione)()
+                If Aperta(Of qualera.view_anagrafica)() IsNot Nothing Then
+                    visti.Add("anagrafica")
+                    utente.Stop()
+                    Chiudi_tutto()
+                ElseIf Aperta(Of qualera.view_molitura_olive)() IsNot Nothing Then
+                    visti.Add("molitura")
+                    Aperta(Of qualera.view_molitura_olive)().Close()
+                ElseIf linee IsNot Nothing AndAlso Not visti.Contains("linee") Then
+                    visti.Add("linee")
+                    linee.BeginInvoke(Sub() esegui(linee, "dtgrid_CellContentClick", linee.dtgrid, New DataGridViewCellEventArgs(19, 0)))
+                ElseIf menu IsNot Nothing AndAlso menu.Enabled AndAlso visti.Count = 0 Then
+                    visti.Add("menu")
+                    menu.BeginInvoke(Sub() menu.PresaincaricoToolStripMenuItem.PerformClick())
+                ElseIf menu IsNot Nothing AndAlso menu.Enabled AndAlso visti.Last() = "molitura" Then
+                    visti.Add("menu")
+                    menu.btnanagrafica.PerformClick()
+                ElseIf Aperta(Of qualera.view_accedi_sistema)() IsNot Nothing Then
+                    Aperta(Of qualera.view_accedi_sistema)().btnaccedi.PerformClick()
+                ElseIf Aperta(Of qualera.view_avvio)() IsNot Nothing Then
+                    Aperta(Of qualera.view_avvio)().chkdim.Checked = True
+                    Doppio_clic(Aperta(Of qualera.view_avvio)(), 0)
+                End If
+            End Sub
+        utente.Start()
+        Call New qualera.My.MyApplication().Run(New String() {})
+        utente.Dispose()
+        Assert.Equal({"menu", "linee", "molitura", "menu", "anagrafica"}, visti)
+    End Sub
+
     ''' <summary>Imposta saves two names in the azienda.xml the start screen made; Aziende lists both.</summary>
     <Fact>
     Public Sub Imposta_salva_due_nomi_e_aziende_li_elenca()

@@ -13,6 +13,7 @@ Namespace My
         Private Sub MyApplication_Startup(sender As Object, e As ApplicationServices.StartupEventArgs) Handles Me.Startup
             If Type.GetType("Mono.Runtime") IsNot Nothing Then AddHandler System.Windows.Forms.Application.Idle, AddressOf riabilita_dopo_dialogo
             If Type.GetType("Mono.Runtime") IsNot Nothing Then AddHandler System.Windows.Forms.Application.Idle, AddressOf chiudi_dopo_ultima_finestra
+            If Type.GetType("Mono.Runtime") IsNot Nothing Then AddHandler System.Windows.Forms.Application.Idle, AddressOf dialogo_chiuso_da_se
             If Type.GetType("Mono.Runtime") IsNot Nothing Then AddHandler System.Windows.Forms.Application.Idle, AddressOf aggancia_griglie
             If Type.GetType("Mono.Runtime") IsNot Nothing Then AddHandler System.Windows.Forms.Application.Idle, AddressOf caselle_delle_finestre
         End Sub
@@ -29,6 +30,40 @@ Namespace My
         Private Sub chiudi_dopo_ultima_finestra(sender As Object, e As EventArgs)
             If ApplicationContext.MainForm IsNot Nothing Then ApplicationContext.MainForm = Nothing
             If OpenForms.Count = 0 Then ApplicationContext.ExitThread()
+        End Sub
+
+        ''' <summary>
+        ''' Some dialogs dispose themselves and then, before their handler returns, build and show the
+        ''' next window (the milling-line list's Avvia opens the milling with ShowDialog). Mono ends a modal
+        ''' loop by a quit message, which the disposal posts at once: the next window's own modal loop took
+        ''' it and closed at once, and the list's loop ran on with no window. Mono also keeps the disposed
+        ''' dialog as main form of its context, whose handle every ContextMenuStrip built meanwhile asks for
+        ''' (ObjectDisposedException, which Mono answers by closing every window, the main menu too). On .NET
+        ''' the dialog's loop ends once its handler has returned. So, under Mono, the context of a modal
+        ''' dialog posts no quit when the dialog's window goes; a disposed dialog leaves its context, and
+        ''' once its own loop runs again it is put back with the quit, and the loop ends as after a plain Esc.
+        ''' </summary>
+        Private dialoghi_seguiti As New HashSet(Of Form)
+        Private dialoghi_chiusi As New Dictionary(Of ApplicationContext, Form)
+
+        Private Sub dialogo_chiuso_da_se(sender As Object, e As EventArgs)
+            Const interni = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.Instance Or Reflection.BindingFlags.Static
+            dialoghi_seguiti.RemoveWhere(Function(f) f.IsDisposed)
+            For Each dialogo In OpenForms.Cast(Of Form)().Where(Function(f) f.Modal AndAlso dialoghi_seguiti.Add(f)).ToList()
+                Dim contesto = CType(GetType(Form).GetField("context", interni).GetValue(dialogo), ApplicationContext)
+                If contesto Is Nothing OrElse contesto.MainForm IsNot dialogo Then Continue For
+                ' Set to Nothing, the context lets go of the window's end (where it would post the quit); its field keeps the dialog.
+                contesto.MainForm = Nothing
+                GetType(ApplicationContext).GetField("main_form", interni).SetValue(contesto, dialogo)
+                AddHandler dialogo.Disposed, Sub() If contesto.MainForm Is dialogo Then dialoghi_chiusi(contesto) = dialogo : contesto.MainForm = Nothing
+            Next
+            Dim filo = GetType(System.Windows.Forms.Application).GetNestedType("MWFThread", interni).GetProperty("Current", interni).GetValue(Nothing)
+            Dim corrente = CType(filo.GetType().GetProperty("Context", interni).GetValue(filo), ApplicationContext)
+            If corrente Is Nothing OrElse Not dialoghi_chiusi.ContainsKey(corrente) Then Exit Sub
+            ' With no main form the quit goes to Mono's own window (the dialog's is gone); the loop's end wants the dialog.
+            corrente.ExitThread()
+            corrente.MainForm = dialoghi_chiusi(corrente)
+            dialoghi_chiusi.Remove(corrente)
         End Sub
 
         ''' <summary>
