@@ -122,6 +122,9 @@ Public Module Server_stand_in
 
     Friend Sub scrivi(ByVal ctx As HttpListenerContext, ByVal codice As Integer, ByVal tipo As String, ByVal dati As Byte())
         ctx.Response.StatusCode = codice
+        ' One request a connection: Mono's HttpListener at times leaves the next request on a kept-alive
+        ' connection unanswered, and the client waits out its timeout.
+        ctx.Response.KeepAlive = False
         ctx.Response.ContentType = tipo
         ctx.Response.ContentLength64 = dati.Length
         ctx.Response.OutputStream.Write(dati, 0, dati.Length)
