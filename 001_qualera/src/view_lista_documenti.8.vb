@@ -429,13 +429,7 @@ Partial Public Class view_lista_documenti
                 MsgBox("Attenzione la fattura n. " & itst.numero_documento & " non è stata generata", MsgBoxStyle.Exclamation, "Errore")
                 Continue For
             End If
-            Dim numero As String
-            If itc.lettera_numero_fattura_elettronica = "" Then
-                numero = Mid(itst.nome_fattura_elettronica, InStr(itst.nome_fattura_elettronica, "_") + 1, 5)
-            Else
-                numero = Mid(itst.nome_fattura_elettronica, InStr(itst.nome_fattura_elettronica, "_") + 1, 4)
-            End If
-            stampa_fattura_elettronica1(itst.id_testata, itst.anno, itst.nome_fattura_elettronica, folder.SelectedPath, CInt(numero), "")
+            stampa_fattura_elettronica1(itst.id_testata, itst.anno, itst.nome_fattura_elettronica, folder.SelectedPath, numero_fattura_elettronica(itc, itst.nome_fattura_elettronica), "")
         Next
         Me.Cursor = Cursors.Default
         MsgBox("Fatture elettroniche esportate", MsgBoxStyle.Information, "Fatture elettroniche")
