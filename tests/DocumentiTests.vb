@@ -275,6 +275,45 @@ Public Class DocumentiTests
         lista.Dispose()
     End Sub
 
+    <Fact>
+    Public Sub Elenco_documenti_invia_per_email_le_fatture_elettroniche_spuntate()
+        Dim percorso = TestDb.NuovaCopia()
+        Dim cs = TestDb.Connessione(percorso)
+        AvvioTests.Menu_in_demo(percorso)
+        ' Invoices n. 1 and n. 2, generated as IT_00001.xml and IT_00002.xml.
+        Dim testate As New manager_tabella_testata_documenti(cs)
+        For n = 1 To 2
+            Dim tst = testate.dettagli_record(documento_con_due_righe(cs, 2))
+            tst.numero_documento = n
+            tst.nome_fattura_elettronica = "IT_0000" & n & ".xml"
+            Assert.True(testate.aggiornamento_record(tst, Nothing))
+            Assert.True(testate.aggiornamento_record_file_fattura_elettronica(tst))
+        Next
+        Dim foglio = "Schema_del_file_xml_FatturaPA_versione_1.2.xsl"
+        File.Copy(Path.Combine(TestDb.CartellaProgetto(), "001_qualera", "src", "report", foglio), Application.StartupPath & "\report\" & foglio, True)
+        Dim bozze = Path.Combine(Path.GetTempPath(), "outlook_bozze")
+        Directory.CreateDirectory(bozze)
+        Dim prima = Directory.GetFiles(bozze)
+
+        Dim lista As New qualera.view_lista_documenti
+        esegui(lista, "view_lista_documenti_Load", lista, EventArgs.Empty)
+        esegui(lista, "btnfiltra_Click", lista.btnfiltra, EventArgs.Empty)
+        lista.dtgrid.Item(1, 0).Value = True
+        lista.dtgrid.Item(1, 1).Value = True
+        esegui(lista, "InviaTramiteEmailToolStripMenuItem_Click", lista, EventArgs.Empty)
+
+        ' Each attachment part of the draft: its name, then the file base64 after its headers.
+        Dim bozza = File.ReadAllText(Directory.GetFiles(bozze).Except(prima).Single())
+        Dim allegati = bozza.Split({"------=_bozza_"}, StringSplitOptions.None).Where(Function(p) p.Contains("filename=")).ToDictionary(
+            Function(p) p.Split(""""c)(1), Function(p) XDocument.Load(New MemoryStream(Convert.FromBase64String(p.Substring(p.IndexOf(vbCrLf & vbCrLf)).Replace(vbCrLf, "")))))
+        Assert.Equal({"IT_00001.xml", "IT_00002.xml"}, allegati.Keys.OrderBy(Function(k) k))
+        For n = 1 To 2
+            Assert.Equal(CStr(n), allegati("IT_0000" & n & ".xml").Descendants("DatiGeneraliDocumento").Single().Element("Numero").Value)
+        Next
+        Assert.Empty(Dialoghi.Messaggi)
+        lista.Dispose()
+    End Sub
+
     ''' <summary>While the form waits on ShowDialog, the user double-clicks the row of <paramref name="id"/> in the lookup of type T.</summary>
     Friend Shared Function scegli(Of T As Form)(id As Integer) As Timer
         Dim utente As New Timer With {.Interval = 200}

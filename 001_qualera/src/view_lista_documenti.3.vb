@@ -549,7 +549,7 @@ Partial Public Class view_lista_documenti
                     Dim nome_fattura_elettronica_da_inviare As String = leggi_testata.nome_fattura_elettronica
                     ' The invoice is attached only when stampa_fattura_elettronica1 returns True;
                     ' otherwise the row is skipped without a message.
-                    If stampa_fattura_elettronica1(leggi_testata.id_testata, leggi_testata.anno, nome_fattura_elettronica_da_inviare, "C:\dratezo_basedati\", numero_fattura_elettronica(infcerca_dati_azienda, nome_fattura_elettronica_da_inviare), "") = True Then
+                    If stampa_fattura_elettronica1(leggi_testata.id_testata, leggi_testata.anno, nome_fattura_elettronica_da_inviare, "C:\dratezo_basedati", numero_fattura_elettronica(infcerca_dati_azienda, nome_fattura_elettronica_da_inviare), "") = True Then
                         manager_invio.attacca_documenti_outlook("C:\dratezo_basedati\" & nome_fattura_elettronica_da_inviare, nome_fattura_elettronica_da_inviare)
 
                         'Cancelle la copia interna ai fogli di lavoro della fattura elettronica
