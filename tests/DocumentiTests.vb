@@ -240,7 +240,7 @@ Public Class DocumentiTests
         Assert.True(qualera.Module1.stampa_fattura_elettronica1(tst.id_testata, tst.anno, "IT01234567890_00001.xml", cartella, 1, ""))
 
         Assert.Empty(Dialoghi.Messaggi)
-        Dim x = XDocument.Parse(File.ReadAllText(cartella & "\IT01234567890_00001.xml"))
+        Dim x = XDocument.Parse(File.ReadAllText(Path.Combine(cartella, "IT01234567890_00001.xml")))
         Dim righe = x.Descendants("DettaglioLinee").ToList()
         Assert.Equal({"OLIO EVO LATTA", "SANSA VERGINE"}, righe.Select(Function(r) r.Element("Descrizione").Value))
         Assert.Equal({"50.00", "7.00"}, righe.Select(Function(r) r.Element("PrezzoTotale").Value))
@@ -260,6 +260,7 @@ Public Class DocumentiTests
         Dim foglio = "Schema_del_file_xml_FatturaPA_versione_1.2.xsl"
         File.Copy(Path.Combine(TestDb.CartellaProgetto(), "001_qualera", "src", "report", foglio), Application.StartupPath & "\report\" & foglio, True)
         Dim cartella = Path.Combine(Path.GetTempPath(), "fe_" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(cartella)
 
         Dim lista As New qualera.view_lista_documenti
         esegui(lista, "view_lista_documenti_Load", lista, EventArgs.Empty)
@@ -269,7 +270,9 @@ Public Class DocumentiTests
             esegui(lista, "ScaricaFattureElettronicheToolStripMenuItem_Click", lista, EventArgs.Empty)
         End Using
 
-        Dim x = XDocument.Parse(File.ReadAllText(cartella & "\IT_00001.xml"))
+        ' Exported into the picked folder: the invoice and its stylesheet are inside it.
+        Assert.True(File.Exists(Path.Combine(cartella, foglio)))
+        Dim x = XDocument.Parse(File.ReadAllText(Path.Combine(cartella, "IT_00001.xml")))
         Assert.Equal("00001", x.Descendants("ProgressivoInvio").Single().Value)
         Assert.Equal("68.70", x.Descendants("ImportoTotaleDocumento").Single().Value)
         lista.Dispose()

@@ -20,7 +20,7 @@ Partial Module Module1
 
 
     ''' <summary>
-    ''' Writes the FatturaPA 1.2 XML for document iddoc of year anno to path\nomefattura. It also
+    ''' Writes the FatturaPA 1.2 XML for document iddoc of year anno to nomefattura in path. It also
     ''' places the matching stylesheet in path. nmprog feeds ProgressivoInvio, and the function
     ''' returns True when it succeeds.
     ''' </summary>
@@ -28,20 +28,22 @@ Partial Module Module1
             ByVal path As String, _
             ByVal nmprog As Integer, _
             pathallegato As String) As Boolean
+        ' A folder picked under Mono is a path with "/" and its files are joined with "/"; the code's own "C:\dratezo_basedati" keeps "\".
+        Dim separatore As String = If(path.Contains("/"), "/", "\")
         Dim esito As Boolean = False
         Try
             ' The stylesheet copied here must be the one named in the xml-stylesheet instruction
             ' below, so both choices depend on the same foglio_stile_1 flag. An existing copy is
             ' left untouched. A missing source file throws before the invoice file is created.
             If Not foglio_stile_1 Then
-                If Not System.IO.File.Exists(path & "\" & "Schema_del_file_xml_FatturaPA_versione_1.2.xsl") Then
+                If Not System.IO.File.Exists(path & separatore & "Schema_del_file_xml_FatturaPA_versione_1.2.xsl") Then
                     'copio il foglio di stile nella cartella dove verrà salvata la fattura
-                    System.IO.File.Copy(Application.StartupPath & "\report\Schema_del_file_xml_FatturaPA_versione_1.2.xsl", path & "\" & "Schema_del_file_xml_FatturaPA_versione_1.2.xsl")
+                    System.IO.File.Copy(Application.StartupPath & "\report\Schema_del_file_xml_FatturaPA_versione_1.2.xsl", path & separatore & "Schema_del_file_xml_FatturaPA_versione_1.2.xsl")
                 End If
             Else
-                If Not System.IO.File.Exists(path & "\" & "Schema_del_file_xml_FatturaPA_versione_1.2_1.xsl") Then
+                If Not System.IO.File.Exists(path & separatore & "Schema_del_file_xml_FatturaPA_versione_1.2_1.xsl") Then
                     'copio il foglio di stile nella cartella dove verrà salvata la fattura
-                    System.IO.File.Copy(Application.StartupPath & "\report\Schema_del_file_xml_FatturaPA_versione_1.2_1.xsl", path & "\" & "Schema_del_file_xml_FatturaPA_versione_1.2_1.xsl")
+                    System.IO.File.Copy(Application.StartupPath & "\report\Schema_del_file_xml_FatturaPA_versione_1.2_1.xsl", path & separatore & "Schema_del_file_xml_FatturaPA_versione_1.2_1.xsl")
                 End If
             End If
 
@@ -57,7 +59,7 @@ Partial Module Module1
 
             ' Element order in the file follows the order of the Write calls. Moving a block moves
             ' its elements in the output sequence.
-            Dim writer As New XmlTextWriter(path & "\" & nomefattura, System.Text.Encoding.UTF8)
+            Dim writer As New XmlTextWriter(path & separatore & nomefattura, System.Text.Encoding.UTF8)
 
             With writer
                 .WriteStartDocument(True)
