@@ -462,7 +462,9 @@ Public Class DocumentiTests
             gestione.GeneraFileXmlToolStripMenuItem.PerformClick()
         End Using
 
-        Dim x = XDocument.Parse(File.ReadAllText(cartella & "\IT_00001.xml"))
+        ' The invoice and its stylesheet are inside the folder picked.
+        Assert.True(File.Exists(Path.Combine(cartella, foglio)))
+        Dim x = XDocument.Parse(File.ReadAllText(Path.Combine(cartella, "IT_00001.xml")))
         Assert.Equal({"OLIO EVO", "SANSA VERGINE"}, x.Descendants("DettaglioLinee").Select(Function(r) r.Element("Descrizione").Value))
         Assert.Equal("122.00", x.Descendants("ImportoTotaleDocumento").Single().Value)
         gestione.MdiParent.Close()

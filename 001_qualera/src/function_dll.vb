@@ -891,6 +891,8 @@ Module function_dll
     End Function
 
     Public Function genera_Xmlperfatturaelettronica(ByVal infoAzienda As model_azienda, ByVal infoTestata As model_testata_documento, ByVal lstRighedoc As List(Of model_righeDocumenti), lstPagamenti As List(Of model_pagamenti), ByVal path As String, ByVal stileAsso As Boolean) As Boolean
+        ' A folder picked under Mono is a path with "/" and its files are joined with "/"; the code's own "C:\dratezo_basedati" keeps "\".
+        Dim separatore As String = If(path.Contains("/"), "/", "\")
         genera_Xmlperfatturaelettronica = False
 
         Dim xmldoc As XmlTextWriter
@@ -902,18 +904,18 @@ Module function_dll
             ' refers to it by a relative href. stileAsso picks which of the two stylesheets is
             ' used.
             If stileAsso = False Then
-                If Not System.IO.File.Exists(path & "\Schema_del_file_xml_FatturaPA_versione_1.2.xsl") Then
-                    IO.File.Copy(System.Windows.Forms.Application.StartupPath + "\report\Schema_del_file_xml_FatturaPA_versione_1.2.xsl", path + "\Schema_del_file_xml_FatturaPA_versione_1.2.xsl")
+                If Not System.IO.File.Exists(path & separatore & "Schema_del_file_xml_FatturaPA_versione_1.2.xsl") Then
+                    IO.File.Copy(System.Windows.Forms.Application.StartupPath + "\report\Schema_del_file_xml_FatturaPA_versione_1.2.xsl", path + separatore + "Schema_del_file_xml_FatturaPA_versione_1.2.xsl")
                 End If
             Else
 
-                If Not System.IO.File.Exists(path & "\Schema_del_file_xml_FatturaPA_versione_1.2_1.xsl") Then
-                    IO.File.Copy(System.Windows.Forms.Application.StartupPath + "\report\Schema_del_file_xml_FatturaPA_versione_1.2_1.xsl", path + "\Schema_del_file_xml_FatturaPA_versione_1.2_1.xsl")
+                If Not System.IO.File.Exists(path & separatore & "Schema_del_file_xml_FatturaPA_versione_1.2_1.xsl") Then
+                    IO.File.Copy(System.Windows.Forms.Application.StartupPath + "\report\Schema_del_file_xml_FatturaPA_versione_1.2_1.xsl", path + separatore + "Schema_del_file_xml_FatturaPA_versione_1.2_1.xsl")
                 End If
             End If
             vat = infoAzienda.partita_iva
 
-            xmlfilename = path & "\" & infoTestata.nome_fattura_elettronica
+            xmlfilename = path & separatore & infoTestata.nome_fattura_elettronica
             xmldoc = New XmlTextWriter(xmlfilename, Encoding.UTF8)
 
             With xmldoc
