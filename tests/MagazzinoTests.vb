@@ -482,6 +482,32 @@ Public Class MagazzinoTests
         lista.Dispose()
     End Sub
 
+    ''' <summary>Filtra ▸ the button beside Dal/Al of a new movement list, while a timer clicks <paramref name="link"/> on the period picker it opens.</summary>
+    Private Shared Function periodo_scelto(link As String) As qualera.view_lista_movimenti_magazzino
+        Dim lista As New qualera.view_lista_movimenti_magazzino
+        Dim utente As New Timer With {.Interval = 10}
+        AddHandler utente.Tick,
+            Sub()
+                Dim periodo = Application.OpenForms.OfType(Of qualera.view_periodo)().FirstOrDefault()
+                If periodo Is Nothing Then Exit Sub
+                utente.Stop()
+                esegui(periodo, link & "_LinkClicked", periodo, New LinkLabelLinkClickedEventArgs(Nothing))
+            End Sub
+        utente.Start()
+        esegui(lista, "Button9_Click", lista, EventArgs.Empty)
+        utente.Dispose()
+        Return lista
+    End Function
+
+    <Fact>
+    Public Sub Lista_movimenti_il_periodo_mese_precedente_va_in_dal_al()
+        Dim inizio = New Date(Date.Today.Year, Date.Today.Month, 1).AddMonths(-1)
+        Dim lista = periodo_scelto("lnkmeseprecedente")
+        Assert.Equal(inizio, lista.txtdal.Value.Date)
+        Assert.Equal(inizio.AddMonths(1).AddDays(-1), lista.txtal.Value.Date)
+        lista.Dispose()
+    End Sub
+
     <Fact>
     Public Sub Genera_documento_dal_movimento_crea_fattura_e_la_collega()
         Dim cs = database()

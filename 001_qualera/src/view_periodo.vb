@@ -1,5 +1,18 @@
 Public Class view_periodo
 
+    ''' <summary>
+    ''' Mono destroys a dialog's window as ShowDialog returns, and its DateTimePickers then answer ""
+    ''' for Text, which every caller reads next; as on .NET, the window stays until the caller has read
+    ''' the dates, and goes at the next idle.
+    ''' </summary>
+    Protected Overrides Sub DestroyHandle()
+        If Disposing Then MyBase.DestroyHandle() Else AddHandler Application.Idle, AddressOf distruggi_finestra
+    End Sub
+
+    Private Sub distruggi_finestra(sender As Object, e As EventArgs)
+        RemoveHandler Application.Idle, AddressOf distruggi_finestra
+        If Not IsDisposed AndAlso IsHandleCreated Then MyBase.DestroyHandle()
+    End Sub
 
     Private Sub view_periodo_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
         ' Whatever closes the form, including the title-bar button, a caller reading DialogResult
