@@ -509,6 +509,14 @@ Public Class MagazzinoTests
     End Sub
 
     <Fact>
+    Public Sub Lista_movimenti_il_periodo_ieri_va_in_dal_al()
+        Dim lista = periodo_scelto("LinkLabel2")
+        Assert.Equal(Date.Today.AddDays(-1), lista.txtdal.Value.Date)
+        Assert.Equal(Date.Today.AddDays(-1), lista.txtal.Value.Date)
+        lista.Dispose()
+    End Sub
+
+    <Fact>
     Public Sub Genera_documento_dal_movimento_crea_fattura_e_la_collega()
         Dim cs = database()
         Dim utente = rispondi_ai_messaggi()

@@ -102,30 +102,30 @@ Public Class view_periodo
     End Sub
 
     Private Sub LinkLabel1_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel1.LinkClicked
-        txtdal.Text = Now
-        txtal.Text = Now
+        txtdal.Value = Now
+        txtal.Value = Now
         Me.DialogResult = DialogResult.OK
     End Sub
 
     Private Sub LinkLabel2_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel2.LinkClicked
         Dim ieri As Date = Now
         ieri = ieri.AddDays(-1)
-        txtdal.Text = ieri
-        txtal.Text = ieri
+        txtdal.Value = ieri
+        txtal.Value = ieri
         Me.DialogResult = DialogResult.OK
     End Sub
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
-        txtdal.Text = Now
-        txtal.Text = Now
+        txtdal.Value = Now
+        txtal.Value = Now
         Me.DialogResult = DialogResult.OK
     End Sub
 
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
         Dim ieri As Date = Now
         ieri = ieri.AddDays(-1)
-        txtdal.Text = ieri
-        txtal.Text = ieri
+        txtdal.Value = ieri
+        txtal.Value = ieri
         Me.DialogResult = DialogResult.OK
     End Sub
 
