@@ -1,5 +1,18 @@
 Public Class view_periodo
 
+    ''' <summary>
+    ''' Mono destroys a dialog's window as ShowDialog returns, and its DateTimePickers then answer ""
+    ''' for Text, which every caller reads next; as on .NET, the window stays until the caller has read
+    ''' the dates, and goes at the next idle.
+    ''' </summary>
+    Protected Overrides Sub DestroyHandle()
+        If Disposing Then MyBase.DestroyHandle() Else AddHandler Application.Idle, AddressOf distruggi_finestra
+    End Sub
+
+    Private Sub distruggi_finestra(sender As Object, e As EventArgs)
+        RemoveHandler Application.Idle, AddressOf distruggi_finestra
+        If Not IsDisposed AndAlso IsHandleCreated Then MyBase.DestroyHandle()
+    End Sub
 
     Private Sub view_periodo_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
         ' Whatever closes the form, including the title-bar button, a caller reading DialogResult
@@ -89,30 +102,30 @@ Public Class view_periodo
     End Sub
 
     Private Sub LinkLabel1_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel1.LinkClicked
-        txtdal.Text = Now
-        txtal.Text = Now
+        txtdal.Value = Now
+        txtal.Value = Now
         Me.DialogResult = DialogResult.OK
     End Sub
 
     Private Sub LinkLabel2_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel2.LinkClicked
         Dim ieri As Date = Now
         ieri = ieri.AddDays(-1)
-        txtdal.Text = ieri
-        txtal.Text = ieri
+        txtdal.Value = ieri
+        txtal.Value = ieri
         Me.DialogResult = DialogResult.OK
     End Sub
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
-        txtdal.Text = Now
-        txtal.Text = Now
+        txtdal.Value = Now
+        txtal.Value = Now
         Me.DialogResult = DialogResult.OK
     End Sub
 
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
         Dim ieri As Date = Now
         ieri = ieri.AddDays(-1)
-        txtdal.Text = ieri
-        txtal.Text = ieri
+        txtdal.Value = ieri
+        txtal.Value = ieri
         Me.DialogResult = DialogResult.OK
     End Sub
 
