@@ -486,9 +486,10 @@ Public Class MagazzinoTests
     Private Shared Function periodo_scelto(link As String) As qualera.view_lista_movimenti_magazzino
         Dim lista As New qualera.view_lista_movimenti_magazzino
         Dim utente As New Timer With {.Interval = 10}
+        Dim periodo As qualera.view_periodo = Nothing
         AddHandler utente.Tick,
             Sub()
-                Dim periodo = Application.OpenForms.OfType(Of qualera.view_periodo)().FirstOrDefault()
+                periodo = Application.OpenForms.OfType(Of qualera.view_periodo)().FirstOrDefault()
                 If periodo Is Nothing Then Exit Sub
                 utente.Stop()
                 esegui(periodo, link & "_LinkClicked", periodo, New LinkLabelLinkClickedEventArgs(Nothing))
@@ -496,6 +497,8 @@ Public Class MagazzinoTests
         utente.Start()
         esegui(lista, "Button9_Click", lista, EventArgs.Empty)
         utente.Dispose()
+        ' The picker's window, kept until the next idle, goes now: no later test's message loop destroys it.
+        periodo.Dispose()
         Return lista
     End Function
 
