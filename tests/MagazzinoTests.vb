@@ -520,6 +520,15 @@ Public Class MagazzinoTests
     End Sub
 
     <Fact>
+    Public Sub Lista_movimenti_il_periodo_30_giorni_va_dal_primo_gennaio_a_30_giorni_fa()
+        Dim fine = Date.Today.AddDays(-30)
+        Dim lista = periodo_scelto("LinkLabel5")
+        Assert.Equal(New Date(fine.Year, 1, 1), lista.txtdal.Value.Date)
+        Assert.Equal(fine, lista.txtal.Value.Date)
+        lista.Dispose()
+    End Sub
+
+    <Fact>
     Public Sub Genera_documento_dal_movimento_crea_fattura_e_la_collega()
         Dim cs = database()
         Dim utente = rispondi_ai_messaggi()

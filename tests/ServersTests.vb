@@ -266,15 +266,18 @@ Public Class ServersTests
         Dim foglio = "Schema_del_file_xml_FatturaPA_versione_1.2.xsl"
         File.Copy(Path.Combine(TestDb.CartellaProgetto(), "001_qualera", "src", "report", foglio), Application.StartupPath & "\report\" & foglio, True)
 
-        ' Stampa documento ▸ Invio fattura elettronica Sdi, answered Yes.
+        ' Stampa documento ▸ Stampa fattura elettronica per visione, then Invio fattura elettronica Sdi, both
+        ' answered Yes. The preview's opening of its file fails under Mono once the file is written.
         Dim f As New view_stampa_documento(tst.id_testata, tst.anno, "")
         f.Show()
         Using MagazzinoTests.rispondi_con_percorso(dati)
+            Record.Exception(Sub() esegui(f, "Button8_Click", f.Button8, EventArgs.Empty))
             esegui(f, "Button7_Click", f.Button7, EventArgs.Empty)
         End Using
 
+        ' The send takes the document's own number, not the preview's 00000.
         Dim nome As String = "IT" & piva & "_00001.xml"
-        Assert.True(File.Exists(Path.Combine(dati, "sdi", "inviate", nome)))
+        Assert.Equal("00001", XDocument.Load(Path.Combine(dati, "sdi", "inviate", nome)).Descendants("ProgressivoInvio").Single().Value)
         ' The header keeps the name, which the list's Scarica needs.
         Assert.Equal(nome, New manager_tabella_testata_documenti(cs).dettagli_record(tst).nome_fattura_elettronica)
         f.Dispose()

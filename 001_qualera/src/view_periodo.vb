@@ -158,7 +158,7 @@ Public Class view_periodo
         ' The start is 1 January of the year of the date 90 days ago. From 10 Mar 2024 the range
         ' is 1 Jan 2023 to 11 Dec 2023.
         Dim oggimeno90 As Date = oggi.AddDays(-90)
-        txtal.Text = oggimeno90
+        txtal.Value = oggimeno90
         txtdal.Text = "01/01/" & oggimeno90.Year
         Me.DialogResult = DialogResult.OK
     End Sub
@@ -166,7 +166,7 @@ Public Class view_periodo
     Private Sub LinkLabel4_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel4.LinkClicked
         Dim oggi As Date = Now
         Dim oggimeno60 As Date = oggi.AddDays(-60)
-        txtal.Text = oggimeno60
+        txtal.Value = oggimeno60
         txtdal.Text = "01/01/" & oggimeno60.Year
         Me.DialogResult = DialogResult.OK
     End Sub
@@ -174,7 +174,7 @@ Public Class view_periodo
     Private Sub LinkLabel5_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel5.LinkClicked
         Dim oggi As Date = Now
         Dim oggimeno30 As Date = oggi.AddDays(-30)
-        txtal.Text = oggimeno30
+        txtal.Value = oggimeno30
         txtdal.Text = "01/01/" & oggimeno30.Year
         Me.DialogResult = DialogResult.OK
 

@@ -269,7 +269,6 @@ Public Class view_stampa_documento
             itc.numerazione_fattura_elettronica = "00000"
 
             Dim nome As String = "IT" & itc.partita_iva & "_" & itc.numerazione_fattura_elettronica.ToString("00000") & ".xml"
-            itst.nome_fattura_elettronica = nome
 
             If stampa_fattura_elettronica1(itst.id_testata, itst.anno, nome, "C:\dratezo_basedati", itc.numerazione_fattura_elettronica, pathallegato) = True Then
                 System.Diagnostics.Process.Start("C:\dratezo_basedati\" & nome)
