@@ -5,6 +5,7 @@
 ' Ferma stops them. The program's host names are pointed at 127.0.0.1 through /etc/hosts.
 Imports System.IO
 Imports System.Net
+Imports System.Security.Cryptography.X509Certificates
 Imports System.Text
 Imports System.Threading
 
@@ -17,6 +18,10 @@ Public Module Server_stand_in
     Public Const porta_ftp As Integer = 21
 
     Friend cartella_dati As String
+    ''' <summary>Certificate and key of the https port (certificato.sh). Mono's HttpListener would take them from
+    ''' 443.cer and 443.pvk, but where Mono uses its btls TLS library it fails to assign that key and resets
+    ''' every connection; a listener given the certificate loaded from PKCS#12 serves with either library.</summary>
+    Private ReadOnly certificato As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData), ".mono", "httplistener", "443.pfx")
     Private ascoltatore As HttpListener
     Private smtp As server_smtp
     Private ftp As server_ftp
@@ -31,7 +36,7 @@ Public Module Server_stand_in
         cartella_dati = Path.GetFullPath(cartella)
         Directory.CreateDirectory(cartella_dati)
 
-        ascoltatore = New HttpListener
+        ascoltatore = If(File.Exists(certificato), Mono.Security.Interface.MonoTlsProviderFactory.CreateHttpListener(New X509Certificate2(certificato, ""), Nothing, Nothing), New HttpListener)
         aggiungi_prefisso("http", "localhost", porta_notifiche, "/dratezo/")
         aggiungi_prefisso("http", "www.updates.example", 80, "/")
         For Each host In server_sdi.host_serviti
@@ -73,13 +78,9 @@ Public Module Server_stand_in
 
     Private Sub aggiungi_prefisso(ByVal schema As String, ByVal host As String, ByVal porta As Integer, ByVal percorso As String)
         If Not solo_locale(host) Then Exit Sub
-        If schema = "https" Then
-            ' Mono's HttpListener takes the certificate of an https port from these two files.
-            Dim cartella_cert As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData), ".mono", "httplistener")
-            If Not File.Exists(Path.Combine(cartella_cert, porta & ".cer")) OrElse Not File.Exists(Path.Combine(cartella_cert, porta & ".pvk")) Then
-                Console.WriteLine("Server sostitutivo per " & host & " non avviato: manca il certificato " & Path.Combine(cartella_cert, porta & ".cer/.pvk") & ".")
-                Exit Sub
-            End If
+        If schema = "https" AndAlso Not File.Exists(certificato) Then
+            Console.WriteLine("Server sostitutivo per " & host & " non avviato: manca il certificato " & certificato & ".")
+            Exit Sub
         End If
         ascoltatore.Prefixes.Add(schema & "://" & host & ":" & porta & percorso)
     End Sub

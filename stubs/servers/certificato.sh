@@ -1,8 +1,9 @@
 #!/bin/sh
 # Certificate for the e-invoice API stand-in (server_sdi.vb), which the program reaches over HTTPS
 # at the vendor's host names. It makes a local CA and a server certificate for those names, puts
-# the server certificate where Mono's HttpListener takes it for port 443 (the current user's
-# ~/.config/.mono/httplistener/443.cer and 443.pvk), and adds the CA to the system's trust with
+# the server certificate and its key as the PKCS#12 file the stand-in's listener loads for port 443
+# (the current user's ~/.config/.mono/httplistener/443.pfx, no password, in SHA1-3DES: Mono's btls
+# TLS library reads no other, such as OpenSSL 3's default), and adds the CA to the system's trust with
 # update-ca-certificates, whose ca-certificates-mono hook copies it into Mono's store (cert-sync),
 # so the program's HttpWebRequest accepts the certificate. Run it as root, the user that starts
 # the stand-ins (ports 21, 80 and 443). Each run replaces the previous CA; the CA's key is
@@ -20,8 +21,8 @@ openssl req -x509 -newkey rsa:2048 -nodes -days 3650 -subj "/CN=qualera stand-in
 openssl req -newkey rsa:2048 -nodes -subj "/CN=ws.fatturazioneelettronica.aruba.it" -keyout server.key -out server.csr 2>/dev/null
 printf 'subjectAltName=%s\nbasicConstraints=CA:FALSE\nkeyUsage=digitalSignature,keyEncipherment\nextendedKeyUsage=serverAuth\n' "$san" > estensioni.cnf
 openssl x509 -req -in server.csr -CA ca.crt -CAkey ca.key -CAcreateserial -days 3650 -extfile estensioni.cnf -out server.crt 2>/dev/null
-openssl x509 -in server.crt -outform DER -out "$ascolto/443.cer"
-openssl rsa -in server.key -outform PVK -pvk-none -out "$ascolto/443.pvk" 2>/dev/null
+openssl pkcs12 -export -in server.crt -inkey server.key -out "$ascolto/443.pfx" -passout pass: \
+  -keypbe PBE-SHA1-3DES -certpbe PBE-SHA1-3DES -macalg sha1
 cp ca.crt /usr/local/share/ca-certificates/qualera-stand-in.crt
 update-ca-certificates
 cd /
