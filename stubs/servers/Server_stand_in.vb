@@ -19,8 +19,8 @@ Public Module Server_stand_in
 
     Friend cartella_dati As String
     ''' <summary>Certificate and key of the https port (certificato.sh). Mono's HttpListener would take them from
-    ''' 443.cer and 443.pvk, but where Mono uses its btls TLS library it fails to assign that key and resets
-    ''' every connection; a listener given the certificate loaded from PKCS#12 serves with either library.</summary>
+    ''' 443.cer and 443.pvk, but on some machines (seen on an x86 one) Mono's btls TLS library fails to assign
+    ''' that key and every connection is reset; a listener given the certificate loaded from PKCS#12 serves there too.</summary>
     Private ReadOnly certificato As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData), ".mono", "httplistener", "443.pfx")
     Private ascoltatore As HttpListener
     Private smtp As server_smtp
