@@ -197,17 +197,23 @@ Public Class view_tipi_pagamenti
 
         Try
 
-            Dim fvr As New view_lista_tipi_pagamenti
+            Using fvr As New view_lista_tipi_pagamenti
             If fvr.ShowDialog = Windows.Forms.DialogResult.OK Then
-
-                ' Set before loading, so the next save updates the record instead of inserting it.
-                nuovo = False
 
                 ' Column 0 of the selected row must hold the id, and it is set before
                 ' dettagli_record, which looks the record up by it.
-                info.id_pagamento = fvr.dtgrid.Item(0, fvr.dtgrid.CurrentCell.RowIndex).Value
+                Dim cercato As New tabella_tipi_pagamenti
+                cercato.id_pagamento = fvr.dtgrid.Item(0, fvr.dtgrid.CurrentCell.RowIndex).Value
 
-                info = mng.dettagli_record(info)
+                cercato = mng.dettagli_record(cercato)
+
+                ' A record not found or not read (the manager shows the error) leaves the form as it was.
+                If cercato Is Nothing Then Exit Sub
+
+                info = cercato
+
+                ' Set once the record is loaded, so the next save updates it instead of inserting it.
+                nuovo = False
 
                 txtdenominazione.Text = info.descrizione_pagamento
 
@@ -231,7 +237,7 @@ Public Class view_tipi_pagamenti
 
             ' The list form is closed whatever result it returned.
             fvr.Close()
-            fvr = Nothing
+            End Using
 
         Catch ex As Exception
 
