@@ -432,6 +432,7 @@ Partial Module Module1
                 viewer1.RefreshReport()
                 view.WindowState = FormWindowState.Maximized
                 view.ShowDialog()
+                view.Dispose()
             End If
             ' path_destination_file applies to one call only. It is cleared here and in the catch,
             ' so the next call saves to the default path unless the caller sets it again.
