@@ -424,6 +424,7 @@ Partial Module Module1
                 ReportViewer2.RefreshReport()
                 anteprima.WindowState = FormWindowState.Maximized
                 anteprima.ShowDialog()
+                anteprima.Dispose()
             End If
             ' The destination folder is cleared after both success and failure, so it applies to
             ' one print only.
