@@ -279,6 +279,7 @@ Partial Module Module1
 
                 viewa.WindowState = FormWindowState.Maximized
                 viewa.ShowDialog()
+                viewa.Dispose()
             End If
 
             path_destination_file = ""
