@@ -157,7 +157,7 @@ Partial Module Module1
                 Dim riga_prodotto As Integer = 50
                 For item = 0 To righe_documento.Count - 1
                     'stampo le righe relative al prodotto
-                    If righe_documento(item).fk_articolo > 0 Then
+                    If righe_documento(item).fk_articolo > 0 AndAlso riga_prodotto <= 59 Then
                         .cells(riga_prodotto, 5) = righe_documento(item).codice_lotto
                         If righe_documento(item).pedane > 0 Then
                             ' With pallets the cell shows pallets, packages per pallet and total
@@ -340,6 +340,7 @@ Partial Module Module1
         rptview.WindowState = FormWindowState.Maximized
         ' ShowDialog blocks until the preview window is closed.
         rptview.ShowDialog()
+        rptview.Dispose()
     End Sub
     ''' <summary>
     ''' Builds a table of documents and shows it in the documenti report. Profit columns are filled
@@ -459,6 +460,7 @@ Partial Module Module1
         rwDocumenti.RefreshReport()
         rptview.WindowState = FormWindowState.Maximized
         rptview.ShowDialog()
+        rptview.Dispose()
     End Sub
 
 
