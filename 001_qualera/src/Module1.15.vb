@@ -78,6 +78,7 @@ Partial Module Module1
         form_rpt.WindowState = FormWindowState.Maximized
         ' ShowDialog blocks the caller until the preview window is closed.
         form_rpt.ShowDialog()
+        form_rpt.Dispose()
     End Sub
     ''' <summary>
     ''' Prints customer and supplier records through rptanagrafica.rdlc, one row per record, in a
@@ -207,7 +208,7 @@ Partial Module Module1
     ''' throws FileNotFoundException. Callers check File.Exists first.
     ''' </summary>
     Private Function GetByteArray(ByVal strFileName As String) As Byte()
-        Dim FS As New FileStream(strFileName, FileMode.Open)
+        Dim FS As New FileStream(strFileName, FileMode.Open, FileAccess.Read)
         Dim readr As New System.IO.BinaryReader(FS)
         ' CInt and Convert.ToInt32 both throw OverflowException for files longer than
         ' Int32.MaxValue bytes. The array allocated here is replaced by the one ReadBytes returns.
