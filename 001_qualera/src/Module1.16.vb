@@ -153,6 +153,7 @@ Partial Module Module1
             wnd.WindowState = FormWindowState.Maximized
             ' ShowDialog blocks until the preview window is closed.
             wnd.ShowDialog()
+            wnd.Dispose()
         End If
 
     End Sub
