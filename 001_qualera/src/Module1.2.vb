@@ -512,7 +512,7 @@ Partial Module Module1
         ds.Tables("configura").Rows.Add(row)
         column = dt.Columns.Add("lgdtop", Type.GetType("System.Double"))
         row = ds.Tables("configura").NewRow()
-        row("lgdtop") = My.Settings.versione
+        row("lgdtop") = My.Settings.lgdtop
         ds.Tables("configura").Rows.Add(row)
         column = dt.Columns.Add("lgcausale", Type.GetType("System.Double"))
         row = ds.Tables("configura").NewRow()
@@ -534,7 +534,7 @@ Partial Module Module1
         ds.Tables("configura").Rows.Add(row)
         column = dt.Columns.Add("lgndtdoc", Type.GetType("System.Double"))
         row = ds.Tables("configura").NewRow()
-        row("lgndtdoc") = My.Settings.lgndoc
+        row("lgndtdoc") = My.Settings.lgdtdoc
         ds.Tables("configura").Rows.Add(row)
         column = dt.Columns.Add("lgsg", Type.GetType("System.Double"))
         row = ds.Tables("configura").NewRow()
