@@ -136,6 +136,7 @@ Partial Module Module1
         fnr_view.WindowState = FormWindowState.Maximized
         ' ShowDialog blocks the caller until the preview window is closed.
         fnr_view.ShowDialog()
+        fnr_view.Dispose()
 
     End Sub
 
@@ -257,6 +258,7 @@ Partial Module Module1
         rptr_anteprima_stampa.RefreshReport()
         fnr_view.WindowState = FormWindowState.Maximized
         fnr_view.ShowDialog()
+        fnr_view.Dispose()
 
     End Sub
 
@@ -325,6 +327,7 @@ Partial Module Module1
         rptr_anteprima_stampa.RefreshReport()
         fnr_view.WindowState = FormWindowState.Maximized
         fnr_view.ShowDialog()
+        fnr_view.Dispose()
 
     End Sub
 
@@ -425,6 +428,7 @@ Partial Module Module1
         rptr_anteprima_stampa.RefreshReport()
         fnr_view.WindowState = FormWindowState.Maximized
         fnr_view.ShowDialog()
+        fnr_view.Dispose()
 
     End Sub
 
@@ -489,6 +493,7 @@ Partial Module Module1
         rptr_anteprima_stampa.RefreshReport()
         fnr_view.WindowState = FormWindowState.Maximized
         fnr_view.ShowDialog()
+        fnr_view.Dispose()
 
     End Sub
 
@@ -555,6 +560,7 @@ Partial Module Module1
         rptr_anteprima_stampa.RefreshReport()
         fnr_view.WindowState = FormWindowState.Maximized
         fnr_view.ShowDialog()
+        fnr_view.Dispose()
 
     End Sub
 
