@@ -54,6 +54,7 @@ Partial Module Module1
         rpt.RefreshReport()
         vis.WindowState = FormWindowState.Maximized
         vis.ShowDialog()
+        vis.Dispose()
     End Sub
     ''' <summary>
     ''' Copies the grid's rows into a table for rpt_composizione.rdlc and passes dati as the
@@ -106,6 +107,7 @@ Partial Module Module1
         rpt.RefreshReport()
         vis.WindowState = FormWindowState.Maximized
         vis.ShowDialog()
+        vis.Dispose()
     End Sub
     ''' <summary>
     ''' Previews riep_fondi.rdlc under the title "Riepilogo squadre", with one row per entry of the
@@ -153,6 +155,7 @@ Partial Module Module1
         rpt.RefreshReport()
         vis.WindowState = FormWindowState.Maximized
         vis.ShowDialog()
+        vis.Dispose()
     End Sub
     ''' <summary>
     ''' Previews riep_mag.rdlc with carico and scarico per row. dalal is passed unchanged as the
@@ -207,6 +210,7 @@ Partial Module Module1
         rpt.RefreshReport()
         vis.WindowState = FormWindowState.Maximized
         vis.ShowDialog()
+        vis.Dispose()
     End Sub
     ''' <summary>
     ''' Previews riep_imb_pos.rdlc with one row per document line and passes dalal as the report
@@ -277,5 +281,6 @@ Partial Module Module1
         rpt.RefreshReport()
         vis.WindowState = FormWindowState.Maximized
         vis.ShowDialog()
+        vis.Dispose()
     End Sub
 End Module
