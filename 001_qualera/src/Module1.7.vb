@@ -367,6 +367,7 @@ Partial Module Module1
                 rptviewer.RefreshReport()
                 vista_report.WindowState = FormWindowState.Maximized
                 vista_report.ShowDialog()
+                vista_report.Dispose()
 
             End If
         Catch ex As Exception
