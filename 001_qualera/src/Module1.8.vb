@@ -337,19 +337,23 @@ Partial Module Module1
                 ' The report is rendered in memory to PDF bytes and then written to the file in
                 ' one block.
                 Dim bytes As Byte() = mio_report.LocalReport.Render("PDF")
-                Dim file_pdf As New System.IO.FileStream(file_destinazione, System.IO.FileMode.Create)
-                file_pdf.Write(bytes, 0, bytes.Length)
-                file_pdf.Close()
-                file_pdf.Dispose()
-                mio_report.Dispose()
+                Try
+                    Using file_pdf As New System.IO.FileStream(file_destinazione, System.IO.FileMode.Create)
+                        file_pdf.Write(bytes, 0, bytes.Length)
+                        file_pdf.Close()
+                    End Using
+                Finally
+                    mio_report.Dispose()
+                End Try
             Else
                 ' In preview mode the viewer is hosted in view_anteprima, and ShowDialog blocks
                 ' until the window is closed.
-                Dim v2 As New view_anteprima
-                v2.Controls.Add(mio_report)
-                mio_report.RefreshReport()
-                v2.WindowState = FormWindowState.Maximized
-                v2.ShowDialog()
+                Using v2 As New view_anteprima
+                    v2.Controls.Add(mio_report)
+                    mio_report.RefreshReport()
+                    v2.WindowState = FormWindowState.Maximized
+                    v2.ShowDialog()
+                End Using
             End If
             ' The destination folder is cleared after every call, so the caller must set it again
             ' before each PDF export.
