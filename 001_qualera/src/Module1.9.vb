@@ -185,14 +185,15 @@ Partial Module Module1
                         Dim rifddt As String = datitestata.note_ddt
                         ' note_ddt holds references as "number]date" entries separated by "}".
                         ' Each entry prints as "number del date", and entries after the first are
-                        ' joined with " - ". An empty or malformed entry, such as one left by a
-                        ' trailing "}", has no rdt(1), so the whole print stops in the error box.
+                        ' joined with " - ". An empty entry, such as one left by a trailing "}",
+                        ' is skipped, and an entry without "]" prints without a date.
                         Dim rif() As String = rifddt.Split("}")
                         If rif.Count > 0 Then
                             destianta = "Rif.ddt "
                             Dim cnt As Integer = 0
                             For Each itm As String In rif
                                 Dim rd As String = itm
+                                If rd = "" Then Continue For
                                 Dim rdt() As String = rd.Split("]")
                                 If cnt = 0 Then
                                     destianta += rdt(0)
@@ -202,8 +203,10 @@ Partial Module Module1
                                 ' The date text is converted using the current culture, and text
                                 ' that is not a date throws. The output is always yyyy-MM-dd,
                                 ' whatever the input layout.
-                                Dim d8 As DateTime = rdt(1)
-                                destianta += " del " + d8.ToString("yyyy-MM-dd")
+                                If rdt.Length > 1 Then
+                                    Dim d8 As DateTime = rdt(1)
+                                    destianta += " del " + d8.ToString("yyyy-MM-dd")
+                                End If
                                 cnt += 1
                             Next
                         End If
