@@ -48,9 +48,9 @@ Partial Module Module1
     End Function
 
     Public Function byteArrayToImage(ByVal byteArrayIn As Byte()) As Image
-        Using mStream As New MemoryStream(byteArrayIn)
-            Return Image.FromStream(mStream)
-        End Using
+        ' the stream must stay open for the lifetime of the image
+        Dim mStream As New MemoryStream(byteArrayIn)
+        Return Image.FromStream(mStream)
     End Function
 
     Private Sub immagine_vedi()
@@ -132,6 +132,7 @@ Partial Module Module1
         ctlReportViewer.RefreshReport()
         v_ant.WindowState = FormWindowState.Maximized
         v_ant.ShowDialog()
+        v_ant.Dispose()
     End Sub
 
     Public Sub stampa_moliture(objlst As List(Of tabella_movimenti_magazzino), magz As String, dal As String)
@@ -162,9 +163,9 @@ Partial Module Module1
             curRow = dt.NewRow()
             curRow("nmol") = objlst.Item(i).riferimento_codice_molitura
             Dim datai As Date = objlst.Item(i).data_operazione
-            curRow("dataing") = datai.ToString("dd/MM/yy HH:mm")
+            curRow("dataing") = datai
             Dim datam As Date = CDate(objlst.Item(i).data_molitura)
-            curRow("datamol") = datam.ToString("dd/MM/yy HH:mm")
+            curRow("datamol") = datam
             curRow("denominazione") = objlst.Item(i).denominazione_anagrafica
             curRow("qtaolive") = objlst.Item(i).carico
             curRow("qtaolio") = objlst.Item(i).qta_olio
@@ -206,6 +207,7 @@ Partial Module Module1
         viewp.RefreshReport()
         v_ant.WindowState = FormWindowState.Maximized
         v_ant.ShowDialog()
+        v_ant.Dispose()
 
     End Sub
 
@@ -283,6 +285,7 @@ Partial Module Module1
         viewp.RefreshReport()
         v_ant.WindowState = FormWindowState.Maximized
         v_ant.ShowDialog()
+        v_ant.Dispose()
 
     End Sub
 
