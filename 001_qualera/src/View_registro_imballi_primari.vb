@@ -123,7 +123,7 @@ Public Class view_registro_imballi_primari
                 Me.Validate()
 
                 'selezione fornitore
-                Dim view As New view_lista_anagrafica
+                Using view As New view_lista_anagrafica
 
                 If view.ShowDialog = Windows.Forms.DialogResult.OK Then
                     Dim db As New tabella_anagrafica
@@ -135,6 +135,7 @@ Public Class view_registro_imballi_primari
                     dtgrid(2, dtgrid.CurrentCell.RowIndex).Value = db.denominazione
 
                 End If
+                End Using
 
             Catch ex As Exception
 
@@ -149,7 +150,7 @@ Public Class view_registro_imballi_primari
                 Me.Validate()
 
                 'selezione imballo
-                Dim view As New view_lista_imballi(False)
+                Using view As New view_lista_imballi(False)
 
                 If view.ShowDialog = Windows.Forms.DialogResult.OK Then
                     Dim db As New tabella_imballi
@@ -161,6 +162,7 @@ Public Class view_registro_imballi_primari
                     dtgrid(4, dtgrid.CurrentCell.RowIndex).Value = db.descrizione_imballo
 
                 End If
+                End Using
 
             Catch ex As Exception
 
@@ -175,7 +177,7 @@ Public Class view_registro_imballi_primari
                 Me.Validate()
 
                 'selezione aroma
-                Dim view As New view_lista_aromi
+                Using view As New view_lista_aromi
 
                 If view.ShowDialog = Windows.Forms.DialogResult.OK Then
                     Dim db As New tabella_aromi
@@ -187,6 +189,7 @@ Public Class view_registro_imballi_primari
                     dtgrid(6, dtgrid.CurrentCell.RowIndex).Value = db.descrizione_aroma
 
                 End If
+                End Using
 
             Catch ex As Exception
 
