@@ -108,6 +108,7 @@ Partial Module Module1
         viewer.WindowState = FormWindowState.Maximized
         ' ShowDialog blocks the caller until the user closes the preview.
         viewer.ShowDialog()
+        viewer.Dispose()
 
     End Sub
     ''' <summary>
@@ -259,6 +260,7 @@ Partial Module Module1
         report.RefreshReport()
         viewer.WindowState = FormWindowState.Maximized
         viewer.ShowDialog()
+        viewer.Dispose()
     End Sub
     ''' <summary>
     ''' Prints maintenance jobs with titolo as the heading. It reads no company record, so it does
@@ -330,6 +332,7 @@ Partial Module Module1
         report.RefreshReport()
         viewer.WindowState = FormWindowState.Maximized
         viewer.ShowDialog()
+        viewer.Dispose()
     End Sub
 End Module
 
