@@ -2,8 +2,9 @@ Imports ixtelio
 Imports System.Data.SqlClient
 Public Class crea_notifica
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
+        Dim ora As qualera.ServiceReference1.primoaccessoSoapClient = Nothing
         Try
-            Dim ora As New qualera.ServiceReference1.primoaccessoSoapClient
+            ora = New qualera.ServiceReference1.primoaccessoSoapClient
             Dim record_tabella_azienda As New tabella_azienda
             ' The company's VAT number and name always come from the row with id 1.
             record_tabella_azienda.id_azienda = 1
@@ -27,8 +28,10 @@ Public Class crea_notifica
             End If
 
             record_tabella_azienda = Nothing
+            ora.Close()
             ora = Nothing
         Catch ex As Exception
+            If ora IsNot Nothing Then ora.Abort()
             MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
         End Try
 
