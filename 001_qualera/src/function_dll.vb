@@ -895,7 +895,7 @@ Module function_dll
         Dim separatore As String = If(path.Contains("/"), "/", "\")
         genera_Xmlperfatturaelettronica = False
 
-        Dim xmldoc As XmlTextWriter
+        Dim xmldoc As XmlTextWriter = Nothing
         Dim xmlfilename As String
         Dim vat, taxcode As String
         Try
@@ -1771,7 +1771,7 @@ Module function_dll
                     .WriteEndElement()
 
                     'aliquotaIVA
-                    If lstRighedoc.Item(d).fk_iva = 0 Then
+                    If lstRighedoc.Item(d).fk_iva = 0 And fk_iva <> 0 Then
                         lstRighedoc.Item(d).fk_iva = fk_iva
                         lstRighedoc.Item(d).codice_iva = codice_iva
                         lstRighedoc.Item(d).descrizione_iva = descrizione_iva.ToString
@@ -2126,6 +2126,7 @@ Module function_dll
             End With
             genera_Xmlperfatturaelettronica = True
         Catch ex As Exception
+            If xmldoc IsNot Nothing Then xmldoc.Close()
             MsgBox(ex.Message, MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, "DrateZo")
             genera_Xmlperfatturaelettronica = False
         End Try
@@ -2150,7 +2151,7 @@ Module function_dll
     End Function
 
     ''' <summary>
-    ''' With a zero rate or a zero amount, the amount itself is returned rather than 0. For example,
+    ''' With a zero rate or a zero amount, 0 is returned. For example,
     ''' 40 at 22% gives 8.80.
     ''' </summary>
     Public Function calcola_imposta_cassa(ByVal impCassa As Double, ByVal percIvaCassa As Double) As Double
@@ -2161,7 +2162,7 @@ Module function_dll
                 imposta = Math.Round(imposta, 2, MidpointRounding.AwayFromZero)
                 ritorno = imposta
             Else
-                ritorno = impCassa
+                ritorno = 0
             End If
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, "DrateZo")
@@ -2203,6 +2204,7 @@ Module function_dll
                                     ByRef objlistRigheDoc As List(Of model_righeDocumenti),
                                     ByRef objlistRighePag As List(Of model_pagamenti)) As Boolean
         importa_xml = False
+        Dim filecorpo As System.IO.FileStream = Nothing
         Try
             Dim importoritenuta As Double = 0
             Dim doc As New XmlDocument
@@ -2210,7 +2212,7 @@ Module function_dll
             ' fetched while loading.
             doc.XmlResolver = Nothing
 
-            Dim filecorpo As New System.IO.FileStream(filexml, IO.FileMode.Open)
+            filecorpo = New System.IO.FileStream(filexml, IO.FileMode.Open)
             doc.Load(filecorpo)
             Dim rootNode As XmlElement
             rootNode = doc.DocumentElement
@@ -2607,8 +2609,8 @@ Module function_dll
 
             testata.ritenuta_enasarco = ritenutaimporto
             If Not ritenutaimporto = 0 Then
-                ' When the cassa VAT rate is 0, calcola_imposta_cassa returns its first argument,
-                ' so imposta_cassa equals the contribution itself and is added to totale_iva.
+                ' When the cassa VAT rate is 0, calcola_imposta_cassa returns 0, so no VAT on
+                ' the contribution is added to totale_iva.
                 imposta_cassa = calcola_imposta_cassa(ritenutaimporto, testata.percentuale_iva_cassa)
             End If
             testata.totaleIvacassa = imposta_cassa
@@ -2664,6 +2666,7 @@ Module function_dll
             objlistRighePag = listapagamenti
             importa_xml = True
         Catch ex As Exception
+            If filecorpo IsNot Nothing Then filecorpo.Close()
             MsgBox(ex.Message, MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, "DrateZo")
         End Try
 
