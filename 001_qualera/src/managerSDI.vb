@@ -69,11 +69,15 @@ Public Class managerSDI
             ' so only a generic message can be shown.
             If Not IsNothing(wEx.Response) Then
 
-                Dim errorText = New StreamReader(wEx.Response.GetResponseStream()).ReadToEnd()
-                jsonRead = JsonConvert.DeserializeObject(Of Dictionary(Of String, Object))(errorText)
-                If jsonRead("error_description") <> "" Then
-                    MsgBox(jsonRead("error_description"), vbCritical, "DrateZo")
-                End If
+                Try
+                    Dim errorText = New StreamReader(wEx.Response.GetResponseStream()).ReadToEnd()
+                    jsonRead = JsonConvert.DeserializeObject(Of Dictionary(Of String, Object))(errorText)
+                    If jsonRead("error_description") <> "" Then
+                        MsgBox(jsonRead("error_description"), vbCritical, "DrateZo")
+                    End If
+                Catch
+                    MsgBox("Errore server portale", vbCritical, "DrateZo")
+                End Try
                 responseExtended.NumeroToken = ""
             Else
                 MsgBox("Errore server portale", vbCritical, "DrateZo")
@@ -83,6 +87,8 @@ Public Class managerSDI
         Catch ex As Exception
             MsgBox(ex.Message, vbCritical, "DrateZo")
             responseExtended.NumeroToken = ""
+        Finally
+            If response IsNot Nothing Then response.Close()
         End Try
 
         Return responseExtended
@@ -95,11 +101,11 @@ Public Class managerSDI
     Public Function RefreshAutentificazione(ByVal token As String) As autetinfication
         Dim responseExtended As New autetinfication
         Dim jsonRead = Nothing
-
+        Dim response As Net.HttpWebResponse = Nothing
 
         Try
             Dim url As String = "https://auth.fatturazioneelettronica.aruba.it/auth/signin"
-            Dim datiPost As String = "grant_type=refresh_token&refresh_token=" & token
+            Dim datiPost As String = "grant_type=refresh_token&refresh_token=" & Uri.EscapeDataString(If(token, ""))
 
             Dim request As Net.HttpWebRequest = Net.WebRequest.Create(url)
 
@@ -114,7 +120,7 @@ Public Class managerSDI
             postReqStream.Write(byteData, 0, byteData.Length)
             postReqStream.Close()
 
-            Dim response As Net.HttpWebResponse = request.GetResponse()
+            response = request.GetResponse()
 
             If response.StatusCode = HttpStatusCode.OK Then
                 Dim reader As New IO.StreamReader(response.GetResponseStream())
@@ -135,11 +141,15 @@ Public Class managerSDI
         Catch wEx As Net.WebException
 
             If Not IsNothing(wEx.Response) Then
-                Dim errorText = New StreamReader(wEx.Response.GetResponseStream()).ReadToEnd()
-                jsonRead = JsonConvert.DeserializeObject(Of Dictionary(Of String, Object))(errorText)
-                If jsonRead("error_description") <> "" Then
-                    MsgBox(jsonRead("error_description"), vbCritical, "DrateZo")
-                End If
+                Try
+                    Dim errorText = New StreamReader(wEx.Response.GetResponseStream()).ReadToEnd()
+                    jsonRead = JsonConvert.DeserializeObject(Of Dictionary(Of String, Object))(errorText)
+                    If jsonRead("error_description") <> "" Then
+                        MsgBox(jsonRead("error_description"), vbCritical, "DrateZo")
+                    End If
+                Catch
+                    MsgBox("Errore server portale", vbCritical, "DrateZo")
+                End Try
                 responseExtended.NumeroToken = ""
             Else
                 MsgBox("Errore server portale", vbCritical, "DrateZo")
@@ -149,6 +159,8 @@ Public Class managerSDI
         Catch ex As Exception
             MsgBox(ex.Message, vbCritical, "DrateZo")
             responseExtended.NumeroToken = ""
+        Finally
+            If response IsNot Nothing Then response.Close()
         End Try
 
         Return responseExtended
@@ -163,7 +175,7 @@ Public Class managerSDI
         Dim result As String
         Dim uri As String
         Dim request As HttpWebRequest
-        Dim response As HttpWebResponse
+        Dim response As HttpWebResponse = Nothing
         Dim reader As StreamReader
         Dim datapart As Stream
         Dim dataStringa As String
@@ -230,6 +242,8 @@ Public Class managerSDI
             response.Close()
         Catch ex As Exception
             MsgBox(ex.Message, vbCritical, "DrateZo")
+        Finally
+            If response IsNot Nothing Then response.Close()
         End Try
 
         Return listaFatture
@@ -313,7 +327,7 @@ Public Class managerSDI
         Dim id As String
         Dim uri As String
         Dim request As HttpWebRequest
-        Dim response As HttpWebResponse
+        Dim response As HttpWebResponse = Nothing
         Dim reader As StreamReader
         Dim datapart As Stream
         Dim dataStringa As String
@@ -395,6 +409,8 @@ Public Class managerSDI
         Catch ex As Exception
             MsgBox(ex.Message, vbCritical, "Errore")
             result = False
+        Finally
+            If response IsNot Nothing Then response.Close()
         End Try
         result = result
         Return result
@@ -410,7 +426,7 @@ Public Class managerSDI
         Dim result As String
         Dim uri As String
         Dim request As HttpWebRequest
-        Dim response As HttpWebResponse
+        Dim response As HttpWebResponse = Nothing
         Dim reader As StreamReader
         Dim datapart As Stream
         Dim dataStringa As String
@@ -439,6 +455,8 @@ Public Class managerSDI
 
         Catch ex As Exception
             MsgBox(ex.Message, vbCritical, "DrateZo")
+        Finally
+            If response IsNot Nothing Then response.Close()
         End Try
     End Function
 
@@ -513,7 +531,6 @@ Public Class managerSDI
                 System.IO.File.Delete(pathFile)
             End If
 
-            result = False
         Catch ex As Exception
             errorDescription = ex.Message
             errorCode = ""
@@ -593,6 +610,8 @@ Public Class managerSDI
         Dim datapart As Stream = response.GetResponseStream()
         Dim reader As StreamReader = New StreamReader(datapart, System.Text.Encoding.GetEncoding("utf-8"))
         Dim result2 As String = reader.ReadToEnd()
+        reader.Close()
+        response.Close()
         Dim dataStringa As String = result2
         objects = JObject.Parse(dataStringa)
         MsgBox(objects.SelectToken("usageStatus.usedSpaceKB"))
