@@ -77,6 +77,7 @@ Partial Public Class manager_bancadati
         ' Lists every unit of measure. The result is Nothing on a closed connection or on error,
         ' and an empty list when the table is empty.
         Dim lista_um As List(Of model_um) = Nothing
+        Dim dataReader As OleDbDataReader = Nothing
         Try
             If objcn.State = ConnectionState.Open Then
                 ' There is no ORDER BY, so rows come back in whatever order the database yields.
@@ -87,7 +88,7 @@ Partial Public Class manager_bancadati
                     If Not IsNothing(objTr) Then .Transaction = objTr
                     .Connection = objcn
                 End With
-                Dim dataReader As OleDbDataReader = objCmd.ExecuteReader()
+                dataReader = objCmd.ExecuteReader()
                 objCmd = Nothing
                 lista_um = New List(Of model_um)
                 If dataReader.HasRows = True Then
@@ -115,6 +116,7 @@ Partial Public Class manager_bancadati
                 function_dll.msg_Errore_connesione_database()
             End If
         Catch ex As Exception
+            If dataReader IsNot Nothing AndAlso Not dataReader.IsClosed Then dataReader.Close()
             MsgBox(ex.Message & " - elenco_record_tabella_um", MsgBoxStyle.Critical, "DrateZo")
             lista_um = Nothing
         End Try
@@ -124,6 +126,7 @@ Partial Public Class manager_bancadati
     Public Function dettagli_record_tabella_um(obj As model_um) As model_um
         ' Looks up one unit of measure by the id_um of obj. The other fields of obj are not read.
         Dim obj_um As model_um = Nothing
+        Dim dataReader As OleDbDataReader = Nothing
         Try
             If objcn.State = ConnectionState.Open Then
                 Dim SQL As String = "SELECT id_um,descrizione_um,pred FROM unita_misura  WHERE id_um=@id_um"
@@ -131,7 +134,7 @@ Partial Public Class manager_bancadati
                 aggiungi_parametro(objCmd, "@id_um", OleDbType.Integer, obj.id_um)
                 objCmd.Connection = objcn
                 If Not IsNothing(objTr) Then objCmd.Transaction = objTr
-                Dim dataReader As OleDbDataReader = objCmd.ExecuteReader()
+                dataReader = objCmd.ExecuteReader()
                 objCmd = Nothing
                 ' Only the first matching row is read. When the id is not found, Nothing is
                 ' returned rather than an empty model.
@@ -150,6 +153,7 @@ Partial Public Class manager_bancadati
                 function_dll.msg_Errore_connesione_database()
             End If
         Catch ex As Exception
+            If dataReader IsNot Nothing AndAlso Not dataReader.IsClosed Then dataReader.Close()
             MsgBox(ex.Message & " - dettagli_record_tabella_um", MsgBoxStyle.Critical, "DrateZo")
             obj_um = Nothing
         End Try
@@ -159,6 +163,7 @@ Partial Public Class manager_bancadati
     Public Function dettagli_record_tabella_um_predefinito() As model_um
         ' Returns the unit of measure flagged pred, or a blank model_um when none is flagged.
         Dim obj_um As model_um = Nothing
+        Dim dataReader As OleDbDataReader = Nothing
         Try
             If objcn.State = ConnectionState.Open Then
                 ' There is no ORDER BY. If several rows have pred set, whichever row the database
@@ -168,7 +173,7 @@ Partial Public Class manager_bancadati
                 aggiungi_parametro(objCmd, "@pred", OleDbType.Boolean, True)
                 objCmd.Connection = objcn
                 If Not IsNothing(objTr) Then objCmd.Transaction = objTr
-                Dim dataReader As OleDbDataReader = objCmd.ExecuteReader()
+                dataReader = objCmd.ExecuteReader()
                 objCmd = Nothing
                 If dataReader.HasRows = True Then
                     dataReader.Read()
@@ -192,6 +197,7 @@ Partial Public Class manager_bancadati
                 function_dll.msg_Errore_connesione_database()
             End If
         Catch ex As Exception
+            If dataReader IsNot Nothing AndAlso Not dataReader.IsClosed Then dataReader.Close()
             MsgBox(ex.Message & " - dettagli_record_tabella_um_predefinito", MsgBoxStyle.Critical, "DrateZo")
             obj_um = Nothing
         End Try
