@@ -251,6 +251,7 @@ Partial Public Class manager_bancadati
                 myCommand = Nothing
 
                 Dim lista_contatti As New List(Of model_fondiarticoli)
+                Try
                 If myReader.HasRows Then
                     While myReader.Read()
                         Dim risultato As New model_fondiarticoli
@@ -281,7 +282,9 @@ Partial Public Class manager_bancadati
                         risultato = Nothing
                     End While
                 End If
+                Finally
                 myReader.Close()
+                End Try
                 myReader = Nothing
 
                 myReturn = lista_contatti
@@ -311,6 +314,7 @@ Partial Public Class manager_bancadati
                 Dim myReader As OleDbDataReader = myCommand.ExecuteReader()
                 myCommand = Nothing
 
+                Try
                 If myReader.HasRows = True Then
                     ' Only the first row is read, as idfondo_art is expected to identify one
                     ' allowance.
@@ -335,7 +339,9 @@ Partial Public Class manager_bancadati
                     myReturn = risultato
                     risultato = Nothing
                 End If
+                Finally
                 myReader.Close()
+                End Try
                 myReader = Nothing
             Else
                 Call function_dll.msg_Errore_connesione_database()
@@ -486,6 +492,7 @@ Partial Public Class manager_bancadati
                 myCommand = Nothing
 
                 Dim lista_contatti As New List(Of model_contatti)
+                Try
                 If myReader.HasRows Then
                     While myReader.Read()
                         Dim risultato As New model_contatti
@@ -509,7 +516,9 @@ Partial Public Class manager_bancadati
                         risultato = Nothing
                     End While
                 End If
+                Finally
                 myReader.Close()
+                End Try
                 myReader = Nothing
 
                 myReturn = lista_contatti
