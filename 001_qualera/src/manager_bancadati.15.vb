@@ -40,9 +40,9 @@ Partial Public Class manager_bancadati
     ''' </summary>
     Public Function elenco_record_tabella_anagrafica(ByVal obj As model_anagrafica) As List(Of model_anagrafica)
         Dim lista_anagrafiche As List(Of model_anagrafica) = Nothing
+        Dim data_reader As OleDbDataReader = Nothing
         Try
             If objcn.State = Data.ConnectionState.Open Then
-                Dim data_reader As OleDbDataReader
                 Dim cmd As OleDbCommand
                 Dim sql_text As String = "SELECT id_anagrafica,denominazione,codice,indirizzo,cap,citta,prov,partita_iva,codice_fiscale,telefono" &
             ",fax,email,sito_web,cellulare,referente,cliente,fornitore,sconto,fk_listino" &
@@ -159,6 +159,8 @@ Partial Public Class manager_bancadati
                         sql_text &= " AND completa=@completa"
                         aggiungi_parametro(cmd, "@completa", OleDbType.Boolean, True)
                     End If
+                    ' esportato asks for the records still to export, as tipo_anagrafica.daesportare
+                    ' does in ixtelio's list of the same table.
                     If obj.esportato = True Then
                         sql_text &= " AND esportato=@esportato"
                         aggiungi_parametro(cmd, "@esportato", OleDbType.Boolean, False)
@@ -282,6 +284,7 @@ Partial Public Class manager_bancadati
             ' returns Nothing. Callers must check for Nothing before using the list.
             MsgBox(ex.Message + " - elenco_record_tabella_anagrafica", MsgBoxStyle.Critical, "DrateZo")
             lista_anagrafiche = Nothing
+            If data_reader IsNot Nothing AndAlso Not data_reader.IsClosed Then data_reader.Close()
         End Try
         lista_anagrafiche = lista_anagrafiche
         Return lista_anagrafiche
@@ -292,9 +295,9 @@ Partial Public Class manager_bancadati
     ''' </summary>
     Public Function dettagli_record_tabella_anagrafica(ByVal obj As model_anagrafica) As model_anagrafica
         Dim anagrafica As model_anagrafica = Nothing
+        Dim data_reader As OleDbDataReader = Nothing
         Try
             If objcn.State = Data.ConnectionState.Open Then
-                Dim data_reader As OleDbDataReader
                 Dim cmd As OleDbCommand
                 ' The code and the VAT key are read through the aliases cd and fkiv, and the
                 ' mapping below uses those aliases. Renaming them in the SELECT requires
@@ -482,6 +485,7 @@ Partial Public Class manager_bancadati
         Catch ex As Exception
             MsgBox(ex.Message + " - dettagli_record_tabella_anagrafica", MsgBoxStyle.Critical, "DrateZo")
             anagrafica = Nothing
+            If data_reader IsNot Nothing AndAlso Not data_reader.IsClosed Then data_reader.Close()
         End Try
         Return anagrafica
     End Function
