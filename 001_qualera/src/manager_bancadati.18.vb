@@ -135,6 +135,7 @@ Partial Public Class manager_bancadati
                 cmd = Nothing
 
                 Dim lista As New List(Of model_articoli)
+                Try
                 ' No matching rows gives an empty list, not Nothing.
                 If dr.HasRows Then
                     While dr.Read
@@ -263,8 +264,10 @@ Partial Public Class manager_bancadati
                     End While
                 End If
 
+                Finally
                 dr.Close()
                 dr = Nothing
+                End Try
 
                 lista_record = lista
             Else
