@@ -12,6 +12,7 @@ Partial Public Class manager_bancadati
     Function dettagli_record_tabella_articoli(obj As model_articoli) As model_articoli
         dettagli_record_tabella_articoli = Nothing
         Dim model As model_articoli
+        Dim objreader As OleDb.OleDbDataReader = Nothing
 
         Try
 
@@ -147,8 +148,6 @@ Partial Public Class manager_bancadati
                     cmd.Transaction = objTr
 
                 End If
-
-                Dim objreader As OleDb.OleDbDataReader
 
                 'leggo il risultato della query
                 objreader = cmd.ExecuteReader
@@ -305,7 +304,7 @@ Partial Public Class manager_bancadati
                         If IsNumeric(objreader("pz8")) Then
                             .prezzo8 = objreader("pz8")
                         Else
-                            .prezzo9 = 0
+                            .prezzo8 = 0
                         End If
 
                         If IsNumeric(objreader("pz9")) Then
@@ -397,6 +396,7 @@ Partial Public Class manager_bancadati
         Catch ex As Exception
             ' Errors are reported to the user here and the caller only gets Nothing, the same
             ' result as "not found".
+            If objreader IsNot Nothing AndAlso Not objreader.IsClosed Then objreader.Close()
             MsgBox(ex.Message & " - dettagli_record_tabella_articoli", MsgBoxStyle.Critical, "DrateZo")
             dettagli_record_tabella_articoli = Nothing
         End Try
