@@ -29,7 +29,7 @@ Partial Public Class manager_bancadati
                     Exit Function
                 End If
 
-                Dim sql As String = "INSERT INTO banca (id_banca,descrizione_banca,iban,bic) VALUES (@id_banca,@descrizione_banca,@iban,bic)"
+                Dim sql As String = "INSERT INTO banca (id_banca,descrizione_banca,iban,bic) VALUES (@id_banca,@descrizione_banca,@iban,@bic)"
 
                 Dim objcmd As New OleDb.OleDbCommand(sql, objcn)
 
