@@ -157,6 +157,7 @@ Partial Public Class manager_bancadati
     Public Function dettagli_record_tabella_azienda(ByVal obj As model_azienda) As model_azienda
 
         Dim ris As model_azienda = Nothing
+        Dim objDr As OleDbDataReader = Nothing
 
         Try
 
@@ -168,7 +169,7 @@ Partial Public Class manager_bancadati
 
                 If IsNothing(objTr) = False Then objCmd.Transaction = objTr
 
-                Dim objDr As OleDbDataReader = objCmd.ExecuteReader
+                objDr = objCmd.ExecuteReader
                 objCmd = Nothing
 
                 If objDr.HasRows = True Then
@@ -307,6 +308,7 @@ Partial Public Class manager_bancadati
             ' ris is assigned only after the whole With block completes, so a failure never
             ' returns a half-filled record. The logo file may still have been written before the
             ' failure.
+            If IsNothing(objDr) = False Then objDr.Close()
             MsgBox(ex.Message & " - dettagli_record", MsgBoxStyle.Critical, "Errore dettagli record Azienda")
         End Try
 
@@ -329,6 +331,7 @@ Partial Public Class manager_bancadati
                 Dim objcn1 As New OleDbConnection
                 objcn1.ConnectionString = stringa_di_connesione
                 objcn1.Open()
+                objcn1.Close()
 
                 Dim objCmd = New OleDbCommand(SQLSTRING, objcn)
 
@@ -528,13 +531,13 @@ Partial Public Class manager_bancadati
                         If obj.vocichefiniscono = True Then aggiungi_parametro(objCmd, "@cap", OleDbType.VarChar, "%" & obj.cap)
                     End If
                     If obj.citta <> "" Then
-                        stringsql = stringsql & " WHERE citta LIKE @citta"
+                        stringsql = stringsql & If(stringsql.Contains(" WHERE "), " AND", " WHERE") & " citta LIKE @citta"
                         If obj.vocicheiniziano = True Then aggiungi_parametro(objCmd, "@citta", OleDbType.VarChar, obj.citta & "%")
                         If obj.vocichecontengono = True Then aggiungi_parametro(objCmd, "@citta", OleDbType.VarChar, "%" & obj.citta & "%")
                         If obj.vocichefiniscono = True Then aggiungi_parametro(objCmd, "@citta", OleDbType.VarChar, "%" & obj.citta)
                     End If
                     If obj.prov <> "" Then
-                        stringsql = stringsql & " WHERE prov LIKE @prov"
+                        stringsql = stringsql & If(stringsql.Contains(" WHERE "), " AND", " WHERE") & " prov LIKE @prov"
                         If obj.vocicheiniziano = True Then aggiungi_parametro(objCmd, "@prov", OleDbType.VarChar, obj.prov & "%")
                         If obj.vocichecontengono = True Then aggiungi_parametro(objCmd, "@prov", OleDbType.VarChar, "%" & obj.prov & "%")
                         If obj.vocichefiniscono = True Then aggiungi_parametro(objCmd, "@prov", OleDbType.VarChar, "%" & obj.prov)
