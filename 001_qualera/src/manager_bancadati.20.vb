@@ -408,7 +408,7 @@ Partial Public Class manager_bancadati
                     Return _return
                 End If
 
-                Dim sql As String = "INSERT INTO sottoimballo (id_sottoimballo,fk_idimballo,descrizione_sottoim,qtanetta_sottoim,qtalorda_sottoim) VALUES (@id_sottoimballo,fk_idimballo,descrizione_sottoim,qtanetta_sottoim,qtalorda_sottoim)"
+                Dim sql As String = "INSERT INTO sottoimballo (id_sottoimballo,fk_idimballo,descrizione_sottoim,qtanetta_sottoim,qtalorda_sottoim) VALUES (@id_sottoimballo,@fk_idimballo,@descrizione_sottoim,@qtanetta_sottoim,@qtalorda_sottoim)"
 
                 Dim cmd As New OleDbCommand(sql, objcn)
 
@@ -540,6 +540,7 @@ Partial Public Class manager_bancadati
     Public Function elenco_record_tabella_sotto_imballi(ByVal obj As model_sottoimballi) As List(Of model_sottoimballi)
 
         Dim _return As List(Of model_sottoimballi) = Nothing
+        Dim dataread As OleDbDataReader = Nothing
 
         Try
 
@@ -570,7 +571,7 @@ Partial Public Class manager_bancadati
                 cmd.CommandText = sql
                 If Not IsNothing(objTr) Then cmd.Transaction = objTr
                 cmd.Connection = objcn
-                Dim dataread As OleDbDataReader = cmd.ExecuteReader()
+                dataread = cmd.ExecuteReader()
                 cmd = Nothing
 
                 listaoggetti = New List(Of model_sottoimballi)
@@ -610,6 +611,7 @@ Partial Public Class manager_bancadati
             End If
 
         Catch ex As Exception
+            If Not IsNothing(dataread) Then dataread.Close()
             MsgBox(ex.Message & " - elenco_record_tabella_sotto_imballi", MsgBoxStyle.Critical, "DrateZo")
             _return = Nothing
         End Try
@@ -625,6 +627,7 @@ Partial Public Class manager_bancadati
     Public Function dettagli_record_tabella_sotto_imballi(ByVal obj As model_sottoimballi) As model_sottoimballi
 
         Dim _return As model_sottoimballi = Nothing
+        Dim dataread As OleDbDataReader = Nothing
 
         Try
 
@@ -638,7 +641,7 @@ Partial Public Class manager_bancadati
                 cmd.Connection = objcn
 
                 If Not IsNothing(objTr) Then cmd.Transaction = objTr
-                Dim dataread As OleDbDataReader = cmd.ExecuteReader()
+                dataread = cmd.ExecuteReader()
                 cmd = Nothing
 
                 ' Only the first row is used, because id_sottoimballo selects a single row.
@@ -678,6 +681,7 @@ Partial Public Class manager_bancadati
             End If
 
         Catch ex As Exception
+            If Not IsNothing(dataread) Then dataread.Close()
             MsgBox(ex.Message & " - dettagli_record_tabella_sotto_imballi", MsgBoxStyle.Critical, "DrateZo")
             _return = Nothing
         End Try
