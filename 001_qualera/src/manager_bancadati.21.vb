@@ -123,6 +123,7 @@ Partial Public Class manager_bancadati
 		' Returns Nothing when the connection is closed or a query fails, and an empty list when
 		' no tank matches.
 		Dim valore_di_ritorno As List(Of model_recipienti) = Nothing
+		Dim dr As Data.OleDb.OleDbDataReader = Nothing
 		Try
 			If Me.objcn.State = ConnectionState.Open Then
 				' The LEFT JOINs keep tanks that have no unit or warehouse, and then dsum and
@@ -147,7 +148,7 @@ Partial Public Class manager_bancadati
 				' The connection is set only after the text and transaction, because the command
 				' was built empty.
 				cmd.Connection = Me.objcn
-				Dim dr As Data.OleDb.OleDbDataReader = cmd.ExecuteReader
+				dr = cmd.ExecuteReader
 				cmd = Nothing
 				Dim lista As New List(Of model_recipienti)
 				If dr.HasRows Then
@@ -188,6 +189,7 @@ Partial Public Class manager_bancadati
 				function_dll.msg_Errore_connesione_database()
 			End If
 		Catch ex As Exception
+			If dr IsNot Nothing Then dr.Close()
 			MsgBox(ex.Message & " - elenco_record_tabella_recipienti", MsgBoxStyle.Critical, "DrateZo")
 			valore_di_ritorno = Nothing
 		End Try
@@ -199,6 +201,7 @@ Partial Public Class manager_bancadati
 	''' </summary>
 	Public Function dettagli_record_tabella_recipienti(ByVal obj As model_recipienti) As model_recipienti
 		Dim valore_di_ritorno As model_recipienti = Nothing
+		Dim dr As Data.OleDb.OleDbDataReader = Nothing
 		Try
 			If Me.objcn.State = ConnectionState.Open Then
 				Dim sql As String = "SELECT idrecipiente,dataregistrazione,fkmagazzino,magazzini.descrizione_magazzino AS dsmag,codice,capacita,affitto,cfpiloc,datafinecontratto,espsian,fkregistro,posizione,fkums,idltrec1,nascrec,unita_misura.descrizione_um AS dsum FROM (recipienti " & _
@@ -208,7 +211,7 @@ Partial Public Class manager_bancadati
 				cmd.CommandText = sql
 				cmd.Connection = Me.objcn
 				If IsNothing(objTr) = False Then cmd.Transaction = objTr
-				Dim dr As Data.OleDb.OleDbDataReader = cmd.ExecuteReader
+				dr = cmd.ExecuteReader
 				cmd = Nothing
 				' Only the first row is read. idrecipiente is the lookup key, and any further rows
 				' are ignored.
@@ -249,6 +252,7 @@ Partial Public Class manager_bancadati
 				function_dll.msg_Errore_connesione_database()
 			End If
 		Catch ex As Exception
+			If dr IsNot Nothing Then dr.Close()
 			MsgBox(ex.Message & " - dettagli_record_tabella_recipienti", MsgBoxStyle.Critical, "DrateZo")
 			valore_di_ritorno = Nothing
 		End Try
