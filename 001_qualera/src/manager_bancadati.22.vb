@@ -9,6 +9,7 @@ Partial Public Class manager_bancadati
     ''' </summary>
     Public Function elenco_record_tabella_lotti(ByVal obj As model_lotti) As List(Of model_lotti)
         Dim elenco As List(Of model_lotti) = Nothing
+        Dim rd As OleDb.OleDbDataReader = Nothing
         Try
             If objcn.State = ConnectionState.Open Then
                 ' The LEFT JOINs keep a lot even when its product, supplier, cultivar, plot,
@@ -30,7 +31,7 @@ Partial Public Class manager_bancadati
                 ' the command is enlisted in it, so objTr must be set whenever it exists.
                 If Not IsNothing(objTr) Then cmd.Transaction = objTr
                 cmd.Connection = objcn
-                Dim rd As OleDb.OleDbDataReader = cmd.ExecuteReader
+                rd = cmd.ExecuteReader
                 cmd = Nothing
                 elenco = New List(Of model_lotti)
                 If rd.HasRows Then
@@ -93,6 +94,7 @@ Partial Public Class manager_bancadati
             End If
             Return elenco
         Catch ex As Exception
+            If Not IsNothing(rd) AndAlso Not rd.IsClosed Then rd.Close()
             MsgBox(ex.Message & " - elenco_record_tabella_lotti", MsgBoxStyle.Critical, "DrateZo")
             Return Nothing
         End Try
@@ -104,6 +106,7 @@ Partial Public Class manager_bancadati
     ''' </summary>
     Public Function dettagli_record_tabella_lotti(ByVal obj As model_lotti) As model_lotti
         Dim dettagli_lotti As model_lotti = Nothing
+        Dim rd As OleDb.OleDbDataReader = Nothing
         Try
             If objcn.State = ConnectionState.Open Then
                 Dim query_Str As String = "SELECT idlotto,codice_lotto,data_creazione,fk_articolo,articoli.descrizione AS ds_prod,articoli.fkcultivar AS fkcult,lotti.fk_anagrafica AS fkanag,anagrafica.denominazione AS dn_anag,anno,dtscad,annata1,fkumsl,cultivar.descrizione_cultivar AS dscult,fkfondo_1,fondi.descrizione_fondo AS dsfnd,fondi.particella AS part,dtdoclt,ndoclt,fkrc,fkmg,magazzini.descrizione_magazzino AS dsmag,recipienti.codice AS cdrc,unita_misura.descrizione_um AS dsum FROM (((((( lotti  LEFT JOIN articoli ON lotti.fk_articolo=articoli.id_prodotto) LEFT JOIN anagrafica ON lotti.fk_anagrafica=anagrafica.id_anagrafica) LEFT JOIN cultivar ON cultivar.id_cultivar=articoli.fkcultivar) LEFT JOIN fondi  ON lotti.fkfondo_1=fondi.id_terreno) LEFT JOIN magazzini  ON lotti.fkmg=magazzini.id_magazzino) LEFT JOIN recipienti  ON lotti.fkrc=recipienti.idrecipiente) LEFT JOIN unita_misura ON unita_misura.id_um=lotti.fkumsl WHERE idlotto=@idlotto"
@@ -112,7 +115,7 @@ Partial Public Class manager_bancadati
                 cmd.CommandText = query_Str ' Select
                 cmd.Connection = objcn
                 If Not IsNothing(objTr) Then cmd.Transaction = objTr
-                Dim rd As OleDb.OleDbDataReader = cmd.ExecuteReader
+                rd = cmd.ExecuteReader
                 cmd = Nothing
                 If rd.HasRows Then
                     Dim temp As model_lotti
@@ -189,6 +192,7 @@ Partial Public Class manager_bancadati
             End If
             Return dettagli_lotti
         Catch ex As Exception
+            If Not IsNothing(rd) AndAlso Not rd.IsClosed Then rd.Close()
             MsgBox(ex.Message & " - dettagli_record_tabella_lotti", MsgBoxStyle.Critical, "DrateZo")
             Return Nothing
         End Try
