@@ -15,7 +15,7 @@ Partial Public Class manager_bancadati
     Public Function elenco_record_tabella_tipodocumento() As List(Of model_tipodocumento)
         Dim dbct As OleDbCommand
         Dim query As String
-        Dim dbr As OleDbDataReader
+        Dim dbr As OleDbDataReader = Nothing
         Dim lista As New List(Of model_tipodocumento)
         Dim tmp As model_tipodocumento
         Try
@@ -103,6 +103,7 @@ Partial Public Class manager_bancadati
         Catch ex As Exception
             ' The method name is appended to the message so the user can tell which query failed.
             MsgBox(ex.Message & " - elenco_record_tabella_tipodocumento", MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, "DrateZo")
+            If IsNothing(dbr) = False Then dbr.Close()
             elenco_record_tabella_tipodocumento = Nothing
         End Try
         Return elenco_record_tabella_tipodocumento
@@ -115,7 +116,7 @@ Partial Public Class manager_bancadati
     Public Function dettagli_record_tabella_tipodocumento(obj As model_tipodocumento) As model_tipodocumento
         Dim dbct As OleDbCommand
         Dim query As String
-        Dim dbr As OleDbDataReader
+        Dim dbr As OleDbDataReader = Nothing
         Dim ogg As model_tipodocumento
         Try
 
@@ -188,6 +189,7 @@ Partial Public Class manager_bancadati
             End If
         Catch ex As Exception
             MsgBox(ex.Message & " - dettagli_record_tabella_tipodocumento", MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, "DrateZo")
+            If IsNothing(dbr) = False Then dbr.Close()
             dettagli_record_tabella_tipodocumento = Nothing
         End Try
         dettagli_record_tabella_tipodocumento = dettagli_record_tabella_tipodocumento
@@ -201,7 +203,7 @@ Partial Public Class manager_bancadati
     Public Function dettagli_record_tabella_tipodocumentoCodiceFatturaElettronica(obj As model_tipodocumento) As model_tipodocumento
         Dim dbct As OleDbCommand
         Dim query As String
-        Dim dbr As OleDbDataReader
+        Dim dbr As OleDbDataReader = Nothing
         Dim ogg As model_tipodocumento
         Try
 
@@ -280,6 +282,7 @@ Partial Public Class manager_bancadati
             End If
         Catch ex As Exception
             MsgBox(ex.Message & " - dettagli_record_tabella_tipodocumentoCodiceFatturaElettronica", MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, "DrateZo")
+            If IsNothing(dbr) = False Then dbr.Close()
             dettagli_record_tabella_tipodocumentoCodiceFatturaElettronica = Nothing
         End Try
         dettagli_record_tabella_tipodocumentoCodiceFatturaElettronica = dettagli_record_tabella_tipodocumentoCodiceFatturaElettronica
