@@ -68,6 +68,7 @@ Partial Public Class manager_bancadati
                 cmd = Nothing
 
                 Dim lista_result As New List(Of modelnomeclatore_magazzino)
+                Try
                 If dr.HasRows Then
                     Do While dr.Read
                         Dim item As New modelnomeclatore_magazzino
@@ -124,7 +125,9 @@ Partial Public Class manager_bancadati
                         item = Nothing
                     Loop
                 End If
-                dr.Close()
+                Finally
+                    dr.Close()
+                End Try
                 dr = Nothing
 
                 ' An empty table gives an empty list, while a closed connection or an error gives
@@ -196,6 +199,7 @@ Partial Public Class manager_bancadati
                 Dim dr As OleDbDataReader = cmd.ExecuteReader
                 cmd = Nothing
 
+                Try
                 If (dr.HasRows) Then
                     dr.Read()
                     Dim item As New modelnomeclatore_magazzino
@@ -240,7 +244,9 @@ Partial Public Class manager_bancadati
                     res = item
                     item = Nothing
                 End If
-                dr.Close()
+                Finally
+                    dr.Close()
+                End Try
                 dr = Nothing
             Else
                 msg_Errore_connesione_database()
@@ -405,6 +411,7 @@ Partial Public Class manager_bancadati
                 Dim dr As OleDbDataReader = cmd.ExecuteReader
                 cmd = Nothing
                 Dim lista_result As New List(Of model_testataopportunita)
+                Try
                 If dr.HasRows Then
                     Do While dr.Read
                         Dim item As New model_testataopportunita
@@ -421,7 +428,9 @@ Partial Public Class manager_bancadati
                         item = Nothing
                     Loop
                 End If
-                dr.Close()
+                Finally
+                    dr.Close()
+                End Try
                 dr = Nothing
                 res = lista_result
             Else
@@ -455,6 +464,7 @@ Partial Public Class manager_bancadati
 
                 ' Only the first matching row is read; id and year are expected to identify a
                 ' single header.
+                Try
                 If (dr.HasRows) Then
                     dr.Read()
                     Dim item As New model_testataopportunita
@@ -468,7 +478,9 @@ Partial Public Class manager_bancadati
                     res = item
                     item = Nothing
                 End If
-                dr.Close()
+                Finally
+                    dr.Close()
+                End Try
                 dr = Nothing
             Else
                 msg_Errore_connesione_database()
