@@ -79,6 +79,7 @@ Partial Public Class manager_bancadati
     ''' </summary>
     Public Function elenco_record_tabella_righeopportunita(obj As model_righeopportunita) As List(Of model_righeopportunita)
         elenco_record_tabella_righeopportunita = Nothing
+        Dim objdr As OleDbDataReader = Nothing
         Try
             If objcn.State = ConnectionState.Open Then
                 ' The LEFT JOINs keep lines whose article or cultivar is missing. Their fields
@@ -97,7 +98,7 @@ Partial Public Class manager_bancadati
                 objcmd.CommandText = query
                 If Not IsNothing(objTr) Then objcmd.Transaction = objTr
                 objcmd.Connection = objcn
-                Dim objdr As OleDbDataReader = objcmd.ExecuteReader
+                objdr = objcmd.ExecuteReader
                 objcmd = Nothing
                 Dim l As New List(Of model_righeopportunita)
                 ' No rows gives an empty list. Nothing is returned only on an error or a closed
@@ -156,6 +157,7 @@ Partial Public Class manager_bancadati
                 msg_Errore_connesione_database()
             End If
         Catch ex As Exception
+            If objdr IsNot Nothing Then objdr.Close()
             MsgBox(ex.Message & " - elenco_record_tabella_righeopportunita", MsgBoxStyle.Critical, "DrateZo")
             elenco_record_tabella_righeopportunita = Nothing
         End Try
@@ -166,6 +168,7 @@ Partial Public Class manager_bancadati
     ''' </summary>
     Public Function dettagli_record_tabella_righeopportunita(ByVal obj As model_righeopportunita) As model_righeopportunita
         dettagli_record_tabella_righeopportunita = Nothing
+        Dim objdr As OleDbDataReader = Nothing
         Try
             If objcn.State = ConnectionState.Open Then
                 ' Unlike the list, this query has no cultivar join or article code.
@@ -177,7 +180,7 @@ Partial Public Class manager_bancadati
                 objcmd.CommandText = query
                 objcmd.Connection = objcn
                 If Not IsNothing(objTr) Then objcmd.Transaction = objTr
-                Dim objdr As OleDbDataReader = objcmd.ExecuteReader
+                objdr = objcmd.ExecuteReader
                 objcmd = Nothing
                 ' No matching row returns Nothing. The offer-price and default-transport lookups
                 ' return an empty model instead.
@@ -222,6 +225,7 @@ Partial Public Class manager_bancadati
                 msg_Errore_connesione_database()
             End If
         Catch ex As Exception
+            If objdr IsNot Nothing Then objdr.Close()
             MsgBox(ex.Message & " - dettagli_record_tabella_righeopportunita", MsgBoxStyle.Critical, "DrateZo")
             dettagli_record_tabella_righeopportunita = Nothing
         End Try
@@ -233,13 +237,14 @@ Partial Public Class manager_bancadati
     ''' </summary>
     Public Function dettagli_record_tabella_righeopportunita_prezzo_in_offerta(ByVal datadoc As Date, ByVal idart As Integer, ByVal colore As String, ByVal taglia As String) As model_righeopportunita
         dettagli_record_tabella_righeopportunita_prezzo_in_offerta = Nothing
+        Dim objdr As OleDbDataReader = Nothing
         Try
             If objcn.State = ConnectionState.Open Then
                 ' Access date literals between # are read month-first, so the date is formatted
                 ' MM/dd/yyyy whatever the PC's regional settings. The offer applies when dal_op <=
                 ' date <= al_op, both ends included. The join matches header and line on both id
                 ' and year.
-                Dim query As String = "SELECT prezzorg,ivtrg,pzacqrg FROM righe_opportunita  INNER JOIN testata_opportunita ON testata_opportunita.idtest_op=righe_opportunita.fktestatarg AND testata_opportunita.anno_op=righe_opportunita.annorg WHERE dal_op<=#" & datadoc.ToString("MM/dd/yyyy") & "# AND al_op>=#" & datadoc.ToString("MM/dd/yyyy") & "# AND righe_opportunita.fkartrg=" & idart & ""
+                Dim query As String = "SELECT prezzorg,ivtrg,pzacqrg FROM righe_opportunita  INNER JOIN testata_opportunita ON testata_opportunita.idtest_op=righe_opportunita.fktestatarg AND testata_opportunita.anno_op=righe_opportunita.annorg WHERE dal_op<=#" & datadoc.ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) & "# AND al_op>=#" & datadoc.ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) & "# AND righe_opportunita.fkartrg=" & idart & ""
                 Dim objcmd As New OleDbCommand
                 ' With an empty colour, neither colour nor size is filtered, and any line of the
                 ' article in a valid offer can match. A size is only checked together with a
@@ -254,7 +259,7 @@ Partial Public Class manager_bancadati
                 objcmd.CommandText = query
                 objcmd.Connection = objcn
                 If Not IsNothing(objTr) Then objcmd.Transaction = objTr
-                Dim objdr As OleDbDataReader = objcmd.ExecuteReader
+                objdr = objcmd.ExecuteReader
                 objcmd = Nothing
                 ' When no offer is valid on that date, an empty model is returned, not Nothing.
                 ' Nothing means an error or a closed connection.
@@ -285,6 +290,7 @@ Partial Public Class manager_bancadati
                 msg_Errore_connesione_database()
             End If
         Catch ex As Exception
+            If objdr IsNot Nothing Then objdr.Close()
             MsgBox(ex.Message & " - dettagli_record_tabella_righeopportunita_prezzo_in_offerta", MsgBoxStyle.Critical, "DrateZo")
             dettagli_record_tabella_righeopportunita_prezzo_in_offerta = Nothing
         End Try
@@ -378,6 +384,7 @@ Partial Public Class manager_bancadati
     End Function
     Public Function elenco_record_tabella_trasporto() As List(Of model_trasporto)
         elenco_record_tabella_trasporto = Nothing
+        Dim objdr As OleDbDataReader = Nothing
         Try
             If objcn.State = ConnectionState.Open Then
                 ' With no ORDER BY, the list comes back in whatever order the database returns it.
@@ -386,7 +393,7 @@ Partial Public Class manager_bancadati
                 objcmd.CommandText = query
                 If Not IsNothing(objTr) Then objcmd.Transaction = objTr
                 objcmd.Connection = objcn
-                Dim objdr As OleDbDataReader = objcmd.ExecuteReader
+                objdr = objcmd.ExecuteReader
                 objcmd = Nothing
                 Dim l As New List(Of model_trasporto)
                 If objdr.HasRows Then
@@ -408,6 +415,7 @@ Partial Public Class manager_bancadati
                 msg_Errore_connesione_database()
             End If
         Catch ex As Exception
+            If objdr IsNot Nothing Then objdr.Close()
             MsgBox(ex.Message & " - elenco_record_tabella_trasporto", MsgBoxStyle.Critical, "DrateZo")
             elenco_record_tabella_trasporto = Nothing
         End Try
@@ -415,6 +423,7 @@ Partial Public Class manager_bancadati
     End Function
     Public Function dettagli_record_tabella_trasporto(ByVal obj As model_trasporto) As model_trasporto
         dettagli_record_tabella_trasporto = Nothing
+        Dim objdr As OleDbDataReader = Nothing
         Try
             If objcn.State = ConnectionState.Open Then
                 Dim query As String = "SELECT id_trasporto,descrizione_trasporto,ppred FROM trasporti  WHERE id_trasporto=@id_trasporto"
@@ -422,7 +431,7 @@ Partial Public Class manager_bancadati
                 aggiungi_parametro(cmd, "@id_trasporto", OleDbType.Integer, obj.id_trasporto)
                 cmd.Connection = objcn
                 If Not IsNothing(objTr) Then cmd.Transaction = objTr
-                Dim objdr As OleDbDataReader = cmd.ExecuteReader
+                objdr = cmd.ExecuteReader
                 cmd = Nothing
                 ' An unknown id returns Nothing.
                 If objdr.HasRows Then
@@ -442,6 +451,7 @@ Partial Public Class manager_bancadati
                 msg_Errore_connesione_database()
             End If
         Catch ex As Exception
+            If objdr IsNot Nothing Then objdr.Close()
             MsgBox(ex.Message & " - dettagli_record_tabella_trasporto", MsgBoxStyle.Critical, "DrateZo")
             dettagli_record_tabella_trasporto = Nothing
         End Try
@@ -454,6 +464,7 @@ Partial Public Class manager_bancadati
     ''' </summary>
     Public Function dettagli_record_tabella_trasporto_predefinito(ByVal obj As model_trasporto) As model_trasporto
         dettagli_record_tabella_trasporto_predefinito = Nothing
+        Dim objdr As OleDbDataReader = Nothing
         Try
             If objcn.State = ConnectionState.Open Then
                 ' With no ORDER BY, if several rows have ppred set, the first one returned is
@@ -463,7 +474,7 @@ Partial Public Class manager_bancadati
                 aggiungi_parametro(cmd, "@ppred", OleDbType.Boolean, True)
                 cmd.Connection = objcn
                 If Not IsNothing(objTr) Then cmd.Transaction = objTr
-                Dim objdr As OleDbDataReader = cmd.ExecuteReader
+                objdr = cmd.ExecuteReader
                 cmd = Nothing
                 If objdr.HasRows Then
                     objdr.Read()
@@ -488,6 +499,7 @@ Partial Public Class manager_bancadati
                 msg_Errore_connesione_database()
             End If
         Catch ex As Exception
+            If objdr IsNot Nothing Then objdr.Close()
             MsgBox(ex.Message & " - dettagli_record_tabella_trasporto_predefinito", MsgBoxStyle.Critical, "DrateZo")
             dettagli_record_tabella_trasporto_predefinito = Nothing
         End Try
