@@ -113,6 +113,8 @@ Partial Public Class manager_bancadati
                     strSql &= " AND davisionare=@davisionare"
                     aggiungi_parametro(cmd, "@davisionare", OleDbType.Boolean, True)
                 End If
+                ' allega is the document's Evaso flag: the filter's "Da evadere" box
+                ' (viewfiltraDocumenti.chkdaevadere) asks for the headers not yet evaded.
                 If obj.allega = True Then
                     strSql &= " AND allega=@allega"
                     aggiungi_parametro(cmd, "@allega", OleDbType.Boolean, False)
@@ -130,6 +132,7 @@ Partial Public Class manager_bancadati
                 End If
                 cmd.Connection = objcn
                 rec = cmd.ExecuteReader
+                Try
 
                 cmd = Nothing
                 ' Created before the HasRows check, so a query with no matches returns an empty
@@ -357,9 +360,11 @@ Partial Public Class manager_bancadati
                         obj_temp = Nothing
                     Loop
                 End If
+                Finally
                 ' Closing the reader frees the connection for the next command, since an OleDb
                 ' connection allows only one open reader at a time.
                 rec.Close()
+                End Try
                 rec = Nothing
                 risultato = valore_ritorno
             Else
