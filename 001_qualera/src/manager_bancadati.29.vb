@@ -9,6 +9,7 @@ Partial Public Class manager_bancadati
     ''' </summary>
     Public Function dettagli_record_tabella_testataDocumento(obj As model_testata_documento) As model_testata_documento
         dettagli_record_tabella_testataDocumento = Nothing
+        Dim myReader_testata As OleDbDataReader = Nothing
         Try
 
             Dim objCMD As OleDbCommand
@@ -75,7 +76,7 @@ Partial Public Class manager_bancadati
                 ' whose Transaction is not set, so every command here is enlisted in objTr when it
                 ' exists.
                 If Not IsNothing(objTr) Then objCMD.Transaction = objTr
-                Dim myReader_testata As OleDbDataReader = objCMD.ExecuteReader()
+                myReader_testata = objCMD.ExecuteReader()
                 ' Always call Close when done reading.
                 objCMD = Nothing
 
@@ -329,6 +330,7 @@ Partial Public Class manager_bancadati
         Catch ex As Exception
             ' Any exception yields Nothing after the message, the same result as a missing record,
             ' so callers cannot tell the two apart.
+            If myReader_testata IsNot Nothing AndAlso Not myReader_testata.IsClosed Then myReader_testata.Close()
             MsgBox(ex.Message & " - dettagli_record_tabella_testataDocumento", MsgBoxStyle.Critical, "DrateZo")
             dettagli_record_tabella_testataDocumento = Nothing
         End Try
