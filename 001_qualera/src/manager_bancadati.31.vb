@@ -13,6 +13,7 @@ Partial Public Class manager_bancadati
     ''' </summary>
     Public Function elenco_record_tabella_righeDocumento(obj As model_righeDocumenti) As List(Of model_righeDocumenti)
         Dim db_elenco As Collections.Generic.List(Of model_righeDocumenti) = Nothing
+        Dim dr As OleDbDataReader = Nothing
         Try
             If objcn.State = ConnectionState.Open Then
                 Dim str As String
@@ -33,7 +34,7 @@ Partial Public Class manager_bancadati
                 ' otherwise.
                 If Not IsNothing(objTr) Then cmd_select.Transaction = objTr
                 cmd_select.Connection = objcn
-                Dim dr As OleDbDataReader = cmd_select.ExecuteReader()
+                dr = cmd_select.ExecuteReader()
                 cmd_select = Nothing
                 db_elenco = New List(Of model_righeDocumenti)
                 If dr.HasRows Then
@@ -183,6 +184,7 @@ Partial Public Class manager_bancadati
         Catch ex As Exception
             ' On any error the user sees the message with the method name, and the caller receives
             ' Nothing rather than a partial list.
+            If dr IsNot Nothing Then dr.Close()
             MsgBox(ex.Message & " - elenco_record_tabella_righeDocumento", MsgBoxStyle.Critical, "DrateZo")
             Return Nothing
         End Try
@@ -192,6 +194,7 @@ Partial Public Class manager_bancadati
     'metodo per caricare tutti i prezzi legati al cliente e articolo 
     Public Function elenco_record_tabella_righeDocumento_prezzi_associati(obj As model_righeDocumenti) As List(Of model_righeDocumenti)
         Dim db_elenco As Collections.Generic.List(Of model_righeDocumenti) = Nothing
+        Dim dr As OleDbDataReader = Nothing
         Try
             If objcn.State = ConnectionState.Open Then
                 Dim str As String
@@ -210,7 +213,7 @@ Partial Public Class manager_bancadati
                 cmd_select.CommandText = str
                 If Not IsNothing(objTr) Then cmd_select.Transaction = objTr
                 cmd_select.Connection = objcn
-                Dim dr As OleDbDataReader = cmd_select.ExecuteReader()
+                dr = cmd_select.ExecuteReader()
                 cmd_select = Nothing
                 db_elenco = New List(Of model_righeDocumenti)
                 If dr.HasRows Then
@@ -236,6 +239,7 @@ Partial Public Class manager_bancadati
                 msg_Errore_connesione_database()
             End If
         Catch ex As Exception
+            If dr IsNot Nothing Then dr.Close()
             MsgBox(ex.Message & " - elenco_record_tabella_righeDocumento_prezzi_associati", MsgBoxStyle.Critical, "DrateZo")
             Return Nothing
         End Try
