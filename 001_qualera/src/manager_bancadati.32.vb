@@ -12,6 +12,7 @@ Partial Public Class manager_bancadati
         ' Returns Nothing when the connection is closed or a query fails, and an empty list when
         ' the document has no schedule rows. Callers must tell these two cases apart.
         elenco_record_tabella_righePagamento = Nothing
+        Dim reader As OleDbDataReader = Nothing
         Try
             If objcn.State = ConnectionState.Open Then
 
@@ -33,7 +34,7 @@ Partial Public Class manager_bancadati
                 End If
 
                 cmd.Connection = objcn
-                Dim reader As OleDbDataReader = cmd.ExecuteReader
+                reader = cmd.ExecuteReader
 
                 cmd = Nothing
                 Dim strutturaRecord As New List(Of model_pagamenti)
@@ -93,6 +94,7 @@ Partial Public Class manager_bancadati
                 function_dll.msg_Errore_connesione_database()
             End If
         Catch ex As Exception
+            If reader IsNot Nothing AndAlso Not reader.IsClosed Then reader.Close()
             MsgBox(ex.Message & " - elenco_record_tabella_righePagamento", MsgBoxStyle.Critical, "DrateZo")
             elenco_record_tabella_righePagamento = Nothing
         End Try
@@ -157,6 +159,7 @@ Partial Public Class manager_bancadati
         ' Lists invoices that are neither seen nor booked, oldest first by creation date. The same
         ' call then marks them as seen.
         elenco_record_tabella_fatture_passivedaVisualizzare = Nothing
+        Dim reader As OleDbDataReader = Nothing
         Try
             If objcn.State = ConnectionState.Open Then
 
@@ -171,7 +174,7 @@ Partial Public Class manager_bancadati
                 End If
 
                 cmd.Connection = objcn
-                Dim reader As OleDbDataReader = cmd.ExecuteReader
+                reader = cmd.ExecuteReader
 
                 cmd = Nothing
                 Dim strutturaRecord As New List(Of modelFatturePassive)
@@ -216,6 +219,7 @@ Partial Public Class manager_bancadati
                 function_dll.msg_Errore_connesione_database()
             End If
         Catch ex As Exception
+            If reader IsNot Nothing AndAlso Not reader.IsClosed Then reader.Close()
             MsgBox(ex.Message & " - elenco_record_tabella_fatture_passivedaVisualizzare", MsgBoxStyle.Critical, "DrateZo")
             elenco_record_tabella_fatture_passivedaVisualizzare = Nothing
         End Try
@@ -229,6 +233,7 @@ Partial Public Class manager_bancadati
         ' dataCreazione selects which date column the range filters on: true uses datacreazione,
         ' false uses the invoice data.
         elenco_record_tabella_fatture_passive = Nothing
+        Dim reader As OleDbDataReader = Nothing
         Try
             If objcn.State = ConnectionState.Open Then
 
@@ -262,7 +267,7 @@ Partial Public Class manager_bancadati
                 End If
 
                 cmd.Connection = objcn
-                Dim reader As OleDbDataReader = cmd.ExecuteReader
+                reader = cmd.ExecuteReader
 
                 cmd = Nothing
                 Dim strutturaRecord As New List(Of modelFatturePassive)
@@ -298,6 +303,7 @@ Partial Public Class manager_bancadati
                 function_dll.msg_Errore_connesione_database()
             End If
         Catch ex As Exception
+            If reader IsNot Nothing AndAlso Not reader.IsClosed Then reader.Close()
             MsgBox(ex.Message & " - elenco_record_tabella_fatture_passive", MsgBoxStyle.Critical, "DrateZo")
             elenco_record_tabella_fatture_passive = Nothing
         End Try
