@@ -13,6 +13,7 @@ Partial Public Class manager_bancadati
         ' Returns True only when the file has been fully written. It returns False when the
         ' connection is not open, when the folder dialog is cancelled, or when any step throws.
         Dim risultato As Boolean = False
+        Dim writer As XmlTextWriter = Nothing
         Try
             ' A closed connection stops the export before any dialog is shown. The user gets the
             ' standard connection error instead.
@@ -74,7 +75,7 @@ Partial Public Class manager_bancadati
                     adapter9 = Nothing
                     ' The file name is fixed, so each export overwrites listino1.xml in the chosen
                     ' folder. Encoding.UTF8 writes a byte order mark at the start of the file.
-                    Dim writer As New XmlTextWriter(FD.SelectedPath & "/listino1.xml", System.Text.Encoding.UTF8)
+                    writer = New XmlTextWriter(FD.SelectedPath & "/listino1.xml", System.Text.Encoding.UTF8)
                     With writer
                         ' The True argument declares standalone="yes" in the XML declaration.
                         .WriteStartDocument(True)
@@ -553,6 +554,7 @@ Partial Public Class manager_bancadati
             ' The method name is appended to the message so the user can tell which export failed.
             ' The result is False, and anything written before the exception may remain in the
             ' file.
+            If writer IsNot Nothing Then writer.Close()
             MsgBox(ex.Message & " - esporta_listino_vendite_xml", MsgBoxStyle.Critical, "DrateZo")
             risultato = False
         End Try
