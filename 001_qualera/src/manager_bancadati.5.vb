@@ -220,6 +220,7 @@ Partial Public Class manager_bancadati
     ''' </summary>
     Public Function dettagli_record_tabella_tipi_pagamento(obj As model_tipi_pagamenti) As model_tipi_pagamenti
         Dim res_obj As model_tipi_pagamenti = Nothing
+        Dim objdr As OleDb.OleDbDataReader = Nothing
 
         Try
             If objcn.State = ConnectionState.Open Then
@@ -235,7 +236,7 @@ Partial Public Class manager_bancadati
                 objcmd.Connection = objcn
                 If IsNothing(objTr) = False Then objcmd.Transaction = objTr
 
-                Dim objdr As OleDb.OleDbDataReader = objcmd.ExecuteReader()
+                objdr = objcmd.ExecuteReader()
 
                 objcmd = Nothing
 
@@ -348,6 +349,7 @@ Partial Public Class manager_bancadati
                 function_dll.msg_Errore_connesione_database()
             End If
         Catch ex As Exception
+            If objdr IsNot Nothing AndAlso Not objdr.IsClosed Then objdr.Close()
             MsgBox(ex.Message & " - dettagli_record_tabella_tipi_pagamento", MsgBoxStyle.Critical, "DrateZo")
             res_obj = Nothing
         End Try
