@@ -102,6 +102,7 @@ Partial Public Class manager_bancadati
     ''' </summary>
     Public Function elenco_record_tabella_categorie() As List(Of model_categorie)
         Dim lista As List(Of model_categorie) = Nothing
+        Dim objdr As OleDbDataReader = Nothing
 
         Try
 
@@ -117,7 +118,7 @@ Partial Public Class manager_bancadati
 
                 objcmd.Connection = objcn
 
-                Dim objdr As OleDbDataReader = objcmd.ExecuteReader
+                objdr = objcmd.ExecuteReader
                 objcmd = Nothing
 
                 ' The list is created only after the query has run. An empty table gives an empty
@@ -158,6 +159,7 @@ Partial Public Class manager_bancadati
                 function_dll.msg_Errore_connesione_database()
             End If
         Catch ex As Exception
+            If objdr IsNot Nothing AndAlso Not objdr.IsClosed Then objdr.Close()
             MsgBox(ex.Message & " - elenco_record_tabella_categorie", MsgBoxStyle.Critical, "DrateZo")
             lista = Nothing
         End Try
@@ -170,6 +172,7 @@ Partial Public Class manager_bancadati
     ''' </summary>
     Public Function dettagli_record_tabella_categorie(ByVal obj As model_categorie) As model_categorie
         Dim ris As model_categorie = Nothing
+        Dim objdr As OleDbDataReader = Nothing
 
         Try
 
@@ -188,7 +191,7 @@ Partial Public Class manager_bancadati
                 objcmd.Connection = objcn
                 If Not IsNothing(objTr) Then objcmd.Transaction = objTr
 
-                Dim objdr As OleDbDataReader = objcmd.ExecuteReader
+                objdr = objcmd.ExecuteReader
                 objcmd = Nothing
 
                 ' Only the first matching row is read. ris stays Nothing when the id is not found,
@@ -216,6 +219,7 @@ Partial Public Class manager_bancadati
             End If
 
         Catch ex As Exception
+            If objdr IsNot Nothing AndAlso Not objdr.IsClosed Then objdr.Close()
             MsgBox(ex.Message & " - dettagli_record_tabella_categorie", MsgBoxStyle.Critical, "DrateZo")
             ris = Nothing
         End Try
@@ -370,6 +374,7 @@ Partial Public Class manager_bancadati
     ''' </summary>
     Public Function elenco_record_tabella_origine() As List(Of model_origine)
         Dim lista As List(Of model_origine) = Nothing
+        Dim objdr As OleDbDataReader = Nothing
 
         Try
 
@@ -385,7 +390,7 @@ Partial Public Class manager_bancadati
 
                 objcmd.Connection = objcn
 
-                Dim objdr As OleDbDataReader = objcmd.ExecuteReader
+                objdr = objcmd.ExecuteReader
                 objcmd = Nothing
 
                 lista = New List(Of model_origine)
@@ -422,6 +427,7 @@ Partial Public Class manager_bancadati
                 function_dll.msg_Errore_connesione_database()
             End If
         Catch ex As Exception
+            If objdr IsNot Nothing AndAlso Not objdr.IsClosed Then objdr.Close()
             MsgBox(ex.Message & " - elenco_record_tabella_origine", MsgBoxStyle.Critical, "DrateZo")
             lista = Nothing
         End Try
@@ -433,6 +439,7 @@ Partial Public Class manager_bancadati
     ''' </summary>
     Public Function dettagli_record_tabella_origine(ByVal obj As model_origine) As model_origine
         Dim ris As model_origine = Nothing
+        Dim objdr As OleDbDataReader = Nothing
 
         Try
 
@@ -449,7 +456,7 @@ Partial Public Class manager_bancadati
                 objcmd.Connection = objcn
                 If Not IsNothing(objTr) Then objcmd.Transaction = objTr
 
-                Dim objdr As OleDbDataReader = objcmd.ExecuteReader
+                objdr = objcmd.ExecuteReader
                 objcmd = Nothing
 
                 If objdr.HasRows Then
@@ -476,6 +483,7 @@ Partial Public Class manager_bancadati
             End If
 
         Catch ex As Exception
+            If objdr IsNot Nothing AndAlso Not objdr.IsClosed Then objdr.Close()
             MsgBox(ex.Message & " - dettagli_record_tabella_origine", MsgBoxStyle.Critical, "DrateZo")
             ris = Nothing
         End Try
