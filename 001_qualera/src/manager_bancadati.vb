@@ -31,10 +31,13 @@ Partial Public Class manager_bancadati
                 Dim codice As Integer = 0
                 ' The Read result is not tested. If no row matches, reading numeroindice throws
                 ' and the Catch returns -1.
-                Dim ok = drIstanza.Read()
-                codice = drIstanza.Item("numeroindice")
-                codice = codice + 1
-                drIstanza.Close()
+                Try
+                    Dim ok = drIstanza.Read()
+                    codice = drIstanza.Item("numeroindice")
+                    codice = codice + 1
+                Finally
+                    drIstanza.Close()
+                End Try
                 drIstanza = Nothing
                 ultContatore = codice
             End If
@@ -53,7 +56,7 @@ Partial Public Class manager_bancadati
         Try
             ' -1 is the failure value of recupera_ultimo_contatore_record, so nothing is written
             ' for it.
-            If (idindice = -1) Then
+            If (idindice = -1 OrElse id = -1) Then
                 Return res
             End If
 
