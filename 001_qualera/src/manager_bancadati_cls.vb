@@ -10,6 +10,7 @@ Partial Public Class manager_bancadati
         ' matches, when the connection is not open, or when any read fails. Only the first row
         ' read is used.
         Dim objModel As model_contatti = Nothing
+        Dim dr As OleDbDataReader = Nothing
         Try
             'imposto la variabile di connessione
             If (objcn.State = ConnectionState.Open) Then
@@ -26,7 +27,7 @@ Partial Public Class manager_bancadati
                     cmd.Transaction = objTr
                 End If
                 'eseguo il comando
-                Dim dr As OleDbDataReader = cmd.ExecuteReader
+                dr = cmd.ExecuteReader
                 cmd = Nothing
                 'recupero i risultati
                 If dr.HasRows Then
@@ -61,6 +62,7 @@ Partial Public Class manager_bancadati
         Catch ex As Exception
             ' The method name is appended so the message box shows where the error came from. The
             ' caller only receives Nothing.
+            If Not IsNothing(dr) Then dr.Close()
             MsgBox(ex.Message & " - dettagli_record_tabella_contatti", MsgBoxStyle.Critical, "DrateZo")
             objModel = Nothing
         End Try
@@ -235,6 +237,7 @@ Partial Public Class manager_bancadati
         ' matching row. Returns an empty list when nothing matches, and Nothing only when the
         ' connection is closed or an error occurs.
         Dim objLista As List(Of model_altriindirizzi) = Nothing
+        Dim dr As OleDbDataReader = Nothing
         Try
             'imposto la variabile di connessione
             If (objcn.State = ConnectionState.Open) Then
@@ -259,7 +262,7 @@ Partial Public Class manager_bancadati
                 End If
                 cmd.Connection = objcn
                 'ottengo il risultato
-                Dim dr As OleDbDataReader = cmd.ExecuteReader
+                dr = cmd.ExecuteReader
                 cmd = Nothing
                 ' The list is created only after the query has run, so an error in ExecuteReader
                 ' still yields Nothing rather than an empty list.
@@ -303,6 +306,7 @@ Partial Public Class manager_bancadati
                 msg_Errore_connesione_database()
             End If
         Catch ex As Exception
+            If Not IsNothing(dr) Then dr.Close()
             MsgBox(ex.Message & " - elenco_record_tabella_altriindirizzi", MsgBoxStyle.Critical, "DrateZo")
             objLista = Nothing
         End Try
@@ -315,6 +319,7 @@ Partial Public Class manager_bancadati
         ' connection is closed, or when the read fails. obj must not be Nothing. Because of the
         ' inner joins, an address whose type or subject row is missing is reported as not found.
         Dim objModel As model_altriindirizzi = Nothing
+        Dim dr As OleDbDataReader = Nothing
         Try
             'imposto la variabile di connessione
             If (objcn.State = ConnectionState.Open) Then
@@ -333,7 +338,7 @@ Partial Public Class manager_bancadati
                     cmd.Transaction = objTr
                 End If
                 'eseguo il comando
-                Dim dr As OleDbDataReader = cmd.ExecuteReader
+                dr = cmd.ExecuteReader
                 cmd = Nothing
                 'recupero i risultati
                 If dr.HasRows Then
@@ -368,6 +373,7 @@ Partial Public Class manager_bancadati
                 msg_Errore_connesione_database()
             End If
         Catch ex As Exception
+            If Not IsNothing(dr) Then dr.Close()
             MsgBox(ex.Message & " - dettagli_record_tabella_altriindirizzi", MsgBoxStyle.Critical, "DrateZo")
             objModel = Nothing
         End Try
