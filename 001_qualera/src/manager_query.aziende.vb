@@ -14,7 +14,7 @@ Partial Public Class manager_bancadati
         Dim cmd As OleDb.OleDbCommand
         Dim lista_temp As List(Of model_annate)
         Dim query As String
-        Dim dr As OleDb.OleDbDataReader
+        Dim dr As OleDb.OleDbDataReader = Nothing
         Dim obj As model_annate
         Try
             If objcn.State = ConnectionState.Open Then
@@ -53,6 +53,8 @@ Partial Public Class manager_bancadati
                 function_dll.msg_Errore_connesione_database()
             End If
         Catch ex As Exception
+            If IsNothing(dr) = False AndAlso dr.IsClosed = False Then dr.Close()
+            dr = Nothing
             MsgBox(ex.Message & " - elenco_record_tabella_annata", MsgBoxStyle.Critical, "DrateZo")
             lista_annate = Nothing
         End Try
@@ -66,7 +68,7 @@ Partial Public Class manager_bancadati
         Dim dettagli_annata As model_annate = Nothing
         Dim cmd As OleDb.OleDbCommand
         Dim query As String
-        Dim dr As OleDb.OleDbDataReader
+        Dim dr As OleDb.OleDbDataReader = Nothing
         Dim objr As model_annate
         Try
             If objcn.State = ConnectionState.Open Then
@@ -97,6 +99,7 @@ Partial Public Class manager_bancadati
                 function_dll.msg_Errore_connesione_database()
             End If
         Catch ex As Exception
+            If IsNothing(dr) = False AndAlso dr.IsClosed = False Then dr.Close()
             MsgBox(ex.Message & " - dettagli_record_tabella_annata", MsgBoxStyle.Critical, "DrateZo")
             dettagli_annata = Nothing
         End Try
