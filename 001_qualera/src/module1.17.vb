@@ -145,6 +145,7 @@ Partial Module Module1
         ' ShowDialog blocks until the preview is closed. A new viewer and form are built on every
         ' call.
         objview.ShowDialog()
+        objview.Dispose()
 
     End Sub
 
@@ -357,7 +358,7 @@ Partial Module Module1
             objview.WindowState = FormWindowState.Maximized
             objview.ShowDialog()
         Catch ex As Exception
-
+            MsgBox(ex.Message)
         End Try
 
     End Sub
