@@ -71,9 +71,11 @@ Public Class sincronizzaanagrafica
                 '----------------------------------------------
             Catch ex As Exception
                 MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
-                tx.Rollback()
-                conn.Close()
-                conn = Nothing
+                If conn IsNot Nothing Then
+                    tx.Rollback()
+                    conn.Close()
+                    conn = Nothing
+                End If
             End Try
         Else
             MsgBox("Selezionare il database da sincronizzare", MsgBoxStyle.Exclamation, "DrateZo")
