@@ -149,7 +149,8 @@ Partial Class viewTrasporti
         '
         Me.Panel1.Controls.Add(Me.dtgrid)
         Me.Panel1.Controls.Add(Me.ToolStrip1)
-        Me.Panel1.Location = New System.Drawing.Point(-114, 64)
+        Me.Panel1.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.Panel1.Location = New System.Drawing.Point(0, 0)
         Me.Panel1.Name = "Panel1"
         Me.Panel1.Size = New System.Drawing.Size(370, 267)
         Me.Panel1.TabIndex = 32
