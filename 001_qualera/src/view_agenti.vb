@@ -178,7 +178,7 @@ Public Class view_agenti
             ' Passes table, key column, the current agent id and the flag column. Both
             ' predefinito_giainserito and errore return True, so the save is refused in either
             ' case, but only the first shows a message. If an exception is caught, the function
-            ' ends with no Return and yields False.
+            ' returns True and the save is refused.
             Select Case mng.record_predefinito("agenti", "id_agente", info.id_gente, "predagente")
                 Case view_record_predefinito.predefinito_giainserito
                     function_dll.msg_Errore_campo_predefinito()
@@ -193,6 +193,7 @@ Public Class view_agenti
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, "DrateZo")
             Me.Dispose()
+            Return True
         End Try
 
     End Function
@@ -258,6 +259,9 @@ Public Class view_agenti
             End If
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, "DrateZo")
+            If Not IsNothing(mng) Then
+                mng.chiudi_connessione()
+            End If
             Me.Dispose()
         End Try
 
