@@ -16,7 +16,8 @@ Public Class view_alert_fattura_eletrronica
             mytestatadoc.id_testata = idtst
             mytestatadoc.anno = anno
 
-            ' If no header matches idtst and anno, the controls keep their empty defaults.
+            ' If no header matches idtst and anno, the controls keep their empty defaults. Nothing
+            ' comes back only after a read error (the manager shows it): nothing may be saved then.
             mytestatadoc = mgmtestatadoc.dettagli_record(mytestatadoc)
             If Not IsNothing(mytestatadoc) Then
 
@@ -26,12 +27,17 @@ Public Class view_alert_fattura_eletrronica
                 CheckBox1.Checked = mytestatadoc.inviata_sdi
                 txtxmlfirmato.Text = mytestatadoc.id_nome_fattura_elettronica_sdi
 
+            Else
+                btnagganag.Enabled = False
+                Button1.Enabled = False
             End If
 
             mytestatadoc = Nothing
             mgmtestatadoc = Nothing
         Catch ex As Exception
-
+            btnagganag.Enabled = False
+            Button1.Enabled = False
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "Errore")
         End Try
     End Sub
     Public Sub New(ByVal id As Integer, ByVal an As Integer)
