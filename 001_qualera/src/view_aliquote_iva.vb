@@ -55,6 +55,7 @@ Public Class view_aliquote_iva
 
     Private Sub view_aliquote_iva_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Me.KeyPress
         tastiera = True
+        eseguiop = False
     End Sub
 
     Private Sub view_aliquote_iva_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
@@ -78,11 +79,14 @@ Public Class view_aliquote_iva
 
         info.descrizione_iva = txtdescrizione.Text
 
-        ' Empty or non-numeric input is saved as 0, with no message.
+        ' Empty input is saved as 0; other non-numeric input is refused with a message.
         If IsNumeric(txtiva.Text) Then
             info.iva = CDbl(txtiva.Text)
-        Else
+        ElseIf txtiva.Text.Trim = "" Then
             info.iva = 0
+        Else
+            MsgBox("Il valore dell'aliquota non è valido.", MsgBoxStyle.Exclamation, "DrateZo")
+            Exit Sub
         End If
 
         info.predefinita = chkpred.Checked
@@ -115,15 +119,21 @@ Public Class view_aliquote_iva
                 nuovo = False
                 MsgBox("Inserimento avvenuto con successo", MsgBoxStyle.Information, "Messaggio")
 
+            Else
+                Exit Sub
             End If
         Else
 
-            If mng.aggiornamento_record(info) = True Then nuovo = False
+            If mng.aggiornamento_record(info) = True Then
+                nuovo = False
+            Else
+                Exit Sub
+            End If
 
 
         End If
 
-        ' This is set even when the insert or update returns False, which stops the close prompt.
+        ' This is reached only when the insert or update succeeds, which stops the close prompt.
         eseguiop = True
     End Sub
 
@@ -144,30 +154,32 @@ Public Class view_aliquote_iva
         Try
 
 
-            Dim lista As New view_lista_aliquoteiva
+            Using lista As New view_lista_aliquoteiva
 
             If lista.ShowDialog = Windows.Forms.DialogResult.OK Then
 
-                nuovo = False
-
                 ' The id comes from the first grid column of the current row.
-                info.id_iva = CInt(lista.dtgrid.Item(0, lista.dtgrid.CurrentCell.RowIndex).Value)
-                info = mng.dettagli_record(info)
+                Dim l_info As New tabella_aliquote_iva
+                l_info.id_iva = CInt(lista.dtgrid.Item(0, lista.dtgrid.CurrentCell.RowIndex).Value)
+                l_info = mng.dettagli_record(l_info)
 
 
-                txtcodice.Text = info.codice_iva
-                txtdescrizione.Text = info.descrizione_iva
-                txtiva.Text = info.iva
-                chkpred.Checked = info.predefinita
-                cmbrep.Text = info.reparto
-                chkdi.Checked = info.dichiarazione_dintendo
+                txtcodice.Text = l_info.codice_iva
+                txtdescrizione.Text = l_info.descrizione_iva
+                txtiva.Text = l_info.iva
+                chkpred.Checked = l_info.predefinita
+                cmbrep.Text = l_info.reparto
+                chkdi.Checked = l_info.dichiarazione_dintendo
+
+                info = l_info
+                nuovo = False
 
             End If
             lista.Close()
-            lista = Nothing
+            End Using
 
         Catch ex As Exception
-
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation, "Errore")
         End Try
     End Sub
 
