@@ -130,8 +130,9 @@ Public Class view_aliquoteiva
 
     ''' <summary>
     ''' Returns True when callers must stop the save. Code 1 means another record is already the
-    ''' default, and a message is shown. Code 3 means this record is already the default, and no
-    ''' message is shown. Code 2, or any other value, gives False.
+    ''' default, and a message is shown. Code 3 means the query failed (record_predefinito has shown
+    ''' the error), so the save is refused. Code 0 (no default, or this record is the default), 2 or
+    ''' any other value gives False.
     ''' </summary>
     Private Function recordpredefinito_giainserito() As Boolean
 
@@ -740,12 +741,15 @@ Public Class view_aliquoteiva
         Try
 
             info.codice_iva = txtcodice.Text
-            ' Text that is not numeric is stored as a rate of 0 rather than rejected. The function
-            ' returns False only when an exception is raised, so callers always go on to save.
+            ' An empty box is a rate of 0 (exempt codes). Other text that is not numeric is rejected
+            ' with a message, and the function returns False so callers do not save.
             If IsNumeric(txtiva.Text) Then
                 info.iva = CDbl(txtiva.Text)
-            Else
+            ElseIf txtiva.Text.Trim = "" Then
                 info.iva = 0
+            Else
+                MsgBox("Il valore dell'aliquota non è valido.", MsgBoxStyle.Exclamation, "DrateZo")
+                Return result
             End If
             info.descrizione_iva = txtdescrizione.Text
             info.reparto = cmbrep.Text
