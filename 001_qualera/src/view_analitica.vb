@@ -40,13 +40,12 @@ Public Class view_analitica
         riga.alchi = dtgrid.Item(16, dtgrid.CurrentCell.RowIndex).Value
         riga.alchilim = dtgrid.Item(17, dtgrid.CurrentCell.RowIndex).Value
 
-        ' The new id is written back into column 0 before the insert, so a second save of the same
-        ' row updates it instead of inserting it again.
+        ' The new id is written back into column 0 once the insert succeeds, so a second save of the
+        ' same row updates it instead of inserting it again.
         If riga.id = 0 Then
 
             riga.id = mng.contatore_record
-            dtgrid(0, dtgrid.CurrentCell.RowIndex).Value = riga.id
-            mng.inserimento_record(riga)
+            If mng.inserimento_record(riga) Then dtgrid(0, dtgrid.CurrentCell.RowIndex).Value = riga.id
 
         Else
 
@@ -117,6 +116,8 @@ Public Class view_analitica
 
     Private Sub ToolStripButton1_Click(sender As Object, e As EventArgs) Handles ToolStripButton1.Click
         Me.Validate()
+        Dim xlapp As Object = Nothing
+        Dim doc As Object = Nothing
         Try
             If dtgrid.RowCount = 0 Then
                 MsgBox("Attenzione non ci sono parametri", MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly, "DrateZo")
@@ -139,8 +140,6 @@ Public Class view_analitica
             End If
 
             Dim percorso As String = "C:\dratezo_basedati\analitica_copia.xlsx"
-            Dim xlapp As Object
-            Dim doc As Object
             Dim sheet As Object
 
             xlapp = CreateObject("Excel.Application")
@@ -232,7 +231,18 @@ Public Class view_analitica
 
         Catch ex As Exception
 
-            ' Any failure above lands here, and the cursor is reset.
+            ' Any failure above lands here, the workbook and spreadsheet application are closed,
+            ' and the cursor is reset.
+            Try
+                If doc IsNot Nothing Then doc.close(False)
+            Catch
+            End Try
+            Try
+                If xlapp IsNot Nothing Then xlapp.quit()
+            Catch
+            End Try
+            doc = Nothing
+            xlapp = Nothing
             Me.Cursor = Cursors.Default
             MsgBox(ex.Message, MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, "DrateZo")
 
