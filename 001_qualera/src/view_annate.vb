@@ -395,7 +395,7 @@ Public Class view_annate
     End Sub
 
     Private Sub dtgrid_CellDoubleClick(sender As Object, e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dtgrid.CellDoubleClick
-        If dtgrid.RowCount > 0 Then
+        If dtgrid.RowCount > 0 AndAlso e.RowIndex >= 0 Then
             If attivadoppoclick Then
                 DialogResult = System.Windows.Forms.DialogResult.OK
             End If
@@ -406,6 +406,7 @@ Public Class view_annate
         If dtgrid.RowCount > 0 Then
             If attivadoppoclick Then
                 If e.KeyCode = Keys.Enter Then
+                    e.Handled = True
                     DialogResult = System.Windows.Forms.DialogResult.OK
                 End If
             End If
