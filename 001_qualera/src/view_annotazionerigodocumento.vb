@@ -90,6 +90,7 @@ Public Class view_annotazionerigodocumento
                         distruggi_oggetto_info()
                         ProceduraKO()
                         Me.Dispose()
+                        Exit Sub
                     End If
                     If mng.inserimento_record_tabella_annotazionerigodocumento(info) Then
                         ProceduraOk()
