@@ -210,7 +210,9 @@ Public Class view_aromi
                     '*******************************************************************
                     ' inserici il record sul database
                     '*******************************************************************
-                    If mng.inserimento_record_tabella_aromi(info) Then
+                    ' The commit comes before the success message and the grid row, so
+                    ' neither is shown unless the record has been committed.
+                    If mng.inserimento_record_tabella_aromi(info) AndAlso mng.conferma_transazione() Then
 
                         '*******************************************************************
                         ' visualizza dialogo fine procedura okay
@@ -231,19 +233,17 @@ Public Class view_aromi
                         ' distruggi l'oggetto 'info'
                         '*******************************************************
                         distruggi_oggetto_info()
-                        ' The commit comes only after the grid row has been added and the field
-                        ' cleared. inserisci_griglia reads info, so distruggi_oggetto_info must
+                        ' inserisci_griglia reads info, so distruggi_oggetto_info must
                         ' stay after it. The detail view stays open with an empty field, so
                         ' several flavours can be entered one after another.
-                        mng.conferma_transazione()
                         '*******************************************'
                         ' chiudi la connessione verso 
                         ' il database
                         '*******************************************'
                         mng.chiudi_connessione()
                     Else
-                        ' conferma_transazione is reached only on the success path above. Here the
-                        ' connection is closed, the error is shown and the window is disposed.
+                        ' A failed insert or commit ends here: the connection is closed (the
+                        ' transaction rolled back), the error is shown and the window is disposed.
                         mng.chiudi_connessione()
                         distruggi_oggetto_info()
                         ProceduraKO()
@@ -260,6 +260,7 @@ Public Class view_aromi
             End If
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
+            mng.chiudi_connessione()
             Me.Dispose()
         End Try
     End Sub
