@@ -162,11 +162,12 @@ Public Class view_aspetto
         Catch ex As Exception
 
             MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
+            recordvaporeunico = True
             Me.Dispose()
 
         End Try
-        ' This is reached for any other result or after an exception, so the caller goes on as if
-        ' no default existed.
+        ' This is reached for any other result, so the caller goes on as if no default existed;
+        ' after an exception it returns True and the save is blocked.
         Return recordvaporeunico
     End Function
     ''' <summary>
