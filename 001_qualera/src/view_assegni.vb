@@ -84,6 +84,8 @@ Public Class view_assegni
 
         Catch ex As Exception
 
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
+
         End Try
     End Sub
 
