@@ -674,7 +674,7 @@ Public Class view_avvio
 
 
             dr_tipo = dt_dataset.Tables("configura").NewRow()
-            dr_tipo("lgdtop") = My.Settings.versione
+            dr_tipo("lgdtop") = My.Settings.lgdtop
             dt_dataset.Tables("configura").Rows.Add(dr_tipo)
 
 
@@ -699,7 +699,7 @@ Public Class view_avvio
 
 
             dr_tipo = dt_dataset.Tables("configura").NewRow()
-            dr_tipo("lgndtdoc") = My.Settings.lgndoc
+            dr_tipo("lgndtdoc") = My.Settings.lgdtdoc
             dt_dataset.Tables("configura").Rows.Add(dr_tipo)
 
 
@@ -944,12 +944,12 @@ Public Class view_avvio
         My.Settings.versione = dt_dataset.Tables("configura").Rows(93)("versione")
         My.Settings.lgnop = dt_dataset.Tables("configura").Rows(94)("lgnop")
         My.Settings.lgnopsian = dt_dataset.Tables("configura").Rows(95)("lgnopsian")
-        My.Settings.lgtipodoc = dt_dataset.Tables("configura").Rows(96)("lgdtop")
+        My.Settings.lgdtop = dt_dataset.Tables("configura").Rows(96)("lgdtop")
         My.Settings.lgcausale = dt_dataset.Tables("configura").Rows(97)("lgcausale")
         My.Settings.lgtipodoc = dt_dataset.Tables("configura").Rows(98)("lgtipodoc")
         My.Settings.lgmagdesr = dt_dataset.Tables("configura").Rows(99)("lgmagdest")
         My.Settings.lgndoc = dt_dataset.Tables("configura").Rows(100)("lgndoc")
-        My.Settings.lgtipodoc = dt_dataset.Tables("configura").Rows(101)("lgndtdoc")
+        My.Settings.lgdtdoc = dt_dataset.Tables("configura").Rows(101)("lgndtdoc")
         My.Settings.lgsg = dt_dataset.Tables("configura").Rows(102)("lgsg")
         My.Settings.lgart = dt_dataset.Tables("configura").Rows(103)("lgart")
         My.Settings.lgtp = dt_dataset.Tables("configura").Rows(104)("lgtp")
@@ -1016,7 +1016,11 @@ Public Class view_avvio
                 crea_xml_perconfigurazione()
 
                 'riprova a settare xml che è stato rigenerato
-                setta_parametr_xml()
+                Try
+                    setta_dtset_per_preconfig()
+                Catch ex2 As Exception
+                    MsgBox(ex2.Message, MsgBoxStyle.Critical)
+                End Try
 
             End If
 
@@ -1622,7 +1626,7 @@ Public Class view_avvio
 
             Case 11
                 Dim d_inf As New FileInfo(Application.StartupPath)
-                Dim pth As String = d_inf.DirectoryName
+                Dim pth As String = d_inf.FullName
                 Process.Start(pth)
 
             Case 12
@@ -1835,9 +1839,11 @@ Public Class view_avvio
             request = System.Net.WebRequest.Create(Url)
             Dim response As System.Net.WebResponse
             response = request.GetResponse()
+            response.Close()
             Dim MyWebClient As System.Net.WebClient
             MyWebClient = New System.Net.WebClient
             MyWebClient.DownloadFile(Url, "C:\dratezo_basedati\versionecorrente.txt")
+            MyWebClient.Dispose()
 
             dowload_aggiornamento_versione = True
 
