@@ -106,18 +106,20 @@ Public Class view_avvio_per_lavorazioni
         Dim vista_lista_nom_sian As New view_lista_nomeclatore_sian
         'carico il tipo movimento per vedere se e uno scarico oppure un carico
         If vista_lista_nom_sian.ShowDialog = DialogResult.OK Then
-            info_nomeclatore.id_nomeclatore = 0
-            info_nomeclatore.codice = ""
+            Dim tabella_nom As New tabella_nomeclatore_magazzino
+            tabella_nom.id_nomeclatore = 0
+            tabella_nom.codice = ""
             Dim manager As New manager_tabella_nomeclatore_magazzino(stringa_di_connesione)
-            info_nomeclatore.id_nomeclatore = vista_lista_nom_sian.dtgrid.Item(0, vista_lista_nom_sian.dtgrid.CurrentCell.RowIndex).Value
-            info_nomeclatore = manager.dettagli_record(info_nomeclatore)
+            tabella_nom.id_nomeclatore = vista_lista_nom_sian.dtgrid.Item(0, vista_lista_nom_sian.dtgrid.CurrentCell.RowIndex).Value
+            tabella_nom = manager.dettagli_record(tabella_nom)
 
-            ' At this point info_nomeclatore already holds the rejected record, while the text box
-            ' keeps the previous description.
-            If info_nomeclatore.carico = 0 Or info_nomeclatore.scarico = 0 Then
+            ' info_nomeclatore takes the chosen record only when it both loads and unloads, so it
+            ' stays in step with the text box.
+            If tabella_nom.carico = 0 Or tabella_nom.scarico = 0 Then
                 MsgBox("Operazione non compatibile", MsgBoxStyle.Exclamation, "DrateZo")
                 Exit Sub
             Else
+                info_nomeclatore = tabella_nom
                 cmbnomeclatore.Text = info_nomeclatore.descrizione
                 '''''''''''''''''''''''''''''''''''''''''''''''''''''''''''
 
@@ -475,9 +477,8 @@ Public Class view_avvio_per_lavorazioni
                 .fk_fornitore = 0
                 .fkfondo_1 = 0
                 .fk_articolo = info_magazzino_carico.fk_articolo
-                ' The vintage comes from info_magazzino_carico, which on this form only
-                ' cercalottoconf_caricoF10 sets, not from txtannatacarico.
-                .annata = info_magazzino_carico.annata
+                ' The vintage comes from txtannatacarico, as in lot generation.
+                .annata = txtannatacarico.Text
             End With
 
             tabella_lotto.numero_operazione = manager_lotti.contatore_numero_operazione(txtdtop.Text)
@@ -761,6 +762,7 @@ Public Class view_avvio_per_lavorazioni
                         .conto_terzi = tabella_art.conto_terzi
                         .in_conversione = tabella_art.in_conversione
                         .fk_registro = tabella_art.fkregistro
+                        .um = tabella_art.descrizione_um
                         tabella_art = Nothing
                         manager_art = Nothing
                     End If
@@ -772,7 +774,6 @@ Public Class view_avvio_per_lavorazioni
                     .annata = txtannatacarico.Text
                     .carico = dtgrid.Item(16, i).Value
                     .scarico = 0
-                    .um = dtgrid.Item(9, i).Value
                     .annotazioni = ""
                     .fk_lotto_confezionamento_destinazione = info_magazzino_scarico.fk_lotto_confezionato
                     .fk_anagrafica = dtgrid.Item(13, i).Value
@@ -810,7 +811,8 @@ Public Class view_avvio_per_lavorazioni
                 Dim v As Boolean
                 v = manager_mag.inserimento_record(info_magazzino_scarico, info_magazzino_carico)
                 ' The waste record is written only when the pair insert succeeded and column 17 is
-                ' above zero. A failed pair skips it without any message.
+                ' above zero. A failed pair stops the run with a message, removing only the rows
+                ' already handled from the grid.
                 If v = True Then
                     'controlla se ho una numero sfuso e allora aumenta il magazzino altrimenti lascia
                     If dtgrid.Item(17, i).Value > 0 Then
@@ -870,14 +872,24 @@ Public Class view_avvio_per_lavorazioni
 
                         ' The waste record is inserted alone, with Nothing in place of a paired
                         ' load.
-                        manager_mag.inserimento_record(tabella_l, Nothing)
+                        If manager_mag.inserimento_record(tabella_l, Nothing) = False Then
+                            MsgBox("Scarto non registrato per il lotto " & dtgrid.Item(2, i).Value, MsgBoxStyle.Critical, "DrateZo")
+                        End If
                         tabella_l = Nothing
                     End If
+                Else
+                    MsgBox("Operazione non registrata per il lotto " & dtgrid.Item(2, i).Value, MsgBoxStyle.Critical, "DrateZo")
+                    For k As Integer = i - 1 To 0 Step -1
+                        dtgrid.Rows.RemoveAt(k)
+                    Next
+                    ' The packages went with the first row, already saved: a retry books none.
+                    If i > 0 Then txtqtacl.Text = 0
+                    totale()
+                    Exit Sub
                 End If
             End If
         Next
-        ' The grid is cleared and the form disposed after the loop whether or not each insert
-        ' succeeded.
+        ' The grid is cleared and the form disposed once every pair has been saved.
         dtgrid.Rows.Clear()
         txttotale.Text = ""
         Me.Dispose()
@@ -918,7 +930,7 @@ Public Class view_avvio_per_lavorazioni
                 tabella.cerca_percodice = True
 
                 tabella = manager.dettagli_record(tabella)
-                If Not tabella.carico Or Not tabella.scarico Then
+                If Not IsNothing(tabella) AndAlso (Not tabella.carico Or Not tabella.scarico) Then
                     MsgBox("Operazione non compatibile", MsgBoxStyle.Exclamation, "DrateZo")
                     Exit Sub
                 End If
