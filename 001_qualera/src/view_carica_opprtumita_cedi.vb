@@ -14,11 +14,12 @@ Public Class view_carica_opprtumita_cedi
             Dim EXApp As Object
             Dim EXWB As Object
             Dim EXMyWorkSheet As Object
+            Dim dt As New DataTable
             EXApp = CreateObject("Excel.Application")
+            Try
             EXWB = EXApp.Workbooks.Open(fullpath)
             EXMyWorkSheet = EXWB.WorkSheets(1)
             Dim xpos As Integer = 2
-            Dim dt As New DataTable
             dt.TableName = "opportunita"
             dt.Columns.Add("codice", GetType(Integer))
             dt.Columns.Add("prezzoacq", GetType(Double))
@@ -39,13 +40,22 @@ Public Class view_carica_opprtumita_cedi
                 dt.Rows.Add(EXMyWorkSheet.Cells(xpos, 21).value, EXMyWorkSheet.Cells(xpos, 2).value, 0, 0, 0, 0, EXMyWorkSheet.Cells(xpos, 24).value)
                 xpos = xpos + 1
             Loop While IsNumeric(EXMyWorkSheet.Cells(xpos, 21).value)
-            EXWB.close(True)
+            Finally
+                If EXMyWorkSheet IsNot Nothing AndAlso System.Runtime.InteropServices.Marshal.IsComObject(EXMyWorkSheet) Then System.Runtime.InteropServices.Marshal.ReleaseComObject(EXMyWorkSheet)
+                If EXWB IsNot Nothing Then
+                    EXWB.close(False)
+                    If System.Runtime.InteropServices.Marshal.IsComObject(EXWB) Then System.Runtime.InteropServices.Marshal.ReleaseComObject(EXWB)
+                End If
                 EXApp.quit()
+                If System.Runtime.InteropServices.Marshal.IsComObject(EXApp) Then System.Runtime.InteropServices.Marshal.ReleaseComObject(EXApp)
 
                 EXApp = Nothing
                 EXWB = Nothing
                 EXMyWorkSheet = Nothing
+            End Try
             For x = 0 To dt.Rows.Count - 1 Step 1
+                ' An empty promo cell counts as 0: the markup button (>>>) and Salva read the column too.
+                If IsDBNull(dt.Rows.Item(x)(1)) Then dt.Rows.Item(x)(1) = 0
                 Dim tb As New tabella_articoli
                 tb.codice = dt.Rows.Item(x)(0).ToString
                 Dim ma As New manager_tabella_articoli(stringa_di_connesione)
