@@ -50,9 +50,10 @@ Partial Public Class view_carico_olive
     ''' routine exits before anything on the form or in info_magazzino changes.
     ''' </summary>
     Private Sub carica_anagrafica()
+        Dim visualizzatore As view_lista_anagrafica = Nothing
         Try
 
-            Dim visualizzatore As New view_lista_anagrafica
+            visualizzatore = New view_lista_anagrafica
             If visualizzatore.ShowDialog = DialogResult.OK Then
                 Dim manager As New ixtelio.manager_tabella_anagrafica(stringa_di_connesione)
                 Dim anagrafica As New ixtelio.tabella_anagrafica
@@ -130,13 +131,16 @@ Partial Public Class view_carico_olive
                 anagrafica = Nothing
             End If
             visualizzatore.Close()
+            visualizzatore.Dispose()
             visualizzatore = Nothing
             txtsoggetto.Focus()
             If nuovo = True Then
                 suggerisci_contatore_generale()
             End If
         Catch ex As Exception
-
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
+        Finally
+            If visualizzatore IsNot Nothing Then visualizzatore.Dispose()
         End Try
     End Sub
     ''' <summary>
@@ -216,7 +220,7 @@ Partial Public Class view_carico_olive
                 suggerisci_contatore_generale()
             End If
         Catch ex As Exception
-
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
         End Try
     End Sub
     ''' <summary>
@@ -298,7 +302,7 @@ Partial Public Class view_carico_olive
         Dim datacaccolta As Date
         datacaccolta = Date.Now
         ' The harvest time defaults to one hour before now. For example, 10:20 gives "09:20", and
-        ' 00:30 gives "23:30".
+        ' 00:30 gives "23:30" of the day before (the harvest date is set below).
         Dim data_raccolta As Date = DateAdd("h", -1, Date.Now)
         Dim oraraccolta As String = data_raccolta.Hour.ToString("00") & ":" & data_raccolta.Minute.ToString("00")
         txtoraraccolta.Text = oraraccolta
@@ -310,6 +314,7 @@ Partial Public Class view_carico_olive
         suggerisci_contatore_bilancia()
         suggerisci_contatore_anno()
         assegna_data_operazione()
+        txtdataraccolta.Text = data_raccolta.ToString("dd/MM/yyyy")
         usa_prezzo_ivato()
     End Sub
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
