@@ -29,8 +29,9 @@ Partial Public Class view_carico_olive
             Dim mmag As New manager_tabella_movimenti_magazzino(stringa_di_connesione)
             info_magazzino.id_magazzino = dtgrid2.Item(0, e.RowIndex).Value
             info_magazzino.anno = dtgrid2.Item(1, e.RowIndex).Value
-            info_magazzino = mmag.dettagli_record(info_magazzino)
-            If Not IsNothing(info_magazzino) Then
+            Dim letto As tabella_movimenti_magazzino = mmag.dettagli_record(info_magazzino)
+            If Not IsNothing(letto) Then
+                info_magazzino = letto
 
                 ' A record flagged as sent to SIAN stops non-administrators outright.
                 ' Administrators get a warning and can still choose to go on.
@@ -274,7 +275,7 @@ Partial Public Class view_carico_olive
     ''' </summary>
     Private Sub carica_trasportatore()
         Try
-            Dim view_lst_art As New view_lista_anagrafica
+            Using view_lst_art As New view_lista_anagrafica
             If view_lst_art.ShowDialog = Windows.Forms.DialogResult.OK Then
                 Dim manager_articolo As New manager_tabella_anagrafica(stringa_di_connesione)
                 Dim ele As New tabella_anagrafica
@@ -288,7 +289,7 @@ Partial Public Class view_carico_olive
                 ele = Nothing
             End If
             view_lst_art.Close()
-            view_lst_art = Nothing
+            End Using
         Catch ex As Exception
 
         End Try
@@ -419,6 +420,9 @@ Partial Public Class view_carico_olive
                         Dim dataraccolta As DateTime = CDate(.data_raccolta)
                         txtdataraccolta.Text = dataraccolta.ToString("dd/MM/yyyy")
                         txtoraraccolta.Text = dataraccolta.ToString("HH:mm")
+                    Else
+                        txtdataraccolta.Text = ""
+                        txtoraraccolta.Text = ""
                     End If
 
                     Dim manag_anagrafica As New manager_tabella_anagrafica(stringa_di_connesione)
@@ -467,15 +471,15 @@ Partial Public Class view_carico_olive
             ' Both text boxes must parse together as one date. If they do not, CDate throws, the
             ' error is swallowed and the harvest fields stay unchanged.
             Dim dataop As DateTime = CDate(txtdtop.Text & " " & txtora.Text)
-            ' Harvest is set one hour before the operation, so 07:30 becomes 06:30. Only the hour
-            ' and minute of the shifted value are used.
+            ' Harvest is set one hour before the operation, so 07:30 becomes 06:30. The shifted
+            ' value gives both the harvest time and the harvest date.
             dataop = DateAdd("h", -1, dataop)
             Dim orariotrasf As String = dataop.Hour.ToString("00") & ":" & dataop.Minute.ToString("00")
 
             txtoraraccolta.Text = orariotrasf
-            ' The harvest date is copied from the operation date text, not taken from the shifted
-            ' value.
-            txtdataraccolta.Text = txtdtop.Text
+            ' The harvest date is taken from the shifted value, so it moves back a day with the
+            ' hour.
+            txtdataraccolta.Text = dataop.ToString("dd/MM/yyyy")
         Catch ex As Exception
 
         End Try
