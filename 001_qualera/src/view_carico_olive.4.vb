@@ -7,8 +7,10 @@ Partial Public Class view_carico_olive
     ''' </summary>
     Private Sub imballo()
 
+        Dim vista As qualera.view_lista_imballi = Nothing
+
         Try
-            Dim vista As New qualera.view_lista_imballi(False)
+            vista = New qualera.view_lista_imballi(False)
 
             vista.dtgrid.Columns(2).Visible = False
             vista.dtgrid.Columns(7).Visible = False
@@ -50,11 +52,13 @@ Partial Public Class view_carico_olive
                     End If
                 End If
 
-                vista.Close()
+                vista.Dispose()
                 vista = Nothing
             End If
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
+        Finally
+            If vista IsNot Nothing Then vista.Dispose()
         End Try
 
     End Sub
@@ -114,6 +118,7 @@ Partial Public Class view_carico_olive
         Dim vista As New qualera.riepilogobinsdamolire
 
         vista.ShowDialog()
+        vista.Dispose()
     End Sub
 
     Private Sub LinkLabel5_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel5.LinkClicked
