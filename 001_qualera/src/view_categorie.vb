@@ -154,6 +154,7 @@ Public Class view_categorie
 
             Catch ex As Exception
                 MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
+                mng.chiudi_connessione()
                 Dispose()
             End Try
 
@@ -166,6 +167,10 @@ Public Class view_categorie
     Private Sub aggiorna()
 
             Try
+
+                If IsNothing(info) Then
+                    Exit Sub
+                End If
 
                 If setta_oggetto() Then
 
