@@ -13,6 +13,7 @@ Public Class view_confrontaprezzi
 
             Dim manager As New manager_bancadati
             If manager.apri_connessione Then
+                Try
                 Dim model_cerca As New model_righeDocumenti
                 model_cerca.fk_anagrafica = id_soggetto
                 model_cerca.fk_articolo = id_articolo
@@ -34,7 +35,9 @@ Public Class view_confrontaprezzi
                     ' Posted with BeginInvoke so the close runs after the Load handler returns.
                     Me.BeginInvoke(New MethodInvoker(AddressOf Me.Close))
                 End If
-                manager.chiudi_connessione()
+                Finally
+                    manager.chiudi_connessione()
+                End Try
             Else
                 function_dll.msg_Errore_connesione_database()
                 Me.BeginInvoke(New MethodInvoker(AddressOf Me.Close))
