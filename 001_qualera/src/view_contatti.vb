@@ -136,6 +136,7 @@ Public Class view_contatti
                 End If
             End If
         Catch ex As Exception
+            mng.chiudi_connessione()
             MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
             Me.Dispose()
         End Try
@@ -365,6 +366,7 @@ Public Class view_contatti
                 txtreferente.Focus()
             End If
             box.Close()
+            box.Dispose()
             box = Nothing
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
@@ -394,6 +396,7 @@ Public Class view_contatti
             ' Also clears info when the lookup was cancelled and carica did not run.
             distruggi_oggetto_info()
             box.Close()
+            box.Dispose()
             box = Nothing
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
