@@ -361,8 +361,8 @@ Partial Public Class view_declassa
             view_magazzini_In = Nothing
         Catch ex As Exception
             cmbmagazzino.Text = ""
-            info_carico.id_magazzino = 0
-            info_scarico.id_magazzino = 0
+            info_carico.fk_magazzino = 0
+            info_scarico.fk_magazzino = 0
         End Try
     End Sub
     ''' <summary>
@@ -403,7 +403,7 @@ Partial Public Class view_declassa
     ''' carica_art.
     ''' </summary>
     Private Sub suggerisci_contatore_generale()
-        If info_scarico.fk_nomeclatore < 0 Or info_scarico.fk_nomeclatore > 0 And txtnum.Text = "" And Me.nuovo Then
+        If (info_scarico.fk_nomeclatore < 0 Or info_scarico.fk_nomeclatore > 0) And txtnum.Text = "" And Me.nuovo Then
             Dim aziona As New manager_tabella_nomeclatore_magazzino(Module1.stringa_di_connesione)
             txtnum.Text = aziona.contatore_numero_operazione(info_scarico.fk_nomeclatore)
             aziona = Nothing
@@ -577,6 +577,7 @@ Partial Public Class view_declassa
     ''' </summary>
     Private Sub carica_art()
         carica_articolo()
+        If info_carico.fk_articolo = 0 Then Return
 
         Dim regola As New tabella_regole_olio_sfuso
         Dim regole As New List(Of tabella_regole_olio_sfuso)
@@ -596,11 +597,15 @@ Partial Public Class view_declassa
                 regole = Nothing
             Else
                 MsgBox("Attenzione operazione incompatibile", MsgBoxStyle.Critical, "DrateZo")
+                txtartcar.Text = ""
+                info_carico.fk_articolo = 0
                 regole = Nothing
                 Return
             End If
         Else
             MsgBox("Attenzione operazione incompatibile", MsgBoxStyle.Critical, "DrateZo")
+            txtartcar.Text = ""
+            info_carico.fk_articolo = 0
             regole = Nothing
             Return
         End If
@@ -626,6 +631,9 @@ Partial Public Class view_declassa
             End If
 
         Catch ex As Exception
+            txtartcar.Text = ""
+            info_carico.fk_articolo = 0
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
 
         End Try
     End Sub
@@ -707,6 +715,11 @@ Partial Public Class view_declassa
         ' numeric check.
         If Not IsNumeric(txtnum.Text) Then
             MsgBox("Specificare numero operazione", MsgBoxStyle.Exclamation, "DrateZo")
+            Return
+        End If
+
+        If info_carico.fk_articolo = 0 Then
+            MsgBox("Specificare l'articolo di carico", MsgBoxStyle.Exclamation, "DrateZo")
             Return
         End If
 
@@ -918,6 +931,11 @@ Partial Public Class view_declassa
             rc.id_magazzino = rs.id_operazione_precedente
             rc.anno = rs.anno
             rc = aziona.dettagli_record(rc)
+            If IsNothing(rc) Then
+                MsgBox("Attenzione impossibile modificare da questa videata", MsgBoxStyle.Exclamation, "DrateZo")
+                btnnuovo_Click(Nothing, EventArgs.Empty)
+                Return
+            End If
             info_carico = rc
             With info_carico
                 txtartcar.Text = .descrizione_articolo
@@ -1139,8 +1157,8 @@ Partial Public Class view_declassa
             Me.nuovo = False
             Dim azienda As New manager_tabella_movimenti_magazzino(Module1.stringa_di_connesione)
             Dim rs As New tabella_movimenti_magazzino
-            rs.id_magazzino = Me.view_lst_1.dtgrid.Item(0, view_lst_1.dtgrid.CurrentCell.RowIndex).Value
-            rs.anno = Me.view_lst_1.dtgrid.Item(23, view_lst_1.dtgrid.CurrentCell.RowIndex).Value
+            rs.id_magazzino = id
+            rs.anno = My.Settings.anno_esercizio_incorso
             rs = azienda.dettagli_record(rs)
             If Not IsNothing(rs) Then
                 ' -13 is the nomeclatore used by the "N-Cambio origine" menu item and -15 the one
@@ -1180,6 +1198,7 @@ Partial Public Class view_declassa
                 With info_carico
                     txtartcar.Text = .descrizione_articolo
                     If .descrizione_cultivar <> "" Then txtartcar.Text = txtartcar.Text + " " + .descrizione_cultivar
+                    txtannatacarico.Text = .annata
                 End With
             End If
         Catch ex As Exception
@@ -1203,6 +1222,7 @@ Partial Public Class view_declassa
 
             If rs > 0 Then carica_ultima_operazione(rs)
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
 
         End Try
 
@@ -1221,6 +1241,7 @@ Partial Public Class view_declassa
 
             If rs > 0 Then carica_ultima_operazione(rs)
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
 
         End Try
 
