@@ -87,23 +87,26 @@ Public Class view_dettagli_contatti
 
     Private Sub btncerca_Click(sender As Object, e As EventArgs) Handles btncerca.Click
         Try
-            Dim dialog_lista As New view_lista_contatti(info_ind_agg.fk_anagrafica)
+            Using dialog_lista As New view_lista_contatti(info_ind_agg.fk_anagrafica)
             If dialog_lista.ShowDialog = Windows.Forms.DialogResult.OK Then
-                nuovo = False
                 ' Column 0 of the selected row in the list holds the contact id, and it is read
-                ' before the list is closed.
-                info_ind_agg.id_contatto = dialog_lista.dtgrid.Item(0, dialog_lista.dtgrid.CurrentCell.RowIndex).Value
-                info_ind_agg = mng.dettagli_record(info_ind_agg)
-                Me.txtreferente.Text = info_ind_agg.referente
-                Me.txttelefono.Text = info_ind_agg.telefono
-                Me.txtfax.Text = info_ind_agg.fax
-                Me.txtcellulare.Text = info_ind_agg.cellulare
-                Me.txtemail.Text = info_ind_agg.email
-                Me.txtannotazioni.Text = info_ind_agg.annotazioni
-                Me.chksel.Checked = info_ind_agg.seleziona
+                ' before the list is closed. The record and the update mode are taken only once
+                ' it is loaded; no row chosen (an empty list) leaves the form as it was.
+                Dim l_info As New ixtelio.tabella_contatti
+                l_info.id_contatto = dialog_lista.dtgrid.Item(0, dialog_lista.dtgrid.CurrentCell.RowIndex).Value
+                l_info = mng.dettagli_record(l_info)
+                Me.txtreferente.Text = l_info.referente
+                Me.txttelefono.Text = l_info.telefono
+                Me.txtfax.Text = l_info.fax
+                Me.txtcellulare.Text = l_info.cellulare
+                Me.txtemail.Text = l_info.email
+                Me.txtannotazioni.Text = l_info.annotazioni
+                Me.chksel.Checked = l_info.seleziona
+                info_ind_agg = l_info
+                nuovo = False
             End If
             dialog_lista.Close()
-            dialog_lista = Nothing
+            End Using
         Catch ex As Exception
 
         End Try
