@@ -158,6 +158,7 @@ Public Class view_dettagli_corrispettivi
                     ' nuovo turns False only after a successful insert. A failed insert is tried
                     ' again as an insert, with a fresh id from contatore_record.
                     nuovo = False
+                    eseguiop = True
                 End If
 
 
@@ -165,9 +166,9 @@ Public Class view_dettagli_corrispettivi
                 Dim flag As Boolean = mng.aggiornamento_record(info)
                 If flag = True Then
                     nuovo = False
+                    eseguiop = True
                 End If
             End If
-            eseguiop = True
         End If
 
     End Sub
@@ -196,22 +197,25 @@ Public Class view_dettagli_corrispettivi
     End Sub
 
     Private Sub btncerca_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btncerca.Click
+        Dim visuale As view_lista_corrispettivi = Nothing
 
         Try
 
-            Dim visuale As New view_lista_corrispettivi
+            visuale = New view_lista_corrispettivi
             If visuale.ShowDialog = Windows.Forms.DialogResult.OK Then
 
-                nuovo = False
                 ' Id comes from column 0 and anno from column 7 of the current grid row.
-                ' Reordering the list grid's columns breaks this lookup.
-                info.id = visuale.dtgrid.Item(0, visuale.dtgrid.CurrentCell.RowIndex).Value()
-                info.anno = visuale.dtgrid.Item(7, visuale.dtgrid.CurrentCell.RowIndex).Value()
+                ' Reordering the list grid's columns breaks this lookup. No row chosen (the list
+                ' opens empty until Filtra) leaves the form as it was.
+                Dim l_info As New tabella_corrispettivi
+                l_info.id = visuale.dtgrid.Item(0, visuale.dtgrid.CurrentCell.RowIndex).Value()
+                l_info.anno = visuale.dtgrid.Item(7, visuale.dtgrid.CurrentCell.RowIndex).Value()
 
 
                 Dim mng_appo As New manager_tabella_corrispettivi(stringa_di_connesione)
 
-                info = mng_appo.dettagli_record(info)
+                info = mng_appo.dettagli_record(l_info)
+                nuovo = False
 
                 If Not IsNothing(info) = True Then
 
@@ -231,12 +235,12 @@ Public Class view_dettagli_corrispettivi
             End If
 
             visuale.Close()
+            visuale.Dispose()
             visuale = Nothing
 
         Catch ex As Exception
 
-            info.id = 0
-            Me.Dispose()
+            If Not IsNothing(visuale) Then visuale.Dispose()
 
         End Try
     End Sub
@@ -252,7 +256,7 @@ Public Class view_dettagli_corrispettivi
     Private Sub btncercasoggetto_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btncercasoggetto.Click
 
         Try
-            Dim visuale_corrispettivi As New view_lista_tipocorrispettivo()
+            Using visuale_corrispettivi As New view_lista_tipocorrispettivo()
             If visuale_corrispettivi.ShowDialog = Windows.Forms.DialogResult.OK Then
 
                 carica_tipospese()
@@ -261,6 +265,7 @@ Public Class view_dettagli_corrispettivi
                 info.fk_tipocorrispettivo = 0
                 cmbtipospese.Text = ""
             End If
+            End Using
         Catch ex As Exception
             carica_tipospese()
         End Try
@@ -297,6 +302,7 @@ Public Class view_dettagli_corrispettivi
 
         Catch ex As Exception
 
+            MsgBox(ex.Message)
             cmbtipospese.Items.Clear()
             Me.info.fk_tipocorrispettivo = 0
 
