@@ -120,32 +120,35 @@ Public Class view_dettagli_dipendenti
                 ' nuovo stays True if the insert fails, so the next save inserts again with a new
                 ' id.
                 nuovo = False
+                eseguiop = True
             End If
         Else
             If mng.aggiornamento_record(info) = True Then
                 nuovo = False
+                eseguiop = True
             End If
         End If
-
-        eseguiop = True
 
 
     End Sub
 
     Private Sub btncerca_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btncerca.Click
 
+        Dim viwr As view_lista_dipendenti = Nothing
         Try
-            Dim viwr As New view_lista_dipendenti
+            viwr = New view_lista_dipendenti
 
             If viwr.ShowDialog = DialogResult.OK Then
-                nuovo = False
-                ' Column 0 of the list grid's current row must hold the record id.
-                info.id = viwr.dtgrid.Item(0, viwr.dtgrid.CurrentCell.RowIndex).Value
+                ' Column 0 of the list grid's current row must hold the record id. The record and
+                ' the update mode are taken only once it is loaded; no row chosen (an empty list)
+                ' leaves the form as it was.
+                Dim l_info As New tabella_dipendenti
+                l_info.id = viwr.dtgrid.Item(0, viwr.dtgrid.CurrentCell.RowIndex).Value
 
                 Dim obj_gestione As New manager_tabella_dipendenti(stringa_di_connesione)
-                info = obj_gestione.dettagli_record(info)
+                l_info = obj_gestione.dettagli_record(l_info)
 
-                With info
+                With l_info
                     txtdenominazione.Text = .denominazione
                     txttelefono.Text = .telefono
                     txtcellulare.Text = .cellulare
@@ -155,26 +158,30 @@ Public Class view_dettagli_dipendenti
                     txtbic.Text = .bic
                 End With
 
-                If IsDate(info.ore_lavorative) Then
+                If IsDate(l_info.ore_lavorative) Then
                     Dim ore_lavoro As Date
-                    ore_lavoro = CDate(info.ore_lavorative)
+                    ore_lavoro = CDate(l_info.ore_lavorative)
                     ' Formats the time to fit the "00:00" mask, e.g. 8:05 becomes "08:05".
                     txtore.Text = ore_lavoro.ToString("HH:mm")
                 Else
                     txtore.Text = ""
                 End If
                 ' An empty date comes as Nothing, which Mono's MaskedTextBox refuses as Text.
-                txtdatainiz.Text = info.data_inizio & ""
-                txtdatafine.Text = info.data_fine & ""
+                txtdatainiz.Text = l_info.data_inizio & ""
+                txtdatafine.Text = l_info.data_fine & ""
+                info = l_info
+                nuovo = False
             End If
 
             viwr.Close()
-            viwr = Nothing
 
         Catch ex As Exception
-            info.id = 0
-            Me.Dispose()
 
+        Finally
+            If viwr IsNot Nothing Then
+                viwr.Dispose()
+                viwr = Nothing
+            End If
         End Try
 
 
@@ -188,10 +195,9 @@ Public Class view_dettagli_dipendenti
                 azzera_campi()
                 azzera_variabile()
                 nuovo = True
+                eseguiop = True
             End If
         End If
-
-        eseguiop = True
 
     End Sub
 
