@@ -222,6 +222,7 @@ Partial Public Class view_dettagli_fondi_pendenti
             ' With no default warehouse (fk_magazzino = 0), the form is disposed instead of being
             ' used.
             Call Me.Dispose()
+            Exit Sub
         End If
         Call carica_tipi_pagamenti()
         Call carica_banche()
@@ -262,6 +263,7 @@ Partial Public Class view_dettagli_fondi_pendenti
                 eseguiop = False
             End If
         Catch ex As Exception
+            MsgBox(ex.Message)
         End Try
     End Sub
 
@@ -301,6 +303,7 @@ Partial Public Class view_dettagli_fondi_pendenti
             lista.Close()
             lista = Nothing
         Catch ex As Exception
+            MsgBox(ex.Message)
         End Try
     End Sub
 
@@ -321,6 +324,7 @@ Partial Public Class view_dettagli_fondi_pendenti
             lista.Close()
             lista = Nothing
         Catch ex As Exception
+            MsgBox(ex.Message)
         End Try
     End Sub
 
