@@ -33,8 +33,8 @@ Partial Public Class view_dettagli_fondi_pendenti
                 End If
             Else
 
-                totale_qta_prezzo_medio()
                 dtgrid.Rows.Remove(dtgrid.CurrentRow)
+                totale_qta_prezzo_medio()
                 Dim manager3 As New manager_tabella_testata_fondi(stringa_di_connesione)
                 info_testata.qtatotale = txttotqta.Text
                 info_testata.media = txtpzmd.Text
@@ -148,9 +148,11 @@ Partial Public Class view_dettagli_fondi_pendenti
             End If
             If My.Settings.nome_etichettatrice <> "" Then
                 Dim copie As Integer
-                ' Cancel or non-numeric text cannot be converted to Integer. The resulting error
-                ' is caught below and nothing is printed.
-                copie = InputBox("Quante copie vuoi stampare", "Copie")
+                ' Cancel (an empty answer) prints nothing. Non-numeric text cannot be converted to
+                ' Integer: the error is shown below and nothing is printed.
+                Dim risposta As String = InputBox("Quante copie vuoi stampare", "Copie")
+                If risposta = "" Then Exit Sub
+                copie = risposta
                 Dim m As Integer
                 m = MsgBox("Vuoi confermare la tara di 700 gr?", MsgBoxStyle.YesNo, "Conferma")
                 ' 6 is the Yes result of MsgBox.
@@ -183,7 +185,7 @@ Partial Public Class view_dettagli_fondi_pendenti
                 Exit Sub
             End If
         Catch ex As Exception
-
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation, "Errore")
         End Try
     End Sub
 
@@ -229,7 +231,10 @@ Partial Public Class view_dettagli_fondi_pendenti
             Dim img As System.Drawing.Image
             img = Image.FromStream(New IO.MemoryStream(barcode.CreateDrawingImage(Color.Black, Color.White).Encode(SkiaSharp.SKEncodedImageFormat.Png, 100).ToArray()))
             e.Graphics.DrawImage(img, xa, xb)
+            img.Dispose()
         End If
+        font_a.Dispose()
+        font1.Dispose()
     End Sub
 
     Private Sub ToolStripButton4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton4.Click
@@ -251,7 +256,9 @@ Partial Public Class view_dettagli_fondi_pendenti
 
 
                 Dim copie As Integer
-                copie = InputBox("Quante copie vuoi stampare", "Copie")
+                Dim risposta As String = InputBox("Quante copie vuoi stampare", "Copie")
+                If risposta = "" Then Exit Sub
+                copie = risposta
 
                 Dim m As Integer
                 m = MsgBox("Vuoi confermare la tara di 700 gr?", MsgBoxStyle.YesNo, "DrateZo")
@@ -277,6 +284,7 @@ Partial Public Class view_dettagli_fondi_pendenti
                 Exit Sub
             End If
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation, "DrateZo")
         End Try
     End Sub
 
