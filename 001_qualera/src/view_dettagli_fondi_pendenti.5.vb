@@ -104,6 +104,7 @@ Partial Public Class view_dettagli_fondi_pendenti
     Private Sub dtgrid_EditingControlShowing(sender As Object, e As System.Windows.Forms.DataGridViewEditingControlShowingEventArgs) Handles dtgrid.EditingControlShowing
 
         ' Only columns 4 to 6 get the cell KeyPress handler; the other columns edit without it.
+        RemoveHandler e.Control.KeyPress, AddressOf cella_griglia_KeyPress
         Select Case dtgrid.CurrentCellAddress.X
             Case 4, 5
                 AddHandler e.Control.KeyPress, AddressOf cella_griglia_KeyPress
@@ -148,9 +149,11 @@ Partial Public Class view_dettagli_fondi_pendenti
             End If
 
             If My.Settings.nome_etichettatrice <> "" Then
-                ' An empty or non-numeric answer fails the conversion here, and the Catch at the
-                ' end ends the click without a message.
-                Dim numerocopie As Integer = InputBox("Quante copie vuoi stampare", "Copie")
+                ' Cancel (an empty answer) prints nothing. A non-numeric answer fails the
+                ' conversion here, and the Catch at the end shows the error and ends the click.
+                Dim risposta As String = InputBox("Quante copie vuoi stampare", "Copie")
+                If risposta = "" Then Exit Sub
+                Dim numerocopie As Integer = risposta
                 Dim risp As Integer = MsgBox("Vuoi confermare la tara di 700 gr?", MsgBoxStyle.YesNo, "Conferma")
                 ' 6 is the Yes result of MsgBox.
                 If risp = 6 Then
@@ -178,6 +181,7 @@ Partial Public Class view_dettagli_fondi_pendenti
                 Exit Sub
             End If
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "Errore")
         End Try
 
 
@@ -582,7 +586,7 @@ Partial Public Class view_dettagli_fondi_pendenti
             lp = Nothing
 
         Catch ex As Exception
-
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
 
         End Try
     End Sub
