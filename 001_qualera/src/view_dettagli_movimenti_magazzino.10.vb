@@ -40,7 +40,7 @@ Partial Public Class view_dettagli_movimenti_magazzino
                 fondi = Nothing
             End If
         Catch ex As Exception
-
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation, "Errore")
         End Try
     End Sub
 
@@ -67,7 +67,7 @@ Partial Public Class view_dettagli_movimenti_magazzino
         If e.KeyCode = Keys.F1 Then
             Try
                 Dim lista As New view_lista_tipodoc
-                If lista.ShowDialog = Windows.Forms.DialogResult.OK Then
+                If lista.ShowDialog = Windows.Forms.DialogResult.OK AndAlso lista.dtgrid.CurrentCell IsNot Nothing Then
                     ' The same document type id goes to both the load and unload records. The text
                     ' is taken from column 1 of the picked row.
                     info_magazzino_carico.fk_tipodocumento = lista.dtgrid(0, lista.dtgrid.CurrentCell.RowIndex).Value
@@ -80,7 +80,7 @@ Partial Public Class view_dettagli_movimenti_magazzino
                 lista.Close()
                 lista = Nothing
             Catch ex As Exception
-
+                MsgBox(ex.Message, MsgBoxStyle.Exclamation, "Errore")
             End Try
         End If
 
@@ -109,10 +109,11 @@ Partial Public Class view_dettagli_movimenti_magazzino
         Try
             If Not My.Settings.nome_etichettatrice = "" Then
                 Dim n_etichette As Integer
-                ' A blank or non-numeric answer cannot become an Integer and throws, so the silent
-                ' Catch ends the click and nothing is printed. An answer of 0 still asks the tare
-                ' questions but prints nothing.
-                n_etichette = InputBox("Quante copie vuoi stampare", "Copie", "")
+                ' A blank (Cancel) or non-numeric answer ends the click quietly and nothing is
+                ' printed. An answer of 0 still asks the tare questions but prints nothing.
+                Dim copie As String = InputBox("Quante copie vuoi stampare", "Copie", "")
+                If Not IsNumeric(copie) Then Exit Sub
+                n_etichette = copie
                 Dim msg As Integer = MsgBox("Vuoi confermare la tara di 700 gr?", vbYesNo, "Conferma")
                 ' 6 is the vbYes result of MsgBox, so Yes keeps the 700 g default tare.
                 If msg = 6 Then
@@ -140,7 +141,7 @@ Partial Public Class view_dettagli_movimenti_magazzino
                 Exit Sub
             End If
         Catch ex As Exception
-
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation, "Errore")
         End Try
     End Sub
 
@@ -190,7 +191,10 @@ Partial Public Class view_dettagli_movimenti_magazzino
             Dim drawing As Image
             drawing = Image.FromStream(New IO.MemoryStream(objBarcode.CreateDrawingImage(Color.Black, Color.White).Encode(SkiaSharp.SKEncodedImageFormat.Png, 100).ToArray()))
             e.Graphics.DrawImage(drawing, margin_left, margin_top)
+            drawing.Dispose()
         End If
+        font_stampa.Dispose()
+        brush.Dispose()
     End Sub
     Private Sub LinkLabel5_LinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles LinkLabel5.LinkClicked
         ' The conversion only runs while piccarico is shown. Empty, non-numeric, zero or negative
