@@ -72,7 +72,7 @@ Partial Public Class view_dettagli_movimenti_magazzino
     ''' Shows the selected container's movements only when movement display is enabled.
     ''' </summary>
     Private Sub CaricaMovimentiToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles CaricaMovimentiToolStripMenuItem.Click
-        If chkvismovimenti.Checked = True Then
+        If chkvismovimenti.Checked = True AndAlso dtgrid1.CurrentCell IsNot Nothing Then
             ' The container id is read from column 0 of the selected container row.
             infmagacerca.fk_recipiente = dtgrid1.Item(0, dtgrid1.CurrentCell.RowIndex).Value
             filtra_movimenti()
@@ -209,7 +209,7 @@ Partial Public Class view_dettagli_movimenti_magazzino
             Dim frm As New view_lista_tipodoc
 
 
-            If frm.ShowDialog = Windows.Forms.DialogResult.OK Then
+            If frm.ShowDialog = Windows.Forms.DialogResult.OK AndAlso frm.dtgrid.CurrentCell IsNot Nothing Then
                 ' The chosen document type applies to both the loading and unloading sides. Column
                 ' 0 is the id and column 1 the description.
                 info_magazzino_carico.fk_tipodocumento = frm.dtgrid.Item(0, frm.dtgrid.CurrentCell.RowIndex).Value
@@ -221,7 +221,7 @@ Partial Public Class view_dettagli_movimenti_magazzino
             frm.Close()
             frm = Nothing
         Catch ex As Exception
-
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation, "Errore")
         End Try
     End Sub
 
