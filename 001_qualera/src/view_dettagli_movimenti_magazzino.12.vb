@@ -207,7 +207,7 @@ Partial Public Class view_dettagli_movimenti_magazzino
                             .fk_registro = tmp_record_articolo.fkregistro
                         End With
                         Me.cmbartcarico.Text = tmp_record_articolo.descrizione
-                        Me.txtvarietascarico.Text = tmp_record_articolo.descrizione_cultivar
+                        Me.txtvarietacarico.Text = tmp_record_articolo.descrizione_cultivar
                         Me.cmbumcarico.Text = tmp_record_articolo.descrizione_um
 
                     End If
