@@ -128,6 +128,7 @@ Partial Public Class view_dettagli_movimenti_magazzino
     Private Sub Button14_Click(sender As System.Object, e As System.EventArgs) Handles Button14.Click
         Dim cn1 As New OleDbConnection(stringa_di_connesione)
         cn1.Open()
+        Try
 
         Dim comando As New OleDbCommand("UPDATE codiceuscita SET id=id+1", cn1)
         comando.ExecuteNonQuery()
@@ -139,7 +140,9 @@ Partial Public Class view_dettagli_movimenti_magazzino
         txtcoduscita.Text = comando.ExecuteScalar
         comando = Nothing
 
-        cn1.Close()
+        Finally
+            cn1.Close()
+        End Try
         cn1 = Nothing
     End Sub
     Private Sub txtcoduscita_GotFocus(sender As Object, e As System.EventArgs) Handles txtcoduscita.GotFocus
@@ -242,6 +245,7 @@ Partial Public Class view_dettagli_movimenti_magazzino
                 ' confirmed.
                 txtcoduscita.Text = elenco_finestra.ListBox1.Text
             End If
+            elenco_finestra.Dispose()
 
             lista_codice_uscita = Nothing
         Catch ex As Exception
