@@ -456,6 +456,7 @@ Partial Public Class view_dettagli_movimenti_magazzino
                     info_principale3.id_magazzino = info_principale.id_operazione_precedente
                     info_principale3.anno = info_principale.anno
                     info_principale3 = manager_principale.dettagli_record(info_principale3)
+                    If IsNothing(info_principale3) = False Then
                     info_magazzino_scarico = info_principale3
 
                     With info_magazzino_scarico
@@ -484,6 +485,7 @@ Partial Public Class view_dettagli_movimenti_magazzino
                         chkft.Checked = .fatturato
 
                     End With
+                    End If
 
                 End If
             End If
