@@ -132,7 +132,7 @@ Partial Public Class view_dettagli_movimenti_magazzino
             form_lista_anagrafica = Nothing
 
         Catch ex As Exception
-
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
         End Try
         'Viene quindi reimpostato il focus sulla textbox di ricerca anagrafica...
         txtcercaanagrafica.Focus()
@@ -172,7 +172,7 @@ Partial Public Class view_dettagli_movimenti_magazzino
             End If
 
         Catch ex As Exception
-
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
         End Try
         'Viene quindi reimpostato il focus sulla textbox di ricerca anagrafica...
         txtcomm.Focus()
@@ -448,7 +448,7 @@ Partial Public Class view_dettagli_movimenti_magazzino
             End If
 
         Catch ex As Exception
-
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
         End Try
     End Sub
 
@@ -576,7 +576,7 @@ Partial Public Class view_dettagli_movimenti_magazzino
             End If
 
         Catch ex As Exception
-
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
         End Try
     End Sub
 
