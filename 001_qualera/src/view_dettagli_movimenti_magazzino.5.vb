@@ -28,6 +28,11 @@ Partial Public Class view_dettagli_movimenti_magazzino
                 MsgBox("Attenzione non puoi modificare questo tipo di movimento da questa videata", MsgBoxStyle.Exclamation, "DrateZo")
             Else
 
+                ' A row refused by the column checks above leaves the form as it was. A movement
+                ' refused after loading (nomenclature -8 or molite) leaves it cleared.
+                azzera_campi()
+                azzera_variabili()
+
                 cmbnomeclatore.Enabled = False
                 btnaggnomeclatore.Enabled = False
 
@@ -37,11 +42,6 @@ Partial Public Class view_dettagli_movimenti_magazzino
                 btnaggmag.Enabled = False
                 btncercanom.Enabled = False
                 LinkLabel3.Enabled = False
-
-                ' A row refused by the column checks above leaves the form as it was. A movement
-                ' refused after loading (nomenclature -8 or molite) leaves it cleared.
-                azzera_campi()
-                azzera_variabili()
 
                 ' Both sides come from an existing record, so neither is flagged as new.
                 nuovo_carico = False
@@ -438,7 +438,7 @@ Partial Public Class view_dettagli_movimenti_magazzino
 
                             info_precedente = mgr.dettagli_record(info_precedente)
 
-
+                            If Not IsNothing(info_precedente) Then
                             info_magazzino_scarico = info_precedente
 
                             With info_magazzino_scarico
@@ -452,7 +452,7 @@ Partial Public Class view_dettagli_movimenti_magazzino
                                 txtimballoscar.Text = .descrizione_imballo
 
                                 txtannatascarico.Text = .annata
-                                txtnote.Text = .annotazioni
+                                txtnote.Text = info.annotazioni
                                 txtlottoscar.Text = .codice_lotto
                                 txtqtascarico.Text = .scarico
                                 txtcolliscarico.Text = .colli_scarico
@@ -465,6 +465,7 @@ Partial Public Class view_dettagli_movimenti_magazzino
                                 chkft.Checked = .fatturato
 
                             End With
+                            End If
 
                         End If
 
