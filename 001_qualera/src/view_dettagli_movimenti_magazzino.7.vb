@@ -414,7 +414,7 @@ Partial Public Class view_dettagli_movimenti_magazzino
                         info_articolo = info_manager_articoli.dettagli_record(info_articolo)
                         ' Same SIAN numbering rule as for the load.
                         If info_articolo.sian = True And info_nomeclatore.codice_sian <> "" Then
-                            .numero_operazioni_sian = mng.contatore_numero_operazione_sian(CDate(txtdtop.Text), info_magazzino_carico.fk_magazzino)
+                            .numero_operazioni_sian = mng.contatore_numero_operazione_sian(CDate(txtdtop.Text), info_magazzino_scarico.fk_magazzino)
                         Else
                             .numero_operazioni_sian = 0
                         End If
@@ -532,6 +532,11 @@ Partial Public Class view_dettagli_movimenti_magazzino
                     Dim info_articolo As New tabella_articoli, info_manager_articoli As New manager_tabella_articoli(stringa_di_connesione)
                     info_articolo.id_prodotto = .fk_articolo
                     info_articolo = info_manager_articoli.dettagli_record(info_articolo)
+                    If info_articolo.sian = True And info_nomeclatore.codice_sian <> "" Then
+                        .numero_operazioni_sian = mng.contatore_numero_operazione_sian(CDate(txtdtop.Text), .fk_magazzino)
+                    Else
+                        .numero_operazioni_sian = 0
+                    End If
                     .numero_operazione = mng.contatore_numero_operazione(My.Settings.anno_esercizio_incorso)
                 End If
                 .prezzo_netto = Convert.ToDouble(txtprezzo.Text)
