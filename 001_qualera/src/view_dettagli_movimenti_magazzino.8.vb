@@ -15,12 +15,6 @@ Partial Public Class view_dettagli_movimenti_magazzino
             Dim view_lista_lotti As New view_lista_lotti()
             view_lista_lotti.txtcerca.Text = txtlottocar.Text
             If view_lista_lotti.ShowDialog = Windows.Forms.DialogResult.OK Then
-                ' A side holds either a container or a lot, never both, so picking a lot clears
-                ' the load container. This clearing happens as soon as the dialog returns OK,
-                ' before the production check below can refuse the lot.
-                txtreccarico.Text = "" 'inizializzo il recipiente a zero, dato che c'è il lotto
-                info_magazzino_carico.fk_recipiente = 0
-
                 Dim lotto_scelto As New tabella_lotti
                 ' Column 0 of the lot list is the lot id, and the full lot record is then read by
                 ' that id. Reading CurrentCell.RowIndex relies on the dialog leaving a current row
@@ -37,6 +31,12 @@ Partial Public Class view_dettagli_movimenti_magazzino
                         Exit Sub
                     End If
                 End If
+
+                ' A side holds either a container or a lot, never both, so picking a lot clears
+                ' the load container. This clearing happens only once the production check above
+                ' accepts the lot.
+                txtreccarico.Text = "" 'inizializzo il recipiente a zero, dato che c'è il lotto
+                info_magazzino_carico.fk_recipiente = 0
 
                 With info_magazzino_carico
                     .fk_lotto_confezionato = lotto_scelto.id_lotto_indice
@@ -515,7 +515,7 @@ Partial Public Class view_dettagli_movimenti_magazzino
             cmbumcarico.Text = ""
             cmbartcarico.Text = ""
             txtannatacarico.Text = ""
-            txtlottoscar.Text = ""
+            txtlottocar.Text = ""
             piccarico.Visible = False
             txtvariantecarico.Text = ""
             txtcollicarico.Enabled = False
