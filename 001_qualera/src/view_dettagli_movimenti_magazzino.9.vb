@@ -649,6 +649,7 @@ Partial Public Class view_dettagli_movimenti_magazzino
             nuovo_carico = False
             nuovo_scarico = False
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "Errore")
 
         End Try
 
