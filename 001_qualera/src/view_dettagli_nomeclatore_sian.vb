@@ -161,6 +161,10 @@ Public Class view_dettagli_nomeclatore_sian
         If IsNumeric(txtndoc.Text) = False Then
             txtndoc.Text = 0
         End If
+        If fuori_intervallo(txtidop.Text) Or fuori_intervallo(txtndoc.Text) Then
+            MsgBox("Attenzione valore numerico fuori intervallo", MsgBoxStyle.Critical, "DrateZo")
+            Exit Sub
+        End If
 
         With info
             If nuovo = True Then
@@ -208,6 +212,11 @@ Public Class view_dettagli_nomeclatore_sian
             End If
         End If
     End Sub
+
+    Private Function fuori_intervallo(testo As String) As Boolean
+        Dim valore As Double = Math.Round(CDbl(testo))
+        Return valore > Integer.MaxValue OrElse valore < Integer.MinValue
+    End Function
 
     Private Sub cmbregscar_SelectionChangeCommitted(sender As Object, e As EventArgs) Handles cmbregscar.SelectionChangeCommitted
         With info
@@ -284,7 +293,7 @@ Public Class view_dettagli_nomeclatore_sian
         Try
             Dim ricerca As New view_lista_nomeclatore_sian
 
-            If ricerca.ShowDialog() = DialogResult.OK Then
+            If ricerca.ShowDialog() = DialogResult.OK AndAlso ricerca.dtgrid.CurrentCell IsNot Nothing Then
                 nuovo = False
                 info.codice = ""
                 ' Column 0 of the selected row holds the record id.
@@ -336,7 +345,11 @@ Public Class view_dettagli_nomeclatore_sian
             ricerca = Nothing
 
         Catch ex As Exception
-
+            ' A failed load leaves no record selected, so the next save inserts.
+            info = New tabella_nomeclatore_magazzino
+            azzera_variabile()
+            azzera_campi()
+            nuovo = True
         End Try
     End Sub
 
