@@ -29,6 +29,7 @@ Public Class view_dettagli_opportunita
         ' Validate commits the cell being edited, so the values read below include the last
         ' keystroke.
         Me.Validate()
+        If dtgrid.CurrentCell Is Nothing Then Exit Sub
         If dtgrid.Item(3, dtgrid.CurrentCell.RowIndex).Value = 0 Then
 
             MsgBox("Specificare un articolo", MsgBoxStyle.Critical, "MellaDex")
@@ -53,11 +54,13 @@ Public Class view_dettagli_opportunita
             ' mng.contatore_record and is inserted; any other id is updated.
             If row_scelt.idrigo = 0 Then
                 row_scelt.idrigo = mng.contatore_record
-                ' The id is written into the row before the insert, so the next save of this row
-                ' goes to aggiornamento_record.
+                ' The id is written into the row before the insert and cleared again if the insert
+                ' fails, so only a stored row goes to aggiornamento_record on the next save.
                 dtgrid.Item(0, dtgrid.CurrentCell.RowIndex).Value = row_scelt.idrigo
                 If mng.inserimento_record(row_scelt) = True Then
                     dtgrid.Rows(dtgrid.CurrentCell.RowIndex).DefaultCellStyle.BackColor = Color.White
+                Else
+                    dtgrid.Item(0, dtgrid.CurrentCell.RowIndex).Value = 0
                 End If
             Else
                 mng.aggiornamento_record(row_scelt)
@@ -66,15 +69,16 @@ Public Class view_dettagli_opportunita
     End Sub
 
     Private Sub btnelimina_Click(sender As Object, e As EventArgs) Handles btnelimina.Click
+        If dtgrid.CurrentCell Is Nothing Then Exit Sub
         Dim row_scelt As New ixtelio.tabella_righe_opportunita
         row_scelt.idrigo = CInt(dtgrid.Item(0, dtgrid.CurrentCell.RowIndex).Value)
         row_scelt.annorg = CInt(dtgrid.Item(2, dtgrid.CurrentCell.RowIndex).Value)
         ' Only stored rows, with id above 0, go to the database. After a successful delete the
-        ' whole grid is reloaded.
+        ' row is removed from the grid.
         If row_scelt.idrigo > 0 Then
 
 
-            If mng.elimina_record(row_scelt) = True Then carica_righe_opportunita()
+            If mng.elimina_record(row_scelt) = True Then dtgrid.Rows.Remove(dtgrid.CurrentRow)
 
 
         Else
@@ -162,7 +166,10 @@ Public Class view_dettagli_opportunita
                 End If
                 mng = Nothing
                 fdr.Close()
+                fdr.Dispose()
                 fdr = Nothing
+            Else
+                fdr.Dispose()
             End If
         End If
     End Sub
@@ -213,6 +220,8 @@ Public Class view_dettagli_opportunita
                     dtgrid.Item(0, dtgrid.CurrentCell.RowIndex).Value = row_scelt.idrigo
                     If mng.inserimento_record(row_scelt) = True Then
                         dtgrid.Rows(dtgrid.CurrentCell.RowIndex).DefaultCellStyle.BackColor = Color.White
+                    Else
+                        dtgrid.Item(0, dtgrid.CurrentCell.RowIndex).Value = 0
                     End If
                 Else
                     mng.aggiornamento_record(row_scelt)
@@ -259,6 +268,8 @@ Public Class view_dettagli_opportunita
                     dtgrid.Item(0, dtgrid.CurrentCell.RowIndex).Value = row_scelt.idrigo
                     If mng.inserimento_record(row_scelt) = True Then
                         dtgrid.Rows(dtgrid.CurrentCell.RowIndex).DefaultCellStyle.BackColor = Color.White
+                    Else
+                        dtgrid.Item(0, dtgrid.CurrentCell.RowIndex).Value = 0
                     End If
                 Else
                     mng.aggiornamento_record(row_scelt)
@@ -278,11 +289,13 @@ Public Class view_dettagli_opportunita
 
                 Dim pzvend As Double
                 If IsNumeric(dtgrid.Item(9, e.RowIndex).Value) Then pzvend = CDbl(dtgrid.Item(9, e.RowIndex).Value)
+                Dim pzacq As Double
+                If IsNumeric(dtgrid.Item(11, e.RowIndex).Value) Then pzacq = CDbl(dtgrid.Item(11, e.RowIndex).Value) Else dtgrid.Item(11, e.RowIndex).Value = 0
                 Dim eur As Double
-                eur = (pzvend - (dtgrid.Item(11, e.RowIndex).Value))
+                eur = (pzvend - pzacq)
                 dtgrid.Item(12, e.RowIndex).Value = eur
                 Dim perc As Double
-                perc = ((pzvend - (dtgrid.Item(11, e.RowIndex).Value)) / ((dtgrid.Item(11, e.RowIndex).Value)))
+                perc = ((pzvend - pzacq) / pzacq)
                 perc = perc * 100
                 dtgrid.Item(13, e.RowIndex).Value = perc
                 Me.Validate()
@@ -311,6 +324,8 @@ Public Class view_dettagli_opportunita
                     dtgrid.Item(0, dtgrid.CurrentCell.RowIndex).Value = row_scelt.idrigo
                     If mng.inserimento_record(row_scelt) = True Then
                         dtgrid.Rows(dtgrid.CurrentCell.RowIndex).DefaultCellStyle.BackColor = Color.White
+                    Else
+                        dtgrid.Item(0, dtgrid.CurrentCell.RowIndex).Value = 0
                     End If
                 Else
                     mng.aggiornamento_record(row_scelt)
@@ -361,6 +376,8 @@ Public Class view_dettagli_opportunita
                     dtgrid.Item(0, dtgrid.CurrentCell.RowIndex).Value = row_scelt.idrigo
                     If mng.inserimento_record(row_scelt) = True Then
                         dtgrid.Rows(dtgrid.CurrentCell.RowIndex).DefaultCellStyle.BackColor = Color.White
+                    Else
+                        dtgrid.Item(0, dtgrid.CurrentCell.RowIndex).Value = 0
                     End If
                 Else
                     mng.aggiornamento_record(row_scelt)
@@ -374,8 +391,9 @@ Public Class view_dettagli_opportunita
     End Sub
 
     Private Sub dtgrid_EditingControlShowing(sender As Object, e As DataGridViewEditingControlShowingEventArgs) Handles dtgrid.EditingControlShowing
-        ' The handler is attached only while the sale price column shows its editor. Attaching it
-        ' again on later edits changes nothing in the result, since it only maps '.' to ','.
+        ' The handler is attached only while the sale price column shows its editor. It is detached
+        ' first, since the editing control is reused by other columns.
+        RemoveHandler e.Control.KeyPress, AddressOf bb
         If dtgrid.CurrentCellAddress.X = 9 Then
 
             AddHandler e.Control.KeyPress, AddressOf bb
@@ -455,6 +473,7 @@ Public Class view_dettagli_opportunita
                 Next
             End If
         End If
+        fdr.Dispose()
     End Sub
 
     Private Sub TextBox2_KeyDown(sender As Object, e As KeyEventArgs) Handles TextBox2.KeyDown
