@@ -116,6 +116,7 @@ Public Class view_dettagli_recipienti
         cnbum.Text = My.Settings.pred_um_rec
         ' cmbmagazzino is a DropDownList, so setting Text can only pick an item already loaded.
         ' carica_magazzini must therefore run first. The same holds for cnbum and carica_um.
+        predefinisci_registro()
         carica_magazzino_predefinito()
         txtdatareg.Text = Date.Today
     End Sub
@@ -138,6 +139,7 @@ Public Class view_dettagli_recipienti
         ' btnreg, which is hidden too.
         reg.id_registro = 1
         reg = mng.dettagli_record(reg)
+        If IsNothing(reg) Then Exit Sub
         cmbregistro.Text = reg.descrizione
         inforec.fkregistro = 1
     End Sub
@@ -178,8 +180,8 @@ Public Class view_dettagli_recipienti
                 ' The id is assigned only for a new record. An update reuses the id loaded by the
                 ' search.
                 If nuovo Then .id_recipiente = mng.contatore_record
-                ' An unconvertible date raises here. The empty Catch then saves nothing and shows
-                ' nothing, and eseguiop stays False.
+                ' An unconvertible date raises here. The Catch then saves nothing and shows the
+                ' error, and eseguiop stays False.
                 .data_registrazione = txtdatareg.Text
                 .codice_recipiente = txtcod.Text
                 ' Non-numeric capacity or position is saved as 0, and an invalid end date as
@@ -206,20 +208,21 @@ Public Class view_dettagli_recipienti
                 End If
                 .nascondi_recipiente = chkdismetti.Checked
             End With
+            ' eseguiop is set only when the manager reports success.
             If nuovo Then
                 If mng.inserimento_record(inforec) Then
                     nuovo = False
+                    eseguiop = True
                 End If
             Else
                 If mng.aggiornamento_record(inforec) Then
                     nuovo = False
+                    eseguiop = True
                     MsgBox("Aggiornamento avvenuto con successo", MsgBoxStyle.Information, "Messaggio")
                 End If
             End If
-            ' Set once the save ran without an exception, even if the manager reported failure.
-            eseguiop = True
         Catch ex As Exception
-
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "Errore")
         End Try
     End Sub
 
@@ -230,6 +233,7 @@ Public Class view_dettagli_recipienti
                 azzera_campi()
                 azzera_variabile()
                 nuovo = True
+                predefinisci_registro()
                 carica_magazzino_predefinito()
             End If
         End If
@@ -253,7 +257,6 @@ Public Class view_dettagli_recipienti
             infaz = Nothing
 
             If visua.ShowDialog = Windows.Forms.DialogResult.OK Then
-                nuovo = False
                 ' The id is read from column 0 of the selected grid row. cmbmagazzino and
                 ' fk_magazzino keep the warehouse chosen for the search.
                 inforec.id_recipiente = visua.dtgrid.Item(0, visua.dtgrid.CurrentCell.RowIndex).Value
@@ -269,11 +272,12 @@ Public Class view_dettagli_recipienti
                 txtposizione.Text = inforec.posizione
                 cnbum.Text = inforec.um
                 chkdismetti.Checked = inforec.nascondi_recipiente
+                nuovo = False
             End If
             visua.Close()
             visua = Nothing
         Catch ex As Exception
-
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "Errore")
         End Try
 
     End Sub
@@ -404,8 +408,10 @@ Public Class view_dettagli_recipienti
     Public Sub allinea_composizioni_copia(pernumeroanno As Boolean)
         'questa procedura allineare le composizione con i recpienti
         Dim connesione As New OleDb.OleDbConnection
+        Dim rs As OleDb.OleDbDataReader = Nothing
         connesione.ConnectionString = stringa_di_connesione
         connesione.Open()
+        Try
         'caricamento test
         Panel1.Visible = True
         'fine carciamento test
@@ -474,7 +480,6 @@ Public Class view_dettagli_recipienti
         ProgressBar1.Maximum = contatoreproc
 
         Dim comm As New OleDb.OleDbCommand(strsql, connesione)
-        Dim rs As OleDb.OleDbDataReader
         rs = comm.ExecuteReader
         Dim infmov As New tabella_movimenti_magazzino
         Dim idrecipientelotto As String
@@ -633,16 +638,20 @@ Public Class view_dettagli_recipienti
                                 Exit For
                             End If
                         Next
-                        giacenzatot = appgiac - rs.Item("scarico")
-                        Dim comord2 As String = ""
-                        ' comordprima holds the lot mix that left and is kept across rows. A load
-                        ' later in this branch uses the mix from the most recent unload computed
-                        ' here, which may belong to an earlier movement.
-                        comordprima = genera_composizione_scarico_defferenza(idrecipientelotto, rs.Item("scarico"), appgiac)
-                        comord2 = genera_composizione_scarico(idrecipientelotto, rs.Item("scarico"), appgiac)
-                        tabstato.Rows(posizionetabrec).Item(2) = giacenzatot
-                        tabstato.Rows(posizionetabrec).Item(3) = comord2
-                        aggiorna_composizione(rs.Item("id_magazzino"), rs.Item("anno"), comord2, idrecipientelotto, connesione)
+                        If trovato = True Then
+                            giacenzatot = appgiac - rs.Item("scarico")
+                            Dim comord2 As String = ""
+                            ' comordprima holds the lot mix that left and is kept across rows. A load
+                            ' later in this branch uses the mix from the most recent unload computed
+                            ' here, which may belong to an earlier movement.
+                            comordprima = genera_composizione_scarico_defferenza(idrecipientelotto, rs.Item("scarico"), appgiac)
+                            comord2 = genera_composizione_scarico(idrecipientelotto, rs.Item("scarico"), appgiac)
+                            tabstato.Rows(posizionetabrec).Item(2) = giacenzatot
+                            tabstato.Rows(posizionetabrec).Item(3) = comord2
+                            aggiorna_composizione(rs.Item("id_magazzino"), rs.Item("anno"), comord2, idrecipientelotto, connesione)
+                        Else
+                            comordprima = ""
+                        End If
                     End If
                     If rs.Item("carico") > 0 Then
                         For con As Integer = 0 To tabstato.Rows.Count - 1
@@ -701,11 +710,13 @@ Public Class view_dettagli_recipienti
 
             Loop
         End If
-
+        Finally
+        If Not IsNothing(rs) Then rs.Close()
         connesione.Close()
         connesione = Nothing
 
         Panel1.Visible = False
+        End Try
         ' Anomalies collected during the replay are shown by docking the list over the form.
         If ListBox1.Items.Count > 0 Then
             ListBox1.Visible = True
@@ -1025,7 +1036,12 @@ Public Class view_dettagli_recipienti
         risp = MsgBox("Sei sicuro di voler allineare le composizioni?", MsgBoxStyle.YesNo, "Recipienti")
         If risp = vbYes Then
             Me.Cursor = Cursors.WaitCursor
-            allinea_composizioni_copia(False)
+            ToolStrip1.Enabled = False
+            Try
+                allinea_composizioni_copia(False)
+            Finally
+                ToolStrip1.Enabled = True
+            End Try
             Me.Cursor = Cursors.Default
         End If
     End Sub
@@ -1034,8 +1050,8 @@ Public Class view_dettagli_recipienti
         Dim risp As Integer
         risp = MsgBox("Sei sicuro di voler allineare le composizioni?", MsgBoxStyle.YesNo, "Recipienti")
         If risp = vbYes Then
-            ' This path disables the toolbar during the replay. The date-order path only changes
-            ' the cursor.
+            ' This path disables the toolbar during the replay. The date-order path does the same
+            ' and also changes the cursor.
             ToolStrip1.Enabled = False
             allinea_composizioni_copia(True)
             ToolStrip1.Enabled = True
