@@ -120,7 +120,7 @@ Public Class view_dettagli_scadenziario_pagamenti
             .fkbanca = 0
             .data_incasso = txtinc.Text
             .fk_idtipopagamento = 0
-            .fk_soggetto = 0
+            .fk_soggetto = fksoggetto
             .fk_testata = 0
             .descrizione_tipo_pagamento = ""
             .annotazione = ""
@@ -144,7 +144,7 @@ Public Class view_dettagli_scadenziario_pagamenti
         txtinc.Text = ""
         cmbbanca.Text = ""
         cmbpagamenti.Text = ""
-        txtsoggetto.Text = ""
+        If fksoggetto = 0 Then txtsoggetto.Text = ""
         txtentrate.Text = ""
         txtuscite.Text = ""
         chksalda.Checked = False
@@ -196,8 +196,7 @@ Public Class view_dettagli_scadenziario_pagamenti
     Private Sub view_dettagli_scadenziario_pagamenti_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
         If e.KeyCode = Keys.F5 Then
             salva_pag()
-            ' eseguiop is set whatever salva_pag did, including when it stopped at validation.
-            eseguiop = True
+            ' salva_pag sets eseguiop only when the record is saved.
         End If
         If e.Control And e.KeyCode = Keys.N Then
             azzera_campi()
@@ -385,7 +384,7 @@ Public Class view_dettagli_scadenziario_pagamenti
                 azzera_campi()
                 azzera_variabili()
                 nuovo = True
-                eseguiop = False
+                eseguiop = True
                 txtentrate.Enabled = True
                 txtuscite.Enabled = True
                 ListBox1.Visible = False
@@ -397,10 +396,9 @@ Public Class view_dettagli_scadenziario_pagamenti
                 nuovo = False
 
                 MsgBox("Aggiornamento avvenuto con successo", MsgBoxStyle.Information, "DrateZo")
+                eseguiop = True
             End If
         End If
-        ' Reached after validation passes, whether or not the insert or update reported success.
-        eseguiop = True
         txtdatadocumento.Focus()
         ass = False
         ListBox1.Visible = False
@@ -471,12 +469,17 @@ Public Class view_dettagli_scadenziario_pagamenti
     Private Sub btncerca_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btncerca.Click
         Try
             If view_lst.ShowDialog = Windows.Forms.DialogResult.OK Then
-                nuovo = False
+                Dim cercato As New tabella_riepilogo_scadenza_pagamenti_documenti
                 ' Column 0 of the list grid holds the record id and column 13 its year. Together
                 ' they form the key dettagli_record needs.
-                infopagamento.id_riepilogo_scadenza = view_lst.dtgridpag.Item(0, view_lst.dtgridpag.CurrentCell.RowIndex).Value
-                infopagamento.anno = view_lst.dtgridpag.Item(13, view_lst.dtgridpag.CurrentCell.RowIndex).Value
-                infopagamento = mng.dettagli_record(infopagamento)
+                cercato.id_riepilogo_scadenza = view_lst.dtgridpag.Item(0, view_lst.dtgridpag.CurrentCell.RowIndex).Value
+                cercato.anno = view_lst.dtgridpag.Item(13, view_lst.dtgridpag.CurrentCell.RowIndex).Value
+                cercato = mng.dettagli_record(cercato)
+                If IsNothing(cercato) Then
+                    Return
+                End If
+                nuovo = False
+                infopagamento = cercato
 
                 txtdatadocumento.Text = infopagamento.scadenza
                 txtfatturasdi.Text = infopagamento.fattura_sdi
