@@ -153,6 +153,7 @@ Partial Public Class view_dettagli_testata_documento
     Private Sub dtgridpag_EditingControlShowing(sender As Object, e As DataGridViewEditingControlShowingEventArgs) Handles dtgridpag.EditingControlShowing
         ' Only the third column (index 2) of the payment grid gets the ap keystroke handler while
         ' its cell is being edited.
+        RemoveHandler e.Control.KeyPress, AddressOf Me.ap
         If dtgridpag.CurrentCellAddress.X = 2 Then
             AddHandler e.Control.KeyPress, AddressOf Me.ap
         End If
@@ -197,7 +198,7 @@ Partial Public Class view_dettagli_testata_documento
             Dim fk_anagrafica_da_aprire As Integer
             fk_anagrafica_da_aprire = info_testata.fk_anagrafica
 
-            Dim view_indirizzi_aggiuntivi As New view_lista_indirizzi_aggiuntivi(fk_anagrafica_da_aprire)
+            Using view_indirizzi_aggiuntivi As New view_lista_indirizzi_aggiuntivi(fk_anagrafica_da_aprire)
             If view_indirizzi_aggiuntivi.ShowDialog() = Windows.Forms.DialogResult.OK Then
 
                 Dim indirizzo_aggiuntivo As New tabella_indirizzi_aggiuntivi
@@ -213,9 +214,9 @@ Partial Public Class view_dettagli_testata_documento
                 manager_indirizzoaggiuntivo = Nothing
             End If
             view_indirizzi_aggiuntivi.Close()
-            view_indirizzi_aggiuntivi = Nothing
+            End Using
         Catch ex As Exception
-
+            MsgBox(ex.Message, vbCritical + vbOKOnly, "DrateZo")
         End Try
     End Sub
 
@@ -223,7 +224,7 @@ Partial Public Class view_dettagli_testata_documento
         Try
             Dim fk_anagrafica_da_aprire As Integer
             fk_anagrafica_da_aprire = info_testata.fk_anagrafica
-            Dim view As New view_fondi(fk_anagrafica_da_aprire)
+            Using view As New view_fondi(fk_anagrafica_da_aprire)
             If view.ShowDialog = Windows.Forms.DialogResult.OK Then
                 Dim manager As manager_tabella_fondi = New manager_tabella_fondi(Module1.stringa_di_connesione)
                 Dim oggetto_in_oggetto As tabella_fondi = New tabella_fondi
@@ -243,9 +244,9 @@ Partial Public Class view_dettagli_testata_documento
                 End If
             End If
             view.Close()
-            view = Nothing
+            End Using
         Catch ex As Exception
-
+            MsgBox(ex.Message, vbCritical + vbOKOnly, "DrateZo")
         End Try
     End Sub
 
