@@ -160,6 +160,7 @@ Partial Public Class view_dettagli_testata_documento
                     .anno_ddt = DataGridView1.Item(44, DataGridView1.CurrentCell.RowIndex).Value
                     .id_lotto_recipiente = DataGridView1.Item(45, DataGridView1.CurrentCell.RowIndex).Value
                     .fk_pedana = DataGridView1.Item(47, DataGridView1.CurrentCell.RowIndex).Value
+                    .descrizione_pedana = DataGridView1.Item(48, DataGridView1.CurrentCell.RowIndex).Value
                     .colore = DataGridView1.Item(49, DataGridView1.CurrentCell.RowIndex).Value
                     .taglie = DataGridView1.Item(50, DataGridView1.CurrentCell.RowIndex).Value
                     .confezionato = DataGridView1.Item(51, DataGridView1.CurrentCell.RowIndex).Value
