@@ -108,10 +108,11 @@ Partial Public Class view_dettagli_testata_documento
             DataGridView1.CurrentCell = DataGridView1.Rows(DataGridView1.Rows.Count - 1).Cells(1)
         End If
         If DataGridView1.RowCount > 0 Then
+            Dim apri_form_tabella_tipi_imballo As view_lista_tp_pedane = Nothing
             Try
                 ' Pending cell edits are committed before the dialog opens and salva_rigo runs.
                 Me.Validate()
-                Dim apri_form_tabella_tipi_imballo As New view_lista_tp_pedane
+                apri_form_tabella_tipi_imballo = New view_lista_tp_pedane
                 If apri_form_tabella_tipi_imballo.ShowDialog() = Windows.Forms.DialogResult.OK Then
                     ' Columns 47 and 48 take the first two columns of the pallet type selected in
                     ' the dialog.
@@ -120,9 +121,14 @@ Partial Public Class view_dettagli_testata_documento
                     salva_rigo()
                 End If
                 apri_form_tabella_tipi_imballo.Close()
+                apri_form_tabella_tipi_imballo.Dispose()
                 apri_form_tabella_tipi_imballo = Nothing
             Catch ex As Exception
-
+                MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
+            Finally
+                If apri_form_tabella_tipi_imballo IsNot Nothing Then
+                    apri_form_tabella_tipi_imballo.Dispose()
+                End If
             End Try
         End If
     End Sub
