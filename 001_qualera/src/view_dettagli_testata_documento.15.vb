@@ -72,6 +72,7 @@ Partial Public Class view_dettagli_testata_documento
                 End If
             End If
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation, "DrateZo")
         End Try
     End Sub
 
@@ -160,7 +161,7 @@ Partial Public Class view_dettagli_testata_documento
             form_anagrfica_insert.chktrasp.Checked = True
             If form_anagrfica_insert.ShowDialog() = Windows.Forms.DialogResult.OK Then
             End If
-            form_anagrfica_insert.Close()
+            form_anagrfica_insert.Dispose()
             form_anagrfica_insert = Nothing
         Catch ex As Exception
         End Try
