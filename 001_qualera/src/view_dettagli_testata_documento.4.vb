@@ -522,7 +522,7 @@ Partial Public Class view_dettagli_testata_documento
                         If IsNumeric(DataGridView1.Item(14, i).Value) = True Then
                             tabella_temp.pedane = DataGridView1.Item(14, i).Value
                         Else
-                            tabella_temp.pedane = DataGridView1.Item(14, i).Value
+                            tabella_temp.pedane = 0
 
 
                         End If
@@ -1153,6 +1153,10 @@ Partial Public Class view_dettagli_testata_documento
             Next
 
 
+            If anomalie = True Then
+                Exit Sub
+            End If
+
             ' Every payment row already stored for this document is deleted on each save, even
             ' when the document type has no payments. Rows are then rebuilt from the grid with
             ' fresh ids, so payment ids change on every save.
@@ -1182,7 +1186,7 @@ Partial Public Class view_dettagli_testata_documento
 
                     'qua mi carico la pedana corrente di questo rigo 
                     If DataGridView1.Item(40, i).Value <> "" Then
-                        If i = 0 Then
+                        If valore_pedana_new = "" Then
                             valore_pedana_new = DataGridView1.Item(40, i).Value
                         Else
 
