@@ -472,7 +472,7 @@ Partial Public Class view_dettagli_testata_documento
             End If
 
         Catch ex As Exception
-            ' Only this loader shows the error; the other loaders clear their lists silently.
+            ' The bank loader clears its list silently; the other loaders show the error.
             MsgBox(ex.Message)
             cmbpagamenti.Items.Clear()
             info_testata.fk_pagamento = 0
@@ -511,7 +511,7 @@ Partial Public Class view_dettagli_testata_documento
     End Sub
 
     ''' <summary>
-    ''' Fills the price list combo; a failure or a missing list leaves the document with price list
+    ''' Fills the price list combo; a missing list leaves the document with price list
     ''' key 0.
     ''' </summary>
     Private Sub carica_listini()
@@ -531,13 +531,13 @@ Partial Public Class view_dettagli_testata_documento
                 info_testata.fk_listino = 0
             End If
         Catch ex As Exception
+            MsgBox(ex.Message)
             cmblistino.Items.Clear()
-            info_testata.fk_listino = 0
         End Try
     End Sub
 
     ''' <summary>
-    ''' Fills the reason combo with a blank item of value 0 first; a failure resets the reason key
+    ''' Fills the reason combo with a blank item of value 0 first; a missing list resets the reason key
     ''' to 0.
     ''' </summary>
     Private Sub carica_causali()
@@ -557,13 +557,13 @@ Partial Public Class view_dettagli_testata_documento
                 info_testata.fk_causale = 0
             End If
         Catch ex As Exception
+            MsgBox(ex.Message)
             cmbcausale.Items.Clear()
-            info_testata.fk_causale = 0
         End Try
     End Sub
 
     ''' <summary>
-    ''' Fills the port combo with a blank item of value 0 first; a failure resets the port key to 0.
+    ''' Fills the port combo with a blank item of value 0 first; a missing list resets the port key to 0.
     ''' </summary>
     Private Sub carica_porto()
         Try
@@ -584,8 +584,8 @@ Partial Public Class view_dettagli_testata_documento
 
             End If
         Catch ex As Exception
+            MsgBox(ex.Message)
             cmbporto.Items.Clear()
-            info_testata.fk_porto = 0
         End Try
     End Sub
 End Class
