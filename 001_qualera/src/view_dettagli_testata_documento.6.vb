@@ -125,6 +125,8 @@ Partial Public Class view_dettagli_testata_documento
     ''' </summary>
     Private Sub importa_righe_documento()
 
+        Dim frm As view_lista_documenti_allegati = Nothing
+
         Try
 
             Dim info_azienda As New tabella_azienda
@@ -134,7 +136,7 @@ Partial Public Class view_dettagli_testata_documento
             info_azienda = mng_azienda.dettagli_record(info_azienda)
 
             'importo gli eventuali documenti allegati
-            Dim frm As New view_lista_documenti_allegati(info_testata.fk_anagrafica, info_testata.denominazione, info_testata.id_testata, info_testata.anno)
+            frm = New view_lista_documenti_allegati(info_testata.fk_anagrafica, info_testata.denominazione, info_testata.id_testata, info_testata.anno)
 
             Dim inserisci_riga_detrazione As Boolean = False
 
@@ -199,14 +201,12 @@ Partial Public Class view_dettagli_testata_documento
 
                                 End If
 
-                                ' inserisci_riga_detrazione is reassigned for every imported
-                                ' document, so after the loop it reflects only the last one
-                                ' processed.
+                                ' inserisci_riga_detrazione is set by any imported TD02
+                                ' document and stays set for the rest of the loop.
                                 If info_doc.codice_fattura_elettronica = "TD02" Then
                                     .descrizione_articolo = "Detrazione " & info_doc.descrizione_tipodoc & " N. " & numero_protocollo & " del " & info_doc.data_documento
                                     inserisci_riga_detrazione = True
                                 Else
-                                    inserisci_riga_detrazione = False
                                     ' This test reads the type of the current document, not of the
                                     ' imported one. When the current document is TD04 the
                                     ' reference reads "Storno".
@@ -322,12 +322,12 @@ Partial Public Class view_dettagli_testata_documento
                                 End With
 
                                 ' Net weight is negated only when positive, so 10 becomes -10 and
-                                ' -10 stays -10. Colli are negated whenever the line counts by
-                                ' colli, so 5 becomes -5 but -5 becomes 5.
+                                ' -10 stays -10. Colli are negated the same way when the line
+                                ' counts by colli, so 5 becomes -5 and -5 stays -5.
                                 If info_tipodoc.negativo = True Then
                                     'nel caso che il tipo di documento sia inverso debbo invertire i colli se sono in vendita altrimenti li lascio cosi in modo da ritrovarsi i colli nel ddt
                                     If rigo.peso_netto > 0 Then rigo.peso_netto = rigo.peso_netto * -1
-                                    If rigo.conteggio_acolli = True Then rigo.colli = rigo.colli * -1
+                                    If rigo.conteggio_acolli = True AndAlso rigo.colli > 0 Then rigo.colli = rigo.colli * -1
                                 End If
 
                                 ' An advance invoice (TD02) is deducted: a positive net price
@@ -387,12 +387,14 @@ Partial Public Class view_dettagli_testata_documento
             ' above.
             Call conteggio_iva(False)
             frm.Close()
+            frm.Dispose()
             frm = Nothing
 
         Catch ex As Exception
             ' An error stops the import partway. Rows already added to the grid and source headers
             ' already updated are kept.
             MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
+            If frm IsNot Nothing Then frm.Dispose()
         End Try
 
         ' Outside the Try, so the wait cursor is reset even after an error has been reported.
