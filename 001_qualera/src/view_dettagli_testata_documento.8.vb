@@ -99,15 +99,15 @@ Partial Public Class view_dettagli_testata_documento
             ' With no resolver, external DTDs and entities referenced by the file are not fetched
             ' while loading.
             doc.XmlResolver = Nothing
-            Dim fs As New FileStream(percorso_cartella, IO.FileMode.Open)
-            doc.Load(fs)
-            fs.Close()
+            Using fs As New FileStream(percorso_cartella, IO.FileMode.Open)
+                doc.Load(fs)
+            End Using
             Dim tag_dati_generali As XmlNodeList = doc.GetElementsByTagName("DatiGeneraliDocumento")
             ' Compares the first child of the first DatiGeneraliDocumento, which in the FatturaPA
             ' layout is TipoDocumento, with the e-invoice type set for this document type. The
             ' check relies on that child order, not on the element name, and a mismatch stops the
             ' import before any field is filled.
-            If tag_dati_generali(0).ChildNodes(0).InnerText <> info_tipodoc.tipo_doc_fattura_elettronica Then
+            If tag_dati_generali.Count = 0 OrElse tag_dati_generali(0).ChildNodes.Count = 0 OrElse tag_dati_generali(0).ChildNodes(0).InnerText <> info_tipodoc.tipo_doc_fattura_elettronica Then
                 MsgBox("Attenzione il tipo di documento è dicerso da quello specificato", MsgBoxStyle.Exclamation, "Errore")
                 Exit Sub
             End If
