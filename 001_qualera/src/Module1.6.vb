@@ -31,6 +31,7 @@ Partial Module Module1
         ' A folder picked under Mono is a path with "/" and its files are joined with "/"; the code's own "C:\dratezo_basedati" keeps "\".
         Dim separatore As String = If(path.Contains("/"), "/", "\")
         Dim esito As Boolean = False
+        Dim writer As XmlTextWriter = Nothing
         Try
             ' The stylesheet copied here must be the one named in the xml-stylesheet instruction
             ' below, so both choices depend on the same foglio_stile_1 flag. An existing copy is
@@ -59,7 +60,7 @@ Partial Module Module1
 
             ' Element order in the file follows the order of the Write calls. Moving a block moves
             ' its elements in the output sequence.
-            Dim writer As New XmlTextWriter(path & separatore & nomefattura, System.Text.Encoding.UTF8)
+            writer = New XmlTextWriter(path & separatore & nomefattura, System.Text.Encoding.UTF8)
 
             With writer
                 .WriteStartDocument(True)
@@ -1231,6 +1232,7 @@ Partial Module Module1
             ' target path.
             esito = True
         Catch ex As Exception
+            If writer IsNot Nothing Then writer.Close()
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Messaggio")
             esito = False
         End Try
