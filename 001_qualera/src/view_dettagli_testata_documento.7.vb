@@ -181,13 +181,12 @@ Partial Public Class view_dettagli_testata_documento
 
             For ciclo_doc_app As Integer = 0 To lista_ddt_appogio.Count - 1
                 ' For negative document types, net weight is forced negative only when positive.
-                ' Colli are multiplied by -1 whatever their sign, and only on rows counted by
-                ' packages.
+                ' Colli are negated the same way, and only on rows counted by packages.
                 If info_tipodoc.negativo = True Then
                     If lista_ddt_appogio.Item(ciclo_doc_app).peso_netto > 0 Then
                         lista_ddt_appogio.Item(ciclo_doc_app).peso_netto = lista_ddt_appogio.Item(ciclo_doc_app).peso_netto * -1
                     End If
-                    If lista_ddt_appogio.Item(ciclo_doc_app).conteggio_acolli = True Then
+                    If lista_ddt_appogio.Item(ciclo_doc_app).conteggio_acolli = True AndAlso lista_ddt_appogio.Item(ciclo_doc_app).colli > 0 Then
                         lista_ddt_appogio.Item(ciclo_doc_app).colli = lista_ddt_appogio.Item(ciclo_doc_app).colli * -1
                     End If
 
