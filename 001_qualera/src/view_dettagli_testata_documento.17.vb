@@ -55,7 +55,7 @@ Partial Public Class view_dettagli_testata_documento
 #Region "liste"
 
     ''' <summary>
-    ''' Fills the appearance combo with a blank first item of value 0; a failure resets the key to 0.
+    ''' Fills the appearance combo with a blank first item of value 0; a missing list resets the key to 0.
     ''' </summary>
     Private Sub carica_aspetto()
         Try
@@ -73,13 +73,13 @@ Partial Public Class view_dettagli_testata_documento
                 info_testata.fk_aspetto = 0
             End If
         Catch ex As Exception
+            MsgBox(ex.Message)
             cmbaspetto.Items.Clear()
-            info_testata.fk_aspetto = 0
         End Try
     End Sub
 
     ''' <summary>
-    ''' Fills the transport combo with a blank first item of value 0; a failure resets the key to 0.
+    ''' Fills the transport combo with a blank first item of value 0; a missing list resets the key to 0.
     ''' </summary>
     Private Sub carica_trasporto()
         Try
@@ -97,8 +97,8 @@ Partial Public Class view_dettagli_testata_documento
                 info_testata.fk_trasporto = 0
             End If
         Catch ex As Exception
+            MsgBox(ex.Message)
             cmbtrasporto.Items.Clear()
-            info_testata.fk_trasporto = 0
         End Try
     End Sub
 
