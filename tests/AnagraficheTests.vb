@@ -256,6 +256,28 @@ Public Class AnagraficheTests
         f.Dispose()
     End Sub
 
+    ''' <summary>A VAT rate typed in view_aliquoteiva: a rate that is no number is refused, an exempt code at 0 is saved.</summary>
+    <Fact>
+    Public Sub Aliquota_iva_non_numerica_rifiutata_esente_a_zero_salvata()
+        Dim cs = nuovo_database()
+        Dim f As New qualera.view_aliquoteiva
+        f.Show()
+        f.tlsnuovo.PerformClick()
+        f.txtcodice.Text = "N2.9"
+        f.txtdescrizione.Text = "non soggette - prova"
+        f.txtiva.Text = "ventidue"
+        f.tlsinserisci.PerformClick()
+        Assert.DoesNotContain(New manager_tabella_aliquoteiva(cs).elenco_record(), Function(a) a.codice_iva = "N2.9")
+
+        f.txtiva.Text = "0"
+        f.tlsinserisci.PerformClick()
+
+        Dim salvate = New manager_tabella_aliquoteiva(cs).elenco_record().Where(Function(a) a.codice_iva = "N2.9").ToList()
+        Assert.Single(salvate)
+        Assert.Equal(0.0, salvate(0).iva)
+        f.Dispose()
+    End Sub
+
     ''' <summary>J27: a bank typed in Ns. Banche is inserted and listed again.</summary>
     <Fact>
     Public Sub Banca_inserita_e_in_elenco()

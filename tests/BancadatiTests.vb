@@ -55,4 +55,16 @@ Public Class BancadatiTests
         Assert.True(righe(0).magazzino)
     End Sub
 
+    <Fact>
+    Public Sub ConfermaContatoreNonScriveIlValoreDiErrore()
+        qualera.Module1.stringa_di_connesione = TestDb.Connessione(TestDb.NuovaCopia())
+        Dim mng As New manager_bancadati
+        Assert.True(mng.apri_connessione())
+        Dim prossimo = mng.recupera_ultimo_contatore_record(62)
+        ' -1 is what a failed recupera_ultimo_contatore_record gives; the screens pass it straight on.
+        Assert.False(mng.conferma_ultimo_contatore_record(62, -1))
+        Assert.Equal(prossimo, mng.recupera_ultimo_contatore_record(62))
+        mng.chiudi_connessione()
+    End Sub
+
 End Class

@@ -94,6 +94,33 @@ Public Class ContabilitaTests
     End Sub
 
     <Fact>
+    Public Sub Pagamenti_di_un_soggetto_bloccato_salvati_uno_dopo_l_altro_col_soggetto()
+        Dim cs = nuovo_db()
+        qualera.My.MySettings.Default.anno_esercizio_incorso = 2024
+        ' Opened for one subject, as the warehouse list opens it; the subject stays locked.
+        Dim dettagli As New qualera.view_dettagli_scadenziario_pagamenti With {.fksoggetto = 7, .descsogg = "ROSSI MARIO"}
+        dettagli.Show()
+        For Each importo In {"100", "200"}
+            dettagli.txtdatadocumento.Text = "10/12/2024"
+            dettagli.txtentrate.Text = importo
+            dettagli.btnsalva.PerformClick()
+        Next
+        dettagli.Close()
+
+        Using cn As New System.Data.OleDb.OleDbConnection(cs)
+            cn.Open()
+            Using dr = New System.Data.OleDb.OleDbCommand("SELECT entrate, fksogg FROM riepilogo_scadenza_pagamento_documenti ORDER BY entrate", cn).ExecuteReader()
+                Dim letti As New List(Of String)
+                While dr.Read()
+                    letti.Add(CDbl(dr(0)) & " " & CInt(dr(1)))
+                End While
+                Assert.Equal({"100 7", "200 7"}, letti)
+            End Using
+        End Using
+        Assert.Equal("ROSSI MARIO", dettagli.txtsoggetto.Text)
+    End Sub
+
+    <Fact>
     Public Sub Pedane_di_un_documento_sommate_per_tipo()
         Dim cs = nuovo_db()
         Assert.True(New manager_tabella_pedane(cs).inserimento_record(New tabella_pedane With {.id = 1, .descrizione = "EPAL 80x120"}))
@@ -170,6 +197,34 @@ Public Class ContabilitaTests
         lista.ToolStripButton1.PerformClick()
         Assert.Equal(2, righe_stampate)
         lista.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub Corrispettivo_scritto_resta_e_si_salva_dopo_una_ricerca_senza_righe()
+        Dim cs = nuovo_db()
+        qualera.My.MySettings.Default.anno_esercizio_incorso = 2024
+        Dim f As New qualera.view_dettagli_corrispettivi
+        f.Show()
+        f.txtdata.Text = "02/09/2024"
+        f.txtentrate.Text = "100"
+        ' The list opens empty until Filtra: the user presses Enter on it.
+        Dim utente As New Timer With {.Interval = 200}
+        AddHandler utente.Tick, Sub()
+                                    Dim lista = Application.OpenForms.OfType(Of qualera.view_lista_corrispettivi)().FirstOrDefault()
+                                    If lista Is Nothing Then Return
+                                    utente.Stop()
+                                    esegui(lista, "dtgrid_KeyDown", lista.dtgrid, New KeyEventArgs(Keys.Enter))
+                                End Sub
+        utente.Start()
+        f.btncerca.PerformClick()
+        utente.Dispose()
+
+        Assert.False(f.IsDisposed)
+        f.btnsalva.PerformClick()
+        Dim salvati = New ixtelio.manager_tabella_corrispettivi(cs).elenco_record(New Date(2024, 9, 1), New Date(2024, 9, 30), 0, 0)
+        Assert.Equal({100.0}, salvati.Select(Function(c) c.entrate).ToArray())
+        Assert.All(Dialoghi.Messaggi, Sub(m) Assert.Contains("successo", m))
+        f.Dispose()
     End Sub
 
     <Fact>

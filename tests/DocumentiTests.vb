@@ -92,6 +92,77 @@ Public Class DocumentiTests
     End Sub
 
     <Fact>
+    Public Sub Fattura_importa_un_acconto_e_un_documento_e_detrae_l_acconto_dal_totale()
+        Dim cs = TestDb.Connessione(TestDb.NuovaCopia())
+        qualera.Module1.stringa_di_connesione = cs
+        Dim cliente = nuovo_cliente(cs)
+        ' An advance invoice (type 5 as TD02) yesterday, then a deferred invoice today, both of 57,00 to the customer.
+        Dim acconto = documento_con_due_righe(cs, 5)
+        documento_con_due_righe(cs, 3)
+        Dim tst = nuovo_documento(cs, 2, 1)
+        Using cn As New System.Data.OleDb.OleDbConnection(cs)
+            cn.Open()
+            Call New System.Data.OleDb.OleDbCommand("UPDATE tipi_documenti SET tpdcfe='TD02' WHERE id_tipodoc=5", cn).ExecuteNonQuery()
+            Call New System.Data.OleDb.OleDbCommand("UPDATE testata_documenti SET fk_anagrafica=" & cliente.id_anagrafica, cn).ExecuteNonQuery()
+            Dim ieri As New System.Data.OleDb.OleDbCommand("UPDATE testata_documenti SET data_documento=? WHERE id_testata=" & acconto.id_testata, cn)
+            ieri.Parameters.AddWithValue("@data", Date.Today.AddDays(-1))
+            ieri.ExecuteNonQuery()
+        End Using
+
+        Dim f As New qualera.view_dettagli_testata_documento(tst.id_testata, tst.anno, True)
+        esegui(f, "view_dettagli_testata_documento_Load", f, EventArgs.Empty)
+        ' The user ticks both documents in the list and imports them.
+        Dim utente As New Timer With {.Interval = 200}
+        AddHandler utente.Tick,
+            Sub()
+                Dim lista = Application.OpenForms.OfType(Of qualera.view_lista_documenti_allegati)().FirstOrDefault()
+                If lista Is Nothing Then Exit Sub
+                utente.Stop()
+                For r = 0 To lista.dtgrid.RowCount - 1
+                    lista.dtgrid(10, r).Value = True
+                Next
+                esegui(lista, "btnimporta_Click", lista.btnimporta, EventArgs.Empty)
+            End Sub
+        utente.Start()
+        esegui(f, "ImportaDocumentoToolStripMenuItem_Click", f, EventArgs.Empty)
+        utente.Dispose()
+
+        ' The advance is deducted: its lines count -50,00 and -7,00 against the invoice's.
+        Assert.Equal({-50.0, -7.0, 7.0, 50.0}, Enumerable.Range(0, f.DataGridView1.RowCount).Where(Function(r) Not CBool(f.DataGridView1(28, r).Value)).Select(Function(r) CDbl(f.DataGridView1(22, r).Value)).OrderBy(Function(v) v).ToArray())
+        Assert.Equal(0.0, CDbl(f.txttotimponibile.Text))
+        Assert.Empty(Dialoghi.Messaggi)
+        f.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub Fattura_con_pagamento_salva_le_posizioni_delle_righe_nel_pagamento()
+        Dim cs = TestDb.Connessione(TestDb.NuovaCopia())
+        qualera.Module1.stringa_di_connesione = cs
+        ' Type 3, the deferred invoice, has payments; only the second line has a position.
+        Dim tst = nuovo_documento(cs, 3, 1)
+        Dim f As New qualera.view_dettagli_testata_documento(tst.id_testata, tst.anno, True)
+        esegui(f, "view_dettagli_testata_documento_Load", f, EventArgs.Empty)
+        For Each posizione In {"", "P7"}
+            esegui(f, "RigoToolStripMenuItem1_Click", f, EventArgs.Empty)
+            Dim r = f.DataGridView1.CurrentCell.RowIndex
+            f.DataGridView1(18, r).Value = 1.0
+            f.DataGridView1(19, r).Value = 10.0
+            f.DataGridView1(24, r).Value = 1
+            f.DataGridView1(25, r).Value = 22.0
+            f.DataGridView1(40, r).Value = posizione
+            esegui(f, "DataGridView1_CellEndEdit", f.DataGridView1, New DataGridViewCellEventArgs(19, r))
+        Next
+        f.dtgridpag.Rows.Add(0, Date.Today, Nothing, 24.4, False, "", "", "", 0)
+
+        esegui(f, "salva_tutto")
+        Using cn As New System.Data.OleDb.OleDbConnection(cs)
+            cn.Open()
+            Assert.Equal("P7", New System.Data.OleDb.OleDbCommand("SELECT posz1 FROM riepilogo_scadenza_pagamento_documenti", cn).ExecuteScalar())
+        End Using
+        f.Dispose()
+    End Sub
+
+    <Fact>
     Public Sub Elenco_documenti_filtrato_per_tipo()
         Dim cs = TestDb.Connessione(TestDb.NuovaCopia())
         qualera.Module1.stringa_di_connesione = cs
@@ -574,6 +645,22 @@ Public Class DocumentiTests
             End Using
         End Using
         gestione.MdiParent.Close()
+    End Sub
+
+    <Fact>
+    Public Sub La_fattura_passiva_xml_con_cassa_esente_non_conta_il_contributo_come_iva()
+        qualera.Module1.stringa_di_connesione = TestDb.Connessione(TestDb.NuovaCopia())
+        ' The same invoice (100,00 at 22%) with a 4% pension fund contribution exempt from VAT (N4).
+        Dim xml = fattura_passiva()
+        File.WriteAllText(xml, File.ReadAllText(xml).Replace("<Numero>42</Numero>", "<Numero>42</Numero><DatiCassaPrevidenziale><TipoCassa>TC22</TipoCassa><AlCassa>4.00</AlCassa>" &
+            "<ImportoContributoCassa>4.00</ImportoContributoCassa><ImponibileCassa>100.00</ImponibileCassa><AliquotaIVA>0.00</AliquotaIVA><Natura>N4</Natura></DatiCassaPrevidenziale>"))
+        Dim anagrafica As New qualera.model_anagrafica, testata As New qualera.model_testata_documento
+        Dim righe As New List(Of qualera.model_righeDocumenti), pagamenti As New List(Of qualera.model_pagamenti)
+        Assert.True(qualera.function_dll.importa_xml(xml, New qualera.model_azienda With {.decimali = 2}, anagrafica, testata, righe, pagamenti))
+
+        Assert.Equal(4.0, testata.ritenuta_enasarco, 2)
+        Assert.Equal(22.0, testata.totale_iva, 2)
+        Assert.Equal(126.0, testata.totale_documento, 2)
     End Sub
 
     <Fact>

@@ -93,6 +93,19 @@ Public Class FrantoioTests
         form.Dispose()
     End Sub
 
+    ''' <summary>The button beside the harvest time sets the harvest one hour before the operation, the day before past midnight.</summary>
+    <Fact>
+    Public Sub Carico_olive_raccolta_un_ora_prima_dell_operazione()
+        database()
+        Dim form As New qualera.view_carico_olive With {.idnomclatore = -4}
+        esegui(form, "Form1_Load", form, EventArgs.Empty)
+        form.txtdtop.Text = "15/10/2024"
+        form.txtora.Text = "00:30"
+        esegui(form, "Button3_Click", form, EventArgs.Empty)
+        Assert.Equal("14/10/2024 23:30", form.txtdataraccolta.Text & " " & form.txtoraraccolta.Text)
+        form.Dispose()
+    End Sub
+
     <Fact>
     Public Sub Prova_molitura_calcola_l_olio_dei_soli_carichi_c_acquisto_con_la_resa_della_linea()
         Dim cs = database()

@@ -68,6 +68,35 @@ Public Class LookupTests
         contatti.Dispose()
     End Sub
 
+    <Fact>
+    Public Sub Il_contatto_nuovo_si_salva_dopo_una_ricerca_senza_righe()
+        Dim cs = TestDb.Connessione(TestDb.NuovaCopia())
+        qualera.Module1.stringa_di_connesione = cs
+        Dim scheda As New qualera.view_dettagli_contatti(7)
+        scheda.Show()
+        scheda.txtreferente.Text = "MARIO ROSSI"
+        ' The subject has no contacts yet: the user presses Enter on the empty list.
+        Dim utente As New Timer With {.Interval = 200}
+        AddHandler utente.Tick,
+            Sub()
+                Dim lista = Application.OpenForms.OfType(Of qualera.view_lista_contatti)().FirstOrDefault()
+                If lista Is Nothing Then Return
+                utente.Stop()
+                esegui(lista, "dtgrid_KeyDown", lista.dtgrid, New KeyEventArgs(Keys.Enter))
+            End Sub
+        utente.Start()
+        esegui(scheda, "btncerca_Click", scheda.btncerca, EventArgs.Empty)
+        utente.Dispose()
+
+        esegui(scheda, "btnsalva_Click", scheda.btnsalva, EventArgs.Empty)
+
+        Dim salvati = New manager_tabella_contatti(cs).elenco_record(New tabella_contatti With {.fk_anagrafica = 7})
+        Assert.Equal({"MARIO ROSSI"}, salvati.Select(Function(c) c.referente).ToArray())
+        ' No error is shown for the list with no row chosen.
+        Assert.All(Dialoghi.Messaggi, Sub(m) Assert.Contains("successo", m))
+        scheda.Dispose()
+    End Sub
+
     ''' <summary>The first-start accounts (admin/admin), as view_avvio creates them.</summary>
     Private Shared Function database_con_account() As String
         Dim cs = TestDb.Connessione(TestDb.NuovaCopia())

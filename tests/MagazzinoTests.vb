@@ -247,6 +247,42 @@ Public Class MagazzinoTests
         form.Dispose()
     End Sub
 
+    ''' <summary>Allinea composizioni (by date): a transfer out of a container with no running stock leaves the
+    ''' other containers' stock and mix as they were.</summary>
+    <Fact>
+    Public Sub Allinea_composizioni_lo_scarico_da_un_recipiente_senza_giacenza_non_tocca_gli_altri()
+        Dim cs = database()
+        Dim anno = Date.Today.Year
+        ' id, causal, container, destination container, load, unload, hour: S1 loads 1000 and unloads 100, then
+        ' 300 leave S2 (which holds nothing) for S1, then S1 unloads 200.
+        Dim righe = New Integer()() {New Integer() {1, -36, 1, 0, 1000, 0, 8}, New Integer() {2, -9, 1, 0, 0, 100, 9},
+            New Integer() {3, -12, 2, 1, 0, 300, 10}, New Integer() {4, -9, 1, 0, 0, 200, 11}}
+        Using cn As New System.Data.OleDb.OleDbConnection(cs)
+            cn.Open()
+            For Each r In righe
+                Dim cmd As New System.Data.OleDb.OleDbCommand("INSERT INTO magazzino (id_magazzino,anno,fk_nomeclatore,fk_recipiente,fk_recdest,carico,scarico,data_operazione,fk_magazzino,fk_articolo) VALUES (?,?,?,?,?,?,?,?,1,1)", cn)
+                For Each v In {r(0), anno, r(1), r(2), r(3), r(4), r(5)}
+                    cmd.Parameters.AddWithValue("?", v)
+                Next
+                cmd.Parameters.AddWithValue("?", Date.Today.AddHours(r(6)))
+                cmd.ExecuteNonQuery()
+            Next
+        End Using
+
+        Dim form As New qualera.view_dettagli_recipienti
+        form.allinea_composizioni_copia(False)
+
+        Using cn As New System.Data.OleDb.OleDbConnection(cs)
+            cn.Open()
+            Dim rd = New System.Data.OleDb.OleDbCommand("SELECT composizione_prima,composizione FROM magazzino WHERE id_magazzino=4", cn).ExecuteReader()
+            Assert.True(rd.Read())
+            Assert.Equal("1#" & anno & "-900", rd("composizione_prima").ToString())
+            Assert.Equal("1#" & anno & "-700", rd("composizione").ToString())
+            rd.Close()
+        End Using
+        form.Dispose()
+    End Sub
+
     <Fact>
     Public Sub Declassamento_cambia_articolo_nello_stesso_recipiente()
         Dim cs = database()
@@ -337,6 +373,47 @@ Public Class MagazzinoTests
         Assert.Equal(800.0, letto.carico)
         Assert.Equal("7", letto.numero_documento)
         Assert.Equal(800.0, giacenza(cs, 1))
+        utente.Dispose()
+        form.Dispose()
+    End Sub
+
+    ''' <summary>A transfer between containers (Travasa, SIAN code M1) draws the day's next SIAN number for its
+    ''' unload half, and its load half carries the same number.</summary>
+    <Fact>
+    Public Sub Movimentazione_generale_travaso_numera_sian_le_due_meta()
+        Dim cs = database()
+        Dim utente = rispondi_ai_messaggi()
+        anagrafiche(cs)
+        acquisto(cs)
+        Dim form As New qualera.view_dettagli_movimenti_magazzino
+        esegui(form, "view_dettagli_movimenti_magazzino_Load", form, EventArgs.Empty)
+        Dim nomeclatore = New manager_tabella_nomeclatore_magazzino(cs).dettagli_record(New tabella_nomeclatore_magazzino With {.id_nomeclatore = -12})
+        form.GetType().GetField("info_nomeclatore", BindingFlags.Instance Or BindingFlags.NonPublic).SetValue(form, nomeclatore)
+        esegui(form, "suggerisci_contatore_generale", -12)
+        Dim scarico = membro(form, "info_magazzino_scarico")
+        Dim carico = membro(form, "info_magazzino_carico")
+        For Each meta In {scarico, carico}
+            meta.fk_nomeclatore = -12
+            meta.fk_magazzino = 1
+            meta.fk_articolo = 1
+            meta.fk_registro = 1
+        Next
+        scarico.fk_recipiente = 1
+        carico.fk_recipiente = 2
+        form.txtdtop.Text = Date.Today.ToString("dd/MM/yyyy")
+        form.txtorario.Text = "10:00"
+        form.txtqtascarico.Text = "100"
+        esegui(form, "Button1_Click", form, EventArgs.Empty)
+
+        Dim mng As New manager_tabella_movimenti_magazzino(cs)
+        Dim letto_scarico = mng.dettagli_record(New tabella_movimenti_magazzino With {.id_magazzino = 2, .anno = Date.Today.Year})
+        Assert.True(letto_scarico IsNot Nothing, String.Join(" | ", Dialoghi.Messaggi))
+        Assert.Equal(100.0, letto_scarico.scarico)
+        Dim letto_carico = mng.dettagli_record(New tabella_movimenti_magazzino With {.id_magazzino = letto_scarico.id_operazione_precedente, .anno = Date.Today.Year})
+        Assert.Equal(100.0, letto_carico.carico)
+        ' The day's purchase in the same warehouse holds SIAN number 1.
+        Assert.Equal(2, letto_scarico.numero_operazioni_sian)
+        Assert.Equal(2, letto_carico.numero_operazioni_sian)
         utente.Dispose()
         form.Dispose()
     End Sub

@@ -292,6 +292,32 @@ Public Class PersonaleTests
     End Sub
 
     <Fact>
+    Public Sub J81_il_volantino_cedi_con_un_prezzo_promo_vuoto_si_importa_e_si_salva()
+        Assert.True(New manager_tabella_articoli(cs).inserimento_record(New tabella_articoli With {.id_prodotto = 1, .codice = "101", .descrizione = "OLIO EVO", .fk_idiva = 1, .prezzo_acquistonetto = 5}))
+        ' The sheet as the Ce.Di. sends it: name in F2, code in column 21, description in 24; the promo price (column 2) left empty.
+        Dim foglio = dati & "_volantino.xlsx"
+        Using pacchetto As New OfficeOpenXml.ExcelPackage(New FileInfo(foglio))
+            Dim ws = pacchetto.Workbook.Worksheets.Add("Foglio1")
+            ws.Cells(2, 6).Value = "Volantino di novembre"
+            ws.Cells(2, 21).Value = 101
+            ws.Cells(2, 24).Value = "OLIO EVO"
+            pacchetto.Save()
+        End Using
+        Dim frm As New view_carica_opprtumita_cedi
+        frm.Show()
+        Using MagazzinoTests.rispondi_con_percorso(foglio, False)
+            esegui(frm, "ToolStripButton1_Click", frm.ToolStripButton1, EventArgs.Empty)
+        End Using
+        Assert.Equal(1, frm.dtgrid.RowCount)
+        Assert.Equal(5.0, CDbl(frm.dtgrid.Item(5, 0).Value))
+        esegui(frm, "ToolStripButton2_Click", frm.ToolStripButton2, EventArgs.Empty)
+
+        Assert.Empty(messaggi())
+        Assert.True(frm.IsDisposed)
+        Assert.Equal("Volantino di novembre", New manager_tabella_testata_opprtunita(cs).elenco_record().Single().denominazione)
+    End Sub
+
+    <Fact>
     Public Sub J86_i_messaggi_al_fornitore_si_rifiutano_in_demo_e_si_aprono_con_la_licenza_in_abbonamento()
         Dim menu As New view_menu
         qualera.Module1.demo_licenza = "SI"

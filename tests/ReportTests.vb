@@ -72,4 +72,47 @@ Public Class ReportTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub Cmr_con_undici_righe_lascia_intatta_la_parte_sotto_la_merce()
+        Dim cs = TestDb.Connessione(TestDb.NuovaCopia())
+        qualera.Module1.stringa_di_connesione = cs
+        Dim modello = System.Windows.Forms.Application.StartupPath + "\report\cmr.xls"
+        Using pacchetto As New ExcelPackage()
+            pacchetto.Workbook.Worksheets.Add("Foglio1")
+            pacchetto.SaveAs(New FileInfo(modello))
+        End Using
+        Dim olio As New tabella_articoli With {.codice = "OL1", .descrizione = "OLIO EVO", .fk_idiva = 1}
+        olio.id_prodotto = New manager_tabella_articoli(cs).contatore_record()
+        Assert.True(New manager_tabella_articoli(cs).inserimento_record(olio))
+        Dim man As New manager_tabella_testata_documenti(cs)
+        Dim doc As New tabella_testata_documenti With {.anno = 2024, .numero_documento = 32, .data_documento = New Date(2024, 11, 5)}
+        doc.id_testata = man.contatore_record(2024)
+        Assert.True(man.inserimento_record(doc))
+        ' Eleven goods lines: the form has room for ten (rows 50 to 59).
+        Dim mng As New qualera.manager_bancadati
+        Assert.True(mng.apri_connessione())
+        Assert.True(mng.inizia_transazione())
+        For i = 1 To 11
+            Assert.True(mng.inserimento_record_tabella_righeDocumento(New qualera.model_righeDocumenti With {.fk_testata = doc.id_testata, .anno = 2024, .id_riga = i,
+                .fk_articolo = olio.id_prodotto, .descrizione_articolo = "OLIO EVO", .um = "PZ", .colli = i}))
+        Next
+        Assert.True(mng.conferma_transazione())
+        mng.chiudi_connessione()
+        ' The fields the line list reads that this insert leaves empty.
+        Using cn As New System.Data.OleDb.OleDbConnection(cs)
+            cn.Open()
+            Using cmd As New System.Data.OleDb.OleDbCommand("UPDATE righe_documenti SET qta=0,fkregistro=0,fknomeclatore=0", cn)
+                cmd.ExecuteNonQuery()
+            End Using
+        End Using
+
+        qualera.Module1.stampa_cmr(doc.id_testata, 2024)
+
+        Using pacchetto As New ExcelPackage(New FileInfo(modello))
+            Dim foglio = pacchetto.Workbook.Worksheets(1)
+            Assert.Equal("10", foglio.Cells(59, 7).Text)
+            Assert.Equal("I", foglio.Cells(60, 7).Text)
+        End Using
+    End Sub
+
 End Class
