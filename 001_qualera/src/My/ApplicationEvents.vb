@@ -67,13 +67,16 @@ Namespace My
         End Sub
 
         ''' <summary>
-        ''' Two grid behaviours of Mono that the forms rely on, mended once for every grid of every
+        ''' Three grid behaviours of Mono that the forms rely on, mended once for every grid of every
         ''' open form, when it is first seen: Mono gives each new row's link cell no column text
         ''' (UseColumnTextForLinkValue is not copied from the column), so "Avvia" and the like are
         ''' neither drawn nor clickable; and Validate does nothing, so a ticked checkbox cell stays
         ''' an uncommitted edit while the code reads its Value (Mono raises no
         ''' CurrentCellDirtyStateChanged either). The tick is committed as soon as it is made, before
-        ''' the form's own CellContentClick handlers run, since several of them read it there.
+        ''' the form's own CellContentClick handlers run, since several of them read it there. And Mono's
+        ''' grid handles a key even when a KeyDown handler has marked it handled: a list that closes on
+        ''' Enter and marks it handled moved to the next row all the same, and its caller read that row. A
+        ''' last KeyDown handler leaves the grid no key to handle then, as .NET does.
         ''' </summary>
         Private griglie_agganciate As New HashSet(Of DataGridView)
 
@@ -82,6 +85,7 @@ Namespace My
                 griglie_agganciate.Add(griglia)
                 AddHandler griglia.Disposed, Sub() griglie_agganciate.Remove(griglia)
                 AddHandler griglia.RowsAdded, AddressOf testo_link_di_colonna
+                AddHandler griglia.KeyDown, AddressOf tasto_gestito
                 testo_link_di_colonna(griglia, New DataGridViewRowsAddedEventArgs(0, griglia.RowCount))
                 ' Mono toggles the box just before the CellContentClick handlers: this one goes first.
                 Dim eventi As System.ComponentModel.EventHandlerList = GetType(System.ComponentModel.Component).GetProperty("Events", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(griglia)
@@ -108,6 +112,10 @@ Namespace My
                     If riga <> griglia.NewRowIndex Then DirectCast(griglia(colonna.Index, riga), DataGridViewLinkCell).UseColumnTextForLinkValue = True
                 Next
             Next
+        End Sub
+
+        Private Sub tasto_gestito(sender As Object, e As KeyEventArgs)
+            If e.Handled Then GetType(KeyEventArgs).GetField("key_data", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(e, Keys.None)
         End Sub
 
         Private Sub conferma_spunta(sender As Object, e As DataGridViewCellEventArgs)
