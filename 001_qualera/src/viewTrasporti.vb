@@ -446,6 +446,7 @@ Public Class viewTrasporti
         If Me.dtgrid.RowCount > 0 Then
             If Me.attivadoppoclick = True Then
                 If e.KeyCode = Keys.Enter Then
+                    e.Handled = True
                     Me.DialogResult = Windows.Forms.DialogResult.OK
                 End If
             End If

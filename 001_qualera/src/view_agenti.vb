@@ -80,6 +80,7 @@ Public Class view_agenti
         If dtgrid.RowCount > 0 Then
             If attivadoppoclick Then
                 If e.KeyCode = Keys.Enter Then
+                    e.Handled = True
                     Me.DialogResult = Windows.Forms.DialogResult.OK
                 End If
             End If

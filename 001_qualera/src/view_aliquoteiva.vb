@@ -921,6 +921,7 @@ Public Class view_aliquoteiva
     Private Sub dtgrid_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles dtgrid.KeyDown
         If attivadoppoclick Then
             If e.KeyCode = Keys.Enter Then
+                e.Handled = True
                 Me.DialogResult = System.Windows.Forms.DialogResult.OK
             End If
         End If

@@ -392,6 +392,7 @@ Public Class view_annotazioneanagrafica
         If dtgrid.RowCount > 0 Then
             If attivadoppoclick = True Then
                 If e.KeyCode = Keys.Enter Then
+                    e.Handled = True
                     DialogResult = Windows.Forms.DialogResult.OK
                 End If
             End If

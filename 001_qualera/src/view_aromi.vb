@@ -752,6 +752,7 @@ Public Class view_aromi
         ' Only Enter is handled. Clicks and double clicks on the grid do nothing.
         If Me.attivadoppoclick = True Then
             If e.KeyCode = Keys.Enter Then
+                e.Handled = True
                 '***************************************************************************************
                 ' setto proprietà del click
                 '***************************************************************************************

@@ -274,6 +274,7 @@ Partial Public Class view_articoli
                 ' Enter on the grid behaves like a double click, so an item can be chosen from the
                 ' keyboard.
                 If e.KeyCode = Keys.Enter Then
+                    e.Handled = True
 
                     Me.DialogResult = Windows.Forms.DialogResult.OK
                 End If

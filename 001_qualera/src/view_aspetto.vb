@@ -746,6 +746,7 @@ Public Class view_aspetto
         If dtgrid.RowCount > 0 Then
             If Me.attivadoppoclick Then
                 If e.KeyCode = Keys.Enter Then
+                    e.Handled = True
                     Me.DialogResult = Windows.Forms.DialogResult.OK
                 End If
             End If

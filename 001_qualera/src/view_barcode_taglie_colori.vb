@@ -422,6 +422,7 @@ Public Class view_barcode_taglie_colori
         If dtgri1.RowCount > 0 Then
             If attivadoppoclick = True Then
                 If e.KeyCode = Keys.Enter Then
+                    e.Handled = True
                     DialogResult = Windows.Forms.DialogResult.OK
                 End If
             End If

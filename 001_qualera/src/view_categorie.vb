@@ -490,6 +490,7 @@ Public Class view_categorie
         If dtgrid.RowCount > 0 Then
 			If attivadoppoclick Then
 	    		If e.KeyCode = Keys.Enter Then
+                    e.Handled = True
 	    			DialogResult = Windows.Forms.DialogResult.OK
                 End If
             End If

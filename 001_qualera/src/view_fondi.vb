@@ -307,6 +307,7 @@ Public Class view_fondi
     Private Sub dtgrid_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles dtgrid.KeyDown
         ' Enter closes the form with OK in the same way as a double click.
         If e.KeyCode = Keys.Enter Then
+            e.Handled = True
             Me.DialogResult = DialogResult.OK
         End If
     End Sub

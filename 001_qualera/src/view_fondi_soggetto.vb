@@ -828,6 +828,7 @@ Public Class view_fondi_soggetto
         If dtgrid.RowCount > 0 Then
             If attivadoppoclick Then
                 If e.KeyCode = Keys.Enter Then
+                    e.Handled = True
                     Me.DialogResult = DialogResult.OK
 
                 End If

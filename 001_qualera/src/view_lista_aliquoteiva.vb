@@ -28,6 +28,7 @@ Public Class view_lista_aliquoteiva
 
     Private Sub dtgrid_KeyDown(sender As Object, e As System.Windows.Forms.KeyEventArgs) Handles dtgrid.KeyDown
         If e.KeyCode = Keys.Enter Then
+            e.Handled = True
             Me.DialogResult = Windows.Forms.DialogResult.OK
         End If
     End Sub

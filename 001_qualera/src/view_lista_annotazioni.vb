@@ -84,6 +84,7 @@ Public Class view_lista_annotazioni
 
     Private Sub dtgrid_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles dtgrid.KeyDown
         If e.KeyCode = Windows.Forms.Keys.Enter Then
+            e.Handled = True
             DialogResult = Windows.Forms.DialogResult.OK
         End If
     End Sub

@@ -69,6 +69,7 @@ Public Class view_lista_aromi
 
     Private Sub dtgrid_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles dtgrid.KeyDown
         If e.KeyCode = Keys.Enter Then
+            e.Handled = True
             Me.DialogResult = Windows.Forms.DialogResult.OK
         End If
     End Sub

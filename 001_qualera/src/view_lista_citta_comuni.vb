@@ -228,6 +228,7 @@ Public Class view_lista_citta_comuni
         ' An empty grid never returns OK, because there is no row to pick.
         If dtgrid.RowCount > 0 Then
             If e.KeyCode = Keys.Enter Then
+                e.Handled = True
                 ' On a modal form, setting DialogResult closes the window.
                 Me.DialogResult = Windows.Forms.DialogResult.OK
             End If

@@ -39,6 +39,7 @@ Public Class view_lista_contatti
     End Sub
     Private Sub dtgrid_KeyDown(sender As Object, e As KeyEventArgs) Handles dtgrid.KeyDown
         If e.KeyCode = Keys.Enter Then
+            e.Handled = True
             Me.DialogResult = Windows.Forms.DialogResult.OK
         End If
     End Sub

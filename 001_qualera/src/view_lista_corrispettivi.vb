@@ -136,6 +136,7 @@ Public Class view_lista_corrispettivi
 
     Private Sub dtgrid_KeyDown(sender As Object, e As KeyEventArgs) Handles dtgrid.KeyDown
         If e.KeyCode = Keys.Enter Then
+            e.Handled = True
 
             Me.DialogResult = DialogResult.OK
         End If

@@ -33,6 +33,7 @@ Public Class view_lista_dipendenti
 
     Private Sub dtgrid_KeyDown(sender As Object, e As KeyEventArgs) Handles dtgrid.KeyDown
         If e.KeyCode = Keys.Enter Then
+            e.Handled = True
             DialogResult = DialogResult.OK
         End If
     End Sub

@@ -128,6 +128,7 @@ Public Class view_lista_fondi_pendenti
     End Sub
     Private Sub dtgrid_KeyDown(sender As Object, e As KeyEventArgs) Handles dtgrid.KeyDown
         If e.KeyCode = Keys.Enter Then
+            e.Handled = True
             Me.DialogResult = DialogResult.OK
         End If
     End Sub

@@ -72,6 +72,7 @@ Public Class view_lista_imballi
 
     Private Sub dtgrid_KeyDown(sender As Object, e As KeyEventArgs) Handles dtgrid.KeyDown
         If e.KeyCode = Keys.Enter Then
+            e.Handled = True
             Me.DialogResult = Windows.Forms.DialogResult.OK
         End If
     End Sub
@@ -178,6 +179,7 @@ Public Class view_lista_imballi
 
     Private Sub dtgrid1_KeyDown(sender As Object, e As KeyEventArgs) Handles dtgrid1.KeyDown
         If e.KeyCode = Keys.Enter Then
+            e.Handled = True
             Me.DialogResult = Windows.Forms.DialogResult.OK
         End If
     End Sub

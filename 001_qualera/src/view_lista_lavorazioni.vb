@@ -173,6 +173,7 @@ Public Class view_lista_lavorazioni
 
     Private Sub dtgrid_KeyDown(sender As System.Object, e As System.Windows.Forms.KeyEventArgs) Handles dtgrid.KeyDown
         If e.KeyCode = Keys.Enter Then
+            e.Handled = True
             Me.DialogResult = Windows.Forms.DialogResult.OK
         End If
     End Sub

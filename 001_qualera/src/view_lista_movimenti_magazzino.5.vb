@@ -127,6 +127,7 @@ Partial Public Class view_lista_movimenti_magazzino
         Dim risp As Integer
 
         If e.KeyCode = Keys.Enter Then
+            e.Handled = True
             If dtgrid.Item(39, dtgrid.CurrentCell.RowIndex).Value = True And info_account.amministratore = False Then
                 MsgBox("Attenzione non sei abilitato ad eseguire questa operazione" & vbNewLine & _
                        "perchè non hai i privilegi di amministratore", MsgBoxStyle.Critical, "DrateZo")

@@ -433,6 +433,7 @@ Public Class view_lista_nazioni
         If dtgrid.RowCount > 0 Then
             If attivadoppoclick Then
                 If e.KeyCode = Keys.Enter Then
+                    e.Handled = True
                     Me.DialogResult = Windows.Forms.DialogResult.OK
 
                 End If

@@ -91,6 +91,7 @@ Public Class view_lista_origine_specifica_sian
 
     Private Sub dtgriorspsian_KeyDown(sender As Object, e As KeyEventArgs) Handles dtgriorspsian.KeyDown
         If e.KeyCode = Keys.Enter Then
+            e.Handled = True
             ' Enter confirms the selection like a double-click.
             DialogResult = Windows.Forms.DialogResult.OK
         End If

@@ -469,6 +469,7 @@ Partial Public Class view_lista_recipienti
 
     Private Sub dtgrid_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles dtgrid.KeyDown
         If e.KeyCode = Keys.Enter Then
+            e.Handled = True
             ' Enter in the grid confirms the same way a double-click does.
             Me.DialogResult = DialogResult.OK
         End If

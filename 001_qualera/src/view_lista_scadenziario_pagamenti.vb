@@ -524,6 +524,7 @@ Public Class view_lista_scadenziario_pagamenti
 
     Private Sub dtgridpag_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles dtgridpag.KeyDown
         If e.KeyCode = Keys.Enter Then
+            e.Handled = True
             ' Enter gives the same result as a double click.
             Me.DialogResult = Windows.Forms.DialogResult.OK
         End If

@@ -456,6 +456,7 @@ Public Class view_lista_tipo_pagamento
     Private Sub dtgrid_KeyDown(sender As Object, e As KeyEventArgs) Handles dtgrid.KeyDown
         If dtgrid.RowCount > 0 Then
             If attivadoppoclick = True Then
+                If e.KeyCode = Keys.Enter Then e.Handled = True
                 If e.KeyCode = Keys.Enter Then Me.DialogResult = DialogResult.OK
             End If
 

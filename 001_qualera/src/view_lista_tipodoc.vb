@@ -33,6 +33,7 @@ Public Class view_lista_tipodoc
     Private Sub dtgrid_KeyDown(sender As Object, e As KeyEventArgs) Handles dtgrid.KeyDown
         ' Enter gives the same confirmed close as a double-click.
         If e.KeyCode = Keys.Enter Then
+            e.Handled = True
             DialogResult = Windows.Forms.DialogResult.OK
 
         End If

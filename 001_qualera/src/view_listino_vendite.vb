@@ -334,6 +334,7 @@ Public Class view_listino_vendite
             If attivadoppoclick = True Then
                 ' Enter confirms only in picker mode and only when rows exist.
                 If e.KeyCode = Keys.Enter Then
+                    e.Handled = True
                     Me.DialogResult = Windows.Forms.DialogResult.OK
 
                 End If

@@ -538,6 +538,7 @@ Public Class view_magazzini
 
             If Me.attivadoppoclick = True Then
                 If e.KeyCode = Keys.Enter Then
+                    e.Handled = True
                     Me.DialogResult = Windows.Forms.DialogResult.OK
                 End If
             End If

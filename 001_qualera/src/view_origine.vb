@@ -417,6 +417,7 @@ Public Class view_origine
         If dtgrid.RowCount > 0 Then
             If attivadoppoclick = True Then
                 If e.KeyCode = Keys.Enter Then
+                    e.Handled = True
                    Me.DialogResult = Windows.Forms.DialogResult.OK
                 End If
             End If

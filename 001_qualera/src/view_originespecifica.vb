@@ -404,6 +404,7 @@ Public Class view_originespecifica
         If dtgrid.RowCount > 0 Then
             If attivadoppoclick Then
                 If e.KeyCode = Keys.Enter Then
+                    e.Handled = True
                     Me.DialogResult = DialogResult.OK
                 End If
             End If

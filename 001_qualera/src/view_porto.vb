@@ -696,6 +696,7 @@ Public Class view_porto
             If attivadoppoclick = True Then
 
                 If e.KeyCode = Keys.Enter Then
+                    e.Handled = True
 
                     Me.DialogResult = System.Windows.Forms.DialogResult.OK
 

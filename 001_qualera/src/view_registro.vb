@@ -457,6 +457,7 @@ Public Class view_registro
         If dtgrid.RowCount > 0 Then
             If attivadoppoclick = True Then
                 If e.KeyCode = Keys.Enter Then
+                    e.Handled = True
                     DialogResult = Windows.Forms.DialogResult.OK
                 End If
             End If

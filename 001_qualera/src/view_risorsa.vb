@@ -493,6 +493,7 @@ Public Class view_risorsa
                 ' Enter confirms the selection the same way a double-click does, and only in
                 ' picker mode.
                 If e.KeyCode = Keys.Enter Then
+                    e.Handled = True
                     Me.DialogResult = Windows.Forms.DialogResult.OK
                 End If
             End If

@@ -87,6 +87,7 @@ Public Class view_targhe
 
     Private Sub dtgrid_KeyDown(sender As Object, e As KeyEventArgs) Handles dtgrid.KeyDown
         If e.KeyCode = Keys.Enter Then
+            e.Handled = True
 
             Me.DialogResult = Windows.Forms.DialogResult.OK
         End If

@@ -546,6 +546,7 @@ Public Class view_targhemezzi
         If dtgrid.RowCount > 0 Then
             If attivadoppoclick = True Then
                 If e.KeyCode = Keys.Enter Then
+                    e.Handled = True
                     Me.DialogResult = Windows.Forms.DialogResult.OK
                     Exit Sub
                 End If

@@ -342,6 +342,7 @@ Public Class view_tipoindirizzo
             If attivadoppoclick Then
                 ' Enter confirms only in picker mode and only when the grid has rows.
                 If e.KeyCode = Keys.Enter Then
+                    e.Handled = True
                     Me.DialogResult = Windows.Forms.DialogResult.OK
                 End If
             End If

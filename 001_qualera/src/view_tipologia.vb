@@ -427,6 +427,7 @@ Public Class view_tipologia
 
             If attivadoppoclick = True Then
                 If e.KeyCode = Keys.Enter Then
+                    e.Handled = True
                     Me.DialogResult = DialogResult.OK
                 End If
             End If

@@ -513,6 +513,7 @@ Public Class view_um
         If dtgrid.RowCount > 0 Then
             If attivadoppoclick Then
                 If e.KeyCode = Keys.Enter Then
+                    e.Handled = True
                     Me.DialogResult = DialogResult.OK
                 End If
             End If

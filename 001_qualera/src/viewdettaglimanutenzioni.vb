@@ -81,6 +81,7 @@ Public Class viewdettaglimanutenzioni
 
     Private Sub dtgrid_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles dtgrid.KeyDown
         If (e.KeyCode = Keys.Enter) Then
+            e.Handled = True
             Me.DialogResult = Windows.Forms.DialogResult.OK
         End If
     End Sub
