@@ -340,7 +340,6 @@ Partial Module Module1
                 Try
                     Using file_pdf As New System.IO.FileStream(file_destinazione, System.IO.FileMode.Create)
                         file_pdf.Write(bytes, 0, bytes.Length)
-                        file_pdf.Close()
                     End Using
                 Finally
                     mio_report.Dispose()

@@ -65,24 +65,8 @@ Public Class managerSDI
                 response.Close()
             End If
         Catch wEx As Net.WebException
-            ' Response is Nothing when no HTTP reply arrived (name lookup, timeout, TLS failure),
-            ' so only a generic message can be shown.
-            If Not IsNothing(wEx.Response) Then
-
-                Try
-                    Dim errorText = New StreamReader(wEx.Response.GetResponseStream()).ReadToEnd()
-                    jsonRead = JsonConvert.DeserializeObject(Of Dictionary(Of String, Object))(errorText)
-                    If jsonRead("error_description") <> "" Then
-                        MsgBox(jsonRead("error_description"), vbCritical, "DrateZo")
-                    End If
-                Catch
-                    MsgBox("Errore server portale", vbCritical, "DrateZo")
-                End Try
-                responseExtended.NumeroToken = ""
-            Else
-                MsgBox("Errore server portale", vbCritical, "DrateZo")
-                responseExtended.NumeroToken = ""
-            End If
+            mostra_errore_accesso(wEx)
+            responseExtended.NumeroToken = ""
 
         Catch ex As Exception
             MsgBox(ex.Message, vbCritical, "DrateZo")
@@ -93,6 +77,23 @@ Public Class managerSDI
 
         Return responseExtended
     End Function
+
+    ''' <summary>
+    ''' Shows the error_description of the sign-in endpoint's error reply. Response is Nothing when no
+    ''' HTTP reply arrived (name lookup, timeout, TLS failure), and a reply may not be JSON: then only
+    ''' a generic message can be shown.
+    ''' </summary>
+    Private Sub mostra_errore_accesso(ByVal wEx As Net.WebException)
+        Try
+            Dim errorText = New StreamReader(wEx.Response.GetResponseStream()).ReadToEnd()
+            Dim jsonRead = JsonConvert.DeserializeObject(Of Dictionary(Of String, Object))(errorText)
+            If jsonRead("error_description") <> "" Then
+                MsgBox(jsonRead("error_description"), vbCritical, "DrateZo")
+            End If
+        Catch
+            MsgBox("Errore server portale", vbCritical, "DrateZo")
+        End Try
+    End Sub
 
     ''' <summary>
     ''' Same endpoint and failure convention as Autentificazione, but with the refresh_token grant.
@@ -139,22 +140,8 @@ Public Class managerSDI
             End If
 
         Catch wEx As Net.WebException
-
-            If Not IsNothing(wEx.Response) Then
-                Try
-                    Dim errorText = New StreamReader(wEx.Response.GetResponseStream()).ReadToEnd()
-                    jsonRead = JsonConvert.DeserializeObject(Of Dictionary(Of String, Object))(errorText)
-                    If jsonRead("error_description") <> "" Then
-                        MsgBox(jsonRead("error_description"), vbCritical, "DrateZo")
-                    End If
-                Catch
-                    MsgBox("Errore server portale", vbCritical, "DrateZo")
-                End Try
-                responseExtended.NumeroToken = ""
-            Else
-                MsgBox("Errore server portale", vbCritical, "DrateZo")
-                responseExtended.NumeroToken = ""
-            End If
+            mostra_errore_accesso(wEx)
+            responseExtended.NumeroToken = ""
 
         Catch ex As Exception
             MsgBox(ex.Message, vbCritical, "DrateZo")
