@@ -13,7 +13,7 @@ Public Class view_elenco_invi_sian
         carica_dal_al()
     End Sub
     ''' <summary>
-    ''' Loads every record with no filter. Any exception is swallowed, which leaves the grid empty.
+    ''' Loads every record with no filter. Any exception is shown in a message box, and the grid is left empty.
     ''' </summary>
     Private Sub carica()
         Try
@@ -30,6 +30,7 @@ Public Class view_elenco_invi_sian
                 Next
             End If
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
         End Try
     End Sub
     ''' <summary>
@@ -54,11 +55,12 @@ Public Class view_elenco_invi_sian
                 Next
             End If
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
         End Try
     End Sub
     Private Sub dtgrid_CellClick(sender As Object, e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dtgrid.CellClick
         Try
-            If e.ColumnIndex = 2 Then
+            If e.ColumnIndex = 2 AndAlso e.RowIndex >= 0 Then
                 Dim tb_azi As New ixtelio.tabella_azienda
                 Dim mtb_azi As New ixtelio.manager_tabella_azienda(stringa_di_connesione)
                 ' The folder paths are read from the tabella_azienda record with id 1.
@@ -121,6 +123,7 @@ Public Class view_elenco_invi_sian
                 txtdal.Text = view_periodo2.txtdal.Text
                 txtal.Text = view_periodo2.txtal.Text
             End If
+            view_periodo2.Dispose()
             view_periodo2 = Nothing
         Catch ex As Exception
 
@@ -199,7 +202,8 @@ Public Class view_elenco_invi_sian
     End Sub
     ''' <summary>
     ''' Fills columns 5-7 (Dal, Al, Tipo) by reading each listed file from the pathsian folder. Rows
-    ''' whose file is missing are skipped and keep blank cells. With "Solo anagrafiche" ticked, no
+    ''' whose file is missing are skipped and keep blank cells, and files that cannot be read are
+    ''' listed in a message box. With "Solo anagrafiche" ticked, no
     ''' files are read and the three columns are hidden.
     ''' </summary>
     Sub carica_dal_al()
@@ -220,11 +224,13 @@ Public Class view_elenco_invi_sian
                     Dim mov_dal As String
                     Dim mov_al As String
                     Dim operazione As String
+                    Dim errori As String = ""
                     ' Each file is read through to the end, once per row, on every reload.
                     For f = 0 To dtgrid.Rows.Count - 1
                         Dim percorso As String
                         percorso = tb_azi.pathsian & "/" & dtgrid.Item(2, f).Value
                         If System.IO.File.Exists(percorso) = True Then
+                          Try
                             Dim str As String
                             Dim stream1 As System.IO.StreamReader
                             stream1 = New System.IO.StreamReader(percorso)
@@ -234,6 +240,7 @@ Public Class view_elenco_invi_sian
                             'ogni riga
                             Dim numero_di_movimenti As Integer = 0
                             Dim operazione_pr As String = ""
+                            Try
                             Do
                                 str = stream1.ReadLine()
                                 If str IsNot Nothing Then
@@ -244,12 +251,13 @@ Public Class view_elenco_invi_sian
                                     ' Field 48 of each line holds the operation code. It is
                                     ' overwritten on every line, so the last line of the file
                                     ' decides the Tipo column. A line with fewer than 49 fields
-                                    ' throws, and the empty Catch below then ends the loop for all
-                                    ' remaining rows.
+                                    ' throws, and that row then keeps blank cells.
                                     operazione_pr = arr_mova2(48)
                                 End If
                             Loop While str IsNot Nothing
+                            Finally
                             stream1.Close()
+                            End Try
 
                             Dim s As Integer = 0
                             s = 0
@@ -298,8 +306,14 @@ Public Class view_elenco_invi_sian
                             If operazione = "C" Then
                                 dtgrid.Item(7, f).Value = "CANCELLAZIONE"
                             End If
+                          Catch ex_riga As Exception
+                            errori = errori & dtgrid.Item(2, f).Value & ": " & ex_riga.Message & vbCrLf
+                          End Try
                         End If
                     Next
+                    If errori <> "" Then
+                        MsgBox(errori, MsgBoxStyle.Exclamation, "DrateZo")
+                    End If
                 End If
             Else
                 dtgrid.Columns(5).Visible = False
@@ -307,7 +321,7 @@ Public Class view_elenco_invi_sian
                 dtgrid.Columns(7).Visible = False
             End If
         Catch ex As Exception
-
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
         End Try
     End Sub
 
