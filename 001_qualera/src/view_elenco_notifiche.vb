@@ -7,6 +7,7 @@ Public Class view_elenco_notifiche
     ''' Loads the messages for the VAT number of company record 1.
     ''' </summary>
     Private Sub aggiorna()
+        Dim wb As qualera.ServiceReference1.primoaccessoSoapClient = Nothing
         Try
             Dim azienda As New tabella_azienda
             azienda.id_azienda = 1
@@ -14,21 +15,23 @@ Public Class view_elenco_notifiche
             azienda = mng_azienda.dettagli_record(azienda)
             mng_azienda = Nothing
 
-            Dim wb As New qualera.ServiceReference1.primoaccessoSoapClient
+            wb = New qualera.ServiceReference1.primoaccessoSoapClient
             Dim dts As DataSet = wb.elenco_notifiche(azienda.partita_iva)
+            wb.Close()
             azienda = Nothing
             Dim dt As DataTable = dts.Tables("notifiche")
             ' Cleared only after the service replies, so a failed refresh keeps the old rows.
             dtgrid.Rows.Clear()
             For i = 0 To dt.Rows.Count - 1
                 ' Column order: DATA, MESS, RISP map to data, codice, risposta.
-                dtgrid.Rows.Add(dt(i)("DATA"), dt(i)("MESS"), dt(i)("RISP"))
+                dtgrid.Rows.Add(dt.Rows(i)("DATA"), dt.Rows(i)("MESS"), dt.Rows(i)("RISP"))
             Next
             dt = Nothing
             dts = Nothing
             wb = Nothing
 
         Catch ex As Exception
+            If wb IsNot Nothing Then wb.Abort()
             MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
         End Try
     End Sub
