@@ -21,6 +21,7 @@ Public Class view_elencoaz
     ''' Setting DialogResult closes a dialog opened with ShowDialog and returns OK to the caller.
     ''' </summary>
     Private Sub dtgrid_CellDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dtgrid.CellDoubleClick
+        If e.RowIndex < 0 OrElse dtgrid.Rows(e.RowIndex).IsNewRow Then Return
         Me.DialogResult = Windows.Forms.DialogResult.OK
     End Sub
 End Class
