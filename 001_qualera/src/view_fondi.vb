@@ -39,6 +39,7 @@ Public Class view_fondi
         ' in the grid before it is read.
         Me.Validate()
         totali()
+        If dtgrid.CurrentCell Is Nothing Then Exit Sub
         Dim aFondo As New tabella_fondi
         aFondo.id_terreno = dtgrid.Item(0, dtgrid.CurrentCell.RowIndex).Value
         aFondo.fkanagrafica = dtgrid.Item(1, dtgrid.CurrentCell.RowIndex).Value
@@ -97,6 +98,7 @@ Public Class view_fondi
     ''' reloaded from the database, which drops any unsaved rows and edits.
     ''' </summary>
     Private Sub btnelimina_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnelimina.Click
+        If dtgrid.CurrentCell Is Nothing Then Exit Sub
         Dim aFondo As New tabella_fondi
         aFondo.id_terreno = dtgrid.Item(0, dtgrid.CurrentCell.RowIndex).Value
         If aFondo.id_terreno > 0 Then
@@ -228,9 +230,11 @@ Public Class view_fondi
                     dtgrid.Item(4, dtgrid.CurrentCell.RowIndex).Value = aArticolo.id_prodotto
                     aArticolo = Nothing
                     view.Close()
-                    view = Nothing
                 End If
+                view.Dispose()
+                view = Nothing
             Catch ex As Exception
+                MsgBox(ex.Message, vbExclamation, "Messaggio")
             End Try
         End If
 
@@ -251,9 +255,11 @@ Public Class view_fondi
                     dtgrid.Item(9, dtgrid.CurrentCell.RowIndex).Value = aArticolo.id_prodotto
                     aArticolo = Nothing
                     view.Close()
-                    view = Nothing
                 End If
+                view.Dispose()
+                view = Nothing
             Catch ex As Exception
+                MsgBox(ex.Message, vbExclamation, "Messaggio")
             End Try
         End If
         If e.ColumnIndex = 16 Then
@@ -273,9 +279,11 @@ Public Class view_fondi
                     dtgrid.Item(14, dtgrid.CurrentCell.RowIndex).Value = aArticolo.id_prodotto
                     aArticolo = Nothing
                     view.Close()
-                    view = Nothing
                 End If
+                view.Dispose()
+                view = Nothing
             Catch ex As Exception
+                MsgBox(ex.Message, vbExclamation, "Messaggio")
             End Try
         End If
 
@@ -296,12 +304,15 @@ Public Class view_fondi
 
         ' Columns 7, 12 and 17 are the quota cells. A typed "." becomes ",", so the keypad decimal
         ' point gives a comma decimal separator.
+        RemoveHandler e.Control.KeyPress, AddressOf quota_KeyPress
         If dtgrid.CurrentCellAddress.X = 7 OrElse dtgrid.CurrentCellAddress.X = 12 OrElse dtgrid.CurrentCellAddress.X = 17 Then
-            AddHandler e.Control.KeyPress, Sub(ByVal s As Object, ByVal ke As KeyPressEventArgs)
-                                               If ke.KeyChar = "."c Then ke.KeyChar = ","c
-                                           End Sub
+            AddHandler e.Control.KeyPress, AddressOf quota_KeyPress
         End If
 
+    End Sub
+
+    Private Sub quota_KeyPress(ByVal s As Object, ByVal ke As KeyPressEventArgs)
+        If ke.KeyChar = "."c Then ke.KeyChar = ","c
     End Sub
 
     Private Sub dtgrid_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles dtgrid.KeyDown
@@ -332,9 +343,11 @@ Public Class view_fondi
                 dtgrid.Item(4, dtgrid.CurrentCell.RowIndex).Value = aArticolo.id_prodotto
                 aArticolo = Nothing
                 view.Close()
-                view = Nothing
             End If
+            view.Dispose()
+            view = Nothing
         Catch ex As Exception
+            MsgBox(ex.Message, vbExclamation, "Messaggio")
         End Try
     End Sub
     ''' <summary>
@@ -357,9 +370,11 @@ Public Class view_fondi
                 dtgrid.Item(9, dtgrid.CurrentCell.RowIndex).Value = aArticolo.id_prodotto
                 aArticolo = Nothing
                 view.Close()
-                view = Nothing
             End If
+            view.Dispose()
+            view = Nothing
         Catch ex As Exception
+            MsgBox(ex.Message, vbExclamation, "Messaggio")
         End Try
     End Sub
     ''' <summary>
@@ -382,9 +397,11 @@ Public Class view_fondi
                 dtgrid.Item(14, dtgrid.CurrentCell.RowIndex).Value = aArticolo.id_prodotto
                 aArticolo = Nothing
                 view.Close()
-                view = Nothing
             End If
+            view.Dispose()
+            view = Nothing
         Catch ex As Exception
+            MsgBox(ex.Message, vbExclamation, "Messaggio")
         End Try
     End Sub
 
