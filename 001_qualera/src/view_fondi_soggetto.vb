@@ -34,7 +34,7 @@ Public Class view_fondi_soggetto
         Dim objclient As System.Net.WebClient = New System.Net.WebClient()
         Dim strOptionalParameters As String = "?address={0},+{1},+{2}&sensor=false"
         Dim url As String = "http://maps.googleapis.com/maps/api/geocode/xml" + strOptionalParameters
-        url = String.Format(url, address1.Replace(" ", "+"), city.Replace(" ", "+"), state.Replace(" ", "+"))
+        url = String.Format(url, System.Uri.EscapeDataString(address1), System.Uri.EscapeDataString(city), System.Uri.EscapeDataString(state))
         sServerResponse = objclient.DownloadString(url)
 
         ' Both checks are plain substring tests on the whole reply, not on a parsed status field.
@@ -565,7 +565,7 @@ Public Class view_fondi_soggetto
             End If
 
             If view.ShowDialog <> DialogResult.OK Then
-                view.Close()
+                view.Dispose()
                 view = Nothing
                 Exit Sub
             End If
@@ -581,7 +581,7 @@ Public Class view_fondi_soggetto
             ultimodssoggetto = view.dtgrid.Item(2, view.dtgrid.CurrentCell.RowIndex).Value
 
             txtfondo.Focus()
-            view.Close()
+            view.Dispose()
             view = Nothing
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
@@ -615,7 +615,7 @@ Public Class view_fondi_soggetto
 
                 ' On cancel info is dropped, so no stale owner filter stays behind.
                 distruggi_oggetto_info()
-                view.Close()
+                view.Dispose()
                 view = Nothing
                 Exit Sub
             End If
@@ -631,7 +631,7 @@ Public Class view_fondi_soggetto
 
             distruggi_oggetto_info()
 
-            view.Close()
+            view.Dispose()
             view = Nothing
 
         Catch ex As Exception
@@ -658,7 +658,7 @@ Public Class view_fondi_soggetto
 
             If view.ShowDialog <> DialogResult.OK Then
 
-                view.Close()
+                view.Dispose()
                 view = Nothing
                 Exit Sub
             End If
@@ -668,7 +668,7 @@ Public Class view_fondi_soggetto
             txtprov.Text = view.dtgrid.Item(3, view.dtgrid.CurrentCell.RowIndex).Value.ToString.ToUpper
 
 
-            view.Close()
+            view.Dispose()
             view = Nothing
 
         Catch ex As Exception
@@ -686,6 +686,7 @@ Public Class view_fondi_soggetto
                 ' The parcel id from hidden column 0 is passed as an Integer.
                 Dim view As New view_fondiarticoli(CInt(dtgrid.Item(0, dtgrid.CurrentCell.RowIndex).Value))
                 view.ShowDialog()
+                view.Dispose()
             End If
 
         Catch ex As Exception
