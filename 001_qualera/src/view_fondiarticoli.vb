@@ -18,6 +18,10 @@ Public Class view_fondiarticoli
     ''' caller can read the current row.
     ''' </summary>
     Public attivadoppoclick As Boolean
+    ''' <summary>
+    ''' Set while the form is being built when it must close as soon as it is loaded.
+    ''' </summary>
+    Private chiudi_al_caricamento As Boolean
 
     ''' <summary>
     ''' The holding and its entries are loaded here, before Load runs.
@@ -92,12 +96,13 @@ Public Class view_fondiarticoli
                 Next
                 elenco_1 = Nothing
             Else
-                Me.Dispose()
+                ' Called from New too, where the form is only marked and Load closes it.
+                If IsHandleCreated Then Me.Dispose() Else chiudi_al_caricamento = True
                 Exit Sub
             End If
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
-            Me.Dispose()
+            If IsHandleCreated Then Me.Dispose() Else chiudi_al_caricamento = True
         End Try
     End Sub
 
@@ -169,6 +174,7 @@ Public Class view_fondiarticoli
         Try
             ' info must already hold the record read in dettagli, with its id and article;
             ' afterwards it is set to Nothing.
+            If IsNothing(info) Then Exit Sub
             If setta_oggetto() = True Then
                 If mng.apri_connessione = True Then
                     If mng.aggiornamento_record_tabella_fondiarticoli(info) = True Then
@@ -441,14 +447,14 @@ Public Class view_fondiarticoli
                 mng.chiudi_connessione()
             Else
                 msg_Errore_connesione_database()
-                ' Close is posted to the message queue, so it runs after New returns instead of
-                ' inside it.
-                BeginInvoke(New MethodInvoker(AddressOf Me.Close))
+                ' The form is only marked here; Load posts Close once the window exists, so it
+                ' runs after New returns instead of inside it.
+                chiudi_al_caricamento = True
                 Exit Sub
             End If
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
-            BeginInvoke(New MethodInvoker(AddressOf Me.Close))
+            chiudi_al_caricamento = True
         End Try
 
     End Sub
@@ -476,12 +482,12 @@ Public Class view_fondiarticoli
                 distruggi_oggetto_info()
                 mng.chiudi_connessione()
 
-                Me.Dispose()
+                chiudi_al_caricamento = True
                 Exit Function
             End If
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
-            Me.Dispose()
+            chiudi_al_caricamento = True
         End Try
 
 
@@ -518,6 +524,7 @@ Public Class view_fondiarticoli
         imposta_form()
         visualizza_form_griglia()
         nascondi_form_dettagli()
+        If chiudi_al_caricamento Then BeginInvoke(New MethodInvoker(AddressOf Me.Close))
     End Sub
 
     Private Sub tlsnuovo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tlsnuovo.Click
