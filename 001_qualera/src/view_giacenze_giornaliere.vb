@@ -87,8 +87,8 @@ Public Class view_giacenze_giornaliere
         info_azienda = man_az.dettagli_record(info_azienda)
 
         ' The format string is built as "N" plus the company's decimal count, so a setting of 2
-        ' gives "N2". It is applied to column index 5 of dtgrid.
-        dtgrid.Columns(5).DefaultCellStyle.Format = "N" & info_azienda.decimali_qta
+        ' gives "N2". It is applied to column index 6 of dtgrid.
+        dtgrid.Columns(6).DefaultCellStyle.Format = "N" & info_azienda.decimali_qta
         ' Kept so that btnfiltra_Click formats the total with the same number of decimals. With 3,
         ' a total of 1234.5 shows as 1,234.500 under the current culture's separators.
         decusati = info_azienda.decimali_qta
@@ -272,8 +272,8 @@ Public Class view_giacenze_giornaliere
 
         ' The bounds are widened to whole days: from midnight of the txtdal day to 23:59:59 of the
         ' txtal day. This keeps movements recorded during the last day inside the range.
-        giorno_dal = txtdal.Value & " 00:00:00"
-        giorno_al = txtal.Value & " 23:59:59"
+        giorno_dal = txtdal.Value.Date
+        giorno_al = txtal.Value.Date.AddDays(1).AddSeconds(-1)
         list = man.giacenza_articoli_per_giorno_per_magazzino(giorno_dal, giorno_al, info)
         Dim t As Double
         ' Rows whose article lookup returns Nothing are skipped. Their quantity is also left out
@@ -394,6 +394,7 @@ Public Class view_giacenze_giornaliere
                 txtdal.Text = frm.txtdal.Text
                 txtal.Text = frm.txtal.Text
             End If
+            frm.Dispose()
             frm = Nothing
 
         Catch ex As Exception
