@@ -18,7 +18,7 @@ Public Class view_importa
 
             End If
         Catch ex As Exception
-
+            MsgBox(ex.Message, vbCritical, "DrateZo")
         End Try
 
     End Sub
@@ -31,6 +31,7 @@ Public Class view_importa
 
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
 
+        Dim my_connection As OleDb.OleDbConnection = Nothing
         Try
             Dim result As Integer = MsgBox("Sei sicuro di voler procedere", MsgBoxStyle.YesNo, "DrateZo")
             If result = MsgBoxResult.No Then
@@ -38,7 +39,6 @@ Public Class view_importa
             End If
             Me.Cursor = Cursors.WaitCursor
             Dim comando As OleDb.OleDbCommand
-            Dim my_connection As OleDb.OleDbConnection
             Dim connString As String = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=C:\dratezo_basedati\anagrafica_olio.mdb"
             Dim sqlString As String
             my_connection = New OleDb.OleDbConnection(connString)
@@ -81,12 +81,16 @@ Public Class view_importa
                                         ' three digits. For example, "58091" gives comune "091"
                                         ' and province "058".
                                         .codice_comune = variabile_appoggio.Substring(Math.Max(0, variabile_appoggio.Length - 3))
-                                        Dim appoggio_byte As Byte = variabile_appoggio.Length
-                                        appoggio_byte = appoggio_byte - 3
-                                        ' This conversion requires the leading part of codIstat to
-                                        ' be numeric.
-                                        Dim codice_provincia As Integer = variabile_appoggio.Substring(0, appoggio_byte)
-                                        .codice_provincia = codice_provincia.ToString("000")
+                                        If variabile_appoggio.Length > 3 Then
+                                            Dim appoggio_byte As Byte = variabile_appoggio.Length
+                                            appoggio_byte = appoggio_byte - 3
+                                            ' This conversion requires the leading part of codIstat to
+                                            ' be numeric.
+                                            Dim codice_provincia As Integer = variabile_appoggio.Substring(0, appoggio_byte)
+                                            .codice_provincia = codice_provincia.ToString("000")
+                                        Else
+                                            .codice_provincia = ""
+                                        End If
                                         .id_paese = rdr("idStato").ToString
 
                                     Else
@@ -226,6 +230,10 @@ Public Class view_importa
             ' here.
             MsgBox(ex.Message, vbCritical, "DrateZo")
             Me.Cursor = Cursors.Default
+        Finally
+            If my_connection IsNot Nothing Then
+                my_connection.Close()
+            End If
         End Try
 
 
