@@ -11,6 +11,7 @@ Public Class sincronizzaanagrafica
                 ' Column 1 of the chosen row holds the database path that Button2 imports from.
                 Me.TextBox1.Text = CStr(frm.dtgrid(1, frm.dtgrid.CurrentCell.RowIndex).Value)
             End If
+            frm.Dispose()
             frm = Nothing
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")

@@ -128,6 +128,7 @@ Public Class view_importa_da_bancadati
             If ff.ShowDialog = Windows.Forms.DialogResult.OK Then
                 Me.TextBox1.Text = ff.dtgrid.Item(1, ff.dtgrid.CurrentCell.RowIndex).Value
             End If
+            ff.Dispose()
             ff = Nothing
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
@@ -137,6 +138,9 @@ Public Class view_importa_da_bancadati
     Private Sub SituazionePedaneToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles SituazionePedaneToolStripMenuItem.Click
         Dim anagrafica As New tabella_anagrafica
         Dim mng_anagr_libero As New manager_tabella_anagrafica("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & TextBox1.Text & ";Jet OLEDB:Database Password=YOUR_DB_PASSWORD")
+        If IsNothing(Me.dtgrid.CurrentCell) Then
+            Exit Sub
+        End If
         anagrafica.id_anagrafica = Me.dtgrid.Item(0, Me.dtgrid.CurrentCell.RowIndex).Value
         anagrafica = mng_anagr_libero.dettagli_record(anagrafica)
 
