@@ -73,6 +73,7 @@ Public Class view_invio_email
             End If
 
             vista.Close()
+            vista.Dispose()
             vista = Nothing
 
 
@@ -109,6 +110,7 @@ Public Class view_invio_email
             End If
 
             vista.Close()
+            vista.Dispose()
             vista = Nothing
 
 
@@ -210,6 +212,7 @@ Public Class view_invio_email
             End If
 
             vista.Close()
+            vista.Dispose()
             vista = Nothing
 
 
