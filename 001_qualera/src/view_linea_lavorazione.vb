@@ -44,6 +44,7 @@ Public Class view_linea_lavorazione
 
             Dim mnglin As New tabella_linea_lavorazione
 
+            If dtgrid.CurrentCell Is Nothing Then Exit Sub
             mnglin.id_linea = dtgrid.Item(0, dtgrid.CurrentCell.RowIndex).Value
             mnglin.descrizione = dtgrid.Item(1, dtgrid.CurrentCell.RowIndex).Value
 
@@ -114,6 +115,7 @@ Public Class view_linea_lavorazione
     Private Sub btnelimina_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnelimina.Click
         Dim mnglin As New tabella_linea_lavorazione
 
+        If dtgrid.CurrentCell Is Nothing Then Exit Sub
         mnglin.id_linea = dtgrid.Item(0, dtgrid.CurrentCell.RowIndex).Value
 
         ' A row with id 0 was never saved, so nothing is deleted. The grid is reloaded only when
@@ -191,7 +193,7 @@ Public Class view_linea_lavorazione
 
     Private Sub view_linea_lavorazione_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
         If e.KeyCode = Keys.Escape Then
-            Me.Dispose()
+            Me.Close()
         End If
     End Sub
 
@@ -247,6 +249,7 @@ Public Class view_linea_lavorazione
                 view_molitura_olivecaq.idnomeclatore = -8
                 view_molitura_olivecaq.lblcaus.Text = "Molitura C/Acquisto"
                 view_molitura_olivecaq.ShowDialog()
+                view_molitura_olivecaq.Dispose()
             End If
             If formmoliturct Then
                 Dim view_molitura_oliveresaimm As New view_molitura_olive
@@ -254,12 +257,14 @@ Public Class view_linea_lavorazione
                 view_molitura_oliveresaimm.idnomeclatore = -30
                 view_molitura_oliveresaimm.lblcaus.Text = "Molitura C/Terzi con restituzione immediata"
                 view_molitura_oliveresaimm.ShowDialog()
+                view_molitura_oliveresaimm.Dispose()
             End If
             If formmolituractpc Then
                 Dim view_molitura_olivectpc As New view_molitura_olive
                 view_molitura_olivectpc.idnomeclatore = -31
                 view_molitura_olivectpc.lblcaus.Text = "Molitura C/Terzi con presa in carico"
                 view_molitura_olivectpc.ShowDialog()
+                view_molitura_olivectpc.Dispose()
             End If
         End If
         ' Columns 4, 7, 11 and 15 are the "...." buttons for olives, oil, pomace and water. Each
@@ -285,8 +290,9 @@ Public Class view_linea_lavorazione
                     dtgrid.Item(2, dtgrid.CurrentCell.RowIndex).Value = tblart.id_prodotto
                     tblart = Nothing
                     view_lista_prodotti_sian.Close()
-                    view_lista_prodotti_sian = Nothing
                 End If
+                view_lista_prodotti_sian.Dispose()
+                view_lista_prodotti_sian = Nothing
             Catch ex As Exception
 
             End Try
@@ -308,8 +314,9 @@ Public Class view_linea_lavorazione
                     dtgrid.Item(5, dtgrid.CurrentCell.RowIndex).Value = tblart.id_prodotto
                     tblart = Nothing
                     view_lista_prodotti_sian.Close()
-                    view_lista_prodotti_sian = Nothing
                 End If
+                view_lista_prodotti_sian.Dispose()
+                view_lista_prodotti_sian = Nothing
             Catch ex As Exception
 
             End Try
@@ -331,8 +338,9 @@ Public Class view_linea_lavorazione
                     dtgrid.Item(9, dtgrid.CurrentCell.RowIndex).Value = tblart.id_prodotto
                     tblart = Nothing
                     view_lista_prodotti_sian.Close()
-                    view_lista_prodotti_sian = Nothing
                 End If
+                view_lista_prodotti_sian.Dispose()
+                view_lista_prodotti_sian = Nothing
             Catch ex As Exception
 
             End Try
@@ -354,8 +362,9 @@ Public Class view_linea_lavorazione
                     dtgrid.Item(13, dtgrid.CurrentCell.RowIndex).Value = tblart.id_prodotto
                     tblart = Nothing
                     view_lista_prodotti_sian.Close()
-                    view_lista_prodotti_sian = Nothing
                 End If
+                view_lista_prodotti_sian.Dispose()
+                view_lista_prodotti_sian = Nothing
             Catch ex As Exception
 
             End Try
