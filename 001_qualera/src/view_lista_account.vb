@@ -28,7 +28,7 @@ Public Class view_lista_account
     Private Sub dtgrid_CellContentClick(sender As Object, e As DataGridViewCellEventArgs) Handles dtgrid.CellContentClick
         ' Index 4 is the Elimina link column; reordering the designer columns changes which click
         ' deletes.
-        If e.ColumnIndex = 4 Then
+        If e.ColumnIndex = 4 AndAlso e.RowIndex >= 0 Then
 
             Dim procbox As Integer = MsgBox("Sei sicuro di voler eliminare il record selezionato?", MsgBoxStyle.YesNo, "DrateZo")
 
