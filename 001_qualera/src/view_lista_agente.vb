@@ -29,8 +29,10 @@ Public Class view_lista_agente
         End If
 
 
+        If dtgrid.CurrentCell Is Nothing Then Exit Sub
         Dim riga_da_salvare As New ixtelio.tabella_agenti
-        ' Only the row holding the current cell is saved. Columns are read by index: 0 id, 1 code,
+        ' Only the row holding the current cell is saved, and of the other rows only a default cleared
+        ' in the grid. Columns are read by index: 0 id, 1 code,
         ' 2 name, 3 default flag.
         riga_da_salvare.id_gente = CInt(dtgrid.Item(0, dtgrid.CurrentCell.RowIndex).Value)
         riga_da_salvare.codice_agente = CStr(dtgrid.Item(1, dtgrid.CurrentCell.RowIndex).Value)
@@ -50,10 +52,23 @@ Public Class view_lista_agente
             'devo aggiornare
             mng.aggiornamento_record(riga_da_salvare)
         End If
+        ' A default cleared on another stored row is saved too, so only one default is left stored.
+        For i = 0 To dtgrid.RowCount - 1
+            If i <> dtgrid.CurrentCell.RowIndex AndAlso dtgrid.Item(0, i).Value > 0 AndAlso dtgrid.Item(3, i).Value = False Then
+                Dim altro As New ixtelio.tabella_agenti
+                altro.id_gente = dtgrid.Item(0, i).Value
+                altro = mng.dettagli_record(altro)
+                If Not IsNothing(altro) AndAlso altro.predefinito = True Then
+                    altro.predefinito = False
+                    mng.aggiornamento_record(altro)
+                End If
+            End If
+        Next
     End Sub
 
     Private Sub btnelimina_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnelimina.Click
 
+        If dtgrid.CurrentCell Is Nothing Then Exit Sub
         Dim riga_da_eliminare As New ixtelio.tabella_agenti
         riga_da_eliminare.id_gente = CInt(dtgrid.Item(0, dtgrid.CurrentCell.RowIndex).Value)
 
