@@ -35,6 +35,7 @@ Public Class view_lista_anagrafica_pedane
             tabella = Nothing
             manager_t = Nothing
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical)
 
         End Try
     End Sub
@@ -68,6 +69,7 @@ Public Class view_lista_anagrafica_pedane
             manager_anagrafica = Nothing
 
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical)
 
         End Try
     End Sub
