@@ -37,7 +37,8 @@ Public Class view_lista_anno_esercizio
 
         Dim oggetto_salva As New ixtelio.tabella_anno_esercizio
 
-        ' Only the row holding the current cell is saved. The count above covers every row.
+        ' Only the row holding the current cell is saved, and of the other rows only a default cleared
+        ' in the grid. The count above covers every row.
         oggetto_salva.id_anno = dtgrid(0, dtgrid.CurrentCell.RowIndex).Value
         oggetto_salva.anno_esercizio = dtgrid(1, dtgrid.CurrentCell.RowIndex).Value
         oggetto_salva.predefinisci_anno = dtgrid(2, dtgrid.CurrentCell.RowIndex).Value
@@ -52,6 +53,18 @@ Public Class view_lista_anno_esercizio
         Else
             mng.aggiornamento_record(oggetto_salva)
         End If
+        ' A default cleared on another stored row is saved too, so only one default is left stored.
+        For i = 0 To dtgrid.RowCount - 1
+            If i <> dtgrid.CurrentCell.RowIndex AndAlso dtgrid.Item(0, i).Value > 0 AndAlso dtgrid.Item(2, i).Value = False Then
+                Dim altro As New ixtelio.tabella_anno_esercizio
+                altro.id_anno = dtgrid.Item(0, i).Value
+                altro = mng.dettagli_record(altro)
+                If Not IsNothing(altro) AndAlso altro.predefinisci_anno = True Then
+                    altro.predefinisci_anno = False
+                    mng.aggiornamento_record(altro)
+                End If
+            End If
+        Next
     End Sub
 
     Private Sub btnelimina_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnelimina.Click
@@ -61,6 +74,9 @@ Public Class view_lista_anno_esercizio
             Exit Sub
         End If
 
+        If dtgrid.CurrentCell Is Nothing Then
+            Exit Sub
+        End If
         Dim risposta = MsgBox("Sei sicuro di voler eseguire questa operazione", MsgBoxStyle.YesNo, "Conferma")
         If risposta = vbNo Then
             Exit Sub
@@ -78,7 +94,7 @@ Public Class view_lista_anno_esercizio
                 ' A No at this third prompt skips only the related removals; the year row itself
                 ' is still deleted.
                 Dim risposta_anno_definitivo = MsgBox("Sei proprio sicuro di voler eseguire questa operazione", MsgBoxStyle.YesNo, "Conferma")
-                If risposta_anno_definitivo = vbYes Then
+                If risposta_anno_definitivo = vbYes AndAlso dtgrid(0, dtgrid.CurrentCell.RowIndex).Value > 0 Then
                     Dim eliminia_anno_magazzino As New ixtelio.manager_tabella_movimenti_magazzino(stringa_di_connesione)
                     ' Related data is removed by the year's Denominazione in column 1, not by its
                     ' id in column 0.
