@@ -15,6 +15,8 @@ Public Class view_lista_annotazioni
         ' rather than the old ones.
         Me.Validate()
 
+        If dtgrid.CurrentCell Is Nothing Then Exit Sub
+
         Dim tabella As New ixtelio.tabella_annotazione_rigo
 
         tabella.id_annotazione = CInt(dtgrid.Item(0, dtgrid.CurrentCell.RowIndex).Value)
@@ -23,11 +25,12 @@ Public Class view_lista_annotazioni
         If tabella.id_annotazione = 0 Then
 
             ' Id 0 marks a row added with Nuovo that is not stored yet. The new id is written back
-            ' into the grid so a second save of the same row updates it instead of inserting it
-            ' again.
+            ' into the grid once the insert succeeds, so a second save of the same row updates it
+            ' instead of inserting it again.
             tabella.id_annotazione = mng.contatore_record()
-            dtgrid.Item(0, dtgrid.CurrentCell.RowIndex).Value = tabella.id_annotazione
-            mng.inserimento_record(tabella)
+            If mng.inserimento_record(tabella) Then
+                dtgrid.Item(0, dtgrid.CurrentCell.RowIndex).Value = tabella.id_annotazione
+            End If
         Else
             mng.aggiornamento_record(tabella)
         End If
@@ -35,6 +38,8 @@ Public Class view_lista_annotazioni
     End Sub
 
     Private Sub btnelimina_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnelimina.Click
+
+        If dtgrid.CurrentCell Is Nothing Then Exit Sub
 
         Dim tabella As New ixtelio.tabella_annotazione_rigo
 
