@@ -21,21 +21,38 @@ Public Class view_lista_aspetto
             Exit Sub
         End If
 
-        ' Only the row holding the current cell is saved.
+        ' Only the row holding the current cell is saved, and of the other rows only a default cleared
+        ' in the grid.
+        If dtgrid.CurrentCell Is Nothing Then
+            Exit Sub
+        End If
         rec2 = New tabella_aspetto
         rec2.id_aspetto = dtgrid.Item(0, dtgrid.CurrentCell.RowIndex).Value
         rec2.descrizione_aspetto = dtgrid.Item(1, dtgrid.CurrentCell.RowIndex).Value
         rec2.predfinito = dtgrid.Item(2, dtgrid.CurrentCell.RowIndex).Value
 
-        ' Id 0 marks a row added with Nuovo. Writing the new id back into the hidden cell makes a
-        ' second save update it instead of inserting again.
+        ' Id 0 marks a row added with Nuovo. Writing the new id back into the hidden cell once the
+        ' insert succeeds makes a second save update it instead of inserting again.
         If rec2.id_aspetto = 0 Then
             rec2.id_aspetto = mng.contatore_record
-            dtgrid.Item(0, dtgrid.CurrentCell.RowIndex).Value = rec2.id_aspetto
-            mng.inserimento_record(rec2)
+            If mng.inserimento_record(rec2) Then
+                dtgrid.Item(0, dtgrid.CurrentCell.RowIndex).Value = rec2.id_aspetto
+            End If
         Else
             mng.aggiornamento_record(rec2)
         End If
+        ' A default cleared on another stored row is saved too, so only one default is left stored.
+        For i = 0 To dtgrid.RowCount - 1
+            If i <> dtgrid.CurrentCell.RowIndex AndAlso dtgrid.Item(0, i).Value > 0 AndAlso dtgrid.Item(2, i).Value = False Then
+                Dim altro As New tabella_aspetto
+                altro.id_aspetto = dtgrid.Item(0, i).Value
+                altro = mng.dettagli_record(altro)
+                If Not IsNothing(altro) AndAlso altro.predfinito = True Then
+                    altro.predfinito = False
+                    mng.aggiornamento_record(altro)
+                End If
+            End If
+        Next
 
     End Sub
 
@@ -49,6 +66,9 @@ Public Class view_lista_aspetto
 
     Private Sub btnelimina_Click(sender As System.Object, e As System.EventArgs) Handles btnelimina.Click
         Dim rec2 As tabella_aspetto
+        If dtgrid.CurrentCell Is Nothing Then
+            Exit Sub
+        End If
         rec2 = New tabella_aspetto
         rec2.id_aspetto = dtgrid.Item(0, dtgrid.CurrentCell.RowIndex).Value
         ' A row with id 0 exists only in the grid, so nothing is deleted.
