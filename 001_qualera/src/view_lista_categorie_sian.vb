@@ -34,12 +34,13 @@ Public Class view_lista_categorie_sian
         End If
 
         ' An id of 0 marks a row not yet saved. It takes the id from contatore_record and writes
-        ' it back to the grid before inserting, so saving the same row again updates it instead of
+        ' it back to the grid once the insert succeeds, so saving the same row again updates it instead of
         ' inserting a duplicate.
         If tblcategoria.id_categoria = 0 Then
             tblcategoria.id_categoria = mng.contatore_record()
-            dtgrid.Item(0, dtgrid.CurrentCell.RowIndex).Value = tblcategoria.id_categoria
-            mng.inserimento_record(tblcategoria)
+            If mng.inserimento_record(tblcategoria) Then
+                dtgrid.Item(0, dtgrid.CurrentCell.RowIndex).Value = tblcategoria.id_categoria
+            End If
         Else
             mng.aggiornamento_record(tblcategoria)
         End If
