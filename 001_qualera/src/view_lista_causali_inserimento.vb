@@ -16,7 +16,7 @@ Public Class view_lista_causali_inserimento
     End Sub
 
     Private Sub btncercanom_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btncercanom.Click
-        Dim ricerca_cliente As New view_lista_nomeclatore_sian
+        Using ricerca_cliente As New view_lista_nomeclatore_sian
         If ricerca_cliente.ShowDialog = Windows.Forms.DialogResult.OK Then
             ' Column 0 of the grid's current row holds the entry's id.
             info_nom.id_nomeclatore = CInt(ricerca_cliente.dtgrid.Item(0, ricerca_cliente.dtgrid.CurrentCell.RowIndex).Value)
@@ -28,6 +28,7 @@ Public Class view_lista_causali_inserimento
             cmbnomeclatore.Text = info_nom.descrizione
 
         End If
+        End Using
     End Sub
 
     Private Sub cmbnomeclatore_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
