@@ -65,6 +65,7 @@ Public Class view_lista_citta_comuni
             '
         Catch ex As Exception
             MsgBox(ex.Message, vbCritical, "DrateZo")
+            mng.chiudi_connessione()
             Me.Dispose()
             Exit Sub
         End Try
@@ -109,6 +110,7 @@ Public Class view_lista_citta_comuni
             '
         Catch ex As Exception
             MsgBox(ex.Message, vbCritical, "DrateZo")
+            mng.chiudi_connessione()
             Me.Dispose()
             Exit Sub
         End Try
