@@ -30,6 +30,8 @@ Public Class view_lista_composizioni
     ''' </summary>
     Function dettagli_record_composizione(ByVal lotto As String, ByVal cn As OleDbConnection) As tabella_movimenti_magazzino
         Dim rettorna As tabella_movimenti_magazzino = Nothing
+        Dim cmd_r As OleDbCommand = Nothing
+        Dim oreader As OleDbDataReader = Nothing
         Try
 
             ' Both parts are converted implicitly to Integer. A lot without "#" or with a
@@ -89,11 +91,10 @@ Public Class view_lista_composizioni
                 " LEFT JOIN fondi AS f2 ON magazzino.fkfd=f2.id_terreno)" & _
                 " LEFT JOIN imballi  ON magazzino.fkimballo=imballi.id_imballo" & _
                 " WHERE magazzino.id_magazzino=" & nmag & " AND magazzino.anno=" & an
-            Dim cmd_r As New OleDbCommand()
+            cmd_r = New OleDbCommand()
             cmd_r.Connection = cn
             cmd_r.CommandText = cmd_str
 
-            Dim oreader As OleDbDataReader
             oreader = cmd_r.ExecuteReader
 
             ' With no matching row, rettorna stays Nothing.
@@ -241,6 +242,8 @@ Public Class view_lista_composizioni
             cmd_r = Nothing
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Errore dettagli record")
+            If oreader IsNot Nothing Then oreader.Close()
+            If cmd_r IsNot Nothing Then cmd_r.Dispose()
             rettorna = Nothing
         End Try
 
@@ -248,12 +251,13 @@ Public Class view_lista_composizioni
     End Function
 
     Private Sub view_lista_composizioni_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+        Dim cn As OleDbConnection = Nothing
         Try
             Dim s() As String
             ' An empty or trailing entry has no "-" part, so singolo(1) throws and the form closes
             ' through the Catch.
             s = Split(strcomp, ";")
-            Dim cn As New OleDbConnection(stringa_di_connesione)
+            cn = New OleDbConnection(stringa_di_connesione)
             cn.Open()
             Dim tmpstr As String
             Dim strtot As Double
@@ -282,12 +286,12 @@ Public Class view_lista_composizioni
                     ricerca.denominazione_anagrafica = ricerca.denominazione_anagrafica & vbNewLine & "Cod.Fisc:" & ricerca.codice_fiscale
                 End If
 
-                ' Fields are joined with "+" and split back below. A "+" inside the name or
-                ' article description would shift every later column.
-                tmpstr = tmpstr & ricerca.denominazione_anagrafica & "+" & ricerca.descrizione_articolo & "+" & qt & "+" & ricerca.cod_operazione_causale & "+" & ricerca.numero_documento & "+" & ricerca.data_documento
+                ' Fields are joined with a NUL character and split back below, since stored
+                ' text does not contain it.
+                tmpstr = tmpstr & ricerca.denominazione_anagrafica & ControlChars.NullChar & ricerca.descrizione_articolo & ControlChars.NullChar & qt & ControlChars.NullChar & ricerca.cod_operazione_causale & ControlChars.NullChar & ricerca.numero_documento & ControlChars.NullChar & ricerca.data_documento
                 ricerca = Nothing
                 If Not tmpstr = "" Then
-                    Dim ricamp() As String = Split(tmpstr, "+")
+                    Dim ricamp() As String = Split(tmpstr, ControlChars.NullChar)
                     Dim strtmp As String = "Op.N° " & ricamp(3)
                     If ricamp(4) <> "" Then
                         strtmp = strtmp & " - Doc.N° " & ricamp(4) & " del " & ricamp(5)
@@ -347,6 +351,7 @@ Public Class view_lista_composizioni
         Catch ex As Exception
             ' Any failure during loading shows the message and disposes the form.
             MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
+            If cn IsNot Nothing Then cn.Dispose()
             Me.Dispose()
         End Try
 
