@@ -48,6 +48,7 @@ Public Class view_lista_corrispettivi
             Else
             End If
         Catch ex As Exception
+            MsgBox(ex.Message)
             cmbtipo.Items.Clear()
         End Try
     End Sub
@@ -83,6 +84,7 @@ Public Class view_lista_corrispettivi
                 txtdal.Text = a.txtdal.Text
                 txtal.Text = a.txtal.Text
             End If
+            a.Dispose()
             a = Nothing
         Catch ex As Exception
 
