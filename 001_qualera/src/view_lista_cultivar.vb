@@ -15,21 +15,24 @@ Public Class view_lista_cultivar
     Private Sub btnsalva_Click(sender As Object, e As EventArgs) Handles btnsalva.Click
         ' Validate commits the cell being edited, so the typed name is read below.
         Me.Validate()
+        If dtgrid.CurrentCell Is Nothing Then Exit Sub
         Dim cultivar As New tabella_cultivar
         cultivar.id_cultivar = dtgrid.Item(0, dtgrid.CurrentCell.RowIndex).Value
         cultivar.descrizione_cultivar = dtgrid.Item(1, dtgrid.CurrentCell.RowIndex).Value
         If cultivar.id_cultivar = 0 Then
             cultivar.id_cultivar = mng.contatore_record
-            ' Writing the new id back makes a second save of this row an update rather than a
-            ' second insert.
-            dtgrid.Item(0, dtgrid.CurrentCell.RowIndex).Value = cultivar.id_cultivar
-            mng.inserimento_record(cultivar)
+            ' Writing the new id back once the insert succeeds makes a second save of this row an
+            ' update rather than a second insert.
+            If mng.inserimento_record(cultivar) Then
+                dtgrid.Item(0, dtgrid.CurrentCell.RowIndex).Value = cultivar.id_cultivar
+            End If
         Else
             mng.aggiornamento_record(cultivar)
         End If
     End Sub
     '---------------------------------------------ELIMINA-------------------------------------------------------------------------\\
     Private Sub btnelimina_Click(sender As Object, e As EventArgs) Handles btnelimina.Click
+        If dtgrid.CurrentCell Is Nothing Then Exit Sub
         Dim cultivar As New tabella_cultivar
         cultivar.id_cultivar = dtgrid.Item(0, dtgrid.CurrentCell.RowIndex).Value
 
