@@ -33,6 +33,7 @@ Partial Public Class view_lista_documenti
         objExcel = CreateObject("Excel.Application")
         objWorkBook = objExcel.Workbooks.Open(nome_file)
         FWS = objWorkBook.WorkSheets(1)
+        Try
 
         ' Margins are in points.
         With objWorkBook.WorkSheets(1).PageSetup
@@ -228,6 +229,12 @@ Partial Public Class view_lista_documenti
 
 
         Next
+        Catch
+            objWorkBook.close(False)
+            objExcel.quit
+            Me.Cursor = Cursors.Default
+            Throw
+        End Try
 
         ' Close(True) saves the copy and quits this Excel instance, releasing the file before it
         ' is reopened in a separate Excel process. The path is quoted because the startup folder
