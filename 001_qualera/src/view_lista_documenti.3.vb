@@ -41,6 +41,9 @@ Partial Public Class view_lista_documenti
                     infcerca_anagrafica.id_anagrafica = visualizza.dtgrid.Item(0, visualizza.dtgrid.CurrentCell.RowIndex).Value
                     infcerca_anagrafica.anno = My.Settings.anno_esercizio_incorso
                     infcerca_anagrafica = manager_anagrafica.dettagli_record(infcerca_anagrafica)
+                Else
+                    manager.chiudi_connessione()
+                    Exit Sub
                 End If
                 manager_anagrafica = Nothing
             End If
@@ -54,7 +57,7 @@ Partial Public Class view_lista_documenti
             infcerca_testata_inserita.id_testata = Me.dtgrid.Item(0, Me.dtgrid.CurrentCell.RowIndex).Value 'ID della trstata
             infcerca_testata_inserita.anno = Me.dtgrid.Item(9, Me.dtgrid.CurrentCell.RowIndex).Value 'Anno della testata
             infcerca_testata_inserita = manager_testata_inserita.dettagli_record(infcerca_testata_inserita)
-            ' When the source header is not found nothing is inserted and no error is set.
+            ' When the source header is not found nothing is inserted and the error flag is set.
             If Not IsNothing(infcerca_testata_inserita) Then
                 infcerca = infcerca_testata_inserita
                 ' Without a customer change the copy keeps the source document's customer, address
@@ -345,7 +348,12 @@ Partial Public Class view_lista_documenti
                         'FINE INSERIMENTO RIGHE MAGAZZINO
                     Next
                 End If
+            Else
+                manager.chiudi_connessione()
+                errore = True
             End If
+        Else
+            errore = True
         End If
 
         ' Commit runs only when no insert failed. A failed header insert has already left the
@@ -444,6 +452,7 @@ Partial Public Class view_lista_documenti
                 Me.txtdal.Text = view.txtdal.Text
                 Me.txtal.Text = view.txtal.Text
             End If
+            view.Dispose()
             view = Nothing
         Catch ex As Exception
 
