@@ -79,6 +79,7 @@ Partial Public Class view_dettagli_testata_documento
     Private Sub StampaCertificatoToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles StampaCertificatoToolStripMenuItem.Click
         ' The certificate gets the row's product id (11), lot text (9), quantity (18) and the
         ' customer name.
+        If DataGridView1.CurrentCell Is Nothing Then Exit Sub
         Dim form_analitica As New view_analitica(DataGridView1(11, DataGridView1.CurrentCell.RowIndex).Value, _
                                                      DataGridView1(9, DataGridView1.CurrentCell.RowIndex).Value, _
                                                      DataGridView1(18, DataGridView1.CurrentCell.RowIndex).Value, _

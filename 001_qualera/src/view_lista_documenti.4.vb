@@ -110,7 +110,7 @@ Partial Public Class view_lista_documenti
                 End If
             End With
         Catch ex As Exception
-
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
         End Try
     End Sub
 
@@ -127,7 +127,7 @@ Partial Public Class view_lista_documenti
                 End With
             End If
         Catch ex As Exception
-
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
         End Try
 
     End Sub
@@ -214,6 +214,7 @@ Partial Public Class view_lista_documenti
     End Sub
 
     Private Sub StampaCertificatoAnalisiToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles StampaCertificatoAnalisiToolStripMenuItem.Click
+        If DataGridView1.CurrentCell Is Nothing OrElse dtgrid.CurrentCell Is Nothing Then Exit Sub
         Dim form_analitica As New view_analitica(DataGridView1.Item(11, DataGridView1.CurrentCell.RowIndex).Value, DataGridView1.Item(9, DataGridView1.CurrentCell.RowIndex).Value, DataGridView1.Item(18, DataGridView1.CurrentCell.RowIndex).Value, dtgrid.Item(6, dtgrid.CurrentCell.RowIndex).Value)
         form_analitica.ShowDialog()
     End Sub
