@@ -56,8 +56,8 @@ Partial Public Class view_lista_documenti
         End If
     End Sub
     Private Sub XmlToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles XmlToolStripMenuItem.Click
-        ' This only ever shows the XML column and never hides it.
-        dtgrid.Columns(23).Visible = True
+        ' This shows or hides the XML column.
+        dtgrid.Columns(23).Visible = Not dtgrid.Columns(23).Visible
     End Sub
 
     Private Sub VisualizzaFileAllegatoToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles VisualizzaFileAllegatoToolStripMenuItem.Click
