@@ -16,6 +16,7 @@ Public Class view_lista_fondi_pendenti
         End Set
     End Property
     Dim lststampa As New List(Of tabella_testata_fondi)
+    Dim periodo_lststampa As String = ""
     Private Sub btnfiltra_Click(sender As Object, e As EventArgs) Handles btnfiltra.Click
         Dim rs As New tabella_azienda
         ' The company record with id 1 supplies the number of decimals used to round the average
@@ -46,9 +47,9 @@ Public Class view_lista_fondi_pendenti
 
         Dim tot_qta, tot_valore, media, tot_valore_stimato, tot_saldo As Double
         rsp = manage.elenco_record(txtdal.Text, txtal.Text, infmagcerca)
+        periodo_lststampa = "Dal " & txtdal.Text & " al " & txtal.Text
         If Not IsNothing(rsp) Then
-            ' The printout uses this list. When the query returns Nothing it keeps the previous
-            ' result.
+            ' The printout uses this list. When the query returns Nothing it is emptied.
             lststampa = rsp
             Dim tot_valore_media As Double = 0
             Dim tot_qta_media As Double = 0
@@ -95,6 +96,7 @@ Public Class view_lista_fondi_pendenti
             Label8.Text = "Voci trovate " & cc & " - Totale Qta. " & tot_qta.ToString & " -  Totale valore " & tot_valore.ToString("N2") & " - Totale stimato " & tot_valore_stimato & " - Saldo " & tot_saldo & " - Media " & tot_media
 
         Else
+            lststampa = New List(Of tabella_testata_fondi)
             Label8.Text = ""
         End If
         totale()
@@ -103,8 +105,8 @@ Public Class view_lista_fondi_pendenti
     Private Sub totale()
         Dim val_tot As Double
         For i = 0 To dtgrid.Rows.Count - 1
-            If dtgrid.Item(15, i).Value = True Then
-                val_tot += dtgrid.Item(10, i).Value
+            If dtgrid.Item(16, i).Value = True Then
+                val_tot += dtgrid.Item(11, i).Value
             End If
 
         Next
@@ -122,7 +124,7 @@ Public Class view_lista_fondi_pendenti
         Me.DialogResult = DialogResult.OK
     End Sub
     Private Sub dtgrid_CellEndEdit(sender As Object, e As DataGridViewCellEventArgs) Handles dtgrid.CellEndEdit
-        If e.ColumnIndex = 15 Then
+        If e.ColumnIndex = 16 Then
             totale()
         End If
     End Sub
@@ -153,7 +155,7 @@ Public Class view_lista_fondi_pendenti
         End Try
     End Sub
     Private Sub btncerca_lotticonf_Click(sender As Object, e As EventArgs) Handles btncerca_lotticonf.Click
-        Dim lista As New view_lista_lotti
+        Using lista As New view_lista_lotti
         If lista.ShowDialog() = Windows.Forms.DialogResult.OK Then
             Dim inflotto As New tabella_lotti
             ' There is no Try here, so an error in the lookup reaches the caller.
@@ -163,6 +165,7 @@ Public Class view_lista_fondi_pendenti
             txtlotto.Text = inflotto.codice_lotto
             infmagcerca.fklotto = inflotto.id_lotto_indice
         End If
+        End Using
     End Sub
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
         txtsog.Text = ""
@@ -262,7 +265,8 @@ Public Class view_lista_fondi_pendenti
     End Sub
     Private Sub ToolStripButton4_Click(sender As Object, e As EventArgs) Handles ToolStripButton4.Click
 
-        Call stampa_fondi_pendenti(lststampa, "Dal " & txtdal.Text & " al " & txtal.Text)
+        ' The period text is the one the printed list was loaded with.
+        Call stampa_fondi_pendenti(lststampa, periodo_lststampa)
 
 
     End Sub
@@ -271,6 +275,7 @@ Public Class view_lista_fondi_pendenti
         ' The DateTimePicker parses these day/month strings with the current culture.
         txtdal.Text = "01/01/" & Date.Now.Year
         txtal.Text = "31/12/" & Date.Now.Year
+        periodo_lststampa = "Dal " & txtdal.Text & " al " & txtal.Text
         Me.Font = New System.Drawing.Font(Me.Font.FontFamily, My.Settings.dimensione_font)
         Dim rs As New tabella_azienda
         rs.id_azienda = 1
@@ -311,6 +316,7 @@ Public Class view_lista_fondi_pendenti
                 txtdal.Text = lista.txtdal.Text
                 txtal.Text = lista.txtal.Text
             End If
+            lista.Dispose()
             lista = Nothing
 
         Catch ex As Exception
