@@ -36,7 +36,7 @@ Public Class view_lista_imballi
                 Dim imballi() As String = Split(sotto_imballi, "[")
                 For i As Integer = 0 To imballi.Count - 1 Step 1
                     Dim sotto_imballo() As String = Split(imballi(i), "#")
-                    If sotto_imballo.Count > 0 Then
+                    If sotto_imballo.Count > 2 Then
                         dtgrid1.Rows.Add(sotto_imballo(0), sotto_imballo(1), sotto_imballo(2))
                     End If
                 Next
@@ -191,6 +191,7 @@ Public Class view_lista_imballi
     Private Sub CaricaSottoImballiToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles CaricaSottoImballiToolStripMenuItem.Click
 
         ' Column 0 holds the hidden item id of the current row.
+        If dtgrid.CurrentCell Is Nothing Then Exit Sub
         Dim frm As New view_lista_sottoimballi(dtgrid(0, dtgrid.CurrentCell.RowIndex).Value)
         frm.ShowDialog()
 
