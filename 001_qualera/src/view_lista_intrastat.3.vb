@@ -43,6 +43,7 @@ Partial Public Class view_lista_intrastat
                     ' lststampa is assigned only in the grouped view, and only when at least one
                     ' row comes back.
                     lststampa = cliniche
+                    periodo_lststampa = "Dal " & txtdal.Text & " al " & txtal.Text
                     ' Weight and amount are rounded to whole numbers for display in the grouped
                     ' grid.
                     dtgrid_rag.Rows.Add(cliniche(i).tipo_documento, cliniche(i).partita_iva, cliniche(i).descrizione_anagrafica, cliniche(i).descrizione_articolo, cliniche(i).codice_nomeclatore, CInt(cliniche(i).peso_netto), CInt(cliniche(i).importo_netto), cliniche(i).fk_tipodoc, cliniche(i).provincia)
@@ -89,6 +90,7 @@ Partial Public Class view_lista_intrastat
                 view_anag = Nothing
             End If
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
         End Try
     End Sub
 
@@ -156,6 +158,7 @@ Partial Public Class view_lista_intrastat
         ' parse.
         txtdal.Text = "01/" & DateTime.Now.Month & "/" & DateTime.Now.Year
         txtal.Text = aldata
+        periodo_lststampa = "Dal " & txtdal.Text & " al " & txtal.Text
         carica_codici_iva()
         carica_tipo_documenti()
         Try

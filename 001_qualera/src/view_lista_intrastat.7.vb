@@ -34,9 +34,8 @@ Partial Public Class view_lista_intrastat
         ' Printing silently does nothing until the document line list has been loaded.
         If Not IsNothing(lststampa) Then
             Dim periodo As String
-            ' The period label uses the pickers' displayed text, so it follows their format
-            ' setting.
-            periodo = "Dal " & txtdal.Text & " al " & txtal.Text
+            ' The period label is the pickers' text when the printed list was loaded.
+            periodo = periodo_lststampa
             stampa_riepilogo_intrastat(lststampa, periodo)
         End If
 

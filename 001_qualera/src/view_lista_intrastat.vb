@@ -85,6 +85,7 @@ Partial Public Class view_lista_intrastat
     ''' null check.
     ''' </summary>
     Dim lststampa As New List(Of tabella_righe_documenti)
+    Dim periodo_lststampa As String = ""
 
     ''' <summary>
     ''' InitializeComponent must run before any control is touched; until then every WithEvents
