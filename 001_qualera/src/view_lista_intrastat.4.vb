@@ -11,6 +11,8 @@ Partial Public Class view_lista_intrastat
     ''' </summary>
     Private Sub ToolStripButton3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton3.Click
         'crea dataTable
+        Dim xl = Nothing
+        Dim wbk = Nothing
         Try
             If Me.dtgrid.Visible = False Then
                 MsgBox("Attenzione non è possibile stampare il riepilogo", MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly, "DrateZo")
@@ -139,7 +141,7 @@ Partial Public Class view_lista_intrastat
 
                     ' This rescans the whole grid, so detail rows keep grid order within their
                     ' group. The mapping is: grid column 13 to um, 6 to colli, 7 to lordo, 8 to
-                    ' netto, 9 to prezzo, 10 to iva, 14 to data and 0 to netto1.
+                    ' netto, 9 to prezzo, 10 to iva, 0 (date) to data and 14 (net amount) to netto1.
                     For ii As Integer = 0 To dtgrid.RowCount - 1
                         If dtgrid.Item(11, ii).Value = id_articolo And dtgrid.Item(12, ii).Value = id_soggetto Then
                             Dim riga_det As DataRow = dt_det.NewRow
@@ -161,8 +163,6 @@ Partial Public Class view_lista_intrastat
 
             'stilizzo excel
             Dim sPath As String : sPath = Application.StartupPath & "\report\riepilogo_documenti_copia.xlsx"
-            Dim xl
-            Dim wbk
             Dim shts As Object
             Dim shtsp As Object
             xl = CreateObject("Excel.Application")
@@ -345,6 +345,16 @@ Partial Public Class view_lista_intrastat
 
 
         Catch ex As Exception
+            Try
+                If wbk IsNot Nothing Then wbk.close(False)
+            Catch
+            End Try
+            Try
+                If xl IsNot Nothing Then xl.quit()
+            Catch
+            End Try
+            wbk = Nothing
+            xl = Nothing
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Errore")
         End Try
     End Sub
