@@ -12,6 +12,7 @@ Partial Public Class view_lista_intrastat
                 txtdal.Text = frm.txtdal.Text
                 txtal.Text = frm.txtal.Text
             End If
+            frm.Dispose()
             frm = Nothing
         Catch ex As Exception
         End Try
