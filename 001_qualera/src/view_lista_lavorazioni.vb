@@ -3,7 +3,7 @@ Public Class view_lista_lavorazioni
 
     Private Sub dtgrid_CellClick(sender As Object, e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dtgrid.CellClick
         ' Column 4 is the "Avvia" link column; 0 is the hidden id, 2 the quantity, 3 the yield.
-        If e.ColumnIndex = 4 Then
+        If e.ColumnIndex = 4 AndAlso e.RowIndex >= 0 Then
             ' Commits a value still being edited in the grid, so the quantity and yield read below
             ' are the ones just typed.
             Me.Validate()
@@ -21,7 +21,7 @@ Public Class view_lista_lavorazioni
                 Exit Sub
             End If
             If IsNumeric(dtgrid(2, e.RowIndex).Value) = True Then
-                If dtgrid(2, e.RowIndex).Value = 0 Then
+                If dtgrid(2, e.RowIndex).Value <= 0 Then
                     MsgBox("Specificare una quantità superiore a zero", MsgBoxStyle.Exclamation, "Errore")
                     Exit Sub
                 End If
@@ -30,7 +30,7 @@ Public Class view_lista_lavorazioni
                 Exit Sub
             End If
             If IsNumeric(dtgrid(3, e.RowIndex).Value) = True Then
-                If dtgrid(3, e.RowIndex).Value = 0 Then
+                If dtgrid(3, e.RowIndex).Value <= 0 Then
                     MsgBox("Specificare resa superiore a zero", MsgBoxStyle.Exclamation, "Errore")
                     Exit Sub
                 End If
