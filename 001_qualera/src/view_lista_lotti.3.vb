@@ -269,6 +269,7 @@ Partial Public Class view_lista_lotti
 
 
     Private Sub ToolStripButton2_Click(sender As Object, e As EventArgs) Handles ToolStripButton2.Click
+        If dtgrid.CurrentCell Is Nothing Then Exit Sub
         Try
             Dim manager_lotti As New ixtelio.manager_tabella_lotti(stringa_di_connesione)
             Dim info As New ixtelio.tabella_lotti
@@ -281,6 +282,7 @@ Partial Public Class view_lista_lotti
                 dtgrid.Rows.Remove(dtgrid.CurrentRow)
             End If
         Catch ex As Exception
+            MsgBox(ex.Message)
 
         End Try
     End Sub
@@ -333,6 +335,7 @@ Partial Public Class view_lista_lotti
         Dim myPathFile As String = "C:\dratezo_basedati\lotti_copia.xlsx"
         Dim x1xapp, x1xbook, vfoglio As Object
         x1xapp = CreateObject("Excel.Application")
+        Try
         x1xbook = x1xapp.Workbooks.Open(myPathFile)
         vfoglio = x1xbook.WorkSheets("lotticonf_leferre")
         ' Data rows start at sheet row 4. Row 2 holds the header with the stock date and the
@@ -350,7 +353,7 @@ Partial Public Class view_lista_lotti
             infoarticoli = manager_articoli.dettagli_record(infoarticoli)
             ' Category, origin and the cold-extracted and organic marks are written only for lots
             ' linked to an article. Each row costs two record lookups.
-            If infoarticoli.fk_articolo > 0 Then
+            If Not IsNothing(infoarticoli) AndAlso infoarticoli.fk_articolo > 0 Then
                 Dim info_ As New ixtelio.tabella_articoli
                 info_.id_prodotto = infoarticoli.fk_articolo
                 Dim manager_art As New ixtelio.manager_tabella_articoli(stringa_di_connesione)
@@ -372,6 +375,16 @@ Partial Public Class view_lista_lotti
         Next
         ' The total goes in column 10 on the row just after the last lot.
         vfoglio.cells(linea, 10) = tot_gnz
+        Catch ex As Exception
+            If Not IsNothing(x1xbook) Then x1xbook.close(False)
+            x1xapp.quit()
+            x1xapp = Nothing
+            x1xbook = Nothing
+            vfoglio = Nothing
+            Me.Cursor = Cursors.Default
+            MsgBox(ex.Message)
+            Exit Sub
+        End Try
         ' The workbook is saved and the hidden Excel instance is quit before the file is reopened
         ' in a visible Excel window.
         x1xbook.close(True)
