@@ -205,7 +205,7 @@ Partial Public Class view_lista_lotti
         idart = dtgrid.Item(11, dtgrid.CurrentCell.RowIndex).Value
         If My.Settings.nome_etichettatrice <> "" Then
             Dim nco As Integer
-            nco = InputBox("Quante copie vuoi stampare", "Copie")
+            Integer.TryParse(InputBox("Quante copie vuoi stampare", "Copie"), nco)
             Dim risp As New Integer
             ' Answering Yes keeps the default tare of 700 g. Otherwise the typed value is used,
             ' and anything that is not numeric becomes 0.
@@ -296,8 +296,11 @@ Partial Public Class view_lista_lotti
             objbarcode.Code = stampalotto
             barcodeImage = Image.FromStream(New IO.MemoryStream(objbarcode.CreateDrawingImage(Color.Black, Color.White).Encode(SkiaSharp.SKEncodedImageFormat.Png, 100).ToArray()))
             e.Graphics.DrawImage(barcodeImage, x_pos_art, y_pos_art)
+            barcodeImage.Dispose()
         End If
 
+        fontint.Dispose()
+        b.Dispose()
     End Sub
 
 
@@ -317,7 +320,7 @@ Partial Public Class view_lista_lotti
             End If
 
         Catch ex As Exception
-
+            MsgBox(ex.Message, MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, "Errore")
         End Try
     End Sub
 
@@ -371,7 +374,7 @@ Partial Public Class view_lista_lotti
             view.Close()
             view = Nothing
         Catch ex As Exception
-
+            MsgBox(ex.Message, MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, "Errore")
         End Try
     End Sub
 
@@ -513,6 +516,9 @@ Partial Public Class view_lista_lotti
 
 
                 MsgBox("Esportazione termintata con successo", MsgBoxStyle.OkOnly + MsgBoxStyle.Information, "DrateZo")
+            Else
+                connection.Close()
+                connection = Nothing
             End If
 
         Catch ex As Exception
