@@ -21,13 +21,14 @@ Public Class view_lista_lotto_per_imballi
                 For i = 0 To elenco_movimenti.Count - 1
                     ' Values follow the designer column order: id, fkimballo, Imballo, button,
                     ' quantity, packed flag. The other handlers read these cells by index 0 to 5.
-                    Me.dtgrid.Rows.Add(elenco_movimenti.Item(i).id_magazzino, elenco_movimenti.Item(i).fkimballo, elenco_movimenti.Item(i).descrizione_imballo, "", elenco_movimenti.Item(i).carico_imballi, elenco_movimenti.Item(i).confezionato)
+                    Me.dtgrid.Rows.Add(elenco_movimenti.Item(i).id_magazzino, elenco_movimenti.Item(i).fkimballo, elenco_movimenti.Item(i).descrizione_imballo, "", If(elenco_movimenti.Item(i).confezionato, elenco_movimenti.Item(i).carico_imballi, elenco_movimenti.Item(i).colli_carico), elenco_movimenti.Item(i).confezionato)
                 Next
                 elenco_movimenti = Nothing
             End If
 
         Catch ex As Exception
             Me.dtgrid.Rows.Clear()
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
         End Try
     End Sub
 
@@ -61,8 +62,9 @@ Public Class view_lista_lotto_per_imballi
                         Me.dtgrid.Item(5, dtgrid.CurrentCell.RowIndex).Value = False
                     End If
                     fm.Close()
-                    fm = Nothing
                 End If
+                fm.Dispose()
+                fm = Nothing
 
             Catch ex As Exception
                 MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
@@ -150,6 +152,9 @@ Public Class view_lista_lotto_per_imballi
 
     Private Sub ToolStripButton1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton1.Click
         'elimina il singolo imballo
+        If dtgrid.CurrentCell Is Nothing OrElse dtgrid.CurrentRow.IsNewRow Then
+            Exit Sub
+        End If
         Dim risp As Integer = MsgBox("Sei sicuro di voler eliminare il record selezionato", MsgBoxStyle.YesNo, "DrateZo")
         ' 7 is the No answer.
         If risp = 7 Then
