@@ -29,11 +29,13 @@ Public Class view_lista_magazzini
 
         Dim rec As New ixtelio.tabella_magazzini
 
-        ' Only the current row is saved; columns are id, name, Sian code, default.
+        ' The current row is saved; columns are id, name, Sian code, default.
         rec.id_magazzino = dtgrid.Item(0, dtgrid.CurrentCell.RowIndex).Value
         rec.denominazione = dtgrid.Item(1, dtgrid.CurrentCell.RowIndex).Value
         rec.id_sian = dtgrid.Item(2, dtgrid.CurrentCell.RowIndex).Value
         rec.predefinito = dtgrid.Item(3, dtgrid.CurrentCell.RowIndex).Value
+        Dim vecchio As ixtelio.tabella_magazzini = mng.record_predefinito()
+        Dim salvato As Boolean
 
         ' An id of 0 marks a row added with Nuovo and never saved.
         If rec.id_magazzino = 0 Then
@@ -42,10 +44,17 @@ Public Class view_lista_magazzini
             ' Writes the new id back into the grid, so saving the same row again updates it
             ' instead of inserting a second record.
             dtgrid.Item(0, dtgrid.CurrentCell.RowIndex).Value = rec.id_magazzino
-            mng.inserimento_record(rec)
+            salvato = mng.inserimento_record(rec)
 
         Else
-            mng.aggiornamento_record(rec)
+            salvato = mng.aggiornamento_record(rec)
+        End If
+
+        ' Once this row is saved as the default, the warehouse stored as default before (unticked
+        ' in the grid, or the count above stops the save) loses the flag in storage too.
+        If salvato AndAlso rec.predefinito AndAlso Not IsNothing(vecchio) AndAlso vecchio.id_magazzino <> rec.id_magazzino Then
+            vecchio.predefinito = False
+            mng.aggiornamento_record(vecchio)
         End If
 
 
