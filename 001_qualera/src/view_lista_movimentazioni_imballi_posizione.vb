@@ -6,6 +6,7 @@ Public Class view_lista_movimentazioni_imballi_posizione
     ''' </summary>
     Dim infmagacerca As New tabella_righe_documenti
     Dim lststampa As New List(Of tabella_righe_documenti)
+    Dim periodo_lststampa As String = ""
 
     Private Sub carica_magazzini()
         Try
@@ -78,6 +79,7 @@ Public Class view_lista_movimentazioni_imballi_posizione
             ' Only a non-null result replaces the print list, so printing uses the last loaded
             ' list.
             lststampa = lista_movimenti
+            periodo_lststampa = "Dal " & Me.txtdal.Text & " al " & Me.txtal.Text
         Else
             lista_movimenti = Nothing
         End If
@@ -96,6 +98,7 @@ Public Class view_lista_movimentazioni_imballi_posizione
 
             infmagacerca.fk_imballo = imb_seleziona.id_imballo
         End If
+        lista_imbal.Dispose()
 
     End Sub
 
@@ -115,8 +118,10 @@ Public Class view_lista_movimentazioni_imballi_posizione
                 Me.cmbsoggetti.Text = ana_seleziona.denominazione
 
                 lista_soggett.Close()
+                lista_soggett.Dispose()
                 lista_soggett = Nothing
             End If
+            If Not IsNothing(lista_soggett) Then lista_soggett.Dispose()
         Catch ex As Exception
 
         End Try
@@ -145,6 +150,7 @@ Public Class view_lista_movimentazioni_imballi_posizione
         ' relies on a day/month/year reading.
         Me.txtdal.Text = "01/" & Date.Now.Month & "/" & Date.Now.Year
         Me.txtal.Text = CStr(data_fine_mese_att)
+        periodo_lststampa = "Dal " & Me.txtdal.Text & " al " & Me.txtal.Text
 
         carica_magazzini()
         ' Must run after carica_magazzini: setting Text on a DropDownList only selects an item
@@ -167,8 +173,8 @@ Public Class view_lista_movimentazioni_imballi_posizione
 
     Private Sub ToolStripButton1_Click(sender As System.Object, e As System.EventArgs) Handles ToolStripButton1.Click
         If Not IsNothing(lststampa) Then
-            ' The period text is read from the pickers at print time.
-            Dim campo_stampa_periodo As String = "Dal " & Me.txtdal.Text & " al " & Me.txtal.Text
+            ' The period text is the one the printed list was loaded with.
+            Dim campo_stampa_periodo As String = periodo_lststampa
 
             stampa_movimenti_imballaggi_per_posizione(lststampa, campo_stampa_periodo)
         End If
@@ -186,6 +192,7 @@ Public Class view_lista_movimentazioni_imballi_posizione
                 Me.txtdal.Text = periodo_di_stampa.txtdal.Text
                 Me.txtal.Text = periodo_di_stampa.txtal.Text
             End If
+            periodo_di_stampa.Dispose()
             periodo_di_stampa = Nothing
         Catch ex As Exception
 
