@@ -15,8 +15,10 @@ Partial Public Class view_lista_movimenti_magazzino
             ' column 37 mode starts.
             Dim cnt As Byte
             ' verifico originale e duplicato
-            Dim num_partenza As Integer = InputBox("Digita numero operazione di partenza", "Numerazione")
-            If IsNumeric(num_partenza) = True Then
+            ' Cancel gives an empty answer, which IsNumeric rejects, so nothing is renumbered.
+            Dim risposta As String = InputBox("Digita numero operazione di partenza", "Numerazione")
+            If IsNumeric(risposta) = True Then
+                Dim num_partenza As Integer = risposta
                 Dim modifica_trasp_proprio_mezzo As Boolean = False
                 Dim cnt_corriere As Integer = 0
                 For i = 0 To dtgrid.Rows.Count - 1
@@ -68,7 +70,7 @@ Partial Public Class view_lista_movimenti_magazzino
                 Next
             End If
         Catch ex As Exception
-
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation, "DrateZo")
         End Try
     End Sub
 
@@ -294,6 +296,7 @@ Partial Public Class view_lista_movimenti_magazzino
 
     Private Sub ApriDocumentiAllegatiToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles ApriDocumentiAllegatiToolStripMenuItem.Click
         ' Opens the attachments for the current row using column 32 and the year in column 23.
+        If dtgrid.CurrentCell Is Nothing Then Exit Sub
         Dim view_allegati As New view_lista_riferimenti_ddt(dtgrid.Item(32, dtgrid.CurrentCell.RowIndex).Value, dtgrid.Item(23, dtgrid.CurrentCell.RowIndex).Value)
         view_allegati.Show()
     End Sub
@@ -309,6 +312,7 @@ Partial Public Class view_lista_movimenti_magazzino
                 txtal.Text = vperiodo.txtal.Text
 
             End If
+            vperiodo.Dispose()
             vperiodo = Nothing
 
         Catch ex As Exception
