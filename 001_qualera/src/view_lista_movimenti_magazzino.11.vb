@@ -7,12 +7,16 @@ Partial Public Class view_lista_movimenti_magazzino
     ''' movement prints as a grower's olive delivery, with the grower declaring as PRODUTTORE.
     ''' </summary>
     Private Sub StampaModelloM04ToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles StampaModelloM04ToolStripMenuItem.Click
+        Dim manager As ixtelio.manager_sian = Nothing
+        Dim xlApp As Object = Nothing
         Try
             Me.Validate()
             Dim frm As New view_lista_stampanti
             Dim stampante As String = ""
             If frm.ShowDialog = Windows.Forms.DialogResult.OK Then
                 stampante = frm.ComboBox1.Text
+            Else
+                Exit Sub
             End If
             Dim bloomfield As String = ""
             Me.Cursor = Cursors.WaitCursor
@@ -25,7 +29,7 @@ Partial Public Class view_lista_movimenti_magazzino
                 If numero_copie = 0 Then
                     numero_copie = 1
                 End If
-                Dim manager As New ixtelio.manager_sian(stringa_di_connesione)
+                manager = New ixtelio.manager_sian(stringa_di_connesione)
                 manager.apriconnesione()
                 For i = 0 To dtgrid.RowCount - 1
                     ' Column 1 is the selection checkbox. Columns 0 and 23 hold the id and year
@@ -49,9 +53,10 @@ Partial Public Class view_lista_movimenti_magazzino
                             articolo = manager.dettagli_articoli_sian(articolo)
                             ' The origin description is split on hyphens and only the second piece
                             ' is kept, so "AAA-BBB" gives "BBB" in cell (14, 9).
+                            bloomfield = ""
                             If (articolo.descrizione_origine_specifica_sian <> "") Then
                                 Dim corr = Split(articolo.descrizione_origine_specifica_sian, "-")
-                                bloomfield = corr(1)
+                                bloomfield = If(corr.Length > 1, corr(1), corr(0))
                             End If
                             articolo = Nothing
                             ' Outgoing quantity (scarico) marks a sale: the mill is the declarant
@@ -78,7 +83,7 @@ Partial Public Class view_lista_movimenti_magazzino
                                     Dim fileName As String = Application.StartupPath & "\report\modello_m04_copia.xlsx"
                                     ' Excel is late-bound through CreateObject, so these member
                                     ' calls are resolved only at run time.
-                                    Dim xlApp As Object = CreateObject("Excel.Application")
+                                    xlApp = CreateObject("Excel.Application")
                                     Dim xlWorkbook As Object = xlApp.Workbooks.Open(fileName)
                                     Dim xlWorkSheet As Object = xlWorkbook.WorkSheets(1)
                                     '```scrittura intestazione
@@ -135,7 +140,7 @@ Partial Public Class view_lista_movimenti_magazzino
                                     End If
 
                                     Dim fileName As String = Application.StartupPath & "\report\modello_m04_copia.xlsx"
-                                    Dim xlApp As Object = CreateObject("Excel.Application")
+                                    xlApp = CreateObject("Excel.Application")
                                     Dim xlWorkbook As Object = xlApp.Workbooks.Open(fileName)
                                     Dim xlWorkSheet As Object = xlWorkbook.WorkSheets(1)
                                     '```scrittura intestazione
@@ -181,6 +186,16 @@ Partial Public Class view_lista_movimenti_magazzino
             End If
             Me.Cursor = Cursors.Default
         Catch ex As Exception
+            If xlApp IsNot Nothing Then
+                xlApp.DisplayAlerts = False
+                xlApp.quit()
+                xlApp = Nothing
+            End If
+            If manager IsNot Nothing Then
+                manager.chiudiconnesione()
+                manager = Nothing
+            End If
+            Me.Cursor = Cursors.Default
             MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
         End Try
     End Sub

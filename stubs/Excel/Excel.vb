@@ -23,6 +23,9 @@ Namespace Global.Microsoft.Office.Interop.Excel
 
         Public ReadOnly Property Workbooks As New Workbooks
 
+        ''' <summary>Whether Excel asks before closing an unsaved workbook; this stand-in never asks.</summary>
+        Public Property DisplayAlerts As Boolean = True
+
         ''' <summary>Ends the instance: workbooks still open are closed without saving.</summary>
         Public Sub Quit()
             For Each wb In Workbooks.aperte.ToArray()
