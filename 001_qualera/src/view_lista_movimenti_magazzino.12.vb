@@ -3,10 +3,10 @@ Partial Public Class view_lista_movimenti_magazzino
     Inherits System.Windows.Forms.Form
 
     Private Sub StampaRigheSelezionateToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles StampaRigheSelezionateToolStripMenuItem.Click
+        Dim fs As System.IO.FileStream = Nothing
         Try
             Dim document As iTextSharp.text.Document
             Dim writer As iTextSharp.text.pdf.PdfWriter
-            Dim fs As System.IO.FileStream
             Dim nomefile As String
             document = New iTextSharp.text.Document(iTextSharp.text.PageSize.A4.Rotate, 5, 5, 10, 10)
             ' FileMode.Create overwrites the previous report. With FileShare.None, opening fails
@@ -213,6 +213,8 @@ Partial Public Class view_lista_movimenti_magazzino
             System.Diagnostics.Process.Start(Application.StartupPath + "/lista_movimenti.pdf")
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
+        Finally
+            If Not IsNothing(fs) Then fs.Dispose()
         End Try
 
     End Sub
@@ -278,12 +280,17 @@ Partial Public Class view_lista_movimenti_magazzino
         ' One connection serves the lot generation and every lookup in the trace, and it is closed
         ' after the trace returns.
         Dim connessione As OleDbConnection = New OleDbConnection(stringa_di_connesione)
-        connessione.Open()
-        genera_lotto_parziale_recipente(connessione)
-
         Dim elenco_recipienti_di_provenienza As List(Of info_provenienza_recipienti) = New List(Of info_provenienza_recipienti)
-        elenco_recipienti_di_provenienza = recupera_recipienti_e_lotti_di_provenienza(connessione)
-        connessione.Close()
+        Try
+            connessione.Open()
+            genera_lotto_parziale_recipente(connessione)
+
+            elenco_recipienti_di_provenienza = recupera_recipienti_e_lotti_di_provenienza(connessione)
+        Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
+        Finally
+            connessione.Close()
+        End Try
         connessione = Nothing
         ' Each source container is shown in its own message box.
         If IsNothing(elenco_recipienti_di_provenienza) = False AndAlso elenco_recipienti_di_provenienza.Count > 0 Then
@@ -346,10 +353,10 @@ Partial Public Class view_lista_movimenti_magazzino
                 elenco_origine.Add(o)
                 o = Nothing
             Loop
-            myread.Close()
-            myread = Nothing
             elenco_prov = elenco_origine
         End If
+        myread.Close()
+        myread = Nothing
         Return elenco_prov
     End Function
     Private Function recupera_recipienti_e_lotti_di_provenienza(ByVal con As OleDbConnection) As List(Of info_provenienza_recipienti)
@@ -390,6 +397,8 @@ Partial Public Class view_lista_movimenti_magazzino
                 elenco_d = recupera_info_di_provenienza_del_lotto(elenco_recipie_no(cont).data_operazione, elenco_recipie_no(cont).numero_operazione, elenco_recipie_no(cont).anno, elenco_recipie_no(cont).lotto_carico, con)
                 If IsNothing(elenco_d) = False Then
                     For io As Integer = 0 To elenco_d.Count - 1
+                        ' A row that only yields the entry being expanded is skipped.
+                        If elenco_d(io).id_magazzino = elenco_recipie_no(cont).id_magazzino AndAlso elenco_d(io).anno = elenco_recipie_no(cont).anno AndAlso elenco_d(io).numero_operazione = elenco_recipie_no(cont).numero_operazione Then Continue For
                         Dim cli As info_provenienza_recipienti = New info_provenienza_recipienti
                         cli.id_magazzino = elenco_d(io).id_magazzino
 

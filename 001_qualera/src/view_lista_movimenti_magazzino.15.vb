@@ -67,6 +67,7 @@ Partial Public Class view_lista_movimenti_magazzino
 
     Private Sub CaricaComposizioneDelLottoConfezionatoToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles CaricaComposizioneDelLottoConfezionatoToolStripMenuItem.Click
         ' Column 27 must hold a positive id before the movement is loaded.
+        If dtgrid.CurrentCell Is Nothing Then Exit Sub
         If dtgrid.Item(27, dtgrid.CurrentCell.RowIndex).Value > 0 Then
 
             'MOVIMENTO
@@ -86,6 +87,7 @@ Partial Public Class view_lista_movimenti_magazzino
                     End If
                     compo.TextBox1.Text = compo.TextBox1.Text & " Annata: " & movi.annata
                     compo.ShowDialog()
+                    compo.Dispose()
                 End If
                 movi = Nothing
             End If
@@ -97,13 +99,13 @@ Partial Public Class view_lista_movimenti_magazzino
     End Sub
 
     Private Sub PdfToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles PdfToolStripMenuItem.Click
+        Dim file As System.IO.FileStream = Nothing
         Try
 
             Dim pdfTable As PdfPTable
             Dim doc As Document
             Dim fecha As String
             Dim evt As Class1
-            Dim file As System.IO.FileStream
             Dim tableWidths() As Single
             Dim subtitleColor As iTextSharp.text.BaseColor
             Dim NormalFont As iTextSharp.text.Font
@@ -405,6 +407,8 @@ Partial Public Class view_lista_movimenti_magazzino
 
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
+        Finally
+            If Not IsNothing(file) Then file.Dispose()
         End Try
     End Sub
 
