@@ -139,6 +139,7 @@ Partial Public Class view_lista_movimenti_magazzino
                 Dim query As String = "SELECT *  FROM magazzino WHERE id_magazzino IN ("
                 Dim ID_selezionati As String = ""
                 Dim anni_selezionati As String = ""
+                Dim coppie_selezionate As New List(Of String)
 
                 Dim counter As Integer = 0
 
@@ -159,6 +160,7 @@ Partial Public Class view_lista_movimenti_magazzino
                             anni_selezionati = anni_selezionati & "," & Me.dtgrid.Item(23, I).Value
 
                         End If
+                        coppie_selezionate.Add(Me.dtgrid.Item(0, I).Value & "/" & Me.dtgrid.Item(23, I).Value)
 
                         counter = counter + 1
 
@@ -184,6 +186,12 @@ Partial Public Class view_lista_movimenti_magazzino
                 ' element.
                 ds = New DataSet("dtsetmagazzino")
                 da.Fill(ds, "magazzino")
+                ' The two IN lists also match an unticked movement that has one ticked row's id and
+                ' another ticked row's year: only the ticked id/year pairs are kept.
+                For Each riga As DataRow In ds.Tables("magazzino").Select()
+                    If Not coppie_selezionate.Contains(riga("id_magazzino") & "/" & riga("anno")) Then riga.Delete()
+                Next
+                ds.AcceptChanges()
 
                 cmd = Nothing
                 da = Nothing
@@ -213,6 +221,11 @@ Partial Public Class view_lista_movimenti_magazzino
 
 
                 MsgBox("Esportazione termintata con successo", MsgBoxStyle.Information, "DrateZo")
+
+            Else
+
+                cn.Close()
+                cn = Nothing
 
             End If
 
