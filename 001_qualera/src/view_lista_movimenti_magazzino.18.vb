@@ -20,6 +20,7 @@ Partial Public Class view_lista_movimenti_magazzino
 
         ' Only column 17, the price column tested for zero by the highlight, gets the
         ' period-to-comma swap.
+        RemoveHandler e.Control.KeyPress, AddressOf ePress
         If dtgrid.CurrentCellAddress.X = 17 Then
             AddHandler e.Control.KeyPress, AddressOf ePress
         End If
@@ -28,9 +29,10 @@ Partial Public Class view_lista_movimenti_magazzino
 
     Private Sub AnnataToolStripMenuItem1_Click(sender As System.Object, e As System.EventArgs) Handles AnnataToolStripMenuItem1.Click
 
+        If dtgrid.CurrentCell Is Nothing Then Exit Sub
+        Dim tipodoc As New view_lista_tipodoc
         Try
 
-            Dim tipodoc As New view_lista_tipodoc
             If tipodoc.ShowDialog = Windows.Forms.DialogResult.OK Then
 
                 Dim tabella_mov As New tabella_movimenti_magazzino
@@ -38,24 +40,27 @@ Partial Public Class view_lista_movimenti_magazzino
                 ' column 6.
                 tabella_mov.fk_tipodocumento = tipodoc.dtgrid.Item(0, tipodoc.dtgrid.CurrentCell.RowIndex).Value
 
-                dtgrid.Item(6, dtgrid.CurrentCell.RowIndex).Value = tipodoc.dtgrid.Item(1, tipodoc.dtgrid.CurrentCell.RowIndex).Value
                 ' Column 0 and column 23 together form the key of the movement row being updated.
                 tabella_mov.id_magazzino = dtgrid.Item(0, dtgrid.CurrentCell.RowIndex).Value
                 tabella_mov.anno = dtgrid.Item(23, dtgrid.CurrentCell.RowIndex).Value
 
                 Dim gestione_magazzino As New manager_tabella_movimenti_magazzino(stringa_di_connesione)
 
-                gestione_magazzino.aggiorna_singolo_tipodocumento(tabella_mov)
+                If gestione_magazzino.aggiorna_singolo_tipodocumento(tabella_mov) = True Then
+                    dtgrid.Item(6, dtgrid.CurrentCell.RowIndex).Value = tipodoc.dtgrid.Item(1, tipodoc.dtgrid.CurrentCell.RowIndex).Value
+                End If
 
                 tabella_mov = Nothing
                 gestione_magazzino = Nothing
 
             End If
-            tipodoc.Close()
-            tipodoc = Nothing
 
         Catch ex As Exception
-
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
+        Finally
+            tipodoc.Close()
+            tipodoc.Dispose()
+            tipodoc = Nothing
         End Try
 
         Try
@@ -69,6 +74,7 @@ Partial Public Class view_lista_movimenti_magazzino
 
     Private Sub AnnullaTipoDocumentToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AnnullaTipoDocumentToolStripMenuItem.Click
 
+        If dtgrid.CurrentCell Is Nothing Then Exit Sub
         Dim chiedi_conferma As Integer = MsgBox("Sei sicuro di voler annullare il tipo di documento?", vbYesNo, "DrateZo")
 
         If chiedi_conferma = vbYes Then
@@ -76,13 +82,12 @@ Partial Public Class view_lista_movimenti_magazzino
             ' Type 0 clears the document type, and column 6 is blanked to match.
             tabella_mov.fk_tipodocumento = 0
 
-            dtgrid.Item(6, dtgrid.CurrentCell.RowIndex).Value = ""
             tabella_mov.id_magazzino = dtgrid.Item(0, dtgrid.CurrentCell.RowIndex).Value
             tabella_mov.anno = dtgrid.Item(23, dtgrid.CurrentCell.RowIndex).Value
 
             Dim gestione_magazzino As New manager_tabella_movimenti_magazzino(stringa_di_connesione)
 
-            gestione_magazzino.aggiorna_singolo_tipodocumento(tabella_mov)
+            If gestione_magazzino.aggiorna_singolo_tipodocumento(tabella_mov) = True Then dtgrid.Item(6, dtgrid.CurrentCell.RowIndex).Value = ""
 
             tabella_mov = Nothing
             gestione_magazzino = Nothing
@@ -92,6 +97,7 @@ Partial Public Class view_lista_movimenti_magazzino
 
     Private Sub ScaricoProdottoPerProduttoreToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ScaricoProdottoPerProduttoreToolStripMenuItem.Click
 
+        If dtgrid.CurrentCell Is Nothing Then Exit Sub
         Dim qta_da_scaricare As String = InputBox("Specificare la quantità da scaricare", "DrateZo")
 
         ' Cancel or non-numeric text saves nothing.
@@ -116,6 +122,7 @@ Partial Public Class view_lista_movimenti_magazzino
 
     Private Sub ScaricoTotaleDelProdottoPerProduttoreToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ScaricoTotaleDelProdottoPerProduttoreToolStripMenuItem.Click
 
+        If dtgrid.CurrentCell Is Nothing Then Exit Sub
         Dim chiedi_conferma As Integer = MsgBox("Sei sicuro di voler scaricare tutta la quantità?", vbYesNo, "DrateZo")
 
         If chiedi_conferma = vbYes Then
