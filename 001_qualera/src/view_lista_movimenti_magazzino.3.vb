@@ -297,6 +297,7 @@ Partial Public Class view_lista_movimenti_magazzino
         ' is forced back to unchecked after the message.
         If e.ColumnIndex = 1 Then
             If dtgrid.Item(21, e.RowIndex).Value = True Then
+                e.Cancel = True
                 MsgBox("Record bloccato", vbExclamation, "Errore")
                 dtgrid.Item(1, e.RowIndex).Value = False
                 Exit Sub
@@ -306,6 +307,7 @@ Partial Public Class view_lista_movimenti_magazzino
 
     Private Sub dtgrid_CellDoubleClick(sender As Object, e As DataGridViewCellEventArgs) Handles dtgrid.CellDoubleClick
         Dim risposta As Integer
+        If e.RowIndex < 0 Then Exit Sub
 
         ' Column 39 flags a movement already sent to SIAN. Non-administrators are stopped here,
         ' and administrators are warned below and must confirm.
