@@ -298,9 +298,9 @@ Partial Public Class view_lista_movimenti_magazzino
         If dtgrid.Rows.Count > 0 Then
             Dim totcar As Double = 0
             Dim totscar As Double = 0
-            ' The average price is the sum of load×price plus the sum of unload×price, divided by
-            ' the net quantity. For example, load 100 at 5 and unload 40 at 6 give (500+240)/60 =
-            ' 12.33. The value is that net quantity times the rounded price.
+            ' The average price is the sum of load×price minus the sum of unload×price, divided by
+            ' the net quantity. For example, load 100 at 5 and unload 40 at 6 give (500-240)/60 =
+            ' 4.33. The value is that net quantity times the rounded price.
             Dim somca, sompz, somma_giorni As Double
             Dim pzmedio As Double
 
@@ -336,7 +336,7 @@ Partial Public Class view_lista_movimenti_magazzino
             totscargen = totscar
 
             somca = totcar - totscar
-            somma_giorni = totalecarico + totaleimporto
+            somma_giorni = totalecarico - totaleimporto
             ' A net quantity of zero or less sets price and value to 0, which also avoids dividing
             ' by zero.
             If somca > 0 Then
@@ -409,7 +409,7 @@ Partial Public Class view_lista_movimenti_magazzino
             totscargen = totscar
 
             somca = totcar - totscar
-            somma_giorni = totalecarico + totaleimporto
+            somma_giorni = totalecarico - totaleimporto
             ' With nothing ticked the net quantity is 0, so price and value show 0.
             If somca > 0 Then
                 pzmedio = somma_giorni / somca
