@@ -65,7 +65,7 @@ Partial Public Class view_lista_movimenti_magazzino
             ' val1 is the net quantity. The average price needs it above zero to avoid dividing by
             ' zero or by a negative, so an outgoing surplus shows price and value as 0.
             val1 = totale_carico - totale_scarico
-            val2 = totale_prezzo_carico + totale_prezzo_scarico
+            val2 = totale_prezzo_carico - totale_prezzo_scarico
             If val1 > 0 Then
                 ' Example with quantities in 10 at 2.00 and 5 at 3.00 and nothing out: val1 = 15
                 ' and val2 = 20 + 15 = 35, so the average is 2.333...
@@ -126,7 +126,7 @@ Partial Public Class view_lista_movimenti_magazzino
     Private Sub dtgrid_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles dtgrid.KeyDown
         Dim risp As Integer
 
-        If e.KeyCode = Keys.Enter Then
+        If e.KeyCode = Keys.Enter AndAlso dtgrid.CurrentCell IsNot Nothing Then
             e.Handled = True
             If dtgrid.Item(39, dtgrid.CurrentCell.RowIndex).Value = True And info_account.amministratore = False Then
                 MsgBox("Attenzione non sei abilitato ad eseguire questa operazione" & vbNewLine & _
