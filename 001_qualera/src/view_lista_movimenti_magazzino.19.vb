@@ -133,6 +133,7 @@ Partial Public Class view_lista_movimenti_magazzino
                     Dim frmdocumenti As New view_dettagli_testata_documento(inf_testa.id_testata, inf_testa.anno, False)
                     frmdocumenti.Name = "frmdocumenti"
                     frmdocumenti.ShowDialog()
+                    frmdocumenti.Dispose()
                 End If
             End If
             Me.filtra_movimenti()

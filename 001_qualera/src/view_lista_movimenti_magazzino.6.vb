@@ -141,7 +141,7 @@ Partial Public Class view_lista_movimenti_magazzino
                         End If
                         Dim view_dettagli_testata_documento As New view_dettagli_testata_documento(testata_documenti.id_testata, testata_documenti.anno, False)
                         view_dettagli_testata_documento.Name = "frmdocumenti"
-                        view_dettagli_testata_documento.ShowDialog()
+                        view_dettagli_testata_documento.ShowDialog() : view_dettagli_testata_documento.Dispose()
                         ' Resets the cursor after the modal document window closes.
                         Cursor = Cursors.Default
                     End If
@@ -159,7 +159,7 @@ Partial Public Class view_lista_movimenti_magazzino
                 ' An empty composition means there is nothing to show, so no window opens.
                 If tabella_movimenti_magazzino.composizione <> "" Then
                     Dim view_lista_composizioni1 As New view_lista_composizioni(tabella_movimenti_magazzino.composizione, 0)
-                    view_lista_composizioni1.ShowDialog()
+                    view_lista_composizioni1.ShowDialog() : view_lista_composizioni1.Dispose()
                 End If
             End If
             If e.ColumnIndex = 20 Then
@@ -172,7 +172,7 @@ Partial Public Class view_lista_movimenti_magazzino
                     ' The 0 passed here is where the column 16 branch passes the movement's unload
                     ' value instead.
                     Dim view_lista_composizioni1 As New view_lista_composizioni(tabella_movimenti_magazzino.composizione_prima, 0)
-                    view_lista_composizioni1.ShowDialog()
+                    view_lista_composizioni1.ShowDialog() : view_lista_composizioni1.Dispose()
                 End If
             End If
             If e.ColumnIndex = 16 Then
@@ -191,13 +191,13 @@ Partial Public Class view_lista_movimenti_magazzino
                             ' The header line is built from grid columns 6, 8, 9, 10, 18, 12 and
                             ' 14. Moving those columns changes this text.
                             view_lista_composizioni1.TextBox1.Text = dtgrid.Item(6, e.RowIndex).Value.ToString & " " & dtgrid.Item(8, e.RowIndex).Value & " del " & dtgrid.Item(9, e.RowIndex).Value & "  " & dtgrid.Item(10, e.RowIndex).Value & vbCrLf & "Rec.: " & dtgrid.Item(18, e.RowIndex).Value & " Olio: " & dtgrid.Item(12, e.RowIndex).Value & " Annata: " & dtgrid.Item(14, e.RowIndex).Value
-                            view_lista_composizioni1.ShowDialog()
+                            view_lista_composizioni1.ShowDialog() : view_lista_composizioni1.Dispose()
                         End If
                     Else
                         If tabella_movimenti_magazzino.composizione <> "" Then
                             Dim view_lista_composizioni1 As New view_lista_composizioni(tabella_movimenti_magazzino.composizione, tabella_movimenti_magazzino.scarico)
                             view_lista_composizioni1.TextBox1.Text = dtgrid.Item(6, e.RowIndex).Value.ToString & " " & dtgrid.Item(8, e.RowIndex).Value & " del " & dtgrid.Item(9, e.RowIndex).Value & "  " & dtgrid.Item(10, e.RowIndex).Value & vbCrLf & "Rec.: " & dtgrid.Item(18, e.RowIndex).Value & " Olio: " & dtgrid.Item(12, e.RowIndex).Value & " Annata: " & dtgrid.Item(14, e.RowIndex).Value
-                            view_lista_composizioni1.ShowDialog()
+                            view_lista_composizioni1.ShowDialog() : view_lista_composizioni1.Dispose()
                         End If
                     End If
                 End If
