@@ -7,6 +7,7 @@ Partial Public Class view_lista_movimenti_magazzino
     ''' then shows that grid modally.
     ''' </summary>
     Private Sub InviaToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles InviaToolStripMenuItem.Click
+        Dim manag As manager_sian = Nothing
         Try
             Dim conta As Integer
             Dim datar As Date
@@ -24,7 +25,7 @@ Partial Public Class view_lista_movimenti_magazzino
                 Me.Cursor = Cursors.WaitCursor
                 ProgressBar1.Visible = True
                 Dim movmag As New tabella_movimenti_magazzino
-                Dim manag As New manager_sian(stringa_di_connesione)
+                manag = New manager_sian(stringa_di_connesione)
                 manag.apriconnesione()
                 Dim dest_sian As New tabella_azienda
                 ' The sender's VAT number and the processing year always come from company 1.
@@ -32,14 +33,14 @@ Partial Public Class view_lista_movimenti_magazzino
                 dest_sian = manag.dettagli_aziendasian(dest_sian)
 
                 Dim vedsian As New view_esporta_sian
-                ' Starts as "I". Once any movement has esportasian set it becomes "C" and is not
-                ' reset, so every later row in this run is also sent as "C".
+                ' Starts as "I". Each movement sets it to "C" when esportasian is set and back to
+                ' "I" otherwise.
                 Dim inserimento As String = "I"
                 ProgressBar1.Value = 0
                 ProgressBar1.Step = 1
                 ProgressBar1.Maximum = conta
                 For t As Integer = 0 To dtgrid.RowCount - 1
-                    If dtgrid.Item(3, t).Value > 0 Then
+                    If IsNumeric(dtgrid.Item(3, t).Value) AndAlso dtgrid.Item(3, t).Value > 0 Then
                         movmag.id_magazzino = dtgrid.Item(0, t).Value
                         ' A movement is looked up by its id together with the year in column 23.
                         movmag.anno = dtgrid.Item(23, t).Value
@@ -47,6 +48,8 @@ Partial Public Class view_lista_movimenti_magazzino
                         movmag = manag.dettagli_magazzino_sian(movmag)
                         If movmag.esportasian = True Then
                             inserimento = "C"
+                        Else
+                            inserimento = "I"
                         End If
                         ' Skips the row when its operation date-time and column-3 value equal
                         ' those of the previous positive row, so only adjacent repeats are
@@ -233,13 +236,13 @@ Partial Public Class view_lista_movimenti_magazzino
 
                                     d_oper_nuova = DateAdd("h", -1, movmag.data_operazione)
                                     ' The harvest time for B3 is the operation time minus one
-                                    ' hour, with seconds set to 00 and the operation's own
-                                    ' calendar day kept. For example, 10:35:48 gives 09:35:00, and
-                                    ' 00:20 gives 23:20 on the same day rather than the day
+                                    ' hour, with seconds set to 00 and the calendar day of that
+                                    ' earlier time. For example, 10:35:48 gives 09:35:00, and
+                                    ' 00:20 gives 23:20 on the day
                                     ' before.
                                     ore_min_str = d_oper_nuova.Hour.ToString("00") & ":" & d_oper_nuova.Minute.ToString("00") & ":00"
 
-                                    Dim d_oper_finale As Date = movmag.data_operazione
+                                    Dim d_oper_finale As Date = d_oper_nuova
                                     ' CDate parses this text with the current culture, so the
                                     ' string only reads as day/month/year where that culture puts
                                     ' the day first.
@@ -501,6 +504,10 @@ Partial Public Class view_lista_movimenti_magazzino
             ProgressBar1.Value = 0
             MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
             Me.Cursor = Cursors.Default
+            If manag IsNot Nothing Then
+                manag.chiudiconnesione()
+                manag = Nothing
+            End If
         End Try
 
     End Sub
