@@ -165,7 +165,7 @@ Partial Public Class view_lista_movimenti_magazzino
 
 
                 For x As Integer = 0 To Me.dtgrid.Rows.Count - 1
-                    If dtgrid.Item(1, x).Value = True And dtgrid.Item(1, x).Value > 0 Then
+                    If dtgrid.Item(1, x).Value = True Then
 
 
                         ' A positive column 27 on any checked row stops the operation.
@@ -667,6 +667,7 @@ Partial Public Class view_lista_movimenti_magazzino
                         frmdocumenti.Name = "frmdocumenti"
 
                         frmdocumenti.ShowDialog()
+                        frmdocumenti.Dispose()
 
                     End If
 
