@@ -358,7 +358,7 @@ Partial Public Class view_lista_movimenti_magazzino
     ''' <summary>
     ''' Same rules as crea_scadenziario_pagamenti, but each row is written with inserimento_record
     ''' as soon as it is built, so earlier slots are already stored when a later one fails. Nothing
-    ''' is returned, and an exception leaves this method only if the cleanup in the Catch throws.
+    ''' is returned, and any exception is passed on to the caller after the cleanup in the Catch.
     ''' </summary>
     Private Sub salva_scadenziario_pagamenti(ByVal info_tipodoc As tabella_tipo_documenti, ByRef info_testata As tabella_testata_documenti)
         Try
@@ -642,13 +642,14 @@ Partial Public Class view_lista_movimenti_magazzino
         Catch ex As Exception
             ' On any failure, elimina_record_per_documento deletes the rows for this document and
             ' anno, which includes rows this call already inserted. Only fk_testata and anno are
-            ' filled in on the row passed to it. The exception is not rethrown, so the caller is
-            ' not told, and changes already made to info_testata stay.
+            ' filled in on the row passed to it. The exception is then rethrown so the caller
+            ' knows the schedule was not saved; changes already made to info_testata stay.
             Dim rigaRielogo6 As New tabella_riepilogo_scadenza_pagamenti_documenti
             rigaRielogo6.fk_testata = info_testata.id_testata
             rigaRielogo6.anno = info_testata.anno
             Dim m_rielogo As New manager_tabella_riepilogo_scadenza_pagamento_documenti(stringa_di_connesione)
             m_rielogo.elimina_record_per_documento(rigaRielogo6)
+            Throw
         End Try
 
     End Sub
@@ -752,6 +753,7 @@ Partial Public Class view_lista_movimenti_magazzino
         ' Opens the unloading form only when column 27 is 0 and column 18 is empty; otherwise the
         ' click does nothing and shows no message. Both cells are read either way, since And does
         ' not short-circuit. The row is taken from the current cell, so a cell must be current.
+        If dtgrid.CurrentCell Is Nothing Then Exit Sub
         If dtgrid.Item(27, dtgrid.CurrentCell.RowIndex).Value = 0 And dtgrid.Item(18, dtgrid.CurrentCell.RowIndex).Value = "" Then
             ' Passes columns 0, 23, 32 and 33 of that row to the constructor in this order. Show
             ' returns at once, and this list is not refreshed when the form closes.
