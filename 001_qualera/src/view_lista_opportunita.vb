@@ -23,6 +23,7 @@ Public Class view_lista_opportunita
     ''' </summary>
     Private Sub btnsalva_Click(sender As Object, e As EventArgs) Handles btnsalva.Click
         Me.Validate()
+        If Me.dtgrid.CurrentCell Is Nothing Then Exit Sub
         ' A blank or non-date period falls back to today before it is copied into the element.
         If IsDate(Me.dtgrid.Item(3, Me.dtgrid.CurrentCell.RowIndex).Value) = False Then Me.dtgrid.Item(3, Me.dtgrid.CurrentCell.RowIndex).Value = Date.Today
         If IsDate(Me.dtgrid.Item(4, Me.dtgrid.CurrentCell.RowIndex).Value) = False Then Me.dtgrid.Item(4, Me.dtgrid.CurrentCell.RowIndex).Value = Date.Today
@@ -50,6 +51,7 @@ Public Class view_lista_opportunita
     ''' returns True. An unsaved row with id 0 is just dropped from the grid.
     ''' </summary>
     Private Sub btnelimina_Click(sender As Object, e As EventArgs) Handles btnelimina.Click
+        If Me.dtgrid.CurrentCell Is Nothing Then Exit Sub
         Dim element As New tabella_testata_opportunita
         element.id = Me.dtgrid.Item(0, Me.dtgrid.CurrentCell.RowIndex).Value
         element.anno = Me.dtgrid.Item(1, Me.dtgrid.CurrentCell.RowIndex).Value
@@ -104,6 +106,7 @@ Public Class view_lista_opportunita
     ''' </summary>
     Private Sub esporta_listino_xml(ByVal idtest As Integer, ByVal annotest As Integer)
         Dim cn As New OleDb.OleDbConnection(stringa_di_connesione)
+        Dim w As XmlTextWriter = Nothing
 
         cn.Open()
         Try
@@ -131,7 +134,7 @@ Public Class view_lista_opportunita
                 ' For example, idtest 12 and annotest 2015 give "opportunita_12_2015.xml" in the
                 ' chosen folder.
                 Dim pth As String = fbd.SelectedPath & "/" & "opportunita_" & idtest & "_" & annotest & ".xml"
-                Dim w As New XmlTextWriter(pth, System.Text.Encoding.UTF8)
+                w = New XmlTextWriter(pth, System.Text.Encoding.UTF8)
                 With w
                     .WriteStartDocument(True)
                     .Formatting = Formatting.Indented
@@ -217,6 +220,7 @@ Public Class view_lista_opportunita
             cn.Close()
             cn = Nothing
         Catch ex As Exception
+            If w IsNot Nothing Then w.Close()
             cn.Close()
             cn = Nothing
             MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
