@@ -8,7 +8,7 @@ Public Class view_lista_ordini_portale
         Dim m As manager_tabella_azienda = New manager_tabella_azienda(stringa_di_connesione)
         t = m.dettagli_record(t)
 
-        Dim dr As OleDb.OleDbDataReader
+        Dim dr As OleDb.OleDbDataReader = Nothing
         Dim conn_str As String = ""
         If t.provider_ordine = "accdb" Then
             conn_str = "Provider=Microsoft.ACE.OLEDB.12.0;" & _
@@ -23,6 +23,7 @@ Public Class view_lista_ordini_portale
         Else
             Dim conn As OleDb.OleDbConnection = New OleDb.OleDbConnection(conn_str)
             conn.Open()
+            Try
 
             Dim dt_dal As Date = txtdal.Text
             Dim dt_al As Date = txtal.Text
@@ -41,9 +42,11 @@ Public Class view_lista_ordini_portale
                     dtgrid.Rows.Add(dr("id"), CDate(dr("data")), dr("numero").ToString, dr("idfiscale").ToString, dr("denominazione").ToString, CDbl(dr("totfattura")), dr("indirizzo").ToString, dr("cap").ToString, dr("citta").ToString, dr("prov").ToString)
                 End While
             End If
-            dr.Close()
-            dr = Nothing
-            conn.Close()
+            Finally
+                If dr IsNot Nothing Then dr.Close()
+                dr = Nothing
+                conn.Close()
+            End Try
         End If
     End Sub
     Private Sub dtgrid_CellContentClick(sender As System.Object, e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dtgrid.CellContentClick
@@ -70,6 +73,7 @@ Public Class view_lista_ordini_portale
                 txtdal.Text = f.txtdal.Text
                 txtal.Text = f.txtal.Text
             End If
+            f.Dispose()
             f = Nothing
         Catch ex As Exception
 
