@@ -18,6 +18,8 @@ Public Class view_lista_origine_sian
         ' Commits the cell being edited, so the values read below include it.
         Me.Validate()
 
+        If dtgrid.CurrentCell Is Nothing Then Exit Sub
+
         Dim rec As New tabella_origine_sian
 
         rec.id_origine = dtgrid(0, dtgrid.CurrentCell.RowIndex).Value
@@ -45,6 +47,8 @@ Public Class view_lista_origine_sian
     End Sub
 
     Private Sub btnelimina_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnelimina.Click
+
+        If dtgrid.CurrentCell Is Nothing Then Exit Sub
 
         Dim rec As New tabella_origine_sian
 
