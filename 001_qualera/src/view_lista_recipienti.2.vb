@@ -129,8 +129,8 @@ Partial Public Class view_lista_recipienti
 
     Private Sub view_lista_recipienti_KeyDown(sender As Object, e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
         If e.KeyCode = Keys.Escape Then
-            ' Escape disposes the form, which closes the window.
-            Me.Dispose()
+            ' Escape closes the form.
+            Me.Close()
         End If
     End Sub
 End Class
