@@ -206,9 +206,9 @@ Partial Public Class view_lista_recipienti
 
     Private Sub LinkLabel2_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel2.LinkClicked
         Dim totale_giacenza As Double = 0
+        Dim scelta_data As New view_calendario
         Try
             dtgrid.Enabled = True
-            Dim scelta_data As New view_calendario
             If scelta_data.ShowDialog() = Windows.Forms.DialogResult.OK Then
                 Me.Cursor = Cursors.WaitCursor
                 txtdtop.Text = scelta_data.dataselezionata
@@ -226,6 +226,7 @@ Partial Public Class view_lista_recipienti
                 Else
                     recDa_mostrare.data_giacenza = txtdtop.Text & " " & txtora.Text
                 End If
+                recDa_mostrare.nascondi_recipiente = chkdismessi.Checked
                 recDa_mostrare.suggerisci_ultimo_lotto = CheckBox1.Checked
                 lista_recipienti = man_ricipienti.elenco_record(recDa_mostrare)
                 If Not IsNothing(lista_recipienti) Then
@@ -257,7 +258,9 @@ Partial Public Class view_lista_recipienti
             scelta_data.Dispose()
             Me.Cursor = Cursors.Default
         Catch ex As Exception
-
+            scelta_data.Dispose()
+            Me.Cursor = Cursors.Default
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
         End Try
         ' Called whether or not a date was picked.
         giornial()
@@ -289,7 +292,7 @@ Partial Public Class view_lista_recipienti
             totale_giacenza = 0
         End If
         lststampa = lista_recipienti
-        lbltot.Text = "Totale giacenza " & totale_giacenza.ToString("N2")
+        lbltot.Text = "Totale giacenza " & totale_giacenza.ToString("N" & decusati)
         man_ricipienti = Nothing
         lista_recipienti = Nothing
         ' Results are re-sorted by the position column. Unlike the other loads, no rows are marked
@@ -325,6 +328,7 @@ Partial Public Class view_lista_recipienti
                                        nv.dtgriorspsian(1, nv.dtgriorspsian.CurrentCell.RowIndex).Value)
             End If
             nv.Close()
+            nv.Dispose()
             nv = Nothing
         Catch ex As Exception
 
