@@ -10,7 +10,13 @@ Partial Public Class view_lista_recipienti
         If IO.File.Exists("C:\dratezo_basedati\recipienti_copia.xlsx") Then
 
             Const filen As String = "C:\dratezo_basedati\recipienti_copia.xlsx"
-            IO.File.Delete(filen)
+            Try
+                IO.File.Delete(filen)
+            Catch ex As IO.IOException
+                Me.Cursor = Cursors.Default
+                MsgBox("Chiudere il file " & filen & " e riprovare", MsgBoxStyle.Exclamation, "DrateZo")
+                Exit Sub
+            End Try
             IO.File.Copy("C:\dratezo_basedati\recipienti.xlsx", "C:\dratezo_basedati\recipienti_copia.xlsx")
         Else
             Const filen As String = "C:\dratezo_basedati\recipienti_copia.xlsx"
@@ -24,6 +30,7 @@ Partial Public Class view_lista_recipienti
 
         excelappobj = CreateObject("Excel.Application")
 
+        Try
         excelbooobj = excelappobj.Workbooks.Open(nomefile)
 
         worksheetobj = excelbooobj.WorkSheets("recipienti_dorvarel")
@@ -88,6 +95,16 @@ Partial Public Class view_lista_recipienti
 
 
 
+        Catch ex As Exception
+            If excelbooobj IsNot Nothing Then excelbooobj.close(False)
+            excelappobj.quit()
+            excelappobj = Nothing
+            excelbooobj = Nothing
+            worksheetobj = Nothing
+            Me.Cursor = Cursors.Default
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation, "DrateZo")
+            Exit Sub
+        End Try
         ' The workbook is saved and Excel is closed before the file is reopened in a new Excel
         ' process.
         excelbooobj.close(True)
@@ -423,7 +440,8 @@ Partial Public Class view_lista_recipienti
             dtgridmovimenti.Rows.Clear()
             Me.Cursor = Cursors.Default
         Catch ex As Exception
-
+            Me.Cursor = Cursors.Default
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation, "DrateZo")
         End Try
     End Sub
 
