@@ -14,6 +14,7 @@ Partial Public Class view_lista_recipienti
             f.txtdtop.Text = txtdtop.Text
             f.txtora.Text = txtora.Text
             f.ShowDialog()
+            f.Dispose()
         End If
     End Sub
 
@@ -41,6 +42,7 @@ Partial Public Class view_lista_recipienti
                 Dim f As view_lista_composizioni
                 f = New view_lista_composizioni(tb.composizione, 0)
                 f.ShowDialog()
+                f.Dispose()
             End If
         End If
 
@@ -54,6 +56,7 @@ Partial Public Class view_lista_recipienti
                 Dim f As view_lista_composizioni
                 f = New view_lista_composizioni(tb.composizione_prima, 0)
                 f.ShowDialog()
+                f.Dispose()
             End If
         End If
 
@@ -75,6 +78,7 @@ Partial Public Class view_lista_recipienti
                         ' row.
                         f.TextBox1.Text = (dtgridmovimenti.Item(6, e.RowIndex).Value.ToString & " " & dtgridmovimenti.Item(8, e.RowIndex).Value & " del " & dtgridmovimenti.Item(9, e.RowIndex).Value & "  " & dtgridmovimenti.Item(10, e.RowIndex).Value & " - Rec.: " & dtgridmovimenti.Item(18, e.RowIndex).Value & " Annata " & dtgridmovimenti.Item(14, e.RowIndex).Value)
                         f.ShowDialog()
+                        f.Dispose()
                     End If
                 Else
                     If tb.composizione <> "" Then
@@ -82,6 +86,7 @@ Partial Public Class view_lista_recipienti
                         f = New view_lista_composizioni(tb.composizione, tb.scarico)
                         f.TextBox1.Text = (dtgridmovimenti.Item(6, e.RowIndex).Value.ToString & " " & dtgridmovimenti.Item(8, e.RowIndex).Value & " del " & dtgridmovimenti.Item(9, e.RowIndex).Value & "  " & dtgridmovimenti.Item(10, e.RowIndex).Value & " - Rec.: " & dtgridmovimenti.Item(18, e.RowIndex).Value & " Annata " & dtgridmovimenti.Item(14, e.RowIndex).Value)
                         f.ShowDialog()
+                        f.Dispose()
                     End If
                 End If
 
