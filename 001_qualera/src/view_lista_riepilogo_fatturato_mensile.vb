@@ -79,8 +79,8 @@ Public Class view_lista_riepilogo_fatturato_mensile
                 End If
 
 
-                ' When the query returns Nothing, lststampa keeps the previous result, and
-                ' printing uses it.
+                ' When the query returns Nothing, lststampa is emptied so printing does not reuse
+                ' the previous result.
                 If Not IsNothing(lst) Then
                     For i = 0 To lst.Count - 1
                         If rbpermese.Checked Then
@@ -92,6 +92,8 @@ Public Class view_lista_riepilogo_fatturato_mensile
                         totale = totale + lst(i).fatturato
                     Next
                     lststampa = lst
+                Else
+                    lststampa = New List(Of ixtelio.tabella_testata_documenti)
                 End If
                 lbltot.Text = "Totale " & totale.ToString("N2")
                 traccia_grafico()
@@ -103,7 +105,7 @@ Public Class view_lista_riepilogo_fatturato_mensile
                     lst = mgrTD.fatturato_per_mese_acqusito_cedi(ComboBox1.Text)
                 End If
                 If rbpersoggetto.Checked Then
-                    lst = mgrTD.fatturato_per_soggetto_acquisto(ComboBox1.Text, totale)
+                    lst = mgrTD.fatturato_per_soggetto_acquisto(ComboBox1.Text, tipo_accredito)
                 End If
 
                 If Not IsNothing(lst) Then
@@ -117,6 +119,8 @@ Public Class view_lista_riepilogo_fatturato_mensile
                         totale = totale + lst(i).fatturato
                     Next
                     lststampa1 = lst
+                Else
+                    lststampa1 = New List(Of ixtelio.tabella_testata_documenti)
                 End If
                
             End If
