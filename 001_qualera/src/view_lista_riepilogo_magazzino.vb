@@ -4,6 +4,7 @@ Public Class view_lista_riepilogo_magazzino
     Dim infaz As New tabella_azienda
     Dim mngaz As New manager_tabella_azienda(stringa_di_connesione)
     Dim lslstampa As New List(Of tabella_movimenti_magazzino)
+    Dim periodo_lslstampa As String = ""
     Private Sub carica_registro()
         Try
             cmbregistro.Items.Clear()
@@ -86,6 +87,7 @@ Public Class view_lista_riepilogo_magazzino
             lsl = mng.riepilogo_imballi(al, dal, infcerca)
             lslstampa = lsl
         End If
+        periodo_lslstampa = "Dal " & txtdal.Text & " al " & txtal.Text
         dtgrid.Rows.Clear()
         If Not IsNothing(lsl) Then
             Dim i As Integer
@@ -119,6 +121,7 @@ Public Class view_lista_riepilogo_magazzino
         ' The range defaults to the whole current month.
         txtdal.Text = "01/" & Date.Now.Month & "/" & Date.Now.Year
         txtal.Text = dtf
+        periodo_lslstampa = "Dal " & txtdal.Text & " al " & txtal.Text
         carica_registro()
         carica_magazzini()
         ' Runs after carica_magazzini, because setting Text on a DropDownList combo selects only
@@ -140,7 +143,7 @@ Public Class view_lista_riepilogo_magazzino
             Dim viewlista As New view_lista_anagrafica
             Dim infanag As New tabella_anagrafica
             Dim mnganag As New manager_tabella_anagrafica(stringa_di_connesione)
-            If viewlista.ShowDialog = DialogResult.OK Then
+            If viewlista.ShowDialog = DialogResult.OK AndAlso viewlista.dtgrid.CurrentCell IsNot Nothing Then
                 ' Column 0 of the picked row in the lookup grid holds the party id.
                 infanag.id_anagrafica = viewlista.dtgrid.Item(0, viewlista.dtgrid.CurrentCell.RowIndex).Value
                 infanag = mnganag.dettagli_record(infanag)
@@ -151,6 +154,7 @@ Public Class view_lista_riepilogo_magazzino
             End If
             
         Catch ex As Exception
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
 
@@ -199,11 +203,11 @@ Public Class view_lista_riepilogo_magazzino
     End Sub
 
     ''' <summary>
-    ''' Prints the list from the last Filtra with the period as shown in the two date boxes.
+    ''' Prints the list from the last Filtra with the period it was loaded with.
     ''' </summary>
     Private Sub ToolStripButton1_Click(sender As System.Object, e As System.EventArgs) Handles ToolStripButton1.Click
         Dim periodo As String
-        periodo = "Dal " & txtdal.Text & " al " & txtal.Text
+        periodo = periodo_lslstampa
         stampa_riepilogo_magazzino(lslstampa, periodo, chkimb.Checked)
 
     End Sub
@@ -231,6 +235,7 @@ Public Class view_lista_riepilogo_magazzino
                 viewlista = Nothing
             End If
         Catch ex As Exception
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
 
@@ -244,6 +249,7 @@ Public Class view_lista_riepilogo_magazzino
                 txtdal.Text = viewperiodo.txtdal.Text
                 txtal.Text = viewperiodo.txtal.Text
             End If
+            viewperiodo.Dispose()
             viewperiodo = Nothing
         Catch ex As Exception
         End Try
