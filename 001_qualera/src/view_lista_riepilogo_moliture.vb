@@ -6,6 +6,8 @@ Public Class view_lista_riepilogo_moliture
     ''' values persist across every filtra_movimenti call until changed.
     ''' </summary>
     Dim infmagacerca As New tabella_movimenti_magazzino
+    ''' <summary>The period the grid was loaded with, which the printout shows.</summary>
+    Dim periodo_stampa As String = ""
     Private Sub btnfiltra_Click(sender As Object, e As EventArgs) Handles btnfiltra.Click
         filtra_movimenti()
     End Sub
@@ -74,6 +76,7 @@ Public Class view_lista_riepilogo_moliture
         Dim list_movimenti As New List(Of tabella_movimenti_magazzino)
 
         Dim mgr As New manager_tabella_movimenti_magazzino(Module1.stringa_di_connesione)
+        periodo_stampa = "Dal " & Me.txtdal.Text & " al " & Me.txtal.Text
 
         ' These flags are reapplied on every filter, so only the fields set by the pickers vary
         ' between searches.
@@ -218,6 +221,7 @@ Public Class view_lista_riepilogo_moliture
         ' SelectedItem is an anonymous type built with a Value member. Late binding finds it here
         ' as value because Visual Basic member lookup ignores case.
         infmagacerca.fk_magazzino = cmblistamagazzini.SelectedItem.value
+        infmagacerca.fkrecipiente_per_molitura = 0
 
         carica_recipienti(cmblistamagazzini.SelectedItem.value)
 
@@ -253,6 +257,7 @@ Public Class view_lista_riepilogo_moliture
                 Me.txtdal.Text = vp.txtdal.Text
                 Me.txtal.Text = vp.txtal.Text
             End If
+            vp.Dispose()
             vp = Nothing
         Catch ex As Exception
 
@@ -285,7 +290,7 @@ Public Class view_lista_riepilogo_moliture
 
         ' With an empty grid, nothing is printed.
         If list_movimenti.Count > 0 Then
-            stampa_moliture(list_movimenti, "Magazzino: " & Me.cmblistamagazzini.Text, "Dal " & Me.txtdal.Text & " al " & Me.txtal.Text)
+            stampa_moliture(list_movimenti, "Magazzino: " & Me.cmblistamagazzini.Text, periodo_stampa)
         End If
 
     End Sub
@@ -301,9 +306,10 @@ Public Class view_lista_riepilogo_moliture
     End Sub
 
     Private Sub btncercasoggetto_Click(sender As Object, e As EventArgs) Handles btncercasoggetto.Click
+        Dim l As view_lista_anagrafica = Nothing
         Try
 
-            Dim l As New view_lista_anagrafica
+            l = New view_lista_anagrafica
             Dim a As New tabella_anagrafica
             Dim mgr As New manager_tabella_anagrafica(Module1.stringa_di_connesione)
             If l.ShowDialog = Windows.Forms.DialogResult.OK Then
@@ -316,10 +322,13 @@ Public Class view_lista_riepilogo_moliture
                 Me.cmbsoggetti.Text = a.denominazione
 
                 l.Close()
+                l.Dispose()
                 l = Nothing
             End If
         Catch ex As Exception
 
+        Finally
+            If l IsNot Nothing Then l.Dispose()
         End Try
     End Sub
 
@@ -347,8 +356,8 @@ Public Class view_lista_riepilogo_moliture
                 End If
 
                 l.Close()
-                l = Nothing
             End If
+            l.Dispose()
         Catch ex As Exception
 
         End Try
@@ -377,8 +386,8 @@ Public Class view_lista_riepilogo_moliture
                 End If
 
                 l.Close()
-                l = Nothing
             End If
+            l.Dispose()
         Catch ex As Exception
 
         End Try
