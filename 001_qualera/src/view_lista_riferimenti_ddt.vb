@@ -73,9 +73,10 @@ Public Class view_lista_riferimenti_ddt
             End If
         End If
 
-        Dim frmdocumenti As New view_dettagli_testata_documento(tab.id_testata, tab.anno, False)
-        frmdocumenti.Name = "frmdocumenti"
-        frmdocumenti.ShowDialog()
+        Using frmdocumenti As New view_dettagli_testata_documento(tab.id_testata, tab.anno, False)
+            frmdocumenti.Name = "frmdocumenti"
+            frmdocumenti.ShowDialog()
+        End Using
 
     End Sub
 End Class
