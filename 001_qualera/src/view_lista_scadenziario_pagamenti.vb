@@ -450,11 +450,13 @@ Public Class view_lista_scadenziario_pagamenti
             If inf.saldata = True Then
                 If inf.entrate > 0D Then
                     inf.acconto = inf.entrate
-                    dtgridpag.Item(11, e.RowIndex).Value = inf.entrate
+                    dtgridpag.Item(10, e.RowIndex).Value = inf.entrate
+                    dtgridpag.Item(11, e.RowIndex).Value = 0D
                 End If
                 If inf.uscite > 0D Then
                     inf.acconto = inf.uscite
-                    dtgridpag.Item(11, e.RowIndex).Value = inf.uscite
+                    dtgridpag.Item(10, e.RowIndex).Value = inf.uscite
+                    dtgridpag.Item(11, e.RowIndex).Value = 0D
                 End If
 
             End If
@@ -465,6 +467,7 @@ Public Class view_lista_scadenziario_pagamenti
                 manager.aggiornamento_totale_dovuto_in_testata_documenti(inf)
             End If
             totale()
+            totale_saldato_da_saldare_entrate_uscite()
         End If
 
         If e.ColumnIndex = 10 Then
@@ -506,7 +509,10 @@ Public Class view_lista_scadenziario_pagamenti
                 inf_pag.fk_soggetto = inf.id_anagrafica
                 cmbsoggetti.Text = inf.denominazione
                 lista_anag.Close()
+                lista_anag.Dispose()
                 lista_anag = Nothing
+            Else
+                lista_anag.Dispose()
             End If
         Catch ex As Exception
 
@@ -557,6 +563,7 @@ Public Class view_lista_scadenziario_pagamenti
                         Dim viewdettust As New view_dettagli_testata_documento(dtgridpag(14, e.RowIndex).Value, dtgridpag(13, e.RowIndex).Value, False)
                         viewdettust.Name = "frmdocumenti"
                         viewdettust.ShowDialog()
+                        viewdettust.Dispose()
                     End If
                 End If
             End If
@@ -612,7 +619,7 @@ Public Class view_lista_scadenziario_pagamenti
                 For i As Integer = 0 To dtgridpag.RowCount - 1 Step 1
                     ' Each ticked row is saved on its own. A cell changes only when its update
                     ' reports success. If an error is raised partway, the rows already saved stay
-                    ' saved, and the rest are skipped silently.
+                    ' saved, and the rest are skipped and the error is shown.
                     If dtgridpag.Item(12, i).Value = True Then
                         Dim inf As New tabella_riepilogo_scadenza_pagamenti_documenti
                         inf.id_riepilogo_scadenza = dtgridpag.Item(0, i).Value
@@ -627,7 +634,7 @@ Public Class view_lista_scadenziario_pagamenti
             End If
             calendario.Dispose()
         Catch ex As Exception
-
+            MsgBox(ex.Message)
         End Try
 
     End Sub
@@ -683,7 +690,7 @@ Public Class view_lista_scadenziario_pagamenti
             data2 = CDate(txtal.Text)
             Dim nmese As Integer
             'se il mese è uguale alora è un mese solo
-            If data1.Month = data2.Month Then
+            If data1.Month = data2.Month And data1.Year = data2.Year Then
                 nmese = data1.Month
             Else
                 nmese = 0
@@ -764,7 +771,7 @@ Public Class view_lista_scadenziario_pagamenti
             data2 = CDate(txtal.Text)
             Dim nmese As Integer
             'se il mese è uguale alora è un mese solo
-            If data1.Month = data2.Month Then
+            If data1.Month = data2.Month And data1.Year = data2.Year Then
                 nmese = data1.Month
             Else
                 nmese = 0
@@ -813,7 +820,7 @@ Public Class view_lista_scadenziario_pagamenti
             End If
             lista_banca.Dispose()
         Catch ex As Exception
-
+            MsgBox(ex.Message)
         End Try
     End Sub
 
@@ -826,6 +833,7 @@ Public Class view_lista_scadenziario_pagamenti
                 txtdal.Text = srcperiodo.txtdal.Text
                 txtal.Text = srcperiodo.txtal.Text
             End If
+            srcperiodo.Dispose()
             srcperiodo = Nothing
         Catch ex As Exception
 
