@@ -25,6 +25,7 @@ Public Class view_lista_sottoimballi
 
     Private Sub btnsalva_Click(sender As System.Object, e As System.EventArgs) Handles btnsalva.Click
         Me.Validate()
+        If dtgrid.CurrentCell Is Nothing Then Exit Sub
 
         Dim ele As New ixtelio.tabella_sottoimballi
         ' Only the row of the current cell is saved.
@@ -66,6 +67,7 @@ Public Class view_lista_sottoimballi
 
     Private Sub btnelimina_Click(sender As System.Object, e As System.EventArgs) Handles btnelimina.Click
         Dim ele As New ixtelio.tabella_sottoimballi
+        If dtgrid.CurrentCell Is Nothing Then Exit Sub
         ele.id_sottoimballo = dtgrid.Item(0, dtgrid.CurrentCell.RowIndex).Value
         ' A row with id 0 was never stored, so there is nothing to delete. The grid reloads only
         ' when the delete succeeds.
