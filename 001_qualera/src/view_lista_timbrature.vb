@@ -18,9 +18,9 @@ Public Class view_lista_timbrature
         Dim datamese = DateTimePicker1.Value
         Dim gioni_max As Integer = Date.DaysInMonth(datamese.Year, datamese.Month)
 
-        ' The range runs from the 1st to the last day of the picked month, written day/month/year:
-        ' February 2024 gives "01/2/2024" to "29/2/2024".
-        ts_e = MANAGER.elenco_record("01/" & datamese.Month & "/" & datamese.Year, gioni_max & "/" & datamese.Month & "/" & datamese.Year, info_anagrafica.id)
+        ' The range runs from the 1st to the last day of the picked month: February 2024 gives
+        ' 1 February 2024 to 29 February 2024, whatever the current culture.
+        ts_e = MANAGER.elenco_record(New Date(datamese.Year, datamese.Month, 1), New Date(datamese.Year, datamese.Month, gioni_max), info_anagrafica.id)
         If Not IsNothing(ts_e) Then
             Dim tot_ord_m As Integer = 0
             Dim tot_ord_o As Integer = 0
@@ -137,25 +137,29 @@ Public Class view_lista_timbrature
         Try
 
             Dim n_dipendenti As New view_lista_dipendenti
-            If n_dipendenti.ShowDialog = Windows.Forms.DialogResult.OK Then
+            If n_dipendenti.ShowDialog = Windows.Forms.DialogResult.OK AndAlso n_dipendenti.dtgrid.CurrentCell IsNot Nothing Then
                 Dim manager As New ixtelio.manager_tabella_dipendenti(Module1.stringa_di_connesione)
                 ' The chosen employee is the current row of the picker, read from its column 0.
-                info_anagrafica.id = n_dipendenti.dtgrid.Item(0, n_dipendenti.dtgrid.CurrentCell.RowIndex).Value
-                info_anagrafica = manager.dettagli_record(info_anagrafica)
+                Dim scelto As New ixtelio.tabella_dipendenti
+                scelto.id = n_dipendenti.dtgrid.Item(0, n_dipendenti.dtgrid.CurrentCell.RowIndex).Value
+                scelto = manager.dettagli_record(scelto)
                 manager = Nothing
-                txtsoggetto.Text = info_anagrafica.denominazione
+                If Not IsNothing(scelto) Then
+                    info_anagrafica = scelto
+                    txtsoggetto.Text = info_anagrafica.denominazione
+                End If
 
             End If
             n_dipendenti.Close()
             n_dipendenti = Nothing
             ' These run even when the dialog is cancelled. The rows are rebuilt before loading
-            ' because carica_timbrature only fills existing rows. Any error is dropped without a
+            ' because carica_timbrature only fills existing rows. Any error is shown in a
             ' message.
             conteggio_giorni_mese()
             carica_timbrature()
 
         Catch ex As Exception
-
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation, "DrateZo")
         End Try
     End Sub
 
@@ -166,9 +170,8 @@ Public Class view_lista_timbrature
         Dim gioni_max As Integer = Date.DaysInMonth(datamese.Year, datamese.Month)
 
         For i As Integer = 0 To gioni_max - 1
-            ' The day/month/year string is turned into a Date using the current culture. It gives
-            ' the intended day only under a day-first date format.
-            Dim gg As Date = (i + 1) & "/" & datamese.Month & "/" & datamese.Year
+            ' The Date is built from its year, month and day, whatever the current culture.
+            Dim gg As Date = New Date(datamese.Year, datamese.Month, i + 1)
             ' Id 0 marks a day with no stored record. Delete and double-click both rely on it.
             dtgrid.Rows.Add(New Object() {0, gg})
 
@@ -249,6 +252,7 @@ Public Class view_lista_timbrature
         End If
         ' The grid is not reloaded after the dialog closes. Button2 reloads it.
         info.ShowDialog()
+        info.Dispose()
 
 
     End Sub
