@@ -37,7 +37,7 @@ Public Class view_lista_tipo_doc
 
     Private Sub dettagli_rigo()
         ' Column 0 holds the type id. The whole record is reloaded into inf, so every later save
-        ' on this form writes the row the user last clicked.
+        ' on this form writes the row last loaded here.
         inf.id_tipodocumento = dtgrid(0, dtgrid.CurrentCell.RowIndex).Value
         inf = mng.dettagli_record(inf)
         TextBox1.Text = inf.annotazione_documento
@@ -60,10 +60,11 @@ Public Class view_lista_tipo_doc
 
     ''' <summary>
     ''' Column indexes follow the designer column order, from 0 (id) to 17 (Scarico). Each save
-    ''' sends all of inf, which is filled only by dettagli_rigo on CellClick. An edit therefore
-    ''' updates the record of the last clicked row.
+    ''' sends all of inf, which dettagli_rigo reloads for the edited row before the save. An edit
+    ''' therefore updates the record of the row being edited.
     ''' </summary>
     Private Sub dtgrid_CellEndEdit(sender As Object, e As DataGridViewCellEventArgs) Handles dtgrid.CellEndEdit
+        dettagli_rigo()
         If e.ColumnIndex = 1 Then
             ' An empty description keeps the previous one, but the record is still saved.
             If dtgrid(1, e.RowIndex).Value <> "" Then inf.descrizione_documento = dtgrid(1, e.RowIndex).Value
