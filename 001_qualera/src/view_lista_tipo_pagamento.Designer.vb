@@ -249,7 +249,7 @@ Partial Class view_lista_tipo_pagamento
         Me.TableLayoutPanel2.Controls.Add(Me.txtg3, 0, 3)
         Me.TableLayoutPanel2.Controls.Add(Me.txtr3, 1, 3)
         Me.TableLayoutPanel2.Controls.Add(Me.txtr2, 1, 2)
-        Me.TableLayoutPanel2.Controls.Add(Me.txtr1, 0, 1)
+        Me.TableLayoutPanel2.Controls.Add(Me.txtr1, 1, 1)
         Me.TableLayoutPanel2.Controls.Add(Me.txtg1, 0, 1)
         Me.TableLayoutPanel2.Controls.Add(Me.txtg2, 0, 2)
         Me.TableLayoutPanel2.Controls.Add(Me.Label2, 0, 0)
