@@ -143,12 +143,14 @@ Public Class view_lista_tipo_pagamento
 
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
+            mng.chiudi_connessione()
             Me.Dispose()
 
         End Try
     End Sub
     Private Sub aggiorna()
         Try
+            If IsNothing(info) = True Then Exit Sub
             If setta_oggetto() = True Then
                 If mng.apri_connessione = True Then
                     If mng.aggiornamento_record_tabella_tipi_pagamento(info) = True Then
@@ -180,6 +182,7 @@ Public Class view_lista_tipo_pagamento
 
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
+            mng.chiudi_connessione()
             Me.Dispose()
 
         End Try
@@ -236,6 +239,7 @@ Public Class view_lista_tipo_pagamento
             End If
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
+            mng.chiudi_connessione()
             Me.Dispose()
 
         End Try
@@ -272,6 +276,7 @@ Public Class view_lista_tipo_pagamento
             End If
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
+            mng.chiudi_connessione()
             Me.Dispose()
 
         End Try
