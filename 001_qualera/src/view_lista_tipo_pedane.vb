@@ -94,11 +94,14 @@ Public Class view_lista_tipo_pedane
     End Sub
 
     Private Sub btncercasoggetto_Click(sender As Object, e As EventArgs) Handles btncercasoggetto.Click
+        Dim frmricsoggetto As view_lista_anagrafica = Nothing
         Try
-            Dim frmricsoggetto As New view_lista_anagrafica
+            frmricsoggetto = New view_lista_anagrafica
             Dim sc As New tabella_anagrafica
             Dim mngsc As New manager_tabella_anagrafica(stringa_di_connesione)
-            If frmricsoggetto.ShowDialog = Windows.Forms.DialogResult.OK Then
+            ' An empty list closed with Enter returns OK with no current row: like a cancel, nothing
+            ' is picked.
+            If frmricsoggetto.ShowDialog = Windows.Forms.DialogResult.OK AndAlso frmricsoggetto.dtgrid.CurrentCell IsNot Nothing Then
                 ' The first column of the lookup grid is read as the subject id.
                 sc.id_anagrafica = frmricsoggetto.dtgrid.Item(0, frmricsoggetto.dtgrid.CurrentCell.RowIndex).Value
                 sc = mngsc.dettagli_record(sc)
@@ -110,7 +113,8 @@ Public Class view_lista_tipo_pedane
 
             End If
         Catch ex As Exception
-
+            If frmricsoggetto IsNot Nothing Then frmricsoggetto.Dispose()
+            MsgBox("Attenzione soggetto non selezionato: " & ex.Message, MsgBoxStyle.Exclamation, "DrateZo")
         End Try
 
     End Sub
@@ -127,10 +131,10 @@ Public Class view_lista_tipo_pedane
         Dim mng As New manager_tabella_testata_documenti(stringa_di_connesione)
         With infcerca
             .posizione = txtpos.Text
-            If IsNumeric(txtndc.Text) Then
+            If IsNumeric(txtndc.Text) AndAlso Math.Abs(CDbl(txtndc.Text)) <= Integer.MaxValue Then
                 .numero_documento = CInt(txtndc.Text)
             Else
-                ' Non-numeric or empty number text is sent as 0.
+                ' Non-numeric, empty or too long number text is sent as 0.
                 .numero_documento = 0
             End If
             .lettera = txtlettera.Text
@@ -190,6 +194,7 @@ Public Class view_lista_tipo_pedane
                 txtal.Text = frm.txtal.Text
             Else
             End If
+            frm.Dispose()
             frm = Nothing
         Catch ex As Exception
 
@@ -232,9 +237,8 @@ Public Class view_lista_tipo_pedane
                 Exit Sub
             Else : End If
             tipodoc = mngtipodoc.dettagli_record(tipodoc)
-            ' The lock is taken before the sent, attached and issued warnings, so it is already
-            ' held when the user answers them.
-            mngtipodoc.blocca_documento_da_utente(tipodoc)
+            ' The lock is taken after the sent, attached and issued warnings, so it is only
+            ' held once the user goes on to open the document.
             If tipodoc.inviata_sdi = True Then
                 MsgBox("Attenzione il documento selezionato è stato inviato allo Sdi", MsgBoxStyle.Exclamation, "Documenti")
                 Dim ris As Integer = MsgBox("Voui procedere lo stesso?", MsgBoxStyle.YesNo, "DrateZo")
@@ -262,9 +266,11 @@ Public Class view_lista_tipo_pedane
                 End If
             Else
             End If
+            mngtipodoc.blocca_documento_da_utente(tipodoc)
             Dim frmdoc As New view_dettagli_testata_documento(tipodoc.id_testata, tipodoc.anno, False)
             frmdoc.Name = "frmdocumenti"
             frmdoc.ShowDialog()
+            frmdoc.Dispose()
         End If
     End Sub
 End Class

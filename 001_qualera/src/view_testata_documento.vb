@@ -413,6 +413,7 @@ Public Class view_testata_documento
                 ' The detail screen is modal. This header form is disposed only after it closes,
                 ' so each header form saves at most one document.
                 fdoc.ShowDialog()
+                fdoc.Dispose()
                 Dispose()
             End If
         Else

@@ -59,6 +59,7 @@ Public Class view_valore_e_media
                 txtdal.Text = view.txtdal.Text
                 txtal.Text = view.txtal.Text
             End If
+            view.Dispose()
             view = Nothing
         Catch ex As Exception
 

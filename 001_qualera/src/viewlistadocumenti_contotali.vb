@@ -43,6 +43,7 @@ Public Class viewlistadocumenti_contotali
                 Me.txtdal.Text = view.txtdal.Text
                 Me.txtal.Text = view.txtal.Text
             End If
+            view.Dispose()
             view = Nothing
         Catch ex As Exception
         End Try
