@@ -21,7 +21,8 @@ Public Class view_lista_causale
         If cont > 1 Then
             MsgBox("Attenzione non puoi predefinire più di una causale", vbExclamation + vbOKOnly, "Errore")
         Else
-            ' Only the current row is saved.
+            ' Only the current row is saved, and of the other rows only a default cleared in the
+            ' grid.
             If dtgrid.CurrentCell Is Nothing Then Exit Sub
             Dim t As New tabella_causali
             t.id_causale = dtgrid.Item(0, dtgrid.CurrentCell.RowIndex).Value
@@ -36,6 +37,19 @@ Public Class view_lista_causale
             Else
                 mng.aggiornamento_record(t)
             End If
+            ' A default cleared on another stored row is saved too, so only one default is left
+            ' stored.
+            For i = 0 To dtgrid.RowCount - 1
+                If i <> dtgrid.CurrentCell.RowIndex AndAlso dtgrid.Item(0, i).Value > 0 AndAlso dtgrid.Item(2, i).Value = False Then
+                    Dim altra As New tabella_causali
+                    altra.id_causale = dtgrid.Item(0, i).Value
+                    altra = mng.dettagli_record(altra)
+                    If Not IsNothing(altra) AndAlso altra.predfinito = True Then
+                        altra.predfinito = False
+                        mng.aggiornamento_record(altra)
+                    End If
+                End If
+            Next
         End If
     End Sub
 

@@ -23,7 +23,8 @@ Public Class view_lista_registro_mov
             Exit Sub
         End If
 
-        ' Only the current row is saved; edits in other rows stay unsaved.
+        ' Only the current row is saved; edits in other rows stay unsaved, except a default
+        ' cleared there.
         If dtgrid.CurrentCell Is Nothing Then Exit Sub
 
         Dim obj_registro As New ixtelio.tabella_registro_movimenti
@@ -51,6 +52,19 @@ Public Class view_lista_registro_mov
         Else
             mng.aggiornamento_record(obj_registro)
         End If
+
+        ' A default cleared on another stored row is saved too, so only one default is left stored.
+        For i = 0 To dtgrid.RowCount - 1
+            If i <> dtgrid.CurrentCell.RowIndex AndAlso dtgrid.Item(0, i).Value > 0 AndAlso dtgrid.Item(7, i).Value = False Then
+                Dim altro As New ixtelio.tabella_registro_movimenti
+                altro.id_registro = dtgrid.Item(0, i).Value
+                altro = mng.dettagli_record(altro)
+                If Not IsNothing(altro) AndAlso altro.predefinito = True Then
+                    altro.predefinito = False
+                    mng.aggiornamento_record(altro)
+                End If
+            End If
+        Next
 
     End Sub
 

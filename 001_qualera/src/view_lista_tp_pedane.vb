@@ -35,12 +35,14 @@ Public Class view_lista_tp_pedane
         Next
 
 
-        ' The check counts defaults across every row in the grid, even though only the current row
-        ' is saved next.
+        ' The check counts defaults across every row in the grid. The current row is saved next,
+        ' and of the other rows only a default cleared in the grid.
         If tot_pred > 1 Then
             MsgBox("Attenzione non puoi predefinire più di un tipo pedane", MsgBoxStyle.Exclamation, "Errore")
             Exit Sub
         End If
+
+        If dtgrid.CurrentCell Is Nothing Then Exit Sub
 
         Dim tab_ped As New tabella_pedane
         tab_ped.id = dtgrid.Item(0, dtgrid.CurrentCell.RowIndex).Value
@@ -56,6 +58,19 @@ Public Class view_lista_tp_pedane
         Else
             mng.aggiornamento_record(tab_ped)
         End If
+
+        ' A default cleared on another stored row is saved too, so only one default is left stored.
+        For riga = 0 To Me.dtgrid.RowCount - 1
+            If riga <> dtgrid.CurrentCell.RowIndex AndAlso dtgrid.Item(0, riga).Value > 0 AndAlso dtgrid.Item(2, riga).Value = False Then
+                Dim altra As New tabella_pedane
+                altra.id = dtgrid.Item(0, riga).Value
+                altra = mng.dettagli_record(altra)
+                If Not IsNothing(altra) AndAlso altra.predefinito = True Then
+                    altra.predefinito = False
+                    mng.aggiornamento_record(altra)
+                End If
+            End If
+        Next
 
 
     End Sub
@@ -73,6 +88,8 @@ Public Class view_lista_tp_pedane
     End Sub
 
     Private Sub btnelimina_Click(sender As Object, e As EventArgs) Handles btnelimina.Click
+
+        If dtgrid.CurrentCell Is Nothing Then Exit Sub
 
         Dim tab_ped As New tabella_pedane
 
