@@ -224,7 +224,7 @@ Public Class view_lista_tracciabilità_frantoio
                 Me.Cursor = Cursors.Default
                 Me.TextBox2.Text = totale_olio.ToString("N0")
                 Me.TextBox3.Text = saldo_tot_olio.ToString("N0")
-                Dim saldo_perc = Convert.ToDouble(TextBox1.Text) - saldo_tot_olio
+                Dim saldo_perc = totaleolio - saldo_tot_olio
                 txtsaldopercompl.Text = saldo_perc.ToString("N0")
             Else
                 Me.TextBox2.Text = ""
@@ -234,6 +234,7 @@ Public Class view_lista_tracciabilità_frantoio
             Me.Cursor = Cursors.Default
         Catch ex As Exception
             Me.Cursor = Cursors.Default
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly, "DrateZo")
         End Try
     End Sub
     Private Sub filtra_movimenti_tracciati()
@@ -413,6 +414,10 @@ Public Class view_lista_tracciabilità_frantoio
                         Me.txtrifdoc.Text = Me.txtrifdoc.Text & vbNewLine & "Olio: " & .descrizione_articolo
                         Me.infrecdest.id_recipiente = .fk_recipiente
                         Me.cmblistamagazzini.Text = .descrizione_magazzino
+                        If Not IsNothing(Me.cmblistamagazzini.SelectedItem) Then
+                            Me.info_magazzino.id_magazzino = Me.cmblistamagazzini.SelectedItem.value
+                            carica_recipienti()
+                        End If
                         ' The sale's unloaded quantity becomes the amount the ticked pressings
                         ' must cover.
                         TextBox1.Text = .scarico
@@ -432,6 +437,7 @@ Public Class view_lista_tracciabilità_frantoio
 
                     End With
                 Else
+                    Me.infvendita = New tabella_movimenti_magazzino
                     Me.rifdoctrac = ""
                 End If
 
