@@ -36,6 +36,7 @@ Public Class view_lista_trasporto
     Private Sub btnelimina_Click(sender As Object, e As EventArgs) Handles btnelimina.Click
         Dim tabella As ixtelio.tabella_trasporti
         tabella = New ixtelio.tabella_trasporti
+        If dtgrid.CurrentCell Is Nothing Then Exit Sub
         tabella.id_trasporto = dtgrid.Item(0, dtgrid.CurrentCell.RowIndex).Value
         ' Rows with id 0 exist only in the grid, so nothing is deleted for them. The grid is
         ' reloaded only when the delete succeeds.
@@ -79,8 +80,8 @@ Public Class view_lista_trasporto
     End Sub
 
     ''' <summary>
-    ''' Defaults are counted over every row, but only the current row is written. Edits to other
-    ''' rows are not saved here.
+    ''' Defaults are counted over every row, but only the current row is written, and of the other
+    ''' rows only a default cleared in the grid. Other edits to other rows are not saved here.
     ''' </summary>
     Private Sub btnsalva_Click1(sender As Object, e As EventArgs) Handles btnsalva.Click
         Dim numero_pred As Integer
@@ -98,6 +99,7 @@ Public Class view_lista_trasporto
             MsgBox("Attenzione non puoi predefinire più di un trasporto", vbExclamation + vbOKOnly, "Errore")
         Else
             tabella = New ixtelio.tabella_trasporti
+            If dtgrid.CurrentCell Is Nothing Then Exit Sub
             tabella.id_trasporto = dtgrid.Item(0, dtgrid.CurrentCell.RowIndex).Value
             tabella.descrizione_trasporto = dtgrid.Item(1, dtgrid.CurrentCell.RowIndex).Value
             tabella.predfinito = dtgrid.Item(2, dtgrid.CurrentCell.RowIndex).Value
@@ -111,6 +113,19 @@ Public Class view_lista_trasporto
             Else
                 mng.aggiornamento_record(tabella)
             End If
+            ' A default cleared on another stored row is saved too, so only one default is left
+            ' stored.
+            For i = 0 To dtgrid.RowCount - 1
+                If i <> dtgrid.CurrentCell.RowIndex AndAlso dtgrid.Item(0, i).Value > 0 AndAlso dtgrid.Item(2, i).Value = False Then
+                    Dim altro As New ixtelio.tabella_trasporti
+                    altro.id_trasporto = dtgrid.Item(0, i).Value
+                    altro = mng.dettagli_record(altro)
+                    If Not IsNothing(altro) AndAlso altro.predfinito = True Then
+                        altro.predfinito = False
+                        mng.aggiornamento_record(altro)
+                    End If
+                End If
+            Next
         End If
     End Sub
 
