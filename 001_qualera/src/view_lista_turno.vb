@@ -13,6 +13,7 @@ Public Class view_lista_turno
                 txtdal.Text = vp.txtdal.Text
                 txtal.Text = vp.txtal.Text
             End If
+            vp.Dispose()
             vp = Nothing
         Catch ex As Exception
 
