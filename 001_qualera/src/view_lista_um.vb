@@ -21,6 +21,8 @@ Public Class view_lista_um
 
         Validate()
 
+        If dtgrid.CurrentCell Is Nothing Then Exit Sub
+
         Dim um As New ixtelio.tabella_unita_misura
 
         ' Column 0 is the hidden id and column 1 the name; id 0 marks a row added with Nuovo and
@@ -50,6 +52,8 @@ Public Class view_lista_um
     End Sub
 
     Private Sub btnelimina_Click(sender As System.Object, e As System.EventArgs) Handles btnelimina.Click
+
+        If dtgrid.CurrentCell Is Nothing Then Exit Sub
 
         Dim um As New ixtelio.tabella_unita_misura
 
