@@ -127,7 +127,7 @@ Public Class view_listino_vendite
 
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
-
+            mng.chiudi_connessione()
             Me.Dispose()
 
         End Try
@@ -210,6 +210,7 @@ Public Class view_listino_vendite
             End If
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
+            mng.chiudi_connessione()
             Me.Dispose()
         End Try
     End Sub
@@ -281,13 +282,15 @@ Public Class view_listino_vendite
             End If
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
+            mng.chiudi_connessione()
             Me.Dispose()
             Exit Sub
         End Try
     End Sub
 
     Private Sub view_listino_vendite_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
-        ' Closes the connection on any exit path, including the early Dispose calls.
+        ' Closes the connection when the form is closed. Dispose does not raise FormClosed, so the
+        ' early Dispose calls close it themselves first.
         mng.chiudi_connessione()
         mng = Nothing
         distruggi_oggetto()
