@@ -57,6 +57,7 @@ Public Class view_lotti
         ' KeyPreview is set on the form, so keys typed into any child control reach this handler
         ' and mark the form as edited.
         tastiera = True
+        eseguiop = False
     End Sub
 
     Private Sub view_lotti_Load(sender As Object, e As EventArgs) Handles MyBase.Load
@@ -234,16 +235,15 @@ Public Class view_lotti
             If mng.inserimento_record(info_lotti) = True Then
                 MsgBox("Inserimento avvenuto con successo", MsgBoxStyle.Information, "Messaggio")
                 nuovo = False
+                eseguiop = True
             End If
         Else
             If mng.aggiornamento_record(info_lotti) = True Then
                 nuovo = False
+                eseguiop = True
             End If
         End If
 
-        ' This is set even when the insert or update returns False, which suppresses the
-        ' unsaved-changes prompt on close.
-        eseguiop = True
     End Sub
 
     Private Sub btncerca_Click(sender As Object, e As EventArgs) Handles btncerca.Click
@@ -252,12 +252,15 @@ Public Class view_lotti
 
             Dim frm As New view_lista_lotti
             If frm.ShowDialog = Windows.Forms.DialogResult.OK Then
-                nuovo = False
                 ' Column 0 of the selected grid row holds the lot index. A grid with no current
                 ' cell throws here, and the empty Catch ends the load silently.
-                info_lotti.id_lotto_indice = CInt(frm.dtgrid.Item(0, frm.dtgrid.CurrentCell.RowIndex).Value)
+                Dim info_scelto As New tabella_lotti
+                info_scelto.id_lotto_indice = CInt(frm.dtgrid.Item(0, frm.dtgrid.CurrentCell.RowIndex).Value)
+                info_scelto = mng.dettagli_record(info_scelto)
+                If IsNothing(info_scelto) Then Exit Try
+                nuovo = False
+                info_lotti = info_scelto
                 ultimo_id_lotto = info_lotti.id_lotto_indice
-                info_lotti = mng.dettagli_record(info_lotti)
 
                 txtsoggetto.Text = info_lotti.denominazione_fornitore
                 cmbprodotti.Text = info_lotti.descrizione_articolo
@@ -762,6 +765,8 @@ Public Class view_lotti
 
     Private Sub cmblistamagazzini_SelectionChangeCommitted(sender As Object, e As EventArgs) Handles cmblistamagazzini.SelectionChangeCommitted
         info_lotti.fk_magazzino = cmblistamagazzini.SelectedItem.value
+        info_lotti.fk_recipiente = 0
+        carica_recipienti()
 
     End Sub
 
