@@ -14,6 +14,7 @@ Partial Public Class view_menu
                 Dim percorso_file = "C:\dratezo_basedati\MyDoc.txt"
                 Dim objReader As New StreamReader(percorso_file)
                 Dim testo As String = objReader.ReadToEnd
+                objReader.Close()
                 Dim x = testo.Split("|")
 
 
@@ -24,7 +25,6 @@ Partial Public Class view_menu
                 RichTextBox1.Rtf = x.ElementAt(1).Trim
 
 
-                objReader.Close()
                 objReader = Nothing
 
             End If
@@ -88,12 +88,14 @@ Partial Public Class view_menu
         Dim conn As New OleDbConnection
         conn.ConnectionString = stringa_di_connesione
         conn.Open()
+        Dim rd_carica As OleDbDataReader = Nothing
+        Try
         ' Rows with id_magazzino of 0 or less are never touched.
         Dim sqlstringa As String = "SELECT id_magazzino,anno,data_operazione,orariocarico FROM magazzino WHERE id_magazzino >0"
         Dim cmd_carica As New OleDbCommand
         cmd_carica.CommandText = sqlstringa
         cmd_carica.Connection = conn
-        Dim rd_carica As OleDbDataReader = cmd_carica.ExecuteReader
+        rd_carica = cmd_carica.ExecuteReader
         cmd_carica = Nothing
 
         Dim data_operazione As Object = Nothing
@@ -142,15 +144,19 @@ Partial Public Class view_menu
         End While
         rd_carica.Close()
         rd_carica = Nothing
-        ' The marker row for upgrade 35 is written only after every row has been rewritten. This
-        ' method has no Try, so a failure mid-loop leaves the marker unwritten and leaves the
-        ' connection open.
+        ' The marker row for upgrade 35 is written only after every row has been rewritten. A
+        ' failure mid-loop leaves the marker unwritten and propagates to the caller; the Finally
+        ' closes the reader and the connection.
         sqlstringa = "INSERT INTO aggiornamenti (id,descrizione) VALUES(35,'AGG35')"
         Dim cmd_carica_agg_35 As New OleDbCommand(sqlstringa, conn)
         cmd_carica_agg_35.ExecuteNonQuery()
         cmd_carica_agg_35 = Nothing
         conn.Close()
         conn = Nothing
+        Finally
+            If rd_carica IsNot Nothing Then rd_carica.Close()
+            If conn IsNot Nothing Then conn.Close()
+        End Try
         'fine
 
     End Sub
@@ -160,11 +166,13 @@ Partial Public Class view_menu
         Dim conn As New OleDbConnection
         conn.ConnectionString = stringa_di_connesione
         conn.Open()
+        Dim rd_carica As OleDbDataReader = Nothing
+        Try
         Dim sqlstringa As String = "SELECT id_magazzino,anno,data_operazione,orariocarico FROM magazzino WHERE id_magazzino >0"
         Dim cmd_carica As New OleDbCommand
         cmd_carica.CommandText = sqlstringa
         cmd_carica.Connection = conn
-        Dim rd_carica As OleDbDataReader = cmd_carica.ExecuteReader
+        rd_carica = cmd_carica.ExecuteReader
         cmd_carica = Nothing
 
         Dim data_operazione As Object = Nothing
@@ -217,6 +225,10 @@ Partial Public Class view_menu
         cmd_carica_agg_34 = Nothing
         conn.Close()
         conn = Nothing
+        Finally
+            If rd_carica IsNot Nothing Then rd_carica.Close()
+            If conn IsNot Nothing Then conn.Close()
+        End Try
         'fine
 
     End Sub
@@ -226,11 +238,13 @@ Partial Public Class view_menu
         Dim conn As New OleDbConnection
         conn.ConnectionString = stringa_di_connesione
         conn.Open()
+        Dim rd_carica As OleDbDataReader = Nothing
+        Try
         Dim sqlstringa As String = "SELECT id_magazzino,anno,dataraccolta,orarioraccolta FROM magazzino WHERE id_magazzino >0"
         Dim cmd_carica As New OleDbCommand
         cmd_carica.CommandText = sqlstringa
         cmd_carica.Connection = conn
-        Dim rd_carica As OleDbDataReader = cmd_carica.ExecuteReader
+        rd_carica = cmd_carica.ExecuteReader
         cmd_carica = Nothing
 
         Dim data_operazione As Object = Nothing
@@ -256,9 +270,9 @@ Partial Public Class view_menu
             If IsDate(data_operazione) = True And IsDate(orariocarico) = True Then
                 Dim dd As Date = data_operazione
                 Dim ww As Date = orariocarico
-                ' The date is written day first before it is parsed back, so the result matches
-                ' only when the current culture also reads day first.
-                Dim ad As Date = dd.ToString("dd/MM/yyyy") & " " & ww.ToString("HH:mm")
+                ' The date of dataraccolta is kept with only the hours and minutes of
+                ' orarioraccolta.
+                Dim ad As Date = New Date(dd.Year, dd.Month, dd.Day, ww.Hour, ww.Minute, 0)
 
                 Dim cmd_aggiorna As New OleDbCommand
                 cmd_aggiorna.Connection = conn
@@ -281,6 +295,10 @@ Partial Public Class view_menu
         cmd_carica_agg_39 = Nothing
         conn.Close()
         conn = Nothing
+        Finally
+            If rd_carica IsNot Nothing Then rd_carica.Close()
+            If conn IsNot Nothing Then conn.Close()
+        End Try
         'fine
 
     End Sub
@@ -290,11 +308,13 @@ Partial Public Class view_menu
         Dim conn As New OleDbConnection
         conn.ConnectionString = stringa_di_connesione
         conn.Open()
+        Dim rd_carica As OleDbDataReader = Nothing
+        Try
         Dim sqlstringa As String = "SELECT id_magazzino,anno,data_operazione FROM magazzino WHERE id_magazzino >0"
         Dim cmd_carica As New OleDbCommand
         cmd_carica.CommandText = sqlstringa
         cmd_carica.Connection = conn
-        Dim rd_carica As OleDbDataReader = cmd_carica.ExecuteReader
+        rd_carica = cmd_carica.ExecuteReader
         cmd_carica = Nothing
 
         Dim data_operazione As Date = Nothing
@@ -310,7 +330,7 @@ Partial Public Class view_menu
                 data_operazione = Nothing
             End If
 
-            If IsDate(data_operazione) = True Then
+            If IsDate(rd_carica.Item("data_operazione")) = True Then
 
                 Dim cmd_aggiorna As New OleDbCommand
                 cmd_aggiorna.Connection = conn
@@ -318,7 +338,7 @@ Partial Public Class view_menu
 
                 cmd_aggiorna.CommandText = sqlstringa
                 ' Only the date goes into dataop1, so 12/03/2019 08:45 is stored as 12/03/2019.
-                aggiungi_parametro(cmd_aggiorna, "@dataop1", OleDbType.Date, data_operazione.ToString("dd/MM/yyyy"))
+                aggiungi_parametro(cmd_aggiorna, "@dataop1", OleDbType.Date, data_operazione.Date)
                 cmd_aggiorna.ExecuteNonQuery()
                 cmd_aggiorna = Nothing
             End If
@@ -334,6 +354,10 @@ Partial Public Class view_menu
         cmd_carica_agg_41 = Nothing
         conn.Close()
         conn = Nothing
+        Finally
+            If rd_carica IsNot Nothing Then rd_carica.Close()
+            If conn IsNot Nothing Then conn.Close()
+        End Try
         'fine
 
     End Sub
