@@ -27,7 +27,7 @@ Partial Public Class view_menu
 
     ''' <summary>
     ''' This needs a default warehouse. record_predefinito gives Nothing when none is set, and then
-    ''' only the message is shown. Any exception in this handler is caught and nothing is reported.
+    ''' only the message is shown. Any exception in this handler is caught and its message is shown.
     ''' </summary>
     Private Sub CreaToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles CreaToolStripMenuItem.Click
         Try
@@ -55,7 +55,7 @@ Partial Public Class view_menu
                 MsgBox("Specificare prima un magazzino predefinito", MsgBoxStyle.Exclamation, "Errore")
             End If
         Catch ex As Exception
-
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "Errore")
         End Try
 
     End Sub
@@ -297,10 +297,8 @@ Partial Public Class view_menu
 
     Private Sub tlsuscitabiogas_Click(sender As System.Object, e As System.EventArgs) Handles tlsuscitabiogas.Click
         For Each n_form As Form In My.Application.OpenForms
-            ' The check is on the form type only. If any view_uscita_merce is open (biogas, water,
-            ' pits, olives or pomace spreading), that window is restored and no biogas window is
-            ' created.
-            If TypeOf n_form Is view_uscita_merce Then
+            ' Only an open biogas exit window matches.
+            If TypeOf n_form Is view_uscita_merce AndAlso CType(n_form, view_uscita_merce).Label10.Text = "Uscita biogas" Then
                 n_form.WindowState = FormWindowState.Normal
                 n_form.BringToFront()
                 Exit Sub
@@ -313,9 +311,8 @@ Partial Public Class view_menu
     Private Sub tlsuscitaacua_Click(sender As System.Object, e As System.EventArgs) Handles tlsuscitaacua.Click
 
         For Each n_form As Form In My.Application.OpenForms
-            ' The type check also matches exit windows opened for other kinds. With a biogas exit
-            ' window open, this click brings that window forward instead of opening the water one.
-            If TypeOf n_form Is view_uscita_merce Then
+            ' Only an open vegetation water exit window matches.
+            If TypeOf n_form Is view_uscita_merce AndAlso CType(n_form, view_uscita_merce).Label10.Text = "Uscita acqua di vegetazione" Then
                 n_form.WindowState = FormWindowState.Normal
                 n_form.BringToFront()
                 Exit Sub
@@ -350,9 +347,8 @@ Partial Public Class view_menu
     Private Sub toolstripsuperidisansa_Click(sender As System.Object, e As System.EventArgs) Handles toolstripsuperidisansa.Click
 
         For Each n_form As Form In My.Application.OpenForms
-            ' Any open view_superi_e_cali_merce matches, including one opened from the oil losses
-            ' item. That one is then restored instead of a pomace window.
-            If TypeOf n_form Is view_superi_e_cali_merce Then
+            ' Only an open pomace window matches.
+            If TypeOf n_form Is view_superi_e_cali_merce AndAlso n_form.Text = "Superi di sansa" Then
                 n_form.WindowState = FormWindowState.Normal
                 n_form.BringToFront()
                 Exit Sub
@@ -423,8 +419,8 @@ Partial Public Class view_menu
     Private Sub tlsuscitanocciolino_Click(sender As System.Object, e As System.EventArgs) Handles tlsuscitanocciolino.Click
 
         For Each n_form As Form In My.Application.OpenForms
-            ' Matches any open view_uscita_merce, whatever kind of exit it was opened for.
-            If TypeOf n_form Is view_uscita_merce Then
+            ' Only an open pits exit window matches.
+            If TypeOf n_form Is view_uscita_merce AndAlso CType(n_form, view_uscita_merce).Label10.Text = "Uscita nocciolino" Then
                 n_form.WindowState = FormWindowState.Normal
                 n_form.BringToFront()
                 Exit Sub
@@ -450,8 +446,8 @@ Partial Public Class view_menu
     Private Sub tlsvenditaolive_Click(sender As System.Object, e As System.EventArgs) Handles tlsvenditaolive.Click
 
         For Each n_form As Form In My.Application.OpenForms
-            ' Matches any open view_uscita_merce, whatever kind of exit it was opened for.
-            If TypeOf n_form Is view_uscita_merce Then
+            ' Only an open olive exit window matches.
+            If TypeOf n_form Is view_uscita_merce AndAlso CType(n_form, view_uscita_merce).Label10.Text = "Uscita olive" Then
                 n_form.WindowState = FormWindowState.Normal
                 n_form.BringToFront()
                 Exit Sub
@@ -604,8 +600,8 @@ Partial Public Class view_menu
 
     Private Sub tlsuscitabiogassufondi_Click(sender As System.Object, e As System.EventArgs) Handles tlsuscitabiogassufondi.Click
         For Each n_form As Form In My.Application.OpenForms
-            ' Matches any open view_uscita_merce, whatever kind of exit it was opened for.
-            If TypeOf n_form Is view_uscita_merce Then
+            ' Only an open pomace spreading window matches.
+            If TypeOf n_form Is view_uscita_merce AndAlso CType(n_form, view_uscita_merce).Label10.Text = "Espandimento sansa" Then
                 n_form.WindowState = FormWindowState.Normal
                 n_form.BringToFront()
                 Exit Sub
@@ -618,9 +614,8 @@ Partial Public Class view_menu
 
     Private Sub ContoAcquistoToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles ContoAcquistoToolStripMenuItem.Click
         For Each n_form As Form In My.Application.OpenForms
-            ' Any open view_carico_olive matches, including a Conto Terzi window, which is then
-            ' restored instead of a Conto Acquisto one.
-            If TypeOf n_form Is view_carico_olive Then
+            ' Only an open Conto Acquisto window matches.
+            If TypeOf n_form Is view_carico_olive AndAlso CType(n_form, view_carico_olive).idnomclatore = -4 Then
                 n_form.WindowState = FormWindowState.Normal
                 n_form.BringToFront()
                 Exit Sub
@@ -639,9 +634,8 @@ Partial Public Class view_menu
     Private Sub ContoTerziToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles ContoTerziToolStripMenuItem.Click
 
         For Each n_form As Form In My.Application.OpenForms
-            ' Any open view_carico_olive matches, including a Conto Acquisto window, which is then
-            ' restored instead of a Conto Terzi one.
-            If TypeOf n_form Is view_carico_olive Then
+            ' Only an open Conto Terzi window matches.
+            If TypeOf n_form Is view_carico_olive AndAlso CType(n_form, view_carico_olive).idnomclatore = -28 Then
                 n_form.WindowState = FormWindowState.Normal
                 n_form.BringToFront()
                 Exit Sub
