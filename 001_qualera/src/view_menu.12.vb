@@ -343,6 +343,7 @@ Partial Public Class view_menu
             frm.ShowDialog()
 
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
         End Try
     End Sub
 
@@ -359,6 +360,7 @@ Partial Public Class view_menu
             frm.ShowDialog()
 
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
         End Try
     End Sub
 
@@ -426,6 +428,9 @@ Partial Public Class view_menu
         ' This runs when the upload ends for any reason, so the bar is hidden after success, error
         ' or cancellation alike.
         Me.ProgressBar1.Visible = False
+        If e.Error IsNot Nothing Then
+            MsgBox(e.Error.Message, MsgBoxStyle.Critical, "DrateZo")
+        End If
     End Sub
 
     Private Sub Panel3_Paint(sender As Object, e As PaintEventArgs) Handles Panel3.Paint
@@ -524,12 +529,11 @@ Partial Public Class view_menu
                         ToolStrip1.Enabled = False
                         MenuStrip1.Enabled = False
                     End If
-
+                Else
+                    MsgBox("Attenzione il record selezionato non è stato predefinito", MsgBoxStyle.Critical, "DrateZo")
                 End If
 
                 Me.Cursor = Cursors.Default
-            Else
-                MsgBox("Attenzione il record selezionato non è stato predefinito", MsgBoxStyle.Critical, "DrateZo")
             End If
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
