@@ -28,6 +28,8 @@ Partial Public Class view_menu
             Dim cmd As OleDbCommand = New OleDbCommand(sql, conn)
             cmd.ExecuteNonQuery()
             cmd = Nothing
+            conn.Close()
+            conn = Nothing
         Catch ex As Exception
             conn.Close()
             conn = Nothing
@@ -42,6 +44,8 @@ Partial Public Class view_menu
             Dim cmd As OleDbCommand = New OleDbCommand(sql, conn)
             cmd.ExecuteNonQuery()
             cmd = Nothing
+            conn.Close()
+            conn = Nothing
         Catch ex As Exception
             conn.Close()
             conn = Nothing
@@ -56,6 +60,8 @@ Partial Public Class view_menu
             Dim cmd As OleDbCommand = New OleDbCommand(sql, conn)
             cmd.ExecuteNonQuery()
             cmd = Nothing
+            conn.Close()
+            conn = Nothing
         Catch ex As Exception
             conn.Close()
             conn = Nothing
@@ -70,6 +76,8 @@ Partial Public Class view_menu
             Dim cmd As OleDbCommand = New OleDbCommand(sql, conn)
             cmd.ExecuteNonQuery()
             cmd = Nothing
+            conn.Close()
+            conn = Nothing
         Catch ex As Exception
             conn.Close()
             conn = Nothing
@@ -84,6 +92,8 @@ Partial Public Class view_menu
             Dim cmd As OleDbCommand = New OleDbCommand(sql, conn)
             cmd.ExecuteNonQuery()
             cmd = Nothing
+            conn.Close()
+            conn = Nothing
         Catch ex As Exception
             conn.Close()
             conn = Nothing
@@ -194,11 +204,14 @@ Partial Public Class view_menu
         Try
             Dim sql As String = "ALTER TABLE anagrafica ADD COLUMN dsdi VARCHAR(250)"
             Dim cmd As OleDbCommand = New OleDbCommand(sql, conn)
-            cmd.ExecuteNonQuery()
+            Try
+                cmd.ExecuteNonQuery()
+            Catch
+            End Try
             cmd = Nothing
 
-            ' Runs only if the dsdi statement above succeeded; if dsdi already exists, the Catch
-            ' is reached first and these three columns are not attempted.
+            ' Runs whether or not the dsdi statement above succeeded, since its failure is
+            ' caught on its own.
             sql = "ALTER TABLE anagrafica ADD COLUMN email_acq MEMO,email_vend MEMO,indagg MEMO"
             cmd = New OleDbCommand(sql, conn)
             cmd.ExecuteNonQuery()
@@ -270,10 +283,13 @@ Partial Public Class view_menu
         Try
             Dim sql As String = "ALTER TABLE testata_documenti ADD COLUMN usadi YESNO"
             Dim cmd As OleDbCommand = New OleDbCommand(sql, conn)
-            cmd.ExecuteNonQuery()
+            Try
+                cmd.ExecuteNonQuery()
+            Catch
+            End Try
             cmd = Nothing
 
-            ' Skipped whenever adding usadi throws, because both statements share one Try.
+            ' Still attempted when adding usadi throws, because that statement is caught on its own.
             sql = "ALTER TABLE testata_documenti ADD COLUMN pagato YESNO"
             cmd = New OleDbCommand(sql, conn)
             cmd.ExecuteNonQuery()
