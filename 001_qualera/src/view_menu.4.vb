@@ -466,9 +466,12 @@ Partial Public Class view_menu
             cmd = New OleDbCommand(sql, conn)
             cmd.ExecuteNonQuery()
 
-            sql = "ALTER TABLE anagrafica ADD COLUMN codisc YESNO"
-            cmd = New OleDbCommand(sql, conn)
-            cmd.ExecuteNonQuery()
+            Try
+                sql = "ALTER TABLE anagrafica ADD COLUMN codisc YESNO"
+                cmd = New OleDbCommand(sql, conn)
+                cmd.ExecuteNonQuery()
+            Catch ex1 As Exception
+            End Try
 
             sql = "ALTER TABLE righe_documenti ADD COLUMN prezzo_ivato DOUBLE,barcode VARCHAR(50)"
             cmd = New OleDbCommand(sql, conn)
