@@ -250,9 +250,9 @@ Partial Public Class view_menu
         End Try
     End Sub
     ''' <summary>
-    ''' Each statement runs only if every earlier one succeeded. The first error jumps to Catch and
-    ''' skips everything after it, so on a database where one of these columns already exists, the
-    ''' later columns and updates in this method are never applied. The connection is opened outside
+    ''' Each statement runs on its own. An error in one, such as a column that already exists, is
+    ''' ignored, and the later columns and updates in this method are still applied. The
+    ''' connection is opened outside
     ''' Try, so a failure to open is not caught here and reaches the caller.
     ''' </summary>
     Private Sub aggiornamento_tabella_131218_1()
@@ -263,231 +263,231 @@ Partial Public Class view_menu
             Dim comando As OleDb.OleDbCommand
             query = "ALTER TABLE lotti ADD COLUMN fkfondipend INTEGER "
             comando = New OleDb.OleDbCommand(query, connessione)
-            comando.ExecuteNonQuery()
+            esegui_comando_schema(comando)
             comando = Nothing
             query = "ALTER TABLE magazzino ADD COLUMN fkfondipendenti INTEGER "
             comando = New OleDb.OleDbCommand(query, connessione)
-            comando.ExecuteNonQuery()
+            esegui_comando_schema(comando)
             comando = Nothing
-            ' Adds two columns at once. A failure here skips every statement that follows in this
-            ' method.
+            ' Adds two columns at once. A failure here does not stop the statements that follow in
+            ' this method.
             query = "ALTER TABLE righe_fondi ADD COLUMN fklottoe INTEGER ,dslottoe VARCHAR(250)"
             comando = New OleDb.OleDbCommand(query, connessione)
-            comando.ExecuteNonQuery()
+            esegui_comando_schema(comando)
             comando = Nothing
 
             query = "ALTER TABLE testata_documenti ADD COLUMN contattitel VARCHAR(250)"
             comando = New OleDb.OleDbCommand(query, connessione)
-            comando.ExecuteNonQuery()
+            esegui_comando_schema(comando)
             comando = Nothing
 
             query = "ALTER TABLE testata_documenti ADD COLUMN fktestatafd INTEGER,annofd INTEGER"
             comando = New OleDb.OleDbCommand(query, connessione)
-            comando.ExecuteNonQuery()
+            esegui_comando_schema(comando)
             comando = Nothing
             query = "ALTER TABLE righe_documenti ADD COLUMN rigoddt INTEGER,testataddt INTEGER,annoddt INTEGER"
             comando = New OleDb.OleDbCommand(query, connessione)
-            comando.ExecuteNonQuery()
+            esegui_comando_schema(comando)
             comando = Nothing
 
             query = "ALTER TABLE testata_documenti ADD COLUMN tiporitenuta VARCHAR(50),percsuimp DOUBLE,percaliqtrit DOUBLE,codcauspag MEMO,tipocassa VARCHAR(250),fkivacassa INTEGER,rifammcassa VARCHAR(250),perciva_1 DOUBLE,codiva_1 VARCHAR(50),perccassa DOUBLE,percenasarco DOUBLE,totaleenasarco DOUBLE"
             comando = New OleDb.OleDbCommand(query, connessione)
-            comando.ExecuteNonQuery()
+            esegui_comando_schema(comando)
             comando = Nothing
             query = "ALTER TABLE riepilogo_scadenza_pagamento_documenti ADD COLUMN ftsdi VARCHAR(250)"
             comando = New OleDb.OleDbCommand(query, connessione)
-            comando.ExecuteNonQuery()
+            esegui_comando_schema(comando)
             comando = Nothing
 
             query = "ALTER TABLE testata_documenti ADD COLUMN stampaddt YESNO,ntcmr VARCHAR(250)"
             comando = New OleDb.OleDbCommand(query, connessione)
-            comando.ExecuteNonQuery()
+            esegui_comando_schema(comando)
             comando = Nothing
 
             query = "ALTER TABLE magazzino ADD COLUMN qtaolio DOUBLE,qtasansa DOUBLE,qtaacqua DOUBLE,fklinea INTEGER"
             comando = New OleDb.OleDbCommand(query, connessione)
-            comando.ExecuteNonQuery()
+            esegui_comando_schema(comando)
             comando = Nothing
 
             query = "ALTER TABLE magazzino ADD COLUMN qtamol DOUBLE,qtadamol DOUBLE"
             comando = New OleDb.OleDbCommand(query, connessione)
-            comando.ExecuteNonQuery()
+            esegui_comando_schema(comando)
             comando = Nothing
 
             query = "ALTER TABLE testata_documenti ADD COLUMN annotazionicontratto VARCHAR(250)"
             comando = New OleDb.OleDbCommand(query, connessione)
-            comando.ExecuteNonQuery()
+            esegui_comando_schema(comando)
             comando = Nothing
 
-            ' Adds two flag columns in one statement. A failure skips every later column and
-            ' update below.
+            ' Adds two flag columns in one statement. A failure does not stop the later columns
+            ' and updates below.
             query = "ALTER TABLE testata_documenti ADD COLUMN attive YESNO, passive YESNO"
             comando = New OleDb.OleDbCommand(query, connessione)
-            comando.ExecuteNonQuery()
+            esegui_comando_schema(comando)
             comando = Nothing
 
             query = "ALTER TABLE magazzino ADD COLUMN orariocarico VARCHAR(50),orarioraccolta VARCHAR(50),bilancia VARCHAR(50),contatorebilancia INTEGER,autofattura1 YESNO,fattura1 YESNO,dataraccolta DATETIME"
             comando = New OleDb.OleDbCommand(query, connessione)
-            comando.ExecuteNonQuery()
+            esegui_comando_schema(comando)
             comando = Nothing
 
             query = "ALTER TABLE fondi ADD COLUMN plafonacqua DOUBLE,plafondop DOUBLE,plafonbio DOUBLE,totplafonacqua DOUBLE,totplafonbio DOUBLE,totplafondop DOUBLE"
             comando = New OleDb.OleDbCommand(query, connessione)
-            comando.ExecuteNonQuery()
+            esegui_comando_schema(comando)
             comando = Nothing
 
             query = "ALTER TABLE anagrafica ADD COLUMN codice2 VARCHAR(50),esportato YESNO,codprov VARCHAR(50),codcom VARCHAR(50),autoft YESNO,ft YESNO,committente YESNO"
             comando = New OleDb.OleDbCommand(query, connessione)
-            comando.ExecuteNonQuery()
+            esegui_comando_schema(comando)
             comando = Nothing
 
             query = "ALTER TABLE recipienti ADD COLUMN blocco YESNO"
             comando = New OleDb.OleDbCommand(query, connessione)
-            comando.ExecuteNonQuery()
+            esegui_comando_schema(comando)
             comando = Nothing
 
             query = "ALTER TABLE testata_documenti ADD COLUMN inviatasdi YESNO"
             comando = New OleDb.OleDbCommand(query, connessione)
-            comando.ExecuteNonQuery()
+            esegui_comando_schema(comando)
             comando = Nothing
 
             query = "ALTER TABLE tipi_pagamenti ADD COLUMN dsfe1 VARCHAR(50)"
             comando = New OleDb.OleDbCommand(query, connessione)
-            comando.ExecuteNonQuery()
+            esegui_comando_schema(comando)
             comando = Nothing
 
             ' Sets an existing flag on type 12 rather than adding a column. Because it sits
-            ' mid-sequence, it is skipped whenever an earlier ADD fails.
+            ' mid-sequence, it still runs when an earlier ADD fails.
             query = "UPDATE tipi_documenti SET carico=true WHERE id_tipodoc=12"
             comando = New OleDb.OleDbCommand(query, connessione)
-            comando.ExecuteNonQuery()
+            esegui_comando_schema(comando)
             comando = Nothing
 
             query = "ALTER TABLE testata_documenti ADD COLUMN utile_cedi DOUBLE"
             comando = New OleDb.OleDbCommand(query, connessione)
-            comando.ExecuteNonQuery()
+            esegui_comando_schema(comando)
             comando = Nothing
 
             query = "ALTER TABLE anagrafica ADD COLUMN idpaese VARCHAR(50)"
             comando = New OleDb.OleDbCommand(query, connessione)
-            comando.ExecuteNonQuery()
+            esegui_comando_schema(comando)
             comando = Nothing
 
             query = "ALTER TABLE testata_documenti ADD COLUMN utilelist DOUBLE,utileperclist DOUBLE,totacqlist DOUBLE"
             comando = New OleDb.OleDbCommand(query, connessione)
-            comando.ExecuteNonQuery()
+            esegui_comando_schema(comando)
             comando = Nothing
 
             query = "ALTER TABLE articoli ADD COLUMN ordini YESNO,peso DOUBLE,gczcash DOUBLE"
             comando = New OleDb.OleDbCommand(query, connessione)
-            comando.ExecuteNonQuery()
+            esegui_comando_schema(comando)
             comando = Nothing
 
             query = "ALTER TABLE righe_documenti ADD COLUMN psntcas DOUBLE,pslrdcas DOUBLE"
             comando = New OleDb.OleDbCommand(query, connessione)
-            comando.ExecuteNonQuery()
+            esegui_comando_schema(comando)
             comando = Nothing
 
             query = "ALTER TABLE imballi ADD COLUMN dscat MEMO"
             comando = New OleDb.OleDbCommand(query, connessione)
-            comando.ExecuteNonQuery()
+            esegui_comando_schema(comando)
             comando = Nothing
 
             query = "ALTER TABLE testata_documenti ADD COLUMN nomefe VARCHAR(250),statofe MEMO"
             comando = New OleDb.OleDbCommand(query, connessione)
-            comando.ExecuteNonQuery()
+            esegui_comando_schema(comando)
             comando = Nothing
 
             ' Creates a new table instead of a column. A second run fails because the table
-            ' already exists, and every statement after this one is skipped.
+            ' already exists, and the statements after this one still run.
             query = "CREATE TABLE articoli_mancati (fktestata INTEGER ,anno integer,codice VARCHAR(50),descrizione MEMO)"
             comando = New OleDb.OleDbCommand(query, connessione)
-            comando.ExecuteNonQuery()
+            esegui_comando_schema(comando)
             comando = Nothing
 
             query = "ALTER TABLE righe_documenti ADD COLUMN tipofatt1 VARCHAR(50)"
             comando = New OleDb.OleDbCommand(query, connessione)
-            comando.ExecuteNonQuery()
+            esegui_comando_schema(comando)
             comando = Nothing
 
             query = "ALTER TABLE testata_documenti ADD COLUMN tipofatt VARCHAR(50)"
             comando = New OleDb.OleDbCommand(query, connessione)
-            comando.ExecuteNonQuery()
+            esegui_comando_schema(comando)
             comando = Nothing
 
             query = "ALTER TABLE testata_documenti ADD COLUMN totaqc_1 DOUBLE"
             comando = New OleDb.OleDbCommand(query, connessione)
-            comando.ExecuteNonQuery()
+            esegui_comando_schema(comando)
             comando = Nothing
 
             query = "ALTER TABLE righe_documenti ADD COLUMN impnettoacq DOUBLE"
             comando = New OleDb.OleDbCommand(query, connessione)
-            comando.ExecuteNonQuery()
+            esegui_comando_schema(comando)
             comando = Nothing
 
             query = "ALTER TABLE testata_documenti ADD COLUMN utileperc DOUBLE"
             comando = New OleDb.OleDbCommand(query, connessione)
-            comando.ExecuteNonQuery()
+            esegui_comando_schema(comando)
             comando = Nothing
 
             query = "ALTER TABLE righe_documenti ADD COLUMN utileperc_rigo DOUBLE"
             comando = New OleDb.OleDbCommand(query, connessione)
-            comando.ExecuteNonQuery()
+            esegui_comando_schema(comando)
             comando = Nothing
 
             query = "ALTER TABLE testata_documenti ADD COLUMN totsc_1 DOUBLE,totra_1 DOUBLE"
             comando = New OleDb.OleDbCommand(query, connessione)
-            comando.ExecuteNonQuery()
+            esegui_comando_schema(comando)
             comando = Nothing
 
             query = "ALTER TABLE testata_documenti ADD COLUMN riford VARCHAR(250)"
             comando = New OleDb.OleDbCommand(query, connessione)
-            comando.ExecuteNonQuery()
+            esegui_comando_schema(comando)
             comando = Nothing
 
             ' Type 1 gets its code here rather than in aggiornamento_tabella_111218. It is applied
-            ' only if every earlier statement in this method succeeded.
+            ' even if an earlier statement in this method failed.
             query = "UPDATE tipi_documenti SET tpdcfe='TD01' WHERE id_tipodoc=1"
             comando = New OleDb.OleDbCommand(query, connessione)
-            comando.ExecuteNonQuery()
+            esegui_comando_schema(comando)
             comando = Nothing
 
             ' Changes the type of an existing column rather than adding one.
             query = "ALTER TABLE testata_documenti ALTER COLUMN abbuono VARCHAR(50)"
             comando = New OleDb.OleDbCommand(query, connessione)
-            comando.ExecuteNonQuery()
+            esegui_comando_schema(comando)
             comando = Nothing
 
             query = "ALTER TABLE righe_documenti ADD COLUMN pzord DOUBLE"
             comando = New OleDb.OleDbCommand(query, connessione)
-            comando.ExecuteNonQuery()
+            esegui_comando_schema(comando)
             comando = Nothing
 
             query = "ALTER TABLE testata_documenti ADD COLUMN noteddt MEMO"
             comando = New OleDb.OleDbCommand(query, connessione)
-            comando.ExecuteNonQuery()
+            esegui_comando_schema(comando)
             comando = Nothing
 
             ' aggiornamento_tabella_131218_1111 adds the same column. Whichever of the two runs
             ' second fails on this statement.
             query = "ALTER TABLE azienda ADD COLUMN pathordini VARCHAR(250)"
             comando = New OleDb.OleDbCommand(query, connessione)
-            comando.ExecuteNonQuery()
+            esegui_comando_schema(comando)
             comando = Nothing
 
             query = "ALTER TABLE righe_documenti ADD COLUMN utile_rigo DOUBLE,note_rigo VARCHAR(250)"
             comando = New OleDb.OleDbCommand(query, connessione)
-            comando.ExecuteNonQuery()
+            esegui_comando_schema(comando)
             comando = Nothing
 
             query = "ALTER TABLE testata_documenti ADD COLUMN utile DOUBLE"
             comando = New OleDb.OleDbCommand(query, connessione)
-            comando.ExecuteNonQuery()
+            esegui_comando_schema(comando)
             comando = Nothing
 
             query = "ALTER TABLE righe_documenti ADD COLUMN pzacq DOUBLE"
             comando = New OleDb.OleDbCommand(query, connessione)
-            comando.ExecuteNonQuery()
+            esegui_comando_schema(comando)
             comando = Nothing
 
             connessione.Close()
@@ -496,6 +496,12 @@ Partial Public Class view_menu
         Catch ex As Exception
             connessione.Close()
             connessione = Nothing
+        End Try
+    End Sub
+    Private Sub esegui_comando_schema(ByVal comando As OleDb.OleDbCommand)
+        Try
+            comando.ExecuteNonQuery()
+        Catch ex As Exception
         End Try
     End Sub
     Private Sub aggiornamento_tabella_131218_1111()
