@@ -401,6 +401,7 @@ Partial Public Class view_menu
             INSERISCI_PRIMO_STEP_AGGIORNAMENTI()
             Me.Cursor = Cursors.Default
         Catch ex As Exception
+            Me.Cursor = Cursors.Default
             MsgBox(ex.Message)
         End Try
 
@@ -507,19 +508,19 @@ Partial Public Class view_menu
         connessione = New OleDbConnection(stringa_di_connesione)
         connessione.Open()
         Try
-            ' If dropping either table fails, the column on magazzino is not added, because all
-            ' three statements share one Try.
+            ' The column on magazzino is added first, so a failure dropping either table does not
+            ' prevent it.
+            str = "ALTER TABLE magazzino ADD COLUMN fkrgfdpend INTEGER"
+            comando = New OleDbCommand(str, connessione)
+            comando.ExecuteNonQuery()
+            comando = Nothing
+
             str = "DROP TABLE testata_fondi"
             comando = New OleDbCommand(str, connessione)
             comando.ExecuteNonQuery()
             comando = Nothing
 
             str = "DROP TABLE righe_fondi"
-            comando = New OleDbCommand(str, connessione)
-            comando.ExecuteNonQuery()
-            comando = Nothing
-
-            str = "ALTER TABLE magazzino ADD COLUMN fkrgfdpend INTEGER"
             comando = New OleDbCommand(str, connessione)
             comando.ExecuteNonQuery()
             comando = Nothing
