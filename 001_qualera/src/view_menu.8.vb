@@ -8,7 +8,7 @@ Partial Public Class view_menu
     ''' only when the commit succeeded.
     ''' </summary>
     Private Function aggiornamento_117() As Boolean
-        ' The result starts as False, so every exit through the Catch returns False. It becomes
+        ' The result starts as False, so every exit through the Catch before the commit returns False. It becomes
         ' True only after the commit.
         aggiornamento_117 = False
         Dim cn As New OleDbConnection(stringa_di_connesione)
@@ -53,11 +53,11 @@ Partial Public Class view_menu
             '---
         Catch ex As Exception
             ' The error text is shown before the connection is closed, and the function then
-            ' returns False.
-            tr.Rollback()
+            ' returns False unless the commit already succeeded.
+            If tr IsNot Nothing Then tr.Rollback()
             tr = Nothing
             MsgBox(ex.Message)
-            cn.Close()
+            If cn IsNot Nothing Then cn.Close()
             cn = Nothing
         End Try
         Return aggiornamento_117
