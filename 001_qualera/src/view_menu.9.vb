@@ -27,7 +27,8 @@ Partial Public Class view_menu
         Dim cmd As OleDbCommand
         Dim sql As String
 
-        Dim dr As OleDbDataReader
+        Dim dr As OleDbDataReader = Nothing
+        Try
         sql = "SELECT * FROM aggiornamenti"
         cmd = New OleDbCommand(sql, conn)
         dr = cmd.ExecuteReader
@@ -159,11 +160,13 @@ Partial Public Class view_menu
         End If
 
 
-        dr.Close()
+        Finally
+        If dr IsNot Nothing Then dr.Close()
         dr = Nothing
         cmd = Nothing
         conn.Close()
         conn = Nothing
+        End Try
 
 
         If AGG1 = False Then primo_step_di_aggiotnameenti()
