@@ -18,6 +18,8 @@ Public Class view_modifica_accoutn
 
         Dim info As New tabella_account
         info = info_account
+        Dim vecchio_user = info_account.user
+        Dim vecchia_password = info_account.password
         info.user = txtuser.Text
         info.password = txtpassword.Text
 
@@ -28,6 +30,9 @@ Public Class view_modifica_accoutn
             ' The window closes only on a successful update; otherwise it stays open with the
             ' entries kept.
             Me.Dispose()
+        Else
+            info_account.user = vecchio_user
+            info_account.password = vecchia_password
         End If
 
         mng_account = Nothing
