@@ -163,7 +163,8 @@ Partial Public Class view_molitura_olive
     ''' <summary>
     ''' With an id above 0, loads the processing line and copies its yields, product descriptions,
     ''' article keys and processing ceiling to this screen. With 0 or less, it zeroes the yields,
-    ''' descriptions and ceiling, and the article keys of the search, oil, pomace and water records.
+    ''' descriptions and ceiling, and the article keys of the search, olive unload, oil, pomace and
+    ''' water records.
     ''' </summary>
     Private Sub setta_linea(ByVal id As Integer)
 
@@ -217,6 +218,7 @@ Partial Public Class view_molitura_olive
             txtolio.Text = ""
 
             infmagacerca.fk_articolo = 0
+            infscarolive.fk_articolo = 0
             infcarsansa.fk_articolo = 0
             infcarolio.fk_articolo = 0
             infcaracqua.fk_articolo = 0
@@ -394,6 +396,7 @@ Partial Public Class view_molitura_olive
                 If Convert.ToInt32(form.dtgrid.Item(12, form.dtgrid.CurrentCell.RowIndex).Value) > 0 Then
                     If infcarolio.fk_articolo <> form.dtgrid.Item(12, form.dtgrid.CurrentCell.RowIndex).Value Then
                         MsgBox("Attenzione il recipiente selezionato non corrisponde all'olio molito", MsgBoxStyle.Exclamation, "DrateZo")
+                        form.Dispose()
                         Exit Sub
 
                     End If
@@ -415,6 +418,7 @@ Partial Public Class view_molitura_olive
 
 
         End If
+        form.Dispose()
 
 
     End Sub
@@ -459,6 +463,7 @@ Partial Public Class view_molitura_olive
 
             End If
 
+            form.Dispose()
             form = Nothing
 
         Catch ex As Exception

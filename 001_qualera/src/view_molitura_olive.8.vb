@@ -199,7 +199,7 @@ Partial Public Class view_molitura_olive
                 txtidanaga.Text = visualizzatore.dtgrid.Item(0, visualizzatore.dtgrid.CurrentCell.RowIndex).Value
                 Button10_Click(sender, e)
             End If
-            visualizzatore.Close()
+            visualizzatore.Dispose()
             visualizzatore = Nothing
         Catch ex As Exception
 
@@ -231,7 +231,7 @@ Partial Public Class view_molitura_olive
                     txtprodotti.Text = articolo.descrizione
                 End If
             End If
-            vista.Close()
+            vista.Dispose()
             vista = Nothing
         Catch ex As Exception
 
