@@ -94,8 +94,9 @@ Partial Public Class view_molitura_olive
     End Sub
 
     Private Sub Button9_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button9.Click
+        Dim lst_anna As view_lista_annate = Nothing
         Try
-            Dim lst_anna As New view_lista_annate
+            lst_anna = New view_lista_annate
             If lst_anna.ShowDialog = Windows.Forms.DialogResult.OK Then
                 Dim infanna As New tabella_annata
                 Dim manannata As New manager_tabella_annata(stringa_di_connesione)
@@ -105,10 +106,12 @@ Partial Public Class view_molitura_olive
                 infanna = manannata.dettagli_record(infanna)
                 Me.txtannatacar.Text = infanna.descrizione_annata
             End If
-            lst_anna.Close()
+            lst_anna.Dispose()
             lst_anna = Nothing
         Catch ex As Exception
 
+        Finally
+            If lst_anna IsNot Nothing Then lst_anna.Dispose()
         End Try
     End Sub
 
@@ -130,6 +133,7 @@ Partial Public Class view_molitura_olive
     End Sub
 
     Private Sub dtgridbins_CellDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dtgridbins.CellDoubleClick
+        If e.RowIndex < 0 Then Exit Sub
         ' Column 4 holds the bin's remaining load. Only a load above zero can be processed.
         If Me.dtgridbins.Item(4, e.RowIndex).Value > 0 Then
             If nuovo = True Then
