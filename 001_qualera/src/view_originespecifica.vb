@@ -122,6 +122,7 @@ Public Class view_originespecifica
                 End If
             End If
         Catch ex As Exception
+            mng.chiudi_connessione()
             MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
             Me.Dispose()
         End Try
@@ -139,6 +140,7 @@ Public Class view_originespecifica
                         visualizza_form_griglia()
                         aggiorna_griglia()
                         distruggi_oggetto_info()
+                        nascondi_bottone_modifica()
                         mng.chiudi_connessione()
                     Else
                         distruggi_oggetto_info()
@@ -211,6 +213,7 @@ Public Class view_originespecifica
                 End If
             End If
         Catch ex As Exception
+            mng.chiudi_connessione()
             MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
             Me.Dispose()
         End Try
@@ -380,6 +383,7 @@ Public Class view_originespecifica
     Private Sub tlsindietro_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tlsindietro.Click
         ' Going back discards unsaved edits. Nothing is written.
         distruggi_oggetto_info()
+        nascondi_bottone_modifica()
         visualizza_form_griglia()
         nascondi_form_dettagli()
     End Sub
