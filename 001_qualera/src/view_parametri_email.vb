@@ -104,15 +104,15 @@ Public Class view_parametri_email
 
         Try
 
-            Dim listini As New view_lista_parametri_email
+            Using listini As New view_lista_parametri_email
             If listini.ShowDialog = Windows.Forms.DialogResult.OK Then
-
-                nuovo = False
 
                 ' The id comes from column 0 of the selected row in the list window; the remaining
                 ' fields are then reloaded from the database.
                 info.id_email = listini.dtgrid(0, listini.dtgrid.CurrentCell.RowIndex).Value
                 info = mng.dettagli_record(info)
+
+                nuovo = False
                 txtmittente.Text = info.mittente
                 txtpassword.Text = info.password
                 txtporta.Text = info.porta
@@ -122,7 +122,7 @@ Public Class view_parametri_email
 
             End If
             listini.Close()
-            listini = Nothing
+            End Using
 
         Catch ex As Exception
 
