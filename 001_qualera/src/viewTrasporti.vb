@@ -99,6 +99,7 @@ Public Class viewTrasporti
 
         Catch ex As Exception
             MsgBox(ex.Message, vbCritical + vbOKOnly, "DrateZo")
+            result = True
             Me.Dispose()
         End Try
         Return result

@@ -172,6 +172,7 @@ Public Class view_aliquoteiva
 
             'visualizzo un messaggio di errore
             MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
+            res = True
             'dispongo l'oggetto form
             Me.Dispose()
 

@@ -91,7 +91,7 @@ Public Class view_causali
     End Sub
     ''' <summary>
     ''' Maps the result of record_predefinito: 1 shows a message and blocks, 2 allows, 3 blocks
-    ''' silently. Any other value, or an exception, returns False and so allows the save.
+    ''' silently. Any other value returns False and so allows the save; an exception returns True.
     ''' </summary>
     Private Function recordpredefinito_giainserito() As Boolean
         recordpredefinito_giainserito = False
@@ -111,6 +111,7 @@ Public Class view_causali
             End Select
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
+            recordpredefinito_giainserito = True
             Me.Dispose()
         End Try
     End Function

@@ -107,7 +107,7 @@ Public Class view_magazzini
 
     ''' <summary>
     ''' Returns True to block the save. A code of 1 also shows a message, 3 blocks silently and 2
-    ''' allows. Any other code, or an exception, returns False.
+    ''' allows. Any other code returns False; an exception returns True.
     ''' </summary>
     Private Function recordpredefinito_giainserito() As Boolean
         Dim ret As Boolean = False
@@ -129,6 +129,7 @@ Public Class view_magazzini
 
         Catch ex As Exception
             MsgBox(ex.Message, vbOKOnly + vbCritical, "DrateZo")
+            ret = True
             Me.Dispose()
         End Try
         Return ret

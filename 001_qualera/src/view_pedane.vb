@@ -94,6 +94,7 @@ Public Class view_pedane
             End Select
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, "DrateZo")
+            ok = True
             Me.Dispose()
         End Try
         Return ok
@@ -156,6 +157,7 @@ Public Class view_pedane
                 End If
             End If
         Catch ex As Exception
+            mng.chiudi_connessione()
             MsgBox(ex.Message, MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, "DrateZo")
             Me.Dispose()
         End Try
@@ -253,6 +255,7 @@ Public Class view_pedane
                 End If
             End If
         Catch ex As Exception
+            mng.chiudi_connessione()
             MsgBox(ex.Message, MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, "DrateZo")
             Me.Dispose()
         End Try

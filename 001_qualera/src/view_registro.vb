@@ -110,6 +110,7 @@ Public Class view_registro
             End Select
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
+            risultato = True
             Dispose()
         End Try
         Return risultato

@@ -102,7 +102,7 @@ Public Class view_um
 
     ''' <summary>
     ''' Returns True to block saving a default record. Code 1 blocks and shows a message, 3 blocks
-    ''' silently, 2 allows. Any other code, or an exception, returns False.
+    ''' silently, 2 allows. Any other code returns False; an exception returns True.
     ''' </summary>
     Private Function recordpredefinito_giainserito() As Boolean
         recordpredefinito_giainserito = False
@@ -122,6 +122,7 @@ Public Class view_um
             End Select
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
+            recordpredefinito_giainserito = True
             Me.Dispose()
         End Try
 
