@@ -71,9 +71,9 @@ Public Class view_periodo
     End Sub
 
     Private Sub lnksettimanaincorso_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles lnksettimanaincorso.LinkClicked
-        ' Sunday is 0, so d is the days since Sunday and fineSettimana is this week's Sunday.
+        ' Shifting so Monday is 0, d is the days since Monday and fineSettimana is this week's Monday.
         ' Adding d back gives today.
-        Dim d As Integer = CInt(System.DateTime.Today.DayOfWeek)
+        Dim d As Integer = (CInt(System.DateTime.Today.DayOfWeek) + 6) Mod 7
         Dim fineSettimana As Date = System.DateTime.Today.AddDays(-d)
         Dim ultimaSettimana As Date = fineSettimana.AddDays(d)
 
@@ -86,9 +86,9 @@ Public Class view_periodo
         Dim d As Integer, x As Integer
         Dim fineSettimana As Date = System.DateTime.Today.AddDays(-14)
         d = CInt(fineSettimana.DayOfWeek)
-        ' DayOfWeek counts Sunday as 0, so 8 - d lands on a Monday. On a Wednesday, two weeks back
+        ' DayOfWeek counts Sunday as 0, so 7 - ((d + 6) Mod 7) lands on a Monday. On a Wednesday, two weeks back
         ' is a Wednesday (d = 3), and five days on is Monday of last week.
-        x = 8 - d
+        x = 7 - ((d + 6) Mod 7)
         fineSettimana = fineSettimana.AddDays(x)
         d = CInt(fineSettimana.DayOfWeek)
         x = 6 - d
