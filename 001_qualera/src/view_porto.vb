@@ -126,8 +126,8 @@ Public Class view_porto
 
     Private Function recordpredefinito_giainserito() As Boolean
 
-        ' Stays False for any return code other than 1, 2 or 3, and when an exception disposes the
-        ' form.
+        ' Stays False for any return code other than 1, 2 or 3. Returns True when an exception
+        ' disposes the form.
         recordpredefinito_giainserito = False
 
         Try
@@ -155,6 +155,7 @@ Public Class view_porto
 
             MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
             Me.Dispose()
+            Return True
 
         End Try
 
@@ -249,6 +250,7 @@ Public Class view_porto
 
         Catch ex As Exception
 
+            mng.chiudi_connessione()
             MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
             Me.Dispose()
 
@@ -412,6 +414,7 @@ Public Class view_porto
 
         Catch ex As Exception
 
+            mng.chiudi_connessione()
             MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
             Me.Dispose()
 
