@@ -20,6 +20,8 @@ Partial Public Class view_prodotti
         conn_listino.Open()
 
         Dim sql As String
+        Dim xml_writer As XmlTextWriter = Nothing
+        Dim xml_path As String = Nothing
 
         Try
 
@@ -84,7 +86,8 @@ Partial Public Class view_prodotti
 
 
                 'creo un nuovo writer xml
-                Dim xml_writer As New XmlTextWriter(dlg_path.SelectedPath & "/listino1.xml", System.Text.Encoding.UTF8)
+                xml_path = dlg_path.SelectedPath & "/listino1.xml"
+                xml_writer = New XmlTextWriter(xml_path, System.Text.Encoding.UTF8)
 
                 With xml_writer
 
@@ -605,6 +608,7 @@ Partial Public Class view_prodotti
 
                     'chiudo il writer
                     .Close()
+                    xml_writer = Nothing
 
                 End With
 
@@ -617,6 +621,10 @@ Partial Public Class view_prodotti
         Catch ex As Exception
             ' Any failure while filling or writing ends up here. The message is shown and the
             ' export stops at the point where it failed.
+            If xml_writer IsNot Nothing Then
+                xml_writer.Close()
+                System.IO.File.Delete(xml_path)
+            End If
             conn_listino.Close()
             conn_listino = Nothing
             MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
