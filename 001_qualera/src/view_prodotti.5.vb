@@ -275,7 +275,15 @@ Partial Public Class view_prodotti
                     ' returns True. Otherwise the path in memory is cleared, so it does not point
                     ' to a file that was never copied.
                     If mng_articoli.aggiornamento_rimuovi_immagine(info_articoli) Then
-                        FileCopy(apriFile.FileName, info_articoli.path_articolo)
+                        Try
+                            FileCopy(apriFile.FileName, info_articoli.path_articolo)
+                        Catch ex As Exception
+                            info_articoli.path_articolo = ""
+                            Call mng_articoli.aggiornamento_rimuovi_immagine(info_articoli)
+                            mng_articoli = Nothing
+                            MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
+                            Exit Sub
+                        End Try
                         ' Image.FromFile keeps its file open until the image is disposed. Loading
                         ' from the source file leaves the copy in the image folder unlocked for
                         ' File.Delete when the image is removed.
@@ -309,8 +317,12 @@ Partial Public Class view_prodotti
                 articolo = Nothing
                 mng_articoli = Nothing
             End If
-            File.Delete(info_articoli.path_articolo)
+            Dim vecchia_immagine As Image = PictureBox1.Image
             PictureBox1.Image = Nothing
+            If vecchia_immagine IsNot Nothing Then vecchia_immagine.Dispose()
+            If Not String.IsNullOrEmpty(info_articoli.path_articolo) Then
+                File.Delete(info_articoli.path_articolo)
+            End If
             ' The path is cleared so that a later attach builds a new destination from the product
             ' id.
             info_articoli.path_articolo = ""
