@@ -9,8 +9,11 @@ Public Class view_riepilogo_frutti_pendeti
         Dim lst As New List(Of tabella_righe_fondi)
         Dim mnmrf As New manager_tabella_righe_fondi(stringa_di_connesione)
         rfondi.lettera = txtcodice.Text
+        If Not IsDate(txtdal.Text) OrElse Not IsDate(txtal.Text) Then Exit Sub
         lst = mnmrf.elenco_record_per_lettera(CDate(txtdal.Text), CDate(txtal.Text), rfondi)
         dtgrid2.Rows.Clear()
+        ' The print list always follows the grid, so it is Nothing when the query returns Nothing.
+        lststampa = lst
         If Not IsNothing(lst) Then
             For i As Integer = 0 To lst.Count - 1
                 ' The values must follow the grid column order; prezzo, Pagato and Evaso stay
@@ -21,9 +24,6 @@ Public Class view_riepilogo_frutti_pendeti
                 intQTA = intQTA + lst.Item(i).qta
                 intCasse = intCasse + lst.Item(i).casse
             Next
-            ' When the query returns Nothing, printing keeps the previous result while the grid is
-            ' empty.
-            lststampa = lst
         End If
         TextBox1.Text = "Totale casse= " & intCasse & " Totale Qtà= " & intQTA
     End Sub
@@ -43,6 +43,7 @@ Public Class view_riepilogo_frutti_pendeti
                 txtdal.Text = f.txtdal.Text
                 txtal.Text = f.txtal.Text
             End If
+            f.Dispose()
             f = Nothing
 
         Catch ex As Exception
