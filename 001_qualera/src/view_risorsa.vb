@@ -157,6 +157,7 @@ Public Class view_risorsa
 
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
+            If Not IsNothing(mng) Then mng.chiudi_connessione()
             Dispose()
         End Try
     End Sub
@@ -261,6 +262,7 @@ Public Class view_risorsa
             End If
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
+            If Not IsNothing(mng) Then mng.chiudi_connessione()
             Dispose()
         End Try
     End Sub
