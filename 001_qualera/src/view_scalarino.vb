@@ -142,6 +142,7 @@ Public Class view_scalarino
             End If
 
         Catch ex As Exception
+            mng.chiudi_connessione()
             MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
             Me.Dispose()
         End Try
@@ -245,6 +246,7 @@ Public Class view_scalarino
                 End If
             End If
         Catch ex As Exception
+            mng.chiudi_connessione()
             MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
             Me.Dispose()
         End Try
