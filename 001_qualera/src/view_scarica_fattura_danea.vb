@@ -28,8 +28,15 @@ Public Class view_scarica_fattura_danea
             xmlr = xmltr
             ' ReadXml infers one table per repeated element, so the "Document" and "Row" tables
             ' come from the element names in the file.
-            dsimp.ReadXml(xmlr)
-            xmlr.Close()
+            Try
+                dsimp.ReadXml(xmlr)
+            Catch ex As Exception
+                MsgBox(ex.Message, MsgBoxStyle.Critical, "Errore")
+                Exit Sub
+            Finally
+                xmlr.Close()
+                fs.Close()
+            End Try
             ' Only the first Document element is read. Its date is converted with the current
             ' culture.
             Dim tn As DateTime = dsimp.Tables("Document").Rows(0).Item("date")
