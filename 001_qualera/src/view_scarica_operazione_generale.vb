@@ -221,6 +221,17 @@ Public Class view_scarica_operazione_generale
         datarec = Nothing
         elencorec = Nothing
     End Sub
+
+    ''' <summary>
+    ''' The value in column <paramref name="colonna"/> of the chosen container's row. The grid lists only
+    ''' containers holding stock, so one emptied by an earlier save is gone from it and gives 0.
+    ''' </summary>
+    Private Function valore_recipiente(colonna As Integer) As Double
+        For Each riga As DataGridViewRow In dtgrid.Rows
+            If Not riga.IsNewRow AndAlso CInt(riga.Cells(0).Value) = info_magazzino.fk_recipiente Then Return CDbl(riga.Cells(colonna).Value)
+        Next
+        Return 0
+    End Function
 #End Region
 
 #Region "Controller"
@@ -264,11 +275,11 @@ Public Class view_scarica_operazione_generale
             'della quantità di scarico specificata
             Dim giacenza As Double = 0
             ' Before the first save, the target is the full quantity to unload. After a save,
-            ' txtqta already holds the remaining balance.
+            ' the target is the remaining balance.
             If saldo = 0 Then
                 giacenza = Convert.ToDouble(txtqtadascaricare.Text)
             Else
-                giacenza = Convert.ToDouble(txtqta.Text)
+                giacenza = saldo
             End If
 
             If infonomcscar.scarico = True Then
@@ -346,6 +357,11 @@ Public Class view_scarica_operazione_generale
 
 
         Dim quantita As Double
+        If Not IsNumeric(txtqta.Text) Then
+            MsgBox("Attenzione specificare un valore numerico", MsgBoxStyle.Exclamation, "Errore")
+            txtqta.Focus()
+            Exit Sub
+        End If
         quantita = Convert.ToDouble(txtqta.Text)
         If quantita = 0 Then
             MsgBox("Specificare una quantità superiore a zero", MsgBoxStyle.Exclamation, "Errore")
@@ -357,17 +373,14 @@ Public Class view_scarica_operazione_generale
             Exit Sub
         End If
 
-        If CDbl(txtqta.Text) > CDbl(txtqtadascaricare.Text) Then
+        ' After a save the limit is the balance as shown, the very value proposed in txtqta.
+        If CDbl(txtqta.Text) > CDbl(If(qtascar = 0, txtqtadascaricare.Text, txtsaldo.Text)) Then
             MsgBox("Attenzione state specificando una quantità maggiore di quella da scaricare", MsgBoxStyle.Exclamation, "Errore")
             Exit Sub
         End If
 
-        If Not IsNumeric(txtqta.Text) Then
-            MsgBox("Attenzione specificare un valore numerico", MsgBoxStyle.Exclamation, "Errore")
-            txtqta.Focus()
-        End If
-
         Dim gestdata As New ixtelio.manager_tabella_movimenti_magazzino(stringa_di_connesione)
+        Dim inserito As Boolean = False
         With info_magazzino
             .data_operazione = CDate(txtdtop.Text & " " & TXTORA.Text)
             .anno = My.Settings.anno_esercizio_incorso
@@ -396,7 +409,7 @@ Public Class view_scarica_operazione_generale
             info_magazzino.carico = CDbl(txtqta.Text)
             ' Going over the available room only asks for confirmation. The operator may still go
             ' ahead.
-            If CDbl(txtqta.Text) > CDbl(dtgrid.Item(6, dtgrid.CurrentCell.RowIndex).Value) Then
+            If CDbl(txtqta.Text) > valore_recipiente(6) Then
                 MsgBox("Attenzione la quantità di carico supera la disponibilità", MsgBoxStyle.Exclamation, "Errore")
                 Dim risposta As Integer
                 risposta = MsgBox("Vuoi proseguire lo stesso?", MsgBoxStyle.YesNo, "Errore")
@@ -412,6 +425,7 @@ Public Class view_scarica_operazione_generale
             datacontopernomclator = Nothing
             ' The entry goes in the second argument for inbound and in the first for outbound.
             If gestdata.inserimento_record(Nothing, info_magazzino) = True Then
+                inserito = True
                 Dim datanome As New ixtelio.manager_tabella_nomeclatore_magazzino(stringa_di_connesione)
                 If datanome.aggiorna_numero_operazione(info_magazzino.fk_nomeclatore, info_magazzino.cod_operazione_causale) = False Then
                     MsgBox("Attenzione l'operazione è stata inserita" & vbNewLine & "ma il progressivo di operazione non è stato aggiornato" & vbNewLine &
@@ -426,7 +440,7 @@ Public Class view_scarica_operazione_generale
         If infonomcscar.scarico = True Then
             info_magazzino.scarico = CDbl(txtqta.Text)
             ' Going over the stock only asks for confirmation. The operator may still go ahead.
-            If CDbl(txtqta.Text) > CDbl(dtgrid.Item(8, dtgrid.CurrentCell.RowIndex).Value) Then
+            If CDbl(txtqta.Text) > valore_recipiente(8) Then
                 MsgBox("Attenzione la quantità di scarico supera la giacenza", MsgBoxStyle.Exclamation, "Errore")
                 Dim risposta As Integer
                 risposta = MsgBox("Vuoi proseguire lo stesso?", MsgBoxStyle.YesNo, "Errore")
@@ -438,6 +452,7 @@ Public Class view_scarica_operazione_generale
             info_magazzino.cod_operazione_causale = datacontopernomclator.contatore_numero_operazione(info_magazzino.fk_nomeclatore)
             datacontopernomclator = Nothing
             If gestdata.inserimento_record(info_magazzino, Nothing) = True Then
+                inserito = True
                 Dim datanome As New ixtelio.manager_tabella_nomeclatore_magazzino(stringa_di_connesione)
                 If datanome.aggiorna_numero_operazione(info_magazzino.fk_nomeclatore, info_magazzino.cod_operazione_causale) = False Then
                     MsgBox("Attenzione l'operazione è stata inserita" & vbNewLine & "ma il progressivo di operazione non è stato aggiornato" & vbNewLine &
@@ -450,6 +465,7 @@ Public Class view_scarica_operazione_generale
 
 
         'quantita scaricata solo qnumerica
+        If Not inserito Then Exit Sub
         qtascar = qtascar + CDbl(txtqta.Text)
 
         ' The balance is the quantity to unload minus everything saved so far on this form. For
