@@ -211,7 +211,8 @@ Public Class view_scarica_operazione_generale
             ' Containers are shown in order of posizione.
             elencorec.Sort(Function(x, y) x.posizione.CompareTo(y.posizione))
             For i As Integer = 0 To elencorec.Count - 1
-                dtgrid.Rows.Add(elencorec.Item(i).id_recipiente, elencorec.Item(i).codice_recipiente, elencorec.Item(i).descrizione_articolo, elencorec.Item(i).descrizione_cultivar, elencorec.Item(i).annata, elencorec.Item(i).capacita, elencorec.Item(i).disponibilità, elencorec.Item(i).data_ultima_operazione, elencorec.Item(i).giacenza, elencorec.Item(i).um, elencorec.Item(i).tipo_errore, elencorec.Item(i).fk_articolo)
+                ' One value a column: .NET drops values beyond the ten columns, Mono throws on them.
+                dtgrid.Rows.Add(elencorec.Item(i).id_recipiente, elencorec.Item(i).codice_recipiente, elencorec.Item(i).descrizione_articolo, elencorec.Item(i).descrizione_cultivar, elencorec.Item(i).annata, elencorec.Item(i).capacita, elencorec.Item(i).disponibilità, elencorec.Item(i).data_ultima_operazione, elencorec.Item(i).giacenza, elencorec.Item(i).um)
                 qtatotale += elencorec.Item(i).giacenza
             Next
         Else
