@@ -256,6 +256,46 @@ Public Class AnagraficheTests
         f.Dispose()
     End Sub
 
+    ''' <summary>The default moved to a new warehouse in one save: the old one, unticked in the grid, is no
+    ''' longer stored as default either.</summary>
+    <Fact>
+    Public Sub Magazzino_predefinito_spostato_resta_uno_solo()
+        Dim cs = nuovo_database()
+        Dim f As New qualera.view_lista_magazzini
+        f.Show()
+        f.dtgrid.Item(3, 0).Value = False
+        f.btnnuovo.PerformClick()
+        Dim riga = f.dtgrid.RowCount - 1
+        f.dtgrid.Item(1, riga).Value = "DEPOSITO NORD"
+        f.dtgrid.Item(3, riga).Value = True
+
+        f.btnsalva.PerformClick()
+
+        Dim predefiniti = New manager_tabella_magazzini(cs).elenco_record().Where(Function(m) m.predefinito).Select(Function(m) m.denominazione)
+        Assert.Equal({"DEPOSITO NORD"}, predefiniti.ToArray())
+        f.Dispose()
+    End Sub
+
+    ''' <summary>The default pallet type moved to another row and saved on that row: one default is left stored.</summary>
+    <Fact>
+    Public Sub Tipo_pedana_predefinito_spostato_resta_unico()
+        Dim cs = nuovo_database()
+        Dim man As New manager_tabella_pedane(cs)
+        Assert.True(man.inserimento_record(New tabella_pedane With {.id = 1, .descrizione = "EPAL", .predefinito = True}))
+        Assert.True(man.inserimento_record(New tabella_pedane With {.id = 2, .descrizione = "CHEP"}))
+        Dim f As New qualera.view_lista_tp_pedane
+        f.Show()
+        Dim riga = Function(id As Integer) f.dtgrid.Rows.Cast(Of DataGridViewRow)().Single(Function(r) CInt(r.Cells(0).Value) = id).Index
+        f.dtgrid.Item(2, riga(1)).Value = False
+        f.dtgrid.Item(2, riga(2)).Value = True
+        f.dtgrid.CurrentCell = f.dtgrid.Item(1, riga(2))
+
+        f.btnsalva.PerformClick()
+
+        Assert.Equal({"CHEP"}, man.elenco_record().Where(Function(p) p.predefinito).Select(Function(p) p.descrizione).ToArray())
+        f.Dispose()
+    End Sub
+
     ''' <summary>A VAT rate typed in view_aliquoteiva: a rate that is no number is refused, an exempt code at 0 is saved.</summary>
     <Fact>
     Public Sub Aliquota_iva_non_numerica_rifiutata_esente_a_zero_salvata()
@@ -331,6 +371,27 @@ Public Class AnagraficheTests
         f.Dispose()
     End Sub
 
+    ''' <summary>J24: a letter typed in a row reached with the keyboard after a click on another row is written to its own type.</summary>
+    <Fact>
+    Public Sub Tipo_documento_lettera_modificata_in_un_altro_rigo()
+        Dim cs = nuovo_database()
+        Dim man As New manager_tabella_tipo_documenti(cs)
+        Dim f As New qualera.view_lista_tipo_doc
+        f.Show()
+        Dim cliccato = CInt(f.dtgrid.Item(0, 0).Value)
+        Dim modificato = CInt(f.dtgrid.Item(0, 1).Value)
+        f.dtgrid.CurrentCell = f.dtgrid.Item(3, 0)
+        esegui(f, "dtgrid_CellClick", f.dtgrid, New DataGridViewCellEventArgs(3, 0))
+        f.dtgrid.CurrentCell = f.dtgrid.Item(3, 1)
+        f.dtgrid.Item(3, 1).Value = "Z"
+
+        esegui(f, "dtgrid_CellEndEdit", f.dtgrid, New DataGridViewCellEventArgs(3, 1))
+
+        Assert.Equal("Z", man.dettagli_record(New tabella_tipo_documenti With {.id_tipodocumento = modificato}).lettera)
+        Assert.Equal("", man.dettagli_record(New tabella_tipo_documenti With {.id_tipodocumento = cliccato}).lettera)
+        f.Dispose()
+    End Sub
+
     ''' <summary>J25: a 25% markup on price list 1 sets the articles' first sale price from their net cost.</summary>
     <Fact>
     Public Sub Listino_elabora_prezzi_di_vendita()
@@ -346,6 +407,17 @@ Public Class AnagraficheTests
 
         Assert.Equal(100.0, New manager_tabella_articoli(cs).dettagli_record(New tabella_articoli With {.id_prodotto = id}).prezzo1, 6)
         Assert.Contains(Dialoghi.Messaggi, Function(m) m.Contains("Operazione avvenuta con successo"))
+        f.Dispose()
+    End Sub
+
+    ''' <summary>Salva on a subject with no plots yet (an empty grid) does nothing and does not throw.</summary>
+    <Fact>
+    Public Sub Fondi_salva_senza_terreni_non_si_blocca()
+        nuovo_database()
+        Dim f As New qualera.view_fondi(1)
+        f.Show()
+        f.btnsalva.PerformClick()
+        Assert.Equal(0, f.dtgrid.RowCount)
         f.Dispose()
     End Sub
 
@@ -426,6 +498,43 @@ Public Class AnagraficheTests
         clic(f.dtgrid, 3, 0)
         Assert.Equal(DialogResult.OK, f.DialogResult)
         f.Dispose()
+    End Sub
+
+    ''' <summary>Anno di esercizio: a new row, not yet saved, typed as an existing year and deleted with all
+    ''' its Yes answers, leaves that year's documents in place.</summary>
+    <Fact>
+    Public Sub Anno_di_esercizio_eliminare_una_riga_non_salvata_non_cancella_i_documenti_dell_anno()
+        Dim cs = nuovo_database()
+        Assert.True(New manager_tabella_anno_esercizio(cs).inserimento_record(New tabella_anno_esercizio With {.id_anno = 1, .anno_esercizio = 2025, .predefinisci_anno = True}))
+        Dim man As New manager_tabella_testata_documenti(cs)
+        Assert.True(man.inserimento_record(New tabella_testata_documenti With {.id_testata = man.contatore_record(2025), .anno = 2025, .fk_tipodoc = 2,
+                                                                              .data_documento = Date.Today, .data_operazione = Date.Now, .numero_documento = 1}))
+        Dim utente As New Timer With {.Interval = 100}
+        AddHandler utente.Tick,
+            Sub()
+                For Each m As Form In Application.OpenForms
+                    If m.GetType().Name = "MessageBoxForm" Then m.DialogResult = DialogResult.Yes : Exit For
+                Next
+            End Sub
+        Dim amministratore = qualera.Module1.info_account.amministratore
+        qualera.Module1.info_account.amministratore = True
+        Dim f As New qualera.view_lista_anno_esercizio
+        Try
+            f.Show()
+            f.btnnuovo.PerformClick()
+            f.dtgrid(1, 1).Value = "2025"
+            utente.Start()
+            f.btnelimina.PerformClick()
+        Finally
+            utente.Dispose()
+            qualera.Module1.info_account.amministratore = amministratore
+            f.Dispose()
+        End Try
+
+        Using cn As New System.Data.OleDb.OleDbConnection(cs)
+            cn.Open()
+            Assert.Equal(1, CInt(New System.Data.OleDb.OleDbCommand("SELECT COUNT(*) FROM testata_documenti WHERE anno=2025", cn).ExecuteScalar()))
+        End Using
     End Sub
 
 End Class

@@ -155,6 +155,47 @@ Public Class ContabilitaTests
     End Sub
 
     <Fact>
+    Public Sub Pedane_documento_inviato_non_aperto_resta_sbloccato()
+        Dim cs = nuovo_db()
+        Assert.True(New manager_tabella_pedane(cs).inserimento_record(New tabella_pedane With {.id = 1, .descrizione = "EPAL 80x120"}))
+        Dim testata As New qualera.model_testata_documento With {.id_testata = 1, .anno = 2024, .fk_tipodoc = 6, .data_documento = New Date(2024, 5, 20),
+            .data_operazione = New Date(2024, 5, 20), .numero_documento = 4, .denominazione = "OLEIFICIO SUD", .totale_documento = 900}
+        Dim mng As New qualera.manager_bancadati
+        Assert.True(mng.apri_connessione())
+        Assert.True(mng.inizia_transazione())
+        Assert.True(mng.inserimento_record_tabella_testataDocumento(testata))
+        Assert.True(mng.inserimento_record_tabella_righeDocumento(New qualera.model_righeDocumenti With {.fk_testata = 1, .anno = 2024, .id_riga = 1,
+            .descrizione_articolo = "Olio in latta", .fk_pedana = 1, .pedane = 2}))
+        Assert.True(mng.conferma_transazione())
+        mng.chiudi_connessione()
+        Using cn As New System.Data.OleDb.OleDbConnection(cs)
+            cn.Open()
+            Dim cmd As New System.Data.OleDb.OleDbCommand("UPDATE testata_documenti SET inviatasdi=true WHERE id_testata=1", cn)
+            cmd.ExecuteNonQuery()
+        End Using
+
+        Dim f As New qualera.view_lista_tipo_pedane
+        f.Show()
+        f.txtdal.Text = "01/05/2024"
+        f.txtal.Text = "31/05/2024"
+        f.btnfiltra.PerformClick()
+        Assert.Equal(1, f.dtgrid.RowCount)
+        ' The user reads that the document went to the SDI and answers No: it is not opened.
+        Dim utente As New Timer With {.Interval = 10}
+        AddHandler utente.Tick, Sub()
+                                    For Each m As Form In Application.OpenForms
+                                        If m.GetType().Name = "MessageBoxForm" Then m.DialogResult = DialogResult.No : Exit For
+                                    Next
+                                End Sub
+        utente.Start()
+        esegui(f, "dtgrid_CellContentClick", f.dtgrid, New DataGridViewCellEventArgs(2, 0))
+        utente.Dispose()
+
+        Assert.False(New manager_tabella_testata_documenti(cs).stato_documento_utente(New tabella_testata_documenti With {.id_testata = 1, .anno = 2024}))
+        f.Dispose()
+    End Sub
+
+    <Fact>
     Public Sub Corrispettivi_di_due_giorni_danno_lordo_e_netto()
         nuovo_db()
         qualera.My.MySettings.Default.anno_esercizio_incorso = 2024
@@ -449,6 +490,38 @@ Public Class ContabilitaTests
         Assert.Equal(1, f.dtgrid2.RowCount)
         Assert.Equal(New Date(2024, 10, 12), CDate(f.dtgrid2.Item(2, 0).Value))
         Assert.Equal("Totale casse= 10 Totale Qtà= 250", f.TextBox1.Text)
+        f.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub Riepilogo_frutti_pendenti_non_stampa_il_filtro_precedente_dopo_un_periodo_vuoto()
+        Dim cs = nuovo_db()
+        contratto_fondo(cs).Dispose()
+        Dim f As New qualera.view_riepilogo_frutti_pendeti
+        f.Show()
+        f.txtdal.Text = "01/10/2024"
+        f.txtal.Text = "31/10/2024"
+        f.btnfiltra.PerformClick()
+        f.txtdal.Text = "01/11/2024"
+        f.txtal.Text = "30/11/2024"
+        f.btnfiltra.PerformClick()
+        Assert.Equal(0, f.dtgrid2.RowCount)
+
+        ' "Stampa": the preview, if one opens, is read and closed.
+        Dim righe_stampate As Integer = 0
+        Dim anteprima As New Timer With {.Interval = 200}
+        AddHandler anteprima.Tick, Sub()
+                                       Dim v = Application.OpenForms.OfType(Of qualera.view_anteprima)().FirstOrDefault()
+                                       If v Is Nothing Then Return
+                                       anteprima.Stop()
+                                       Dim rapporto = v.Controls.OfType(Of Microsoft.Reporting.WinForms.ReportViewer)().First().LocalReport
+                                       righe_stampate = CType(rapporto.DataSources(0).Value, DataTable).Rows.Count
+                                       v.Close()
+                                   End Sub
+        anteprima.Start()
+        f.ToolStripButton4.PerformClick()
+        anteprima.Dispose()
+        Assert.Equal(0, righe_stampate)
         f.Dispose()
     End Sub
 

@@ -181,6 +181,37 @@ Public Class DocumentiTests
         lista.Dispose()
     End Sub
 
+    ''' <summary>Elenco documenti, Duplica con cambio soggetto: the user confirms, then closes the customer list
+    ''' without choosing; no copy is saved.</summary>
+    <Fact>
+    Public Sub Duplica_con_cambio_soggetto_annullato_non_salva_la_copia()
+        Dim cs = TestDb.Connessione(TestDb.NuovaCopia())
+        qualera.Module1.stringa_di_connesione = cs
+        nuovo_documento(cs, 2, 1)
+        Dim lista As New qualera.view_lista_documenti
+        lista.Show()
+        esegui(lista, "btnfiltra_Click", lista.btnfiltra, EventArgs.Empty)
+        lista.dtgrid.CurrentCell = lista.dtgrid(2, 0)
+        Dim si As New Timer With {.Interval = 100}
+        AddHandler si.Tick,
+            Sub()
+                For Each m As Form In Application.OpenForms
+                    If m.GetType().Name = "MessageBoxForm" Then m.DialogResult = DialogResult.Yes : Exit For
+                Next
+            End Sub
+        si.Start()
+        Using annulla = scegli(Of qualera.view_lista_anagrafica)(-1)
+            esegui(lista, "DuplicaConCambioSoggettoToolStripMenuItem_Click", lista, EventArgs.Empty)
+        End Using
+        si.Dispose()
+        lista.Dispose()
+
+        Using cn As New System.Data.OleDb.OleDbConnection(cs)
+            cn.Open()
+            Assert.Equal(1, CInt(New System.Data.OleDb.OleDbCommand("SELECT COUNT(*) FROM testata_documenti", cn).ExecuteScalar()))
+        End Using
+    End Sub
+
     <Fact>
     Public Sub Registro_movimenti_filtrato_per_trasportatore_scelto()
         Dim cs = TestDb.Connessione(TestDb.NuovaCopia())

@@ -372,4 +372,19 @@ Public Class FrantoioTests
         form.Dispose()
     End Sub
 
+    ''' <summary>Conto Acquisto from the menu while a Conto Terzi intake window is open opens its own window.</summary>
+    <Fact>
+    Public Sub Conto_acquisto_dal_menu_con_un_conto_terzi_aperto_apre_il_conto_acquisto()
+        database()
+        Dim menu As New qualera.view_menu
+        esegui(menu, "ContoTerziToolStripMenuItem_Click", menu, EventArgs.Empty)
+        esegui(menu, "ContoAcquistoToolStripMenuItem_Click", menu, EventArgs.Empty)
+        Dim finestre = Application.OpenForms.OfType(Of qualera.view_carico_olive)().ToList()
+        Assert.Equal(New Integer() {-28, -4}, finestre.Select(Function(f) f.idnomclatore).ToArray())
+        For Each f In finestre
+            f.Dispose()
+        Next
+        menu.Dispose()
+    End Sub
+
 End Class

@@ -606,6 +606,14 @@ Public Class MagazzinoTests
     End Sub
 
     <Fact>
+    Public Sub Lista_movimenti_il_periodo_settimana_in_corso_va_da_lunedi_a_oggi()
+        Dim lista = periodo_scelto("lnksettimanaincorso")
+        Assert.Equal(Date.Today.AddDays(-((CInt(Date.Today.DayOfWeek) + 6) Mod 7)), lista.txtdal.Value.Date)
+        Assert.Equal(Date.Today, lista.txtal.Value.Date)
+        lista.Dispose()
+    End Sub
+
+    <Fact>
     Public Sub Genera_documento_dal_movimento_crea_fattura_e_la_collega()
         Dim cs = database()
         Dim utente = rispondi_ai_messaggi()
@@ -663,6 +671,56 @@ Public Class MagazzinoTests
         lista.Dispose()
     End Sub
 
+    ''' <summary>Saves movement <paramref name="id"/> of <paramref name="anno"/>, dated today, in container S1.</summary>
+    Private Shared Sub movimento(cs As String, id As Integer, anno As Integer, nomeclatore As Integer, carico As Double, scarico As Double, prezzo As Double)
+        Dim mov As New tabella_movimenti_magazzino With {.id_magazzino = id, .fk_nomeclatore = nomeclatore, .fk_magazzino = 1, .fk_articolo = 1, .fk_anagrafica = 1,
+            .fk_recipiente = 1, .anno = anno, .data_operazione = Date.Today, .carico = carico, .scarico = scarico, .prezzo_netto = prezzo}
+        Assert.True(New manager_tabella_movimenti_magazzino(cs).inserimento_record(Nothing, mov))
+    End Sub
+
+    <Fact>
+    Public Sub Lista_movimenti_il_prezzo_medio_toglie_il_valore_scaricato()
+        Dim cs = database()
+        anagrafiche(cs)
+        ' 100 in at 5 and 50 out at 6: the 50 left are worth 500 - 300 = 200, 4 each.
+        movimento(cs, 1, Date.Today.Year, -36, 100, 0, 5)
+        movimento(cs, 2, Date.Today.Year, -9, 0, 50, 6)
+        Dim lista As New qualera.view_lista_movimenti_magazzino
+        esegui(lista, "view_lista_magazzino_Load", lista, EventArgs.Empty)
+        Assert.Equal(2, lista.dtgrid.RowCount)
+        Assert.Contains("Pz.Medio: 4,00 - Totale €.: 200,00", lista.Label10.Text)
+        lista.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub Esporta_movimenti_in_xml_non_scrive_le_righe_non_spuntate()
+        Dim cs = database()
+        anagrafiche(cs)
+        ' Movements 1 and 2 of this year, movement 1 of last year; 2 of this year and 1 of last year ticked.
+        movimento(cs, 1, Date.Today.Year, -36, 1000, 0, 0)
+        movimento(cs, 2, Date.Today.Year, -36, 500, 0, 0)
+        movimento(cs, 1, Date.Today.Year - 1, -36, 300, 0, 0)
+        Dim cartella = IO.Path.Combine(IO.Path.GetTempPath(), "xml_" & Guid.NewGuid().ToString("N"))
+        IO.Directory.CreateDirectory(cartella)
+        Dim utente = rispondi_con_percorso(cartella)
+        Dim lista As New qualera.view_lista_movimenti_magazzino
+        esegui(lista, "view_lista_magazzino_Load", lista, EventArgs.Empty)
+        Assert.Equal(3, lista.dtgrid.RowCount)
+        For i = 0 To lista.dtgrid.RowCount - 1
+            lista.dtgrid.Item(1, i).Value = (CInt(lista.dtgrid.Item(0, i).Value) = 2) Xor (CInt(lista.dtgrid.Item(23, i).Value) = Date.Today.Year - 1)
+        Next
+        esegui(lista, "EsportaInXmlToolStripMenuItem_Click", lista, EventArgs.Empty)
+
+        Dim file = cartella & "/Movimenti_magazzino.xml"
+        Assert.True(IO.File.Exists(file), String.Join(" | ", Dialoghi.Messaggi))
+        Dim ds As New DataSet
+        ds.ReadXml(file)
+        Dim esportati = ds.Tables("magazzino").Rows.Cast(Of DataRow)().Select(Function(r) r("id_magazzino").ToString & "/" & r("anno").ToString).OrderBy(Function(x) x)
+        Assert.Equal({"1/" & (Date.Today.Year - 1), "2/" & Date.Today.Year}, esportati)
+        utente.Dispose()
+        lista.Dispose()
+    End Sub
+
     <Fact>
     Public Sub Elenco_file_sian_elimina_il_file_e_la_registrazione()
         Dim cs = database()
@@ -690,6 +748,36 @@ Public Class MagazzinoTests
         Dim resto = mng.elenco_record("", "", "")
         Assert.True(resto Is Nothing OrElse resto.Count = 0, String.Join(" | ", Dialoghi.Messaggi))
         Assert.False(IO.File.Exists(file))
+        utente.Dispose()
+        form.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub Elenco_file_sian_un_file_illeggibile_non_svuota_le_date_dei_seguenti()
+        Dim cs = database()
+        Dim utente = rispondi_ai_messaggi()
+        Dim cartella = IO.Path.Combine(IO.Path.GetTempPath(), "sian_" & Guid.NewGuid().ToString("N"))
+        IO.Directory.CreateDirectory(cartella)
+        Using cn As New System.Data.OleDb.OleDbConnection(cs)
+            cn.Open()
+            Dim cmd As New System.Data.OleDb.OleDbCommand("UPDATE azienda SET pathsian=@p WHERE id_azienda=1", cn)
+            cmd.Parameters.AddWithValue("@p", cartella)
+            cmd.ExecuteNonQuery()
+        End Using
+        ' Today's file (listed first) cannot be read; yesterday's is a register line as the export writes it.
+        Dim mng As New manager_tabella_invio_sian(cs)
+        IO.File.WriteAllText(IO.Path.Combine(cartella, "oggi.txt"), "x")
+        Assert.True(mng.inserimento_record(New tabella_invio_sian With {.progressivo = 1, .data = Date.Today, .nome_file = "oggi.txt", .tipo = ""}))
+        Dim campi(49) As String
+        campi(3) = "01122025"
+        campi(48) = "I"
+        IO.File.WriteAllText(IO.Path.Combine(cartella, "ieri.txt"), String.Join(";", campi))
+        Assert.True(mng.inserimento_record(New tabella_invio_sian With {.progressivo = 1, .data = Date.Today.AddDays(-1), .nome_file = "ieri.txt", .tipo = ""}))
+        Dim form As New qualera.view_elenco_invi_sian
+        esegui(form, "view_elenco_invi_sian_Load", form, EventArgs.Empty)
+        Assert.Equal("ieri.txt", form.dtgrid.Item(2, 1).Value.ToString)
+        Assert.Equal("01/12/2025", form.dtgrid.Item(5, 1).Value & "")
+        Assert.Equal("INSERIMENTO", form.dtgrid.Item(7, 1).Value & "")
         utente.Dispose()
         form.Dispose()
     End Sub
@@ -839,6 +927,28 @@ Public Class MagazzinoTests
         Assert.Contains("2 100/0", movimenti)
         utente.Dispose()
         form.Dispose()
+    End Sub
+
+    ''' <summary>A loose (not packed) package row of a movement's lots per package keeps its count when
+    ''' the list is opened again, so saving it again does not write 0.</summary>
+    <Fact>
+    Public Sub Lotto_per_imballi_la_riga_non_confezionata_riaperta_mostra_i_colli()
+        Dim cs = database()
+        Dim utente = rispondi_ai_messaggi()
+        anagrafiche(cs)
+        Dim movimento As New tabella_movimenti_magazzino With {.id_magazzino = 5, .anno = Date.Today.Year, .fk_magazzino = 1, .fk_articolo = 1}
+        Dim f As New qualera.view_lista_lotto_per_imballi(movimento)
+        f.Show()
+        f.dtgrid.Rows.Add(Nothing, 1, "Cassa", "", 10, False)
+        f.dtgrid.CurrentCell = f.dtgrid.Item(4, 0)
+        esegui(f, "ToolStripButton2_Click", f, EventArgs.Empty)
+        f.Dispose()
+
+        Dim riaperta As New qualera.view_lista_lotto_per_imballi(movimento)
+        Assert.Equal(1, riaperta.dtgrid.Rows.Cast(Of DataGridViewRow)().Count(Function(r) Not r.IsNewRow))
+        Assert.Equal(10.0, CDbl(riaperta.dtgrid.Item(4, 0).Value))
+        utente.Dispose()
+        riaperta.Dispose()
     End Sub
 
     <Fact>
@@ -1011,6 +1121,25 @@ Public Class MagazzinoTests
         Assert.Empty(Dialoghi.Messaggi)
         portale.Dispose()
         menu.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub Aggiornamento_41_lascia_vuota_dataop1_di_un_movimento_senza_data()
+        ' An older database: upgrade 41 (dataop1 from data_operazione) not applied yet, one movement without a date.
+        Dim cs = database()
+        Using cn As New OleDb.OleDbConnection(cs)
+            cn.Open()
+            Call New OleDb.OleDbCommand("DELETE FROM aggiornamenti WHERE id=41", cn).ExecuteNonQuery()
+            Call New OleDb.OleDbCommand("INSERT INTO magazzino (id_magazzino,anno) VALUES (1,2024)", cn).ExecuteNonQuery()
+        End Using
+        Dim menu As New qualera.view_menu
+        esegui(menu, "aggiorana_data_op1")
+        menu.Dispose()
+        Using cn As New OleDb.OleDbConnection(cs)
+            cn.Open()
+            Assert.Equal(DBNull.Value, New OleDb.OleDbCommand("SELECT dataop1 FROM magazzino WHERE id_magazzino=1 AND anno=2024", cn).ExecuteScalar())
+            Assert.Equal(1, CInt(New OleDb.OleDbCommand("SELECT COUNT(*) FROM aggiornamenti WHERE id=41", cn).ExecuteScalar()))
+        End Using
     End Sub
 
 End Class
