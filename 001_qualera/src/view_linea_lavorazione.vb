@@ -98,13 +98,14 @@ Public Class view_linea_lavorazione
 
                 mnglin.predefinito = dtgrid.Item(18, dtgrid.CurrentCell.RowIndex).Value
                 ' A zero id marks a row not yet in the database. The new id is written back into
-                ' column 0 before the insert, so saving the same row again updates it instead of
+                ' column 0 once the insert succeeds, so saving the same row again updates it instead of
                 ' inserting a second copy.
                 If mnglin.id_linea = 0 Then
                     ' The next id is taken from contatore_record just before the insert.
                     mnglin.id_linea = mng.contatore_record
-                    dtgrid.Item(0, dtgrid.CurrentCell.RowIndex).Value = mnglin.id_linea
-                    mng.inserimento_record(mnglin)
+                    If mng.inserimento_record(mnglin) Then
+                        dtgrid.Item(0, dtgrid.CurrentCell.RowIndex).Value = mnglin.id_linea
+                    End If
                 Else
                     mng.aggiornamento_record(mnglin)
                 End If

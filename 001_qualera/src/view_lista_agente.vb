@@ -45,8 +45,9 @@ Public Class view_lista_agente
             riga_da_salvare.id_gente = mng.contatore_record()
             ' The new id is written back to the grid, so a second save of the same row updates it
             ' instead of inserting it again.
-            dtgrid.Item(0, dtgrid.CurrentCell.RowIndex).Value = riga_da_salvare.id_gente
-            mng.inserimento_record(riga_da_salvare)
+            If mng.inserimento_record(riga_da_salvare) Then
+                dtgrid.Item(0, dtgrid.CurrentCell.RowIndex).Value = riga_da_salvare.id_gente
+            End If
 
         Else
             'devo aggiornare

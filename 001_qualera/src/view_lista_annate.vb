@@ -18,8 +18,9 @@ Public Class view_lista_annate
             tabella.id_annata = mng.contatore_record()
             ' The new id is written back to the row, so saving the same row again updates it
             ' instead of inserting a second record.
-            dtgrid.Item(0, dtgrid.CurrentCell.RowIndex).Value = tabella.id_annata
-            mng.inserimento_record(tabella)
+            If mng.inserimento_record(tabella) Then
+                dtgrid.Item(0, dtgrid.CurrentCell.RowIndex).Value = tabella.id_annata
+            End If
         Else
             mng.aggiornamento_record(tabella)
         End If

@@ -44,12 +44,13 @@ Public Class view_lista_anno_esercizio
         oggetto_salva.predefinisci_anno = dtgrid(2, dtgrid.CurrentCell.RowIndex).Value
 
         ' An id of 0 marks a row never saved. The new id from contatore_record is written back
-        ' into the grid before the insert, so a second Salva on the same row updates it instead of
+        ' into the grid once the insert succeeds, so a second Salva on the same row updates it instead of
         ' inserting again.
         If oggetto_salva.id_anno = 0 Then
             oggetto_salva.id_anno = mng.contatore_record
-            dtgrid(0, dtgrid.CurrentCell.RowIndex).Value = oggetto_salva.id_anno
-            mng.inserimento_record(oggetto_salva)
+            If mng.inserimento_record(oggetto_salva) Then
+                dtgrid(0, dtgrid.CurrentCell.RowIndex).Value = oggetto_salva.id_anno
+            End If
         Else
             mng.aggiornamento_record(oggetto_salva)
         End If

@@ -14,8 +14,9 @@ Public Class view_lista_aromi
             temp.id_aroma = mng.contatore_record
             ' The new id is written back to the grid so a second save of the same row updates it
             ' instead of inserting it again.
-            dtgrid.Item(0, dtgrid.CurrentCell.RowIndex).Value = temp.id_aroma
-            mng.inserimento_record(temp)
+            If mng.inserimento_record(temp) Then
+                dtgrid.Item(0, dtgrid.CurrentCell.RowIndex).Value = temp.id_aroma
+            End If
         Else
             mng.aggiornamento_record(temp)
         End If

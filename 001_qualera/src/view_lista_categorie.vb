@@ -20,8 +20,9 @@ Public Class view_lista_categorie
         ' the hidden column so that a second Salva updates the row instead of inserting it again.
         If rec.id_categoria = 0 Then
             rec.id_categoria = mng.contatore_record
-            dtgrid.Item(0, dtgrid.CurrentCell.RowIndex).Value = rec.id_categoria
-            mng.inserimento_record(rec)
+            If mng.inserimento_record(rec) Then
+                dtgrid.Item(0, dtgrid.CurrentCell.RowIndex).Value = rec.id_categoria
+            End If
         Else
             mng.aggiornamento_record(rec)
         End If

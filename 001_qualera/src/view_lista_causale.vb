@@ -32,8 +32,9 @@ Public Class view_lista_causale
             ' saving the same row again updates it instead of inserting it twice.
             If t.id_causale = 0 Then
                 t.id_causale = mng.contatore_record
-                dtgrid.Item(0, dtgrid.CurrentCell.RowIndex).Value = t.id_causale
-                mng.inserimento_record(t)
+                If mng.inserimento_record(t) Then
+                    dtgrid.Item(0, dtgrid.CurrentCell.RowIndex).Value = t.id_causale
+                End If
             Else
                 mng.aggiornamento_record(t)
             End If

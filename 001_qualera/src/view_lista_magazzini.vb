@@ -41,10 +41,10 @@ Public Class view_lista_magazzini
         If rec.id_magazzino = 0 Then
 
             rec.id_magazzino = mng.contatore_record
-            ' Writes the new id back into the grid, so saving the same row again updates it
+            ' Writes the new id back into the grid once stored, so saving the same row again updates it
             ' instead of inserting a second record.
-            dtgrid.Item(0, dtgrid.CurrentCell.RowIndex).Value = rec.id_magazzino
             salvato = mng.inserimento_record(rec)
+            If salvato Then dtgrid.Item(0, dtgrid.CurrentCell.RowIndex).Value = rec.id_magazzino
 
         Else
             salvato = mng.aggiornamento_record(rec)

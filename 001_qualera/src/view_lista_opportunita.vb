@@ -33,12 +33,13 @@ Public Class view_lista_opportunita
         element.denominazione = Me.dtgrid.Item(2, Me.dtgrid.CurrentCell.RowIndex).Value
         element.dal = Me.dtgrid.Item(3, Me.dtgrid.CurrentCell.RowIndex).Value
         element.al = Me.dtgrid.Item(4, Me.dtgrid.CurrentCell.RowIndex).Value
-        ' The new id is written back into the grid before the insert, so saving the same row again
+        ' The new id is written back into the grid once the insert succeeds, so saving the same row again
         ' takes the update branch.
         If element.id = 0 Then
             element.id = mng.contatore_record
-            Me.dtgrid.Item(0, Me.dtgrid.CurrentCell.RowIndex).Value = element.id
-            mng.inserimento_record(element)
+            If mng.inserimento_record(element) Then
+                Me.dtgrid.Item(0, Me.dtgrid.CurrentCell.RowIndex).Value = element.id
+            End If
         Else
             mng.aggiornamento_record(element)
         End If

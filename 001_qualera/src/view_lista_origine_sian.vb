@@ -34,12 +34,13 @@ Public Class view_lista_origine_sian
         End If
 
         ' An id of 0 marks a row added with Nuovo and not yet saved. The new id is written back to
-        ' the grid before inserting, so saving the same row again updates it instead of inserting
+        ' the grid once the insert succeeds, so saving the same row again updates it instead of inserting
         ' it twice.
         If rec.id_origine = 0 Then
             rec.id_origine = mng.contatore_record
-            dtgrid(0, dtgrid.CurrentCell.RowIndex).Value = rec.id_origine
-            mng.inserimento_record(rec)
+            If mng.inserimento_record(rec) Then
+                dtgrid(0, dtgrid.CurrentCell.RowIndex).Value = rec.id_origine
+            End If
         Else
             mng.aggiornamento_record(rec)
         End If

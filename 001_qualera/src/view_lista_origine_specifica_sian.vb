@@ -63,8 +63,9 @@ Public Class view_lista_origine_specifica_sian
         ' updates it instead of inserting it twice.
         If nuova_unita_misura_sian.id_origine_specifica = 0 Then
             nuova_unita_misura_sian.id_origine_specifica = mngunitsian.contatore_record
-            dtgriorspsian.Item(0, dtgriorspsian.CurrentCell.RowIndex).Value = nuova_unita_misura_sian.id_origine_specifica
-            mngunitsian.inserimento_record(nuova_unita_misura_sian)
+            If mngunitsian.inserimento_record(nuova_unita_misura_sian) Then
+                dtgriorspsian.Item(0, dtgriorspsian.CurrentCell.RowIndex).Value = nuova_unita_misura_sian.id_origine_specifica
+            End If
         Else
             mngunitsian.aggiornamento_record(nuova_unita_misura_sian)
         End If

@@ -46,9 +46,9 @@ Public Class view_lista_registro_mov
 
             ' The new id goes back into the grid so saving this row again updates it instead of
             ' inserting a duplicate.
-            dtgrid.Item(0, dtgrid.CurrentCell.RowIndex).Value = obj_registro.id_registro
-
-            mng.inserimento_record(obj_registro)
+            If mng.inserimento_record(obj_registro) Then
+                dtgrid.Item(0, dtgrid.CurrentCell.RowIndex).Value = obj_registro.id_registro
+            End If
         Else
             mng.aggiornamento_record(obj_registro)
         End If

@@ -388,15 +388,15 @@ Public Class view_lista_regole_olio_sfuso
         End If
 
         ' An id of 0 means the row was never stored. The new id from contatore_record is written
-        ' back to cell 0 before the insert, so saving the same row again updates it instead of
+        ' back to cell 0 once the insert succeeds, so saving the same row again updates it instead of
         ' inserting a second copy.
         If tab.idregola = 0 Then
 
             tab.idregola = mng.contatore_record
 
-            dtgrid.Item(0, dtgrid.CurrentCell.RowIndex).Value = tab.idregola
-
-            mng.inserimento_record(tab)
+            If mng.inserimento_record(tab) Then
+                dtgrid.Item(0, dtgrid.CurrentCell.RowIndex).Value = tab.idregola
+            End If
 
         Else
 

@@ -34,8 +34,9 @@ Public Class view_lista_sottocategorie
         ' to the grid, so a second save of the same row updates it instead of inserting it again.
         If nuovo_record.id_sottocategoria = 0 Then
             nuovo_record.id_sottocategoria = mng.contatore_record
-            dtgrid.Item(0, dtgrid.CurrentCell.RowIndex).Value = nuovo_record.id_sottocategoria
-            mng.inserimento_record(nuovo_record)
+            If mng.inserimento_record(nuovo_record) Then
+                dtgrid.Item(0, dtgrid.CurrentCell.RowIndex).Value = nuovo_record.id_sottocategoria
+            End If
         Else
             mng.aggiornamento_record(nuovo_record)
         End If

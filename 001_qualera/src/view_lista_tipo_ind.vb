@@ -22,8 +22,9 @@ Public Class view_lista_tipo_ind
         ' hidden column so a second save updates the row instead of inserting it again.
         If record.id_tipoindirizzo = 0 Then
             record.id_tipoindirizzo = mng.contatore_record
-            dtgrid.Item(0, dtgrid.CurrentCell.RowIndex).Value = record.id_tipoindirizzo
-            mng.inserimento_record(record)
+            If mng.inserimento_record(record) Then
+                dtgrid.Item(0, dtgrid.CurrentCell.RowIndex).Value = record.id_tipoindirizzo
+            End If
         Else
             mng.aggiornamento_record(record)
         End If

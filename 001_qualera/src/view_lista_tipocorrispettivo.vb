@@ -31,9 +31,9 @@ Public Class view_lista_tipocorrispettivo
             ' The new id is written back to the hidden column, so saving this row again updates it
             ' instead of inserting a second copy.
             tab.id_tipocorrispettivo = mng.contatore_record
-            dtgrid.Item(0, dtgrid.CurrentCell.RowIndex).Value = tab.id_tipocorrispettivo
-
-            mng.inserimento_record(tab)
+            If mng.inserimento_record(tab) Then
+                dtgrid.Item(0, dtgrid.CurrentCell.RowIndex).Value = tab.id_tipocorrispettivo
+            End If
         Else
             mng.aggiornamento_record(tab)
         End If

@@ -53,8 +53,9 @@ Public Class view_lista_tp_pedane
         ' the grid, so a second save updates instead of inserting.
         If tab_ped.id = 0 Then
             tab_ped.id = mng.contatore_record1
-            dtgrid.Item(0, dtgrid.CurrentCell.RowIndex).Value = tab_ped.id
-            mng.inserimento_record(tab_ped)
+            If mng.inserimento_record(tab_ped) Then
+                dtgrid.Item(0, dtgrid.CurrentCell.RowIndex).Value = tab_ped.id
+            End If
         Else
             mng.aggiornamento_record(tab_ped)
         End If

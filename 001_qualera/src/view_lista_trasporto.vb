@@ -18,8 +18,9 @@ Public Class view_lista_trasporto
             tabella.descrizione_trasporto = dtgrid.Item(1, dtgrid.CurrentCell.RowIndex).Value
             If tabella.id_trasporto = 0 Then
                 tabella.id_trasporto = mng.contatore_record()
-                dtgrid.Item(0, dtgrid.CurrentCell.RowIndex).Value = tabella.id_trasporto
-                mng.inserimento_record(tabella)
+                If mng.inserimento_record(tabella) Then
+                    dtgrid.Item(0, dtgrid.CurrentCell.RowIndex).Value = tabella.id_trasporto
+                End If
             Else
                 mng.aggiornamento_record(tabella)
             End If
@@ -108,8 +109,9 @@ Public Class view_lista_trasporto
                 tabella.id_trasporto = mng.contatore_record()
                 ' The new id is written back to the grid, so saving the same row again updates it
                 ' instead of inserting a second record.
-                dtgrid.Item(0, dtgrid.CurrentCell.RowIndex).Value = tabella.id_trasporto
-                mng.inserimento_record(tabella)
+                If mng.inserimento_record(tabella) Then
+                    dtgrid.Item(0, dtgrid.CurrentCell.RowIndex).Value = tabella.id_trasporto
+                End If
             Else
                 mng.aggiornamento_record(tabella)
             End If

@@ -37,10 +37,10 @@ Public Class view_lista_um
             um.id_um = mng.contatore_record
             ' Writing the new id back into the row means a second save of the same row updates it
             ' instead of inserting it again.
-            dtgrid(0, dtgrid.CurrentCell.RowIndex).Value = um.id_um
-
             'inserisco la riga su mysql
-            mng.inserimento_record(um)
+            If mng.inserimento_record(um) Then
+                dtgrid(0, dtgrid.CurrentCell.RowIndex).Value = um.id_um
+            End If
 
         Else
 

@@ -24,12 +24,13 @@ Public Class view_targhe
         item.targa = CStr(dtgrid(2, dtgrid.CurrentCell.RowIndex).Value)
 
         ' An id of 0 marks a row added by Nuovo and never saved. The new id is written back to the
-        ' grid before inserting, so saving the same row again updates it instead of inserting it
+        ' grid once the insert succeeds, so saving the same row again updates it instead of inserting it
         ' twice.
         If item.id_targa = 0 Then
             item.id_targa = mng.contatore_record()
-            dtgrid(0, dtgrid.CurrentCell.RowIndex).Value = item.id_targa
-            mng.inserimento_record(item)
+            If mng.inserimento_record(item) Then
+                dtgrid(0, dtgrid.CurrentCell.RowIndex).Value = item.id_targa
+            End If
         Else
             mng.aggiornamento_record(item)
         End If

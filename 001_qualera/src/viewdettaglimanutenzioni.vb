@@ -33,8 +33,9 @@ Public Class viewdettaglimanutenzioni
         If record.idtipomanutenzione = 0 Then
             record.idtipomanutenzione = mng.contatore_record()
             ' The new id is written back to the grid, so saving the same row again updates it.
-            dtgrid.Item(0, dtgrid.CurrentCell.RowIndex).Value = record.idtipomanutenzione
-            mng.inserimento_record(record)
+            If mng.inserimento_record(record) Then
+                dtgrid.Item(0, dtgrid.CurrentCell.RowIndex).Value = record.idtipomanutenzione
+            End If
         Else
             mng.aggiornamento_record(record)
         End If
