@@ -355,8 +355,8 @@ Public Class view_sposta
             v_m = Nothing
         Catch ex As Exception
             cmbmagazzino.Text = ""
-            info_carico.id_magazzino = 0
-            info_scarico.id_magazzino = 0
+            info_carico.fk_magazzino = 0
+            info_scarico.fk_magazzino = 0
         End Try
     End Sub
     ''' <summary>
@@ -472,6 +472,7 @@ Public Class view_sposta
 
         txtreccarico.Text = ""
         txtdisp.Text = ""
+        txtnum.Text = ""
         scarica_recipiente()
 
 
@@ -512,6 +513,7 @@ Public Class view_sposta
                 .fk_articolo = vlr.dtgrid.Item(12, vlr.dtgrid.CurrentCell.RowIndex).Value
             End With
         End If
+        vlr.Dispose()
 
     End Sub
     ''' <summary>
@@ -588,6 +590,18 @@ Public Class view_sposta
                 End If
             End With
         End If
+        vlr.Dispose()
+    End Sub
+
+    ''' <summary>
+    ''' Returns the screen to a new transfer with the same reset sequence as after a successful save.
+    ''' </summary>
+    Private Sub ripristina_nuovo()
+        azzera_campi()
+        azzera_variabili()
+        suggerisci_contatore_anno()
+        carica_magazzino_predefinito()
+        nuovo = True
     End Sub
 
     ''' <summary>
@@ -922,15 +936,22 @@ Public Class view_sposta
 
                     dirol = Nothing
                 Else
-                    ' With no matching rule, this leaves without a message and without clearing
-                    ' the chosen load container. Only a Nothing result shows the incompatibility
-                    ' message.
+                    ' elenco_record gives Nothing, not an empty list, when no rule matches: see
+                    ' below.
                     Exit Sub
 
 
                 End If
 
             Else
+                ' With no matching rule, the chosen load container and the causal number are
+                ' cleared. The load article stays, for a new rule (ToolStripButton2).
+                info_carico.fk_recipiente = 0
+                info_carico.fkrecipiente_per_molitura = 0
+                txtreccarico.Text = ""
+                txtdisp.Text = ""
+                txtgiaccarico.Text = ""
+                txtnum.Text = ""
                 MsgBox("Attenzione operazione incompatibile", MsgBoxStyle.Critical, "DrateZo")
                 dirol = Nothing
                 Exit Sub
@@ -1029,7 +1050,7 @@ Public Class view_sposta
                 ' half.
                 If mag_paras.carico > 0 Then
                     MsgBox("Specificare il rigo di scarico", MsgBoxStyle.Exclamation, "DrateZo")
-
+                    ripristina_nuovo()
                     Exit Sub
                 End If
 
@@ -1052,11 +1073,19 @@ Public Class view_sposta
                     txtnote.Text = .annotazioni
                 End With
             End If
+            If IsNothing(mag_paras) Then
+                ripristina_nuovo()
+                Exit Sub
+            End If
             mag_paras_A = New tabella_movimenti_magazzino
             ' The load half is found through id_operazione_precedente in the same year.
             mag_paras_A.id_magazzino = mag_paras.id_operazione_precedente
             mag_paras_A.anno = mag_paras.anno
             mag_paras_A = conmag.dettagli_record(mag_paras_A)
+            If IsNothing(mag_paras_A) Then
+                ripristina_nuovo()
+                Exit Sub
+            End If
             info_carico = mag_paras_A
             mag_paras_B = info_carico
             With mag_paras_B
@@ -1157,7 +1186,7 @@ Public Class view_sposta
         End If
         ' F1 opens the warehouse list.
         If e.KeyCode = Keys.F1 Then
-            carica_magazzini()
+            btnaggmag_Click(sender, EventArgs.Empty)
         End If
     End Sub
 
@@ -1326,6 +1355,7 @@ Public Class view_sposta
 
                 Else
                     MsgBox("Attenzione non puoi modificare i dati da questa videata", MsgBoxStyle.Exclamation, "DrateZo")
+                    ripristina_nuovo()
                     Exit Sub
 
                 End If
@@ -1334,7 +1364,7 @@ Public Class view_sposta
                 If mag_paras.carico > 0 Then
 
                     MsgBox("Specificare il rigo di scarico", MsgBoxStyle.Exclamation, "DrateZo")
-
+                    ripristina_nuovo()
                     Exit Sub
                 End If
                 info_scarico = mag_paras
