@@ -150,8 +150,9 @@ Public Class view_taglie_colori
         ' as the list of sizes.
         a.scalarino = cmbscalarino.Text
         ' The last row is the grid's new-row placeholder, so it is skipped. If only that row
-        ' exists, the loop never runs and a.colore keeps the colours already stored on the record.
+        ' exists, the loop never runs and a.colore is saved empty.
         ' Colours are joined with "@", the same separator that Load and the split routines use.
+        a.colore = ""
         For i As Integer = 0 To dtgrid.RowCount - 2
             If i = 0 Then
                 a.colore = dtgrid.Item(0, i).Value
@@ -170,8 +171,8 @@ Public Class view_taglie_colori
         a = Nothing
     End Sub
 
-    Private Sub TabControl1_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles TabControl1.Click
-        ' Each click on a tab rebuilds the grid from the saved article and reloads its values from
+    Private Sub TabControl1_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles TabControl1.SelectedIndexChanged
+        ' Each change of tab rebuilds the grid from the saved article and reloads its values from
         ' the database. Barcodes that were typed but not saved are lost, and colour edits not yet
         ' saved on the first tab are not reflected.
         If TabControl1.SelectedIndex = 1 Then
@@ -425,6 +426,15 @@ Public Class view_taglie_colori
 
             Dim gestione_taglie_colori As New manager_tabella_taglie_colori(stringa_di_connesione)
             Dim conta_riscontri As Integer = gestione_taglie_colori.conta_barcode(dtgri1.Item(e.ColumnIndex, e.RowIndex).Value)
+            ' Records already stored for this article are not counted as matches.
+            Dim elenco_articolo As List(Of tabella_taglie_colori) = gestione_taglie_colori.elenco_record(idarticolo)
+            If Not IsNothing(elenco_articolo) Then
+                For Each registrato As tabella_taglie_colori In elenco_articolo
+                    If registrato.barcode = dtgri1.Item(e.ColumnIndex, e.RowIndex).Value Then
+                        conta_riscontri = conta_riscontri - 1
+                    End If
+                Next
+            End If
             gestione_taglie_colori = Nothing
             If conta_riscontri > 0 Then
                 MsgBox("Barcode già inserito", MsgBoxStyle.Critical, "DrateZo")
