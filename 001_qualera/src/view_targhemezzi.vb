@@ -157,6 +157,7 @@ Public Class view_targhemezzi
 
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
+            mng.chiudi_connessione()
             Me.Dispose()
             Exit Sub
         End Try
@@ -400,7 +401,7 @@ Public Class view_targhemezzi
                 txttarga.Focus()
             End If
 
-            f.Close()
+            f.Dispose()
             f = Nothing
 
         Catch ex As Exception
@@ -436,7 +437,7 @@ Public Class view_targhemezzi
             ' After OK, carica has already cleared info. After Cancel, this drops the empty info
             ' created above.
             distruggi_oggetto_info()
-            f.Close()
+            f.Dispose()
             f = Nothing
 
         Catch ex As Exception
