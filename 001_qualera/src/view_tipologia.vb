@@ -109,14 +109,13 @@ Public Class view_tipologia
                         Exit Sub
                     End If
                     ' Order matters here. inserisci_griglia reads info, so info is cleared only
-                    ' after the grid row is added. The commit runs last, after the on-screen
-                    ' updates.
-                    If mng.inserimento_record_tabella_tipologia(info) Then
+                    ' after the grid row is added. The commit runs first, before the on-screen
+                    ' updates, and a failed commit goes the way of a failed insert.
+                    If mng.inserimento_record_tabella_tipologia(info) AndAlso mng.conferma_transazione() Then
                         ProceduraOk()
                         inserisci_griglia()
                         azzera_campi()
                         distruggi_oggetto_info()
-                        mng.conferma_transazione()
                         mng.chiudi_connessione()
                     Else
                         mng.chiudi_connessione()
@@ -134,6 +133,7 @@ Public Class view_tipologia
             End If
 
         Catch ex As Exception
+            mng.chiudi_connessione()
             MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
             Dispose()
             Exit Sub
@@ -229,6 +229,7 @@ Public Class view_tipologia
                 End If
             End If
         Catch ex As Exception
+            mng.chiudi_connessione()
             MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
             Dispose()
             Exit Sub
