@@ -42,7 +42,7 @@ Partial Public Class view_uscita_merce
 
         If Not IsDate(txtora.Text) Then
             MsgBox("Specificare un ora corretta", vbExclamation, "DrateZo")
-            txtdtopz.Focus()
+            txtora.Focus()
             Exit Sub
         End If
 
@@ -228,7 +228,7 @@ Partial Public Class view_uscita_merce
                     .anno = info_magazzino.anno
                 End If
                 .fk_nomeclatore = info_magazzino.fk_nomeclatore
-                .fk_tipodocumento = info_magazzino_carico.fk_tipodocumento
+                .fk_tipodocumento = info_magazzino.fk_tipodocumento
                 .numero_operazione = txtnmanno.Text
                 .cod_operazione_causale = txtnum.Text
                 .data_operazione = CDate(txtdtopz.Text + " " + txtora.Text)
