@@ -261,6 +261,7 @@ Partial Public Class view_uscita_merce
     ''' </summary>
     Private Sub carica_configurazione_nomeclatore()
         Dim info_nomeclatore_magazzino As New tabella_nomeclatore_magazzino
+        info_nomeclatore_magazzino.id_nomeclatore = idnomcl
         Dim man_nomeclatore_magazzino As New manager_tabella_nomeclatore_magazzino(stringa_di_connesione)
         info_nomeclatore_magazzino = man_nomeclatore_magazzino.dettagli_record(info_nomeclatore_magazzino)
         man_nomeclatore_magazzino = Nothing
@@ -616,7 +617,7 @@ Partial Public Class view_uscita_merce
             End If
 
         Catch ex As Exception
-
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
         End Try
     End Sub
 
