@@ -782,7 +782,7 @@ Partial Class view_uscita_merce
         '
         'btncercatipodoc
         '
-        Me.btncercatipodoc.Image = My.Resources.Resources.if_ic_undo_48px_352187
+        Me.btncercatipodoc.Image = My.Resources.Resources.if_ic_undo_48px_3521871
         Me.btncercatipodoc.Location = New System.Drawing.Point(893, 2)
         Me.btncercatipodoc.Margin = New System.Windows.Forms.Padding(3, 2, 3, 2)
         Me.btncercatipodoc.Name = "btncercatipodoc"
