@@ -75,8 +75,9 @@ Public Class view_vista_riepilogo_fondi
     End Sub
 
     Private Sub btncercaprodotto_Click(sender As System.Object, e As System.EventArgs) Handles btncercaprodotto.Click
+        Dim lst As view_lista_prodotti_sian = Nothing
         Try
-            Dim lst As New view_lista_prodotti_sian
+            lst = New view_lista_prodotti_sian
             Dim info As New tabella_articoli
             Dim manager As New manager_tabella_articoli(stringa_di_connesione)
 
@@ -111,11 +112,13 @@ Public Class view_vista_riepilogo_fondi
                     RadioButton2.Checked = False
                     RadioButton3.Checked = True
                 End If
-                lst.Close()
+                lst.Dispose()
                 lst = Nothing
             End If
         Catch ex As Exception
-
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
+        Finally
+            If lst IsNot Nothing Then lst.Dispose()
         End Try
     End Sub
 
