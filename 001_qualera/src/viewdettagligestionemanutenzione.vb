@@ -98,9 +98,11 @@ Public Class viewdettagligestionemanutenzione
                 info.fkclientemanu = infocliente.id_anagrafica
                 txtcliente.Text = infocliente.denominazione
                 selezionacliente.Close()
+                selezionacliente.Dispose()
                 selezionacliente = Nothing
                 
             End If
+            If selezionacliente IsNot Nothing Then selezionacliente.Dispose()
         Catch ex As Exception
 
         End Try
@@ -124,10 +126,11 @@ Public Class viewdettagligestionemanutenzione
                 infocliente = manager_cliente.dettagli_record(infocliente)
                 info.fktecnicomanu = infocliente.id_anagrafica
                 txttecnico.Text = infocliente.denominazione
-                selezionacliente.Close()
+                selezionacliente.Dispose()
                 selezionacliente = Nothing
 
             End If
+            If selezionacliente IsNot Nothing Then selezionacliente.Dispose()
         Catch ex As Exception
 
         End Try
@@ -158,10 +161,11 @@ Public Class viewdettagligestionemanutenzione
                 infocliente = manager_cliente.dettagli_record(infocliente)
                 info.fkarticolomanu = infocliente.id_prodotto
                 txtarticolo.Text = infocliente.descrizione
-                selezionacliente.Close()
+                selezionacliente.Dispose()
                 selezionacliente = Nothing
 
             End If
+            If selezionacliente IsNot Nothing Then selezionacliente.Dispose()
         Catch ex As Exception
 
         End Try
@@ -187,10 +191,11 @@ Public Class viewdettagligestionemanutenzione
                 infocliente = manager_cliente.dettagli_record(infocliente)
                 info.fktipomanu = infocliente.idtipomanutenzione
                 txtmanutenzione.Text = infocliente.dstipomanutenzione
-                selezionacliente.Close()
+                selezionacliente.Dispose()
                 selezionacliente = Nothing
 
             End If
+            If selezionacliente IsNot Nothing Then selezionacliente.Dispose()
         Catch ex As Exception
 
         End Try
@@ -234,19 +239,21 @@ Public Class viewdettagligestionemanutenzione
         ' A new job takes its year from settings and its id from contatore_record just before the
         ' insert. After a successful insert the form is cleared. An update leaves the fields and
         ' nuovo unchanged, so later saves keep updating the same record.
+        Dim salvato As Boolean
         If nuovo Then
             info.anno = My.Settings.anno_esercizio_incorso
             info.idmanu = manager_manutenzione.contatore_record
-            If manager_manutenzione.inserimento_record(info) Then
+            salvato = manager_manutenzione.inserimento_record(info)
+            If salvato Then
                 azzeracampi()
             End If
         Else
-            manager_manutenzione.aggiornamento_record(info)
+            salvato = manager_manutenzione.aggiornamento_record(info)
         End If
         manager_manutenzione = Nothing
 
-        ' The unsaved flag is cleared whichever branch ran.
-        tastiera = False
+        ' The unsaved flag is cleared only when the save succeeded.
+        If salvato Then tastiera = False
     End Sub
 
     Private Sub btnnuovo_Click(sender As Object, e As EventArgs) Handles btnnuovo.Click
@@ -306,6 +313,7 @@ Public Class viewdettagligestionemanutenzione
 
 
         End If
+        selezionacliente.Dispose()
         infocliente = Nothing
         manager_cliente = Nothing
     End Sub
@@ -355,6 +363,7 @@ Public Class viewdettagligestionemanutenzione
             nuovo = True
 
         End If
+        selezionacliente.Dispose()
         infocliente = Nothing
         manager_cliente = Nothing
     End Sub
