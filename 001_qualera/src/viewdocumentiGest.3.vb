@@ -416,14 +416,17 @@ Partial Public Class viewdocumentiGest
             ' The five default lookups share one connection and must stay between the open and
             ' close calls.
             avvia_connesione_database()
+            Try
 
-            esegui_comando_dettagli_magazzino_predefinito()
-            esegui_comando_dettagli_causale_predefinito()
-            esegui_comando_dettagli_porto_predefinito()
-            esegui_comando_dettagli_trasporto_predefinito()
-            esegui_comando_dettagli_aspetto_predefinito()
+                esegui_comando_dettagli_magazzino_predefinito()
+                esegui_comando_dettagli_causale_predefinito()
+                esegui_comando_dettagli_porto_predefinito()
+                esegui_comando_dettagli_trasporto_predefinito()
+                esegui_comando_dettagli_aspetto_predefinito()
 
-            avvia_chiusura_connesione_database()
+            Finally
+                avvia_chiusura_connesione_database()
+            End Try
 
             imposta_data_operazione()
             imposta_data_documento()
