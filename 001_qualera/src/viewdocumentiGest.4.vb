@@ -196,8 +196,8 @@ Partial Public Class viewdocumentiGest
                             End If
                             ' A non-zero column 55 names another document this line comes from.
                             ' That document is linked to the current header with allega set. If
-                            ' the link fails, the method returns without disposing the form, and
-                            ' rows saved before this one stay saved.
+                            ' the link fails, the form is disposed and the caller closes the
+                            ' connection without committing, so no row of this save is kept.
                             If dtgridcorpo.Item(55, i).Value <> 0 Then
                                 Dim myrifdoc As New model_testata_documento
                                 myrifdoc.id_testata = dtgridcorpo.Item(55, i).Value
@@ -206,6 +206,8 @@ Partial Public Class viewdocumentiGest
                                 myrifdoc.annorifdoc = infoTestatadocumento.anno
                                 myrifdoc.allega = True
                                 If Not mng.aggiornamento_record_tabella_riferimentiDocumenti(myrifdoc) Then
+                                    Module1.ProceduraKO()
+                                    Me.Dispose()
                                     Exit Sub
                                 End If
                             End If
@@ -260,8 +262,8 @@ Partial Public Class viewdocumentiGest
 
             End If
         Catch ex As Exception
-            ' Any unexpected error shows its message and disposes the form. Rows already written
-            ' before the error stay written, and the counter is not confirmed.
+            ' Any unexpected error shows its message and disposes the form; the caller then closes
+            ' the connection without committing, so rows already written are not kept.
             MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
             Me.Dispose()
         End Try

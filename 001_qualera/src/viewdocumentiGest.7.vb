@@ -330,6 +330,10 @@ Partial Public Class viewdocumentiGest
                 esegui_comando_testata_documento()
             End If
             esegui_comando_righe_documento()
+            If Me.IsDisposed Then
+                mng.chiudi_connessione()
+                Exit Sub
+            End If
             ' A document saved without instalments gets the schedule of its payment type.
             If dtgridpag.Rows.Cast(Of DataGridViewRow)().All(Function(x) x.IsNewRow) Then crea_scadenziario_pagamento()
             esegui_comando_righe_pagamento()
