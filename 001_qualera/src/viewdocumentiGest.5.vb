@@ -35,12 +35,12 @@ Partial Public Class viewdocumentiGest
                 infoTestatadocumento.fk_agente = frmfiltro.info.fk_agente
                 infoTestatadocumento.posizione = frmfiltro.txtposizione.Text
                 ' These boxes are changed after solo_attive and solo_passive were copied, so the
-                ' change only reaches fatture_da_inviare_sdi below.
+                ' change does not reach those two filters.
                 If frmfiltro.chkdainviaresdi.Checked = True Then
                     frmfiltro.chkdocpassivi.Checked = False
                     frmfiltro.chkdocattivi.Checked = True
                 End If
-                infoTestatadocumento.fatture_da_inviare_sdi = frmfiltro.chkdocattivi.Checked
+                infoTestatadocumento.fatture_da_inviare_sdi = frmfiltro.chkdainviaresdi.Checked
                 pulisci_griglia_documenti()
                 carica_documenti()
             End If
@@ -348,6 +348,10 @@ Partial Public Class viewdocumentiGest
                         ' the header update run in one transaction and are committed together.
                         mng.inizia_transazione()
                         esegui_comando_elimina_rigo(dtgridcorpo.Item(0, dtgridcorpo.CurrentCell.RowIndex).Value)
+                        If Me.IsDisposed Then
+                            mng.chiudi_connessione()
+                            Exit Sub
+                        End If
                         ' The row leaves the grid before calcola_totale so the new totals no
                         ' longer include it.
                         dtgridcorpo.Rows.Remove(dtgridcorpo.CurrentRow)
