@@ -26,7 +26,6 @@ Public Class viewmenu
             modulo_anagrafica.Show()
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
-            Me.Dispose()
         End Try
     End Sub
     Private Sub carica_contatti()
@@ -44,7 +43,6 @@ Public Class viewmenu
             contatti.Show()
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
-            Me.Dispose()
         End Try
     End Sub
     Private Sub carica_fondi_soggetti()
@@ -62,7 +60,6 @@ Public Class viewmenu
             fondi_soggetti.Show()
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
-            Me.Dispose()
         End Try
     End Sub
     Private Sub carica_targhe_mezzi()
@@ -80,7 +77,6 @@ Public Class viewmenu
             targhemezzi.Show()
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
-            Me.Dispose()
         End Try
     End Sub
     Private Sub carica_indirizzi_aggiuntivi()
@@ -98,7 +94,6 @@ Public Class viewmenu
             altriindirizzi.Show()
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
-            Me.Dispose()
         End Try
 
     End Sub
@@ -117,7 +112,6 @@ Public Class viewmenu
             articoli.Show()
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
-            Me.Dispose()
         End Try
     End Sub
     Private Sub carica_imballi()
@@ -135,7 +129,6 @@ Public Class viewmenu
             imballi.Show()
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
-            Me.Dispose()
         End Try
     End Sub
     Private Sub carica_sottoimballi()
@@ -153,7 +146,6 @@ Public Class viewmenu
             sottoimballi.Show()
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
-            Me.Dispose()
         End Try
     End Sub
     Private Sub carica_recipienti()
@@ -171,7 +163,6 @@ Public Class viewmenu
             recipienti.Show()
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
-            Me.Dispose()
         End Try
     End Sub
     Private Sub carica_lotti()
@@ -189,7 +180,6 @@ Public Class viewmenu
             lotti.Show()
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
-            Me.Dispose()
         End Try
     End Sub
     Private Sub carica_tipodocumenti()
@@ -207,7 +197,6 @@ Public Class viewmenu
             tipodocumenti.Show()
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
-            Me.Dispose()
         End Try
     End Sub
     Private Sub carica_nomeclatore()
@@ -225,7 +214,6 @@ Public Class viewmenu
             nomeclatore.Show()
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
-            Me.Dispose()
         End Try
     End Sub
     Private Sub carica_opportunita()
@@ -243,7 +231,6 @@ Public Class viewmenu
             opportunita.Show()
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
-            Me.Dispose()
         End Try
     End Sub
     Private Sub carica_documenti()
@@ -261,7 +248,6 @@ Public Class viewmenu
             documenti.Show()
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
-            Me.Dispose()
         End Try
     End Sub
     Private Sub carica_fatture_passive_sdi()
@@ -283,7 +269,6 @@ Public Class viewmenu
             documentiFatpasSdi.Show()
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
-            Me.Dispose()
         End Try
     End Sub
     Private Sub gestione_fatture_passive_sdi()
@@ -303,7 +288,6 @@ Public Class viewmenu
             documentiFatpasSdi.Show()
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
-            Me.Dispose()
         End Try
     End Sub
     Private Sub carica_portaleFattureSdi()
@@ -324,7 +308,6 @@ Public Class viewmenu
             documentiFattureSdi.Show()
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
-            Me.Dispose()
         End Try
     End Sub
     Private Sub SoggettiToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SoggettiToolStripMenuItem.Click
@@ -417,8 +400,11 @@ Public Class viewmenu
             ' The connection is opened only for the single record read and is closed straight
             ' after.
             oManagedb.apri_connessione()
-            oModelAzienda = oManagedb.dettagli_record_tabella_azienda(oModelAzienda)
-            oManagedb.chiudi_connessione()
+            Try
+                oModelAzienda = oManagedb.dettagli_record_tabella_azienda(oModelAzienda)
+            Finally
+                oManagedb.chiudi_connessione()
+            End Try
 
             ' Both user and password must be non-empty. A Nothing value compares equal to "" in
             ' Visual Basic, so missing fields also go to the warning branch. And evaluates both
@@ -429,9 +415,6 @@ Public Class viewmenu
                 oManagerSDI.AutentificazioneTest(oModelAzienda.user_fattura_elettronica, oModelAzienda.password_fattura_elettronica)
             Else
                 MsgBox("Attenzione configurare user e password", MsgBoxStyle.Critical, "DrateZo")
-                ' The close is posted with BeginInvoke, so it runs after this click handler and
-                ' the menu have returned.
-                Me.BeginInvoke(New MethodInvoker(AddressOf Me.Close))
 
             End If
         Catch ex As Exception
