@@ -478,6 +478,7 @@ Public Class viewnomeclatore
             End If
 
             view.Close()
+            view.Dispose()
             view = Nothing
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
@@ -498,6 +499,7 @@ Public Class viewnomeclatore
             End If
 
             view.Close()
+            view.Dispose()
             view = Nothing
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
@@ -520,6 +522,7 @@ Public Class viewnomeclatore
             End If
 
             view.Close()
+            view.Dispose()
             view = Nothing
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
@@ -540,6 +543,7 @@ Public Class viewnomeclatore
             End If
 
             view.Close()
+            view.Dispose()
             view = Nothing
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
