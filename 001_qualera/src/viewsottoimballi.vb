@@ -397,6 +397,7 @@ Public Class viewsottoimballi
                 distruggi_oggetto_info()
             End If
             fimb.Close()
+            fimb.Dispose()
             fimb = Nothing
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
@@ -422,6 +423,7 @@ Public Class viewsottoimballi
                 ultimodsimballo = fimb.dtgrid.Item(1, fimb.dtgrid.CurrentCell.RowIndex).Value.ToString()
             End If
             fimb.Close()
+            fimb.Dispose()
             fimb = Nothing
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
