@@ -88,7 +88,7 @@ Public Class estrai_p7m
             esito = False
             nome_nuovo_file = ""
             estrai = esito
-            fileStream1.Close()
+            If fileStream1 IsNot Nothing Then fileStream1.Close()
             fileStream1 = Nothing
         End Try
 
@@ -113,9 +113,13 @@ Public Class estrai_p7m
         fullname1 = pt & "\" & nm
 
         fileStream = New FileStream(fullname1, FileMode.Open)
-        ' With no resolver, loading never fetches external DTDs or entities.
-        xmlDoc.XmlResolver = Nothing
-        xmlDoc.Load(fileStream) 'carico file XMl in memoria
+        Try
+            ' With no resolver, loading never fetches external DTDs or entities.
+            xmlDoc.XmlResolver = Nothing
+            xmlDoc.Load(fileStream) 'carico file XMl in memoria
+        Finally
+            fileStream.Close()
+        End Try
 
         '******butto dentro un unico file xml*****
         objList1 = xmlDoc.GetElementsByTagName("FatturaElettronicaHeader")
@@ -195,8 +199,12 @@ Public Class estrai_p7m
         fullname1 = pt & "\" & nm
 
         fileStream = New FileStream(fullname1, FileMode.Open)
-        xmlDoc.XmlResolver = Nothing
-        xmlDoc.Load(fileStream) 'carico file XMl in memoria
+        Try
+            xmlDoc.XmlResolver = Nothing
+            xmlDoc.Load(fileStream) 'carico file XMl in memoria
+        Finally
+            fileStream.Close()
+        End Try
 
         '******butto dentro un unico file xml*****
         objList1 = xmlDoc.GetElementsByTagName("FatturaElettronicaHeader")
@@ -267,8 +275,12 @@ Public Class estrai_p7m
         fullname1 = pt & "\" & nm
 
         fileStream = New FileStream(fullname1, FileMode.Open)
-        xmlDoc.XmlResolver = Nothing
-        xmlDoc.Load(fileStream) 'carico file XMl in memoria
+        Try
+            xmlDoc.XmlResolver = Nothing
+            xmlDoc.Load(fileStream) 'carico file XMl in memoria
+        Finally
+            fileStream.Close()
+        End Try
 
         x = xmlDoc.DocumentElement
         ' The leading * matches any child of the root, which is FatturaElettronicaHeader in a
@@ -282,9 +294,10 @@ Public Class estrai_p7m
         tabella_anag1.partita_iva = partita_iva_str
 
         tabella_anag2.id_anagrafica = 0
+        tabella_anag2.partita_iva = partita_iva_str
         Dim manager1 As New manager_tabella_anagrafica(stringa_di_connesione)
-        tabella_anag2 = manager1.dettagli_record(tabella_anag2)
-        ' When dettagli_record returns a record, nothing is inserted; in both branches the XML
+        If manager1.partita_iva_trovata(tabella_anag2) = False Then tabella_anag2 = Nothing
+        ' When the VAT number is already stored, nothing is inserted; in both branches the XML
         ' file is deleted afterwards.
         If IsNothing(tabella_anag2) = False Then
             tabella_anag2 = Nothing
@@ -595,6 +608,7 @@ Public Class estrai_p7m
             If File.Exists(pt & "\" & nm) = True Then File.Delete(pt & "\" & nm)
 
         Catch ex As Exception
+            If fileStream IsNot Nothing Then fileStream.Close()
             MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
         End Try
 
