@@ -248,6 +248,7 @@ Public Class manager_tabella_indirizzi_aggiuntivi
     ''' </summary>
     Public Function crea_tabella() As Boolean
         Dim creazione As Boolean = False
+        Dim connessione As New System.Data.OleDb.OleDbConnection
         Try
             query = "CREATE TABLE indirizzi_aggiuntivi (id_indirizzoaggiuntivo INTEGER " &
            "PRIMARY KEY,fk_anagrafica INTEGER,denominazione VARCHAR(250)," &
@@ -257,7 +258,6 @@ Public Class manager_tabella_indirizzi_aggiuntivi
 
 
             Dim comando As System.Data.OleDb.OleDbCommand
-            Dim connessione As New System.Data.OleDb.OleDbConnection
 
             connessione.ConnectionString = Me.stringa_di_connesione
 
@@ -271,6 +271,7 @@ Public Class manager_tabella_indirizzi_aggiuntivi
 
             creazione = True
         Catch ex As Exception
+            If connessione IsNot Nothing Then connessione.Dispose()
             creazione = False
         End Try
         Return creazione
@@ -299,10 +300,10 @@ Public Class manager_tabella_indirizzi_aggiuntivi
         End If
 
         Dim transazione As System.Data.OleDb.OleDbTransaction = Nothing
+        Dim connessione As New System.Data.OleDb.OleDbConnection
 
         Try
             Dim comando As System.Data.OleDb.OleDbCommand
-            Dim connessione As New System.Data.OleDb.OleDbConnection
 
             connessione.ConnectionString = Me.stringa_di_connesione
 
@@ -376,6 +377,7 @@ Public Class manager_tabella_indirizzi_aggiuntivi
             ' The transaction is Nothing when the failure happened before BeginTransaction, for
             ' example on Open, so there is nothing to roll back.
             If transazione IsNot Nothing Then transazione.Rollback()
+            If connessione IsNot Nothing Then connessione.Dispose()
             inserimento = False
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Inserimento record")
         End Try
@@ -395,10 +397,10 @@ Public Class manager_tabella_indirizzi_aggiuntivi
         End If
 
         Dim transazione As System.Data.OleDb.OleDbTransaction = Nothing
+        Dim connessione As New System.Data.OleDb.OleDbConnection
 
         Try
             Dim comando As System.Data.OleDb.OleDbCommand
-            Dim connessione As New System.Data.OleDb.OleDbConnection
 
             connessione.ConnectionString = Me.stringa_di_connesione
 
@@ -452,6 +454,7 @@ Public Class manager_tabella_indirizzi_aggiuntivi
             conferma_aggiornamento()
         Catch ex As Exception
             If transazione IsNot Nothing Then transazione.Rollback()
+            If connessione IsNot Nothing Then connessione.Dispose()
             aggiornamento = False
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Aggiornamento record")
         End Try
@@ -473,10 +476,10 @@ Public Class manager_tabella_indirizzi_aggiuntivi
         End If
 
         Dim transazione As System.Data.OleDb.OleDbTransaction = Nothing
+        Dim connessione As New System.Data.OleDb.OleDbConnection
 
         Try
             Dim comando As System.Data.OleDb.OleDbCommand
-            Dim connessione As New System.Data.OleDb.OleDbConnection
 
             connessione.ConnectionString = Me.stringa_di_connesione
 
@@ -506,6 +509,7 @@ Public Class manager_tabella_indirizzi_aggiuntivi
             eliminazione = True
         Catch ex As Exception
             If transazione IsNot Nothing Then transazione.Rollback()
+            If connessione IsNot Nothing Then connessione.Dispose()
             eliminazione = False
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Elimina record")
         End Try
@@ -519,6 +523,8 @@ Public Class manager_tabella_indirizzi_aggiuntivi
     Public Function elenco_record(obj As tabella_indirizzi_aggiuntivi) As List(Of tabella_indirizzi_aggiuntivi)
 
         Dim elenco As List(Of tabella_indirizzi_aggiuntivi) = Nothing
+        Dim connessione As New System.Data.OleDb.OleDbConnection
+        Dim reader As System.Data.OleDb.OleDbDataReader = Nothing
 
         Try
             ' The INNER JOIN leaves out any address whose fk_tipoindirizzo has no matching row in
@@ -529,7 +535,6 @@ Public Class manager_tabella_indirizzi_aggiuntivi
                 " INNER JOIN tipo_indirizzo ON indirizzi_aggiuntivi.fk_tipoindirizzo=tipo_indirizzo.id_tipoindirizzo" & _
                 " WHERE fk_anagrafica=@fk_anagrafica"
 
-            Dim connessione As New System.Data.OleDb.OleDbConnection
             connessione.ConnectionString = Me.stringa_di_connesione
             connessione.Open()
             Dim comando As New System.Data.OleDb.OleDbCommand
@@ -539,7 +544,7 @@ Public Class manager_tabella_indirizzi_aggiuntivi
             comando.Connection = connessione
             comando.CommandText = Me.query
 
-            Dim reader As System.Data.OleDb.OleDbDataReader = comando.ExecuteReader
+            reader = comando.ExecuteReader
 
             ' The list is created only when there are rows. This is why an empty result comes back
             ' as Nothing.
@@ -592,6 +597,8 @@ Public Class manager_tabella_indirizzi_aggiuntivi
             connessione = Nothing
 
         Catch ex As Exception
+            If reader IsNot Nothing Then reader.Close()
+            If connessione IsNot Nothing Then connessione.Dispose()
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Errore elenco record")
             elenco = Nothing
         End Try
@@ -604,6 +611,8 @@ Public Class manager_tabella_indirizzi_aggiuntivi
     Public Function dettagli_record(obj As tabella_indirizzi_aggiuntivi) As tabella_indirizzi_aggiuntivi
 
         Dim dettaglio As tabella_indirizzi_aggiuntivi = Nothing
+        Dim connessione As New System.Data.OleDb.OleDbConnection
+        Dim reader As System.Data.OleDb.OleDbDataReader = Nothing
 
         Try
             Me.query = "SELECT id_indirizzoaggiuntivo,fk_anagrafica,denominazione,indirizzo,cap,citta,prov,referente,telefono," & _
@@ -612,7 +621,6 @@ Public Class manager_tabella_indirizzi_aggiuntivi
                 " INNER JOIN tipo_indirizzo ON indirizzi_aggiuntivi.fk_tipoindirizzo=tipo_indirizzo.id_tipoindirizzo" & _
                 " WHERE id_indirizzoaggiuntivo=@id_indirizzoaggiuntivo"
 
-            Dim connessione As New System.Data.OleDb.OleDbConnection
             connessione.ConnectionString = Me.stringa_di_connesione
             connessione.Open()
             Dim comando As New System.Data.OleDb.OleDbCommand
@@ -622,7 +630,7 @@ Public Class manager_tabella_indirizzi_aggiuntivi
             comando.Connection = connessione
             comando.CommandText = Me.query
 
-            Dim reader As System.Data.OleDb.OleDbDataReader = comando.ExecuteReader
+            reader = comando.ExecuteReader
 
             ' Only the first row is read. The id is the primary key, so at most one row can match.
             If reader.HasRows Then
@@ -662,6 +670,8 @@ Public Class manager_tabella_indirizzi_aggiuntivi
             connessione = Nothing
 
         Catch ex As Exception
+            If reader IsNot Nothing Then reader.Close()
+            If connessione IsNot Nothing Then connessione.Dispose()
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Errore dettagli record")
             dettaglio = Nothing
         End Try
@@ -674,6 +684,8 @@ Public Class manager_tabella_indirizzi_aggiuntivi
     Public Function record_predefinito(obj As tabella_indirizzi_aggiuntivi) As tabella_indirizzi_aggiuntivi
 
         Dim dettaglio As tabella_indirizzi_aggiuntivi = Nothing
+        Dim connessione As New System.Data.OleDb.OleDbConnection
+        Dim reader As System.Data.OleDb.OleDbDataReader = Nothing
 
         Try
             ' Nothing here limits a contact to one default address, and the query has no ORDER BY.
@@ -683,7 +695,6 @@ Public Class manager_tabella_indirizzi_aggiuntivi
                 " INNER JOIN tipo_indirizzo ON indirizzi_aggiuntivi.fk_tipoindirizzo=tipo_indirizzo.id_tipoindirizzo" & _
                 " WHERE fk_anagrafica=@fk_anagrafica AND predind=true"
 
-            Dim connessione As New System.Data.OleDb.OleDbConnection
             connessione.ConnectionString = Me.stringa_di_connesione
             connessione.Open()
             Dim comando As New System.Data.OleDb.OleDbCommand
@@ -693,7 +704,7 @@ Public Class manager_tabella_indirizzi_aggiuntivi
             comando.Connection = connessione
             comando.CommandText = Me.query
 
-            Dim reader As System.Data.OleDb.OleDbDataReader = comando.ExecuteReader
+            reader = comando.ExecuteReader
 
             If reader.HasRows Then
 
@@ -734,6 +745,8 @@ Public Class manager_tabella_indirizzi_aggiuntivi
             connessione = Nothing
 
         Catch ex As Exception
+            If reader IsNot Nothing Then reader.Close()
+            If connessione IsNot Nothing Then connessione.Dispose()
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Errore dettagli record")
             dettaglio = Nothing
         End Try
@@ -749,10 +762,11 @@ Public Class manager_tabella_indirizzi_aggiuntivi
 
         Dim transazione As System.Data.OleDb.OleDbTransaction = Nothing
 
+        Dim connessione As New System.Data.OleDb.OleDbConnection
+        Dim reader As System.Data.OleDb.OleDbDataReader = Nothing
         Try
             ' Set before anything else so that every path that fails returns -1.
             contatore = -1
-            Dim connessione As New System.Data.OleDb.OleDbConnection
 
             connessione.ConnectionString = Me.stringa_di_connesione
 
@@ -771,7 +785,7 @@ Public Class manager_tabella_indirizzi_aggiuntivi
             comando.CommandText = Me.query
             comando.Transaction = transazione
 
-            Dim reader As System.Data.OleDb.OleDbDataReader = comando.ExecuteReader()
+            reader = comando.ExecuteReader()
 
             Dim numeroindice As Integer = 0
             ' The return value of Read is not tested. If the row is missing, reading the item
@@ -807,6 +821,7 @@ Public Class manager_tabella_indirizzi_aggiuntivi
             connessione = Nothing
             contatore = numeroindice
         Catch ex As Exception
+            If reader IsNot Nothing Then reader.Close()
             ' A failure before BeginTransaction leaves transazione at Nothing, so it is tested
             ' first.
             If transazione IsNot Nothing Then
@@ -814,6 +829,7 @@ Public Class manager_tabella_indirizzi_aggiuntivi
                 transazione.Dispose()
             End If
             transazione = Nothing
+            If connessione IsNot Nothing Then connessione.Dispose()
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Contatore record")
             contatore = -1
         End Try
