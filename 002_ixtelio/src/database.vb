@@ -45,6 +45,7 @@ Public Class manager_tabella_porto
     ''' </summary>
     Public Function crea_tabella() As Boolean
         Dim flag As Boolean = False
+        Dim cn As New OleDbConnection
         Try
             'Definisco la query di creazione tabella
             query = "CREATE TABLE porto " & _
@@ -53,7 +54,6 @@ Public Class manager_tabella_porto
             "ppred YESNO)"
 
             Dim cmd As OleDbCommand
-            Dim cn As New OleDbConnection
             'Apro la connessione
             cn.ConnectionString = stringa_di_connesione
             cn.Open()
@@ -67,6 +67,7 @@ Public Class manager_tabella_porto
             cn = Nothing
             flag = True
         Catch ex As Exception
+            If cn IsNot Nothing Then cn.Dispose()
             flag = False
         End Try
         Return flag
@@ -81,11 +82,11 @@ Public Class manager_tabella_porto
         End If
 
         Dim txn As OleDbTransaction = Nothing
+        Dim cmd As OleDbCommand = Nothing
+        Dim cn As New OleDbConnection
         Try
             'Dichiarazione variabili
-            Dim cmd As OleDbCommand
 
-            Dim cn As New OleDbConnection
             'Apertura connessione e transazione
             cn.ConnectionString = stringa_di_connesione
             cn.Open()
@@ -127,7 +128,9 @@ Public Class manager_tabella_porto
         Catch ex As Exception
             ' A duplicate id_porto violates the primary key, so it ends here with a rollback, a
             ' message and a False result.
-            txn.Rollback()
+            If txn IsNot Nothing Then txn.Rollback()
+            If cmd IsNot Nothing Then cmd.Dispose()
+            If cn IsNot Nothing Then cn.Dispose()
             flag = False
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Inserimento record")
         End Try
@@ -143,10 +146,10 @@ Public Class manager_tabella_porto
             Return flag
         End If
         Dim txn As OleDbTransaction = Nothing
+        Dim cmd As OleDbCommand = Nothing
+        Dim cn As New OleDbConnection
         Try
-            Dim cmd As OleDbCommand
 
-            Dim cn As New OleDbConnection
             cn.ConnectionString = stringa_di_connesione
             cn.Open()
             txn = cn.BeginTransaction
@@ -186,7 +189,9 @@ Public Class manager_tabella_porto
             flag = True
             conferma_aggiornamento()
         Catch ex As Exception
-            txn.Rollback()
+            If txn IsNot Nothing Then txn.Rollback()
+            If cmd IsNot Nothing Then cmd.Dispose()
+            If cn IsNot Nothing Then cn.Dispose()
             flag = False
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Aggiornamento record")
         End Try
@@ -201,10 +206,10 @@ Public Class manager_tabella_porto
             Return flag
         End If
         Dim txn As OleDbTransaction = Nothing
+        Dim cmd As OleDbCommand = Nothing
+        Dim cn As New OleDbConnection
         Try
-            Dim cmd As OleDbCommand
 
-            Dim cn As New OleDbConnection
             cn.ConnectionString = stringa_di_connesione
             cn.Open()
             txn = cn.BeginTransaction
@@ -234,7 +239,9 @@ Public Class manager_tabella_porto
             ' As with the update, deleting an id that does not exist still counts as success.
             flag = True
         Catch ex As Exception
-            txn.Rollback()
+            If txn IsNot Nothing Then txn.Rollback()
+            If cmd IsNot Nothing Then cmd.Dispose()
+            If cn IsNot Nothing Then cn.Dispose()
             flag = False
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Elimina record")
         End Try
@@ -381,10 +388,11 @@ Public Class manager_tabella_porto
     Public Function contatore_record() As Integer
         Dim ris As Integer
         Dim txn As OleDbTransaction = Nothing
+        Dim cn As New OleDbConnection
+        Dim dr As OleDbDataReader = Nothing
         Try
             ris = -1
             Dim cmd, cmdiq As OleDbCommand
-            Dim cn As New OleDbConnection
             cn.ConnectionString = stringa_di_connesione
             cn.Open()
             ' The read and the write-back share one transaction, so the increment is committed
@@ -395,7 +403,7 @@ Public Class manager_tabella_porto
             cmd.Connection = cn
             cmd.CommandText = query
             cmd.Transaction = txn
-            Dim dr As OleDbDataReader = cmd.ExecuteReader
+            dr = cmd.ExecuteReader
             Dim contatore As Integer = 0
             ' If the row is missing, Read returns False and the field access below throws. The
             ' catch then turns this into -1.
@@ -426,9 +434,13 @@ Public Class manager_tabella_porto
             cn = Nothing
             ris = contatore
         Catch ex As Exception
-            txn.Rollback()
-            txn.Dispose()
-            txn = Nothing
+            If dr IsNot Nothing Then dr.Close()
+            If txn IsNot Nothing Then
+                txn.Rollback()
+                txn.Dispose()
+                txn = Nothing
+            End If
+            If cn IsNot Nothing Then cn.Dispose()
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Contatore record")
             Return -1
         End Try
@@ -528,6 +540,7 @@ Public Class manager_tabella_riepilogo_iva_documenti
     ''' </summary>
     Public Function crea_tabella() As Boolean
         Dim flag As Boolean = False
+        Dim cn As New OleDbConnection
         Try
             query = "CREATE TABLE riepilogo_iva_documenti " & _
             "(fk_testata INTEGER ," & _
@@ -539,7 +552,6 @@ Public Class manager_tabella_riepilogo_iva_documenti
             "totale_imposta DOUBLE," & _
             "anno INTEGER)"
             Dim cmd As OleDbCommand
-            Dim cn As New OleDbConnection
             cn.ConnectionString = stringa_di_connesione
             cn.Open()
             cmd = New OleDbCommand(query, cn)
@@ -549,6 +561,7 @@ Public Class manager_tabella_riepilogo_iva_documenti
             cn = Nothing
             flag = True
         Catch ex As Exception
+            If cn IsNot Nothing Then cn.Dispose()
             flag = False
         End Try
         Return flag
