@@ -31,10 +31,6 @@ Public Module function_dll
 
         ' Return codes: 1 means too long, -1 empty, 0 valid, otherwise the character code of the
         ' expected check digit.
-        If sz_Codice.Length > 11 Then
-            CheckPartitaIva = 1
-            Exit Function
-        End If
         If (sz_Codice = "") Then
             CheckPartitaIva = -1
             Exit Function
@@ -44,6 +40,10 @@ Public Module function_dll
             sz_Codice = Mid(Trim(sz_Codice), 3, Len(sz_Codice))
         ElseIf Not IsNumeric(Mid(Trim(sz_Codice), 1, 3)) Then
             sz_Codice = Mid(Trim(sz_Codice), 4, Len(sz_Codice))
+        End If
+        If sz_Codice.Length > 11 Then
+            CheckPartitaIva = 1
+            Exit Function
         End If
         i_S = 0
         i_I = 1

@@ -52,7 +52,9 @@ Public Class manager_tabella_azienda
     Public Function controllo_partita_iva(ByVal partita_iva As String) As Boolean
         Dim result As Boolean
         If partita_iva <> "" Then
-            Dim valutazione_piva As Integer = function_dll.CheckPartitaIva(partita_iva)
+            ' The activation form checks the number of its key here: one longer than 11 characters
+            ' is refused, prefix or not, as CheckPartitaIva did before it read the country prefix.
+            Dim valutazione_piva As Integer = If(partita_iva.Length > 11, 1, function_dll.CheckPartitaIva(partita_iva))
             ' Any result above zero is taken as invalid. Zero and negative results both pass.
             If valutazione_piva > 0 Then
                 ' Shows a modal message box, so this check must run where the UI can display it.
