@@ -16,6 +16,7 @@ Public Class manager_causali_pagamento
     ''' </summary>
     Public Function crea_tabella() As Boolean
         Dim funzione_riuscita As Boolean = False
+        Dim oleDBconnessione As OleDbConnection = Nothing
         Try
             ' segno holds one character. elenco_record only filters on "+" and "-".
             query = "CREATE TABLE causali_pagamento " & _
@@ -24,7 +25,7 @@ Public Class manager_causali_pagamento
           "segno VARCHAR(1)," & _
               "assegno YESNO," & _
               "codcaus VARCHAR(50))" 'creo la query che crea la tabella
-            Dim oleDBconnessione As New OleDbConnection
+            oleDBconnessione = New OleDbConnection
             Dim sqlComand As OleDbCommand
             oleDBconnessione.ConnectionString = stringa_di_connesione
             oleDBconnessione.Open()
@@ -38,6 +39,8 @@ Public Class manager_causali_pagamento
             ' A failure is also reported in a message box.
             funzione_riuscita = False
             MsgBox(ex.Message)
+        Finally
+            If oleDBconnessione IsNot Nothing Then oleDBconnessione.Dispose()
         End Try
         Return funzione_riuscita
     End Function
@@ -48,8 +51,9 @@ Public Class manager_causali_pagamento
     Public Function inserimento_record(ByVal obj As tabella_causali_pagamenti) As Boolean
         Dim funzione_riuscita As Boolean = False
         Dim sqlTrans As OleDbTransaction = Nothing
+        Dim oleDbconnessione As OleDbConnection = Nothing
         Try
-            Dim oleDbconnessione As New OleDbConnection
+            oleDbconnessione = New OleDbConnection
             oleDbconnessione.ConnectionString = stringa_di_connesione
             oleDbconnessione.Open()
             sqlTrans = oleDbconnessione.BeginTransaction()
@@ -80,9 +84,11 @@ Public Class manager_causali_pagamento
             ' The confirmation message appears only after a successful commit.
             conferma_inserimento()
         Catch ex As Exception
-            sqlTrans.Rollback()
+            If sqlTrans IsNot Nothing Then sqlTrans.Rollback()
             funzione_riuscita = False
             MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
+        Finally
+            If oleDbconnessione IsNot Nothing Then oleDbconnessione.Dispose()
         End Try
         Return funzione_riuscita
     End Function
@@ -93,8 +99,9 @@ Public Class manager_causali_pagamento
     Public Function aggiornamento_record(ByVal obj As tabella_causali_pagamenti) As Boolean
         Dim funzione_riuscita As Boolean = False
         Dim sqlTrans As OleDbTransaction = Nothing
+        Dim oleDbconnessione As OleDbConnection = Nothing
         Try
-            Dim oleDbconnessione As New OleDbConnection
+            oleDbconnessione = New OleDbConnection
             oleDbconnessione.ConnectionString = stringa_di_connesione
             oleDbconnessione.Open()
             sqlTrans = oleDbconnessione.BeginTransaction()
@@ -124,9 +131,11 @@ Public Class manager_causali_pagamento
             funzione_riuscita = True
             conferma_aggiornamento()
         Catch ex As Exception
-            sqlTrans.Rollback()
+            If sqlTrans IsNot Nothing Then sqlTrans.Rollback()
             funzione_riuscita = False
             MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
+        Finally
+            If oleDbconnessione IsNot Nothing Then oleDbconnessione.Dispose()
         End Try
         Return funzione_riuscita
     End Function
@@ -169,7 +178,7 @@ Public Class manager_causali_pagamento
             ' that id.
             funzione_riuscita = True
         Catch ex As Exception
-            sqlTrans.Rollback()
+            If sqlTrans IsNot Nothing Then sqlTrans.Rollback()
             funzione_riuscita = False
             MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
         End Try
@@ -234,9 +243,11 @@ Public Class manager_causali_pagamento
     ''' </summary>
     Public Function dettagli_record(ByVal obj As tabella_causali_pagamenti) As tabella_causali_pagamenti
         Dim record_trovato As tabella_causali_pagamenti = Nothing
+        Dim oleDbconnessione As OleDbConnection = Nothing
+        Dim tabella_record As OleDbDataReader = Nothing
         Try
             query = "SELECT idcausale,descrizione_causale,segno,assegno,codcaus FROM causali_pagamento WHERE idcausale=@idcausale"
-            Dim oleDbconnessione As New OleDbConnection
+            oleDbconnessione = New OleDbConnection
             oleDbconnessione.ConnectionString = stringa_di_connesione
             oleDbconnessione.Open()
             Dim sqlComand As New OleDbCommand
@@ -245,7 +256,7 @@ Public Class manager_causali_pagamento
             '------------------
             sqlComand.Connection = oleDbconnessione
             sqlComand.CommandText = query
-            Dim tabella_record As OleDbDataReader = sqlComand.ExecuteReader
+            tabella_record = sqlComand.ExecuteReader
             If tabella_record.HasRows Then
                 tabella_record.Read()
                 Dim rec As New tabella_causali_pagamenti
@@ -269,6 +280,9 @@ Public Class manager_causali_pagamento
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
             record_trovato = Nothing
+        Finally
+            If tabella_record IsNot Nothing Then tabella_record.Close()
+            If oleDbconnessione IsNot Nothing Then oleDbconnessione.Dispose()
         End Try
         Return record_trovato
     End Function
