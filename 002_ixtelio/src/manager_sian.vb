@@ -44,8 +44,8 @@ Public Class manager_sian
     ''' bank, agent and plafond-article tables. It returns Nothing when no row matches.
     ''' </summary>
     Public Function dettagli_anagrafica_sian(ByVal obj As tabella_anagrafica) As tabella_anagrafica
-        Dim cmd_sian As OleDbCommand
-        Dim my_reader As OleDbDataReader
+        Dim cmd_sian As OleDbCommand = Nothing
+        Dim my_reader As OleDbDataReader = Nothing
         Dim dettagli_anagrafica As tabella_anagrafica = Nothing
         Try
             ' Access SQL accepts several joins only when each earlier join is wrapped in
@@ -220,6 +220,8 @@ Public Class manager_sian
             cmd_sian = Nothing
 
         Catch ex As Exception
+            If my_reader IsNot Nothing Then my_reader.Close()
+            If cmd_sian IsNot Nothing Then cmd_sian.Dispose()
             ' The error is reported to the user in a modal box here and not rethrown. Callers see
             ' only the return value.
             MsgBox(ex.Message, MsgBoxStyle.Critical, titolo_libreria)
@@ -240,8 +242,8 @@ Public Class manager_sian
     Public Function dettagli_magazzino_sian(ByVal obj As tabella_movimenti_magazzino) As tabella_movimenti_magazzino
         Dim dettagli_movimento_magazzino As tabella_movimenti_magazzino = Nothing
         query = ""
-        Dim cmd_sian As OleDbCommand
-        Dim my_reader As OleDbDataReader
+        Dim cmd_sian As OleDbCommand = Nothing
+        Dim my_reader As OleDbDataReader = Nothing
         Try
             ' The same bracket rule applies here: 23 left joins and 22 opening brackets. Several
             ' tables are joined twice on the same key so that each alias supplies one column. mag1
@@ -302,7 +304,7 @@ Public Class manager_sian
                 my_reader.Read()
                 dettagli_movimento_magazzino = New tabella_movimenti_magazzino
                 With dettagli_movimento_magazzino
-                    .confezionamento = my_reader("confez")
+                    If Not IsDBNull(my_reader("confez")) Then .confezionamento = my_reader("confez")
                     ' idmag is the movement's own key, but it is still checked, so a non-numeric
                     ' value maps to 0 rather than stopping the mapping.
                     If IsNumeric(my_reader("idmag")) Then
@@ -705,6 +707,8 @@ Public Class manager_sian
             cmd_sian.Dispose()
             cmd_sian = Nothing
         Catch ex As Exception
+            If my_reader IsNot Nothing Then my_reader.Close()
+            If cmd_sian IsNot Nothing Then cmd_sian.Dispose()
             ' On error this returns Nothing, the same value as when no row matches, so callers
             ' cannot tell the two cases apart.
             MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")

@@ -58,7 +58,7 @@ Partial Public Class manager_tabella_movimenti_magazzino
                 drd.Read()
                 Dim rec As New tabella_movimenti_magazzino
                 With rec
-                    .confezionamento = drd("confez")
+                    If Not IsDBNull(drd("confez")) Then .confezionamento = drd("confez")
                     ' The IsNumeric guard turns NULL or non-numeric values into 0. Across this
                     ' record, 0 in a key, count or quantity means "not set".
                     If IsNumeric(drd("idmag")) Then .id_magazzino = drd("idmag") Else .id_magazzino = 0
