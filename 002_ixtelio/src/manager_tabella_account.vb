@@ -94,9 +94,9 @@ Public Class manager_tabella_account
             ris = False
         Else
             Dim trans As System.Data.OleDb.OleDbTransaction = Nothing
+            Dim conn As System.Data.OleDb.OleDbConnection = Nothing
             Try
 
-                Dim conn As System.Data.OleDb.OleDbConnection
                 conn = New System.Data.OleDb.OleDbConnection
                 conn.ConnectionString = stringa_di_connesione
                 conn.Open()
@@ -132,7 +132,8 @@ Public Class manager_tabella_account
                 conferma_inserimento()
 
             Catch ex As Exception
-                trans.Rollback()
+                If trans IsNot Nothing Then trans.Rollback()
+                If conn IsNot Nothing Then conn.Dispose()
                 ris = False
                 MsgBox(ex.Message, 16, "Inserimento record")
             End Try
@@ -148,9 +149,9 @@ Public Class manager_tabella_account
         Dim ris As Boolean
         ris = False
         Dim trans As System.Data.OleDb.OleDbTransaction = Nothing
+        Dim conn As System.Data.OleDb.OleDbConnection = Nothing
 
         Try
-            Dim conn As System.Data.OleDb.OleDbConnection
             conn = New System.Data.OleDb.OleDbConnection
             conn.ConnectionString = stringa_di_connesione
             conn.Open()
@@ -186,7 +187,8 @@ Public Class manager_tabella_account
         Catch ex As Exception
 
 
-            trans.Rollback()
+            If trans IsNot Nothing Then trans.Rollback()
+            If conn IsNot Nothing Then conn.Dispose()
 
 
 
@@ -215,8 +217,8 @@ Public Class manager_tabella_account
         End If
 
         Dim trans As System.Data.OleDb.OleDbTransaction = Nothing
+        Dim conn As System.Data.OleDb.OleDbConnection = Nothing
         Try
-            Dim conn As System.Data.OleDb.OleDbConnection
             conn = New System.Data.OleDb.OleDbConnection
             conn.ConnectionString = stringa_di_connesione
             conn.Open()
@@ -245,7 +247,8 @@ Public Class manager_tabella_account
             ris = True
 
         Catch ex As Exception
-            trans.Rollback()
+            If trans IsNot Nothing Then trans.Rollback()
+            If conn IsNot Nothing Then conn.Dispose()
 
             ris = False
             MsgBox(ex.Message, 16, "Elimina record")
@@ -262,10 +265,11 @@ Public Class manager_tabella_account
         ris = Nothing
 
 
+        Dim conn As System.Data.OleDb.OleDbConnection = Nothing
+        Dim dr As System.Data.OleDb.OleDbDataReader = Nothing
         Try
             query = "SELECT id,user1,password1,amministratore1 FROM account WHERE id>1"
 
-            Dim conn As System.Data.OleDb.OleDbConnection
             conn = New System.Data.OleDb.OleDbConnection
             conn.ConnectionString = stringa_di_connesione
             conn.Open()
@@ -273,7 +277,6 @@ Public Class manager_tabella_account
             cmd = New System.Data.OleDb.OleDbCommand
             cmd.Connection = conn
             cmd.CommandText = query
-            Dim dr As System.Data.OleDb.OleDbDataReader
             dr = cmd.ExecuteReader
 
 
@@ -307,6 +310,8 @@ Public Class manager_tabella_account
             conn = Nothing
 
         Catch ex As Exception
+            If dr IsNot Nothing Then dr.Close()
+            If conn IsNot Nothing Then conn.Dispose()
             MsgBox(ex.Message, 16, "DrateZo")
             ris = Nothing
         End Try
@@ -320,10 +325,11 @@ Public Class manager_tabella_account
         ris = Nothing
 
 
+        Dim conn As System.Data.OleDb.OleDbConnection = Nothing
+        Dim dr As System.Data.OleDb.OleDbDataReader = Nothing
         Try
             query = "SELECT id,user1,password1,amministratore1 FROM account  WHERE id=@id"
 
-            Dim conn As System.Data.OleDb.OleDbConnection
             conn = New System.Data.OleDb.OleDbConnection
             conn.ConnectionString = stringa_di_connesione
             conn.Open()
@@ -334,7 +340,6 @@ Public Class manager_tabella_account
 
             cmd.Connection = conn
             cmd.CommandText = query
-            Dim dr As System.Data.OleDb.OleDbDataReader
             dr = cmd.ExecuteReader
 
             If dr.HasRows Then
@@ -358,6 +363,8 @@ Public Class manager_tabella_account
             conn = Nothing
 
         Catch ex As Exception
+            If dr IsNot Nothing Then dr.Close()
+            If conn IsNot Nothing Then conn.Dispose()
             MsgBox(ex.Message, 16, "DrateZo")
             ris = Nothing
 
@@ -376,10 +383,11 @@ Public Class manager_tabella_account
         ris = Nothing
 
 
+        Dim conn As System.Data.OleDb.OleDbConnection = Nothing
+        Dim dr As System.Data.OleDb.OleDbDataReader = Nothing
         Try
             query = "SELECT id,user1,password1,amministratore1 FROM account  WHERE user1=@user1 AND password1=@password1"
 
-            Dim conn As System.Data.OleDb.OleDbConnection
             conn = New System.Data.OleDb.OleDbConnection
             conn.ConnectionString = stringa_di_connesione
             conn.Open()
@@ -390,7 +398,6 @@ Public Class manager_tabella_account
             aggiungi_parametro(cmd, "@password1", System.Data.OleDb.OleDbType.VarChar, obj.password)
             cmd.Connection = conn
             cmd.CommandText = query
-            Dim dr As System.Data.OleDb.OleDbDataReader
             dr = cmd.ExecuteReader
 
             If dr.HasRows Then
@@ -414,6 +421,8 @@ Public Class manager_tabella_account
             conn = Nothing
 
         Catch ex As Exception
+            If dr IsNot Nothing Then dr.Close()
+            If conn IsNot Nothing Then conn.Dispose()
 
             ris = Nothing
 
