@@ -341,11 +341,11 @@ Public Class manager_tabella_aliquoteiva
         End If
 
         Dim transaction As OleDbTransaction = Nothing
+        Dim connessione As OleDbConnection = Nothing
 
         Try
 
             'imposto i parametri per la connessione al database
-            Dim connessione As OleDbConnection
             Dim command As OleDbCommand
             connessione = New OleDbConnection()
             connessione.ConnectionString = stringa_di_connesione
@@ -403,6 +403,7 @@ Public Class manager_tabella_aliquoteiva
             ' Open or BeginTransaction can fail before the transaction exists, so Rollback is
             ' attempted only when one was created.
             If transaction IsNot Nothing Then transaction.Rollback()
+            If connessione IsNot Nothing Then connessione.Dispose()
             MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
             Return False
         End Try
@@ -427,10 +428,10 @@ Public Class manager_tabella_aliquoteiva
 
         'dichiaro ma non istanzio il manager del database
         Dim transaction As OleDbTransaction = Nothing
+        Dim connessione As OleDbConnection = Nothing
 
         Try
             'imposto i parametri per la connessione al database
-            Dim connessione As OleDbConnection
             Dim command As OleDbCommand
             connessione = New OleDbConnection()
             connessione.ConnectionString = stringa_di_connesione
@@ -482,6 +483,7 @@ Public Class manager_tabella_aliquoteiva
             ' Open or BeginTransaction can fail before the transaction exists, so Rollback is
             ' attempted only when one was created.
             If transaction IsNot Nothing Then transaction.Rollback()
+            If connessione IsNot Nothing Then connessione.Dispose()
             MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
             Return False
         End Try
@@ -507,10 +509,10 @@ Public Class manager_tabella_aliquoteiva
 
         'dichiaro ma non istanzio il manager del database
         Dim transaction As OleDbTransaction = Nothing
+        Dim connessione As OleDbConnection = Nothing
 
         Try
             'imposto i parametri per la connessione al database
-            Dim connessione As OleDbConnection
             Dim command As OleDbCommand
             connessione = New OleDbConnection()
             connessione.ConnectionString = stringa_di_connesione
@@ -544,6 +546,7 @@ Public Class manager_tabella_aliquoteiva
             ' Open or BeginTransaction can fail before the transaction exists, so Rollback is
             ' attempted only when one was created.
             If transaction IsNot Nothing Then transaction.Rollback()
+            If connessione IsNot Nothing Then connessione.Dispose()
             MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
             Return False
 
@@ -567,12 +570,14 @@ Public Class manager_tabella_aliquoteiva
         ' instead of a message box.
         connessione.Open()
 
+        Dim reader As OleDbDataReader = Nothing
+
         Try
             query = "SELECT id_iva,codice_iva,iva,descrizione_iva,pred,reparto FROM aliquote_iva WHERE nascondi=false"
             Dim command As OleDbCommand = New OleDbCommand()
             command.Connection = connessione
             command.CommandText = query
-            Dim reader As OleDbDataReader = command.ExecuteReader()
+            reader = command.ExecuteReader()
             If reader.HasRows = True Then
                 lista = New List(Of ixtelio.tabella_aliquote_iva)()
                 Do While reader.Read()
@@ -601,6 +606,8 @@ Public Class manager_tabella_aliquoteiva
         Catch ex As Exception
 
             MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
+            If reader IsNot Nothing Then reader.Close()
+            If connessione IsNot Nothing Then connessione.Close()
             Return Nothing
 
         End Try
@@ -672,10 +679,11 @@ Public Class manager_tabella_aliquoteiva
     ''' </summary>
     Public Function dettagli_record_per_valore(ByVal obj As ixtelio.tabella_aliquote_iva) As ixtelio.tabella_aliquote_iva
         Dim obj_to_return As ixtelio.tabella_aliquote_iva = Nothing
+        Dim connessione As OleDbConnection = Nothing
         Try
             query = "SELECT id_iva,codice_iva,iva,descrizione_iva,pred,reparto,dit FROM aliquote_iva " & _
                 " WHERE iva=@iva"
-            Dim connessione As OleDbConnection = New OleDbConnection()
+            connessione = New OleDbConnection()
             connessione.ConnectionString = stringa_di_connesione
             connessione.Open()
             Dim command As OleDbCommand = New OleDbCommand()
@@ -707,6 +715,7 @@ Public Class manager_tabella_aliquoteiva
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
             obj_to_return = Nothing
+            If connessione IsNot Nothing Then connessione.Close()
         End Try
 
         Return obj_to_return
@@ -719,10 +728,12 @@ Public Class manager_tabella_aliquoteiva
     ''' </summary>
     Public Function dettagli_record_per_codice_aliquota(ByVal obj As ixtelio.tabella_aliquote_iva) As ixtelio.tabella_aliquote_iva
         Dim obj_to_return As ixtelio.tabella_aliquote_iva = Nothing
+        Dim connessione As OleDbConnection = Nothing
+        Dim reader As OleDbDataReader = Nothing
         Try
             query = "SELECT id_iva,codice_iva,iva,descrizione_iva,pred,reparto,dit FROM aliquote_iva " & _
                 " WHERE codice_iva=@codice_iva"
-            Dim connessione As OleDbConnection = New OleDbConnection()
+            connessione = New OleDbConnection()
             connessione.ConnectionString = stringa_di_connesione
             connessione.Open()
             Dim command As OleDbCommand = New OleDbCommand()
@@ -732,7 +743,7 @@ Public Class manager_tabella_aliquoteiva
             command.Connection = connessione
             command.CommandText = query
 
-            Dim reader As OleDbDataReader = command.ExecuteReader()
+            reader = command.ExecuteReader()
             If reader.HasRows = True Then
                 reader.Read()
                 obj_to_return = New ixtelio.tabella_aliquote_iva()
@@ -756,6 +767,8 @@ Public Class manager_tabella_aliquoteiva
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
             obj_to_return = Nothing
+            If reader IsNot Nothing Then reader.Close()
+            If connessione IsNot Nothing Then connessione.Close()
         End Try
 
         Return obj_to_return
@@ -768,10 +781,11 @@ Public Class manager_tabella_aliquoteiva
     ''' </summary>
     Public Function dettagli_record_per_reparto(ByVal obj As ixtelio.tabella_aliquote_iva) As ixtelio.tabella_aliquote_iva
         Dim obj_to_return As ixtelio.tabella_aliquote_iva = Nothing
+        Dim connessione As OleDbConnection = Nothing
         Try
             query = "SELECT id_iva,codice_iva,iva,descrizione_iva,pred,reparto,dit FROM aliquote_iva " & _
                 " WHERE reparto=@reparto"
-            Dim connessione As OleDbConnection = New OleDbConnection()
+            connessione = New OleDbConnection()
             connessione.ConnectionString = stringa_di_connesione
             connessione.Open()
             Dim command As OleDbCommand = New OleDbCommand()
@@ -803,6 +817,7 @@ Public Class manager_tabella_aliquoteiva
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
             obj_to_return = Nothing
+            If connessione IsNot Nothing Then connessione.Close()
         End Try
 
         Return obj_to_return
@@ -816,10 +831,11 @@ Public Class manager_tabella_aliquoteiva
     ''' </summary>
     Public Function record_predefinito() As ixtelio.tabella_aliquote_iva
         Dim obj_to_return As ixtelio.tabella_aliquote_iva = Nothing
+        Dim connessione As OleDbConnection = Nothing
         Try
             query = "SELECT id_iva,codice_iva,iva,descrizione_iva,pred,reparto,dit FROM aliquote_iva " & _
                 " WHERE pred=@pred"
-            Dim connessione As OleDbConnection = New OleDbConnection()
+            connessione = New OleDbConnection()
             connessione.ConnectionString = stringa_di_connesione
             connessione.Open()
             Dim command As OleDbCommand = New OleDbCommand()
@@ -852,6 +868,7 @@ Public Class manager_tabella_aliquoteiva
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
             obj_to_return = Nothing
+            If connessione IsNot Nothing Then connessione.Close()
         End Try
 
         Return obj_to_return
@@ -870,6 +887,9 @@ Public Class manager_tabella_aliquoteiva
         'dichiaro ma non istanzio il manager del database
         Dim transaction As OleDbTransaction = Nothing
 
+        Dim connessione As OleDbConnection = Nothing
+        Dim reader As OleDbDataReader = Nothing
+
         Try
 
             ' Set before any work, so every path that fails before the end leaves -1 as the
@@ -877,7 +897,6 @@ Public Class manager_tabella_aliquoteiva
             valore_ritorno = -1
 
             'imposto i parametri per la connessione al database
-            Dim connessione As OleDbConnection
             Dim command As OleDbCommand
             connessione = New OleDbConnection()
             connessione.ConnectionString = stringa_di_connesione
@@ -893,7 +912,7 @@ Public Class manager_tabella_aliquoteiva
             command.Transaction = transaction
 
             'istanzio il data reader....
-            Dim reader As OleDbDataReader = command.ExecuteReader()
+            reader = command.ExecuteReader()
             Dim indice As Integer = 0
 
 
@@ -934,11 +953,13 @@ Public Class manager_tabella_aliquoteiva
 
         Catch ex As Exception
 
+            If reader IsNot Nothing Then reader.Close()
             If transaction IsNot Nothing Then
                 transaction.Rollback()
                 transaction.Dispose()
                 transaction = Nothing
             End If
+            If connessione IsNot Nothing Then connessione.Close()
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Contatore record")
             valore_ritorno = -1
 
