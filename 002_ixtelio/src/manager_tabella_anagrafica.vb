@@ -574,9 +574,10 @@ Public Class manager_tabella_anagrafica
         End If
         ' dichiaro
         Dim transazione_oledb As OleDb.OleDbTransaction = Nothing
+        Dim cn As OleDb.OleDbConnection = Nothing
         Try
 
-            Dim cn As New OleDb.OleDbConnection
+            cn = New OleDb.OleDbConnection
             cn.ConnectionString = stringa_di_connesione
             cn.Open()
             transazione_oledb = cn.BeginTransaction()
@@ -698,7 +699,11 @@ Public Class manager_tabella_anagrafica
             inserimento_record = True
 
         Catch ex As Exception
-            transazione_oledb.Rollback()
+            If transazione_oledb IsNot Nothing Then transazione_oledb.Rollback()
+            If cn IsNot Nothing Then
+                cn.Close()
+                cn.Dispose()
+            End If
             inserimento_record = False
             ' The caller only sees False. The error text is shown to the user here.
             MsgBox(ex.Message, MsgBoxStyle.Critical, titolo_libreria)
@@ -1275,13 +1280,13 @@ Public Class manager_tabella_anagrafica
             ' These flags restrict the result only when True. False means no restriction, not
             ' "must be false".
             If obj.autofattura = True Then
-                query += " AND autoft=true"
+                query += If(query.Contains(" WHERE "), " AND", " WHERE") & " autoft=true"
             End If
             If obj.emette_fattura = True Then
-                query += " AND ft=true"
+                query += If(query.Contains(" WHERE "), " AND", " WHERE") & " ft=true"
             End If
             If obj.ricevuta_fiscale = True Then
-                query += " AND ricv=true"
+                query += If(query.Contains(" WHERE "), " AND", " WHERE") & " ricv=true"
             End If
             ' The ordering is always added last, after every filter.
             query += " ORDER BY denominazione"
@@ -1325,8 +1330,7 @@ Public Class manager_tabella_anagrafica
                         .descrizione_banca = dr("ds_banc").ToString
                         .coordinate_bancarie = dr("coordinate_bancarie").ToString
                         'se e fornitore leggo i dati per la creazione dei pagamenti delle cambiali
-                        'se è trasportatore e fornitore
-                        .fornitore = dr("trasportatore")
+                        .trasportatore = dr("trasportatore")
                         .completa = dr("completa")
                         'valori plafon
                         If IsNumeric(dr("plafon")) Then
@@ -1610,7 +1614,7 @@ Public Class manager_tabella_anagrafica
                 query += " WHERE id_anagrafica=@id_anagrafica"
             End If
             If obj.partita_iva <> "" Then
-                query += " WHERE partita_iva=@partita_iva"
+                query += If(obj.id_anagrafica > 0, " AND", " WHERE") & " partita_iva=@partita_iva"
             End If
             Dim cn As New OleDb.OleDbConnection
             cn.ConnectionString = stringa_di_connesione
@@ -1773,7 +1777,7 @@ Public Class manager_tabella_anagrafica
             cn = Nothing
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, titolo_libreria)
-            dettagli_record.id_anagrafica = -1
+            If dettagli_record IsNot Nothing Then dettagli_record.id_anagrafica = -1
         End Try
 
     End Function
@@ -2013,6 +2017,8 @@ Public Class manager_tabella_anagrafica
     ''' is marked as both customer and supplier, and not as carrier.
     ''' </summary>
     Public Sub importa_soggetti_sian()
+        Dim fnum As Integer = 0
+        Dim cn As OleDb.OleDbConnection = Nothing
         Try
             Dim dlg As New OpenFileDialog
             Dim result As DialogResult
@@ -2020,14 +2026,14 @@ Public Class manager_tabella_anagrafica
             result = dlg.ShowDialog
 
             If result = Windows.Forms.DialogResult.OK Then
-                Dim fnum As Integer = FreeFile()
+                fnum = FreeFile()
                 Dim s, TEMParray() As String
 
                 Dim objstringa As String
                 objstringa = dlg.FileName
                 FileOpen(fnum, objstringa, OpenMode.Input)
 
-                Dim cn As New OleDb.OleDbConnection(stringa_di_connesione)
+                cn = New OleDb.OleDbConnection(stringa_di_connesione)
 
                 cn.Open()
                 Dim conta_riga As Integer = 1
@@ -2086,6 +2092,12 @@ Public Class manager_tabella_anagrafica
 
 
         Catch ex As Exception
+            If fnum <> 0 Then FileClose(fnum)
+            If cn IsNot Nothing Then
+                cn.Close()
+                cn.Dispose()
+                cn = Nothing
+            End If
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Errore")
         End Try
     End Sub
@@ -2181,21 +2193,31 @@ Public Class manager_tabella_anagrafica
             Dim cmd As New OleDb.OleDbCommand
             cmd.Connection = cn
 
+            Dim filtro As String = ""
             If obj.codice <> "" Then
-                query = "SELECT COUNT(id_anagrafica) FROM anagrafica  WHERE codice=@codice"
+                filtro += " OR codice=@codice"
                 aggiungi_parametro(cmd, "@codice", OleDb.OleDbType.VarChar, obj.codice)
 
             End If
             If obj.partita_iva <> "" Then
-                query = "SELECT COUNT(id_anagrafica) FROM anagrafica  WHERE partita_iva=@partita_iva"
+                filtro += " OR partita_iva=@partita_iva"
                 aggiungi_parametro(cmd, "@partita_iva", OleDb.OleDbType.VarChar, obj.partita_iva)
 
             End If
             If obj.codice_fiscale <> "" Then
-                query = "SELECT COUNT(id_anagrafica) FROM anagrafica  WHERE codice_fiscale=@codice_fiscale"
+                filtro += " OR codice_fiscale=@codice_fiscale"
                 aggiungi_parametro(cmd, "@codice_fiscale", OleDb.OleDbType.VarChar, obj.codice_fiscale)
 
             End If
+            If filtro = "" Then
+                cmd = Nothing
+                cn.Close()
+                cn.Dispose()
+                cn = Nothing
+                controllo = True
+                Exit Function
+            End If
+            query = "SELECT COUNT(id_anagrafica) FROM anagrafica  WHERE " & Mid(filtro, 5)
             cmd.CommandText = query
 
             Dim nr As Integer = cmd.ExecuteScalar
@@ -2211,6 +2233,10 @@ Public Class manager_tabella_anagrafica
                 Exit Function
             End If
 
+            cmd = Nothing
+            cn.Close()
+            cn.Dispose()
+            cn = Nothing
             controllo = True
 
 
