@@ -20,6 +20,7 @@ Public Class manager_tabella_analitica
     ''' </summary>
     Public Function crea_tabella() As Boolean
         Dim ok_tabella As Boolean = False
+        Dim Connection As New OleDbConnection
         Try
             ' Every result and limit is stored as text of up to 50 characters, so the database
             ' never compares them as numbers.
@@ -41,7 +42,6 @@ Public Class manager_tabella_analitica
                   "alchi VARCHAR(50)," +
                   "alchilim VARCHAR(50))"
             Dim Command As OleDbCommand
-            Dim Connection As New OleDbConnection
             Connection.ConnectionString = stringa_di_connesione
             Connection.Open()
             Command = New OleDbCommand(query, Connection)
@@ -51,6 +51,7 @@ Public Class manager_tabella_analitica
             Connection = Nothing
             ok_tabella = True
         Catch ex As Exception
+            If Connection IsNot Nothing Then Connection.Close()
             ok_tabella = False
         End Try
         Return ok_tabella
@@ -63,9 +64,9 @@ Public Class manager_tabella_analitica
     Public Function inserimento_record(ByVal obj As tabella_analitica) As Boolean
         Dim okinseriemnto As Boolean = False
         Dim Transaction As OleDbTransaction = Nothing
+        Dim Command As OleDbCommand = Nothing
+        Dim Connection As New OleDbConnection
         Try
-            Dim Command As OleDbCommand
-            Dim Connection As New OleDbConnection
             Connection.ConnectionString = stringa_di_connesione
             Connection.Open()
             Transaction = Connection.BeginTransaction
@@ -111,6 +112,11 @@ Public Class manager_tabella_analitica
             ' Transaction is still Nothing if the failure happened before BeginTransaction, so the
             ' check avoids a second exception here.
             If Transaction IsNot Nothing Then Transaction.Rollback()
+            If Command IsNot Nothing Then Command.Dispose()
+            If Connection IsNot Nothing Then
+                Connection.Close()
+                Connection.Dispose()
+            End If
             okinseriemnto = False
             MsgBox(ex.Message, vbCritical + vbOKOnly, "CytaTia")
         End Try
@@ -124,9 +130,9 @@ Public Class manager_tabella_analitica
     Public Function aggiornamento_record(ByVal obj As tabella_analitica) As Boolean
         Dim okaggiornamneto As Boolean = False
         Dim Transaction As OleDbTransaction = Nothing
+        Dim Command As OleDbCommand = Nothing
+        Dim Connection As New OleDbConnection
         Try
-            Dim Command As OleDbCommand
-            Dim Connection As New OleDbConnection
             Connection.ConnectionString = stringa_di_connesione
             Connection.Open()
             Transaction = Connection.BeginTransaction
@@ -167,6 +173,11 @@ Public Class manager_tabella_analitica
             okaggiornamneto = True
         Catch ex As Exception
             If Transaction IsNot Nothing Then Transaction.Rollback()
+            If Command IsNot Nothing Then Command.Dispose()
+            If Connection IsNot Nothing Then
+                Connection.Close()
+                Connection.Dispose()
+            End If
             okaggiornamneto = False
             MsgBox(ex.Message, vbCritical + vbOKOnly, "DrateZo")
         End Try
@@ -226,17 +237,18 @@ Public Class manager_tabella_analitica
     ''' </summary>
     Public Function elenco_record(ByVal idart As Integer) As List(Of tabella_analitica)
         Dim lista_analitica As List(Of tabella_analitica) = Nothing
+        Dim Connection As New OleDbConnection
+        Dim _DataReader As OleDbDataReader = Nothing
         Try
             ' idart is an Integer, so the appended text is only digits. The LEFT JOIN keeps
             ' analyses whose product is missing from articoli.
             query = "SELECT idanalitica,fkartc,acd,acdlim,peros,persoslim,k232,k232lim,k270,k270lim,deltak,deltaklim,stigma,stigmalim,alchi,alchilim,articoli.descrizione AS dsart1 FROM analitica  LEFT JOIN articoli ON analitica.fkartc=articoli.id_prodotto WHERE fkartc=" & idart
-            Dim Connection As New OleDbConnection
             Connection.ConnectionString = stringa_di_connesione
             Connection.Open()
             Dim Command As New OleDbCommand
             Command.Connection = Connection
             Command.CommandText = query
-            Dim _DataReader As OleDbDataReader = Command.ExecuteReader()
+            _DataReader = Command.ExecuteReader()
             If _DataReader.HasRows Then
                 lista_analitica = New List(Of tabella_analitica)
 
@@ -277,6 +289,8 @@ Public Class manager_tabella_analitica
             Connection.Dispose()
             Connection = Nothing
         Catch ex As Exception
+            If _DataReader IsNot Nothing Then _DataReader.Close()
+            If Connection IsNot Nothing Then Connection.Close()
             MsgBox(ex.Message, vbCritical + vbOKOnly, "DrateZo")
             lista_analitica = Nothing
 
