@@ -18,11 +18,11 @@ Public Class manager_tabella_annata
     ''' </summary>
     Public Function crea_tabella() As Boolean
         crea_tabella = False
+        Dim con As New OleDbConnection
         Try
             ' The UNIQUE constraint on annata means two rows can never share the same label.
             query = "CREATE TABLE annata (id_annata INTEGER PRIMARY KEY,annata VARCHAR(50) UNIQUE)"
             Dim cmd As OleDbCommand
-            Dim con As New OleDbConnection
             con.ConnectionString = stringa_di_connesione
             con.Open()
             cmd = New OleDbCommand(query, con)
@@ -32,6 +32,7 @@ Public Class manager_tabella_annata
             con = Nothing
             crea_tabella = True
         Catch ex As Exception
+            If con IsNot Nothing Then con.Dispose()
             crea_tabella = False
         End Try
         Return crea_tabella
@@ -44,9 +45,9 @@ Public Class manager_tabella_annata
     Public Function inserimento_record(ByVal obj As tabella_annata) As Boolean
         inserimento_record = False
         Dim transazione As OleDbTransaction = Nothing
+        Dim cmd As OleDbCommand = Nothing
+        Dim con As New OleDbConnection
         Try
-            Dim cmd As OleDbCommand
-            Dim con As New OleDbConnection
             con.ConnectionString = stringa_di_connesione
             con.Open()
             transazione = con.BeginTransaction
@@ -72,6 +73,8 @@ Public Class manager_tabella_annata
             messaggi.conferma_inserimento()
         Catch ex As Exception
             If transazione IsNot Nothing Then transazione.Rollback()
+            If cmd IsNot Nothing Then cmd.Dispose()
+            If con IsNot Nothing Then con.Dispose()
             inserimento_record = False
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Inserimento record")
         End Try
@@ -85,9 +88,9 @@ Public Class manager_tabella_annata
     Public Function aggiornamento_record(ByVal obj As tabella_annata) As Boolean
         aggiornamento_record = False
         Dim transazione As OleDbTransaction = Nothing
+        Dim con As New OleDbConnection
         Try
             Dim cmd As OleDbCommand
-            Dim con As New OleDbConnection
             con.ConnectionString = stringa_di_connesione
             con.Open()
             transazione = con.BeginTransaction
@@ -112,6 +115,7 @@ Public Class manager_tabella_annata
             messaggi.conferma_aggiornamento()
         Catch ex As Exception
             If transazione IsNot Nothing Then transazione.Rollback()
+            If con IsNot Nothing Then con.Dispose()
             aggiornamento_record = False
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Aggiornamento record")
         End Try
@@ -124,9 +128,9 @@ Public Class manager_tabella_annata
     Public Function elimina_record(ByVal obj As tabella_annata) As Boolean
         elimina_record = False
         Dim transazione As OleDbTransaction = Nothing
+        Dim con As New OleDbConnection
         Try
             Dim cmd As OleDbCommand
-            Dim con As New OleDbConnection
             con.ConnectionString = stringa_di_connesione
             con.Open()
             transazione = con.BeginTransaction
@@ -148,6 +152,7 @@ Public Class manager_tabella_annata
             elimina_record = True
         Catch ex As Exception
             If transazione IsNot Nothing Then transazione.Rollback()
+            If con IsNot Nothing Then con.Dispose()
             elimina_record = False
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Elimina record")
         End Try
@@ -160,16 +165,16 @@ Public Class manager_tabella_annata
     ''' </summary>
     Public Function elenco_record() As List(Of tabella_annata)
         elenco_record = Nothing
+        Dim con As New OleDbConnection
+        Dim rs As OleDbDataReader = Nothing
         Try
             query = "SELECT id_annata,annata FROM annata "
             Dim cmd As OleDbCommand
-            Dim con As New OleDbConnection
             con.ConnectionString = stringa_di_connesione
             con.Open()
             cmd = New OleDbCommand
             cmd.Connection = con
             cmd.CommandText = query
-            Dim rs As OleDbDataReader
             rs = cmd.ExecuteReader
             If rs.HasRows = True Then
                 Dim lista As New List(Of tabella_annata)
@@ -193,6 +198,8 @@ Public Class manager_tabella_annata
             con.Dispose()
             con = Nothing
         Catch ex As Exception
+            If rs IsNot Nothing Then rs.Close()
+            If con IsNot Nothing Then con.Dispose()
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Errore elenco record")
             elenco_record = Nothing
         End Try
@@ -205,17 +212,17 @@ Public Class manager_tabella_annata
     ''' </summary>
     Public Function dettagli_record(ByVal obj As tabella_annata) As tabella_annata
         dettagli_record = Nothing
+        Dim con As New OleDbConnection
+        Dim rs As OleDbDataReader = Nothing
         Try
             query = "SELECT id_annata,annata FROM annata  WHERE id_annata=@id_annata"
             Dim cmd As OleDbCommand
-            Dim con As New OleDbConnection
             con.ConnectionString = stringa_di_connesione
             con.Open()
             cmd = New OleDbCommand
             aggiungi_parametro(cmd, "@id_annata", OleDbType.Integer, obj.id_annata)
             cmd.Connection = con
             cmd.CommandText = query
-            Dim rs As OleDbDataReader
             rs = cmd.ExecuteReader
             If rs.HasRows = True Then
                 ' id_annata is the primary key, so at most one row can match.
@@ -236,6 +243,8 @@ Public Class manager_tabella_annata
             con.Dispose()
             con = Nothing
         Catch ex As Exception
+            If rs IsNot Nothing Then rs.Close()
+            If con IsNot Nothing Then con.Dispose()
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Errore dettagli record")
             dettagli_record = Nothing
         End Try
@@ -248,9 +257,10 @@ Public Class manager_tabella_annata
     ''' </summary>
     Public Function contatore_record() As Integer
         Dim transazione As OleDbTransaction = Nothing
+        Dim con As New OleDbConnection
+        Dim rs As OleDbDataReader = Nothing
         Try
             contatore_record = -1
-            Dim con As New OleDbConnection
             con.ConnectionString = stringa_di_connesione
             con.Open()
             transazione = con.BeginTransaction
@@ -259,7 +269,6 @@ Public Class manager_tabella_annata
             cmd.Connection = con
             cmd.CommandText = query
             cmd.Transaction = transazione
-            Dim rs As OleDbDataReader
             rs = cmd.ExecuteReader()
             Dim indice As Integer = 0
             rs.Read()
@@ -286,11 +295,13 @@ Public Class manager_tabella_annata
             con = Nothing
             contatore_record = indice
         Catch ex As Exception
+            If rs IsNot Nothing Then rs.Close()
             If transazione IsNot Nothing Then
                 transazione.Rollback()
                 transazione.Dispose()
             End If
             transazione = Nothing
+            If con IsNot Nothing Then con.Dispose()
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Contatore record")
             contatore_record = -1
         End Try
@@ -299,7 +310,8 @@ Public Class manager_tabella_annata
 
     ''' <summary>
     ''' Moves a "start/end" label back one season by subtracting 1 from both years, for example
-    ''' "2020/2021" becomes "2019/2020". Any part after the second "/" is ignored.
+    ''' "2020/2021" becomes "2019/2020". Any part after the second "/" is ignored. A single year with
+    ''' no "/", such as "2021", becomes "2020".
     ''' </summary>
     Public Function decrementa_annata(ByVal campagna As String) As String
         decrementa_annata = ""
@@ -318,7 +330,7 @@ Public Class manager_tabella_annata
                 Else
                     anno_inizio_campagna = 0
                 End If
-                If IsNumeric(t(1)) Then
+                If t.Count > 1 AndAlso IsNumeric(t(1)) Then
                     anno_fine_campagna = t(1)
                 Else
                     anno_fine_campagna = 0
@@ -329,7 +341,7 @@ Public Class manager_tabella_annata
             End If
             anno_inizio_campagna -= 1
             anno_fine_campagna -= 1
-            decrementa_annata = anno_inizio_campagna & "/" & anno_fine_campagna
+            decrementa_annata = anno_inizio_campagna & If(t.Count > 1, "/" & anno_fine_campagna, "")
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Errore")
         End Try
@@ -338,7 +350,8 @@ Public Class manager_tabella_annata
 
     ''' <summary>
     ''' Moves a "start/end" label forward one season, for example "2020/2021" becomes "2021/2022".
-    ''' Empty input gives "1/1" and a non-numeric part counts as 0.
+    ''' Empty input gives "1/1" and a non-numeric part counts as 0. A single year with no "/", such
+    ''' as "2021", becomes "2022".
     ''' </summary>
     Public Function incrementa_annata(ByVal campagna As String) As String
         incrementa_annata = ""
@@ -355,7 +368,7 @@ Public Class manager_tabella_annata
                 Else
                     anno_inizio_campagna = 0
                 End If
-                If IsNumeric(t(1)) Then
+                If t.Count > 1 AndAlso IsNumeric(t(1)) Then
                     anno_fine_campagna = t(1)
                 Else
                     anno_fine_campagna = 0
@@ -366,7 +379,7 @@ Public Class manager_tabella_annata
             End If
             anno_inizio_campagna += 1
             anno_fine_campagna += 1
-            incrementa_annata = anno_inizio_campagna & "/" & anno_fine_campagna
+            incrementa_annata = anno_inizio_campagna & If(t.Count > 1, "/" & anno_fine_campagna, "")
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Errore")
         End Try
