@@ -8,9 +8,10 @@ Partial Public Class manager_tabella_articoli
     Public Function contatore_record() As Integer
         Dim risultati As Integer = -1
         Dim tr As OleDb.OleDbTransaction = Nothing
+        Dim cnn As OleDb.OleDbConnection = Nothing
+        Dim reader As OleDb.OleDbDataReader = Nothing
         Try
             Dim oleDbcmd, cmd As OleDb.OleDbCommand
-            Dim cnn As OleDb.OleDbConnection
             cnn = New OleDb.OleDbConnection
             cnn.ConnectionString = stringa_di_connesione
             cnn.Open()
@@ -22,7 +23,6 @@ Partial Public Class manager_tabella_articoli
             oleDbcmd.Connection = cnn
             oleDbcmd.CommandText = query
             oleDbcmd.Transaction = tr
-            Dim reader As OleDb.OleDbDataReader
             reader = oleDbcmd.ExecuteReader
             Dim indice As Integer = 0
             ' If no row has idindice=9, Read returns False and the next line throws. The caller
@@ -55,10 +55,19 @@ Partial Public Class manager_tabella_articoli
             ' -1.
             risultati = indice
         Catch ex As Exception
+            If reader IsNot Nothing Then
+                reader.Close()
+                reader = Nothing
+            End If
             If tr IsNot Nothing Then
                 tr.Rollback()
                 tr.Dispose()
                 tr = Nothing
+            End If
+            If cnn IsNot Nothing Then
+                cnn.Close()
+                cnn.Dispose()
+                cnn = Nothing
             End If
             MsgBox(ex.Message, vbCritical, "Contatore record")
             risultati = -1
@@ -72,9 +81,10 @@ Partial Public Class manager_tabella_articoli
     Public Function crea_codice() As Integer
         Dim risultati As Integer = -1
         Dim tr As OleDb.OleDbTransaction = Nothing
+        Dim cnn As OleDb.OleDbConnection = Nothing
+        Dim reader As OleDb.OleDbDataReader = Nothing
         Try
             Dim cmd As OleDb.OleDbCommand
-            Dim cnn As OleDb.OleDbConnection
             cnn = New OleDb.OleDbConnection
             cnn.ConnectionString = stringa_di_connesione
             cnn.Open()
@@ -84,7 +94,6 @@ Partial Public Class manager_tabella_articoli
             cmd.Connection = cnn
             cmd.CommandText = query
             cmd.Transaction = tr
-            Dim reader As OleDb.OleDbDataReader
             reader = cmd.ExecuteReader
             Dim indice As Integer = 0
             reader.Read()
@@ -103,10 +112,19 @@ Partial Public Class manager_tabella_articoli
             cnn = Nothing
             risultati = indice
         Catch ex As Exception
+            If reader IsNot Nothing Then
+                reader.Close()
+                reader = Nothing
+            End If
             If tr IsNot Nothing Then
                 tr.Rollback()
                 tr.Dispose()
                 tr = Nothing
+            End If
+            If cnn IsNot Nothing Then
+                cnn.Close()
+                cnn.Dispose()
+                cnn = Nothing
             End If
             MsgBox(ex.Message, vbCritical, "Contatore record")
             risultati = -1
@@ -137,6 +155,8 @@ Partial Public Class manager_tabella_articoli
     ''' </summary>
     Public Function dettagli_record_bio(ByVal obj As tabella_articoli) As tabella_articoli
         Dim risultati As tabella_articoli = Nothing
+        Dim cnn As OleDb.OleDbConnection = Nothing
+        Dim Reader As OleDb.OleDbDataReader = Nothing
         Try
             ' aliquote_iva is joined three times on the same fk_iva (AL1, AL2, AL3), and each
             ' alias supplies one column: the code, the rate and the description. Each LEFT JOIN
@@ -165,7 +185,6 @@ Partial Public Class manager_tabella_articoli
                 " LEFT JOIN cultivar ON articoli.fkcultivar=cultivar.id_cultivar)" & _
                 " LEFT JOIN registro_movimenti ON articoli.fkregistro=registro_movimenti.id_registro"
             query &= " WHERE predbio=true"
-            Dim cnn As OleDb.OleDbConnection
             cnn = New OleDb.OleDbConnection
             cnn.ConnectionString = stringa_di_connesione
             cnn.Open()
@@ -173,7 +192,6 @@ Partial Public Class manager_tabella_articoli
             cmd = New OleDb.OleDbCommand
             cmd.Connection = cnn
             cmd.CommandText = query
-            Dim Reader As OleDb.OleDbDataReader
             Reader = cmd.ExecuteReader
             ' Without a matching row, risultati stays Nothing, but the reader and connection are
             ' still closed below.
@@ -268,7 +286,7 @@ Partial Public Class manager_tabella_articoli
                         If IsNumeric(Reader.Item("pz8")) Then
                             .prezzo8 = Reader.Item("pz8")
                         Else
-                            .prezzo9 = 0
+                            .prezzo8 = 0
                         End If
                         If IsNumeric(Reader.Item("pz9")) Then
                             .prezzo9 = Reader.Item("pz9")
@@ -311,6 +329,15 @@ Partial Public Class manager_tabella_articoli
             cnn.Dispose()
             cnn = Nothing
         Catch ex As Exception
+            If Reader IsNot Nothing Then
+                Reader.Close()
+                Reader = Nothing
+            End If
+            If cnn IsNot Nothing Then
+                cnn.Close()
+                cnn.Dispose()
+                cnn = Nothing
+            End If
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Errore dettagli record")
             risultati = Nothing
         End Try
@@ -336,6 +363,8 @@ Partial Public Class manager_tabella_articoli
                 query = "SELECT COUNT(id_prodotto) FROM articoli " & _
                         " WHERE codice=@codice"
                 function_dll.aggiungi_parametro(cmd, "@codice", OleDb.OleDbType.VarChar, obj.codice)
+            Else
+                query = "SELECT COUNT(id_prodotto) FROM articoli WHERE 1=0"
             End If
             cmd.CommandText = query
             ' ExecuteScalar returns the count as an Object, and it is converted to Integer here.
@@ -354,6 +383,11 @@ Partial Public Class manager_tabella_articoli
                 Return risultati
             Else
                 risultati = True
+                cmd.Dispose()
+                cmd = Nothing
+                cnn.Close()
+                cnn.Dispose()
+                cnn = Nothing
             End If
         Catch ex As Exception
             risultati = False
