@@ -354,7 +354,12 @@ Partial Public Class manager_tabella_articoli
             MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
             ' The rollback undoes the deletes as well as any inserts already made, so the previous
             ' catalogue and lookup tables are restored as a whole.
-            transazione.Rollback()
+            If IsNothing(transazione) = False Then
+                Try
+                    transazione.Rollback()
+                Catch
+                End Try
+            End If
             transazione = Nothing
             connessione.Close()
             connessione = Nothing
