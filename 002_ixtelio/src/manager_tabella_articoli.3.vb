@@ -13,10 +13,10 @@ Partial Public Class manager_tabella_articoli
         Dim risultato As tabella_articoli = Nothing
 
 
+        Dim comando As OleDb.OleDbCommand = Nothing
+        Dim connessione As OleDb.OleDbConnection = Nothing
+        Dim ADR As OleDb.OleDbDataReader = Nothing
         Try
-
-            Dim comando As OleDb.OleDbCommand
-            Dim connessione As OleDb.OleDbConnection
 
             query = "SELECT fk_articolo,SUM(carico)-SUM(scarico) AS GIAC FROM " & _
                     " magazzino WHERE fk_articolo=@fk_articolo AND fk_magazzino=@fk_magazzino AND annata=@annata"
@@ -51,7 +51,7 @@ Partial Public Class manager_tabella_articoli
 
             ' The query filters on a single fk_articolo and groups by it, so the reader returns at
             ' most one row.
-            Dim ADR As OleDb.OleDbDataReader = comando.ExecuteReader()
+            ADR = comando.ExecuteReader()
             Dim RS As New tabella_articoli
 
             If ADR.HasRows = True Then
@@ -76,6 +76,9 @@ Partial Public Class manager_tabella_articoli
             connessione.Close()
             connessione = Nothing
         Catch ex As Exception
+            If ADR IsNot Nothing Then ADR.Close()
+            If comando IsNot Nothing Then comando.Dispose()
+            If connessione IsNot Nothing Then connessione.Close()
             ' On any failure the user sees the message and the function returns Nothing instead of
             ' an object with giacenza 0. Callers need to tell these two outcomes apart.
             MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
@@ -113,6 +116,7 @@ Partial Public Class manager_tabella_articoli
 
     Public Function crea_tabella() As Boolean
         Dim risultato As Boolean = False
+        Dim connessione As OleDb.OleDbConnection = Nothing
         Try
             query = "CREATE TABLE articoli (id_prodotto INTEGER PRIMARY KEY," & _
                     "codice VARCHAR(50),descrizione VARCHAR(250)," & _
@@ -163,7 +167,7 @@ Partial Public Class manager_tabella_articoli
                     "peso DOUBLE," & _
                     "gczcash DOUBLE)"
 
-            Dim connessione As New OleDb.OleDbConnection
+            connessione = New OleDb.OleDbConnection
 
             connessione.ConnectionString = stringa_di_connesione
             connessione.Open()
@@ -174,6 +178,7 @@ Partial Public Class manager_tabella_articoli
             connessione = Nothing
             risultato = True
         Catch ex As Exception
+            If connessione IsNot Nothing Then connessione.Close()
             ' Any error, including the table already existing, produces False with no message, so
             ' a False result alone does not say why it failed.
             risultato = False
@@ -198,8 +203,8 @@ Partial Public Class manager_tabella_articoli
             risultato = False
         Else
             Dim transazione As OleDb.OleDbTransaction = Nothing
-            Dim comando As OleDb.OleDbCommand
-            Dim connessione As OleDb.OleDbConnection
+            Dim comando As OleDb.OleDbCommand = Nothing
+            Dim connessione As OleDb.OleDbConnection = Nothing
             Try
                 connessione = New OleDb.OleDbConnection
                 connessione.ConnectionString = stringa_di_connesione
@@ -385,6 +390,11 @@ Partial Public Class manager_tabella_articoli
                 ' nothing to roll back in that case.
                 If transazione IsNot Nothing Then
                     transazione.Rollback()
+                End If
+                If comando IsNot Nothing Then comando.Dispose()
+                If connessione IsNot Nothing Then
+                    connessione.Close()
+                    connessione.Dispose()
                 End If
                 risultato = False
                 MsgBox(ex.Message, MsgBoxStyle.Critical, "Inserimento record")
