@@ -15,8 +15,8 @@ Partial Public Class manager_tabella_articoli
     Function sincronizza_con_ordini(ByVal obj As List(Of tabella_articoli)) As Boolean
         Dim conferma As Boolean = False
         Dim tran As OleDb.OleDbTransaction = Nothing
+        Dim cnn As New OleDb.OleDbConnection
         Try
-            Dim cnn As New OleDb.OleDbConnection
             cnn.ConnectionString = stringa_di_connesione
             cnn.Open()
             tran = cnn.BeginTransaction
@@ -118,6 +118,7 @@ Partial Public Class manager_tabella_articoli
             ' tran is still Nothing when the failure happens before BeginTransaction, for example
             ' while opening the connection, so there is nothing to roll back.
             If tran IsNot Nothing Then tran.Rollback()
+            If cnn IsNot Nothing Then cnn.Dispose()
             conferma = False
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Inserimento record")
         End Try
@@ -138,8 +139,8 @@ Partial Public Class manager_tabella_articoli
             conferma = False
         Else
             Dim tran As OleDb.OleDbTransaction = Nothing
+            Dim cnn As New OleDb.OleDbConnection
             Try
-                Dim cnn As New OleDb.OleDbConnection
                 cnn.ConnectionString = stringa_di_connesione
                 cnn.Open()
                 tran = cnn.BeginTransaction
@@ -251,6 +252,7 @@ Partial Public Class manager_tabella_articoli
                 conferma_aggiornamento()
             Catch ex As Exception
                 If tran IsNot Nothing Then tran.Rollback()
+                If cnn IsNot Nothing Then cnn.Dispose()
                 conferma = False
                 MsgBox(ex.Message, MsgBoxStyle.Critical, "Aggiornamento record")
             End Try
