@@ -859,7 +859,7 @@ Public Class manager_sian
                     If IsNumeric(my_reader("pz8")) Then
                         .prezzo8 = my_reader("pz8")
                     Else
-                        .prezzo9 = 0
+                        .prezzo8 = 0
                     End If
                     If IsNumeric(my_reader("pz9")) Then
                         .prezzo9 = my_reader("pz9")

@@ -3,8 +3,9 @@ Partial Public Class manager_tabella_articoli
     Public Function aggiornamento_rimuovi_immagine(ByVal obj As tabella_articoli) As Boolean
         Dim risultato As Boolean = False
         Dim tr As OleDbTransaction = Nothing
+        Dim dbcn As OleDbConnection = Nothing
         Try
-            Dim dbcn As New OleDbConnection
+            dbcn = New OleDbConnection
             Dim dbcm As OleDbCommand
             dbcn.ConnectionString = stringa_di_connesione
             dbcn.Open()
@@ -35,6 +36,7 @@ Partial Public Class manager_tabella_articoli
             If tr IsNot Nothing Then
                 tr.Rollback()
             End If
+            If dbcn IsNot Nothing Then dbcn.Dispose()
             risultato = False
             MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
         End Try
@@ -159,13 +161,15 @@ Partial Public Class manager_tabella_articoli
             Return risultato
         End If
         Dim tr As OleDbTransaction = Nothing
+        Dim dbcn As OleDbConnection = Nothing
+        Dim dbcm1 As OleDbCommand = Nothing
         Try
-            Dim dbcn As New OleDbConnection
+            dbcn = New OleDbConnection
             Dim dbcm As OleDbCommand
             dbcn.ConnectionString = stringa_di_connesione
             dbcn.Open()
             tr = dbcn.BeginTransaction
-            Dim dbcm1 As OleDbCommand = New OleDbCommand
+            dbcm1 = New OleDbCommand
             dbcm1.Connection = dbcn
             ' The movement count runs inside the same transaction as the delete that follows. Any
             ' row in magazzino for this product blocks the deletion.
@@ -174,6 +178,7 @@ Partial Public Class manager_tabella_articoli
             dbcm1.CommandText = query
             dbcm1.Transaction = tr
             Dim totale As Integer = dbcm1.ExecuteScalar
+            dbcm1.Dispose()
             If totale > 0 Then
                 risultato = False
                 MsgBox("Attenzione non possibile eliminare il record selezionato perchè sono presenti dei movimenti in magazzino", MsgBoxStyle.Exclamation, "Errore")
@@ -207,6 +212,8 @@ Partial Public Class manager_tabella_articoli
             If tr IsNot Nothing Then
                 tr.Rollback()
             End If
+            If dbcm1 IsNot Nothing Then dbcm1.Dispose()
+            If dbcn IsNot Nothing Then dbcn.Dispose()
             risultato = False
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Elimina record")
         End Try
@@ -216,6 +223,9 @@ Partial Public Class manager_tabella_articoli
         ' This stays Nothing when no row matches, and Nothing is also returned on error. Callers
         ' must check for Nothing rather than expect an empty list.
         Dim lista As List(Of tabella_articoli) = Nothing
+        Dim dbcn As OleDbConnection = Nothing
+        Dim dbcm As OleDbCommand = Nothing
+        Dim dbdr As OleDbDataReader = Nothing
         Try
             ' The reader reads columns by these aliases (cdart, fk_cat, ds_cat and so on), so
             ' renaming an alias means changing the matching Item lookup. Each opening parenthesis
@@ -256,10 +266,10 @@ Partial Public Class manager_tabella_articoli
             query = query + " WHERE id_prodotto>0"
             Dim pr_where As Boolean = False
             pr_where = True
-            Dim dbcn As New OleDbConnection
+            dbcn = New OleDbConnection
             dbcn.ConnectionString = stringa_di_connesione
             dbcn.Open()
-            Dim dbcm As New OleDbCommand
+            dbcm = New OleDbCommand
             ' Parameters are added in the same order their conditions are appended: codice,
             ' descrizione, barcode, then dsorsp. The numeric and flag filters are written into the
             ' text and add no parameter, so a new parameterised filter must be added at its
@@ -445,7 +455,7 @@ Partial Public Class manager_tabella_articoli
             End If
             dbcm.Connection = dbcn
             dbcm.CommandText = query
-            Dim dbdr As OleDbDataReader = dbcm.ExecuteReader
+            dbdr = dbcm.ExecuteReader
             If dbdr.HasRows Then
                 lista = New List(Of tabella_articoli)
                 While dbdr.Read
@@ -534,7 +544,7 @@ Partial Public Class manager_tabella_articoli
                         If IsNumeric(dbdr.Item("pz8")) = True Then
                             .prezzo8 = dbdr.Item("pz8")
                         Else
-                            .prezzo9 = 0
+                            .prezzo8 = 0
                         End If
                         If IsNumeric(dbdr.Item("pz9")) = True Then
                             .prezzo9 = dbdr.Item("pz9")
@@ -555,6 +565,9 @@ Partial Public Class manager_tabella_articoli
             dbcn.Dispose()
             dbcn = Nothing
         Catch ex As Exception
+            If dbdr IsNot Nothing Then dbdr.Close()
+            If dbcm IsNot Nothing Then dbcm.Dispose()
+            If dbcn IsNot Nothing Then dbcn.Dispose()
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Errore elenco record")
             Return Nothing
         End Try

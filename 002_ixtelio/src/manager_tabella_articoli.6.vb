@@ -329,7 +329,7 @@ Partial Public Class manager_tabella_articoli
                         If IsNumeric(dr("pz8")) = True Then
                             .prezzo8 = dr("pz8")
                         Else
-                            .prezzo9 = 0
+                            .prezzo8 = 0
                         End If
                         If IsNumeric(dr("pz9")) = True Then
                             .prezzo9 = dr("pz9")
@@ -505,7 +505,7 @@ Partial Public Class manager_tabella_articoli
                         If IsNumeric(dr("pz8")) = True Then
                             .prezzo8 = dr("pz8")
                         Else
-                            .prezzo9 = 0
+                            .prezzo8 = 0
                         End If
                         If IsNumeric(dr("pz9")) = True Then
                             .prezzo9 = dr("pz9")

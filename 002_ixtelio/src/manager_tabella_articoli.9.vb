@@ -137,7 +137,7 @@ Partial Public Class manager_tabella_articoli
                     If IsNumeric(dr.Item("pz8")) Then
                         .prezzo8 = dr.Item("pz8")
                     Else
-                        .prezzo9 = 0.0
+                        .prezzo8 = 0.0
                     End If
                     If IsNumeric(dr.Item("pz9")) Then
                         .prezzo9 = dr.Item("pz9")
@@ -319,7 +319,7 @@ Partial Public Class manager_tabella_articoli
                     If IsNumeric(dr.Item("pz8")) Then
                         .prezzo8 = dr.Item("pz8")
                     Else
-                        .prezzo9 = 0.0
+                        .prezzo8 = 0.0
                     End If
                     If IsNumeric(dr.Item("pz9")) Then
                         .prezzo9 = dr.Item("pz9")
