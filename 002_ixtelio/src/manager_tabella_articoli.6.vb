@@ -537,13 +537,14 @@ Partial Public Class manager_tabella_articoli
     ''' </summary>
     Public Function genera_elenco_listino_opportunita(ByVal idop As Integer, ByVal anno As Integer) As List(Of tabella_articoli)
         Dim elenco As List(Of tabella_articoli) = Nothing
+        Dim cn As New OleDbConnection
+        Dim dr As OleDbDataReader = Nothing
         Try
             query = "SELECT articoli.id_prodotto AS idart,articoli.codice AS cdart,articoli.descrizione AS dsart,cultivar.descrizione_cultivar AS dscutl,categorie_sian.descrizione AS dscat,aliquote_iva.iva AS iv,articoli.barcode,articoli.pathart,prezzorg FROM (((righe_opportunita " & _
                 " LEFT JOIN articoli ON articoli.id_prodotto=righe_opportunita.fkartrg) LEFT JOIN cultivar ON articoli.fkcultivar=cultivar.id_cultivar) LEFT JOIN categorie_sian ON articoli.fk_idcatsian=categorie_sian.id) LEFT JOIN aliquote_iva ON articoli.fk_iva=aliquote_iva.id_iva"
             ' idop and anno are integers, so they are written straight into the SQL and no
             ' parameters are used.
             query &= " WHERE fktestatarg=" & idop & " AND annorg=" & anno
-            Dim cn As New OleDbConnection
             cn.ConnectionString = Me.stringa_di_connesione
             cn.Open()
             Dim cmd As New OleDbCommand
@@ -552,7 +553,7 @@ Partial Public Class manager_tabella_articoli
             query &= " ORDER BY articoli.descrizione,cultivar.descrizione_cultivar"
             cmd.Connection = cn
             cmd.CommandText = query
-            Dim dr As OleDbDataReader = cmd.ExecuteReader
+            dr = cmd.ExecuteReader
             If dr.HasRows = True Then
                 elenco = New List(Of tabella_articoli)
                 Do Until dr.Read = False
@@ -595,6 +596,9 @@ Partial Public Class manager_tabella_articoli
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
             elenco = Nothing
+        Finally
+            If dr IsNot Nothing Then dr.Close()
+            If cn IsNot Nothing Then cn.Dispose()
         End Try
         Return elenco
     End Function
