@@ -8,7 +8,13 @@ Partial Public Class manager_tabella_articoli
     ''' </summary>
     Public Function dettagli_record(ByVal obj As tabella_articoli) As tabella_articoli
         Dim objreturn As tabella_articoli = Nothing
+        Dim cn As New OleDbConnection
+        Dim cmd As New OleDb.OleDbCommand
+        Dim rd As OleDbDataReader = Nothing
         Try
+            If obj.id_prodotto <= 0 AndAlso obj.barcode = "" Then
+                Return Nothing
+            End If
             ' Every lookup is a LEFT JOIN so the article row is still returned when a referenced
             ' record is missing. The joined description columns then come back as DBNull, and
             ' ToString turns them into empty strings. aliquote_iva is joined three times on the
@@ -26,11 +32,9 @@ Partial Public Class manager_tabella_articoli
                 query = query & " WHERE barcode=@barcode"
             End If
             'apro la connessione
-            Dim cn As New OleDbConnection
             cn.ConnectionString = stringa_di_connesione
             cn.Open()
 
-            Dim cmd As New OleDb.OleDbCommand
             'aggiungo il parametro se passato l'objetto
             If obj.id_prodotto > 0 Then
                 function_dll.aggiungi_parametro(cmd, "@id_prodotto", OleDb.OleDbType.Integer, obj.id_prodotto)
@@ -41,7 +45,7 @@ Partial Public Class manager_tabella_articoli
             cmd.CommandText = query
 
             'eseguo la query
-            Dim rd As OleDbDataReader = cmd.ExecuteReader
+            rd = cmd.ExecuteReader
 
             ' Only the first row is read. If several articles share a barcode, whichever one the
             ' reader returns first is loaded.
@@ -168,7 +172,7 @@ Partial Public Class manager_tabella_articoli
                     If IsNumeric(rd.Item("pz8")) = True Then
                         .prezzo8 = rd.Item("pz8")
                     Else
-                        .prezzo9 = 0
+                        .prezzo8 = 0
                     End If
                     If IsNumeric(rd.Item("pz9")) = True Then
                         .prezzo9 = rd.Item("pz9")
@@ -231,6 +235,9 @@ Partial Public Class manager_tabella_articoli
             cn.Dispose()
             cn = Nothing
         Catch ex As Exception
+            If rd IsNot Nothing Then rd.Close()
+            If cmd IsNot Nothing Then cmd.Dispose()
+            If cn IsNot Nothing Then cn.Dispose()
             ' The error is shown in a modal message box, so this method expects to run where a UI
             ' can be displayed.
             MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
