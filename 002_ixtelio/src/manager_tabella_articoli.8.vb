@@ -12,6 +12,8 @@ Partial Public Class manager_tabella_articoli
     Public Function dettagli_record_per_codice(ByVal obj As tabella_articoli) As tabella_articoli
 
         Dim dettagli_articolo As tabella_articoli = Nothing
+        Dim conn As OleDbConnection = Nothing
+        Dim reader As OleDbDataReader = Nothing
         Try
 
             query = "SELECT id_prodotto,articoli.codice AS cdart,articoli.descrizione AS dsart,"
@@ -49,7 +51,7 @@ Partial Public Class manager_tabella_articoli
             ' in join con la tabella articoli
 
             'istanza oggetto connessione
-            Dim conn As New OleDbConnection
+            conn = New OleDbConnection
             conn.ConnectionString = stringa_di_connesione
             conn.Open()
             Dim sql_command As New OleDbCommand
@@ -57,7 +59,7 @@ Partial Public Class manager_tabella_articoli
             function_dll.aggiungi_parametro(sql_command, "@articoli.codice", OleDb.OleDbType.VarChar, obj.codice)
             sql_command.Connection = conn
             sql_command.CommandText = query
-            Dim reader As OleDbDataReader = sql_command.ExecuteReader()
+            reader = sql_command.ExecuteReader()
             If reader.HasRows = True Then
                 ' Only the first matching row is read. If the same code exists more than once, the
                 ' other rows are ignored.
@@ -245,6 +247,9 @@ Partial Public Class manager_tabella_articoli
             ' a half-filled record.
             MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
             dettagli_articolo = Nothing
+        Finally
+            If reader IsNot Nothing Then reader.Close()
+            If conn IsNot Nothing Then conn.Dispose()
         End Try
         Return dettagli_articolo
     End Function
