@@ -176,7 +176,7 @@ Partial Public Class manager_tabella_articoli
                 dettagli_record_acqua = objr
                 objr = Nothing
             End If
-            ' This cleanup runs only when nothing above has thrown.
+            ' This cleanup runs when nothing above has thrown; on an error the Catch releases them.
             dr.Close()
             dr = Nothing
             olecmd.Dispose()
@@ -185,6 +185,9 @@ Partial Public Class manager_tabella_articoli
             oleconn.Dispose()
             oleconn = Nothing
         Catch ex As Exception
+            If dr IsNot Nothing Then dr.Close()
+            If olecmd IsNot Nothing Then olecmd.Dispose()
+            If oleconn IsNot Nothing Then oleconn.Dispose()
             ' The error is shown to the user from here, and the caller only sees Nothing.
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Errore dettagli record")
             dettagli_record_acqua = Nothing
@@ -363,6 +366,9 @@ Partial Public Class manager_tabella_articoli
             oleconn.Dispose()
             oleconn = Nothing
         Catch ex As Exception
+            If dr IsNot Nothing Then dr.Close()
+            If olecmd IsNot Nothing Then olecmd.Dispose()
+            If oleconn IsNot Nothing Then oleconn.Dispose()
             ' As above, an error and an empty result both reach the caller as Nothing.
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Errore dettagli record")
             dettagli_record_dop = Nothing
