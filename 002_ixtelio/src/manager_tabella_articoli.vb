@@ -191,6 +191,7 @@ Partial Public Class manager_tabella_articoli
                     cmd.CommandText = query
                     cmd.Transaction = tr
                     cmd.ExecuteNonQuery()
+                    cmd.Dispose()
                     cmd = Nothing
                 End If
             Next
