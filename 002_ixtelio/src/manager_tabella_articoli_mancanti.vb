@@ -22,8 +22,9 @@ Public Class manager_tabella_articoli_mancanti
 
         Dim ris As Boolean = False
         Dim transazione As OleDbTransaction = Nothing
+        Dim connessione As OleDbConnection = Nothing
         Try
-            Dim connessione As New OleDbConnection()
+            connessione = New OleDbConnection()
             connessione.ConnectionString = stringa_di_connesione
             connessione.Open()
             transazione = connessione.BeginTransaction()
@@ -50,6 +51,7 @@ Public Class manager_tabella_articoli_mancanti
             ris = True
         Catch ex As Exception
             If transazione IsNot Nothing Then transazione.Rollback()
+            If connessione IsNot Nothing Then connessione.Dispose()
             ris = False
             MsgBox(ex.Message, MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, "Elimina record")
         End Try
@@ -63,9 +65,10 @@ Public Class manager_tabella_articoli_mancanti
     ''' </summary>
     Public Function crea_tabella() As Boolean
         Dim ris As Boolean = False
+        Dim OleDbConnessione As OleDbConnection = Nothing
         Try
             query = "CREATE TABLE articoli_mancati (fktestata INTEGER ,anno integer,codice VARCHAR(50),descrizione MEMO)"
-            Dim OleDbConnessione As New OleDbConnection()
+            OleDbConnessione = New OleDbConnection()
             OleDbConnessione.ConnectionString = stringa_di_connesione
             OleDbConnessione.Open()
             Dim command As New OleDbCommand(query, OleDbConnessione)
@@ -75,6 +78,7 @@ Public Class manager_tabella_articoli_mancanti
             OleDbConnessione = Nothing
             ris = True
         Catch ex As Exception
+            If OleDbConnessione IsNot Nothing Then OleDbConnessione.Dispose()
             ris = False
         End Try
         Return ris
@@ -82,8 +86,9 @@ Public Class manager_tabella_articoli_mancanti
     Public Function inserimento_record(ByVal obj As tabella_articoli_mancanti) As Boolean
         Dim ris As Boolean = False
         Dim transazione As OleDbTransaction = Nothing
+        Dim connessione As OleDbConnection = Nothing
         Try
-            Dim connessione As New OleDbConnection()
+            connessione = New OleDbConnection()
             connessione.ConnectionString = stringa_di_connesione
             connessione.Open()
             transazione = connessione.BeginTransaction()
@@ -110,6 +115,7 @@ Public Class manager_tabella_articoli_mancanti
             ris = True
         Catch ex As Exception
             If transazione IsNot Nothing Then transazione.Rollback()
+            If connessione IsNot Nothing Then connessione.Dispose()
             ris = False
             MsgBox(ex.Message, MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, "Inserimento record")
         End Try
@@ -127,9 +133,11 @@ Public Class manager_tabella_articoli_mancanti
     ''' </summary>
     Public Function elenco_record(ByVal obj As tabella_articoli_mancanti) As List(Of tabella_articoli_mancanti)
         Dim ris As List(Of tabella_articoli_mancanti) = Nothing
+        Dim connessione As OleDbConnection = Nothing
+        Dim Rowreader As OleDbDataReader = Nothing
         Try
             query = "SELECT * FROM articoli_mancati WHERE fktestata=@fktestata AND anno=@anno"
-            Dim connessione As New OleDbConnection()
+            connessione = New OleDbConnection()
             connessione.ConnectionString = stringa_di_connesione
             connessione.Open()
             Dim comando As New OleDbCommand
@@ -137,7 +145,7 @@ Public Class manager_tabella_articoli_mancanti
             ixtelio.aggiungi_parametro(comando, "@fktestata", OleDb.OleDbType.Integer, obj.fktestata)
             ixtelio.aggiungi_parametro(comando, "@anno", OleDb.OleDbType.Integer, obj.anno)
             comando.CommandText = query
-            Dim Rowreader As OleDbDataReader = comando.ExecuteReader()
+            Rowreader = comando.ExecuteReader()
             If Rowreader.HasRows = True Then
                 ris = New List(Of tabella_articoli_mancanti)
                 While Rowreader.Read()
@@ -164,6 +172,8 @@ Public Class manager_tabella_articoli_mancanti
             connessione.Dispose()
             connessione = Nothing
         Catch ex As Exception
+            If Rowreader IsNot Nothing Then Rowreader.Close()
+            If connessione IsNot Nothing Then connessione.Dispose()
             MsgBox(ex.Message, MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, "Errore elenco record")
             ris = Nothing
         End Try
