@@ -41,9 +41,10 @@ Public Class manager_tabella_aspetto
     End Function
     Public Function crea_tabella() As Boolean
         Dim ris As Boolean = False
+        Dim OleDbConnessione As OleDbConnection = Nothing
         Try
             query = "CREATE TABLE aspetto (id_aspetto INTEGER PRIMARY KEY,descrizione_aspetto VARCHAR(50),ppred YESNO)"
-            Dim OleDbConnessione As New OleDbConnection()
+            OleDbConnessione = New OleDbConnection()
             OleDbConnessione.ConnectionString = stringa_di_connesione
             OleDbConnessione.Open()
             Dim command As New OleDbCommand(query, OleDbConnessione)
@@ -53,6 +54,7 @@ Public Class manager_tabella_aspetto
             OleDbConnessione = Nothing
             ris = True
         Catch ex As Exception
+            If OleDbConnessione IsNot Nothing Then OleDbConnessione.Dispose()
             ris = False
         End Try
         Return ris
@@ -67,8 +69,9 @@ Public Class manager_tabella_aspetto
         End If
 
         Dim transazione As OleDbTransaction = Nothing
+        Dim connessione As OleDbConnection = Nothing
         Try
-            Dim connessione As New OleDbConnection()
+            connessione = New OleDbConnection()
             connessione.ConnectionString = stringa_di_connesione
             connessione.Open()
             transazione = connessione.BeginTransaction()
@@ -98,6 +101,7 @@ Public Class manager_tabella_aspetto
             conferma_inserimento()
         Catch ex As Exception
             If transazione IsNot Nothing Then transazione.Rollback()
+            If connessione IsNot Nothing Then connessione.Dispose()
             ris = False
             MsgBox(ex.Message, MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, "Inserimento record")
         End Try
@@ -112,9 +116,10 @@ Public Class manager_tabella_aspetto
         End If
 
         Dim transazione As OleDbTransaction = Nothing
+        Dim connessione As OleDbConnection = Nothing
 
         Try
-            Dim connessione As New OleDbConnection()
+            connessione = New OleDbConnection()
             connessione.ConnectionString = stringa_di_connesione
             connessione.Open()
             transazione = connessione.BeginTransaction()
@@ -145,6 +150,7 @@ Public Class manager_tabella_aspetto
             conferma_aggiornamento()
         Catch ex As Exception
             If transazione IsNot Nothing Then transazione.Rollback()
+            If connessione IsNot Nothing Then connessione.Dispose()
 
             ris = False
             MsgBox(ex.Message, MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, "Aggiornamento record")
@@ -170,9 +176,10 @@ Public Class manager_tabella_aspetto
         End If
 
         Dim transazione As OleDbTransaction = Nothing
+        Dim connessione As OleDbConnection = Nothing
 
         Try
-            Dim connessione As New OleDbConnection()
+            connessione = New OleDbConnection()
             connessione.ConnectionString = stringa_di_connesione
             connessione.Open()
             transazione = connessione.BeginTransaction()
@@ -194,6 +201,7 @@ Public Class manager_tabella_aspetto
             ris = True
         Catch ex As Exception
             If transazione IsNot Nothing Then transazione.Rollback()
+            If connessione IsNot Nothing Then connessione.Dispose()
             ris = False
             MsgBox(ex.Message, MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, "Elimina record")
         End Try
@@ -206,15 +214,17 @@ Public Class manager_tabella_aspetto
     ''' </summary>
     Public Function elenco_record() As List(Of tabella_aspetto)
         Dim ris As List(Of tabella_aspetto) = Nothing
+        Dim connessione As OleDbConnection = Nothing
+        Dim Rowreader As OleDbDataReader = Nothing
         Try
             query = "SELECT id_aspetto,descrizione_aspetto,ppred FROM aspetto "
-            Dim connessione As New OleDbConnection()
+            connessione = New OleDbConnection()
             connessione.ConnectionString = stringa_di_connesione
             connessione.Open()
             Dim comando As New OleDbCommand
             comando.Connection = connessione
             comando.CommandText = query
-            Dim Rowreader As OleDbDataReader = comando.ExecuteReader()
+            Rowreader = comando.ExecuteReader()
             If Rowreader.HasRows = True Then
                 ris = New List(Of tabella_aspetto)
                 While Rowreader.Read()
@@ -236,6 +246,8 @@ Public Class manager_tabella_aspetto
             connessione.Dispose()
             connessione = Nothing
         Catch ex As Exception
+            If Rowreader IsNot Nothing Then Rowreader.Close()
+            If connessione IsNot Nothing Then connessione.Dispose()
             MsgBox(ex.Message, MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, "Errore elenco record")
             ris = Nothing
         End Try
@@ -248,16 +260,18 @@ Public Class manager_tabella_aspetto
     ''' </summary>
     Public Function dettagli_record(ByVal obj As tabella_aspetto) As tabella_aspetto
         Dim ris As tabella_aspetto = Nothing
+        Dim connessione As OleDbConnection = Nothing
+        Dim reader As OleDbDataReader = Nothing
         Try
             query = "SELECT id_aspetto,descrizione_aspetto,ppred FROM aspetto  WHERE id_aspetto=@id_aspetto"
-            Dim connessione As New OleDbConnection()
+            connessione = New OleDbConnection()
             connessione.ConnectionString = stringa_di_connesione
             connessione.Open()
             Dim comando As New OleDbCommand
             aggiungi_parametro(comando, "@id_aspetto", OleDb.OleDbType.Integer, obj.id_aspetto)
             comando.Connection = connessione
             comando.CommandText = query
-            Dim reader As OleDbDataReader = comando.ExecuteReader()
+            reader = comando.ExecuteReader()
             If reader.HasRows = True Then
                 reader.Read()
                 ris = New tabella_aspetto
@@ -277,6 +291,8 @@ Public Class manager_tabella_aspetto
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, "Errore dettagli record")
             ris = Nothing
+            If reader IsNot Nothing Then reader.Close()
+            If connessione IsNot Nothing Then connessione.Dispose()
         End Try
 
         Return ris
@@ -290,9 +306,11 @@ Public Class manager_tabella_aspetto
     Public Function contatore_record() As Integer
         Dim ris As Integer
         Dim transazione As OleDbTransaction = Nothing
+        Dim connessione As OleDbConnection = Nothing
+        Dim Rowreader As OleDbDataReader = Nothing
         Try
             ris = -1
-            Dim connessione As New OleDbConnection()
+            connessione = New OleDbConnection()
             connessione.ConnectionString = stringa_di_connesione
             connessione.Open()
             transazione = connessione.BeginTransaction()
@@ -302,7 +320,7 @@ Public Class manager_tabella_aspetto
             comando1.CommandText = query
             comando1.Transaction = transazione
 
-            Dim Rowreader As OleDbDataReader = comando1.ExecuteReader()
+            Rowreader = comando1.ExecuteReader()
             Dim contatore As Integer = 0
 
             ' The result of Read is not checked. If the indici row is missing, Item throws, the
@@ -338,11 +356,13 @@ Public Class manager_tabella_aspetto
 
             ris = contatore
         Catch ex As Exception
+            If Rowreader IsNot Nothing Then Rowreader.Close()
             If transazione IsNot Nothing Then
                 transazione.Rollback()
                 transazione.Dispose()
             End If
             transazione = Nothing
+            If connessione IsNot Nothing Then connessione.Dispose()
             MsgBox(ex.Message, MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, "Contatore record")
             ris = -1
         End Try
@@ -356,16 +376,18 @@ Public Class manager_tabella_aspetto
     ''' </summary>
     Public Function record_predefinito() As tabella_aspetto
         Dim ris As tabella_aspetto = Nothing
+        Dim connessione As OleDbConnection = Nothing
+        Dim reader As OleDbDataReader = Nothing
         Try
             query = "SELECT id_aspetto,descrizione_aspetto,ppred FROM aspetto  WHERE ppred=@ppred"
-            Dim connessione As New OleDbConnection()
+            connessione = New OleDbConnection()
             connessione.ConnectionString = stringa_di_connesione
             connessione.Open()
             Dim comando As New OleDbCommand
             aggiungi_parametro(comando, "@ppred", OleDb.OleDbType.Boolean, True)
             comando.Connection = connessione
             comando.CommandText = query
-            Dim reader As OleDbDataReader = comando.ExecuteReader()
+            reader = comando.ExecuteReader()
             If reader.HasRows = True Then
                 reader.Read()
                 ris = New tabella_aspetto
@@ -385,6 +407,8 @@ Public Class manager_tabella_aspetto
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, "Errore dettagli record")
             ris = Nothing
+            If reader IsNot Nothing Then reader.Close()
+            If connessione IsNot Nothing Then connessione.Dispose()
         End Try
 
         Return ris
