@@ -17,6 +17,7 @@ Public Class view_assegni
             ' Ids are assigned here, one per row, starting from the value returned by
             ' idultimo_assegno.
             Dim ultimo_assegno As Integer = manager_assegni.idultimo_assegno()
+            If ultimo_assegno = -1 Then Exit Sub
             Dim val As Integer
             ' Builds a run of consecutive numbers from the start value: start 1000 with count 10
             ' gives 1000 to 1009. A count of 0 adds no rows; non-numeric input throws and is shown

@@ -14,13 +14,13 @@ Public Class manager_tabella_assegni
     ''' </summary>
     Public Function crea_tabella() As Boolean
         Dim funzione_riuscita As Boolean = False
+        Dim oleDBconnessione As New OleDbConnection
         Try
             ' idass is a plain INTEGER key, not AUTOINCREMENT. The caller must supply it, usually
             ' from idultimo_assegno.
             query = "CREATE TABLE assegni " & _
           "(idass INTEGER PRIMARY KEY ," & _
           "nmass VARCHAR(50))"
-            Dim oleDBconnessione As New OleDbConnection
             Dim sqlComand As OleDbCommand
             oleDBconnessione.ConnectionString = stringa_di_connesione
             oleDBconnessione.Open()
@@ -31,6 +31,7 @@ Public Class manager_tabella_assegni
             oleDBconnessione = Nothing
             funzione_riuscita = True
         Catch ex As Exception
+            If oleDBconnessione IsNot Nothing Then oleDBconnessione.Dispose()
             funzione_riuscita = False
         End Try
         Return funzione_riuscita
@@ -43,8 +44,8 @@ Public Class manager_tabella_assegni
     Public Function inserimento_record(ByVal obj As List(Of tabella_numero_assegni)) As Boolean
         Dim funzione_riuscita As Boolean = False
         Dim sqlTrans As OleDbTransaction = Nothing
+        Dim oleDbconnessione As New OleDbConnection
         Try
-            Dim oleDbconnessione As New OleDbConnection
             oleDbconnessione.ConnectionString = stringa_di_connesione
             oleDbconnessione.Open()
             sqlTrans = oleDbconnessione.BeginTransaction()
@@ -72,7 +73,8 @@ Public Class manager_tabella_assegni
             funzione_riuscita = True
             conferma_inserimento()
         Catch ex As Exception
-            sqlTrans.Rollback()
+            If sqlTrans IsNot Nothing Then sqlTrans.Rollback()
+            If oleDbconnessione IsNot Nothing Then oleDbconnessione.Dispose()
             funzione_riuscita = False
             MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
         End Try
@@ -81,12 +83,12 @@ Public Class manager_tabella_assegni
     Public Function aggiornamento_record(ByVal obj As tabella_numero_assegni) As Boolean
         Dim funzione_riuscita As Boolean = False
         Dim sqlTrans As OleDbTransaction = Nothing
+        Dim oleDbconnessione As New OleDbConnection
+        Dim cmd As New OleDbCommand
         Try
-            Dim oleDbconnessione As New OleDbConnection
             oleDbconnessione.ConnectionString = stringa_di_connesione
             oleDbconnessione.Open()
             sqlTrans = oleDbconnessione.BeginTransaction()
-            Dim cmd As New OleDbCommand
             cmd.Connection = oleDbconnessione
             query = "UPDATE assegni SET nmass=@nmass WHERE idass=@idass"
             '----------------------------------------------------------------------------------------
@@ -107,7 +109,9 @@ Public Class manager_tabella_assegni
             funzione_riuscita = True
             conferma_aggiornamento()
         Catch ex As Exception
-            sqlTrans.Rollback()
+            If sqlTrans IsNot Nothing Then sqlTrans.Rollback()
+            If cmd IsNot Nothing Then cmd.Dispose()
+            If oleDbconnessione IsNot Nothing Then oleDbconnessione.Dispose()
             funzione_riuscita = False
             MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
         End Try
@@ -119,15 +123,16 @@ Public Class manager_tabella_assegni
     ''' </summary>
     Public Function elenco_record() As List(Of tabella_numero_assegni)
         Dim lista_record As List(Of tabella_numero_assegni) = Nothing
+        Dim oleDBconnessione As New OleDbConnection
+        Dim tabella_record As OleDbDataReader = Nothing
         Try
             query = "SELECT idass,nmass FROM assegni "
-            Dim oleDBconnessione As New OleDbConnection
             oleDBconnessione.ConnectionString = stringa_di_connesione
             oleDBconnessione.Open()
             Dim sqlComand As New OleDbCommand
             sqlComand.Connection = oleDBconnessione
             sqlComand.CommandText = query
-            Dim tabella_record As OleDbDataReader = sqlComand.ExecuteReader
+            tabella_record = sqlComand.ExecuteReader
             If tabella_record.HasRows Then
                 lista_record = New List(Of tabella_numero_assegni)
                 While tabella_record.Read
@@ -148,6 +153,8 @@ Public Class manager_tabella_assegni
             oleDBconnessione.Dispose()
             oleDBconnessione = Nothing
         Catch ex As Exception
+            If tabella_record IsNot Nothing Then tabella_record.Close()
+            If oleDBconnessione IsNot Nothing Then oleDBconnessione.Dispose()
             MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
             lista_record = Nothing
         End Try
@@ -159,8 +166,8 @@ Public Class manager_tabella_assegni
     Public Function elimina_record(ByVal obj As tabella_numero_assegni) As Boolean
         Dim funzione_riuscita As Boolean = False
         Dim sqlTrans As OleDbTransaction = Nothing
+        Dim oleDbconnessione As New OleDbConnection
         Try
-            Dim oleDbconnessione As New OleDbConnection
             oleDbconnessione.ConnectionString = stringa_di_connesione
             oleDbconnessione.Open()
             sqlTrans = oleDbconnessione.BeginTransaction()
@@ -183,7 +190,8 @@ Public Class manager_tabella_assegni
             oleDbconnessione = Nothing
             funzione_riuscita = True
         Catch ex As Exception
-            sqlTrans.Rollback()
+            If sqlTrans IsNot Nothing Then sqlTrans.Rollback()
+            If oleDbconnessione IsNot Nothing Then oleDbconnessione.Dispose()
             funzione_riuscita = False
             MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
         End Try
@@ -196,8 +204,8 @@ Public Class manager_tabella_assegni
     Public Function elimina_assegno(ByVal obj As tabella_numero_assegni) As Boolean
         Dim funzione_riuscita As Boolean = False
         Dim sqlTrans As OleDbTransaction = Nothing
+        Dim oleDbconnessione As New OleDbConnection
         Try
-            Dim oleDbconnessione As New OleDbConnection
             oleDbconnessione.ConnectionString = stringa_di_connesione
             oleDbconnessione.Open()
             sqlTrans = oleDbconnessione.BeginTransaction()
@@ -220,7 +228,8 @@ Public Class manager_tabella_assegni
             oleDbconnessione = Nothing
             funzione_riuscita = True
         Catch ex As Exception
-            sqlTrans.Rollback()
+            If sqlTrans IsNot Nothing Then sqlTrans.Rollback()
+            If oleDbconnessione IsNot Nothing Then oleDbconnessione.Dispose()
             funzione_riuscita = False
             MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
         End Try
@@ -233,10 +242,11 @@ Public Class manager_tabella_assegni
     ''' </summary>
     Public Function elenco_record_filtra(ByVal nmass As String) As List(Of tabella_numero_assegni)
         Dim lista_record As List(Of tabella_numero_assegni) = Nothing
+        Dim oleDBconnessione As New OleDbConnection
+        Dim tabella_record As OleDbDataReader = Nothing
         Try
             query = "SELECT idass,nmass FROM assegni "
             query &= " WHERE nmass LIKE @nmass"
-            Dim oleDBconnessione As New OleDbConnection
             oleDBconnessione.ConnectionString = stringa_di_connesione
             oleDBconnessione.Open()
             Dim sqlComand As New OleDbCommand
@@ -245,7 +255,7 @@ Public Class manager_tabella_assegni
             '-----------------------------------------------------
             aggiungi_parametro(sqlComand, "@nmass", OleDbType.VarChar, "%" & nmass & "%")
             '-----------------------------------------------------
-            Dim tabella_record As OleDbDataReader = sqlComand.ExecuteReader
+            tabella_record = sqlComand.ExecuteReader
             If tabella_record.HasRows Then
                 lista_record = New List(Of tabella_numero_assegni)
                 While tabella_record.Read
@@ -266,6 +276,8 @@ Public Class manager_tabella_assegni
             oleDBconnessione.Dispose()
             oleDBconnessione = Nothing
         Catch ex As Exception
+            If tabella_record IsNot Nothing Then tabella_record.Close()
+            If oleDBconnessione IsNot Nothing Then oleDBconnessione.Dispose()
             MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
             lista_record = Nothing
         End Try
@@ -277,9 +289,9 @@ Public Class manager_tabella_assegni
     ''' </summary>
     Public Function idultimo_assegno() As Integer
         Dim sqlTrans As OleDbTransaction = Nothing
+        Dim oleDbconnessione As New OleDbConnection
         Try
             Dim funzione_riuscita As Integer = -1
-            Dim oleDbconnessione As New OleDbConnection
             oleDbconnessione.ConnectionString = stringa_di_connesione
             oleDbconnessione.Open()
             sqlTrans = oleDbconnessione.BeginTransaction()
@@ -311,9 +323,12 @@ Public Class manager_tabella_assegni
             funzione_riuscita = idultimo
             Return funzione_riuscita
         Catch ex As Exception
-            sqlTrans.Rollback()
-            sqlTrans.Dispose()
+            If sqlTrans IsNot Nothing Then
+                sqlTrans.Rollback()
+                sqlTrans.Dispose()
+            End If
             sqlTrans = Nothing
+            If oleDbconnessione IsNot Nothing Then oleDbconnessione.Dispose()
             MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
             Return -1
         End Try
