@@ -50,8 +50,8 @@ Public Class viewlistadocumenti_contotali
     End Sub
 
     Private Sub btncercasoggetto_Click(sender As Object, e As EventArgs) Handles btncercasoggetto.Click
+        Dim vista As New view_lista_anagrafica
         Try
-            Dim vista As New view_lista_anagrafica
             Dim tabella As New ixtelio.tabella_anagrafica
             Dim manager As New ixtelio.manager_tabella_anagrafica(stringa_di_connesione)
             'carico il form
@@ -65,10 +65,13 @@ Public Class viewlistadocumenti_contotali
                 Me.cmbsoggetti.Text = tabella.denominazione
                 'chiudo il form
                 vista.Close()
+                vista.Dispose()
                 vista = Nothing
             End If
         Catch ex As Exception
-
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
+        Finally
+            If vista IsNot Nothing Then vista.Dispose()
         End Try
     End Sub
 
@@ -155,6 +158,8 @@ Public Class viewlistadocumenti_contotali
             Me.Cursor = Cursors.Default
         Catch ex As Exception
             Me.Cursor = Cursors.Default
+            Me.Label9.Text = "Voci trovate 0"
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
         End Try
 
     End Sub
