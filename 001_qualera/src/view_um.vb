@@ -191,6 +191,7 @@ Public Class view_um
             End If
 
         Catch ex As Exception
+            mng.chiudi_connessione()
             MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
             Me.Dispose()
         End Try
