@@ -83,6 +83,31 @@ Public Class AnagraficheTests
         f.Dispose()
     End Sub
 
+    ''' <summary>A new subject with a code of its own but the tax code of another one is refused.</summary>
+    <Fact>
+    Public Sub Anagrafica_nuovo_soggetto_col_codice_fiscale_di_un_altro_rifiutato()
+        Dim cs = nuovo_database()
+        Dim f As New qualera.view_anagrafica
+        f.Show()
+        f.txtcodice.Text = "C001"
+        f.txtdenominazione.Text = "ROSSI SRL"
+        f.txtcodicefiscale.Text = "01234567897"
+        f.chkcliente.Checked = True
+        f.tlssalva.PerformClick()
+        f.tlsnuovo.PerformClick()
+        f.txtcodice.Text = "C002"
+        f.txtdenominazione.Text = "ROSSI SRL BIS"
+        f.txtcodicefiscale.Text = "01234567897"
+        f.chkcliente.Checked = True
+        f.tlssalva.PerformClick()
+
+        Assert.Contains(Dialoghi.Messaggi, Function(m) m.Contains("credenziali"))
+        Dim trovati = New manager_tabella_anagrafica(cs).elenco_record(New tabella_anagrafica With {.codice_fiscale = "01234567897"},
+            manager_tabella_anagrafica.cerca_per.codice_fiscale, manager_tabella_anagrafica.voci.iniziano, manager_tabella_anagrafica.tipo_anagrafica.entrambi)
+        Assert.Equal({"C001"}, trovati.Select(Function(a) a.codice).ToArray())
+        f.Dispose()
+    End Sub
+
     ''' <summary>J17: the subjects still to export are written to the SIAN ANAGFCTO file and marked exported.</summary>
     <Fact>
     Public Sub Esporta_sian_scrive_il_file_anagfcto()
@@ -170,6 +195,30 @@ Public Class AnagraficheTests
         Assert.Equal("BINS 300", letto.descrizione_imballo)
         Assert.Equal(320.5, letto.peso_lordo)
         Assert.Equal("CASSA#10#11", letto.descrizione_sotto_imballo)
+        f.Dispose()
+    End Sub
+
+    ''' <summary>Variants: a barcode already stored for this very article is no duplicate when its cell is left.</summary>
+    <Fact>
+    Public Sub Taglie_colori_il_barcode_gia_salvato_dell_articolo_resta_nella_cella()
+        Dim cs = nuovo_database()
+        Dim id = articolo(cs, "MAGLIA", 0)
+        Dim m As New manager_tabella_articoli(cs)
+        Dim a = m.dettagli_record(New tabella_articoli With {.id_prodotto = id})
+        a.colore = "Rosso"
+        a.scalarino = "M"
+        Assert.True(m.aggiornamento_record(a))
+        Assert.True(New manager_tabella_taglie_colori(cs).inserimento_record(New List(Of tabella_taglie_colori) From {
+            New tabella_taglie_colori With {.fk_articolo = id, .taglia = "M", .colore = "Rosso", .barcode = "800123"}}, id))
+        Dim f As New qualera.view_taglie_colori(id)
+        f.Show()
+        ' A click on the barcode tab, then on its cell, left unchanged.
+        f.TabControl1.SelectedIndex = 1
+        esegui(f.TabControl1, "OnClick", EventArgs.Empty)
+        Assert.Equal("800123", f.dtgri1.Item(1, 0).Value)
+        esegui(f, "dtgri1_CellEndEdit", f.dtgri1, New DataGridViewCellEventArgs(1, 0))
+
+        Assert.Equal("800123", f.dtgri1.Item(1, 0).Value)
         f.Dispose()
     End Sub
 

@@ -56,6 +56,32 @@ Public Class BancadatiTests
     End Sub
 
     <Fact>
+    Public Sub MovimentoSianSenzaNomenclatoreSiLegge()
+        Dim cs = TestDb.Connessione(TestDb.NuovaCopia())
+        Using cn As New System.Data.OleDb.OleDbConnection(cs)
+            cn.Open()
+            Call New System.Data.OleDb.OleDbCommand("INSERT INTO magazzino (id_magazzino,anno,data,data_operazione) VALUES (1,2024,'2024-03-05 00:00:00','2024-03-05 00:00:00')", cn).ExecuteNonQuery()
+        End Using
+        Dim sian As New ixtelio.manager_sian(cs)
+        sian.apriconnesione()
+        Dim mov = sian.dettagli_magazzino_sian(New ixtelio.tabella_movimenti_magazzino With {.id_magazzino = 1, .anno = 2024, .svilupposian = True})
+        sian.chiudiconnesione()
+
+        Assert.NotNull(mov)
+        Assert.Equal(1, mov.id_magazzino)
+        Assert.False(mov.confezionamento)
+    End Sub
+
+    <Fact>
+    Public Sub PartitaIvaConPrefissoDelPaeseEValida()
+        Dim cs = TestDb.Connessione(TestDb.NuovaCopia())
+        Dim mng As New ixtelio.manager_tabella_anagrafica(cs)
+
+        Assert.True(mng.controllo_partita_iva("IT01234567897"))
+        Assert.Empty(Dialoghi.Messaggi)
+    End Sub
+
+    <Fact>
     Public Sub ConfermaContatoreNonScriveIlValoreDiErrore()
         qualera.Module1.stringa_di_connesione = TestDb.Connessione(TestDb.NuovaCopia())
         Dim mng As New manager_bancadati

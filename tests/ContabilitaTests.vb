@@ -121,6 +121,22 @@ Public Class ContabilitaTests
     End Sub
 
     <Fact>
+    Public Sub Assegni_genera_senza_database_mostra_l_errore_e_nessuna_riga()
+        Dim percorso = TestDb.NuovaCopia()
+        qualera.Module1.stringa_di_connesione = TestDb.Connessione(percorso)
+        Dim f As New qualera.view_assegni
+        f.Show()
+        ' The database goes missing after the form opened: the next id can't be read.
+        File.Delete(percorso)
+        f.TextBox1.Text = "1000"
+        f.TextBox2.Text = "3"
+        f.Button1.PerformClick()
+        Assert.Equal(0, f.dtgrid.RowCount)
+        Assert.Contains(Dialoghi.Messaggi, Function(m) m.Contains("Could not find file"))
+        f.Dispose()
+    End Sub
+
+    <Fact>
     Public Sub Pedane_di_un_documento_sommate_per_tipo()
         Dim cs = nuovo_db()
         Assert.True(New manager_tabella_pedane(cs).inserimento_record(New tabella_pedane With {.id = 1, .descrizione = "EPAL 80x120"}))

@@ -591,6 +591,51 @@ Public Class DocumentiTests
     End Sub
 
     <Fact>
+    Public Sub Gestione_documenti_non_tiene_la_fattura_il_cui_rigo_viene_da_un_documento_che_non_c_e_piu()
+        Dim cliente As tabella_anagrafica = Nothing, articoli As Integer() = Nothing
+        Dim gestione = gestione_da_menu(cliente, articoli)
+        Dim menu = gestione.MdiParent
+        gestione.tlsnuovo.PerformClick()
+        Using scegli(Of qualera.view_tipodocumento)(2)
+            esegui(gestione, "lnktipodocumento_LinkClicked", gestione.lnktipodocumento, Nothing)
+        End Using
+        Using scegli(Of qualera.viewanagrafica)(cliente.id_anagrafica)
+            esegui(gestione, "lnksoggetto_LinkClicked", gestione.lnksoggetto, Nothing)
+        End Using
+        For Each articolo In articoli
+            gestione.dtgridcorpo.CurrentCell = gestione.dtgridcorpo(1, gestione.dtgridcorpo.NewRowIndex)
+            Dim r As Integer = esegui(gestione, "riga_corpo")
+            esegui(gestione, "avvia_connesione_database")
+            esegui(gestione, "crea_oggetto_infocercaArticolo")
+            membro(gestione, "infoartcerca").id_prodotto = articolo
+            esegui(gestione, "esegui_comandi_dettagli_articoli")
+            esegui(gestione, "carica_informazioni_articolo_su_griglia", r)
+            esegui(gestione, "avvia_chiusura_connesione_database")
+            gestione.dtgridcorpo(24, r).Value = 10
+            gestione.dtgridcorpo(26, r).Value = 5
+            esegui(gestione, "dtgridcorpo_CellEndEdit", gestione.dtgridcorpo, New DataGridViewCellEventArgs(26, r))
+        Next
+        ' The second line was brought in from document 99 of this year, deleted since.
+        gestione.dtgridcorpo(55, 1).Value = 99
+        gestione.dtgridcorpo(56, 1).Value = Date.Today.Year
+        gestione.tlsinserisci.PerformClick()
+
+        ' Nothing of it is kept, and the next invoice saves its line.
+        CType(menu, qualera.viewmenu).DocumentiToolStripMenuItem.PerformClick()
+        nuova_fattura(Application.OpenForms.OfType(Of qualera.viewdocumentiGest)().Single(), cliente.id_anagrafica, articoli(0))
+        Using cn As New OleDb.OleDbConnection(qualera.Module1.stringa_di_connesione)
+            cn.Open()
+            Assert.Equal(1, CInt(New OleDb.OleDbCommand("SELECT COUNT(*) FROM testata_documenti t INNER JOIN righe_documenti r ON r.fk_testata = t.id_testata AND r.anno = t.anno WHERE t.id_testata = (SELECT MAX(id_testata) FROM testata_documenti)", cn).ExecuteScalar()))
+            Assert.Equal(1, CInt(New OleDb.OleDbCommand("SELECT COUNT(*) FROM testata_documenti", cn).ExecuteScalar()))
+        End Using
+        SyncLock Dialoghi.Messaggi
+            Assert.Contains("Operazione non avvenuta con successo", Dialoghi.Messaggi.First())
+            Assert.Contains("Operazione avvenuta con successo", Dialoghi.Messaggi.Last())
+        End SyncLock
+        menu.Close()
+    End Sub
+
+    <Fact>
     Public Sub Gestione_documenti_genera_l_xml_della_fattura_spuntata_con_le_sue_righe()
         Dim cliente As tabella_anagrafica = Nothing, articoli As Integer() = Nothing
         Dim gestione = gestione_da_menu(cliente, articoli)

@@ -307,6 +307,36 @@ Public Class FrantoioTests
     End Sub
 
     <Fact>
+    Public Sub Trasferimento_sansa_salvato_dal_form_da_al_carico_il_tipo_documento_dello_scarico()
+        Dim cs = database()
+        Dim utente = rispondi_ai_messaggi()
+        Dim sansa = nuovo_articolo(cs, "Sansa")
+        ' A second warehouse, and the transfer's causale set up with document type 2.
+        Using cn As New OleDb.OleDbConnection(cs)
+            cn.Open()
+            Call New OleDb.OleDbCommand("INSERT INTO magazzini (id_magazzino,descrizione_magazzino,idsian,pred,disattiva) VALUES (2,'Deposito','',0,0)", cn).ExecuteNonQuery()
+            Call New OleDb.OleDbCommand("UPDATE nomeclatore_sian SET fktipodocnm=2 WHERE id_nomeclatore=-33", cn).ExecuteNonQuery()
+        End Using
+
+        Dim form As New qualera.view_uscita_merce(-33, "Trasferimento sansa")
+        esegui(form, "view_uscita_merce_Load", form, EventArgs.Empty)
+        esegui(form, "dettaglio_articolo", sansa.id_prodotto)
+        form.txtidmagcarico.Text = "2"
+        form.txtqta.Text = "100"
+        form.txtdtdoc.Text = Date.Today.ToString("dd/MM/yyyy")
+        esegui(form, "btnsalva_Click", form, EventArgs.Empty)
+
+        Dim movimenti As New manager_tabella_movimenti_magazzino(cs)
+        Dim scarico = movimenti.dettagli_record(New tabella_movimenti_magazzino With {.id_magazzino = CInt(membro(form, "ulnm")), .anno = Date.Today.Year})
+        Dim carico = movimenti.dettagli_record(New tabella_movimenti_magazzino With {.id_magazzino = scarico.id_operazione_precedente, .anno = Date.Today.Year})
+        Assert.Equal(2, scarico.fk_tipodocumento)
+        Assert.Equal(2, carico.fk_magazzino)
+        Assert.Equal(2, carico.fk_tipodocumento)
+        utente.Dispose()
+        form.Dispose()
+    End Sub
+
+    <Fact>
     Public Sub Prodotto_salvato_dal_form_si_rilegge_con_aliquota_e_prezzi()
         Dim cs = database()
         Dim utente = rispondi_ai_messaggi()
@@ -327,6 +357,14 @@ Public Class FrantoioTests
         Assert.Equal(9.5, letto.prezzo1)
         utente.Dispose()
         form.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub Prodotto_cercato_con_barcode_vuoto_non_si_trova()
+        Dim cs = database()
+        nuovo_articolo(cs, "Olio extravergine 1 l")
+        ' An empty scan (Enter on an empty barcode box) gives no id and no barcode.
+        Assert.Null(New manager_tabella_articoli(cs).dettagli_record(New tabella_articoli With {.barcode = ""}))
     End Sub
 
     <Fact>

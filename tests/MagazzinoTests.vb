@@ -247,6 +247,82 @@ Public Class MagazzinoTests
         form.Dispose()
     End Sub
 
+    ''' <summary>A load container of another article with no bulk oil rule for the pair is not kept under the
+    ''' causal of the container picked before it.</summary>
+    <Fact>
+    Public Sub Travaso_verso_un_articolo_senza_regola_non_salva_con_la_causale_precedente()
+        Dim cs = database()
+        Dim utente = rispondi_ai_messaggi()
+        anagrafiche(cs)
+        acquisto(cs)
+        Assert.True(New manager_tabella_articoli(cs).inserimento_record(New tabella_articoli With {.id_prodotto = 2,
+            .codice = "OV", .descrizione = "Olio vergine sfuso", .fk_idiva = 1, .fkregistro = 1}))
+        Assert.True(New manager_tabella_recipienti(cs).inserimento_record(New tabella_recipienti With {.id_recipiente = 3,
+            .codice_recipiente = "S3", .fk_magazzino = 1, .capacita = 5000, .data_registrazione = Date.Today.AddDays(-30)}))
+        ' S2 holds 500 of the other article.
+        Dim mng As New manager_tabella_movimenti_magazzino(cs)
+        Dim mov As New tabella_movimenti_magazzino With {.fk_nomeclatore = -36, .fk_magazzino = 1, .fk_articolo = 2, .fk_anagrafica = 1,
+            .fk_recipiente = 2, .anno = Date.Today.Year, .data_operazione = Date.Today, .carico = 500, .numero_operazioni_sian = 2}
+        mov.id_magazzino = mng.contatore_record(Date.Today.Year)
+        Assert.True(mng.inserimento_record(Nothing, mov))
+        Dim form As New qualera.view_sposta("S1", 1, 1, "Magazzino", "Olio extravergine sfuso", "", "", 1000, 1, "")
+        esegui(form, "view_sposta_Load", form, EventArgs.Empty)
+        form.txtora.Text = "10:00"
+        ' The empty S3 first (causal M1 and its number), then S2.
+        Using DocumentiTests.scegli(Of qualera.view_lista_recipienti)(3)
+            esegui(form, "Button1_Click", form.Button1, EventArgs.Empty)
+        End Using
+        Using DocumentiTests.scegli(Of qualera.view_lista_recipienti)(2)
+            esegui(form, "Button1_Click", form.Button1, EventArgs.Empty)
+        End Using
+        form.txtqtascarico.Text = "100"
+        esegui(form, "btnsalva_Click", form, EventArgs.Empty)
+
+        Assert.Equal(1000.0, giacenza(cs, 1))
+        Assert.Equal(500.0, giacenza(cs, 2))
+        utente.Dispose()
+        form.Dispose()
+    End Sub
+
+    ''' <summary>Cerca on the load half of a transfer leaves the screen for a new transfer, which is then saved.</summary>
+    <Fact>
+    Public Sub Travaso_dopo_la_ricerca_del_rigo_di_carico_il_nuovo_travaso_si_salva()
+        Dim cs = database()
+        Dim utente = rispondi_ai_messaggi()
+        anagrafiche(cs)
+        acquisto(cs)
+        Dim form As New qualera.view_sposta("S1", 1, 1, "Magazzino", "Olio extravergine sfuso", "", "", 1000, 1, "")
+        esegui(form, "view_sposta_Load", form, EventArgs.Empty)
+        form.txtora.Text = "10:00"
+        Using DocumentiTests.scegli(Of qualera.view_lista_recipienti)(2)
+            esegui(form, "Button1_Click", form.Button1, EventArgs.Empty)
+        End Using
+        form.txtqtascarico.Text = "100"
+        esegui(form, "btnsalva_Click", form, EventArgs.Empty)
+        Dim carico As Integer
+        Using cn As New System.Data.OleDb.OleDbConnection(cs)
+            cn.Open()
+            carico = CInt(New System.Data.OleDb.OleDbCommand("SELECT id_magazzino FROM magazzino WHERE carico=100", cn).ExecuteScalar())
+        End Using
+        ' Cerca picks the load row: "Specificare il rigo di scarico".
+        Using DocumentiTests.scegli(Of qualera.view_lista_movimenti_magazzino)(carico)
+            esegui(form, "btncerca_Click", form.btncerca, EventArgs.Empty)
+        End Using
+        form.txtora.Text = "11:00"
+        Using DocumentiTests.scegli(Of qualera.view_lista_recipienti)(1)
+            esegui(form, "btncercarecscar_Click", form.btncercarecscar, EventArgs.Empty)
+        End Using
+        Using DocumentiTests.scegli(Of qualera.view_lista_recipienti)(2)
+            esegui(form, "Button1_Click", form.Button1, EventArgs.Empty)
+        End Using
+        form.txtqtascarico.Text = "100"
+        esegui(form, "btnsalva_Click", form, EventArgs.Empty)
+
+        Assert.Equal(800.0, giacenza(cs, 1))
+        utente.Dispose()
+        form.Dispose()
+    End Sub
+
     ''' <summary>Allinea composizioni (by date): a transfer out of a container with no running stock leaves the
     ''' other containers' stock and mix as they were.</summary>
     <Fact>
