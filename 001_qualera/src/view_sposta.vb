@@ -594,17 +594,6 @@ Public Class view_sposta
     End Sub
 
     ''' <summary>
-    ''' Returns the screen to a new transfer with the same reset sequence as after a successful save.
-    ''' </summary>
-    Private Sub ripristina_nuovo()
-        azzera_campi()
-        azzera_variabili()
-        suggerisci_contatore_anno()
-        carica_magazzino_predefinito()
-        nuovo = True
-    End Sub
-
-    ''' <summary>
     ''' Runs the same reset sequence as after a successful save.
     ''' </summary>
     Private Sub btnnuovo_Click(sender As Object, e As EventArgs) Handles btnnuovo.Click
@@ -1050,7 +1039,7 @@ Public Class view_sposta
                 ' half.
                 If mag_paras.carico > 0 Then
                     MsgBox("Specificare il rigo di scarico", MsgBoxStyle.Exclamation, "DrateZo")
-                    ripristina_nuovo()
+                    btnnuovo_Click(Nothing, EventArgs.Empty)
                     Exit Sub
                 End If
 
@@ -1074,7 +1063,7 @@ Public Class view_sposta
                 End With
             End If
             If IsNothing(mag_paras) Then
-                ripristina_nuovo()
+                btnnuovo_Click(Nothing, EventArgs.Empty)
                 Exit Sub
             End If
             mag_paras_A = New tabella_movimenti_magazzino
@@ -1083,7 +1072,7 @@ Public Class view_sposta
             mag_paras_A.anno = mag_paras.anno
             mag_paras_A = conmag.dettagli_record(mag_paras_A)
             If IsNothing(mag_paras_A) Then
-                ripristina_nuovo()
+                btnnuovo_Click(Nothing, EventArgs.Empty)
                 Exit Sub
             End If
             info_carico = mag_paras_A
@@ -1355,7 +1344,7 @@ Public Class view_sposta
 
                 Else
                     MsgBox("Attenzione non puoi modificare i dati da questa videata", MsgBoxStyle.Exclamation, "DrateZo")
-                    ripristina_nuovo()
+                    btnnuovo_Click(Nothing, EventArgs.Empty)
                     Exit Sub
 
                 End If
@@ -1364,7 +1353,7 @@ Public Class view_sposta
                 If mag_paras.carico > 0 Then
 
                     MsgBox("Specificare il rigo di scarico", MsgBoxStyle.Exclamation, "DrateZo")
-                    ripristina_nuovo()
+                    btnnuovo_Click(Nothing, EventArgs.Empty)
                     Exit Sub
                 End If
                 info_scarico = mag_paras
