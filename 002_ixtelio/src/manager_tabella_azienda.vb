@@ -96,7 +96,7 @@ Public Class manager_tabella_azienda
     Public Function inserimento_record(ByVal obj As tabella_azienda) As Boolean
         Dim result As Boolean = False
         Dim tran As OleDbTransaction = Nothing
-        Dim conn As OleDbConnection
+        Dim conn As OleDbConnection = Nothing
         Dim cmd As OleDbCommand
         Try
             conn = New OleDbConnection()
@@ -125,10 +125,30 @@ Public Class manager_tabella_azienda
             function_dll.aggiungi_parametro(cmd, "@rea", OleDbType.VarChar, obj.rea & "")
             function_dll.aggiungi_parametro(cmd, "@nome_immagine", OleDbType.VarChar, obj.nome_immagine & "")
 
+            Dim immagine() As Byte
+            immagine = Nothing
+            If obj.path_immagine <> "" Then
+                Dim fstream As New FileStream(obj.path_immagine, FileMode.Open, FileAccess.Read)
+                immagine = New Byte(fstream.Length - 1) {}
+                fstream.Read(immagine, 0, fstream.Length)
+                fstream.Close()
+            End If
+
+            Dim param_img As New OleDbParameter()
+            param_img.ParameterName = "@immagine"
+            param_img.DbType = DbType.Binary
+            If immagine Is Nothing Then
+                param_img.Value = DBNull.Value
+            Else
+                param_img.Value = immagine
+            End If
+            cmd.Parameters.Add(param_img)
+
             function_dll.aggiungi_parametro(cmd, "@commerciante", OleDbType.Boolean, obj.commerciante)
             function_dll.aggiungi_parametro(cmd, "@confezionatore", OleDbType.Boolean, obj.confezionatore)
             function_dll.aggiungi_parametro(cmd, "@frantoiano", OleDbType.Boolean, obj.frantoiano)
             function_dll.aggiungi_parametro(cmd, "@decimali", OleDbType.Integer, obj.decimali)
+            function_dll.aggiungi_parametro(cmd, "@prezzo_ivato", OleDbType.Boolean, obj.usa_prezzo_ivato)
             function_dll.aggiungi_parametro(cmd, "@pesopedana", OleDbType.Double, obj.peso_pedane)
             function_dll.aggiungi_parametro(cmd, "@pathsian", OleDbType.VarChar, obj.pathsian & "")
             function_dll.aggiungi_parametro(cmd, "@ussian", OleDbType.VarChar, obj.usersian & "")
@@ -168,18 +188,6 @@ Public Class manager_tabella_azienda
             function_dll.aggiungi_parametro(cmd, "@lgpz", OleDbType.VarChar, obj.luogo_di_partenza & "")
             function_dll.aggiungi_parametro(cmd, "@visbarcode", OleDbType.Boolean, obj.visualizza_barcode_lotti)
 
-            Dim immagine() As Byte
-            Dim fstream As New FileStream(obj.nome_immagine, FileMode.Open, FileAccess.Read)
-            immagine = Nothing
-            fstream.Read(immagine, 0, fstream.Length)
-            fstream.Close()
-
-            Dim param_img As New OleDbParameter()
-            param_img.ParameterName = "@immagine"
-            param_img.DbType = DbType.Binary
-            param_img.Value = immagine
-            cmd.Parameters.Add(param_img)
-
             cmd.CommandText = query
             cmd.Transaction = tran
             cmd.ExecuteNonQuery()
@@ -195,7 +203,8 @@ Public Class manager_tabella_azienda
             ' The confirmation appears only after the commit and after the connection is closed.
             messaggi.conferma_inserimento()
         Catch ex As Exception
-            tran.Rollback()
+            If tran IsNot Nothing Then tran.Rollback()
+            If conn IsNot Nothing Then conn.Close()
             result = False
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Inserimento record")
         End Try
@@ -209,8 +218,9 @@ Public Class manager_tabella_azienda
     Public Function aggiornamento_record(ByVal obj As tabella_azienda) As Boolean
         Dim result As Boolean = False
         Dim tran As OleDbTransaction = Nothing
+        Dim conn As OleDbConnection = Nothing
         Try
-            Dim conn As New OleDbConnection
+            conn = New OleDbConnection
             conn.ConnectionString = stringa_di_connesione
             conn.Open()
             tran = conn.BeginTransaction()
@@ -250,7 +260,7 @@ Public Class manager_tabella_azienda
                 Dim fstream As New FileStream(obj.path_immagine, FileMode.Open, FileAccess.Read)
                 Dim binaryreader As New BinaryReader(fstream)
                 Dim immagine() As Byte
-                immagine = New Byte(fstream.Length) {}
+                immagine = New Byte(fstream.Length - 1) {}
                 binaryreader.Read(immagine, 0, fstream.Length)
                 fstream.Close()
 
@@ -332,7 +342,8 @@ Public Class manager_tabella_azienda
             result = True
         Catch ex As Exception
             ' The rollback undoes the UPDATE if execution or the commit fails.
-            tran.Rollback()
+            If tran IsNot Nothing Then tran.Rollback()
+            If conn IsNot Nothing Then conn.Close()
             result = False
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Aggiornamento record")
         End Try
@@ -459,8 +470,9 @@ Public Class manager_tabella_azienda
     Public Function aggiorna_intrast(ByVal valoreintra As Integer) As Boolean
         Dim result As Boolean = False
         Dim tran As OleDbTransaction = Nothing
+        Dim conn As OleDbConnection = Nothing
         Try
-            Dim conn As New OleDbConnection
+            conn = New OleDbConnection
             conn.ConnectionString = stringa_di_connesione
             conn.Open()
             tran = conn.BeginTransaction()
@@ -484,7 +496,8 @@ Public Class manager_tabella_azienda
             conn = Nothing
             result = True
         Catch ex As Exception
-            tran.Rollback()
+            If tran IsNot Nothing Then tran.Rollback()
+            If conn IsNot Nothing Then conn.Close()
             result = False
             MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
         End Try
@@ -547,8 +560,9 @@ Public Class manager_tabella_azienda
     Public Function elimina_record(ByVal obj As tabella_azienda) As Boolean
         Dim result As Boolean = False
         Dim tran As OleDbTransaction = Nothing
+        Dim conn As OleDbConnection = Nothing
         Try
-            Dim conn As New OleDbConnection
+            conn = New OleDbConnection
             conn.ConnectionString = stringa_di_connesione
             conn.Open()
             tran = conn.BeginTransaction()
@@ -569,7 +583,8 @@ Public Class manager_tabella_azienda
             conn = Nothing
             result = True
         Catch ex As Exception
-            tran.Rollback()
+            If tran IsNot Nothing Then tran.Rollback()
+            If conn IsNot Nothing Then conn.Close()
             result = False
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Elimina record")
         End Try
@@ -853,10 +868,11 @@ Public Class manager_tabella_azienda
     Public Function contatore_record() As Integer
         Dim result As Integer
         Dim tran As OleDbTransaction = Nothing
+        Dim conn As OleDbConnection = Nothing
         Try
             ' -1 marks failure. Callers have to treat it as "no number issued".
             result = -1
-            Dim conn As New OleDbConnection
+            conn = New OleDbConnection
             conn.ConnectionString = stringa_di_connesione
             conn.Open()
             tran = conn.BeginTransaction()
@@ -900,9 +916,12 @@ Public Class manager_tabella_azienda
             ' result is set only after the commit, so a failed commit leaves it at -1.
             result = nuovo_codice
         Catch ex As Exception
-            tran.Rollback()
-            tran.Dispose()
+            If tran IsNot Nothing Then
+                tran.Rollback()
+                tran.Dispose()
+            End If
             tran = Nothing
+            If conn IsNot Nothing Then conn.Close()
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Contatore record")
             result = -1
         End Try
