@@ -77,9 +77,9 @@ fine:
             GoTo fine
         End If
         Dim meo_trans As OleDb.OleDbTransaction = Nothing
+        Dim cnn As OleDb.OleDbConnection = Nothing
         Try
 
-            Dim cnn As OleDb.OleDbConnection
             cnn = New OleDb.OleDbConnection()
             cnn.ConnectionString = stringa_di_connesione
             cnn.Open()
@@ -111,7 +111,8 @@ fine:
             ' a failed insert.
             conferma_inserimento()
         Catch ex As Exception
-            meo_trans.Rollback()
+            If meo_trans IsNot Nothing Then meo_trans.Rollback()
+            If cnn IsNot Nothing Then cnn.Dispose()
             a = False
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Inserimento record")
         End Try
@@ -158,7 +159,7 @@ fine:
             a = True
             conferma_aggiornamento()
         Catch ex As Exception
-            meo_trans.Rollback()
+            If meo_trans IsNot Nothing Then meo_trans.Rollback()
             a = False
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Aggiornamento record")
         End Try
@@ -203,7 +204,7 @@ fine:
             ' unknown id still reports success.
             a = True
         Catch ex As Exception
-            meo_trans.Rollback()
+            If meo_trans IsNot Nothing Then meo_trans.Rollback()
             a = False
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Elimina record")
         End Try
@@ -214,10 +215,11 @@ fine:
         ' Stays Nothing when the table is empty. Callers get Nothing, not an empty list, both when
         ' there are no rows and on error.
         Dim elenco As List(Of tabella_banche) = Nothing
+        Dim cnn As OleDb.OleDbConnection = Nothing
+        Dim rs As OleDb.OleDbDataReader = Nothing
         Try
             ' There is no ORDER BY, so the list comes back in whatever order the provider returns.
             query = "SELECT id_banca,descrizione_banca,iban,bic FROM banca "
-            Dim cnn As OleDb.OleDbConnection
             cnn = New OleDb.OleDbConnection()
             cnn.ConnectionString = stringa_di_connesione
             cnn.Open()
@@ -225,7 +227,6 @@ fine:
             dati = New OleDb.OleDbCommand
             dati.Connection = cnn
             dati.CommandText = query
-            Dim rs As OleDb.OleDbDataReader
             rs = dati.ExecuteReader
             If rs.HasRows Then
 
@@ -252,6 +253,8 @@ fine:
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Errore elenco record")
             elenco = Nothing
+            If rs IsNot Nothing Then rs.Close()
+            If cnn IsNot Nothing Then cnn.Dispose()
         End Try
         Return elenco
     End Function
@@ -364,9 +367,10 @@ fine:
     Public Function contatore_record() As Integer
         Dim meo_trans As OleDb.OleDbTransaction = Nothing
         Dim numero As Integer
+        Dim cnn As OleDb.OleDbConnection = Nothing
+        Dim rs As OleDb.OleDbDataReader = Nothing
         Try
             numero = -1
-            Dim cnn As OleDb.OleDbConnection
             cnn = New OleDb.OleDbConnection()
             cnn.ConnectionString = stringa_di_connesione
             cnn.Open()
@@ -378,7 +382,6 @@ fine:
             dati.Connection = cnn
             dati.CommandText = query
             dati.Transaction = meo_trans
-            Dim rs As OleDb.OleDbDataReader
             rs = dati.ExecuteReader
             Dim x As Integer = 0
             rs.Read()
@@ -409,9 +412,10 @@ fine:
             numero = x
 
         Catch ex As Exception
-            meo_trans.Rollback()
-            meo_trans.Dispose()
+            If rs IsNot Nothing Then rs.Close()
+            If meo_trans IsNot Nothing Then meo_trans.Rollback() : meo_trans.Dispose()
             meo_trans = Nothing
+            If cnn IsNot Nothing Then cnn.Dispose()
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Contatore record")
             numero = -1
         End Try
