@@ -23,6 +23,7 @@ Public Class manager_tabella_categoria_sian
     ''' </summary>
     Public Function crea_tabella() As Boolean
         Dim restituzione As Boolean = False
+        Dim conn As OleDbConnection = Nothing
 
         Try
             query = "CREATE TABLE categorie_sian (" & _
@@ -30,7 +31,7 @@ Public Class manager_tabella_categoria_sian
                     "descrizione VARCHAR(250)," & _
                     "idsian INTEGER)"
 
-            Dim conn As New OleDbConnection()
+            conn = New OleDbConnection()
             conn.ConnectionString = stringa_di_connesione
             conn.Open()
 
@@ -43,6 +44,7 @@ Public Class manager_tabella_categoria_sian
             restituzione = True
 
         Catch ex As Exception
+            If conn IsNot Nothing Then conn.Dispose()
             restituzione = False
         End Try
 
@@ -81,6 +83,7 @@ Public Class manager_tabella_categoria_sian
     Public Function inserimento_record(ByVal obj As tabella_categorie_sian) As Boolean
 
         Dim restituzione As Boolean = False
+        Dim conn As OleDbConnection = Nothing
 
         'Controllo campi obbligatori
         If campi_obbligatori(obj) = True Then
@@ -91,7 +94,7 @@ Public Class manager_tabella_categoria_sian
 
         Try
 
-            Dim conn As New OleDbConnection()
+            conn = New OleDbConnection()
             conn.ConnectionString = stringa_di_connesione
             conn.Open()
             transizione = conn.BeginTransaction
@@ -133,6 +136,7 @@ Public Class manager_tabella_categoria_sian
             ' The transaction stays Nothing if opening the connection failed, so rollback is
             ' attempted only once it has begun.
             If transizione IsNot Nothing Then transizione.Rollback()
+            If conn IsNot Nothing Then conn.Dispose()
             restituzione = False
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Inserimento record")
         End Try
@@ -144,6 +148,7 @@ Public Class manager_tabella_categoria_sian
     Public Function aggiornamento_record(ByVal obj As tabella_categorie_sian) As Boolean
 
         Dim restituzione As Boolean = False
+        Dim conn As OleDbConnection = Nothing
 
         'Controllo campi obbligatori
         If campi_obbligatori(obj) = True Then
@@ -154,7 +159,7 @@ Public Class manager_tabella_categoria_sian
 
         Try
 
-            Dim conn As New OleDbConnection()
+            conn = New OleDbConnection()
             conn.ConnectionString = stringa_di_connesione
             conn.Open()
             transizione = conn.BeginTransaction
@@ -196,6 +201,7 @@ Public Class manager_tabella_categoria_sian
 
         Catch ex As Exception
             If transizione IsNot Nothing Then transizione.Rollback()
+            If conn IsNot Nothing Then conn.Dispose()
             restituzione = False
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Aggiornamento record")
         End Try
@@ -262,17 +268,19 @@ Public Class manager_tabella_categoria_sian
     Public Function elenco_record() As List(Of tabella_categorie_sian)
 
         Dim restituzione As List(Of tabella_categorie_sian) = Nothing
+        Dim conn As OleDbConnection = Nothing
+        Dim reader As OleDbDataReader = Nothing
         Try
 
             query = "SELECT id,descrizione,idsian FROM categorie_sian "
-            Dim conn As New OleDbConnection()
+            conn = New OleDbConnection()
             conn.ConnectionString = stringa_di_connesione
             conn.Open()
             Dim cmd As New OleDbCommand
             cmd.Connection = conn
             cmd.CommandText = query
 
-            Dim reader As OleDbDataReader = cmd.ExecuteReader()
+            reader = cmd.ExecuteReader()
             If reader.HasRows Then
                 restituzione = New List(Of tabella_categorie_sian)
                 While reader.Read()
@@ -299,6 +307,8 @@ Public Class manager_tabella_categoria_sian
             conn = Nothing
 
         Catch ex As Exception
+            If reader IsNot Nothing Then reader.Close()
+            If conn IsNot Nothing Then conn.Dispose()
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Errore elenco record")
             restituzione = Nothing
         End Try
@@ -368,9 +378,11 @@ Public Class manager_tabella_categoria_sian
 
         Dim restituzione As Integer
         Dim transazione As OleDbTransaction = Nothing
+        Dim conn As OleDbConnection = Nothing
+        Dim reader As OleDbDataReader = Nothing
         Try
             restituzione = -1
-            Dim conn As New OleDbConnection()
+            conn = New OleDbConnection()
             conn.ConnectionString = stringa_di_connesione
             conn.Open()
             transazione = conn.BeginTransaction
@@ -381,7 +393,7 @@ Public Class manager_tabella_categoria_sian
             cmd1.CommandText = query
             cmd1.Transaction = transazione
 
-            Dim reader As OleDbDataReader = cmd1.ExecuteReader()
+            reader = cmd1.ExecuteReader()
 
             Dim contatore As Integer = 0
             ' The result of Read is not checked, so a missing counter row makes the column access
@@ -416,11 +428,13 @@ Public Class manager_tabella_categoria_sian
             restituzione = contatore
 
         Catch ex As Exception
+            If reader IsNot Nothing Then reader.Close()
             If transazione IsNot Nothing Then
                 transazione.Rollback()
                 transazione.Dispose()
             End If
             transazione = Nothing
+            If conn IsNot Nothing Then conn.Dispose()
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Contatore record")
             restituzione = -1
         End Try
