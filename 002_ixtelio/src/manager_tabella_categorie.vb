@@ -21,9 +21,9 @@ Public Class manager_tabella_categorie
     ''' </summary>
     Public Function crea_tabella() As Boolean
         Dim result As Boolean = False
+        Dim connessione = New Data.OleDb.OleDbConnection
         Try
             query = "CREATE TABLE categorie (id_categoria INTEGER PRIMARY KEY,descrizione_categoria VARCHAR(250))"
-            Dim connessione = New Data.OleDb.OleDbConnection
             connessione.ConnectionString = stringa_di_connesione
             connessione.Open()
             Dim comando = New Data.OleDb.OleDbCommand(query, connessione)
@@ -33,6 +33,7 @@ Public Class manager_tabella_categorie
             connessione = Nothing
             result = True
         Catch ex As Exception
+            If connessione IsNot Nothing Then connessione.Dispose()
             result = False
             Return result
 
@@ -74,9 +75,9 @@ Public Class manager_tabella_categorie
 
         Dim transazione As Data.OleDb.OleDbTransaction = Nothing
 
+        Dim connessione = New Data.OleDb.OleDbConnection
         Try
             Dim comando As Data.OleDb.OleDbCommand
-            Dim connessione = New Data.OleDb.OleDbConnection
             connessione.ConnectionString = stringa_di_connesione
             connessione.Open()
 
@@ -105,6 +106,7 @@ Public Class manager_tabella_categorie
         Catch ex As Exception
             If transazione IsNot Nothing Then transazione.Rollback()
             result = False
+            If connessione IsNot Nothing Then connessione.Dispose()
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Inserimento record")
         End Try
 
@@ -124,9 +126,9 @@ Public Class manager_tabella_categorie
 
         Dim transazione As Data.OleDb.OleDbTransaction = Nothing
 
+        Dim connessione = New Data.OleDb.OleDbConnection
         Try
             Dim comando As Data.OleDb.OleDbCommand
-            Dim connessione = New Data.OleDb.OleDbConnection
             connessione.ConnectionString = stringa_di_connesione
             connessione.Open()
 
@@ -155,6 +157,7 @@ Public Class manager_tabella_categorie
         Catch ex As Exception
             If transazione IsNot Nothing Then transazione.Rollback()
             result = False
+            If connessione IsNot Nothing Then connessione.Dispose()
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Aggiornamento record")
         End Try
 
@@ -175,9 +178,9 @@ Public Class manager_tabella_categorie
 
         Dim transazione As Data.OleDb.OleDbTransaction = Nothing
 
+        Dim connessione = New Data.OleDb.OleDbConnection
         Try
             Dim comando As Data.OleDb.OleDbCommand
-            Dim connessione = New Data.OleDb.OleDbConnection
             connessione.ConnectionString = stringa_di_connesione
             connessione.Open()
 
@@ -201,6 +204,7 @@ Public Class manager_tabella_categorie
         Catch ex As Exception
             If transazione IsNot Nothing Then transazione.Rollback()
             result = False
+            If connessione IsNot Nothing Then connessione.Dispose()
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Elimina record")
         End Try
 
@@ -214,15 +218,15 @@ Public Class manager_tabella_categorie
     Public Function elenco_record() As List(Of tabella_categorie)
         Dim result As List(Of tabella_categorie) = Nothing
 
+        Dim connessione = New Data.OleDb.OleDbConnection
+        Dim reader As Data.OleDb.OleDbDataReader = Nothing
         Try
             query = "SELECT id_categoria,descrizione_categoria" & " FROM categorie "
-            Dim connessione = New Data.OleDb.OleDbConnection
             connessione.ConnectionString = stringa_di_connesione
             connessione.Open()
             Dim comando = New Data.OleDb.OleDbCommand
             comando.Connection = connessione
             comando.CommandText = query
-            Dim reader As Data.OleDb.OleDbDataReader
             reader = comando.ExecuteReader
             If reader.HasRows = True Then
                 Dim elenco As New List(Of tabella_categorie)
@@ -248,6 +252,8 @@ Public Class manager_tabella_categorie
             connessione.Dispose()
             connessione = Nothing
         Catch ex As Exception
+            If reader IsNot Nothing Then reader.Close()
+            If connessione IsNot Nothing Then connessione.Dispose()
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Errore elenco record")
             result = Nothing
         End Try
@@ -262,16 +268,16 @@ Public Class manager_tabella_categorie
     Public Function dettagli_record(ByVal obj As tabella_categorie) As tabella_categorie
         Dim result As tabella_categorie = Nothing
 
+        Dim connessione = New Data.OleDb.OleDbConnection
+        Dim reader As Data.OleDb.OleDbDataReader = Nothing
         Try
             query = "SELECT id_categoria,descrizione_categoria" & " FROM categorie  WHERE id_categoria=@id_categoria"
-            Dim connessione = New Data.OleDb.OleDbConnection
             connessione.ConnectionString = stringa_di_connesione
             connessione.Open()
             Dim comando = New Data.OleDb.OleDbCommand
             function_dll.aggiungi_parametro(comando, "@id_categoria", Data.OleDb.OleDbType.Integer, obj.id_categoria)
             comando.Connection = connessione
             comando.CommandText = query
-            Dim reader As Data.OleDb.OleDbDataReader
             reader = comando.ExecuteReader
             If reader.HasRows = True Then
 
@@ -293,6 +299,8 @@ Public Class manager_tabella_categorie
             connessione.Dispose()
             connessione = Nothing
         Catch ex As Exception
+            If reader IsNot Nothing Then reader.Close()
+            If connessione IsNot Nothing Then connessione.Dispose()
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Errore dettagli record")
             result = Nothing
         End Try
@@ -308,16 +316,16 @@ Public Class manager_tabella_categorie
     ''' </summary>
     Public Function contatore_record() As Integer
         Dim transazione As Data.OleDb.OleDbTransaction = Nothing
+        Dim connessione = New Data.OleDb.OleDbConnection
+        Dim reader As Data.OleDb.OleDbDataReader = Nothing
         Try
             Dim result As Integer = -1
-            Dim connessione = New Data.OleDb.OleDbConnection
             connessione.ConnectionString = stringa_di_connesione
             connessione.Open()
 
             transazione = connessione.BeginTransaction
             Dim comando = New Data.OleDb.OleDbCommand
             Dim comANDo_UPDATE As Data.OleDb.OleDbCommand
-            Dim reader As Data.OleDb.OleDbDataReader
             query = "SELECT * FROM indici WHERE idindice=14"
             comando.Connection = connessione
             comando.CommandText = query
@@ -354,11 +362,13 @@ Public Class manager_tabella_categorie
 
             Return result
         Catch ex As Exception
+            If reader IsNot Nothing Then reader.Close()
             If transazione IsNot Nothing Then
                 transazione.Rollback()
                 transazione.Dispose()
             End If
             transazione = Nothing
+            If connessione IsNot Nothing Then connessione.Dispose()
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Contatore record")
             Return -1
 
