@@ -21,10 +21,10 @@ Public Class manager_tabella_causali
     ''' </summary>
     Public Function crea_tabella() As Boolean
         Dim funzione_eseguita As Boolean = False
+        Dim accesso_dati As OleDbConnection = Nothing
         Try
             query = "CREATE TABLE causali (id_causale INTEGER PRIMARY KEY,descrizione_causale VARCHAR(50),ppred YESNO)"
 
-            Dim accesso_dati As OleDbConnection
             Dim esecuzione As OleDbCommand
 
             accesso_dati = New OleDbConnection()
@@ -40,6 +40,7 @@ Public Class manager_tabella_causali
 
             funzione_eseguita = True
         Catch ex As Exception
+            If accesso_dati IsNot Nothing Then accesso_dati.Close()
             funzione_eseguita = False
         End Try
         Return funzione_eseguita
@@ -72,12 +73,12 @@ Public Class manager_tabella_causali
     Public Function inserimento_record(ByVal obj As tabella_causali) As Boolean
         Dim funzione_eseguita As Boolean = False
         Dim transazione As OleDbTransaction = Nothing
+        Dim accesso_dati As OleDbConnection = Nothing
         If campi_obbligatori(obj) = True Then
             funzione_eseguita = False
             Return funzione_eseguita
         End If
         Try
-            Dim accesso_dati As OleDbConnection
             Dim esecuzione As OleDbCommand
 
             accesso_dati = New OleDbConnection()
@@ -115,6 +116,7 @@ Public Class manager_tabella_causali
             If transazione IsNot Nothing Then
                 transazione.Rollback()
             End If
+            If accesso_dati IsNot Nothing Then accesso_dati.Dispose()
             funzione_eseguita = False
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Inserimento record")
         End Try
@@ -124,12 +126,12 @@ Public Class manager_tabella_causali
     Public Function aggiornamento_record(ByVal obj As tabella_causali) As Boolean
         Dim funzione_eseguita As Boolean = False
         Dim transazione As OleDbTransaction = Nothing
+        Dim accesso_dati As OleDbConnection = Nothing
         If campi_obbligatori(obj) = True Then
             funzione_eseguita = False
             Return funzione_eseguita
         End If
         Try
-            Dim accesso_dati As OleDbConnection
             Dim esecuzione As OleDbCommand
 
             accesso_dati = New OleDbConnection()
@@ -165,6 +167,7 @@ Public Class manager_tabella_causali
             If transazione IsNot Nothing Then
                 transazione.Rollback()
             End If
+            If accesso_dati IsNot Nothing Then accesso_dati.Dispose()
             funzione_eseguita = False
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Aggiornamento record")
         End Try
@@ -183,8 +186,8 @@ Public Class manager_tabella_causali
             Return funzione_eseguita
         End If
         Dim transazione As OleDbTransaction = Nothing
+        Dim accesso_dati As OleDbConnection = Nothing
         Try
-            Dim accesso_dati As OleDbConnection
             Dim esecuzione As OleDbCommand
 
             accesso_dati = New OleDbConnection()
@@ -215,6 +218,7 @@ Public Class manager_tabella_causali
             If transazione IsNot Nothing Then
                 transazione.Rollback()
             End If
+            If accesso_dati IsNot Nothing Then accesso_dati.Dispose()
             funzione_eseguita = False
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Elimina record")
         End Try
@@ -392,12 +396,12 @@ Public Class manager_tabella_causali
         Dim funzione_eseguita As Integer
 
         Dim transazione As OleDbTransaction = Nothing
+        Dim accesso_dati As OleDbConnection = Nothing
+        Dim lettura As OleDbDataReader = Nothing
         Try
             funzione_eseguita = -1
-            Dim accesso_dati As OleDbConnection
             Dim esecuzione_select As OleDbCommand
             Dim esecuzione_update As OleDbCommand
-            Dim lettura As OleDbDataReader
 
             accesso_dati = New OleDbConnection()
             accesso_dati.ConnectionString = stringa_di_connesione
@@ -451,10 +455,12 @@ Public Class manager_tabella_causali
             funzione_eseguita = contatore
 
         Catch ex As Exception
+            If lettura IsNot Nothing Then lettura.Close()
             If transazione IsNot Nothing Then
                 transazione.Rollback()
                 transazione.Dispose()
             End If
+            If accesso_dati IsNot Nothing Then accesso_dati.Dispose()
             transazione = Nothing
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Contatore record")
             funzione_eseguita = -1
