@@ -19,9 +19,9 @@ Public Class manager_tabella_citta_comuni
         ' Any failure, including a table that already exists, returns False with no message, so
         ' the result alone cannot tell these cases apart.
         crea_tabella = False
+        Dim myconnection As New OleDbConnection
         Try
             query = "CREATE TABLE citta_comuni (id_citta_comune INTEGER,cap VARCHAR(50),citta VARCHAR(250),prov VARCHAR(50))"
-            Dim myconnection As New OleDbConnection
             myconnection.ConnectionString = stringa_di_connesione
             myconnection.Open()
             Dim mycommand As New OleDbCommand(query, myconnection)
@@ -31,6 +31,7 @@ Public Class manager_tabella_citta_comuni
             myconnection = Nothing
             crea_tabella = True
         Catch ex As Exception
+            If myconnection IsNot Nothing Then myconnection.Dispose()
             crea_tabella = False
         End Try
         Return crea_tabella
@@ -47,8 +48,8 @@ Public Class manager_tabella_citta_comuni
             inserimento_record = False
         Else
             Dim mytransaction As OleDbTransaction = Nothing
+            Dim myconnection As New OleDbConnection
             Try
-                Dim myconnection As New OleDbConnection
                 myconnection.ConnectionString = stringa_di_connesione
                 myconnection.Open()
                 mytransaction = myconnection.BeginTransaction
@@ -81,6 +82,7 @@ Public Class manager_tabella_citta_comuni
                 ' Open can fail before BeginTransaction is reached, hence the Nothing check before
                 ' rolling back.
                 If mytransaction IsNot Nothing Then mytransaction.Rollback()
+                If myconnection IsNot Nothing Then myconnection.Dispose()
                 inserimento_record = False
                 MsgBox(ex.Message, MsgBoxStyle.Critical, "Inserimento record")
             End Try
@@ -92,8 +94,8 @@ Public Class manager_tabella_citta_comuni
     Public Function aggiornamento_record(ByVal obj As tabella_citta_comuni) As Boolean
         aggiornamento_record = False
         Dim mytransaction As OleDbTransaction = Nothing
+        Dim myconnection As New OleDbConnection
         Try
-            Dim myconnection As New OleDbConnection
             myconnection.ConnectionString = stringa_di_connesione
             myconnection.Open()
             mytransaction = myconnection.BeginTransaction
@@ -122,6 +124,7 @@ Public Class manager_tabella_citta_comuni
             aggiornamento_record = True
         Catch ex As Exception
             If mytransaction IsNot Nothing Then mytransaction.Rollback()
+            If myconnection IsNot Nothing Then myconnection.Dispose()
             aggiornamento_record = False
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Aggiornamento record")
         End Try
@@ -139,8 +142,8 @@ Public Class manager_tabella_citta_comuni
             Return elimina_record
         End If
         Dim mytransaction As OleDbTransaction = Nothing
+        Dim myconnection As New OleDbConnection
         Try
-            Dim myconnection As New OleDbConnection
             myconnection.ConnectionString = stringa_di_connesione
             myconnection.Open()
             mytransaction = myconnection.BeginTransaction
@@ -165,6 +168,7 @@ Public Class manager_tabella_citta_comuni
             elimina_record = True
         Catch ex As Exception
             If mytransaction IsNot Nothing Then mytransaction.Rollback()
+            If myconnection IsNot Nothing Then myconnection.Dispose()
             elimina_record = False
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Elimina record")
         End Try
@@ -178,11 +182,12 @@ Public Class manager_tabella_citta_comuni
         ' Returns Nothing, not an empty list, when nothing matches or the query fails, so callers
         ' must check for Nothing.
         elenco_record = Nothing
+        Dim myconnection As New OleDbConnection
+        Dim myreader As OleDbDataReader = Nothing
         Try
             ' CodFisco is not selected, so codice_fisco stays Nothing in these records. Use
             ' dettagli_record to read it.
             query = "SELECT id_citta_comune,cap,citta,prov,istat FROM citta_comuni "
-            Dim myconnection As New OleDbConnection
             myconnection.ConnectionString = stringa_di_connesione
             myconnection.Open()
             Dim mycommand As New OleDbCommand
@@ -224,7 +229,7 @@ Public Class manager_tabella_citta_comuni
             query = query & " ORDER BY citta"
             mycommand.Connection = myconnection
             mycommand.CommandText = query
-            Dim myreader As OleDbDataReader = mycommand.ExecuteReader
+            myreader = mycommand.ExecuteReader
             If myreader.HasRows Then
                 Dim elenco As New List(Of tabella_citta_comuni)
                 Do While myreader.Read
@@ -249,6 +254,8 @@ Public Class manager_tabella_citta_comuni
             myconnection.Dispose()
             myconnection = Nothing
         Catch ex As Exception
+            If myreader IsNot Nothing Then myreader.Close()
+            If myconnection IsNot Nothing Then myconnection.Dispose()
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Errore elenco record")
             elenco_record = Nothing
         End Try
@@ -269,10 +276,11 @@ Public Class manager_tabella_citta_comuni
     Public Function dettagli_record(ByVal obj As tabella_citta_comuni) As tabella_citta_comuni
         ' Returns Nothing when no row has the given id or the query fails.
         dettagli_record = Nothing
+        Dim myconnection As New OleDbConnection
+        Dim myreader As OleDbDataReader = Nothing
         Try
             query = "SELECT id_citta_comune,cap,citta,prov,CodFisco,istat FROM citta_comuni "
             query = query & " WHERE id_citta_comune=@id_citta_comune"
-            Dim myconnection As New OleDbConnection
             myconnection.ConnectionString = stringa_di_connesione
             myconnection.Open()
             Dim mycommand As New OleDbCommand
@@ -281,7 +289,7 @@ Public Class manager_tabella_citta_comuni
             aggiungi_parametro(mycommand, "@id_citta_comune", OleDbType.Integer, CStr(obj.id_citta_comuni))
             mycommand.Connection = myconnection
             mycommand.CommandText = query
-            Dim myreader As OleDbDataReader = mycommand.ExecuteReader
+            myreader = mycommand.ExecuteReader
             If myreader.HasRows Then
                 myreader.Read()
                 Dim record As New tabella_citta_comuni
@@ -304,6 +312,8 @@ Public Class manager_tabella_citta_comuni
             myconnection.Dispose()
             myconnection = Nothing
         Catch ex As Exception
+            If myreader IsNot Nothing Then myreader.Close()
+            If myconnection IsNot Nothing Then myconnection.Dispose()
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Errore dettagli record")
             dettagli_record = Nothing
         End Try
@@ -315,10 +325,11 @@ Public Class manager_tabella_citta_comuni
         ' Declared outside Try so the Catch block can roll back a transaction begun before the
         ' failure.
         Dim mytransition As OleDbTransaction = Nothing
+        Dim myconnection As New OleDbConnection
+        Dim myreader As OleDbDataReader = Nothing
         Try
             contatore_record = -1
             'creo la connessione al database ed apro la connessione
-            Dim myconnection As New OleDbConnection
             myconnection.ConnectionString = stringa_di_connesione
             myconnection.Open()
             ' The read and the update share one transaction, so the increment is committed or
@@ -333,7 +344,7 @@ Public Class manager_tabella_citta_comuni
             mycommand.CommandText = query
             mycommand.Transaction = mytransition
             'apro il recordset
-            Dim myreader As OleDbDataReader = mycommand.ExecuteReader()
+            myreader = mycommand.ExecuteReader()
             Dim contatore As Integer = 0
             ' If no row has idindice=17, or numeroindice is null, reading the value throws and the
             ' Catch returns -1.
@@ -366,11 +377,13 @@ Public Class manager_tabella_citta_comuni
             'tutto ok -> torno il contatore
             contatore_record = contatore
         Catch ex As Exception
+            If myreader IsNot Nothing Then myreader.Close()
             If mytransition IsNot Nothing Then
                 mytransition.Rollback()
                 mytransition.Dispose()
             End If
             mytransition = Nothing
+            If myconnection IsNot Nothing Then myconnection.Dispose()
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Contatore record")
             ' -1 tells callers such as inserimento_record that no counter was obtained.
             contatore_record = -1
