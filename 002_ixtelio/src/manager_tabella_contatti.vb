@@ -46,7 +46,7 @@ Public Class manager_tabella_contatti
     Function crea_tabella() As Boolean
         Dim stato_query As Boolean = False
         Dim command As OleDbCommand
-        Dim connessione As OleDbConnection
+        Dim connessione As OleDbConnection = Nothing
 
         Try
 
@@ -76,6 +76,7 @@ Public Class manager_tabella_contatti
 
             stato_query = True
         Catch ex As Exception
+            If connessione IsNot Nothing Then connessione.Dispose()
             stato_query = False
         End Try
 
@@ -91,7 +92,7 @@ Public Class manager_tabella_contatti
         Dim stato_query As Boolean = False
         Dim transazione As OleDbTransaction
         Dim command As OleDbCommand
-        Dim connessione As OleDbConnection
+        Dim connessione As OleDbConnection = Nothing
 
         If campi_obbligatori(obj) Then
             stato_query = False
@@ -171,6 +172,7 @@ Public Class manager_tabella_contatti
             ' Undoes the insert if it had started. The error text is then shown and False
             ' returned.
             If transazione IsNot Nothing Then transazione.Rollback()
+            If connessione IsNot Nothing Then connessione.Dispose()
             stato_query = False
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Inserimento record")
         End Try
@@ -186,7 +188,7 @@ Public Class manager_tabella_contatti
         Dim stato_query As Boolean = False
         Dim transazione As OleDbTransaction
         Dim command As OleDbCommand
-        Dim connessione As OleDbConnection
+        Dim connessione As OleDbConnection = Nothing
 
         If campi_obbligatori(obj) Then
             stato_query = False
@@ -246,6 +248,7 @@ Public Class manager_tabella_contatti
             conferma_aggiornamento()
         Catch ex As Exception
             If transazione IsNot Nothing Then transazione.Rollback()
+            If connessione IsNot Nothing Then connessione.Dispose()
             stato_query = False
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Aggiornamento record")
         End Try
@@ -262,7 +265,7 @@ Public Class manager_tabella_contatti
         Dim stato_query As Boolean = False
         Dim transazione As OleDbTransaction
         Dim command As OleDbCommand
-        Dim connessione As OleDbConnection
+        Dim connessione As OleDbConnection = Nothing
 
         Dim risposta As Integer
         risposta = MsgBox("Sei sicuro di voler eliminare il record selezionato", MsgBoxStyle.YesNo, titolo_libreria)
@@ -307,6 +310,7 @@ Public Class manager_tabella_contatti
             stato_query = True
         Catch ex As Exception
             If transazione IsNot Nothing Then transazione.Rollback()
+            If connessione IsNot Nothing Then connessione.Dispose()
             stato_query = False
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Elimina record")
         End Try
@@ -322,6 +326,8 @@ Public Class manager_tabella_contatti
     Function elenco_record(obj As tabella_contatti) As List(Of tabella_contatti)
         Dim risultato_lista As List(Of tabella_contatti) = Nothing
         Dim curr_tabella_contatti As tabella_contatti
+        Dim connessione As OleDbConnection = Nothing
+        Dim reader As OleDbDataReader = Nothing
 
         Try
             query = "SELECT id_contatto," &
@@ -337,7 +343,7 @@ Public Class manager_tabella_contatti
             "WHERE fk_anagrafica=@fk_anagrafica"
 
 
-            Dim connessione As New OleDbConnection
+            connessione = New OleDbConnection
             connessione.ConnectionString = stringa_di_connesione
             connessione.Open()
 
@@ -348,7 +354,7 @@ Public Class manager_tabella_contatti
             command.Connection = connessione
             command.CommandText = query
 
-            Dim reader As OleDbDataReader = command.ExecuteReader
+            reader = command.ExecuteReader
 
             If reader.HasRows Then
                 risultato_lista = New List(Of tabella_contatti)
@@ -385,6 +391,8 @@ Public Class manager_tabella_contatti
             Return risultato_lista
 
         Catch ex As Exception
+            If reader IsNot Nothing Then reader.Close()
+            If connessione IsNot Nothing Then connessione.Dispose()
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Errore elenco record")
             risultato_lista = Nothing
             Return risultato_lista
@@ -397,6 +405,8 @@ Public Class manager_tabella_contatti
     ''' </summary>
     Function dettagli_record(obj As tabella_contatti) As tabella_contatti
         Dim curr_tabella_contatti As tabella_contatti = Nothing
+        Dim connessione As OleDbConnection = Nothing
+        Dim reader As OleDbDataReader = Nothing
 
         Try
             query = "SELECT id_contatto," &
@@ -412,7 +422,7 @@ Public Class manager_tabella_contatti
             "WHERE id_contatto=@id_contatto"
 
 
-            Dim connessione As New OleDbConnection
+            connessione = New OleDbConnection
             connessione.ConnectionString = stringa_di_connesione
             connessione.Open()
 
@@ -422,7 +432,7 @@ Public Class manager_tabella_contatti
             command.Connection = connessione
             command.CommandText = query
 
-            Dim reader As OleDbDataReader = command.ExecuteReader
+            reader = command.ExecuteReader
 
             If reader.HasRows Then
                 ' id_contatto is the primary key, so at most one row can match.
@@ -454,6 +464,8 @@ Public Class manager_tabella_contatti
             Return curr_tabella_contatti
 
         Catch ex As Exception
+            If reader IsNot Nothing Then reader.Close()
+            If connessione IsNot Nothing Then connessione.Dispose()
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Errore dettagli record")
             Return Nothing
         End Try
@@ -468,9 +480,9 @@ Public Class manager_tabella_contatti
     Function contatore_record() As Integer
         Dim transazione As OleDbTransaction = Nothing
         Dim command, command_1 As OleDbCommand
-        Dim connessione As OleDbConnection
+        Dim connessione As OleDbConnection = Nothing
         Dim contatore As Integer
-        Dim reader As OleDbDataReader
+        Dim reader As OleDbDataReader = Nothing
         Try
             ' Any failure before the return leads to -1, which callers treat as "no number".
             contatore = -1
@@ -524,10 +536,12 @@ Public Class manager_tabella_contatti
         Catch ex As Exception
             ' The transaction is Nothing if the connection failed to open, so only a started
             ' transaction is rolled back.
+            If reader IsNot Nothing Then reader.Close()
             If transazione IsNot Nothing Then
                 transazione.Rollback()
                 transazione.Dispose()
             End If
+            If connessione IsNot Nothing Then connessione.Dispose()
             transazione = Nothing
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Contatore record")
             Return -1
