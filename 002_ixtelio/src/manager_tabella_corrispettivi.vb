@@ -17,10 +17,11 @@ Public Class manager_tabella_corrispettivi
 
         elimina_anno_esercizio = False
         Dim transazione As OleDb.OleDbTransaction = Nothing
+        Dim connessione As OleDb.OleDbConnection = Nothing
 
         Try
 
-            Dim connessione As New OleDb.OleDbConnection
+            connessione = New OleDb.OleDbConnection
             Dim cmd As OleDb.OleDbCommand
 
             connessione.ConnectionString = stringa_di_connesione
@@ -55,6 +56,7 @@ Public Class manager_tabella_corrispettivi
             ' The transaction is Nothing if opening the connection failed, so rollback is
             ' attempted only after BeginTransaction succeeded.
             If transazione IsNot Nothing Then transazione.Rollback()
+            If connessione IsNot Nothing Then connessione.Dispose()
             elimina_anno_esercizio = False
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Elimina record")
         End Try
@@ -133,8 +135,8 @@ Public Class manager_tabella_corrispettivi
         End If
         Dim transazione As OleDb.OleDbTransaction = Nothing
 
+        Dim connessione As OleDb.OleDbConnection = Nothing
         Try
-            Dim connessione As OleDb.OleDbConnection
             Dim cmd As OleDb.OleDbCommand
 
             connessione = New OleDb.OleDbConnection
@@ -183,6 +185,7 @@ Public Class manager_tabella_corrispettivi
 
         Catch ex As Exception
             If transazione IsNot Nothing Then transazione.Rollback()
+            If connessione IsNot Nothing Then connessione.Dispose()
             inserimento_record = False
             MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
         End Try
@@ -194,10 +197,10 @@ Public Class manager_tabella_corrispettivi
 
         aggiornamento_record = False
         Dim transazione As OleDb.OleDbTransaction = Nothing
+        Dim connessione As OleDb.OleDbConnection = Nothing
 
         Try
 
-            Dim connessione As OleDb.OleDbConnection
             Dim cmd As OleDb.OleDbCommand
 
             connessione = New OleDb.OleDbConnection
@@ -243,6 +246,7 @@ Public Class manager_tabella_corrispettivi
 
         Catch ex As Exception
             If transazione IsNot Nothing Then transazione.Rollback()
+            If connessione IsNot Nothing Then connessione.Dispose()
             aggiornamento_record = False
             MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
         End Try
@@ -314,6 +318,8 @@ Public Class manager_tabella_corrispettivi
     Public Function elenco_record(dal As Date, al As Date, idpag As Integer, idtipo As Integer) As List(Of tabella_corrispettivi)
 
         elenco_record = Nothing
+        Dim connessione As OleDb.OleDbConnection = Nothing
+        Dim dr As OleDb.OleDbDataReader = Nothing
         Try
 
             ' Access needs the first join in parentheses when a query has two joins. The LEFT
@@ -333,13 +339,12 @@ Public Class manager_tabella_corrispettivi
             End If
 
 
-            Dim connessione As New OleDb.OleDbConnection
+            connessione = New OleDb.OleDbConnection
             connessione.ConnectionString = stringa_di_connesione
             connessione.Open()
             Dim cmd As New OleDb.OleDbCommand
             cmd.Connection = connessione
             cmd.CommandText = query
-            Dim dr As OleDb.OleDbDataReader
 
             dr = cmd.ExecuteReader()
             ' When no row matches, the method returns Nothing, not an empty list. It also returns
@@ -393,6 +398,8 @@ Public Class manager_tabella_corrispettivi
             connessione = Nothing
 
         Catch ex As Exception
+            If dr IsNot Nothing Then dr.Close()
+            If connessione IsNot Nothing Then connessione.Dispose()
             MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
             elenco_record = Nothing
         End Try
@@ -406,6 +413,8 @@ Public Class manager_tabella_corrispettivi
     Public Function dettagli_record(obj As tabella_corrispettivi) As tabella_corrispettivi
 
         dettagli_record = Nothing
+        Dim connessione As OleDb.OleDbConnection = Nothing
+        Dim dr As OleDb.OleDbDataReader = Nothing
 
         Try
 
@@ -415,14 +424,14 @@ Public Class manager_tabella_corrispettivi
                 " WHERE id_corr = " & obj.id & " AND anno_corr=" & obj.anno
 
 
-            Dim connessione As New OleDb.OleDbConnection
+            connessione = New OleDb.OleDbConnection
             connessione.ConnectionString = stringa_di_connesione
             connessione.Open()
             Dim cmd As New OleDb.OleDbCommand
             cmd.Connection = connessione
             cmd.CommandText = query
 
-            Dim dr As OleDb.OleDbDataReader = cmd.ExecuteReader()
+            dr = cmd.ExecuteReader()
             If dr.HasRows Then
 
                 dettagli_record = New tabella_corrispettivi
@@ -464,6 +473,8 @@ Public Class manager_tabella_corrispettivi
             connessione = Nothing
 
         Catch ex As Exception
+            If dr IsNot Nothing Then dr.Close()
+            If connessione IsNot Nothing Then connessione.Dispose()
             MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
             dettagli_record = Nothing
         End Try
@@ -482,12 +493,12 @@ Public Class manager_tabella_corrispettivi
         contatore_record = -1
         Dim transazione As OleDb.OleDbTransaction = Nothing
         Dim cmd As OleDb.OleDbCommand
+        Dim connessione As OleDb.OleDbConnection = Nothing
+        Dim dr As OleDb.OleDbDataReader = Nothing
 
         Try
 
-            Dim connessione As OleDb.OleDbConnection
             Dim contatore As Integer
-            Dim dr As OleDb.OleDbDataReader
 
 
             connessione = New OleDb.OleDbConnection
@@ -540,11 +551,13 @@ Public Class manager_tabella_corrispettivi
 
 
         Catch ex As Exception
+            If dr IsNot Nothing Then dr.Close()
             If transazione IsNot Nothing Then
                 transazione.Rollback()
                 transazione.Dispose()
                 transazione = Nothing
             End If
+            If connessione IsNot Nothing Then connessione.Dispose()
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Contatore record")
             contatore_record = -1
         End Try
