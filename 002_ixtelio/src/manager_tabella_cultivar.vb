@@ -21,13 +21,14 @@ Public Class manager_tabella_cultivar
     ''' </summary>
     Public Function crea_tabella() As Boolean
         Dim restituzione As Boolean = False
+        Dim conn As OleDbConnection = Nothing
 
         Try
             query = "CREATE TABLE cultivar (" & _
                     "id_cultivar INTEGER PRIMARY KEY," & _
                     "descrizione_cultivar VARCHAR(250))"
 
-            Dim conn As New OleDbConnection()
+            conn = New OleDbConnection()
             conn.ConnectionString = stringa_di_connesione
             conn.Open()
 
@@ -41,6 +42,7 @@ Public Class manager_tabella_cultivar
 
         Catch ex As Exception
             restituzione = False
+            If conn IsNot Nothing Then conn.Dispose()
         End Try
 
         Return restituzione
@@ -85,10 +87,11 @@ Public Class manager_tabella_cultivar
         End If
 
         Dim transizione As OleDbTransaction = Nothing
+        Dim conn As OleDbConnection = Nothing
 
         Try
 
-            Dim conn As New OleDbConnection()
+            conn = New OleDbConnection()
             conn.ConnectionString = stringa_di_connesione
             conn.Open()
             transizione = conn.BeginTransaction
@@ -131,6 +134,7 @@ Public Class manager_tabella_cultivar
             If transizione IsNot Nothing Then transizione.Rollback()
             restituzione = False
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Inserimento record")
+            If conn IsNot Nothing Then conn.Dispose()
         End Try
 
         Return restituzione
@@ -147,10 +151,11 @@ Public Class manager_tabella_cultivar
         End If
 
         Dim transizione As OleDbTransaction = Nothing
+        Dim conn As OleDbConnection = Nothing
 
         Try
 
-            Dim conn As New OleDbConnection()
+            conn = New OleDbConnection()
             conn.ConnectionString = stringa_di_connesione
             conn.Open()
             transizione = conn.BeginTransaction
@@ -191,6 +196,7 @@ Public Class manager_tabella_cultivar
             If transizione IsNot Nothing Then transizione.Rollback()
             restituzione = False
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Aggiornamento record")
+            If conn IsNot Nothing Then conn.Dispose()
         End Try
 
         Return restituzione
@@ -208,10 +214,11 @@ Public Class manager_tabella_cultivar
         End If
 
         Dim transizione As OleDbTransaction = Nothing
+        Dim conn As OleDbConnection = Nothing
 
         Try
 
-            Dim conn As New OleDbConnection()
+            conn = New OleDbConnection()
             conn.ConnectionString = stringa_di_connesione
             conn.Open()
             transizione = conn.BeginTransaction
@@ -243,6 +250,7 @@ Public Class manager_tabella_cultivar
             If transizione IsNot Nothing Then transizione.Rollback()
             restituzione = False
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Elimina record")
+            If conn IsNot Nothing Then conn.Dispose()
         End Try
 
         Return restituzione
@@ -255,17 +263,19 @@ Public Class manager_tabella_cultivar
     Public Function elenco_record() As List(Of tabella_cultivar)
 
         Dim restituzione As List(Of tabella_cultivar) = Nothing
+        Dim conn As OleDbConnection = Nothing
+        Dim reader As OleDbDataReader = Nothing
         Try
 
             query = "SELECT id_cultivar,descrizione_cultivar FROM cultivar "
-            Dim conn As New OleDbConnection()
+            conn = New OleDbConnection()
             conn.ConnectionString = stringa_di_connesione
             conn.Open()
             Dim cmd As New OleDbCommand
             cmd.Connection = conn
             cmd.CommandText = query
 
-            Dim reader As OleDbDataReader = cmd.ExecuteReader()
+            reader = cmd.ExecuteReader()
             If reader.HasRows Then
                 restituzione = New List(Of tabella_cultivar)
                 While reader.Read()
@@ -292,6 +302,8 @@ Public Class manager_tabella_cultivar
 
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Errore elenco record")
+            If reader IsNot Nothing Then reader.Close()
+            If conn IsNot Nothing Then conn.Dispose()
             restituzione = Nothing
         End Try
 
@@ -306,11 +318,13 @@ Public Class manager_tabella_cultivar
     Public Function dettagli_record(ByVal obj As tabella_cultivar) As tabella_cultivar
 
         Dim restituzione As tabella_cultivar = Nothing
+        Dim conn As OleDbConnection = Nothing
+        Dim reader As OleDbDataReader = Nothing
         Try
 
             query = "SELECT id_cultivar,descrizione_cultivar FROM cultivar " & _
                     " WHERE id_cultivar=@id_cultivar"
-            Dim conn As New OleDbConnection()
+            conn = New OleDbConnection()
             conn.ConnectionString = stringa_di_connesione
             conn.Open()
             Dim cmd As New OleDbCommand
@@ -318,7 +332,7 @@ Public Class manager_tabella_cultivar
             cmd.Connection = conn
             cmd.CommandText = query
 
-            Dim reader As OleDbDataReader = cmd.ExecuteReader()
+            reader = cmd.ExecuteReader()
             If reader.HasRows Then
                 ' id_cultivar is the primary key, so a single Read covers the only possible match.
                 reader.Read()
@@ -342,6 +356,8 @@ Public Class manager_tabella_cultivar
 
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Errore dettagli record")
+            If reader IsNot Nothing Then reader.Close()
+            If conn IsNot Nothing Then conn.Dispose()
             restituzione = Nothing
         End Try
 
@@ -359,9 +375,11 @@ Public Class manager_tabella_cultivar
 
         Dim restituzione As Integer
         Dim transazione As OleDbTransaction = Nothing
+        Dim conn As OleDbConnection = Nothing
+        Dim reader As OleDbDataReader = Nothing
         Try
             restituzione = -1
-            Dim conn As New OleDbConnection()
+            conn = New OleDbConnection()
             conn.ConnectionString = stringa_di_connesione
             conn.Open()
             transazione = conn.BeginTransaction
@@ -372,7 +390,7 @@ Public Class manager_tabella_cultivar
             cmd1.CommandText = query
             cmd1.Transaction = transazione
 
-            Dim reader As OleDbDataReader = cmd1.ExecuteReader()
+            reader = cmd1.ExecuteReader()
 
             Dim contatore As Integer = 0
             ' If row 19 is absent, Read returns False and the column access throws, giving -1.
@@ -404,12 +422,14 @@ Public Class manager_tabella_cultivar
             restituzione = contatore
 
         Catch ex As Exception
+            If reader IsNot Nothing Then reader.Close()
             If transazione IsNot Nothing Then
                 transazione.Rollback()
                 transazione.Dispose()
             End If
             transazione = Nothing
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Contatore record")
+            If conn IsNot Nothing Then conn.Dispose()
             restituzione = -1
         End Try
 
