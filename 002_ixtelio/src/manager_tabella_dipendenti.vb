@@ -88,9 +88,10 @@ Public Class manager_tabella_dipendenti
         End If
 
         Dim trans As System.Data.OleDb.OleDbTransaction = Nothing
+        Dim connessione As System.Data.OleDb.OleDbConnection = Nothing
         Try
 
-            Dim connessione As New System.Data.OleDb.OleDbConnection
+            connessione = New System.Data.OleDb.OleDbConnection
             connessione.ConnectionString = stringa_di_connesione
             connessione.Open()
 
@@ -162,6 +163,10 @@ Public Class manager_tabella_dipendenti
             If trans IsNot Nothing Then
                 trans.Rollback()
             End If
+            If connessione IsNot Nothing Then
+                connessione.Close()
+                connessione.Dispose()
+            End If
             result = False
             MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
         End Try
@@ -174,9 +179,10 @@ Public Class manager_tabella_dipendenti
         'restituisce true se la modifica è andata a buon fine restituisce false se c'è un problema col database
         Dim result As Boolean = False
         Dim trans As System.Data.OleDb.OleDbTransaction = Nothing
+        Dim connessione As System.Data.OleDb.OleDbConnection = Nothing
         Try
 
-            Dim connessione As New System.Data.OleDb.OleDbConnection
+            connessione = New System.Data.OleDb.OleDbConnection
             connessione.ConnectionString = stringa_di_connesione
             connessione.Open()
 
@@ -243,6 +249,10 @@ Public Class manager_tabella_dipendenti
             If trans IsNot Nothing Then
                 trans.Rollback()
             End If
+            If connessione IsNot Nothing Then
+                connessione.Close()
+                connessione.Dispose()
+            End If
             result = False
             MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
         End Try
@@ -264,9 +274,10 @@ Public Class manager_tabella_dipendenti
         End If
 
         Dim trans As System.Data.OleDb.OleDbTransaction = Nothing
+        Dim connessione As System.Data.OleDb.OleDbConnection = Nothing
         Try
 
-            Dim connessione As New System.Data.OleDb.OleDbConnection
+            connessione = New System.Data.OleDb.OleDbConnection
             connessione.ConnectionString = stringa_di_connesione
             connessione.Open()
 
@@ -315,6 +326,10 @@ Public Class manager_tabella_dipendenti
             If trans IsNot Nothing Then
                 trans.Rollback()
             End If
+            If connessione IsNot Nothing Then
+                connessione.Close()
+                connessione.Dispose()
+            End If
             result = False
             MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
         End Try
@@ -328,6 +343,9 @@ Public Class manager_tabella_dipendenti
     ''' </summary>
     Function elenco_record() As List(Of tabella_dipendenti)
         Dim innerList As List(Of tabella_dipendenti) = Nothing
+        Dim conn As System.Data.OleDb.OleDbConnection = Nothing
+        Dim cmd As System.Data.OleDb.OleDbCommand = Nothing
+        Dim dr As System.Data.OleDb.OleDbDataReader = Nothing
         Try
             query = "SELECT id_dip ," _
                 & "denominazione_dip," _
@@ -342,15 +360,14 @@ Public Class manager_tabella_dipendenti
                 & "datafin_dip" _
                 & " FROM anagrafica_dipendenti "
 
-            Dim conn As New System.Data.OleDb.OleDbConnection
+            conn = New System.Data.OleDb.OleDbConnection
             conn.ConnectionString = stringa_di_connesione
 
             conn.Open()
-            Dim cmd As New System.Data.OleDb.OleDbCommand
+            cmd = New System.Data.OleDb.OleDbCommand
             cmd.Connection = conn
 
             cmd.CommandText = query
-            Dim dr As System.Data.OleDb.OleDbDataReader
 
             dr = cmd.ExecuteReader()
 
@@ -406,6 +423,12 @@ Public Class manager_tabella_dipendenti
             conn.Dispose()
             conn = Nothing
         Catch ex As Exception
+            If dr IsNot Nothing Then dr.Close()
+            If cmd IsNot Nothing Then cmd.Dispose()
+            If conn IsNot Nothing Then
+                conn.Close()
+                conn.Dispose()
+            End If
             MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
             innerList = Nothing
         End Try
@@ -418,6 +441,9 @@ Public Class manager_tabella_dipendenti
     ''' </summary>
     Function dettagli_record(ByVal obj As tabella_dipendenti) As tabella_dipendenti
         Dim innerList As tabella_dipendenti = Nothing
+        Dim conn As System.Data.OleDb.OleDbConnection = Nothing
+        Dim cmd As System.Data.OleDb.OleDbCommand = Nothing
+        Dim dr As System.Data.OleDb.OleDbDataReader = Nothing
         Try
             query = "SELECT id_dip ," _
                 & "denominazione_dip," _
@@ -432,17 +458,16 @@ Public Class manager_tabella_dipendenti
                 & "datafin_dip" _
                 & " FROM anagrafica_dipendenti WHERE id_dip=@id_dip"
 
-            Dim conn As New System.Data.OleDb.OleDbConnection
+            conn = New System.Data.OleDb.OleDbConnection
             conn.ConnectionString = stringa_di_connesione
 
             conn.Open()
-            Dim cmd As New System.Data.OleDb.OleDbCommand
+            cmd = New System.Data.OleDb.OleDbCommand
             cmd.Connection = conn
 
             aggiungi_parametro(cmd, "@id_dip", System.Data.OleDb.OleDbType.Integer, obj.id)
 
             cmd.CommandText = query
-            Dim dr As System.Data.OleDb.OleDbDataReader
 
             dr = cmd.ExecuteReader()
 
@@ -490,6 +515,12 @@ Public Class manager_tabella_dipendenti
             conn.Dispose()
             conn = Nothing
         Catch ex As Exception
+            If dr IsNot Nothing Then dr.Close()
+            If cmd IsNot Nothing Then cmd.Dispose()
+            If conn IsNot Nothing Then
+                conn.Close()
+                conn.Dispose()
+            End If
             MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
             innerList = Nothing
         End Try
@@ -507,11 +538,13 @@ Public Class manager_tabella_dipendenti
 
         Dim result As Integer
         Dim trans As System.Data.OleDb.OleDbTransaction = Nothing
+        Dim connessione As System.Data.OleDb.OleDbConnection = Nothing
+        Dim dr As System.Data.OleDb.OleDbDataReader = Nothing
         Try
             result = -1
             'imposta valore di ritorno come errore
 
-            Dim connessione As New System.Data.OleDb.OleDbConnection
+            connessione = New System.Data.OleDb.OleDbConnection
             connessione.ConnectionString = stringa_di_connesione
             connessione.Open()
 
@@ -525,8 +558,6 @@ Public Class manager_tabella_dipendenti
             comando_righe_indice.Connection = connessione
             comando_righe_indice.CommandText = query
             comando_righe_indice.Transaction = trans
-
-            Dim dr As System.Data.OleDb.OleDbDataReader
 
             dr = comando_righe_indice.ExecuteReader()
 
@@ -574,10 +605,15 @@ Public Class manager_tabella_dipendenti
             'imposta valore di ritorno come valore corretto di indice
 
         Catch ex As Exception
+            If dr IsNot Nothing Then dr.Close()
             If trans IsNot Nothing Then
                 trans.Rollback()
                 trans.Dispose()
                 trans = Nothing
+            End If
+            If connessione IsNot Nothing Then
+                connessione.Close()
+                connessione.Dispose()
             End If
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Contatore record")
             result = -1
