@@ -28,6 +28,7 @@ Public Class manager_tabella_email
     ''' </summary>
     Public Function crea_tabella() As Boolean
         Dim provvisorio As Boolean = False
+        Dim connessione As OleDbConnection = Nothing
         Try
             query = "CREATE TABLE parametri_email (" & _
                 "id_email INTEGER PRIMARY KEY," & _
@@ -39,7 +40,7 @@ Public Class manager_tabella_email
                 "credenziali YESNO)"
 
             Dim command As OleDbCommand
-            Dim connessione As New OleDbConnection
+            connessione = New OleDbConnection
             connessione.ConnectionString = stringa_di_connesione
             connessione.Open()
             command = New OleDbCommand(query, connessione)
@@ -49,6 +50,7 @@ Public Class manager_tabella_email
             connessione = Nothing
             provvisorio = True
         Catch ex As Exception
+            If connessione IsNot Nothing Then connessione.Close()
             provvisorio = False
         End Try
         Return provvisorio
@@ -154,6 +156,7 @@ Public Class manager_tabella_email
             messaggi.conferma_inserimento()
         Catch ex As Exception
             If transazione IsNot Nothing Then transazione.Rollback()
+            If connessione IsNot Nothing Then connessione.Close()
             provvisorio = False
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Inserimento record")
         End Try
@@ -212,6 +215,7 @@ Public Class manager_tabella_email
 
         Catch ex As Exception
             If transazione IsNot Nothing Then transazione.Rollback()
+            If connessione IsNot Nothing Then connessione.Close()
             provvisorio = False
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Aggiornamento record")
         End Try
@@ -256,6 +260,7 @@ Public Class manager_tabella_email
             provvisorio = True
         Catch ex As Exception
             If transazione IsNot Nothing Then transazione.Rollback()
+            If connessione IsNot Nothing Then connessione.Close()
             provvisorio = False
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Elimina record")
         End Try
@@ -267,17 +272,17 @@ Public Class manager_tabella_email
         ' Returns Nothing, not an empty list, both when the table has no rows and after an error.
         ' Callers must test for Nothing.
         Dim provvisorio As List(Of tabella_email) = Nothing
+        Dim connessione As OleDbConnection = Nothing
+        Dim dr As OleDbDataReader = Nothing
         Try
             query = "SELECT id_email,mittente,password1,porta,hostsmtp,ssl,credenziali" & _
                 " FROM parametri_email "
-            Dim connessione As OleDbConnection
             connessione = New OleDbConnection
             connessione.ConnectionString = stringa_di_connesione
             connessione.Open()
             Dim command As New OleDbCommand
             command.Connection = connessione
             command.CommandText = query
-            Dim dr As OleDbDataReader
             dr = command.ExecuteReader
             If dr.HasRows Then
                 provvisorio = New List(Of tabella_email)
@@ -306,6 +311,8 @@ Public Class manager_tabella_email
             connessione.Dispose()
             connessione = Nothing
         Catch ex As Exception
+            If dr IsNot Nothing Then dr.Close()
+            If connessione IsNot Nothing Then connessione.Close()
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Errore elenco record")
             provvisorio = Nothing
         End Try
@@ -318,11 +325,12 @@ Public Class manager_tabella_email
     ''' </summary>
     Public Function dettagli_record(obj As tabella_email) As tabella_email
         Dim provvisorio As tabella_email = Nothing
+        Dim connessione As OleDbConnection = Nothing
+        Dim dr As OleDbDataReader = Nothing
         Try
             query = "SELECT id_email,mittente,password1,porta,hostsmtp,ssl,credenziali" & _
                 " FROM parametri_email " & _
                 " WHERE id_email=@id_email"
-            Dim connessione As OleDbConnection
             connessione = New OleDbConnection
             connessione.ConnectionString = stringa_di_connesione
             connessione.Open()
@@ -330,7 +338,6 @@ Public Class manager_tabella_email
             function_dll.aggiungi_parametro(command, "@id_email", OleDbType.Integer, obj.id_email)
             command.Connection = connessione
             command.CommandText = query
-            Dim dr As OleDbDataReader
             dr = command.ExecuteReader
             If dr.HasRows Then
 
@@ -356,6 +363,8 @@ Public Class manager_tabella_email
             connessione.Dispose()
             connessione = Nothing
         Catch ex As Exception
+            If dr IsNot Nothing Then dr.Close()
+            If connessione IsNot Nothing Then connessione.Close()
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Errore dettagli record")
             provvisorio = Nothing
         End Try
@@ -374,6 +383,7 @@ Public Class manager_tabella_email
         Dim connessione As OleDbConnection
         Dim transazione As OleDbTransaction = Nothing
         Dim command As OleDbCommand
+        Dim dr As OleDbDataReader = Nothing
         Try
             provvisorio = -1
             connessione = New OleDbConnection
@@ -385,7 +395,6 @@ Public Class manager_tabella_email
             command.Connection = connessione
             command.CommandText = query
             command.Transaction = transazione
-            Dim dr As OleDbDataReader
             dr = command.ExecuteReader
             Dim numero As Integer = 0
             Dim trovato As Boolean = dr.Read
@@ -412,11 +421,13 @@ Public Class manager_tabella_email
             connessione = Nothing
             provvisorio = numero
         Catch ex As Exception
+            If dr IsNot Nothing Then dr.Close()
             If transazione IsNot Nothing Then
                 transazione.Rollback()
                 transazione.Dispose()
             End If
             transazione = Nothing
+            If connessione IsNot Nothing Then connessione.Close()
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Contatore record")
             provvisorio = -1
         End Try
@@ -428,6 +439,9 @@ Public Class manager_tabella_email
     ''' entries.
     ''' </summary>
     Public Sub elimina_allegati()
+        For Each allegato As System.Net.Mail.Attachment In myMessage.Attachments
+            allegato.Dispose()
+        Next
         myMessage.Attachments.Clear()
     End Sub
 
@@ -483,6 +497,7 @@ Public Class manager_tabella_email
             ' One separate message is sent per address, so recipients do not see each other. If a
             ' send fails partway, the earlier addresses have already received it and the method
             ' returns False.
+            myMessage.To.Clear()
             For Each partial_string As String In whole_array
                 myMessage.To.Add(partial_string)
                 ' Each send reads the attachments to their end; under Mono the next send does not rewind them.
