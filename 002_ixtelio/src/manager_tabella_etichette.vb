@@ -66,9 +66,9 @@ Public Class manager_tabella_etichette
         End If
 
         Dim transazione As OleDb.OleDbTransaction = Nothing
+        Dim connessione_a_database As OleDb.OleDbConnection = New OleDb.OleDbConnection
+        Dim comando_database_sql_insert As OleDb.OleDbCommand = Nothing
         Try
-            Dim connessione_a_database As OleDb.OleDbConnection = New OleDb.OleDbConnection
-            Dim comando_database_sql_insert As OleDb.OleDbCommand
 
             connessione_a_database.ConnectionString = stringa_di_connesione
             connessione_a_database.Open()
@@ -118,6 +118,9 @@ Public Class manager_tabella_etichette
             flag_inserimento_record = True
         Catch ex As Exception
             If transazione IsNot Nothing Then transazione.Rollback()
+            If comando_database_sql_insert IsNot Nothing Then comando_database_sql_insert.Dispose()
+            If transazione IsNot Nothing Then transazione.Dispose()
+            If connessione_a_database IsNot Nothing Then connessione_a_database.Dispose()
             flag_inserimento_record = False
             MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
         End Try
@@ -128,9 +131,9 @@ Public Class manager_tabella_etichette
     Public Function aggiornamento_record(ByVal obj As tabelle_etichette) As Boolean
         Dim flag_aggiornamento_record As Boolean = False
         Dim transazione As OleDb.OleDbTransaction = Nothing
+        Dim connessione_a_database As OleDb.OleDbConnection = New OleDb.OleDbConnection
+        Dim comando_database_sql_update As OleDb.OleDbCommand = Nothing
         Try
-            Dim connessione_a_database As OleDb.OleDbConnection = New OleDb.OleDbConnection
-            Dim comando_database_sql_update As OleDb.OleDbCommand
 
             connessione_a_database.ConnectionString = stringa_di_connesione
             connessione_a_database.Open()
@@ -178,6 +181,9 @@ Public Class manager_tabella_etichette
             flag_aggiornamento_record = True
         Catch ex As Exception
             If transazione IsNot Nothing Then transazione.Rollback()
+            If comando_database_sql_update IsNot Nothing Then comando_database_sql_update.Dispose()
+            If transazione IsNot Nothing Then transazione.Dispose()
+            If connessione_a_database IsNot Nothing Then connessione_a_database.Dispose()
             flag_aggiornamento_record = False
             MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
         End Try
@@ -188,11 +194,11 @@ Public Class manager_tabella_etichette
     'metodo che ritorna l'elemento delle etichette presente nel database in base alla chiave primaria 'id'
     Public Function dettagli_record(ByVal obj As tabelle_etichette) As tabelle_etichette
         Dim read_obj As tabelle_etichette = Nothing
+        Dim comando_database_sql_select As OleDb.OleDbCommand = Nothing
+        Dim connessione_a_database_letto As OleDb.OleDbConnection = Nothing
+        Dim reader_risultati_query As OleDb.OleDbDataReader = Nothing
         Try
 
-            Dim comando_database_sql_select As OleDb.OleDbCommand
-            Dim connessione_a_database_letto As OleDb.OleDbConnection
-            Dim reader_risultati_query As OleDb.OleDbDataReader
 
             ' id is an Integer, so the text added to the query is just its digits.
             query = "SELECT id,letic,aetic,btop,bsx,sph,spv,mxcol,mxrg,clpar,rgpar,lfgl,afgl FROM etichette WHERE id=" & obj.id
@@ -238,6 +244,9 @@ Public Class manager_tabella_etichette
             connessione_a_database_letto.Dispose()
             connessione_a_database_letto = Nothing
         Catch ex As Exception
+            If reader_risultati_query IsNot Nothing Then reader_risultati_query.Close()
+            If comando_database_sql_select IsNot Nothing Then comando_database_sql_select.Dispose()
+            If connessione_a_database_letto IsNot Nothing Then connessione_a_database_letto.Dispose()
             MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
             dettagli_record = Nothing
         End Try
