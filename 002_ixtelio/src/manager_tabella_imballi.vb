@@ -14,9 +14,9 @@ Public Class manager_tabella_imballi
     ''' </summary>
     Function crea_tabella() As Boolean
         Dim result As Boolean = False
+        Dim cn As OleDbConnection = Nothing
         Try
             Dim cmd As OleDbCommand
-            Dim cn As OleDbConnection
 
 
             query = "CREATE TABLE imballi (id_imballo INTEGER PRIMARY KEY,descrizione_imballo VARCHAR(50),peso_netto DOUBLE,peso_lordo DOUBLE,tara DOUBLE,dscat MEMO)"
@@ -32,6 +32,7 @@ Public Class manager_tabella_imballi
             cn = Nothing
             result = True
         Catch ex As Exception
+            If cn IsNot Nothing Then cn.Close()
             result = False
         End Try
         Return result
@@ -72,8 +73,8 @@ Public Class manager_tabella_imballi
             Return result
         End If
         Dim TRS As OleDbTransaction = Nothing
+        Dim cn As New OleDbConnection
         Try
-            Dim cn As New OleDbConnection
             cn.ConnectionString = stringa_di_connesione
             cn.Open()
             TRS = cn.BeginTransaction
@@ -123,6 +124,7 @@ Public Class manager_tabella_imballi
             ' The rollback undoes anything run in the transaction before the error. The message
             ' then shows the provider's own text.
             If TRS IsNot Nothing Then TRS.Rollback()
+            If cn IsNot Nothing Then cn.Close()
             result = False
             MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
         End Try
@@ -136,8 +138,8 @@ Public Class manager_tabella_imballi
             Return result
         End If
         Dim TRS As OleDbTransaction = Nothing
+        Dim cn As New OleDbConnection
         Try
-            Dim cn As New OleDbConnection
             cn.ConnectionString = stringa_di_connesione
             cn.Open()
             TRS = cn.BeginTransaction
@@ -174,9 +176,11 @@ Public Class manager_tabella_imballi
             cn.Close()
             cn.Dispose()
             cn = Nothing
+            result = True
             messaggi.conferma_aggiornamento()
         Catch ex As Exception
             If TRS IsNot Nothing Then TRS.Rollback()
+            If cn IsNot Nothing Then cn.Close()
             result = False
             MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
         End Try
@@ -192,8 +196,8 @@ Public Class manager_tabella_imballi
             Return result
         End If
         Dim TRS As OleDbTransaction = Nothing
+        Dim cn As New OleDbConnection
         Try
-            Dim cn As New OleDbConnection
             cn.ConnectionString = stringa_di_connesione
             cn.Open()
             TRS = cn.BeginTransaction
@@ -230,6 +234,7 @@ Public Class manager_tabella_imballi
             result = True
         Catch ex As Exception
             If TRS IsNot Nothing Then TRS.Rollback()
+            If cn IsNot Nothing Then cn.Close()
             result = False
             MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
         End Try
@@ -238,12 +243,14 @@ Public Class manager_tabella_imballi
 
     Function elenco_record(ByVal obj As tabella_imballi) As List(Of tabella_imballi)
         Dim result As List(Of tabella_imballi) = Nothing
+        Dim cn As OleDbConnection = Nothing
+        Dim dr As OleDbDataReader = Nothing
         Try
             ' The LEFT JOIN keeps items with no magazzino rows. For those items SUM yields Null,
             ' which the IsNumeric checks below turn into 0. Example: collic 10 and 5 with collis 3
             ' gives GIAC 12.
             query = "SELECT id_imballo,descrizione_imballo,peso_netto,peso_lordo,tara,scorta_imb,SUM(collic)-SUM(collis) AS GIAC,SUM(caricoimb)-SUM(scaricoimb) AS GIAC1,um_imb,anagrafica.denominazione AS dnanag FROM (imballi  LEFT JOIN magazzino ON magazzino.fkimballo=imballi.id_imballo) LEFT JOIN anagrafica ON anagrafica.id_anagrafica=imballi.fkforn"
-            Dim cn As New OleDbConnection
+            cn = New OleDbConnection
             cn.ConnectionString = stringa_di_connesione
             cn.Open()
             Dim cmd As New OleDbCommand
@@ -262,7 +269,7 @@ Public Class manager_tabella_imballi
 
 
             cmd.CommandText = query
-            Dim dr As OleDbDataReader = cmd.ExecuteReader
+            dr = cmd.ExecuteReader
             ' With no rows the result stays Nothing rather than an empty list. It is also Nothing
             ' after an error, so callers must test for Nothing.
             If dr.HasRows Then
@@ -302,6 +309,8 @@ Public Class manager_tabella_imballi
             cn.Dispose()
             cn = Nothing
         Catch ex As Exception
+            If dr IsNot Nothing Then dr.Close()
+            If cn IsNot Nothing Then cn.Close()
             MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
             result = Nothing
         End Try
@@ -310,17 +319,19 @@ Public Class manager_tabella_imballi
 
     Function dettagli_record(ByVal obj As tabella_imballi) As tabella_imballi
         Dim result As tabella_imballi = Nothing
+        Dim cn As OleDbConnection = Nothing
+        Dim dr As OleDbDataReader = Nothing
         Try
 
             query = "SELECT id_imballo,descrizione_imballo,peso_netto,peso_lordo,tara,dscat,fk_ivaimb,um_imb,scorta_imb,aliquote_iva.codice_iva AS cdiva,aliquote_iva.descrizione_iva AS dsiva,fkforn,anagrafica.denominazione AS dnanag,cdlt1,bliv FROM (imballi  LEFT JOIN aliquote_iva ON aliquote_iva.id_iva=imballi.fk_ivaimb) LEFT JOIN anagrafica ON anagrafica.id_anagrafica=imballi.fkforn WHERE id_imballo=@id_imballo"
-            Dim cn As New OleDbConnection
+            cn = New OleDbConnection
             cn.ConnectionString = stringa_di_connesione
             cn.Open()
             Dim cmd As New OleDbCommand
             aggiungi_parametro(cmd, "@id_imballo", OleDbType.Integer, obj.id_imballo)
             cmd.Connection = cn
             cmd.CommandText = query
-            Dim dr As OleDbDataReader = cmd.ExecuteReader
+            dr = cmd.ExecuteReader
             ' When the id has no row, the result is Nothing. Only the first row is read.
             If dr.HasRows Then
                 dr.Read()
@@ -354,6 +365,8 @@ Public Class manager_tabella_imballi
             cn.Dispose()
             cn = Nothing
         Catch ex As Exception
+            If dr IsNot Nothing Then dr.Close()
+            If cn IsNot Nothing Then cn.Close()
             MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
             result = Nothing
         End Try
@@ -367,11 +380,13 @@ Public Class manager_tabella_imballi
     Function contatore_record() As Integer
         Dim contatore As Integer = 0
         Dim trs As OleDbTransaction = Nothing
+        Dim cn As OleDbConnection = Nothing
+        Dim dr As OleDbDataReader = Nothing
         Try
             ' Any failure returns -1, and inserimento_record rejects -1. A missing row 21 also
             ' ends here, because reading Item after a failed Read throws.
             contatore = -1
-            Dim cn As New OleDbConnection
+            cn = New OleDbConnection
             cn.ConnectionString = stringa_di_connesione
             cn.Open()
             trs = cn.BeginTransaction
@@ -380,7 +395,7 @@ Public Class manager_tabella_imballi
             cmd.Connection = cn
             cmd.CommandText = query
             cmd.Transaction = trs
-            Dim dr As OleDbDataReader = cmd.ExecuteReader
+            dr = cmd.ExecuteReader
             ' The read and the update run in the same transaction, so the new value is committed
             ' only after both succeed.
             contatore = 0
@@ -409,11 +424,13 @@ Public Class manager_tabella_imballi
             cn = Nothing
             Return contatore
         Catch ex As Exception
+            If dr IsNot Nothing Then dr.Close()
             If trs IsNot Nothing Then
                 trs.Rollback()
                 trs.Dispose()
                 trs = Nothing
             End If
+            If cn IsNot Nothing Then cn.Close()
             MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
             Return -1
         End Try
