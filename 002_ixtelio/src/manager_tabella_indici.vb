@@ -30,6 +30,7 @@ Public Class manager_tabella_indici
     ''' </summary>
     Function crea_tabella() As Boolean
         crea_tabella = False
+        Dim cn As New OleDb.OleDbConnection
         Try
             ' YESNO is the Access boolean type. UNIQUE on idindice is what rejects a second row
             ' with the same id in inserimento_record.
@@ -40,7 +41,6 @@ Public Class manager_tabella_indici
                        "annoindice INTEGER," & _
                        "contperanno YESNO)"
             Dim cmd As OleDb.OleDbCommand
-            Dim cn As New OleDb.OleDbConnection
             cn.ConnectionString = stringa_di_connesione
             cn.Open()
             cmd = New OleDb.OleDbCommand(query, cn)
@@ -51,6 +51,7 @@ Public Class manager_tabella_indici
             crea_tabella = True
         Catch ex As Exception
             crea_tabella = False
+            If cn IsNot Nothing Then cn.Close()
 
         End Try
         Return crea_tabella
@@ -704,9 +705,9 @@ Public Class manager_tabella_indici
                 .anno = anno
                 .contatore_per_anno = False
             End With
-            ' The update runs on the caller's connection and transaction and does not commit. Its
-            ' Boolean result is not checked here, so the remaining blocks still run after a failed
-            ' update.
+            ' The update runs on the caller's connection and transaction and does not commit. A
+            ' failed update raises an exception, so the remaining blocks are skipped and the
+            ' transaction rolls back.
             Me.aggiornamento_record(obj, cn, p)
             obj = Nothing
 
@@ -1241,8 +1242,7 @@ Public Class manager_tabella_indici
             Me.aggiornamento_record(obj, cn, p)
             obj = Nothing
 
-            ' Only reached when no exception escaped. Failures swallowed inside the called methods
-            ' are committed along with the good updates.
+            ' Only reached when no exception escaped.
             p.Commit()
             cn.Close()
             cn = Nothing
@@ -1971,9 +1971,8 @@ Public Class manager_tabella_indici
             obj = Nothing
 
 
-            ' Reached even when a single update failed, because aggiornamento_record handles its
-            ' own errors and returns False without throwing. Only exceptions raised directly in
-            ' this method lead to the rollback.
+            ' Only reached when every lookup and update succeeded. Any exception raised by them
+            ' leads to the rollback.
             p.Commit()
             cn.Close()
             cn = Nothing
@@ -1992,8 +1991,8 @@ Public Class manager_tabella_indici
     ''' Returns the next number to hand out for a table: the highest value of idtabella plus one.
     ''' When cercaperanno is True, only rows whose campo_anno equals anno are counted, so each year
     ''' starts its own sequence. For example, if the highest id_lotto for the requested year is 12
-    ''' the result is 13, and a year with no lots gives 1. On any query error it shows its own
-    ''' message and returns 0.
+    ''' the result is 13, and a year with no lots gives 1. Any query error is passed on to the
+    ''' caller.
     ''' </summary>
     Function ultimo_numero_inserito(ByVal anno As Integer, ByVal tabella As String, ByVal idtabella As String, ByVal cercaperanno As Boolean, ByVal campo_anno As String,
                                     ByVal c As OleDb.OleDbConnection, ByVal t As OleDb.OleDbTransaction) As Integer
@@ -2020,8 +2019,7 @@ Public Class manager_tabella_indici
             ' With no matching rows ExecuteScalar returns Nothing and CInt(Nothing) is 0, so an
             ' empty table or an empty year falls into the num = 0 branch below.
             num = CInt(cmd.ExecuteScalar())
-            ' A stored maximum of 0 and the absence of rows both give 1. The result is never 0 on
-            ' success, so 0 is only seen after the error path.
+            ' A stored maximum of 0 and the absence of rows both give 1.
             If num = 0 Then
                 'non sono presenti lotti allora il num è uguale a 1
                 num = 1
@@ -2035,11 +2033,10 @@ Public Class manager_tabella_indici
             ultimo_numero_inserito = num
 
         Catch ex As Exception
-            ' The error is reported here and 0 comes back instead of an exception. The
-            ' configura_contatori methods do not test for 0, so a failed lookup writes 0 into
-            ' numeroindice and the transaction still reaches Commit.
-            Call MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
+            ' The error is passed on, so the configura_contatori methods roll back and show it
+            ' instead of writing 0 into numeroindice.
             ultimo_numero_inserito = 0
+            Throw
 
         End Try
         ultimo_numero_inserito = ultimo_numero_inserito
@@ -2111,8 +2108,8 @@ Public Class manager_tabella_indici
 
     ''' <summary>
     ''' Rewrites every field of the row with id obj.id, using the caller's connection and
-    ''' transaction. Committing or rolling back is left to the caller. Returns False after its own
-    ''' message on failure, and no exception reaches the caller.
+    ''' transaction. Committing or rolling back is left to the caller. A failure is passed on to
+    ''' the caller, which rolls back and shows it.
     ''' </summary>
     Function aggiornamento_record(ByVal obj As tabella_indici, ByVal cc As OleDb.OleDbConnection, ByVal t As OleDb.OleDbTransaction) As Boolean
         aggiornamento_record = False
@@ -2145,7 +2142,7 @@ Public Class manager_tabella_indici
             aggiornamento_record = True
         Catch ex As Exception
             aggiornamento_record = False
-            MsgBox(ex.Message, vbCritical, "Aggiornamento record")
+            Throw
         End Try
         Return aggiornamento_record
     End Function
@@ -2155,7 +2152,7 @@ Public Class manager_tabella_indici
     ''' </summary>
     Function aggiornamento_record_da_tabella(ByVal obj As tabella_indici) As Boolean
         aggiornamento_record_da_tabella = False
-        Dim cn As OleDb.OleDbConnection
+        Dim cn As OleDb.OleDbConnection = Nothing
         Dim p As OleDb.OleDbTransaction = Nothing
         Try
 
@@ -2187,7 +2184,8 @@ Public Class manager_tabella_indici
             aggiornamento_record_da_tabella = True
         Catch ex As Exception
             ' Undoes the change before the message is shown. The caller only sees False.
-            p.Rollback()
+            If p IsNot Nothing Then p.Rollback()
+            If cn IsNot Nothing Then cn.Close()
             aggiornamento_record_da_tabella = False
             MsgBox(ex.Message, vbCritical, "Aggiornamento record")
         End Try
@@ -2206,8 +2204,8 @@ Public Class manager_tabella_indici
             Return elimina_record
         End If
         Dim p As OleDb.OleDbTransaction = Nothing
+        Dim cn As OleDb.OleDbConnection = Nothing
         Try
-            Dim cn As OleDb.OleDbConnection
             cn = New OleDb.OleDbConnection
             cn.ConnectionString = Me.stringa_di_connesione
             cn.Open()
@@ -2235,6 +2233,7 @@ Public Class manager_tabella_indici
             elimina_record = True
         Catch ex As Exception
             p.Rollback()
+            If cn IsNot Nothing Then cn.Close()
             elimina_record = False
             MsgBox(ex.Message, vbCritical, "Elimina record")
         End Try
@@ -2248,16 +2247,15 @@ Public Class manager_tabella_indici
     Function elenco_record() As List(Of tabella_indici)
         elenco_record = Nothing
 
-
+        Dim cn As New OleDb.OleDbConnection
+        Dim dr As OleDb.OleDbDataReader = Nothing
         Try
             Me.query = "SELECT * FROM indici "
-            Dim cn As New OleDb.OleDbConnection
             cn.ConnectionString = Me.stringa_di_connesione
             cn.Open()
             Dim cmd As New OleDb.OleDbCommand
             cmd.Connection = cn
             cmd.CommandText = Me.query
-            Dim dr As OleDb.OleDbDataReader
             dr = cmd.ExecuteReader()
             ' The list is created only when rows exist, which is why an empty table yields Nothing
             ' rather than a list with no items.
@@ -2289,6 +2287,8 @@ Public Class manager_tabella_indici
             cn.Dispose()
             cn = Nothing
         Catch ex As Exception
+            If dr IsNot Nothing Then dr.Close()
+            If cn IsNot Nothing Then cn.Close()
             Call MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
             elenco_record = Nothing
         End Try
@@ -2301,9 +2301,10 @@ Public Class manager_tabella_indici
     ''' </summary>
     Function dettagli_record(ByVal obj As tabella_indici) As tabella_indici
         dettagli_record = Nothing
+        Dim cn As New OleDb.OleDbConnection
+        Dim dr As OleDb.OleDbDataReader = Nothing
         Try
             Me.query = "SELECT * FROM indici  WHERE idindice=@idindice"
-            Dim cn As New OleDb.OleDbConnection
             cn.ConnectionString = Me.stringa_di_connesione
             cn.Open()
             Dim cmd As New OleDb.OleDbCommand
@@ -2313,7 +2314,6 @@ Public Class manager_tabella_indici
 
             cmd.Connection = cn
             cmd.CommandText = Me.query
-            Dim dr As OleDb.OleDbDataReader
             dr = cmd.ExecuteReader()
             ' idindice is UNIQUE, so at most one row can match and a single Read is enough.
             If dr.HasRows = True Then
@@ -2337,6 +2337,8 @@ Public Class manager_tabella_indici
             cn.Dispose()
             cn = Nothing
         Catch ex As Exception
+            If dr IsNot Nothing Then dr.Close()
+            If cn IsNot Nothing Then cn.Close()
             MsgBox(ex.Message, vbCritical, "Errore dettagli record")
             dettagli_record = Nothing
         End Try
