@@ -26,7 +26,7 @@ Public Class manager_tabella_invio_sian
 
             Dim sqlcmd As OleDbCommand
             Dim sqlconn As New OleDbConnection
-            query = "CREATE TABLE invio_sian (progr INTEGER,dataop DATE,nomefile VARCHAR(250))"
+            query = "CREATE TABLE invio_sian (progr INTEGER,dataop DATE,nomefile VARCHAR(250),notefile VARCHAR(255),tp VARCHAR(255),statofile YESNO)"
 
             sqlconn.ConnectionString = stringa_di_connesione
             sqlconn.Open()
@@ -51,10 +51,10 @@ Public Class manager_tabella_invio_sian
     Function inserimento_record(ByVal obj As tabella_invio_sian) As Boolean
         Dim result As Boolean = False
         Dim transazione As OleDbTransaction = Nothing
+        Dim conn As New OleDbConnection
         Try
 
             Dim cmd As OleDbCommand
-            Dim conn As New OleDbConnection
 
             conn.ConnectionString = stringa_di_connesione
 
@@ -93,7 +93,8 @@ Public Class manager_tabella_invio_sian
             conn = Nothing
             result = True
         Catch ex As Exception
-            transazione.Rollback()
+            If transazione IsNot Nothing Then transazione.Rollback()
+            If conn IsNot Nothing Then conn.Dispose()
             result = False
 
             MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
@@ -313,6 +314,8 @@ Public Class manager_tabella_invio_sian
     ''' </summary>
     Function elenco_record(ByVal dal As String, ByVal al As String, ByVal tipo As String) As List(Of tabella_invio_sian)
         Dim result As List(Of tabella_invio_sian) = Nothing
+        Dim conn As New OleDbConnection
+        Dim reader As OleDbDataReader = Nothing
 
         Try
 
@@ -341,8 +344,6 @@ Public Class manager_tabella_invio_sian
             query = query & " ORDER BY dataop DESC"
 
             Dim cmd As OleDbCommand
-            Dim conn As New OleDbConnection
-            Dim reader As OleDbDataReader
 
 
             conn.ConnectionString = stringa_di_connesione
@@ -384,6 +385,8 @@ Public Class manager_tabella_invio_sian
             conn.Dispose()
             conn = Nothing
         Catch ex As Exception
+            If reader IsNot Nothing Then reader.Close()
+            If conn IsNot Nothing Then conn.Dispose()
 
             MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
             result = Nothing
@@ -458,6 +461,8 @@ Public Class manager_tabella_invio_sian
     Function contatore_record(ByVal obj As tabella_invio_sian) As Integer
         Dim result As Integer
         Dim transazione As OleDbTransaction = Nothing
+        Dim conn As New OleDbConnection
+        Dim reader As OleDbDataReader = Nothing
 
         Try
 
@@ -465,9 +470,7 @@ Public Class manager_tabella_invio_sian
 
             Dim cmd As OleDbCommand
             Dim cmd2 As OleDbCommand
-            Dim conn As New OleDbConnection
             Dim numero As Integer
-            Dim reader As OleDbDataReader
 
             conn.ConnectionString = stringa_di_connesione
             conn.Open()
@@ -519,9 +522,11 @@ Public Class manager_tabella_invio_sian
             result = numero
 
         Catch ex As Exception
+            If reader IsNot Nothing Then reader.Close()
             transazione.Rollback()
             transazione.Dispose()
             transazione = Nothing
+            If conn IsNot Nothing Then conn.Dispose()
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Contatore record")
             result = -1
         End Try
@@ -595,8 +600,10 @@ Public Class manager_tabella_invio_sian
             result = numero
 
         Catch ex As Exception
-            transazione.Rollback()
-            transazione.Dispose()
+            If transazione IsNot Nothing Then
+                transazione.Rollback()
+                transazione.Dispose()
+            End If
             transazione = Nothing
             MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
             result = -1
