@@ -24,7 +24,11 @@ Public Class manager_tabella_linea_lavorazione
             "resa_sansa DOUBLE," & _
             "resa_acqua DOUBLE," & _
             "pred_linea YESNO," & _
-            "fk_olio INTEGER" & _
+            "fk_olio INTEGER," & _
+            "fksansa INTEGER," & _
+            "fkacqua INTEGER," & _
+            "fkolive INTEGER," & _
+            "plafonlav DOUBLE" & _
             ")"
             Dim comando As New OleDb.OleDbCommand(query, connessione)
             comando.ExecuteNonQuery()
@@ -78,10 +82,11 @@ Public Class manager_tabella_linea_lavorazione
         End If
         'DICHIARAZIONE TRANSAZIONE
         Dim transazione As OleDb.OleDbTransaction = Nothing
+        Dim connessione As OleDb.OleDbConnection = Nothing
         '
         Try
             'APERTURA DELLA CONNESSIONE
-            Dim connessione As New OleDb.OleDbConnection
+            connessione = New OleDb.OleDbConnection
             connessione.ConnectionString = stringa_di_connesione
             connessione.Open()
             'INIZIALIZZAZIONE DELLA TRANSAZIONE
@@ -125,7 +130,8 @@ Public Class manager_tabella_linea_lavorazione
             conferma_inserimento()
 
         Catch ex As Exception
-            transazione.Rollback()
+            If IsNothing(transazione) = False Then transazione.Rollback()
+            If IsNothing(connessione) = False Then connessione.Close()
             successo = False
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Inserimento record")
         End Try
@@ -141,9 +147,10 @@ Public Class manager_tabella_linea_lavorazione
         End If
         '
         Dim transazione As OleDb.OleDbTransaction = Nothing
+        Dim connessione As OleDb.OleDbConnection = Nothing
 
         Try
-            Dim connessione As New OleDb.OleDbConnection
+            connessione = New OleDb.OleDbConnection
             connessione.ConnectionString = stringa_di_connesione
             connessione.Open()
             transazione = connessione.BeginTransaction
@@ -184,7 +191,8 @@ Public Class manager_tabella_linea_lavorazione
             conferma_aggiornamento()
 
         Catch ex As Exception
-            transazione.Rollback()
+            If IsNothing(transazione) = False Then transazione.Rollback()
+            If IsNothing(connessione) = False Then connessione.Close()
             successo = False
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Aggiornamento record")
         End Try
@@ -250,8 +258,9 @@ Public Class manager_tabella_linea_lavorazione
         '
         Dim transazione As OleDb.OleDbTransaction = Nothing
 
+        Dim connessione As OleDb.OleDbConnection = Nothing
         Try
-            Dim connessione As New OleDb.OleDbConnection
+            connessione = New OleDb.OleDbConnection
             connessione.ConnectionString = stringa_di_connesione
             connessione.Open()
             transazione = connessione.BeginTransaction
@@ -301,6 +310,7 @@ Public Class manager_tabella_linea_lavorazione
             successo = True
         Catch ex As Exception
             transazione.Rollback()
+            If IsNothing(connessione) = False Then connessione.Close()
             successo = False
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Elimina record")
         End Try
@@ -313,18 +323,20 @@ Public Class manager_tabella_linea_lavorazione
     ''' </summary>
     Public Function elenco_record() As List(Of tabella_linea_lavorazione)
         Dim elenco As List(Of tabella_linea_lavorazione) = Nothing
+        Dim connessione As OleDb.OleDbConnection = Nothing
+        Dim leggo As OleDb.OleDbDataReader = Nothing
         '
         Try
             ' Access needs the nested parentheses to chain several joins. The LEFT JOINs keep
             ' lines whose product links match no article, with empty descriptions.
             query = "SELECT id_linea,descrizione_linea,resa_olio,resa_sansa,resa_acqua,pred_linea,fk_olio,articoli.descrizione AS dsolio,fksansa,art1.descrizione AS dssansa,fkacqua,art2.descrizione AS dsacqua,fkolive,art3.descrizione AS dsolive,plafonlav FROM (((linea_lavorazione  LEFT JOIN articoli ON articoli.id_prodotto=linea_lavorazione.fk_olio) LEFT JOIN articoli AS art1 ON art1.id_prodotto=linea_lavorazione.fksansa) LEFT JOIN articoli AS art2 ON art2.id_prodotto=linea_lavorazione.fkacqua) LEFT JOIN articoli AS art3 ON art3.id_prodotto=linea_lavorazione.fkolive"
-            Dim connessione As New OleDb.OleDbConnection
+            connessione = New OleDb.OleDbConnection
             connessione.ConnectionString = stringa_di_connesione
             connessione.Open()
             Dim comando As New OleDb.OleDbCommand
             comando.Connection = connessione
             comando.CommandText = query
-            Dim leggo As OleDb.OleDbDataReader = comando.ExecuteReader
+            leggo = comando.ExecuteReader
             If leggo.HasRows = True Then
                 elenco = New List(Of tabella_linea_lavorazione)
                 While leggo.Read
@@ -401,6 +413,8 @@ Public Class manager_tabella_linea_lavorazione
             connessione.Dispose()
             connessione = Nothing
         Catch ex As Exception
+            If IsNothing(leggo) = False Then leggo.Close()
+            If IsNothing(connessione) = False Then connessione.Close()
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Errore elenco record")
             elenco = Nothing
         End Try
@@ -413,17 +427,19 @@ Public Class manager_tabella_linea_lavorazione
     ''' </summary>
     Public Function dettagli_record(ByVal obj As tabella_linea_lavorazione) As tabella_linea_lavorazione
         Dim record As tabella_linea_lavorazione = Nothing
+        Dim connessione As OleDb.OleDbConnection = Nothing
+        Dim leggo As OleDb.OleDbDataReader = Nothing
         '
         Try
             query = "SELECT id_linea,descrizione_linea,resa_olio,resa_sansa,resa_acqua,pred_linea,fk_olio,articoli.descrizione AS dsolio,fksansa,art1.descrizione AS dssansa,fkacqua,art2.descrizione AS dsacqua,fkolive,art3.descrizione AS dsolive,plafonlav FROM (((linea_lavorazione  LEFT JOIN articoli ON articoli.id_prodotto=linea_lavorazione.fk_olio) LEFT JOIN articoli AS art1 ON art1.id_prodotto=linea_lavorazione.fksansa) LEFT JOIN articoli AS art2 ON art2.id_prodotto=linea_lavorazione.fkacqua) LEFT JOIN articoli AS art3 ON art3.id_prodotto=linea_lavorazione.fkolive WHERE id_linea=@id_linea"
-            Dim connessione As New OleDb.OleDbConnection
+            connessione = New OleDb.OleDbConnection
             connessione.ConnectionString = stringa_di_connesione
             connessione.Open()
             Dim comando As New OleDb.OleDbCommand
             aggiungi_parametro(comando, "@id_linea", OleDb.OleDbType.Integer, obj.id_linea)
             comando.Connection = connessione
             comando.CommandText = query
-            Dim leggo As OleDb.OleDbDataReader = comando.ExecuteReader
+            leggo = comando.ExecuteReader
             If leggo.HasRows = True Then
                 leggo.Read()
                 record = New tabella_linea_lavorazione
@@ -493,6 +509,8 @@ Public Class manager_tabella_linea_lavorazione
             connessione.Dispose()
             connessione = Nothing
         Catch ex As Exception
+            If IsNothing(leggo) = False Then leggo.Close()
+            If IsNothing(connessione) = False Then connessione.Close()
             record = Nothing
         End Try
 
@@ -555,9 +573,10 @@ Public Class manager_tabella_linea_lavorazione
     Public Function contatore_record() As Integer
         Dim indice As Integer
         Dim transazione As OleDb.OleDbTransaction = Nothing
+        Dim connessione As OleDb.OleDbConnection = Nothing
         Try
             indice = -1
-            Dim connessione As New OleDb.OleDbConnection
+            connessione = New OleDb.OleDbConnection
             connessione.ConnectionString = stringa_di_connesione
             connessione.Open()
             transazione = connessione.BeginTransaction
@@ -598,9 +617,12 @@ Public Class manager_tabella_linea_lavorazione
             ' Set only after the commit, so a failure anywhere above leaves -1.
             indice = temp
         Catch ex As Exception
-            transazione.Rollback()
-            transazione.Dispose()
-            transazione = Nothing
+            If IsNothing(transazione) = False Then
+                transazione.Rollback()
+                transazione.Dispose()
+                transazione = Nothing
+            End If
+            If IsNothing(connessione) = False Then connessione.Close()
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Contatore record")
             indice = -1
         End Try
@@ -611,13 +633,14 @@ Public Class manager_tabella_linea_lavorazione
     ''' </summary>
     Public Function qtamolita_molita_per_giorno(ByVal dal As Date, ByVal al As Date) As Double
         Dim giacenza As Double = 0
+        Dim connessione As OleDb.OleDbConnection = Nothing
         '
         Try
             ' Access reads date literals between # month first, hence MM/dd/yyyy. BETWEEN includes
             ' both ends, compared down to the minute.
             query = "SELECT SUM(scarico) AS GIAC FROM magazzino  WHERE data_operazione BETWEEN #" & dal.ToString("MM/dd/yyyy HH:mm") & "# AND #" & al.ToString("MM/dd/yyyy HH:mm") & "# AND fk_nomeclatore=-8"
             '
-            Dim connessione As New OleDb.OleDbConnection
+            connessione = New OleDb.OleDbConnection
             connessione.ConnectionString = stringa_di_connesione
             connessione.Open()
             Dim comando As New OleDb.OleDbCommand
@@ -629,8 +652,12 @@ Public Class manager_tabella_linea_lavorazione
 
             comando.Dispose()
             comando = Nothing
+            connessione.Close()
+            connessione.Dispose()
+            connessione = Nothing
             '
         Catch ex As Exception
+            If IsNothing(connessione) = False Then connessione.Close()
             giacenza = 0
         End Try
 
