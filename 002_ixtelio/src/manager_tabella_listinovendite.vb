@@ -38,9 +38,10 @@ Public Class manager_tabella_listinovendite
     Function crea_tabella() As Boolean
 
         crea_tabella = False
+        Dim cn As OleDbConnection = Nothing
         Try
             query = "CREATE TABLE listino_vendite (id_listino INTEGER PRIMARY KEY,descrizione_listino VARCHAR(50),ricarico DOUBLE)"
-            Dim cn As OleDbConnection = New OleDbConnection
+            cn = New OleDbConnection
             cn.ConnectionString = stringa_di_connesione
             cn.Open()
             Dim cm As New OleDbCommand(query, cn)
@@ -50,6 +51,7 @@ Public Class manager_tabella_listinovendite
             cn = Nothing
             crea_tabella = True
         Catch ex As Exception
+            If cn IsNot Nothing Then cn.Dispose()
             crea_tabella = False
         End Try
 
@@ -66,8 +68,9 @@ Public Class manager_tabella_listinovendite
             Exit Function
         End If
         Dim trans As OleDbTransaction = Nothing
+        Dim cn As OleDbConnection = Nothing
         Try
-            Dim cn As OleDbConnection = New OleDbConnection
+            cn = New OleDbConnection
             cn.ConnectionString = stringa_di_connesione
             cn.Open()
             trans = cn.BeginTransaction
@@ -96,6 +99,7 @@ Public Class manager_tabella_listinovendite
             conferma_inserimento()
         Catch ex As Exception
             If trans IsNot Nothing Then trans.Rollback()
+            If cn IsNot Nothing Then cn.Dispose()
             inserimento_record = False
             MsgBox(ex.Message, vbCritical, "Inserimento record")
         End Try
@@ -112,8 +116,9 @@ Public Class manager_tabella_listinovendite
             Exit Function
         End If
         Dim trans As OleDbTransaction = Nothing
+        Dim cn As OleDbConnection = Nothing
         Try
-            Dim cn As OleDbConnection = New OleDbConnection
+            cn = New OleDbConnection
             cn.ConnectionString = stringa_di_connesione
             cn.Open()
             trans = cn.BeginTransaction
@@ -140,6 +145,7 @@ Public Class manager_tabella_listinovendite
             conferma_aggiornamento()
         Catch ex As Exception
             If trans IsNot Nothing Then trans.Rollback()
+            If cn IsNot Nothing Then cn.Dispose()
             aggiornamento_record = False
             MsgBox(ex.Message, vbCritical, "Aggiornamento record")
         End Try
@@ -157,8 +163,9 @@ Public Class manager_tabella_listinovendite
             Exit Function
         End If
         Dim trans As OleDbTransaction = Nothing
+        Dim cn As OleDbConnection = Nothing
         Try
-            Dim cn As OleDbConnection = New OleDbConnection
+            cn = New OleDbConnection
             cn.ConnectionString = stringa_di_connesione
             cn.Open()
             trans = cn.BeginTransaction
@@ -291,6 +298,7 @@ Public Class manager_tabella_listinovendite
             conferma_aggiornamento()
         Catch ex As Exception
             If trans IsNot Nothing Then trans.Rollback()
+            If cn IsNot Nothing Then cn.Dispose()
             aggiornamento_articoli_listino = False
             MsgBox(ex.Message, vbCritical, "Aggiornamento record")
         End Try
@@ -309,8 +317,9 @@ Public Class manager_tabella_listinovendite
             Exit Function
         End If
         Dim trans As OleDbTransaction = Nothing
+        Dim cn As OleDbConnection = Nothing
         Try
-            Dim cn As OleDbConnection = New OleDbConnection
+            cn = New OleDbConnection
             cn.ConnectionString = stringa_di_connesione
             cn.Open()
             trans = cn.BeginTransaction
@@ -332,6 +341,7 @@ Public Class manager_tabella_listinovendite
             elimina_record = True
         Catch ex As Exception
             If trans IsNot Nothing Then trans.Rollback()
+            If cn IsNot Nothing Then cn.Dispose()
             elimina_record = False
             MsgBox(ex.Message, vbCritical, "Elimina record")
         End Try
@@ -344,15 +354,17 @@ Public Class manager_tabella_listinovendite
     ''' </summary>
     Function elenco_record() As List(Of tabella_listino_vendite)
         elenco_record = Nothing
+        Dim cn As OleDbConnection = Nothing
+        Dim dr As OleDbDataReader = Nothing
         Try
             query = "SELECT id_listino,descrizione_listino,ricarico FROM listino_vendite "
-            Dim cn As OleDbConnection = New OleDbConnection
+            cn = New OleDbConnection
             cn.ConnectionString = stringa_di_connesione
             cn.Open()
             Dim cmd As New OleDbCommand
             cmd.Connection = cn
             cmd.CommandText = query
-            Dim dr As OleDbDataReader = cmd.ExecuteReader
+            dr = cmd.ExecuteReader
             If dr.HasRows Then
                 elenco_record = New List(Of tabella_listino_vendite)
                 While dr.Read
@@ -377,6 +389,8 @@ Public Class manager_tabella_listinovendite
             cn.Dispose()
             cn = Nothing
         Catch ex As Exception
+            If dr IsNot Nothing Then dr.Close()
+            If cn IsNot Nothing Then cn.Dispose()
             MsgBox(ex.Message, vbCritical, "Errore elenco record")
             elenco_record = Nothing
         End Try
@@ -388,16 +402,18 @@ Public Class manager_tabella_listinovendite
     ''' </summary>
     Function dettagli_record(ByVal obj As tabella_listino_vendite) As tabella_listino_vendite
         dettagli_record = Nothing
+        Dim cn As OleDbConnection = Nothing
+        Dim dr As OleDbDataReader = Nothing
         Try
             query = "SELECT id_listino,descrizione_listino,ricarico FROM listino_vendite  WHERE id_listino=@id_listino"
-            Dim cn As OleDbConnection = New OleDbConnection
+            cn = New OleDbConnection
             cn.ConnectionString = stringa_di_connesione
             cn.Open()
             Dim cmd As New OleDbCommand
             aggiungi_parametro(cmd, "@id_listino", OleDbType.Integer, obj.id_listino)
             cmd.Connection = cn
             cmd.CommandText = query
-            Dim dr As OleDbDataReader = cmd.ExecuteReader
+            dr = cmd.ExecuteReader
             If dr.HasRows Then
                 dr.Read()
                 Dim ob As New tabella_listino_vendite
@@ -417,6 +433,8 @@ Public Class manager_tabella_listinovendite
             cn.Dispose()
             cn = Nothing
         Catch ex As Exception
+            If dr IsNot Nothing Then dr.Close()
+            If cn IsNot Nothing Then cn.Dispose()
             MsgBox(ex.Message, vbCritical, "Errore dettagli record")
             dettagli_record = Nothing
         End Try
@@ -429,9 +447,11 @@ Public Class manager_tabella_listinovendite
     ''' </summary>
     Function contatore_record() As Integer
         Dim trans As OleDbTransaction = Nothing
+        Dim cn As OleDbConnection = Nothing
+        Dim dr As OleDbDataReader = Nothing
         Try
             contatore_record = -1
-            Dim cn As OleDbConnection = New OleDbConnection
+            cn = New OleDbConnection
             cn.ConnectionString = stringa_di_connesione
             cn.Open()
             ' The read and the update share one transaction, so the stored counter and the
@@ -442,7 +462,7 @@ Public Class manager_tabella_listinovendite
             cmd.Connection = cn
             cmd.CommandText = query
             cmd.Transaction = trans
-            Dim dr As OleDbDataReader = cmd.ExecuteReader
+            dr = cmd.ExecuteReader
             Dim num As Integer = 0
             ' If the counter row is missing, reading the column throws and the method returns -1.
             dr.Read()
@@ -472,11 +492,13 @@ Public Class manager_tabella_listinovendite
             cn = Nothing
             contatore_record = num
         Catch ex As Exception
+            If dr IsNot Nothing Then dr.Close()
             If trans IsNot Nothing Then
                 trans.Rollback()
                 trans.Dispose()
             End If
             trans = Nothing
+            If cn IsNot Nothing Then cn.Dispose()
             MsgBox(ex.Message, vbCritical, "Contatore record")
             contatore_record = -1
         End Try
