@@ -142,11 +142,11 @@ Public Class manager_tabella_lotti
     ''' </summary>
     Public Function crea_tabella() As Boolean
         crea_tabella = False
+        Dim connessione = New OleDbConnection
         Try
             ' The UNIQUE constraints on idlotto and codice_lotto make the database itself refuse a
             ' second lot with the same key or code.
             query = "CREATE TABLE lotti (id_lotto INTEGER,idlotto INTEGER UNIQUE,codice_lotto VARCHAR(50) UNIQUE,data_creazione DATE,fk_articolo INTEGER,fk_anagrafica INTEGER,anno INTEGER,dtscad DATE,noop INTEGER,annata1 VARCHAR(50),umsl VARCHAR(50),fkfondipend INTEGER)"
-            Dim connessione = New OleDbConnection
             connessione.ConnectionString = stringa_di_connesione
             connessione.Open()
             Dim serv = New OleDbCommand(query, connessione)
@@ -156,6 +156,7 @@ Public Class manager_tabella_lotti
             connessione = Nothing
             crea_tabella = True
         Catch ex As Exception
+            If connessione IsNot Nothing Then connessione.Close()
             crea_tabella = False
         End Try
         crea_tabella = crea_tabella
@@ -1811,7 +1812,7 @@ Public Class manager_tabella_lotti
                     query &= ",imballi.descrizione_imballo AS dsimb,magazzino.fkimballo AS idimba"
                 End If
 
-                If obj.carica_per_confezioni = True And obj.carica_per_imballi_generali = False Then
+                If obj.carica_per_confezioni = True Then
                     ' No Null normalisation runs in this method. A lot whose caricoimb and
                     ' scaricoimb values are all Null sums to Null here and is dropped by the
                     ' HAVING; elenco_record_22 sets such rows to 0 first.
@@ -2073,7 +2074,7 @@ Public Class manager_tabella_lotti
             ' column list must equal the non-aggregated columns selected for that combination. The
             ' carica_lotti_non_associati query has no GROUP BY and relies on DISTINCT instead.
             If obj.carica_lotti_non_associati = False Then
-                If obj.carica_per_confezioni = True And obj.carica_per_imballi_generali = False Then
+                If obj.carica_per_confezioni = True Then
                     query &= " GROUP BY idlotto,codice_lotto,data_creazione,dtscad,umsl,anagrafica.denominazione,articoli.descrizione,cultivar.descrizione_cultivar,annata1,imballi.descrizione_imballo,fondi.descrizione_fondo,fondi.particella,fkfondipend,dtdoclt,ndoclt,ntlt,magazzini.descrizione_magazzino,recipienti.codice,magazzino.fkimballo"
                     If obj.lotti_inferiori_zero = False Then
                         query &= " HAVING SUM(caricoimb)-SUM(scaricoimb) >0 AND magazzino.fkimballo>0"
@@ -2916,15 +2917,15 @@ Public Class manager_tabella_lotti
                     obj_aperto = Nothing
 
                 End While
-                rec_aperto.Close()
-                rec_aperto = Nothing
                 elenco_record_3 = elenco_aperto
-                serv_aperto.Dispose()
-                serv_aperto = Nothing
-                connessione_aperta.Close()
-                connessione_aperta.Dispose()
-                connessione_aperta = Nothing
             End If
+            rec_aperto.Close()
+            rec_aperto = Nothing
+            serv_aperto.Dispose()
+            serv_aperto = Nothing
+            connessione_aperta.Close()
+            connessione_aperta.Dispose()
+            connessione_aperta = Nothing
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
             elenco_record_3 = Nothing
