@@ -18,6 +18,7 @@ Public Class manager_tabella_magazzini
     ''' </summary>
     Public Function crea_tabella() As Boolean
         Dim result As Boolean
+        Dim connessione As OleDbConnection = Nothing
 
         result = False
         Try
@@ -30,7 +31,7 @@ Public Class manager_tabella_magazzini
                     "disattiva YESNO)"
 
             Dim command As OleDbCommand
-            Dim connessione = New OleDbConnection
+            connessione = New OleDbConnection
             connessione.ConnectionString = stringa_di_connesione
             connessione.Open()
             command = New OleDbCommand(query, connessione)
@@ -42,6 +43,9 @@ Public Class manager_tabella_magazzini
 
         Catch ex As Exception
             result = False
+            If connessione IsNot Nothing Then
+                connessione.Dispose()
+            End If
         End Try
 
         crea_tabella = result
@@ -79,6 +83,7 @@ Public Class manager_tabella_magazzini
     ''' </summary>
     Public Function inserimento_record(ByVal obj As tabella_magazzini) As Boolean
         Dim result As Boolean
+        Dim connessione As OleDbConnection = Nothing
         Dim transazione As OleDbTransaction = Nothing
 
         result = False
@@ -90,7 +95,7 @@ Public Class manager_tabella_magazzini
 
         Try
             Dim command As OleDbCommand
-            Dim connessione = New OleDbConnection
+            connessione = New OleDbConnection
             connessione.ConnectionString = stringa_di_connesione
             connessione.Open()
             transazione = connessione.BeginTransaction
@@ -127,6 +132,10 @@ Public Class manager_tabella_magazzini
             End If
             result = False
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Inserimento record")
+        Finally
+            If connessione IsNot Nothing Then
+                connessione.Dispose()
+            End If
         End Try
 
         inserimento_record = result
@@ -136,6 +145,7 @@ Public Class manager_tabella_magazzini
     ''' </summary>
     Public Function aggiornamento_record(ByVal obj As tabella_magazzini) As Boolean
         Dim result As Boolean
+        Dim connessione As OleDbConnection = Nothing
         Dim transazione As OleDbTransaction = Nothing
 
         result = False
@@ -147,7 +157,7 @@ Public Class manager_tabella_magazzini
 
         Try
             Dim command As OleDbCommand
-            Dim connessione = New OleDbConnection
+            connessione = New OleDbConnection
             connessione.ConnectionString = stringa_di_connesione
             connessione.Open()
             transazione = connessione.BeginTransaction
@@ -183,6 +193,10 @@ Public Class manager_tabella_magazzini
             End If
             result = False
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Aggiornamento record")
+        Finally
+            If connessione IsNot Nothing Then
+                connessione.Dispose()
+            End If
         End Try
 
         aggiornamento_record = result
@@ -192,6 +206,7 @@ Public Class manager_tabella_magazzini
     ''' </summary>
     Public Function elimina_record(ByVal obj As tabella_magazzini) As Boolean
         Dim result As Boolean
+        Dim connessione As OleDbConnection = Nothing
         Dim resultconf As Integer
         Dim transazione As OleDbTransaction = Nothing
 
@@ -205,7 +220,7 @@ Public Class manager_tabella_magazzini
 
         Try
             Dim command As OleDbCommand
-            Dim connessione = New OleDbConnection
+            connessione = New OleDbConnection
             connessione.ConnectionString = stringa_di_connesione
             connessione.Open()
             transazione = connessione.BeginTransaction
@@ -238,6 +253,10 @@ Public Class manager_tabella_magazzini
             End If
             result = False
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Elimina record")
+        Finally
+            If connessione IsNot Nothing Then
+                connessione.Dispose()
+            End If
         End Try
 
         elimina_record = result
@@ -396,11 +415,13 @@ Public Class manager_tabella_magazzini
     ''' </summary>
     Public Function contatore_record() As Integer
         Dim result As Integer
+        Dim connessione As OleDbConnection = Nothing
+        Dim oleDbcDataReader As OleDbDataReader = Nothing
         Dim transazione As OleDbTransaction = Nothing
 
         Try
             result = -1
-            Dim connessione = New OleDbConnection
+            connessione = New OleDbConnection
             connessione.ConnectionString = stringa_di_connesione
             connessione.Open()
             transazione = connessione.BeginTransaction
@@ -411,7 +432,6 @@ Public Class manager_tabella_magazzini
             comando.CommandText = query
             comando.Transaction = transazione
             Dim indice As Integer
-            Dim oleDbcDataReader As OleDbDataReader
             oleDbcDataReader = comando.ExecuteReader()
             indice = 0
             'aggiorna contatore
@@ -456,6 +476,9 @@ Public Class manager_tabella_magazzini
         Catch ex As Exception
             ' On rollback the stored counter keeps its previous value, so the next call will try
             ' the same number again.
+            If oleDbcDataReader IsNot Nothing Then
+                oleDbcDataReader.Close()
+            End If
             If transazione IsNot Nothing Then
                 transazione.Rollback()
                 transazione.Dispose()
@@ -463,6 +486,10 @@ Public Class manager_tabella_magazzini
             End If
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Contatore record")
             result = -1
+        Finally
+            If connessione IsNot Nothing Then
+                connessione.Dispose()
+            End If
         End Try
 
         contatore_record = result
