@@ -473,6 +473,9 @@ Partial Public Class manager_tabella_movimenti_magazzino
             conn = Nothing
             operazione_riuscita = True
         Catch ex As Exception
+            conn.Close()
+            conn.Dispose()
+            conn = Nothing
             operazione_riuscita = False
             MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
         End Try
@@ -518,6 +521,9 @@ Partial Public Class manager_tabella_movimenti_magazzino
             conn = Nothing
             operazione_riuscita = True
         Catch ex As Exception
+            conn.Close()
+            conn.Dispose()
+            conn = Nothing
             operazione_riuscita = False
             MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
         End Try
@@ -563,6 +569,9 @@ Partial Public Class manager_tabella_movimenti_magazzino
             conn = Nothing
             operazione_riuscita = True
         Catch ex As Exception
+            conn.Close()
+            conn.Dispose()
+            conn = Nothing
             operazione_riuscita = False
             MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
         End Try
@@ -612,6 +621,9 @@ Partial Public Class manager_tabella_movimenti_magazzino
             conn = Nothing
             operazione_riuscita = True
         Catch ex As Exception
+            conn.Close()
+            conn.Dispose()
+            conn = Nothing
             operazione_riuscita = False
             MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
         End Try
@@ -655,6 +667,9 @@ Partial Public Class manager_tabella_movimenti_magazzino
             conn = Nothing
             operazione_riuscita = True
         Catch ex As Exception
+            conn.Close()
+            conn.Dispose()
+            conn = Nothing
             operazione_riuscita = False
             MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
         End Try
