@@ -84,7 +84,7 @@ Partial Public Class manager_tabella_movimenti_magazzino
                             ' to the end of that day, so stock is read after every movement of the
                             ' day. For example, 14/11 00:00 becomes 14/11 23:59.
                             If .data_operazione.ToString("HH:mm") = "00:00" Then
-                                data = .data_operazione.ToString("dd/MM/yyyy") & " 23:59"
+                                data = .data_operazione.Date.AddHours(23).AddMinutes(59)
                             Else
                                 data = .data_operazione
                             End If
@@ -313,7 +313,12 @@ Partial Public Class manager_tabella_movimenti_magazzino
 
             ' Any error after the transaction starts undoes every update of this call, including
             ' those already executed.
-            trans.Rollback()
+            If Not IsNothing(trans) Then
+                Try
+                    trans.Rollback()
+                Catch
+                End Try
+            End If
             conn.Close()
             conn.Dispose()
             conn = Nothing
