@@ -28,7 +28,8 @@ Partial Public Class manager_tabella_movimenti_magazzino
             conn.Close()
             conn = Nothing
         Catch ex As Exception
-            ' A failure also yields 0, so callers cannot tell an error from no customer.
+            ' A failure is shown in a message box and also yields 0.
+            MsgBox(ex.Message)
             idsoggetto = 0
             conn.Close()
             conn = Nothing
