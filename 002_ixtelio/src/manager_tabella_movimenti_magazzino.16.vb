@@ -218,7 +218,7 @@ Partial Public Class manager_tabella_movimenti_magazzino
             ' Both document numbers go through CInt. Non-numeric text makes it throw, and the
             ' Catch turns that into a message box and a Nothing result.
             If obj.numero_documento <> "" And obj.numero_documento_A <> "" Then
-                query = query + " AND CSTR(ndoc) BETWEEN  " & CInt(obj.numero_documento) & " AND " & CInt(obj.numero_documento_A)
+                query = query + " AND VAL(ndoc & '') BETWEEN  " & CInt(obj.numero_documento) & " AND " & CInt(obj.numero_documento_A)
             End If
             If obj.fk_tipodocumento > 0 Then
                 query += " AND fktipodoc=@fktipodoc"
@@ -607,13 +607,13 @@ Partial Public Class manager_tabella_movimenti_magazzino
             nuova_op = False
             precedente = 0
             id1 = 0
-            ' precedente counts rows read so far, and 0 marks the first one. The first row starts
+            ' precedente counts rows kept so far, and 0 marks the first kept one. The first row starts
             ' the per-day numbering and fetches the opening stock; later rows reuse the values
             ' carried in cnt, data_operazione_confronto and giacenza_progressiva.
             Do While lettore_op.Read = True
                 Dim oggetto As New tabella_movimenti_magazzino
-                ' When listing by milling container, milling rows (-8) are dropped whole. They
-                ' still advance precedente at the end of the loop.
+                ' When listing by milling container, milling rows (-8) are dropped whole and do not
+                ' advance precedente.
                 If obj.fkrecipiente_per_molitura > 0 And lettore_op("fk_nomeclatore") = -8 Then
                 Else
                     ' id1 toggles across consecutive rows that point to a previous operation: the
@@ -639,7 +639,7 @@ Partial Public Class manager_tabella_movimenti_magazzino
                     ' whenever the day changes. A linked row adds to the count only when id1 is 1,
                     ' so two consecutive linked rows share a number. Example on one day: unlinked
                     ' 1, linked 2, linked 2, unlinked 3.
-                    If lettore_op("cdsian").ToString <> "" And lettore_op("asian") = True Then
+                    If lettore_op("cdsian").ToString <> "" AndAlso Not IsDBNull(lettore_op("asian")) AndAlso lettore_op("asian") = True Then
                         Dim datat As Date = lettore_op("data_operazione")
                         If precedente = 0 Then
                             cnt = 1
@@ -881,10 +881,11 @@ Partial Public Class manager_tabella_movimenti_magazzino
                             End If
                             If IsNumeric(lettore_op("rifcodmol")) = True Then
                                 If lettore_op("rifcodmol") > 0 Then
+                                    .descrizione_nomeclatore += vbCrLf + "Molitura N.: " & lettore_op("rifcodmol")
                                     If IsDate(lettore_op("datamol")) = True Then
                                         data_molitura = lettore_op("datamol")
+                                        .descrizione_nomeclatore += " del " + data_molitura.ToString("dd/MM/yy")
                                     End If
-                                    .descrizione_nomeclatore += vbCrLf + "Molitura N.: " & lettore_op("rifcodmol") & " del " + data_molitura.ToString("dd/MM/yy")
 
                                     .descrizione_nomeclatore += vbCrLf + "Rec.: " & lettore_op("cdrecds1").ToString
                                     If IsNumeric(lettore_op("qtaolio")) = True Then
@@ -893,7 +894,7 @@ Partial Public Class manager_tabella_movimenti_magazzino
                                             Dim res As Double
                                             ' This ratio uses the row's raw car value, not the
                                             ' adjusted .carico above.
-                                            res = lettore_op("qtaolio") / lettore_op("car")
+                                            res = lettore_op("qtaolio") / lettore_op("car") * 100
                                             .descrizione_nomeclatore += " - " & res.ToString("N2") + "%"
                                         End If
                                     End If
@@ -1040,9 +1041,10 @@ Partial Public Class manager_tabella_movimenti_magazzino
                                 .giacenza_prima = giacenza_progressiva
                             End If
                             ' If a row has both a load and an unload, the unload wins. If it has
-                            ' neither, giacenza_dopo keeps the value it already holds, and that
+                            ' neither, giacenza_dopo equals giacenza_prima, and that
                             ' value is carried to the next row. Example: opening 100, load 20
                             ' gives 120; then an unload of 50 gives 70.
+                            .giacenza_dopo = .giacenza_prima
                             If .carico > 0 Then
                                 .giacenza_dopo = .giacenza_prima + .carico
                             End If
@@ -1081,6 +1083,7 @@ Partial Public Class manager_tabella_movimenti_magazzino
                             Else
                                 .giacenza_prima = giacenza_progressiva
                             End If
+                            .giacenza_dopo = .giacenza_prima
                             If .carico > 0 Then
                                 .giacenza_dopo = .giacenza_prima + .carico
                             End If
@@ -1212,9 +1215,9 @@ Partial Public Class manager_tabella_movimenti_magazzino
                             elenco_op.Add(oggetto)
                         End If
                     End If
+                    ' This counts every row not dropped above.
+                    precedente += 1
                 End If
-                ' This counts every row read, skipped ones included.
-                precedente += 1
             Loop
             lettore_op.Close()
             lettore_op = Nothing
