@@ -183,7 +183,7 @@ Partial Public Class manager_tabella_movimenti_magazzino
             ' CInt throws on non-numeric text in either document number, and the call ends in the
             ' Catch.
             If obj.numero_documento <> "" And obj.numero_documento_A <> "" Then
-                query = query & " AND CSTR(ndoc) BETWEEN  " & CInt(obj.numero_documento) & " AND " & CInt(obj.numero_documento_A)
+                query = query & " AND VAL(ndoc & '') BETWEEN  " & CInt(obj.numero_documento) & " AND " & CInt(obj.numero_documento_A)
             End If
             If obj.fk_tipodocumento > 0 Then
                 query = query & " AND fktipodoc=@fktipodoc"
@@ -546,7 +546,7 @@ Partial Public Class manager_tabella_movimenti_magazzino
 
             Dim recupera_annata As Boolean = False
 
-            ' contatore_ripetizione counts every row read, skipped ones included; 0 marks the
+            ' contatore_ripetizione counts every row handled, skipped ones excluded; 0 marks the
             ' first row.
             contatore_ripetizione = 0
             numero_giorno = 0
@@ -557,9 +557,8 @@ Partial Public Class manager_tabella_movimenti_magazzino
                 Dim obj_tabella As New tabella_movimenti_magazzino
 
                 ' With a milling-container filter, rows with fk_nomeclatore -8 are skipped whole:
-                ' no list entry, no SIAN count and no stock update. contatore_ripetizione still
-                ' advances for them, so if such a row comes first, no later row takes the
-                ' first-row branches.
+                ' no list entry, no SIAN count and no stock update. contatore_ripetizione does
+                ' not advance for them, so the first row handled takes the first-row branches.
                 If obj.fkrecipiente_per_molitura > 0 And Reader("fk_nomeclatore") = -8 Then
 
                 Else
@@ -588,7 +587,7 @@ Partial Public Class manager_tabella_movimenti_magazzino
                     ' are numbered; the count restarts at 1 on the first row and whenever the day
                     ' changes. Other rows get 0 and leave giorno_temp unchanged. Days are compared
                     ' as dd/MM/yyyy text, so the time of day is ignored.
-                    If (Reader("cdsian").ToString() <> "") And (Reader("asian") = True) Then
+                    If (Reader("cdsian").ToString() <> "") AndAlso Not IsDBNull(Reader("asian")) AndAlso (Reader("asian") = True) Then
                         Dim giorno_corrente As Date = Reader("data_operazione")
                         If contatore_ripetizione = 0 Then
                             numero_operazioni_sian = 1
@@ -880,12 +879,14 @@ Partial Public Class manager_tabella_movimenti_magazzino
                                         If Reader("qtaolio") > 0 Then
 
                                             ' Uses the raw car column, not the net .carico.
-                                            ' Example: qtaolio 15 and car 100 append " - 0.15%",
+                                            ' Example: qtaolio 15 and car 100 append " - 15.00%",
                                             ' with the decimal separator of the current culture.
-                                            Dim rendimento As Double = (Reader("qtaolio") / Reader("car"))
+                                            If IsNumeric(Reader("car")) AndAlso Reader("car") > 0 Then
+                                                Dim rendimento As Double = (Reader("qtaolio") / Reader("car")) * 100
 
 
-                                            .descrizione_nomeclatore += " - " & rendimento.ToString("N2") & "%"
+                                                .descrizione_nomeclatore += " - " & rendimento.ToString("N2") & "%"
+                                            End If
                                         End If
                                     End If
 
@@ -1061,8 +1062,8 @@ Partial Public Class manager_tabella_movimenti_magazzino
 
                             End If
                             ' If both carico and scarico are positive, the unload assignment below
-                            ' wins. If neither is positive, giacenza_dopo is not set here, and its
-                            ' existing value becomes the next row's opening stock.
+                            ' wins. If neither is positive, giacenza_dopo equals giacenza_prima.
+                            .giacenza_dopo = .giacenza_prima
                             If .carico > 0 Then
                                 .giacenza_dopo = .giacenza_prima + .carico
 
@@ -1114,6 +1115,7 @@ Partial Public Class manager_tabella_movimenti_magazzino
                             End If
 
 
+                            .giacenza_dopo = .giacenza_prima
                             If .carico > 0 Then
                                 .giacenza_dopo = .giacenza_prima + .carico
 
@@ -1241,9 +1243,9 @@ Partial Public Class manager_tabella_movimenti_magazzino
 
                     End If
                     obj_tabella = Nothing
+                    contatore_ripetizione += 1
                 End If
 
-                contatore_ripetizione += 1
 
 
 
