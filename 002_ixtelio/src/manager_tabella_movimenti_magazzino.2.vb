@@ -17,8 +17,9 @@ Partial Public Class manager_tabella_movimenti_magazzino
         query = ""
         ' Declared outside the Try so the Catch block can still reach it and roll back.
         Dim transazione As OleDbTransaction = Nothing
+        Dim connessione As OleDbConnection = Nothing
         Try
-            Dim connessione As New OleDbConnection
+            connessione = New OleDbConnection
             connessione.ConnectionString = stringa_di_connesione
             connessione.Open()
             ' Every command from here on, and every verifica_id call, must carry this transaction.
@@ -763,6 +764,11 @@ Partial Public Class manager_tabella_movimenti_magazzino
             ' The Rollback discards every row written in this call.
             If transazione IsNot Nothing Then
                 transazione.Rollback()
+            End If
+            If connessione IsNot Nothing Then
+                connessione.Close()
+                connessione.Dispose()
+                connessione = Nothing
             End If
             ' The exception's message is shown to the user and not rethrown. The caller only sees
             ' False.
