@@ -11,8 +11,7 @@ Partial Public Class manager_tabella_movimenti_magazzino
 
     ''' <summary>
     ''' Returns the highest id_magazzino for the year among rows with fktracciaimb=0. When no row
-    ''' matches, the empty scalar converts to 0. An error also returns 0, so callers cannot tell an
-    ''' error from an empty year.
+    ''' matches, the empty scalar converts to 0. It returns -1 on error.
     ''' </summary>
     Public Function ultimo_numero_id_da_magazzino1(ByVal anno As Integer) As Integer
         query = ""
@@ -56,7 +55,7 @@ Partial Public Class manager_tabella_movimenti_magazzino
             cn.Close()
             cn = Nothing
             MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
-            numero_ritornato = 0
+            numero_ritornato = -1
         End Try
         Return numero_ritornato
     End Function
