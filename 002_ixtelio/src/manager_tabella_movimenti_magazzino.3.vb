@@ -15,11 +15,12 @@ Partial Public Class manager_tabella_movimenti_magazzino
         Dim risultato As Boolean = False
         '----------INIZIO TRANSAZIONE------------
         Dim trans As OleDbTransaction = Nothing
+        Dim conn As OleDbConnection = Nothing
         Try
 
             ' Each call opens its own connection and closes it on the success path and on the
             ' early exits.
-            Dim conn As New OleDbConnection()
+            conn = New OleDbConnection()
             conn.ConnectionString = stringa_di_connesione
             conn.Open()
 
@@ -652,6 +653,11 @@ Partial Public Class manager_tabella_movimenti_magazzino
             ' while opening the connection. In that case there is nothing to roll back.
             If trans IsNot Nothing Then
                 trans.Rollback()
+            End If
+            If conn IsNot Nothing Then
+                conn.Close()
+                conn.Dispose()
+                conn = Nothing
             End If
             risultato = False
             ' The message is shown here and the exception is not rethrown, so the caller sees only
