@@ -435,6 +435,10 @@ Partial Public Class manager_tabella_movimenti_magazzino
                 conn = Nothing
                 Return qtagiacenza
             End If
+            dtr.Close()
+            cmd.Dispose()
+            conn.Close()
+            conn = Nothing
         Catch ex As Exception
             conn.Close()
             conn = Nothing
