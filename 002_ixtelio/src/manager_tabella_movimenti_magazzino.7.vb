@@ -683,7 +683,9 @@ Partial Public Class manager_tabella_movimenti_magazzino
         Catch ex As Exception
             ' Any exception thrown inside the Try, from a check, an insert or the olive update,
             ' rolls back everything written in this call, shows the message and returns False.
-            mytransaction.Rollback()
+            If IsNothing(mytransaction) = False Then
+                mytransaction.Rollback()
+            End If
             tmp_connessione.Close()
             tmp_connessione.Dispose()
             tmp_connessione = Nothing
