@@ -156,9 +156,9 @@ Partial Public Class manager_tabella_movimenti_magazzino
                     aggiungi_parametro(comando, "@resa_sansa_1", OleDbType.Double, .resa_sansa)
                     aggiungi_parametro(comando, "@resa_acqua_1", OleDbType.Double, .resa_acqua)
                     aggiungi_parametro(comando, "@idtracciamol", OleDbType.Integer, .id_traccia_molitura)
-                    ' dataop1 keeps only the day of the operation, passed as dd/MM/yyyy text with
-                    ' the time dropped. data_operazione above stores the full date and time.
-                    aggiungi_parametro(comando, "@dataop1", OleDbType.Date, .data_operazione.ToString("dd/MM/yyyy"))
+                    ' dataop1 keeps only the day of the operation, passed as a date with the time
+                    ' dropped. data_operazione above stores the full date and time.
+                    aggiungi_parametro(comando, "@dataop1", OleDbType.Date, .data_operazione.Date)
                     ' The olive row always stores 0 in fktracciaimb. The oil row writes
                     ' lottorecipiente in that last position instead, and the pomace and water rows
                     ' write neither column.
@@ -210,7 +210,7 @@ Partial Public Class manager_tabella_movimenti_magazzino
                         ' other time is used as it stands: an operation at 00:00 checks stock at
                         ' 23:59 of the same day, while one at 10:15 checks it at 10:15.
                         If objcarico_olio.data_operazione.ToString("HH:mm") = "00:00" Then
-                            datagiacenza = CDate(objcarico_olio.data_operazione.ToString("dd/MM/yyyy") & " 23:59")
+                            datagiacenza = objcarico_olio.data_operazione.Date.AddHours(23).AddMinutes(59)
                         Else
                             datagiacenza = objcarico_olio.data_operazione
                         End If
