@@ -93,6 +93,32 @@ Public Class ServersTests
     End Sub
 
     <Fact>
+    Public Sub La_email_dopo_un_invio_fallito_non_parte_verso_il_destinatario_di_prima()
+        Dim mng As New manager_tabella_email(cs)
+        Assert.True(mng.inserimento_record(New tabella_email With {.id_email = 1, .mittente = "frantoio@example.it", .password = "pw", .porta = CStr(servers.Server_stand_in.porta_smtp),
+                                                                   .hostsmtp = "127.0.0.1", .ssl = False, .credenziali = False}))
+        Dim email As tabella_email = mng.dettagli_record(New tabella_email With {.id_email = 1})
+        email.destinatario = "cliente@example.it"
+        email.oggetto = "Fattura 7"
+        email.corpo = "In allegato la fattura."
+        ' The server is down: the send fails.
+        servers.Server_stand_in.Ferma()
+        Assert.False(mng.invia_email(email))
+
+        ' Back up, the same form sends another message to someone else.
+        servers.Server_stand_in.Avvia(dati)
+        email.destinatario = "fornitore@example.it"
+        email.oggetto = "Ordine 8"
+        Assert.True(mng.invia_email(email))
+
+        Dim posta = Directory.GetFiles(Path.Combine(dati, "posta")).Select(Function(f) File.ReadAllText(f)).ToList()
+        Assert.Collection(posta, Sub(m)
+                                     Assert.Contains("To: fornitore@example.it", m)
+                                     Assert.DoesNotContain("cliente@example.it", m)
+                                 End Sub)
+    End Sub
+
+    <Fact>
     Public Sub Il_database_zippato_arriva_al_server_ftp()
         qualera.My.Settings.path_db = percorso_db
         Dim menu As New view_menu
