@@ -589,7 +589,6 @@ CREATE TABLE invio_sian (
   progr INTEGER,
   dataop DATETIME,
   nomefile TEXT COLLATE NOCASE,
-  -- created by no code; named by the queries, typed from the parameters that write them
   notefile TEXT COLLATE NOCASE,
   tp TEXT COLLATE NOCASE,
   statofile BIT DEFAULT 0
@@ -617,7 +616,6 @@ CREATE TABLE linea_lavorazione (
   fk_olio INTEGER,
   fksansa INTEGER,
   fkacqua INTEGER,
-  -- created by no code; named by the queries, typed from the parameters that write them
   fkolive INTEGER,
   plafonlav DOUBLE
 );
