@@ -1,6 +1,6 @@
 ' Stand-in for System.Data.OleDb with the Microsoft Jet / MS Access provider (the .mdb database):
 ' the translation of the Jet SQL the program sends into SQLite, the binding of parameters by
-' position, the conversion of values, and the Jet functions YEAR, MONTH and CSTR.
+' position, the conversion of values, the Jet functions YEAR, MONTH, CSTR and VAL, and & joining texts.
 ' Dates are stored as text 'yyyy-MM-dd HH:mm:ss', Yes/No values as 1/0, text columns are declared
 ' COLLATE NOCASE (Jet compares text without regard to case).
 Imports System.Collections.Generic
@@ -40,6 +40,7 @@ Namespace Global.System.Data.OleDb
             SqliteFunction.RegisterFunction(GetType(JetYear))
             SqliteFunction.RegisterFunction(GetType(JetMonth))
             SqliteFunction.RegisterFunction(GetType(JetCStr))
+            SqliteFunction.RegisterFunction(GetType(JetVal))
         End Sub
 
         ''' <summary>The file named by Data Source in a Jet connection string.</summary>
@@ -395,6 +396,10 @@ Namespace Global.System.Data.OleDb
                     sb.Append("?"c)
                     n += 1
                     i += 1
+                ElseIf c = "&"c Then
+                    ' Jet's & joins texts.
+                    sb.Append("||")
+                    i += 1
                 ElseIf Char.IsDigit(c) Then
                     Dim k = i
                     Do While k < L AndAlso (EParola(sql(k)) OrElse sql(k) = "."c)
@@ -733,6 +738,17 @@ Namespace Global.System.Data.OleDb
             If v Is Nothing OrElse TypeOf v Is DBNull Then Return DBNull.Value
             If TypeOf v Is Byte() Then Return DBNull.Value
             Return Convert.ToString(v, CultureInfo.CurrentCulture)
+        End Function
+    End Class
+
+    ''' <summary>Val: the number a text begins with ("." as decimal point, blanks skipped), 0 when there is none.</summary>
+    <SqliteFunction(Name:="VAL", Arguments:=1, FuncType:=FunctionType.Scalar)>
+    Friend NotInheritable Class JetVal
+        Inherits SqliteFunction
+        Public Overrides Function Invoke(args() As Object) As Object
+            Dim v = args(0)
+            If v Is Nothing OrElse TypeOf v Is DBNull OrElse TypeOf v Is Byte() Then Return DBNull.Value
+            Return Microsoft.VisualBasic.Conversion.Val(Convert.ToString(v, CultureInfo.InvariantCulture))
         End Function
     End Class
 
