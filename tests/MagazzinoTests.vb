@@ -768,6 +768,73 @@ Public Class MagazzinoTests
         lista.Dispose()
     End Sub
 
+    ''' <summary>A packaging-only movement (no article) in the period does not empty the list of the oil movements.</summary>
+    <Fact>
+    Public Sub Lista_movimenti_un_movimento_di_soli_imballi_non_svuota_la_lista()
+        Dim cs = database()
+        anagrafiche(cs)
+        movimento(cs, 1, Date.Today.Year, -36, 100, 0, 5)
+        Assert.True(New manager_tabella_movimenti_magazzino(cs).inserimento_record(Nothing, New tabella_movimenti_magazzino With {.id_magazzino = 2,
+            .fk_magazzino = 1, .fk_anagrafica = 1, .fkimballo = 1, .colli_carico = 10, .anno = Date.Today.Year, .data_operazione = Date.Today}))
+        Dim lista As New qualera.view_lista_movimenti_magazzino
+        esegui(lista, "view_lista_magazzino_Load", lista, EventArgs.Empty)
+        Assert.True(lista.dtgrid.RowCount = 1, String.Join(" | ", Dialoghi.Messaggi))
+        lista.Dispose()
+    End Sub
+
+    ''' <summary>Doc. N. from 5 to 10 lists the movement of document 7 and not that of document 12.</summary>
+    <Fact>
+    Public Sub Lista_movimenti_cerca_i_documenti_da_5_a_10()
+        Dim cs = database()
+        anagrafiche(cs)
+        For Each documento In {7, 12}
+            Assert.True(New manager_tabella_movimenti_magazzino(cs).inserimento_record(Nothing, New tabella_movimenti_magazzino With {.id_magazzino = documento,
+                .fk_nomeclatore = -36, .fk_magazzino = 1, .fk_articolo = 1, .fk_anagrafica = 1, .fk_recipiente = 1, .anno = Date.Today.Year,
+                .data_operazione = Date.Today, .carico = 100, .numero_documento = CStr(documento)}))
+        Next
+        Dim lista As New qualera.view_lista_movimenti_magazzino
+        esegui(lista, "view_lista_magazzino_Load", lista, EventArgs.Empty)
+        lista.txtndc.Text = "5"
+        lista.txtandc.Text = "10"
+        esegui(lista, "filtra_movimenti")
+        Assert.True(lista.dtgrid.RowCount = 1, String.Join(" | ", Dialoghi.Messaggi))
+        Assert.Equal(7.0, lista.dtgrid.Item(8, 0).Value)
+        lista.Dispose()
+    End Sub
+
+    ''' <summary>With the stock of container S1 shown, a movement with no quantity keeps the stock for the rows after it.</summary>
+    <Fact>
+    Public Sub Lista_movimenti_la_giacenza_passa_oltre_un_movimento_senza_quantita()
+        Dim cs = database()
+        anagrafiche(cs)
+        movimento(cs, 1, Date.Today.Year, -36, 100, 0, 0)
+        movimento(cs, 2, Date.Today.Year, -36, 0, 0, 0)
+        movimento(cs, 3, Date.Today.Year, -9, 0, 30, 0)
+        Dim lista As New qualera.view_lista_movimenti_magazzino
+        esegui(lista, "view_lista_magazzino_Load", lista, EventArgs.Empty)
+        lista.chktrac.Checked = True
+        membro(lista, "infmagacerca").fk_recipiente = 1
+        esegui(lista, "filtra_movimenti")
+        Assert.True(lista.dtgrid.RowCount = 3, String.Join(" | ", Dialoghi.Messaggi))
+        Assert.Equal({100.0, 100.0, 70.0}, Enumerable.Range(0, 3).Select(Function(i) CDbl(lista.dtgrid.Item(21, i).Value)))
+        lista.Dispose()
+    End Sub
+
+    ''' <summary>A milled olive load shows its milling's yield in percent: 160 of oil from 1000 of olives is 16,00%.</summary>
+    <Fact>
+    Public Sub Lista_movimenti_la_resa_della_molitura_in_percentuale()
+        Dim cs = database()
+        anagrafiche(cs)
+        movimento(cs, 1, Date.Today.Year, -4, 1000, 0, 0)
+        Assert.True(New manager_tabella_movimenti_magazzino(cs).inserimento_molitura(Nothing, Nothing, Nothing, Nothing, New List(Of tabella_movimenti_magazzino) From {
+            New tabella_movimenti_magazzino With {.id_magazzino = 1, .anno = Date.Today.Year, .molite = True, .qta_olio = 160, .riferimento_codice_molitura = 1, .data_molitura = Date.Today}}))
+        Dim lista As New qualera.view_lista_movimenti_magazzino
+        esegui(lista, "view_lista_magazzino_Load", lista, EventArgs.Empty)
+        Assert.True(lista.dtgrid.RowCount = 1, String.Join(" | ", Dialoghi.Messaggi))
+        Assert.Contains("Qtà Olio: 160 - 16,00%", CStr(lista.dtgrid.Item(5, 0).Value))
+        lista.Dispose()
+    End Sub
+
     <Fact>
     Public Sub Esporta_movimenti_in_xml_non_scrive_le_righe_non_spuntate()
         Dim cs = database()
