@@ -16,7 +16,7 @@ Public Class manager_tabella_pedane
     'funzione crea_tabella, crea la tabella pedane
     Public Function crea_tabella() As Boolean
         Dim istruzione_sql As OleDb.OleDbCommand  'oggetto comando, consente l'esecuzione di istruzioni sql
-        Dim connessione_al_database As OleDb.OleDbConnection 'oggetto connessione: consente la connessione al database
+        Dim connessione_al_database As OleDb.OleDbConnection = Nothing 'oggetto connessione: consente la connessione al database
         Dim risposta_crea_tabella As Boolean = False
         Try
             query = "CREATE TABLE pedane (id_pedane INTEGER PRIMARY KEY,ds_pedane VARCHAR(50),pred_pedane YESNO)"
@@ -46,6 +46,7 @@ Public Class manager_tabella_pedane
             connessione_al_database = Nothing
             risposta_crea_tabella = True
         Catch ex As Exception
+            If connessione_al_database IsNot Nothing Then connessione_al_database.Dispose()
             risposta_crea_tabella = False
         End Try
         Return risposta_crea_tabella
@@ -84,12 +85,12 @@ Public Class manager_tabella_pedane
             Return risposta
         End If
         Dim transazione As OleDb.OleDbTransaction = Nothing
+        Dim connessione_al_database As New OleDb.OleDbConnection 'assegno un istanza
+        Dim istruzione_sql As New OleDb.OleDbCommand
         Try
-            Dim connessione_al_database As New OleDb.OleDbConnection 'assegno un istanza
             connessione_al_database.ConnectionString = stringa_di_connesione 'informazioni di connessione
             connessione_al_database.Open() 'apro la connessione
             transazione = connessione_al_database.BeginTransaction
-            Dim istruzione_sql As New OleDb.OleDbCommand
             istruzione_sql.Connection = connessione_al_database
             ' OLE DB matches parameters by position, not by name, so values must be added in the
             ' order their placeholders appear.
@@ -116,6 +117,8 @@ Public Class manager_tabella_pedane
             conferma_inserimento()
         Catch ex As Exception
             If transazione IsNot Nothing Then transazione.Rollback()
+            If istruzione_sql IsNot Nothing Then istruzione_sql.Dispose()
+            If connessione_al_database IsNot Nothing Then connessione_al_database.Dispose()
             risposta = False
             MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
         End Try
@@ -128,8 +131,8 @@ Public Class manager_tabella_pedane
             Return risposta
         End If
         Dim transazione As OleDb.OleDbTransaction = Nothing
+        Dim connessione_al_database As New OleDb.OleDbConnection 'assegno un istanza
         Try
-            Dim connessione_al_database As New OleDb.OleDbConnection 'assegno un istanza
             connessione_al_database.ConnectionString = stringa_di_connesione 'informazioni di connessione
             connessione_al_database.Open() 'apro la connessione
             transazione = connessione_al_database.BeginTransaction
@@ -158,6 +161,7 @@ Public Class manager_tabella_pedane
             conferma_aggiornamento()
         Catch ex As Exception
             If transazione IsNot Nothing Then transazione.Rollback()
+            If connessione_al_database IsNot Nothing Then connessione_al_database.Dispose()
             risposta = False
             MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
         End Try
@@ -180,8 +184,8 @@ Public Class manager_tabella_pedane
         End If
 
         Dim transazione As OleDb.OleDbTransaction = Nothing
+        Dim connessione_al_database As New OleDb.OleDbConnection 'assegno un istanza
         Try
-            Dim connessione_al_database As New OleDb.OleDbConnection 'assegno un istanza
             connessione_al_database.ConnectionString = stringa_di_connesione 'informazioni di connessione
             connessione_al_database.Open() 'apro la connessione
             transazione = connessione_al_database.BeginTransaction
@@ -203,6 +207,7 @@ Public Class manager_tabella_pedane
             risposta = True
         Catch ex As Exception
             If transazione IsNot Nothing Then transazione.Rollback()
+            If connessione_al_database IsNot Nothing Then connessione_al_database.Dispose()
             risposta = False
             MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
         End Try
@@ -215,16 +220,17 @@ Public Class manager_tabella_pedane
     ''' </summary>
     Public Function elenco_record() As List(Of tabella_pedane)
         Dim risposta As List(Of tabella_pedane) = Nothing
+        Dim connessione_al_database As New OleDb.OleDbConnection
+        Dim lettore_record As OleDb.OleDbDataReader = Nothing
         Try
             query = "SELECT id_pedane,ds_pedane,pred_pedane FROM pedane "
 
-            Dim connessione_al_database As New OleDb.OleDbConnection
             connessione_al_database.ConnectionString = stringa_di_connesione
             connessione_al_database.Open()
             Dim istruzione_sql As New OleDb.OleDbCommand
             istruzione_sql.Connection = connessione_al_database
             istruzione_sql.CommandText = query
-            Dim lettore_record As OleDb.OleDbDataReader = istruzione_sql.ExecuteReader
+            lettore_record = istruzione_sql.ExecuteReader
             If lettore_record.HasRows Then
                 Dim elenco As New List(Of tabella_pedane)
                 Do While lettore_record.Read
@@ -250,6 +256,8 @@ Public Class manager_tabella_pedane
             MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
             risposta = Nothing
         End Try
+        If lettore_record IsNot Nothing Then lettore_record.Close()
+        If connessione_al_database IsNot Nothing Then connessione_al_database.Dispose()
         Return risposta
     End Function
     ''' <summary>
@@ -257,17 +265,18 @@ Public Class manager_tabella_pedane
     ''' </summary>
     Public Function dettagli_record(ByVal obj As tabella_pedane) As tabella_pedane
         Dim risposta As tabella_pedane = Nothing
+        Dim connessione_al_database As New OleDb.OleDbConnection
+        Dim lettore_record As OleDb.OleDbDataReader = Nothing
         Try
             query = "SELECT id_pedane,ds_pedane,pred_pedane FROM pedane  WHERE id_pedane=@id_pedane"
 
-            Dim connessione_al_database As New OleDb.OleDbConnection
             connessione_al_database.ConnectionString = stringa_di_connesione
             connessione_al_database.Open()
             Dim istruzione_sql As New OleDb.OleDbCommand
             aggiungi_parametro(istruzione_sql, "@id_pedane", OleDb.OleDbType.Integer, obj.id)
             istruzione_sql.Connection = connessione_al_database
             istruzione_sql.CommandText = query
-            Dim lettore_record As OleDb.OleDbDataReader = istruzione_sql.ExecuteReader
+            lettore_record = istruzione_sql.ExecuteReader
             ' id_pedane is the primary key, so at most one row can match.
             If lettore_record.HasRows Then
                 lettore_record.Read()
@@ -291,6 +300,8 @@ Public Class manager_tabella_pedane
             MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
             risposta = Nothing
         End Try
+        If lettore_record IsNot Nothing Then lettore_record.Close()
+        If connessione_al_database IsNot Nothing Then connessione_al_database.Dispose()
         Return risposta
     End Function
 
@@ -300,17 +311,18 @@ Public Class manager_tabella_pedane
     ''' </summary>
     Public Function record_predefinito() As tabella_pedane
         Dim risposta As tabella_pedane = Nothing
+        Dim connessione_al_database As New OleDb.OleDbConnection
+        Dim lettore_record As OleDb.OleDbDataReader = Nothing
         Try
             query = "SELECT id_pedane,ds_pedane,pred_pedane FROM pedane  WHERE pred_pedane=@pred_pedane"
 
-            Dim connessione_al_database As New OleDb.OleDbConnection
             connessione_al_database.ConnectionString = stringa_di_connesione
             connessione_al_database.Open()
             Dim istruzione_sql As New OleDb.OleDbCommand
             aggiungi_parametro(istruzione_sql, "@pred_pedane", OleDb.OleDbType.Boolean, True)
             istruzione_sql.Connection = connessione_al_database
             istruzione_sql.CommandText = query
-            Dim lettore_record As OleDb.OleDbDataReader = istruzione_sql.ExecuteReader
+            lettore_record = istruzione_sql.ExecuteReader
             If lettore_record.HasRows Then
                 lettore_record.Read()
                 Dim record As New tabella_pedane
@@ -333,6 +345,8 @@ Public Class manager_tabella_pedane
             MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
             risposta = Nothing
         End Try
+        If lettore_record IsNot Nothing Then lettore_record.Close()
+        If connessione_al_database IsNot Nothing Then connessione_al_database.Dispose()
         Return risposta
     End Function
     ''' <summary>
@@ -342,9 +356,9 @@ Public Class manager_tabella_pedane
     ''' </summary>
     Public Function contatore_record() As Integer
         Dim transazione As OleDb.OleDbTransaction = Nothing
+        Dim conn As New OleDb.OleDbConnection
         Try
             Dim risposta As Integer = -1
-            Dim conn As New OleDb.OleDbConnection
             conn.ConnectionString = stringa_di_connesione
             conn.Open()
             transazione = conn.BeginTransaction
@@ -376,6 +390,7 @@ Public Class manager_tabella_pedane
                 transazione.Rollback()
                 transazione.Dispose()
             End If
+            If conn IsNot Nothing Then conn.Dispose()
             transazione = Nothing
             MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
             Return -1
@@ -388,9 +403,10 @@ Public Class manager_tabella_pedane
     ''' </summary>
     Public Function contatore_record1() As Integer
         Dim transazione As OleDb.OleDbTransaction = Nothing
+        Dim conn As New OleDb.OleDbConnection
+        Dim lettore As OleDb.OleDbDataReader = Nothing
         Try
             Dim risposta As Integer = -1
-            Dim conn As New OleDb.OleDbConnection
             conn.ConnectionString = stringa_di_connesione
             conn.Open()
             transazione = conn.BeginTransaction
@@ -399,7 +415,6 @@ Public Class manager_tabella_pedane
             comando.Connection = conn
             comando.CommandText = query
             comando.Transaction = transazione
-            Dim lettore As OleDb.OleDbDataReader
             lettore = comando.ExecuteReader
             Dim numero As Integer = 0
             ' If no row has idindice 58, Read returns False and reading the field throws, so the
@@ -431,10 +446,12 @@ Public Class manager_tabella_pedane
             risposta = numero
             Return risposta
         Catch ex As Exception
+            If lettore IsNot Nothing Then lettore.Close()
             If transazione IsNot Nothing Then
                 transazione.Rollback()
                 transazione.Dispose()
             End If
+            If conn IsNot Nothing Then conn.Dispose()
             transazione = Nothing
             MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
             Return -1
