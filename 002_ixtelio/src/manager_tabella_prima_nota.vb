@@ -15,7 +15,7 @@ Public Class manager_tabella_prima_nota
     Public Function crea_tabella() As Boolean
         Dim blnret As Boolean = False
         Dim coman As OleDb.OleDbCommand
-        Dim conn As OleDb.OleDbConnection
+        Dim conn As OleDb.OleDbConnection = Nothing
 
         Try
             ' No key or index is declared here; the other methods find a row by idpn together with
@@ -31,6 +31,7 @@ Public Class manager_tabella_prima_nota
             conn = Nothing
             blnret = True
         Catch ex As Exception
+            If conn IsNot Nothing Then conn.Dispose()
             blnret = False
         End Try
 
@@ -46,8 +47,8 @@ Public Class manager_tabella_prima_nota
 
         Dim blnret As Boolean = False
         Dim trans As OleDb.OleDbTransaction = Nothing
+        Dim conn As New OleDb.OleDbConnection
         Try
-            Dim conn As New OleDb.OleDbConnection
             conn.ConnectionString = stringa_di_connesione
             conn.Open()
             trans = conn.BeginTransaction
@@ -87,6 +88,7 @@ Public Class manager_tabella_prima_nota
         Catch ex As Exception
 
             If trans IsNot Nothing Then trans.Rollback()
+            If conn IsNot Nothing Then conn.Dispose()
             blnret = False
 
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Inserimento record")
@@ -102,13 +104,13 @@ Public Class manager_tabella_prima_nota
     Public Function aggiornamento_record(ByVal obj As tabella_prima_nota) As Boolean
         Dim blnret As Boolean = False
         Dim trans As OleDb.OleDbTransaction = Nothing
+        Dim conn As New OleDb.OleDbConnection
+        Dim comm As New OleDb.OleDbCommand
 
         Try
-            Dim conn As New OleDb.OleDbConnection
             conn.ConnectionString = stringa_di_connesione
             conn.Open()
             trans = conn.BeginTransaction
-            Dim comm As New OleDb.OleDbCommand
             comm.Connection = conn
 
             ' scrittura della query di aggiornamento
@@ -139,6 +141,8 @@ Public Class manager_tabella_prima_nota
 
         Catch ex As Exception
             If trans IsNot Nothing Then trans.Rollback()
+            If comm IsNot Nothing Then comm.Dispose()
+            If conn IsNot Nothing Then conn.Dispose()
             blnret = False
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Aggiornamento record")
         End Try
@@ -158,9 +162,9 @@ Public Class manager_tabella_prima_nota
             Return blnret
         End If
         Dim trans As OleDb.OleDbTransaction = Nothing
+        Dim conn As New OleDb.OleDbConnection
 
         Try
-            Dim conn As New OleDb.OleDbConnection
             conn.ConnectionString = stringa_di_connesione
             conn.Open()
             trans = conn.BeginTransaction
@@ -188,6 +192,7 @@ Public Class manager_tabella_prima_nota
         Catch ex As Exception
 
             If trans IsNot Nothing Then trans.Rollback()
+            If conn IsNot Nothing Then conn.Dispose()
             blnret = False
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Elimina record")
         End Try
@@ -200,10 +205,10 @@ Public Class manager_tabella_prima_nota
         ' Returns Nothing, not an empty list, both when no entry falls in the range and when the
         ' query fails; only fkbanca is read from obj.
         Dim lista As List(Of tabella_prima_nota) = Nothing
+        Dim conn As OleDb.OleDbConnection = Nothing
+        Dim reader As OleDb.OleDbDataReader = Nothing
         Try
             Dim comm As OleDb.OleDbCommand
-            Dim conn As OleDb.OleDbConnection
-            Dim reader As OleDb.OleDbDataReader
             ' The LEFT JOIN keeps entries whose bank id matches no row in banca. The dates go into
             ' the text as # literals, month first, so 5 March 2024 becomes #03/05/2024#, and
             ' BETWEEN includes both ends.
@@ -264,6 +269,8 @@ Public Class manager_tabella_prima_nota
             conn = Nothing
 
         Catch ex As Exception
+            If reader IsNot Nothing Then reader.Close()
+            If conn IsNot Nothing Then conn.Dispose()
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Errore elenco record")
             lista = Nothing
 
@@ -277,11 +284,11 @@ Public Class manager_tabella_prima_nota
     ''' </summary>
     Public Function dettagli_record(ByVal obj As tabella_prima_nota) As tabella_prima_nota
         Dim ogg As tabella_prima_nota = Nothing
+        Dim conn As OleDb.OleDbConnection = Nothing
+        Dim reader As OleDb.OleDbDataReader = Nothing
         Try
 
             Dim comm As OleDb.OleDbCommand
-            Dim conn As OleDb.OleDbConnection
-            Dim reader As OleDb.OleDbDataReader
             query = "SELECT idpn,annopn,fkbancapn,banca.descrizione_banca AS dsbanca,datapn,descrizionepn,dare ,avere " _
                   & "FROM primanota  LEFT JOIN banca ON banca.id_banca=primanota.fkbancapn"
 
@@ -327,6 +334,8 @@ Public Class manager_tabella_prima_nota
             conn = Nothing
 
         Catch ex As Exception
+            If reader IsNot Nothing Then reader.Close()
+            If conn IsNot Nothing Then conn.Dispose()
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Errore dettagli record")
             dettagli_record = Nothing
 
@@ -344,9 +353,10 @@ Public Class manager_tabella_prima_nota
     Public Function contatore_record(ByVal anno As Integer) As Integer
         Dim codice As Integer
         Dim trans As OleDb.OleDbTransaction = Nothing
+        Dim connessione As OleDb.OleDbConnection = Nothing
+        Dim reader As OleDb.OleDbDataReader = Nothing
         Try
             codice = -1
-            Dim connessione As OleDb.OleDbConnection
             connessione = New OleDb.OleDbConnection
             connessione.ConnectionString = stringa_di_connesione
             connessione.Open()
@@ -358,7 +368,6 @@ Public Class manager_tabella_prima_nota
             comando_select.CommandText = query
             comando_select.Transaction = trans
 
-            Dim reader As OleDb.OleDbDataReader
             reader = comando_select.ExecuteReader
 
             codice = 0
@@ -397,11 +406,13 @@ Public Class manager_tabella_prima_nota
         Catch ex As Exception
             ' After the rollback the stored counter is unchanged, so the same number is handed out
             ' again on the next call.
+            If reader IsNot Nothing Then reader.Close()
             If trans IsNot Nothing Then
                 trans.Rollback()
                 trans.Dispose()
                 trans = Nothing
             End If
+            If connessione IsNot Nothing Then connessione.Dispose()
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Contatore record")
             contatore_record = -1
 
