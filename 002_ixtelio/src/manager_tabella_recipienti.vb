@@ -19,6 +19,7 @@ Public Class manager_tabella_recipienti
     ''' </summary>
     Public Function crea_tabella() As Boolean
         crea_tabella = False
+        Dim cns As New OleDbConnection
         Try
             query = "CREATE TABLE recipienti (" _
              & "idrecipiente INTEGER PRIMARY KEY," _
@@ -34,9 +35,9 @@ Public Class manager_tabella_recipienti
              & "posizione INTEGER," _
              & "ums VARCHAR(50)," _
              & "idltrec1 VARCHAR(50)," _
-             & "blocco YESNO)"
+             & "blocco YESNO," _
+             & "nascrec YESNO)"
             Dim cmdc As OleDbCommand
-            Dim cns As New OleDbConnection
             cns.ConnectionString = stringa_di_connesione
             cns.Open()
             cmdc = New OleDbCommand(query, cns)
@@ -46,6 +47,7 @@ Public Class manager_tabella_recipienti
             cns = Nothing
             crea_tabella = True
         Catch ex As Exception
+            If cns IsNot Nothing Then cns.Close()
             crea_tabella = False
         End Try
     End Function
@@ -108,14 +110,14 @@ Public Class manager_tabella_recipienti
         End If
         Dim tns As OleDbTransaction
         tns = Nothing
+        Dim cns As New OleDbConnection
+        Dim cmd As New OleDbCommand
         Try
 
-            Dim cns As New OleDbConnection
             cns.ConnectionString = stringa_di_connesione
             cns.Open()
             tns = cns.BeginTransaction
 
-            Dim cmd As New OleDbCommand
             cmd.Connection = cns
             query = "INSERT INTO recipienti (idrecipiente,dataregistrazione,fkmagazzino,codice,capacita,affitto,cfpiloc"
             ' When no valid end date is set, the column and its placeholder are both left out, so
@@ -170,6 +172,11 @@ Public Class manager_tabella_recipienti
         Catch ex As Exception
             If tns IsNot Nothing Then
                 tns.Rollback()
+            End If
+            If cmd IsNot Nothing Then cmd.Dispose()
+            If cns IsNot Nothing Then
+                cns.Close()
+                cns.Dispose()
             End If
             inserimento_record = False
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Inserimento record")
@@ -252,8 +259,8 @@ Public Class manager_tabella_recipienti
         End If
         Dim tns As OleDbTransaction
         tns = Nothing
+        Dim cns As New OleDbConnection
         Try
-            Dim cns As New OleDbConnection
             cns.ConnectionString = stringa_di_connesione
             cns.Open()
             tns = cns.BeginTransaction
@@ -298,6 +305,10 @@ Public Class manager_tabella_recipienti
         Catch ex As Exception
             If tns IsNot Nothing Then
                 tns.Rollback()
+            End If
+            If cns IsNot Nothing Then
+                cns.Close()
+                cns.Dispose()
             End If
             elimina_record = False
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Elimina record")
@@ -645,7 +656,8 @@ Public Class manager_tabella_recipienti
             Dim cmd2 As New OleDb.OleDbCommand
             query = "SELECT idrecipiente,dataregistrazione,fkmagazzino,magazzini.descrizione_magazzino AS dsmag,codice,capacita,affitto,cfpiloc,datafinecontratto,espsian,posizione,ums,blocco FROM recipienti " _
                      & " LEFT JOIN magazzini ON magazzini.id_magazzino=recipienti.fkmagazzino " _
-                     & "WHERE fkmagazzino= " & obj.fk_magazzino
+                     & "WHERE fkmagazzino= " & obj.fk_magazzino _
+                     & " AND nascrec=" & obj.nascondi_recipiente
             cmd2.Connection = cns
             cmd2.CommandText = query
             Dim drsld As OleDbDataReader
@@ -900,8 +912,9 @@ Public Class manager_tabella_recipienti
     Public Function contatore_record() As Integer
         contatore_record = -1
         Dim tns As OleDbTransaction = Nothing
+        Dim cns As New OleDbConnection
+        Dim dr As OleDbDataReader = Nothing
         Try
-            Dim cns As New OleDbConnection
             cns.ConnectionString = stringa_di_connesione
             cns.Open()
             tns = cns.BeginTransaction
@@ -911,7 +924,6 @@ Public Class manager_tabella_recipienti
             cmd.Connection = cns
             cmd.CommandText = query
             cmd.Transaction = tns
-            Dim dr As OleDbDataReader
             dr = cmd.ExecuteReader
             Dim contatore As Integer
             contatore = 0
@@ -943,10 +955,15 @@ Public Class manager_tabella_recipienti
             cns = Nothing
             contatore_record = contatore
         Catch ex As Exception
+            If dr IsNot Nothing Then dr.Close()
             If tns IsNot Nothing Then
                 tns.Rollback()
                 tns.Dispose()
                 tns = Nothing
+            End If
+            If cns IsNot Nothing Then
+                cns.Close()
+                cns.Dispose()
             End If
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Contatore record")
             contatore_record = -1
@@ -1129,7 +1146,7 @@ Public Class manager_tabella_recipienti
             query = "SELECT DISTINCT fk_recipiente" _
                 & " FROM magazzino " _
                 & " WHERE fk_magazzino=@fk_magazzino " _
-                & " AND data_operazione <=#" & data_op.ToString("MM/dd/yyyy") & "#"
+                & " AND data_operazione <=#" & data_op.ToString("MM/dd/yyyy HH:mm") & "#"
             Dim cns As New OleDb.OleDbConnection
             cns.ConnectionString = stringa_di_connesione
             cns.Open()
@@ -1189,7 +1206,6 @@ Public Class manager_tabella_recipienti
             If dr.HasRows Then
                 Dim recipientilist As New List(Of tabella_recipienti)
                 While dr.Read
-                    MsgBox(dr("fk_recipiente"))
                     'cerco dettagli recipiente
                     Dim oggrc As New tabella_recipienti
                     With oggrc

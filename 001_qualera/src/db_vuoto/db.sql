@@ -896,7 +896,6 @@ CREATE TABLE recipienti (
   blocco BIT DEFAULT 0,
   fkums INTEGER,
   disattivarc BIT DEFAULT 0,
-  -- created by no code; named by the queries, typed from the parameters that write them
   nascrec BIT DEFAULT 0
 );
 
