@@ -33,10 +33,11 @@ Public Class manager_tabella_registro_imballaggi_primari
     ''' </summary>
     Public Function crea_tabella() As Boolean
         Dim creata As Boolean = False
+        Dim conn As OleDbConnection = Nothing
         Try
             Dim cmd As OleDbCommand
             query = "CREATE TABLE registro_imballaggi_primari (id_registro INTEGER PRIMARY KEY,fk_lotto INTEGER,fk_soggetto INTEGER,fk_imballo INTEGER,fk_aroma INTEGER,lotto VARCHAR(50),ndoc VARCHAR(50),datadoc VARCHAR(50))"
-            Dim conn As New OleDbConnection
+            conn = New OleDbConnection
             conn.ConnectionString = stringa_di_connesione
             conn.Open()
             cmd = New OleDbCommand(query, conn)
@@ -46,6 +47,7 @@ Public Class manager_tabella_registro_imballaggi_primari
             conn = Nothing
             creata = True
         Catch ex As Exception
+            If conn IsNot Nothing Then conn.Dispose()
             creata = False
         End Try
         Return creata
@@ -67,7 +69,7 @@ Public Class manager_tabella_registro_imballaggi_primari
             MsgBox("Errore contatore", MsgBoxStyle.Critical, "DrateZo")
             Return False
         End If
-        Dim conn As OleDbConnection
+        Dim conn As OleDbConnection = Nothing
         Dim cmd As OleDbCommand
         Dim trans As OleDbTransaction = Nothing
 
@@ -116,6 +118,7 @@ Public Class manager_tabella_registro_imballaggi_primari
             If trans IsNot Nothing Then
                 trans.Rollback()
             End If
+            If conn IsNot Nothing Then conn.Dispose()
             inserito = False
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Inserimento record")
         End Try
@@ -130,7 +133,7 @@ Public Class manager_tabella_registro_imballaggi_primari
         If campi_obbligatori(obj) = True Then
             Return False
         End If
-        Dim conn As OleDbConnection
+        Dim conn As OleDbConnection = Nothing
         Dim cmd As OleDbCommand
         Dim trans As OleDbTransaction = Nothing
         Try
@@ -172,6 +175,7 @@ Public Class manager_tabella_registro_imballaggi_primari
             If trans IsNot Nothing Then
                 trans.Rollback()
             End If
+            If conn IsNot Nothing Then conn.Dispose()
             aggiornato = False
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Aggiornamento record")
         End Try
@@ -187,9 +191,10 @@ Public Class manager_tabella_registro_imballaggi_primari
             Return False
         End If
         Dim trans As OleDbTransaction = Nothing
+        Dim conn As OleDbConnection = Nothing
         Try
             Dim cmd As OleDbCommand
-            Dim conn As New OleDbConnection
+            conn = New OleDbConnection
             conn.ConnectionString = stringa_di_connesione
             conn.Open()
             trans = conn.BeginTransaction
@@ -215,6 +220,7 @@ Public Class manager_tabella_registro_imballaggi_primari
             If trans IsNot Nothing Then
                 trans.Rollback()
             End If
+            If conn IsNot Nothing Then conn.Dispose()
             eliminato = False
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Elimina record")
         End Try
@@ -227,10 +233,10 @@ Public Class manager_tabella_registro_imballaggi_primari
     ''' </summary>
     Public Function elenco_record(ByVal obj As tabella_imballaggi_primari) As List(Of tabella_imballaggi_primari)
         Dim elenco As List(Of tabella_imballaggi_primari) = Nothing
+        Dim conn As OleDbConnection = Nothing
+        Dim reader As OleDbDataReader = Nothing
         Try
             Dim cmd As OleDbCommand
-            Dim conn As OleDbConnection
-            Dim reader As OleDbDataReader
             ' The LEFT JOINs keep entries whose subject, packaging or aroma has no match. Their
             ' descriptions come back as "" through ToString.
             query = "SELECT id_registro,fk_soggetto,fk_imballo,fk_aroma,lotto,ndoc,datadoc,anagrafica.denominazione AS dsanag ,imballi.descrizione_imballo AS dsimb,aromi.descrizione_aroma AS dsarm FROM ((registro_imballaggi_primari LEFT JOIN anagrafica ON anagrafica.id_anagrafica=registro_imballaggi_primari.fk_soggetto) LEFT JOIN imballi ON imballi.id_imballo=registro_imballaggi_primari.fk_imballo) LEFT JOIN aromi ON aromi.id_aroma=registro_imballaggi_primari.fk_aroma " & " WHERE fk_lotto = " & obj.fk_lotto
@@ -274,6 +280,8 @@ Public Class manager_tabella_registro_imballaggi_primari
             conn.Dispose()
             conn = Nothing
         Catch ex As Exception
+            If reader IsNot Nothing Then reader.Close()
+            If conn IsNot Nothing Then conn.Dispose()
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Errore elenco record")
             elenco = Nothing
         End Try
@@ -285,10 +293,10 @@ Public Class manager_tabella_registro_imballaggi_primari
     ''' </summary>
     Public Function dettagli_record(ByVal obj As tabella_imballaggi_primari) As tabella_imballaggi_primari
         Dim rec As tabella_imballaggi_primari = Nothing
+        Dim conn As OleDbConnection = Nothing
+        Dim reader As OleDbDataReader = Nothing
         Try
             Dim cmd As OleDbCommand
-            Dim conn As OleDbConnection
-            Dim reader As OleDbDataReader
             query = "SELECT id_registro,fk_soggetto,fk_imballo,fk_aroma,lotto,ndoc,datadoc,anagrafica.denominazione AS dsanag ,imballi.descrizione_imballo AS dsimb,aromi.descrizione_aroma AS dsarm,fk_lotto FROM ((registro_imballaggi_primari LEFT JOIN anagrafica ON anagrafica.id_anagrafica=registro_imballaggi_primari.fk_soggetto) LEFT JOIN imballi ON imballi.id_imballo=registro_imballaggi_primari.fk_imballo) LEFT JOIN aromi ON aromi.id_aroma=registro_imballaggi_primari.fk_aroma " & " WHERE fk_lotto = " & obj.fk_lotto & " AND id_registro= " & obj.idregistro
             conn = New OleDbConnection
             conn.ConnectionString = stringa_di_connesione
@@ -324,6 +332,8 @@ Public Class manager_tabella_registro_imballaggi_primari
             conn.Dispose()
             conn = Nothing
         Catch ex As Exception
+            If reader IsNot Nothing Then reader.Close()
+            If conn IsNot Nothing Then conn.Dispose()
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Errore dettagli record")
             rec = Nothing
         End Try
@@ -338,9 +348,10 @@ Public Class manager_tabella_registro_imballaggi_primari
     Public Function contatore_record(ByVal idlotto As Integer) As Integer
         Dim nuovo_id As Integer
         Dim trans As OleDbTransaction = Nothing
+        Dim conn As OleDbConnection = Nothing
+        Dim reader As OleDbDataReader = Nothing
         Try
             nuovo_id = -1
-            Dim conn As OleDbConnection
             Dim cmd As OleDbCommand
             conn = New OleDbConnection
             conn.ConnectionString = stringa_di_connesione
@@ -351,7 +362,6 @@ Public Class manager_tabella_registro_imballaggi_primari
             cmd.Connection = conn
             cmd.CommandText = query
             cmd.Transaction = trans
-            Dim reader As OleDbDataReader
             reader = cmd.ExecuteReader
             Dim id As Integer = 0
             reader.Read()
@@ -381,11 +391,13 @@ Public Class manager_tabella_registro_imballaggi_primari
             conn = Nothing
             nuovo_id = id
         Catch ex As Exception
+            If reader IsNot Nothing Then reader.Close()
             If trans IsNot Nothing Then
                 trans.Rollback()
                 trans.Dispose()
             End If
             trans = Nothing
+            If conn IsNot Nothing Then conn.Dispose()
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Contatore record")
             nuovo_id = -1
         End Try
