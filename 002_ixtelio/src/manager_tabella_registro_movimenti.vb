@@ -53,6 +53,7 @@ Public Class manager_tabella_registro_movimenti
     Public Function crea_tabella() As Boolean
 
         crea_tabella = False
+        Dim oledb_cn As New OleDb.OleDbConnection
 
         Try
 
@@ -66,7 +67,6 @@ Public Class manager_tabella_registro_movimenti
                     "sansa YESNO," & _
                     "predr YESNO)"
 
-            Dim oledb_cn As New OleDb.OleDbConnection
             oledb_cn.ConnectionString = stringa_di_connesione
             oledb_cn.Open()
             Dim cmd As New OleDb.OleDbCommand(query, oledb_cn)
@@ -79,6 +79,7 @@ Public Class manager_tabella_registro_movimenti
             crea_tabella = True
 
         Catch ex As Exception
+            If oledb_cn IsNot Nothing Then oledb_cn.Close()
             crea_tabella = False
 
         End Try
@@ -143,12 +144,18 @@ Public Class manager_tabella_registro_movimenti
             inserimento_record = False
             Exit Function
         End If
+        ' contatore_record returns -1 on failure and campi_obbligatori rejects only 0, so this
+        ' check keeps a failed counter from being stored as id -1.
+        If obj.id_registro = -1 Then
+            inserimento_record = False
+            Exit Function
+        End If
 
         Dim oledb_trans As OleDbTransaction = Nothing
+        Dim oledb_cn As New OleDb.OleDbConnection
 
         Try
 
-            Dim oledb_cn As New OleDb.OleDbConnection
             oledb_cn.ConnectionString = stringa_di_connesione
             oledb_cn.Open()
             oledb_trans = oledb_cn.BeginTransaction
@@ -187,7 +194,8 @@ Public Class manager_tabella_registro_movimenti
 
         Catch ex As Exception
 
-            oledb_trans.Rollback()
+            If oledb_trans IsNot Nothing Then oledb_trans.Rollback()
+            If oledb_cn IsNot Nothing Then oledb_cn.Close()
             inserimento_record = False
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Inserimento record")
 
@@ -211,10 +219,10 @@ Public Class manager_tabella_registro_movimenti
         End If
 
         Dim oledb_trans As OleDbTransaction = Nothing
+        Dim oledb_cn As New OleDb.OleDbConnection
 
         Try
 
-            Dim oledb_cn As New OleDb.OleDbConnection
             oledb_cn.ConnectionString = stringa_di_connesione
             oledb_cn.Open()
             oledb_trans = oledb_cn.BeginTransaction
@@ -252,7 +260,8 @@ Public Class manager_tabella_registro_movimenti
             conferma_aggiornamento()
         Catch ex As Exception
 
-            oledb_trans.Rollback()
+            If oledb_trans IsNot Nothing Then oledb_trans.Rollback()
+            If oledb_cn IsNot Nothing Then oledb_cn.Close()
             aggiornamento_record = False
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Aggiornamento record")
 
@@ -278,10 +287,10 @@ Public Class manager_tabella_registro_movimenti
 
 
         Dim oledb_trans As OleDbTransaction = Nothing
+        Dim oledb_cn As New OleDb.OleDbConnection
 
         Try
 
-            Dim oledb_cn As New OleDb.OleDbConnection
             oledb_cn.ConnectionString = stringa_di_connesione
             oledb_cn.Open()
             oledb_trans = oledb_cn.BeginTransaction
@@ -330,7 +339,8 @@ Public Class manager_tabella_registro_movimenti
 
         Catch ex As Exception
 
-            oledb_trans.Rollback()
+            If oledb_trans IsNot Nothing Then oledb_trans.Rollback()
+            If oledb_cn IsNot Nothing Then oledb_cn.Close()
             elimina_record = False
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Elimina record")
 
@@ -602,12 +612,13 @@ Public Class manager_tabella_registro_movimenti
 
 
         Dim oledb_trans As OleDbTransaction = Nothing
+        Dim oledb_cn As New OleDb.OleDbConnection
+        Dim dr As OleDbDataReader = Nothing
 
         Try
 
             contatore_record = -1
 
-            Dim oledb_cn As New OleDb.OleDbConnection
             oledb_cn.ConnectionString = stringa_di_connesione
             oledb_cn.Open()
 
@@ -619,7 +630,6 @@ Public Class manager_tabella_registro_movimenti
             cmd.Connection = oledb_cn
             cmd.CommandText = query
             cmd.Transaction = oledb_trans
-            Dim dr As OleDbDataReader
             dr = cmd.ExecuteReader()
 
 
@@ -659,9 +669,13 @@ Public Class manager_tabella_registro_movimenti
             contatore_record = ris
 
         Catch ex As Exception
-            oledb_trans.Rollback()
-            oledb_trans.Dispose()
-            oledb_trans = Nothing
+            If dr IsNot Nothing Then dr.Close()
+            If oledb_trans IsNot Nothing Then
+                oledb_trans.Rollback()
+                oledb_trans.Dispose()
+                oledb_trans = Nothing
+            End If
+            If oledb_cn IsNot Nothing Then oledb_cn.Close()
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Contatore record")
             contatore_record = -1
         End Try
