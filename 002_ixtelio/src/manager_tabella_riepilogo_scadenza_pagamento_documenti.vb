@@ -92,11 +92,11 @@ Public Class manager_tabella_riepilogo_scadenza_pagamento_documenti
 
     Function crea_tabella() As Boolean
         Dim risultato As Boolean = False
+        Dim Connection As OleDb.OleDbConnection = Nothing
         Try
 
             query = "CREATE TABLE riepilogo_scadenza_pagamento_documenti (id_riepilogo INTEGER ,fk_testata INTEGER,fk_tipopag INTEGER,scadenza DATETIME,importo DOUBLE,anno INTEGER,saldata YESNO,commento VARCHAR(250),fksogg INTEGER,fkbanca INTEGER,entrate DOUBLE,uscite DOUBLE,causalepag MEMO,acconto DOUBLE,dtinc DATE,ftsdi VARCHAR(250))"
 
-            Dim Connection As OleDb.OleDbConnection
             Connection = New OleDb.OleDbConnection With {.ConnectionString = stringa_di_connesione}
             Connection.Open()
 
@@ -109,6 +109,11 @@ Public Class manager_tabella_riepilogo_scadenza_pagamento_documenti
 
             risultato = True
         Catch ex As Exception
+            If Connection IsNot Nothing Then
+                Connection.Close()
+                Connection.Dispose()
+                Connection = Nothing
+            End If
             risultato = False
         End Try
 
@@ -440,6 +445,8 @@ Public Class manager_tabella_riepilogo_scadenza_pagamento_documenti
             cmd.Connection = Connection
             Dim str_importo_entrate As String
             Dim str_importo_uscite As String
+
+            query = "UPDATE testata_documenti SET totaledasaldare=totaledasaldare WHERE id_testata=@id_testata AND anno=@anno"
 
             If obj.entrate <> 0 Then
                 str_importo_entrate = Replace(Convert.ToString(obj.entrate.ToString), ",", ".")
@@ -839,10 +846,10 @@ Public Class manager_tabella_riepilogo_scadenza_pagamento_documenti
             End Select
 
             If obj.solo_entrate Then
-                query &= " AND entrate BETWEEN -100000000000000000000 AND 100000000000000000000 AND uscite=0"
+                query &= If(query.Contains(" WHERE "), " AND", " WHERE") & " entrate BETWEEN -100000000000000000000 AND 100000000000000000000 AND uscite=0"
             End If
             If obj.solo_uscite Then
-                query &= " AND uscite BETWEEN -100000000000000000000 AND 100000000000000000000 AND entrate=0"
+                query &= If(query.Contains(" WHERE "), " AND", " WHERE") & " uscite BETWEEN -100000000000000000000 AND 100000000000000000000 AND entrate=0"
             End If
 
 
