@@ -478,7 +478,7 @@ Public Class manager_tabella_righe_documenti_righe_magazzino
             If objmag.id_magazzino = 0 Then
 
                 Dim mag As New manager_tabella_movimenti_magazzino(stringa_di_connesione)
-                Dim id As Integer = mag.contatore_record(objmag.anno)
+                objmag.id_magazzino = mag.contatore_record(objmag.anno)
                 mag = Nothing
 
             End If
@@ -587,9 +587,9 @@ Public Class manager_tabella_righe_documenti_righe_magazzino
                 aggiungi_parametro(cmd, "@idop_causale", OleDbType.Integer, 0)
             End If
 
-            ' dataop1 keeps only the day part of data_operazione, formatted day/month/year; the
+            ' dataop1 keeps only the day part of data_operazione; the
             ' time of day is dropped.
-            aggiungi_parametro(cmd, "@dataop1", OleDbType.Date, objmag.data_operazione.ToString("dd/MM/yyyy"))
+            aggiungi_parametro(cmd, "@dataop1", OleDbType.Date, objmag.data_operazione.Date)
             aggiungi_parametro(cmd, "@colore", OleDbType.VarChar, objmag.colore & "")
             aggiungi_parametro(cmd, "@taglia", OleDbType.VarChar, objmag.taglia & "")
             aggiungi_parametro(cmd, "@barcode1", OleDbType.VarChar, objmag.barcode & "")
@@ -758,7 +758,7 @@ Public Class manager_tabella_righe_documenti_righe_magazzino
             aggiungi_parametro(cmd, "@fkfd", OleDbType.Integer, objmag.fkfondo)
             aggiungi_parametro(cmd, "@idltrec", OleDbType.VarChar, objmag.idlottorec & "")
             ' Only the day part of data_operazione is kept, as on insert.
-            aggiungi_parametro(cmd, "@dataop1", OleDbType.Date, objmag.data_operazione.ToString("dd/MM/yyyy"))
+            aggiungi_parametro(cmd, "@dataop1", OleDbType.Date, objmag.data_operazione.Date)
             aggiungi_parametro(cmd, "@colore", OleDbType.VarChar, objmag.colore & "")
             aggiungi_parametro(cmd, "@taglia", OleDbType.VarChar, objmag.taglia & "")
             aggiungi_parametro(cmd, "@barcode1", OleDbType.VarChar, objmag.barcode & "")
@@ -1060,14 +1060,14 @@ Public Class manager_tabella_righe_documenti_righe_magazzino
                 Dim cmd As New OleDbCommand
                 cmd.Connection = cn
                 Dim sql As String = "UPDATE magazzino SET carico=@carico,scarico=@scarico,collic=@collic,collis=@collis,prezzo_netto=@prezzo_netto,pdne=@pdne,collitot=@collitot WHERE fk_testata_documento=@fk_testata_documento AND fk_rigo_documento=@fk_rigo_documento AND anno=@anno"
-                ' carico, scarico and pdne are declared as Integer parameters here, while the
-                ' insert and full update send them as Double.
-                aggiungi_parametro(cmd, "@carico", OleDbType.Integer, lst_righe(x).carico)
-                aggiungi_parametro(cmd, "@scarico", OleDbType.Integer, lst_righe(x).scarico)
+                ' carico, scarico and pdne are sent as Double, as in the insert and full
+                ' update.
+                aggiungi_parametro(cmd, "@carico", OleDbType.Double, lst_righe(x).carico)
+                aggiungi_parametro(cmd, "@scarico", OleDbType.Double, lst_righe(x).scarico)
                 aggiungi_parametro(cmd, "@collic", OleDbType.Double, lst_righe(x).colli_carico)
                 aggiungi_parametro(cmd, "@collis", OleDbType.Double, lst_righe(x).colli_scarico)
                 aggiungi_parametro(cmd, "@prezzo_netto", OleDbType.Double, lst_righe(x).prezzo_netto)
-                aggiungi_parametro(cmd, "@pdne", OleDbType.Integer, lst_righe(x).pedane)
+                aggiungi_parametro(cmd, "@pdne", OleDbType.Double, lst_righe(x).pedane)
                 aggiungi_parametro(cmd, "@collitot", OleDbType.Double, lst_righe(x).colli_totali)
                 aggiungi_parametro(cmd, "@fk_testata_documento", OleDbType.Integer, lst_righe(x).fk_testata_documento)
                 aggiungi_parametro(cmd, "@fk_rigo_documento", OleDbType.Integer, lst_righe(x).fk_rigo_documento)
@@ -1097,7 +1097,7 @@ Public Class manager_tabella_righe_documenti_righe_magazzino
                 If objlist(x).id_riepilogo_scadenza = -1 Then
                     ritorno = False
                     MsgBox("Errore contatore", MsgBoxStyle.Critical, "DrateZo")
-                    Exit For
+                    Return False
                 End If
                 ' Each row is checked before its own insert, so a duplicate further down the list
                 ' is found only after the earlier rows were written.
