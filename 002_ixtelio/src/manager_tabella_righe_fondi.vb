@@ -127,7 +127,11 @@ Public Class manager_tabella_righe_fondi
                         ' prezzo.
                         .prezzo = reader_generico("pzmd")
 
-                        .fkregistro = reader_generico("fkrg")
+                        If IsNumeric(reader_generico("fkrg")) Then
+                            .fkregistro = reader_generico("fkrg")
+                        Else
+                            .fkregistro = 0
+                        End If
                         .fk_anagarfaica = reader_generico("fksg")
                         .numero_documento = reader_generico("numero").ToString
                         .fk_articolo = reader_generico("fkprd")
@@ -266,9 +270,10 @@ Public Class manager_tabella_righe_fondi
 
         Dim transazione As OleDbTransaction
         transazione = Nothing
+        Dim connessione As OleDbConnection = Nothing
 
         Try
-            Dim connessione As New OleDbConnection
+            connessione = New OleDbConnection
             connessione.ConnectionString = stringa_di_connesione
             connessione.Open()
             transazione = connessione.BeginTransaction
@@ -295,7 +300,8 @@ Public Class manager_tabella_righe_fondi
             elimina_anno_esercizio = True
 
         Catch ex As Exception
-            transazione.Rollback()
+            If transazione IsNot Nothing Then transazione.Rollback()
+            If connessione IsNot Nothing Then connessione.Close()
             elimina_anno_esercizio = False
 
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Elimina record")
@@ -308,15 +314,17 @@ Public Class manager_tabella_righe_fondi
     ''' </summary>
     Public Function crea_copia_tabella()
         crea_copia_tabella = False
+        Dim connessione As OleDbConnection = Nothing
+        Dim reader_sql As OleDbDataReader = Nothing
         Try
             query = " SELECT * FROM righe_fondi"
 
-            Dim connessione As New OleDbConnection
+            connessione = New OleDbConnection
             connessione.ConnectionString = stringa_di_connesione
             connessione.Open()
 
             Dim comando_sql As New OleDbCommand(query, connessione)
-            Dim reader_sql = comando_sql.ExecuteReader
+            reader_sql = comando_sql.ExecuteReader
 
             If reader_sql.HasRows Then
 
@@ -344,7 +352,12 @@ Public Class manager_tabella_righe_fondi
                     aggiungi_parametro(comando_insert, "@pag", OleDbType.Boolean, reader_sql("pag"))
                     aggiungi_parametro(comando_insert, "@ft", OleDbType.Boolean, reader_sql("ft"))
                     aggiungi_parametro(comando_insert, "@l1", OleDbType.VarChar, reader_sql("l1") & "")
-                    aggiungi_parametro(comando_insert, "@fklottoe", OleDbType.Integer, reader_sql("fklottoe"))
+                    ' A row older than the fklottoe column holds NULL there and is copied with 0.
+                    If IsNumeric(reader_sql("fklottoe")) Then
+                        aggiungi_parametro(comando_insert, "@fklottoe", OleDbType.Integer, reader_sql("fklottoe"))
+                    Else
+                        aggiungi_parametro(comando_insert, "@fklottoe", OleDbType.Integer, 0)
+                    End If
                     aggiungi_parametro(comando_insert, "@dslottoe", OleDbType.VarChar, reader_sql("dslottoe") & "")
                     comando_insert.CommandText = query
                     comando_insert.ExecuteNonQuery()
@@ -357,6 +370,8 @@ Public Class manager_tabella_righe_fondi
             connessione = Nothing
             crea_copia_tabella = True
         Catch ex As Exception
+            If reader_sql IsNot Nothing Then reader_sql.Close()
+            If connessione IsNot Nothing Then connessione.Close()
             MsgBox(ex.Message)
             crea_copia_tabella = False
         End Try
@@ -410,8 +425,9 @@ Public Class manager_tabella_righe_fondi
         Catch ex As Exception
             crea_tabella_copia = False
         End Try
-        ' The value returned is the result of crea_tabella, not of the CREATE TABLE above.
-        crea_tabella_copia = crea_tabella()
+        ' crea_tabella is still called, but the value returned is the result of the CREATE TABLE above.
+        crea_tabella()
+        crea_tabella_copia = crea_tabella_copia
     End Function
     Public Function elimina_record(ByVal obj As tabella_righe_fondi) As Boolean
         elimina_record = False
@@ -426,8 +442,9 @@ Public Class manager_tabella_righe_fondi
         End If
 
         Dim transazione As OleDbTransaction = Nothing
+        Dim connessione As OleDbConnection = Nothing
         Try
-            Dim connessione As New OleDbConnection
+            connessione = New OleDbConnection
             connessione.ConnectionString = stringa_di_connesione
             connessione.Open()
             transazione = connessione.BeginTransaction
@@ -469,7 +486,8 @@ Public Class manager_tabella_righe_fondi
             elimina_record = True
 
         Catch ex As Exception
-            transazione.Rollback()
+            If transazione IsNot Nothing Then transazione.Rollback()
+            If connessione IsNot Nothing Then connessione.Close()
             elimina_record = False
 
             MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
@@ -662,9 +680,10 @@ Public Class manager_tabella_righe_fondi
 
         Dim transazione As OleDbTransaction
         transazione = Nothing
+        Dim connessione As OleDbConnection = Nothing
         Try
             contatore_record = -1
-            Dim connessione As New OleDbConnection
+            connessione = New OleDbConnection
             connessione.ConnectionString = stringa_di_connesione
             connessione.Open()
             transazione = connessione.BeginTransaction
@@ -697,8 +716,12 @@ Public Class manager_tabella_righe_fondi
             connessione = Nothing
             contatore_record = valore
         Catch ex As Exception
-            transazione.Dispose()
+            If transazione IsNot Nothing Then
+                transazione.Rollback()
+                transazione.Dispose()
+            End If
             transazione = Nothing
+            If connessione IsNot Nothing Then connessione.Close()
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Contatore record")
             contatore_record = -1
 
