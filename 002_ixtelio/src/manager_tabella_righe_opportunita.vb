@@ -13,10 +13,10 @@ Public Class manager_tabella_righe_opportunita
     ''' </summary>
     Public Function crea_tabella() As Boolean
         Dim return_value = False
+        Dim objconnessione As OleDb.OleDbConnection = Nothing
         Try
 
             query = "CREATE TABLE righe_opportunita (idrg INTEGER,annorg INTEGER,fktestatarg INTEGER,fkartrg INTEGER,prezzorg DOUBLE,barcoderg VARCHAR(50),tagliarg VARCHAR(50),colorerg VARCHAR(50),ivtrg YESNO)"
-            Dim objconnessione As OleDb.OleDbConnection
             Dim objcmd As OleDb.OleDbCommand
             objconnessione = New OleDb.OleDbConnection
             objconnessione.ConnectionString = stringa_di_connesione
@@ -52,6 +52,10 @@ Public Class manager_tabella_righe_opportunita
         Catch ex As Exception
             MsgBox(ex.Message)
             return_value = False
+            If objconnessione IsNot Nothing Then
+                objconnessione.Close()
+                objconnessione = Nothing
+            End If
         End Try
         Return return_value
     End Function
@@ -69,10 +73,10 @@ Public Class manager_tabella_righe_opportunita
         Else
 
             Dim objtrans As OleDb.OleDbTransaction = Nothing
+            Dim objConnessione As New OleDb.OleDbConnection()
             Try
 
                 Dim objcmd As OleDb.OleDbCommand
-                Dim objConnessione As New OleDb.OleDbConnection()
                 objConnessione.ConnectionString = stringa_di_connesione
                 objConnessione.Open()
                 objtrans = objConnessione.BeginTransaction
@@ -118,7 +122,11 @@ Public Class manager_tabella_righe_opportunita
                 conferma_inserimento()
 
             Catch ex As Exception
-                objtrans.Rollback()
+                If objtrans IsNot Nothing Then objtrans.Rollback()
+                If objConnessione IsNot Nothing Then
+                    objConnessione.Close()
+                    objConnessione.Dispose()
+                End If
                 return_value = False
                 MsgBox(ex.Message, vbCritical, "DrateZo")
             End Try
@@ -137,9 +145,9 @@ Public Class manager_tabella_righe_opportunita
 
 
         Dim objtrans As OleDb.OleDbTransaction = Nothing
+        Dim objconnessione As New OleDb.OleDbConnection()
         Try
 
-            Dim objconnessione As New OleDb.OleDbConnection()
             objconnessione.ConnectionString = stringa_di_connesione
             objconnessione.Open()
             ' Every command in this method must be enlisted in this transaction, or it would run
@@ -198,7 +206,11 @@ Public Class manager_tabella_righe_opportunita
 
         Catch ex As Exception
             ' A failure on any line also discards the header inserted earlier in this call.
-            objtrans.Rollback()
+            If objtrans IsNot Nothing Then objtrans.Rollback()
+            If objconnessione IsNot Nothing Then
+                objconnessione.Close()
+                objconnessione.Dispose()
+            End If
             return_value = False
             MsgBox(ex.Message, vbCritical, "DrateZo")
         End Try
@@ -254,7 +266,7 @@ Public Class manager_tabella_righe_opportunita
             conferma_aggiornamento()
 
         Catch ex As Exception
-            objtrans.Rollback()
+            If objtrans IsNot Nothing Then objtrans.Rollback()
             return_value = False
             MsgBox(ex.Message, vbCritical, "DrateZo")
         End Try
@@ -306,7 +318,7 @@ Public Class manager_tabella_righe_opportunita
             return_value = True
 
         Catch ex As Exception
-            objtrans.Rollback()
+            If objtrans IsNot Nothing Then objtrans.Rollback()
             return_value = False
             MsgBox(ex.Message, vbCritical, "DrateZo")
         End Try
@@ -409,9 +421,9 @@ Public Class manager_tabella_righe_opportunita
     ''' </summary>
     Public Function dettagli_record(obj As tabella_righe_opportunita) As tabella_righe_opportunita
         Dim return_value As tabella_righe_opportunita = Nothing
+        Dim objconnessione As New OleDb.OleDbConnection
         Try
             query = "SELECT idrg,annorg,fktestatarg,fkartrg,prezzorg,articoli.descrizione AS dsart,barcoderg,tagliarg,colorerg,ivtrg,pzacqrg FROM righe_opportunita  LEFT JOIN articoli ON articoli.id_prodotto=righe_opportunita.fkartrg WHERE idrg=@idrg AND annorg=@annorg"
-            Dim objconnessione As New OleDb.OleDbConnection
             objconnessione.ConnectionString = stringa_di_connesione
             objconnessione.Open()
             Dim objcmd As New OleDb.OleDbCommand
@@ -460,6 +472,10 @@ Public Class manager_tabella_righe_opportunita
         Catch ex As Exception
             MsgBox(ex.Message, vbCritical, "DrateZo")
             return_value = Nothing
+            If objconnessione IsNot Nothing Then
+                objconnessione.Close()
+                objconnessione.Dispose()
+            End If
         End Try
         Return return_value
     End Function
@@ -472,10 +488,10 @@ Public Class manager_tabella_righe_opportunita
     Public Function contatore_record() As Integer
         Dim returnvalue As Integer
         Dim objtrans As OleDb.OleDbTransaction = Nothing
+        Dim objconnessione As New OleDb.OleDbConnection()
         Try
 
             returnvalue = -1
-            Dim objconnessione As New OleDb.OleDbConnection()
             objconnessione.ConnectionString = stringa_di_connesione
             objconnessione.Open()
             ' The read and the write-back of the counter run in one transaction, so the increment
@@ -521,9 +537,16 @@ Public Class manager_tabella_righe_opportunita
             returnvalue = contatore
 
         Catch ex As Exception
-            objtrans.Rollback()
-            objtrans.Dispose()
-            objtrans = Nothing
+            If objtrans IsNot Nothing Then
+                objtrans.Rollback()
+                objtrans.Dispose()
+                objtrans = Nothing
+            End If
+            If objconnessione IsNot Nothing Then
+                objconnessione.Close()
+                objconnessione.Dispose()
+                objconnessione = Nothing
+            End If
             MsgBox(ex.Message, vbCritical, "DrateZo")
             returnvalue = -1
         End Try
