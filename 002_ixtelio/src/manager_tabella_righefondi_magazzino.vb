@@ -103,7 +103,6 @@ Public Class manager_tabella_righefondi_magazzino
             cm = Nothing
             Return True
         Catch ex As Exception
-            tr.Rollback()
             MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
             Return False
         End Try
