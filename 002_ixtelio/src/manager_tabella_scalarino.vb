@@ -19,10 +19,10 @@ Public Class manager_tabella_scalarino
     ''' </summary>
     Public Function crea_tabella() As Boolean
         Dim ritorno As Boolean = False
+        Dim cn As OleDb.OleDbConnection = Nothing
         Try
             query = "CREATE TABLE scalarino (id AUTOINCREMENT PRIMARY KEY,descrizione MEMO)"
             Dim cmd As OleDb.OleDbCommand
-            Dim cn As OleDb.OleDbConnection
             cn = New OleDb.OleDbConnection()
             cn.ConnectionString = stringa_di_connesione
             cn.Open()
@@ -33,6 +33,7 @@ Public Class manager_tabella_scalarino
             cn = Nothing
             ritorno = True
         Catch ex As Exception
+            If cn IsNot Nothing Then cn.Dispose()
             ritorno = False
         End Try
         Return ritorno
@@ -47,7 +48,7 @@ Public Class manager_tabella_scalarino
     Public Function inserimento_record(ByVal obj As tabella_scalarino) As Boolean
         Dim ritorno As Boolean = False
         Dim cmd As OleDbCommand
-        Dim cn As OleDbConnection
+        Dim cn As OleDbConnection = Nothing
         Dim tr As OleDbTransaction = Nothing
         Try
             cn = New OleDbConnection
@@ -77,6 +78,7 @@ Public Class manager_tabella_scalarino
             ritorno = True
         Catch ex As Exception
             If tr IsNot Nothing Then tr.Rollback()
+            If cn IsNot Nothing Then cn.Dispose()
             ritorno = False
             MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
         End Try
@@ -91,7 +93,7 @@ Public Class manager_tabella_scalarino
     Public Function aggiornamento_record(ByVal obj As tabella_scalarino) As Boolean
         Dim ritorno As Boolean = False
         Dim cmd As OleDbCommand
-        Dim cn As OleDbConnection
+        Dim cn As OleDbConnection = Nothing
         Dim tr As OleDbTransaction = Nothing
         Try
             cn = New OleDbConnection
@@ -119,6 +121,7 @@ Public Class manager_tabella_scalarino
             ritorno = True
         Catch ex As Exception
             If tr IsNot Nothing Then tr.Rollback()
+            If cn IsNot Nothing Then cn.Dispose()
             ritorno = False
             MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
         End Try
@@ -140,7 +143,7 @@ Public Class manager_tabella_scalarino
         End If
 
         Dim cmd As OleDbCommand
-        Dim cn As OleDbConnection
+        Dim cn As OleDbConnection = Nothing
         Dim tr As OleDbTransaction = Nothing
         Try
             cn = New OleDbConnection
@@ -165,6 +168,7 @@ Public Class manager_tabella_scalarino
             ritorno = True
         Catch ex As Exception
             If tr IsNot Nothing Then tr.Rollback()
+            If cn IsNot Nothing Then cn.Dispose()
             ritorno = False
             MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
         End Try
@@ -221,9 +225,10 @@ Public Class manager_tabella_scalarino
     Public Function contatore_record() As Integer
         Dim ritorno As Integer
         Dim tr As OleDbTransaction = Nothing
+        Dim cn As OleDbConnection = Nothing
+        Dim rdr As OleDbDataReader = Nothing
         Try
             ritorno = -1
-            Dim cn As OleDbConnection
             cn = New OleDbConnection()
             cn.ConnectionString = stringa_di_connesione
             cn.Open()
@@ -235,7 +240,7 @@ Public Class manager_tabella_scalarino
             cmd.Connection = cn
             cmd.CommandText = query
             cmd.Transaction = tr
-            Dim rdr As OleDbDataReader = cmd.ExecuteReader
+            rdr = cmd.ExecuteReader
             Dim indice As Integer = 0
             ' If the row is missing, reading the column throws and the method returns -1.
             rdr.Read()
@@ -262,11 +267,13 @@ Public Class manager_tabella_scalarino
             cn = Nothing
             ritorno = indice
         Catch ex As Exception
+            If rdr IsNot Nothing Then rdr.Close()
             If tr IsNot Nothing Then
                 tr.Rollback()
                 tr.Dispose()
             End If
             tr = Nothing
+            If cn IsNot Nothing Then cn.Dispose()
 
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Contatore record")
             ritorno = -1
