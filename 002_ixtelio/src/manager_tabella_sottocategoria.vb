@@ -43,6 +43,7 @@ Public Class manager_tabella_sottocategoria
     Public Function crea_tabella() As Boolean
         '--inizializzo flag
         crea_tabella = False
+        Dim cn As OleDb.OleDbConnection = Nothing
 
         Try
             ' Any error, including the table already existing, lands in the Catch and gives False
@@ -51,7 +52,7 @@ Public Class manager_tabella_sottocategoria
             query = "CREATE TABLE sottocategorie (id_sottocategoria INTEGER PRIMARY KEY," _
                     & "descrizione_sottocategoria VARCHAR(250),fk_categoria INTEGER)"
             Dim cmd As OleDb.OleDbCommand
-            Dim cn As New OleDb.OleDbConnection
+            cn = New OleDb.OleDbConnection
 
             cn.ConnectionString = stringa_di_connesione
 
@@ -63,6 +64,7 @@ Public Class manager_tabella_sottocategoria
             cn = Nothing
             crea_tabella = True
         Catch ex As Exception
+            If cn IsNot Nothing Then cn.Dispose()
             crea_tabella = False
         End Try
         Return crea_tabella
@@ -135,9 +137,10 @@ Public Class manager_tabella_sottocategoria
         ' Declared outside the Try so the Catch can roll back. It stays Nothing if Open fails, and
         ' the Catch then skips the rollback.
         Dim t As OleDb.OleDbTransaction = Nothing
+        Dim cn As OleDb.OleDbConnection = Nothing
         Try
             Dim cmd As OleDb.OleDbCommand
-            Dim cn As New OleDb.OleDbConnection
+            cn = New OleDb.OleDbConnection
 
             cn.ConnectionString = stringa_di_connesione
 
@@ -172,6 +175,7 @@ Public Class manager_tabella_sottocategoria
 
         Catch ex As Exception
             If t IsNot Nothing Then t.Rollback()
+            If cn IsNot Nothing Then cn.Dispose()
             inserimento_record = False
             MsgBox(ex.Message, 16, "Inserimento record")
         End Try
@@ -207,9 +211,10 @@ Public Class manager_tabella_sottocategoria
             Return aggiornamento_record
         End If
         Dim t As OleDb.OleDbTransaction = Nothing
+        Dim cn As OleDb.OleDbConnection = Nothing
         Try
             Dim cmd As OleDb.OleDbCommand
-            Dim cn As New OleDb.OleDbConnection
+            cn = New OleDb.OleDbConnection
 
             cn.ConnectionString = stringa_di_connesione
 
@@ -243,6 +248,7 @@ Public Class manager_tabella_sottocategoria
 
         Catch ex As Exception
             If t IsNot Nothing Then t.Rollback()
+            If cn IsNot Nothing Then cn.Dispose()
             aggiornamento_record = False
             MsgBox(ex.Message, 16, "Aggiornamento record")
         End Try
@@ -278,10 +284,11 @@ Public Class manager_tabella_sottocategoria
             Return elimina_record
         End If
         Dim t As OleDb.OleDbTransaction = Nothing
+        Dim cn As OleDb.OleDbConnection = Nothing
 
         Try
             Dim cmd As OleDb.OleDbCommand
-            Dim cn As New OleDb.OleDbConnection
+            cn = New OleDb.OleDbConnection
 
             cn.ConnectionString = stringa_di_connesione
 
@@ -309,6 +316,7 @@ Public Class manager_tabella_sottocategoria
 
         Catch ex As Exception
             If t IsNot Nothing Then t.Rollback()
+            If cn IsNot Nothing Then cn.Dispose()
             elimina_record = False
             MsgBox(ex.Message, 16, "Elimina record")
         End Try
@@ -340,13 +348,15 @@ Public Class manager_tabella_sottocategoria
         ' Stays Nothing when the category has no subcategories or on error, so callers get
         ' Nothing, never an empty list.
         Dim ls As List(Of tabella_sottocategoria) = Nothing
+        Dim cn As OleDb.OleDbConnection = Nothing
+        Dim rs As OleDb.OleDbDataReader = Nothing
         Try
             ' The LEFT JOIN keeps subcategories whose category row is missing. ds_cat is then
             ' DBNull, and ToString turns it into an empty string.
             query = "SELECT id_sottocategoria,descrizione_sottocategoria,fk_categoria,categorie.descrizione_categoria AS ds_cat " _
                     & "FROM sottocategorie  LEFT JOIN categorie  ON sottocategorie.fk_categoria=categorie.id_categoria WHERE fk_categoria=@fk_categoria"
 
-            Dim cn As New OleDb.OleDbConnection
+            cn = New OleDb.OleDbConnection
             cn.ConnectionString = stringa_di_connesione
             cn.Open()
             Dim cmd As New OleDb.OleDbCommand
@@ -355,7 +365,6 @@ Public Class manager_tabella_sottocategoria
 
             cmd.Connection = cn
             cmd.CommandText = query
-            Dim rs As OleDb.OleDbDataReader
 
             rs = cmd.ExecuteReader
 
@@ -386,6 +395,8 @@ Public Class manager_tabella_sottocategoria
             cn = Nothing
         Catch ex As Exception
             ' Reported with a message, then Nothing is returned, the same as an empty result.
+            If rs IsNot Nothing Then rs.Close()
+            If cn IsNot Nothing Then cn.Dispose()
             MsgBox(ex.Message, 16, "Errore elenco record")
             ls = Nothing
         End Try
@@ -413,11 +424,13 @@ Public Class manager_tabella_sottocategoria
     Public Function dettagli_record(ByVal obj As tabella_sottocategoria) As tabella_sottocategoria
         ' Returns Nothing both when no row has this id and on error.
         Dim rec As tabella_sottocategoria = Nothing
+        Dim cn As OleDb.OleDbConnection = Nothing
+        Dim rs As OleDb.OleDbDataReader = Nothing
         Try
             query = "SELECT id_sottocategoria,descrizione_sottocategoria,fk_categoria,categorie.descrizione_categoria AS ds_cat " _
             & "FROM sottocategorie  LEFT JOIN categorie ON sottocategorie.fk_categoria=categorie.id_categoria WHERE id_sottocategoria=@id_sottocategoria"
 
-            Dim cn As New OleDb.OleDbConnection
+            cn = New OleDb.OleDbConnection
             cn.ConnectionString = stringa_di_connesione
             cn.Open()
             Dim cmd As New OleDb.OleDbCommand
@@ -426,7 +439,6 @@ Public Class manager_tabella_sottocategoria
 
             cmd.Connection = cn
             cmd.CommandText = query
-            Dim rs As OleDb.OleDbDataReader
 
             rs = cmd.ExecuteReader
 
@@ -454,6 +466,8 @@ Public Class manager_tabella_sottocategoria
             cn.Dispose()
             cn = Nothing
         Catch ex As Exception
+            If rs IsNot Nothing Then rs.Close()
+            If cn IsNot Nothing Then cn.Dispose()
             MsgBox(ex.Message, 16, "Errore dettagli record")
             rec = Nothing
         End Try
@@ -470,10 +484,12 @@ Public Class manager_tabella_sottocategoria
         ' Reads numeroindice from the indici row with idindice=46, adds one, writes it back and
         ' returns it, all in one transaction. -1 means failure.
         Dim t As OleDb.OleDbTransaction = Nothing
+        Dim cn As OleDb.OleDbConnection = Nothing
+        Dim rs As OleDb.OleDbDataReader = Nothing
 
         Try
             contatore_record = -1
-            Dim cn As New OleDb.OleDbConnection
+            cn = New OleDb.OleDbConnection
 
             cn.ConnectionString = stringa_di_connesione
 
@@ -487,7 +503,6 @@ Public Class manager_tabella_sottocategoria
             cmd.CommandText = query
             cmd.Transaction = t
 
-            Dim rs As OleDb.OleDbDataReader
             rs = cmd.ExecuteReader
             Dim indice As Integer = 0
 
@@ -524,11 +539,13 @@ Public Class manager_tabella_sottocategoria
             cn = Nothing
             contatore_record = indice
         Catch ex As Exception
+            If rs IsNot Nothing Then rs.Close()
             If t IsNot Nothing Then
                 t.Rollback()
                 t.Dispose()
             End If
             t = Nothing
+            If cn IsNot Nothing Then cn.Dispose()
             MsgBox(ex.Message, 16, "Contatore record")
             ' Callers must treat -1 as failure before using it as an id.
             contatore_record = -1
