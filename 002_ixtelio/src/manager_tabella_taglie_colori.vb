@@ -18,10 +18,10 @@ Public Class manager_tabella_taglie_colori
     ''' </summary>
     Public Function crea_tabella() As Boolean
         Dim ritorno As Boolean = False
+        Dim cn As OleDb.OleDbConnection = Nothing
         Try
             query = "CREATE TABLE taglie_colori (fkart INTEGER,taglia VARCHAR(50),colore VARCHAR(50),codbarre VARCHAR(50))"
             Dim cmd As OleDb.OleDbCommand
-            Dim cn As OleDb.OleDbConnection
             cn = New OleDb.OleDbConnection()
             cn.ConnectionString = stringa_di_connesione
             cn.Open()
@@ -32,6 +32,7 @@ Public Class manager_tabella_taglie_colori
             cn = Nothing
             ritorno = True
         Catch ex As Exception
+            If cn IsNot Nothing Then cn.Dispose()
             ritorno = False
         End Try
         Return ritorno
@@ -91,7 +92,7 @@ Public Class manager_tabella_taglie_colori
     Public Function inserimento_record(ByVal obj As List(Of tabella_taglie_colori), fkarticolo As Integer) As Boolean
         Dim ritorno As Boolean = False
         Dim tr As OleDbTransaction = Nothing
-        Dim cn As OleDbConnection
+        Dim cn As OleDbConnection = Nothing
         Try
             cn = New OleDbConnection
             cn.ConnectionString = stringa_di_connesione
@@ -99,8 +100,8 @@ Public Class manager_tabella_taglie_colori
             tr = cn.BeginTransaction()
             Dim cmd As New OleDbCommand
             cmd.Connection = cn
-            ' Only rows for fkarticolo are removed, while each inserted row takes its own
-            ' fk_articolo value.
+            ' Only rows for fkarticolo are removed, and each inserted row is stored under
+            ' fkarticolo.
             query = "DELETE FROM taglie_colori WHERE fkart=" & fkarticolo
             cmd.CommandText = query
             cmd.Transaction = tr
@@ -113,7 +114,7 @@ Public Class manager_tabella_taglie_colori
                 query = "INSERT INTO taglie_colori (fkart,taglia,colore,codbarre) VALUES (@fkart,@taglia,@colore,@codbarre)"
                 ' Parameters follow the column order of the INSERT because OLE DB binds them by
                 ' position.
-                aggiungi_parametro(cmm, "@fkart", OleDbType.Integer, obj(ct).fk_articolo)
+                aggiungi_parametro(cmm, "@fkart", OleDbType.Integer, fkarticolo)
                 aggiungi_parametro(cmm, "@taglia", OleDbType.VarChar, obj(ct).taglia & "")
                 aggiungi_parametro(cmm, "@colore", OleDbType.VarChar, obj(ct).colore & "")
                 aggiungi_parametro(cmm, "@codbarre", OleDbType.VarChar, obj(ct).barcode & "")
@@ -131,6 +132,7 @@ Public Class manager_tabella_taglie_colori
             ritorno = True
         Catch ex As Exception
             If tr IsNot Nothing Then tr.Rollback()
+            If cn IsNot Nothing Then cn.Dispose()
             ritorno = False
             MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
         End Try
@@ -368,9 +370,10 @@ Public Class manager_tabella_taglie_colori
     Public Function contatore_record() As Integer
         Dim ritorno As Integer
         Dim tr As OleDbTransaction = Nothing
+        Dim cn As OleDbConnection = Nothing
+        Dim rdr As OleDbDataReader = Nothing
         Try
             ritorno = -1
-            Dim cn As OleDbConnection
             cn = New OleDbConnection()
             cn.ConnectionString = stringa_di_connesione
             cn.Open()
@@ -380,7 +383,7 @@ Public Class manager_tabella_taglie_colori
             cmd.Connection = cn
             cmd.CommandText = query
             cmd.Transaction = tr
-            Dim rdr As OleDbDataReader = cmd.ExecuteReader
+            rdr = cmd.ExecuteReader
             Dim indice As Integer = 0
             rdr.Read()
             indice = rdr("numeroindice")
@@ -406,11 +409,13 @@ Public Class manager_tabella_taglie_colori
             cn = Nothing
             ritorno = indice
         Catch ex As Exception
+            If rdr IsNot Nothing Then rdr.Close()
             If tr IsNot Nothing Then
                 tr.Rollback()
                 tr.Dispose()
             End If
             tr = Nothing
+            If cn IsNot Nothing Then cn.Dispose()
 
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Contatore record")
             ritorno = -1
