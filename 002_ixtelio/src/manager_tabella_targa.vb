@@ -50,9 +50,9 @@ Public Class manager_tabella_targa
             inserimento_record = False
         Else
             Dim transazione As OleDbTransaction = Nothing
+            Dim cmd As OleDbCommand = Nothing
+            Dim con As New OleDbConnection
             Try
-                Dim cmd As OleDbCommand
-                Dim con As New OleDbConnection
                 con.ConnectionString = stringa_di_connesione
                 con.Open()
                 transazione = con.BeginTransaction
@@ -82,6 +82,8 @@ Public Class manager_tabella_targa
                 messaggi.conferma_inserimento()
             Catch ex As Exception
                 If transazione IsNot Nothing Then transazione.Rollback()
+                If cmd IsNot Nothing Then cmd.Dispose()
+                If con IsNot Nothing Then con.Dispose()
                 inserimento_record = False
                 MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
             End Try
@@ -95,9 +97,9 @@ Public Class manager_tabella_targa
     Public Function aggiornamento_record(ByVal obj As tabella_targhe) As Boolean
         aggiornamento_record = False
         Dim transazione As OleDbTransaction = Nothing
+        Dim cmd As OleDbCommand = Nothing
+        Dim con As New OleDbConnection
         Try
-            Dim cmd As OleDbCommand
-            Dim con As New OleDbConnection
             con.ConnectionString = stringa_di_connesione
             con.Open()
             transazione = con.BeginTransaction
@@ -126,6 +128,8 @@ Public Class manager_tabella_targa
             messaggi.conferma_aggiornamento()
         Catch ex As Exception
             If transazione IsNot Nothing Then transazione.Rollback()
+            If cmd IsNot Nothing Then cmd.Dispose()
+            If con IsNot Nothing Then con.Dispose()
             aggiornamento_record = False
             MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
         End Try
@@ -147,9 +151,9 @@ Public Class manager_tabella_targa
             Return elimina_record
         End If
         Dim transazione As OleDbTransaction = Nothing
+        Dim cmd As OleDbCommand = Nothing
+        Dim con As New OleDbConnection
         Try
-            Dim cmd As OleDbCommand
-            Dim con As New OleDbConnection
             con.ConnectionString = stringa_di_connesione
             con.Open()
             transazione = con.BeginTransaction
@@ -171,6 +175,8 @@ Public Class manager_tabella_targa
             elimina_record = True
         Catch ex As Exception
             If transazione IsNot Nothing Then transazione.Rollback()
+            If cmd IsNot Nothing Then cmd.Dispose()
+            If con IsNot Nothing Then con.Dispose()
             elimina_record = False
             MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
 
@@ -184,16 +190,16 @@ Public Class manager_tabella_targa
     ''' </summary>
     Public Function elenco_record(ByVal idsg As Integer) As List(Of tabella_targhe)
         elenco_record = Nothing
+        Dim cmd As OleDbCommand = Nothing
+        Dim con As New OleDbConnection
+        Dim rs As OleDbDataReader = Nothing
         Try
             query = "SELECT idtarga,targa1 FROM targhe WHERE fksog=" & idsg
-            Dim cmd As OleDbCommand
-            Dim con As New OleDbConnection
             con.ConnectionString = stringa_di_connesione
             con.Open()
             cmd = New OleDbCommand
             cmd.Connection = con
             cmd.CommandText = query
-            Dim rs As OleDbDataReader
             rs = cmd.ExecuteReader
             If rs.HasRows = True Then
                 Dim lista As New List(Of tabella_targhe)
@@ -219,6 +225,9 @@ Public Class manager_tabella_targa
             con.Dispose()
             con = Nothing
         Catch ex As Exception
+            If rs IsNot Nothing Then rs.Close()
+            If cmd IsNot Nothing Then cmd.Dispose()
+            If con IsNot Nothing Then con.Dispose()
             MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
             elenco_record = Nothing
         End Try
@@ -231,17 +240,17 @@ Public Class manager_tabella_targa
     ''' </summary>
     Public Function dettagli_record(ByVal obj As tabella_targhe) As tabella_targhe
         dettagli_record = Nothing
+        Dim cmd As OleDbCommand = Nothing
+        Dim con As New OleDbConnection
+        Dim rs As OleDbDataReader = Nothing
         Try
             query = "SELECT idtarga,fksog,targa1 FROM targhe  WHERE idtarga=@idtarga"
-            Dim cmd As OleDbCommand
-            Dim con As New OleDbConnection
             con.ConnectionString = stringa_di_connesione
             con.Open()
             cmd = New OleDbCommand
             aggiungi_parametro(cmd, "@idtarga", OleDbType.Integer, obj.id_targa)
             cmd.Connection = con
             cmd.CommandText = query
-            Dim rs As OleDbDataReader
             rs = cmd.ExecuteReader
             If rs.HasRows = True Then
                 ' idtarga is the primary key, so at most one row can match and a single Read is
@@ -264,6 +273,9 @@ Public Class manager_tabella_targa
             con.Dispose()
             con = Nothing
         Catch ex As Exception
+            If rs IsNot Nothing Then rs.Close()
+            If cmd IsNot Nothing Then cmd.Dispose()
+            If con IsNot Nothing Then con.Dispose()
             MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
             dettagli_record = Nothing
         End Try
@@ -275,9 +287,10 @@ Public Class manager_tabella_targa
     ''' </summary>
     Public Function contatore_record() As Integer
         Dim transazione As OleDbTransaction = Nothing
+        Dim con As New OleDbConnection
+        Dim rs As OleDbDataReader = Nothing
         Try
             contatore_record = -1
-            Dim con As New OleDbConnection
             con.ConnectionString = stringa_di_connesione
             con.Open()
             ' The read and the write run in one transaction, so the new value is committed
@@ -288,7 +301,6 @@ Public Class manager_tabella_targa
             cmd.Connection = con
             cmd.CommandText = query
             cmd.Transaction = transazione
-            Dim rs As OleDbDataReader
             rs = cmd.ExecuteReader()
             Dim indice As Integer = 0
             ' If the counter row is missing, Read finds no row, the field access throws, and the
@@ -319,11 +331,13 @@ Public Class manager_tabella_targa
             con = Nothing
             contatore_record = indice
         Catch ex As Exception
+            If rs IsNot Nothing Then rs.Close()
             If transazione IsNot Nothing Then
                 transazione.Rollback()
                 transazione.Dispose()
             End If
             transazione = Nothing
+            If con IsNot Nothing Then con.Dispose()
             MsgBox(ex.Message, MsgBoxStyle.Critical, titolo_libreria)
             contatore_record = -1
         End Try
