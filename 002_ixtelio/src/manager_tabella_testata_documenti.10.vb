@@ -385,9 +385,10 @@ Partial Public Class manager_tabella_testata_documenti
             ' Reached only when every insert above has run without throwing.
             inserisci_testata_xml = True
         Catch ex As Exception
-            ' Any exception ends up here without a message. Rows inserted before the failure stay
+            ' Any exception ends up here and its message is shown. Rows inserted before the failure stay
             ' in trn until the caller rolls it back or commits it.
             inserisci_testata_xml = False
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
         End Try
     End Function
 
