@@ -8,7 +8,7 @@ Partial Public Class manager_tabella_testata_documenti
         Try
             ' Jet/Access date literals between # are read month-first whatever the machine locale,
             ' hence MM/dd/yyyy; BETWEEN includes both the dal and al days.
-            query = "SELECT id_testata,fk_tipodocumento,tipi_documenti.descrizione_documento AS ds_tpdoc,fk_anagrafica,anagrafica.denominazione AS dn1,anagrafica.codice AS cd1,anagrafica.indirizzo AS ind1,anagrafica.cap AS cp1,anagrafica.citta AS cit1,anagrafica.prov AS pr1,anagrafica.partita_iva AS pi1,anagrafica.codice_fiscale AS cf1,data_documento,numero_documento,testata_documenti.lettera AS lt_doc,testata_documenti.totale_imponibile AS totimpnbl,totale_iva,totale_documento,totra_1,testata_documenti.anno AS tsanno,totale,testata_documenti.annotazione_doc AS anndc,ritpag FROM (testata_documenti  LEFT JOIN tipi_documenti ON testata_documenti.fk_tipodocumento=tipi_documenti.id_tipodoc) LEFT JOIN anagrafica ON testata_documenti.fk_anagrafica=anagrafica.id_anagrafica WHERE data_documento BETWEEN  #" + dal.ToString("MM/dd/yyyy") + "# AND #" + al.ToString("MM/dd/yyyy") + "#"
+            query = "SELECT id_testata,fk_tipodocumento,tipi_documenti.descrizione_documento AS ds_tpdoc,fk_anagrafica,anagrafica.denominazione AS dn1,anagrafica.codice AS cd1,anagrafica.indirizzo AS ind1,anagrafica.cap AS cp1,anagrafica.citta AS cit1,anagrafica.prov AS pr1,anagrafica.partita_iva AS pi1,anagrafica.codice_fiscale AS cf1,data_documento,numero_documento,testata_documenti.lettera AS lt_doc,testata_documenti.totale_imponibile AS totimpnbl,totale_iva,totale_documento,totra_1,testata_documenti.anno AS tsanno,totale,testata_documenti.annotazione_doc AS anndc,ritpag FROM (testata_documenti  LEFT JOIN tipi_documenti ON testata_documenti.fk_tipodocumento=tipi_documenti.id_tipodoc) LEFT JOIN anagrafica ON testata_documenti.fk_anagrafica=anagrafica.id_anagrafica WHERE data_documento BETWEEN  #" + dal.ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) + "# AND #" + al.ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) + "#"
             Dim cmmand As New OleDbCommand
             'aggiungo i filtri eventuali
             With obj
@@ -186,6 +186,8 @@ Partial Public Class manager_tabella_testata_documenti
     ''' </summary>
     Private Function totdovutocon(idtipodoc As Integer, id As Integer, anno As Integer, totdoc As Double, cc As OleDbConnection) As Double
         totdovutocon = 0
+        Dim reader As OleDbDataReader = Nothing
+        Dim reader1 As OleDbDataReader = Nothing
         Try
             totdovutocon = 0
             If idtipodoc <> 6 Then
@@ -196,7 +198,7 @@ Partial Public Class manager_tabella_testata_documenti
                 function_dll.aggiungi_parametro(scmmd, "@id_tipodoc", OleDbType.Integer, idtipodoc)
                 scmmd.Connection = cc
                 scmmd.CommandText = query
-                Dim reader As OleDbDataReader = scmmd.ExecuteReader()
+                reader = scmmd.ExecuteReader()
                 If reader.HasRows = True Then
                     reader.Read()
                     If reader("scarico") = True Then
@@ -211,7 +213,7 @@ Partial Public Class manager_tabella_testata_documenti
                     Dim cmmand As New OleDbCommand
                     cmmand.Connection = cc
                     cmmand.CommandText = query
-                    Dim reader1 As OleDbDataReader = cmmand.ExecuteReader()
+                    reader1 = cmmand.ExecuteReader()
                     If reader1.HasRows = True Then
                         reader1.Read()
                         Dim imp As Double = reader1("GIAC")
@@ -236,6 +238,8 @@ Partial Public Class manager_tabella_testata_documenti
                 totdovutocon = 0
             End If
         Catch ex As Exception
+            If reader1 IsNot Nothing Then reader1.Close()
+            If reader IsNot Nothing Then reader.Close()
             totdovutocon = totdoc
         End Try
         Return totdovutocon
