@@ -539,7 +539,14 @@ Partial Public Class manager_tabella_testata_documenti
             'CERCO ULTIMO INDICE
             Dim inumero As Integer
             Dim cmd As New OleDbCommand
-            query = "SELECT numeroindice FROM indici WHERE idindice=47"
+            ' The counter row is incremented first, so it stays locked until the commit. Concurrent
+            ' callers wait here and then read the value this call has written.
+            query = "UPDATE indici SET numeroindice=numeroindice+1 WHERE idindice=47"
+            cmd.Connection = conn
+            cmd.CommandText = query
+            cmd.Transaction = transazione
+            cmd.ExecuteNonQuery()
+            query = "SELECT numeroindice-1 FROM indici WHERE idindice=47"
             cmd.Connection = conn
             cmd.CommandText = query
             cmd.Transaction = transazione
