@@ -127,7 +127,7 @@ Partial Public Class manager_tabella_testata_documenti
         Return totale
     End Function
     ''' <summary>
-    ''' Counts every header of type 12, with no check on inviatasdi and no year filter.
+    ''' Counts the headers of type 12 that are not yet marked inviatasdi, with no year filter.
     ''' </summary>
     Public Function conta_documenti_autofattura_da_inviare_sdi() As Integer
         Dim totale As Integer = Nothing
@@ -136,7 +136,7 @@ Partial Public Class manager_tabella_testata_documenti
         connection1.ConnectionString = stringa_di_connesione
         connection1.Open()
         Try
-            query = "SELECT COUNT(id_testata) FROM testata_documenti  WHERE fk_tipodocumento=12"
+            query = "SELECT COUNT(id_testata) FROM testata_documenti  WHERE fk_tipodocumento=12 AND inviatasdi=false"
             Dim command As New OleDbCommand
             command.Connection = connection1
             command.CommandText = query
@@ -403,6 +403,7 @@ Partial Public Class manager_tabella_testata_documenti
     End Function
     Public Function crea_tabella() As Boolean
         Dim esito As Boolean = False
+        Dim connection1 As OleDbConnection = Nothing
         Try
             ' Access DDL: YESNO is a Boolean column and MEMO is long text. No key or counter is
             ' declared, so id_testata values must be supplied by whoever inserts rows.
@@ -509,7 +510,7 @@ Partial Public Class manager_tabella_testata_documenti
                      "totalepedane DOUBLE," &
                      "pedanedate1 DOUBLE," &
                      "pedanerese1 DOUBLE)"
-            Dim connection1 As New OleDbConnection()
+            connection1 = New OleDbConnection()
             connection1.ConnectionString = stringa_di_connesione
             connection1.Open()
             Dim command As New OleDbCommand(query, connection1)
@@ -519,6 +520,11 @@ Partial Public Class manager_tabella_testata_documenti
             connection1 = Nothing
             esito = True
         Catch ex As Exception
+            If connection1 IsNot Nothing Then
+                connection1.Close()
+                connection1.Dispose()
+                connection1 = Nothing
+            End If
             ' Every failure returns False with no message, including the case where the table
             ' already exists.
             esito = False
