@@ -116,8 +116,17 @@ Public Class manager_tabella_testata_fondi
                     aggiungi_parametro(comando_insert, "@annota", OleDbType.VarChar, datareader.Item("annota") & "")
                     aggiungi_parametro(comando_insert, "@fkfondo", OleDbType.Integer, datareader.Item("fkfondo"))
                     aggiungi_parametro(comando_insert, "@contatore", OleDbType.VarChar, datareader.Item("contatore") & "")
-                    aggiungi_parametro(comando_insert, "@fkmag1", OleDbType.Integer, datareader.Item("fkmag1"))
-                    aggiungi_parametro(comando_insert, "@fkcul", OleDbType.Integer, datareader.Item("fkcul"))
+                    ' fkmag1 and fkcul are NULL on the rows stored before the columns were added.
+                    If IsDBNull(datareader.Item("fkmag1")) Then
+                        comando_insert.Parameters.AddWithValue("@fkmag1", DBNull.Value)
+                    Else
+                        aggiungi_parametro(comando_insert, "@fkmag1", OleDbType.Integer, datareader.Item("fkmag1"))
+                    End If
+                    If IsDBNull(datareader.Item("fkcul")) Then
+                        comando_insert.Parameters.AddWithValue("@fkcul", DBNull.Value)
+                    Else
+                        aggiungi_parametro(comando_insert, "@fkcul", OleDbType.Integer, datareader.Item("fkcul"))
+                    End If
                     comando_insert.ExecuteNonQuery()
                     comando_insert = Nothing
                 End While
@@ -177,7 +186,7 @@ Public Class manager_tabella_testata_fondi
         connessione.ConnectionString = stringa_di_connesione
         connessione.Open()
         Try
-            query = "CREATE TABLE testata_fondi (idtestata INTEGER,data_acquisto DATE,fk_soggetto INTEGER,fk_prodotto INTEGER,anno INTEGER,stima DOUBLE,valore DOUBLE,data_fattura DATE,numero_fattura VARCHAR(50),fk_tipopagamento INTEGER,fk_banca INTEGER,fk_lotto INTEGER,particella VARCHAR(50),qta_totale DOUBLE,media DOUBLE,pagato YESNO,fatturato YESNO,nome_fondo VARCHAR(250),annota MEMO,fkfondo INTEGER)"
+            query = "CREATE TABLE testata_fondi (idtestata INTEGER,data_acquisto DATE,fk_soggetto INTEGER,fk_prodotto INTEGER,anno INTEGER,stima DOUBLE,valore DOUBLE,data_fattura DATE,numero_fattura VARCHAR(50),fk_tipopagamento INTEGER,fk_banca INTEGER,fk_lotto INTEGER,particella VARCHAR(50),qta_totale DOUBLE,media DOUBLE,pagato YESNO,fatturato YESNO,nome_fondo VARCHAR(250),annota MEMO,fkfondo INTEGER,fkcul INTEGER,fkmag1 INTEGER,contatore VARCHAR(50))"
             Dim comando As New OleDbCommand(query, connessione)
             comando.ExecuteNonQuery()
             comando = Nothing
@@ -192,9 +201,9 @@ Public Class manager_tabella_testata_fondi
         Return test
     End Function
     ''' <summary>
-    ''' Creates testata_fondi1, the table every other method works on. It has three more columns
-    ''' than testata_fondi (contatore, fkmag1, fkcul), and its column list must match the INSERT
-    ''' statements in this class.
+    ''' Creates testata_fondi1, the table every other method works on. It has the columns of
+    ''' testata_fondi (contatore, fkmag1 and fkcul included), and its column list must match the
+    ''' INSERT statements in this class.
     ''' </summary>
     Public Function crea_tabella_copia() As Boolean
         Dim connessione As OleDbConnection
@@ -572,9 +581,9 @@ Public Class manager_tabella_testata_fondi
                 query = "SELECT COUNT(idtestata) FROM testata_fondi1  WHERE contatore=@contatore AND anno=@anno"
                 aggiungi_parametro(comando, "@contatore", OleDbType.VarChar, obj.contatore)
                 aggiungi_parametro(comando, "@anno", OleDbType.Integer, obj.anno)
+                comando.CommandText = query
+                id_record = CInt(comando.ExecuteScalar)
             End If
-            comando.CommandText = query
-            id_record = CInt(comando.ExecuteScalar)
             If id_record > 0 Then
                 MsgBox("Attenzione codice già inserite", MsgBoxStyle.Exclamation, "DrateZo")
                 comando = Nothing
@@ -584,6 +593,10 @@ Public Class manager_tabella_testata_fondi
                 test = False
                 Return test
             End If
+            comando = Nothing
+            connessione.Close()
+            connessione.Dispose()
+            connessione = Nothing
             test = True
         Catch ex As Exception
             test = False
