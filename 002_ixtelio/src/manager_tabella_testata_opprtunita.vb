@@ -18,11 +18,12 @@ Public Class manager_tabella_testata_opprtunita
     ''' </summary>
     Function crea_tabella() As Boolean
         crea_tabella = False
+        Dim connessione As OleDbConnection = Nothing
         Try
             ' The table is created with no key. Nothing here rejects a second header with the same
             ' id and year.
             query = "CREATE TABLE testata_opportunita (idtest_op INTEGER,anno_op INTEGER,dal_op DATE,al_op DATE,den_op VARCHAR(250))"
-            Dim connessione As New OleDbConnection
+            connessione = New OleDbConnection
             connessione.ConnectionString = stringa_di_connesione
             connessione.Open()
             Dim comando_sql As New OleDbCommand(query, connessione)
@@ -46,6 +47,7 @@ Public Class manager_tabella_testata_opprtunita
             connessione = Nothing
             crea_tabella = True
         Catch ex As Exception
+            If connessione IsNot Nothing Then connessione.Dispose()
             MsgBox(ex.Message)
             crea_tabella = False
         End Try
@@ -282,8 +284,9 @@ Public Class manager_tabella_testata_opprtunita
         End If
 
         Dim transazione As OleDbTransaction = Nothing
+        Dim connessione As OleDbConnection = Nothing
         Try
-            Dim connessione As New OleDbConnection
+            connessione = New OleDbConnection
             connessione.ConnectionString = stringa_di_connesione
             connessione.Open()
 
@@ -324,6 +327,7 @@ Public Class manager_tabella_testata_opprtunita
 
         Catch ex As Exception
             transazione.Rollback()
+            If connessione IsNot Nothing Then connessione.Dispose()
             elimina_record = False
             MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
         End Try
@@ -339,15 +343,16 @@ Public Class manager_tabella_testata_opprtunita
         ' The value assigned to the function name is what End Function returns, since there is no
         ' Return statement.
         elenco_record = Nothing
+        Dim connessione As OleDbConnection = Nothing
+        Dim lettore_sql As OleDbDataReader = Nothing
         Try
             query = "SELECT idtest_op,anno_op,dal_op,al_op,den_op FROM testata_opportunita "
-            Dim connessione As New OleDbConnection
+            connessione = New OleDbConnection
             connessione.ConnectionString = stringa_di_connesione
             connessione.Open()
             Dim comando_sql As New OleDbCommand
             comando_sql.Connection = connessione
             comando_sql.CommandText = query
-            Dim lettore_sql As OleDbDataReader
             lettore_sql = comando_sql.ExecuteReader
             If lettore_sql.HasRows Then
                 Dim lista As New List(Of tabella_testata_opportunita)
@@ -378,6 +383,8 @@ Public Class manager_tabella_testata_opprtunita
             connessione.Dispose()
             connessione = Nothing
         Catch ex As Exception
+            If lettore_sql IsNot Nothing Then lettore_sql.Close()
+            If connessione IsNot Nothing Then connessione.Dispose()
             MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
             elenco_record = Nothing
         End Try
@@ -390,9 +397,11 @@ Public Class manager_tabella_testata_opprtunita
     ''' </summary>
     Function dettagli_record(ByVal obj As tabella_testata_opportunita) As tabella_testata_opportunita
         dettagli_record = Nothing
+        Dim connessione As OleDbConnection = Nothing
+        Dim lettore_sql As OleDbDataReader = Nothing
         Try
             query = "SELECT idtest_op,anno_op,dal_op,al_op,den_op FROM testata_opportunita  WHERE idtest_op=@idtest_op AND anno_op=@anno_op"
-            Dim connessione As New OleDbConnection
+            connessione = New OleDbConnection
             connessione.ConnectionString = stringa_di_connesione
             connessione.Open()
             Dim comando_sql As New OleDbCommand
@@ -400,7 +409,6 @@ Public Class manager_tabella_testata_opprtunita
             aggiungi_parametro(comando_sql, "@anno_op", OleDbType.Integer, obj.anno)
             comando_sql.Connection = connessione
             comando_sql.CommandText = query
-            Dim lettore_sql As OleDbDataReader
             lettore_sql = comando_sql.ExecuteReader
             If lettore_sql.HasRows Then
                 lettore_sql.Read()
@@ -424,6 +432,8 @@ Public Class manager_tabella_testata_opprtunita
             connessione.Dispose()
             connessione = Nothing
         Catch ex As Exception
+            If lettore_sql IsNot Nothing Then lettore_sql.Close()
+            If connessione IsNot Nothing Then connessione.Dispose()
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Errore dettagli record")
             dettagli_record = Nothing
         End Try
@@ -439,9 +449,11 @@ Public Class manager_tabella_testata_opprtunita
 
 
         Dim transazione As OleDbTransaction = Nothing
+        Dim connessione As OleDbConnection = Nothing
+        Dim lettore_sql As OleDbDataReader = Nothing
         Try
             contatore_record = -1
-            Dim connessione As New OleDbConnection
+            connessione = New OleDbConnection
             connessione.ConnectionString = stringa_di_connesione
             connessione.Open()
             transazione = connessione.BeginTransaction
@@ -450,7 +462,6 @@ Public Class manager_tabella_testata_opprtunita
             comando_sql.Connection = connessione
             comando_sql.CommandText = query
             comando_sql.Transaction = transazione
-            Dim lettore_sql As OleDbDataReader
             lettore_sql = comando_sql.ExecuteReader
             Dim contatore As Integer = 0
             ' If counter row 60 is missing, reading the field throws and the result is -1.
@@ -478,8 +489,10 @@ Public Class manager_tabella_testata_opprtunita
             connessione = Nothing
             contatore_record = contatore
         Catch ex As Exception
+            If lettore_sql IsNot Nothing Then lettore_sql.Close()
             transazione.Rollback()
             transazione.Dispose()
+            If connessione IsNot Nothing Then connessione.Dispose()
             transazione = Nothing
             MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
             contatore_record = -1
