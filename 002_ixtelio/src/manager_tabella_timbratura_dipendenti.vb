@@ -37,7 +37,7 @@ Public Class manager_tabella_timbratura_dipendenti
             connection = Nothing
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
-            conta_documenti = 10
+            conta_documenti = -1
         End Try
         Return conta_documenti
     End Function
@@ -50,9 +50,10 @@ Public Class manager_tabella_timbratura_dipendenti
     Public Function elimina_anno_esercizio(ByVal anno_esercizio As Integer) As Boolean
         elimina_anno_esercizio = False
         Dim transazione As System.Data.OleDb.OleDbTransaction = Nothing
+        Dim connessione As System.Data.OleDb.OleDbConnection = Nothing
         Try
             Dim comando As System.Data.OleDb.OleDbCommand
-            Dim connessione As New System.Data.OleDb.OleDbConnection
+            connessione = New System.Data.OleDb.OleDbConnection
             connessione.ConnectionString = stringa_di_connesione
             connessione.Open()
             transazione = connessione.BeginTransaction
@@ -76,6 +77,7 @@ Public Class manager_tabella_timbratura_dipendenti
             elimina_anno_esercizio = True
         Catch ex As Exception
             If transazione IsNot Nothing Then transazione.Rollback()
+            If connessione IsNot Nothing Then connessione.Dispose()
             elimina_anno_esercizio = False
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Elimina record")
         End Try
@@ -143,8 +145,9 @@ Public Class manager_tabella_timbratura_dipendenti
             Exit Function
         End If
         Dim transazione As System.Data.OleDb.OleDbTransaction = Nothing
+        Dim connessione As System.Data.OleDb.OleDbConnection = Nothing
         Try
-            Dim connessione As New System.Data.OleDb.OleDbConnection
+            connessione = New System.Data.OleDb.OleDbConnection
             connessione.ConnectionString = stringa_di_connesione
             connessione.Open()
             transazione = connessione.BeginTransaction
@@ -245,6 +248,7 @@ Public Class manager_tabella_timbratura_dipendenti
             inserimento_record = True
         Catch ex As Exception
             If transazione IsNot Nothing Then transazione.Rollback()
+            If connessione IsNot Nothing Then connessione.Dispose()
             inserimento_record = False
             MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
         End Try
@@ -258,8 +262,9 @@ Public Class manager_tabella_timbratura_dipendenti
     Public Function aggiornamento_record(ByVal obj As tabella_timbratura_dipendenti) As Boolean
         aggiornamento_record = False
         Dim transazione As System.Data.OleDb.OleDbTransaction = Nothing
+        Dim connessione As System.Data.OleDb.OleDbConnection = Nothing
         Try
-            Dim connessione As New System.Data.OleDb.OleDbConnection
+            connessione = New System.Data.OleDb.OleDbConnection
             connessione.ConnectionString = stringa_di_connesione
             connessione.Open()
             transazione = connessione.BeginTransaction
@@ -357,6 +362,7 @@ Public Class manager_tabella_timbratura_dipendenti
             aggiornamento_record = True
         Catch ex As Exception
             If transazione IsNot Nothing Then transazione.Rollback()
+            If connessione IsNot Nothing Then connessione.Dispose()
             aggiornamento_record = False
             MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
         End Try
@@ -377,8 +383,9 @@ Public Class manager_tabella_timbratura_dipendenti
             Return elimina_record
         End If
         Dim transazione As System.Data.OleDb.OleDbTransaction = Nothing
+        Dim connessione As System.Data.OleDb.OleDbConnection = Nothing
         Try
-            Dim connessione As New System.Data.OleDb.OleDbConnection
+            connessione = New System.Data.OleDb.OleDbConnection
             connessione.ConnectionString = stringa_di_connesione
             connessione.Open()
             transazione = connessione.BeginTransaction
@@ -401,6 +408,7 @@ Public Class manager_tabella_timbratura_dipendenti
             elimina_record = True
         Catch ex As Exception
             If transazione IsNot Nothing Then transazione.Rollback()
+            If connessione IsNot Nothing Then connessione.Dispose()
             elimina_record = False
             MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
         End Try
@@ -413,6 +421,8 @@ Public Class manager_tabella_timbratura_dipendenti
     ''' </summary>
     Public Function elenco_record(ByVal dal As Date, ByVal al As Date, ByVal idsogg As Integer) As List(Of tabella_timbratura_dipendenti)
         elenco_record = Nothing
+        Dim connessione As System.Data.OleDb.OleDbConnection = Nothing
+        Dim lettore As System.Data.OleDb.OleDbDataReader = Nothing
         Try
             ' Jet date literals between # are read month first whatever the machine locale, hence
             ' the MM/dd/yyyy format. BETWEEN includes both ends, so dal 03/01 and al 03/31 covers
@@ -427,13 +437,12 @@ Public Class manager_tabella_timbratura_dipendenti
             Else
                 query = query & " ORDER BY data_timb"
             End If
-            Dim connessione As New System.Data.OleDb.OleDbConnection
+            connessione = New System.Data.OleDb.OleDbConnection
             connessione.ConnectionString = stringa_di_connesione
             connessione.Open()
             Dim comando As New System.Data.OleDb.OleDbCommand
             comando.Connection = connessione
             comando.CommandText = query
-            Dim lettore As System.Data.OleDb.OleDbDataReader
             lettore = comando.ExecuteReader
             ' When no rows match, the result stays Nothing rather than an empty list. This is the
             ' same value returned on error, so callers must test for Nothing.
@@ -528,6 +537,8 @@ Public Class manager_tabella_timbratura_dipendenti
             connessione.Dispose()
             connessione = Nothing
         Catch ex As Exception
+            If lettore IsNot Nothing Then lettore.Close()
+            If connessione IsNot Nothing Then connessione.Dispose()
             MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
             elenco_record = Nothing
         End Try
@@ -650,10 +661,12 @@ Public Class manager_tabella_timbratura_dipendenti
     ''' </summary>
     Public Function contatore_record() As Integer
         Dim transazione As System.Data.OleDb.OleDbTransaction = Nothing
+        Dim connessione As System.Data.OleDb.OleDbConnection = Nothing
+        Dim lettore As System.Data.OleDb.OleDbDataReader = Nothing
         Try
             contatore_record = -1
 
-            Dim connessione As New System.Data.OleDb.OleDbConnection
+            connessione = New System.Data.OleDb.OleDbConnection
             connessione.ConnectionString = stringa_di_connesione
             connessione.Open()
             transazione = connessione.BeginTransaction
@@ -664,7 +677,6 @@ Public Class manager_tabella_timbratura_dipendenti
             comando.Connection = connessione
             comando.CommandText = query
             comando.Transaction = transazione
-            Dim lettore As System.Data.OleDb.OleDbDataReader
 
             ' The read, the increment and the UPDATE share one transaction, so a failure rolls
             ' back the increment as well. For example, numeroindice 41 is written back as 42 and
@@ -696,11 +708,13 @@ Public Class manager_tabella_timbratura_dipendenti
             connessione = Nothing
             contatore_record = cont
         Catch ex As Exception
+            If lettore IsNot Nothing Then lettore.Close()
             If transazione IsNot Nothing Then
                 transazione.Rollback()
                 transazione.Dispose()
             End If
             transazione = Nothing
+            If connessione IsNot Nothing Then connessione.Dispose()
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Contatore record")
             contatore_record = -1
         End Try
