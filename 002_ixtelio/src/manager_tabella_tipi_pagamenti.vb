@@ -52,7 +52,7 @@ Public Class manager_tabella_tipi_pagamenti
         Dim risultato As Boolean = False
 
         Dim cmd As OleDb.OleDbCommand
-        Dim cn As OleDb.OleDbConnection
+        Dim cn As OleDb.OleDbConnection = Nothing
 
         Try
             ' These column names are the ones every other query uses, so renaming one means
@@ -83,6 +83,7 @@ Public Class manager_tabella_tipi_pagamenti
 
             risultato = True
         Catch ex As Exception
+            If cn IsNot Nothing Then cn.Dispose()
             risultato = False
         End Try
 
@@ -103,9 +104,10 @@ Public Class manager_tabella_tipi_pagamenti
 
 
         Dim trans As OleDbTransaction = Nothing
+        Dim cn As OleDbConnection = Nothing
 
         Try
-            Dim cn As OleDbConnection = New OleDbConnection
+            cn = New OleDbConnection
             cn.ConnectionString = stringa_di_connesione
             cn.Open()
 
@@ -182,6 +184,7 @@ Public Class manager_tabella_tipi_pagamenti
             If trans IsNot Nothing Then
                 trans.Rollback()
             End If
+            If cn IsNot Nothing Then cn.Dispose()
             risultato = False
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Inserimento record")
         End Try
@@ -202,9 +205,10 @@ Public Class manager_tabella_tipi_pagamenti
         End If
 
         Dim trans As OleDbTransaction = Nothing
+        Dim cn As OleDbConnection = Nothing
 
         Try
-            Dim cn As OleDbConnection = New OleDbConnection
+            cn = New OleDbConnection
             cn.ConnectionString = stringa_di_connesione
             cn.Open()
 
@@ -271,6 +275,7 @@ Public Class manager_tabella_tipi_pagamenti
             If trans IsNot Nothing Then
                 trans.Rollback()
             End If
+            If cn IsNot Nothing Then cn.Dispose()
             risultato = False
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Aggiornamento record")
         End Try
@@ -292,10 +297,11 @@ Public Class manager_tabella_tipi_pagamenti
         End If
 
         Dim trans As OleDbTransaction = Nothing
+        Dim cn As OleDbConnection = Nothing
 
         Try
 
-            Dim cn As OleDbConnection = New OleDbConnection
+            cn = New OleDbConnection
             cn.ConnectionString = stringa_di_connesione
             cn.Open()
 
@@ -331,6 +337,7 @@ Public Class manager_tabella_tipi_pagamenti
             If trans IsNot Nothing Then
                 trans.Rollback()
             End If
+            If cn IsNot Nothing Then cn.Dispose()
             risultato = False
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Elimina record")
         End Try
@@ -533,13 +540,13 @@ Public Class manager_tabella_tipi_pagamenti
     Public Function contatore_record() As Integer
         Dim risultato As Integer
         Dim trans As OleDbTransaction = Nothing
+        Dim cn As OleDbConnection = Nothing
+        Dim dr_codice As OleDbDataReader = Nothing
 
         Try
             risultato = -1
             Dim cmd_read, cmd_upd As OleDbCommand
-            Dim cn As OleDbConnection
             Dim indice As Integer
-            Dim dr_codice As OleDbDataReader
 
             cn = New OleDbConnection
             cn.ConnectionString = stringa_di_connesione
@@ -595,12 +602,14 @@ Public Class manager_tabella_tipi_pagamenti
 
             risultato = indice
         Catch ex As Exception
+            If dr_codice IsNot Nothing Then dr_codice.Close()
             If trans IsNot Nothing Then
                 trans.Rollback()
                 trans.Dispose()
                 trans = Nothing
             End If
 
+            If cn IsNot Nothing Then cn.Dispose()
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Contatore record")
             risultato = -1
         End Try
