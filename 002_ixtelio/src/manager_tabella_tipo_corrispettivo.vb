@@ -51,12 +51,11 @@ Public Class manager_tabella_tipo_corrispettivo
     Public Function crea_tabella() As Boolean
 
         Dim flag_errore As Boolean = False
+        Dim cnn As OleDb.OleDbConnection = Nothing
 
         Try
 
             query = "CREATE TABLE tipo_corrispettivo (id_tipocorr INTEGER,descrizione_corr VARCHAR(50))"
-
-            Dim cnn As OleDb.OleDbConnection
 
             cnn = New OleDb.OleDbConnection
 
@@ -95,6 +94,7 @@ Public Class manager_tabella_tipo_corrispettivo
             flag_errore = True
 
         Catch EX As Exception
+            If cnn IsNot Nothing Then cnn.Dispose()
             MsgBox(EX.Message)
             flag_errore = False
         End Try
@@ -127,9 +127,9 @@ Public Class manager_tabella_tipo_corrispettivo
 
         Else
             Dim tr As OleDb.OleDbTransaction = Nothing
+            Dim cnn As OleDb.OleDbConnection = Nothing
 
             Try
-                Dim cnn As OleDb.OleDbConnection
 
                 cnn = New OleDb.OleDbConnection
                 cnn.ConnectionString = stringa_di_connesione
@@ -168,6 +168,7 @@ Public Class manager_tabella_tipo_corrispettivo
 
             Catch ex As Exception
                 If tr IsNot Nothing Then tr.Rollback()
+                If cnn IsNot Nothing Then cnn.Dispose()
                 flag_errore = False
                 MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
             End Try
@@ -197,9 +198,9 @@ Public Class manager_tabella_tipo_corrispettivo
 
 
         Dim tr As OleDb.OleDbTransaction = Nothing
+        Dim cnn As OleDb.OleDbConnection = Nothing
 
         Try
-            Dim cnn As OleDb.OleDbConnection
 
             cnn = New OleDb.OleDbConnection
             cnn.ConnectionString = stringa_di_connesione
@@ -239,6 +240,7 @@ Public Class manager_tabella_tipo_corrispettivo
             messaggi.conferma_aggiornamento()
         Catch ex As Exception
             If tr IsNot Nothing Then tr.Rollback()
+            If cnn IsNot Nothing Then cnn.Dispose()
             flag_errore = False
             MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
         End Try
@@ -267,9 +269,9 @@ Public Class manager_tabella_tipo_corrispettivo
         End If
 
         Dim tr As OleDb.OleDbTransaction = Nothing
+        Dim cnn As OleDb.OleDbConnection = Nothing
 
         Try
-            Dim cnn As OleDb.OleDbConnection
 
             cnn = New OleDb.OleDbConnection
             cnn.ConnectionString = stringa_di_connesione
@@ -304,6 +306,7 @@ Public Class manager_tabella_tipo_corrispettivo
 
         Catch ex As Exception
             If tr IsNot Nothing Then tr.Rollback()
+            If cnn IsNot Nothing Then cnn.Dispose()
             flag_errore = False
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Elimina record")
         End Try
@@ -319,12 +322,11 @@ Public Class manager_tabella_tipo_corrispettivo
     Public Function elenco_record() As List(Of tabella_tipo_corrispettivo)
 
         Dim lista As List(Of tabella_tipo_corrispettivo) = Nothing
+        Dim cnn As OleDb.OleDbConnection = Nothing
 
         Try
             ''non ha clausola where per cui va a prendere tutti i record presenti nellla tabella
             query = "SELECT id_tipocorr,descrizione_corr FROM tipo_corrispettivo "
-
-            Dim cnn As OleDb.OleDbConnection
 
             cnn = New OleDb.OleDbConnection
             cnn.ConnectionString = stringa_di_connesione
@@ -374,6 +376,7 @@ Public Class manager_tabella_tipo_corrispettivo
             cnn = Nothing
 
         Catch ex As Exception
+            If cnn IsNot Nothing Then cnn.Dispose()
             MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
             lista = Nothing
         End Try
@@ -390,11 +393,10 @@ Public Class manager_tabella_tipo_corrispettivo
     Public Function dettagli_record(ByVal obj As tabella_tipo_corrispettivo) As tabella_tipo_corrispettivo
 
         Dim oggetto As tabella_tipo_corrispettivo = Nothing
+        Dim cnn As OleDb.OleDbConnection = Nothing
 
         Try
             query = "SELECT id_tipocorr,descrizione_corr FROM tipo_corrispettivo  WHERE id_tipocorr=@id_tipocorr"
-
-            Dim cnn As OleDb.OleDbConnection
 
             cnn = New OleDb.OleDbConnection
             cnn.ConnectionString = stringa_di_connesione
@@ -437,6 +439,7 @@ Public Class manager_tabella_tipo_corrispettivo
             cnn = Nothing
 
         Catch ex As Exception
+            If cnn IsNot Nothing Then cnn.Dispose()
             MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
             oggetto = Nothing
         End Try
@@ -453,13 +456,14 @@ Public Class manager_tabella_tipo_corrispettivo
     Public Function contatore_record() As Integer
 
         Dim tr As OleDb.OleDbTransaction = Nothing
+        Dim cnn As OleDb.OleDbConnection = Nothing
+        Dim dr As OleDb.OleDbDataReader = Nothing
 
         Try
 
             ' Setting -1 first means every path that does not reach the end returns -1.
             contatore_record = -1
 
-            Dim cnn As OleDb.OleDbConnection
             cnn = New OleDb.OleDbConnection
             cnn.ConnectionString = stringa_di_connesione
             cnn.Open()
@@ -477,7 +481,6 @@ Public Class manager_tabella_tipo_corrispettivo
             cmd.CommandText = query
             cmd.Transaction = tr
 
-            Dim dr As OleDb.OleDbDataReader
             dr = cmd.ExecuteReader
 
             Dim contatore As Integer = 0
@@ -513,11 +516,13 @@ Public Class manager_tabella_tipo_corrispettivo
             contatore_record = contatore
 
         Catch ex As Exception
+            If dr IsNot Nothing Then dr.Close()
             If tr IsNot Nothing Then
                 tr.Rollback()
                 tr.Dispose()
                 tr = Nothing
             End If
+            If cnn IsNot Nothing Then cnn.Dispose()
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Contatore record")
             contatore_record = -1
         End Try
