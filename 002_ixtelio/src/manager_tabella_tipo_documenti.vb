@@ -25,6 +25,7 @@ Public Class manager_tabella_tipo_documenti
     Public Function crea_tabella() As Boolean
         '
         Dim result As Boolean = False
+        Dim connessione As New OleDbConnection
         '
         Try
 
@@ -33,7 +34,6 @@ Public Class manager_tabella_tipo_documenti
             query = "CREATE TABLE tipi_documenti (id_tipodoc INTEGER PRIMARY KEY,descrizione_documento VARCHAR(50),numero INTEGER,scarico YESNO,magazzino YESNO,carico YESNO,lettera VARCHAR(5),annotazione_doc VARCHAR(250),disattiva_numerazione YESNO,report_stampa VARCHAR(50),negativo YESNO,clienti YESNO,fornitori YESNO,registroop VARCHAR(50),codsian VARCHAR(50),usapziv YESNO,copie INTEGER,pag1 YESNO,tpdcfe VARCHAR(50),usacontfat YESNO,attv YESNO,passv YESNO,vsbl YESNO,ndoc1 INTEGER,aggpzqta YESNO)"
             '
             Dim command As OleDbCommand
-            Dim connessione As New OleDbConnection
 
             connessione.ConnectionString = stringa_di_connesione
             connessione.Open()
@@ -46,6 +46,9 @@ Public Class manager_tabella_tipo_documenti
             result = True
         Catch ex As Exception
             '
+            If connessione IsNot Nothing Then
+                connessione.Close()
+            End If
             result = False
             '
         End Try
@@ -581,11 +584,11 @@ Public Class manager_tabella_tipo_documenti
         '
         Dim result As Boolean = False
         Dim transazione As OleDbTransaction = Nothing
+        Dim connessione As New OleDbConnection
         '
         Try
             '
             '
-            Dim connessione As New OleDbConnection
             connessione.ConnectionString = stringa_di_connesione
             connessione.Open()
             ' The three reference checks and the delete share one transaction. The row is removed
@@ -685,7 +688,12 @@ Public Class manager_tabella_tipo_documenti
 
             result = True
         Catch ex As Exception
-            transazione.Rollback()
+            If transazione IsNot Nothing Then transazione.Rollback()
+            If connessione IsNot Nothing Then
+                connessione.Close()
+                connessione.Dispose()
+                connessione = Nothing
+            End If
             result = False
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Elimina record")
         End Try
@@ -695,6 +703,8 @@ Public Class manager_tabella_tipo_documenti
     Public Function elenco_record() As List(Of tabella_tipo_documenti)
         '
         Dim result As List(Of tabella_tipo_documenti) = Nothing
+        Dim connessione As New OleDbConnection
+        Dim reader As OleDbDataReader = Nothing
         '
         Try
             ' Returns only rows whose vsbl is false. report_stampa, registroop, codsian, conai and
@@ -702,13 +712,11 @@ Public Class manager_tabella_tipo_documenti
             ' There is no ORDER BY, so row order is whatever the provider gives.
             query = "SELECT id_tipodoc,descrizione_documento,numero,scarico,magazzino,carico,lettera,annotazione_doc,disattiva_numerazione,clienti,fornitori,usapziv,copie,pag1,tpdcfe,usacontfat,attv,passv,vsbl,negativo,ndoc1,aggpzqta FROM tipi_documenti WHERE vsbl=false"
             '
-            Dim connessione As New OleDbConnection
             connessione.ConnectionString = stringa_di_connesione
             connessione.Open()
             Dim command As New OleDbCommand
             command.Connection = connessione
             command.CommandText = query
-            Dim reader As OleDbDataReader
             ' With no matching rows the result stays Nothing rather than an empty list. Callers
             ' get Nothing both for "no rows" and for an error.
             reader = command.ExecuteReader
@@ -777,6 +785,12 @@ Public Class manager_tabella_tipo_documenti
             connessione.Dispose()
             connessione = Nothing
         Catch ex As Exception
+            If reader IsNot Nothing Then
+                reader.Close()
+            End If
+            If connessione IsNot Nothing Then
+                connessione.Close()
+            End If
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Errore elenco record")
             result = Nothing
         End Try
@@ -787,19 +801,19 @@ Public Class manager_tabella_tipo_documenti
     Public Function elenco_record_tutti() As List(Of tabella_tipo_documenti)
         '
         Dim result As List(Of tabella_tipo_documenti) = Nothing
+        Dim connessione As New OleDbConnection
+        Dim reader As OleDbDataReader = Nothing
         '
         Try
             ' Returns every row, rows with vsbl set included, ordered by id_tipodoc. aggpzqta is
             ' not selected, so aggiorna_prezzo_qta keeps its default on these objects.
             query = "SELECT id_tipodoc,descrizione_documento,numero,scarico,magazzino,carico,lettera,annotazione_doc,disattiva_numerazione,clienti,fornitori,usapziv,copie,pag1,tpdcfe,usacontfat,attv,passv,vsbl,negativo,ndoc1 FROM tipi_documenti ORDER BY id_tipodoc"
             '
-            Dim connessione As New OleDbConnection
             connessione.ConnectionString = stringa_di_connesione
             connessione.Open()
             Dim command As New OleDbCommand
             command.Connection = connessione
             command.CommandText = query
-            Dim reader As OleDbDataReader
             reader = command.ExecuteReader
             '
             If (reader.HasRows) Then
@@ -860,6 +874,12 @@ Public Class manager_tabella_tipo_documenti
             connessione.Dispose()
             connessione = Nothing
         Catch ex As Exception
+            If reader IsNot Nothing Then
+                reader.Close()
+            End If
+            If connessione IsNot Nothing Then
+                connessione.Close()
+            End If
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Errore elenco record")
             result = Nothing
         End Try
@@ -870,6 +890,8 @@ Public Class manager_tabella_tipo_documenti
     Public Function dettagli_record(ByVal obj As tabella_tipo_documenti) As tabella_tipo_documenti
         '
         Dim result As tabella_tipo_documenti = Nothing
+        Dim connessione As New OleDbConnection
+        Dim reader As OleDbDataReader = Nothing
         ' Looks up one row by obj's id and returns a new object, or Nothing when the id is not
         ' found or on error. This is the only read here that fills report_stampa, registroop,
         ' codsian, conai, ftag and the linked causale.
@@ -877,14 +899,12 @@ Public Class manager_tabella_tipo_documenti
             '
             'aggiunto nome causale
             query = "SELECT id_tipodoc,descrizione_documento,numero,scarico,magazzino,carico,lettera,annotazione_doc,disattiva_numerazione,report_stampa,negativo,clienti,fornitori,registroop,tipi_documenti.codsian AS cdsian,usapziv,copie,pag1,tpdcfe,usacontfat,attv,passv,vsbl,tipi_documenti.ndoc1 AS nd1,aggpzqta,conai,ftag,fknommag,nomeclatore_sian.descrizione_mov AS dsmov FROM tipi_documenti  LEFT JOIN nomeclatore_sian ON nomeclatore_sian.id_nomeclatore=tipi_documenti.fknommag WHERE id_tipodoc=@id_tipodoc"
-            Dim connessione As New OleDbConnection
             connessione.ConnectionString = stringa_di_connesione
             connessione.Open()
             Dim command As New OleDbCommand
             function_dll.aggiungi_parametro(command, "@id_tipodoc", OleDbType.Integer, obj.id_tipodocumento)
             command.Connection = connessione
             command.CommandText = query
-            Dim reader As OleDbDataReader
             reader = command.ExecuteReader
             '
             If (reader.HasRows) Then
@@ -962,6 +982,12 @@ Public Class manager_tabella_tipo_documenti
             connessione.Dispose()
             connessione = Nothing
         Catch ex As Exception
+            If reader IsNot Nothing Then
+                reader.Close()
+            End If
+            If connessione IsNot Nothing Then
+                connessione.Close()
+            End If
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Tabella tipi documenti")
             result = Nothing
         End Try
@@ -979,9 +1005,10 @@ Public Class manager_tabella_tipo_documenti
         ' failure returns -1 after a message, including a missing row, where Read finds nothing
         ' and the field access throws.
         Dim transazione As OleDbTransaction = Nothing
+        Dim connessione As New OleDbConnection
+        Dim reader As OleDbDataReader = Nothing
         Try
             result = -1
-            Dim connessione As New OleDbConnection
             connessione.ConnectionString = stringa_di_connesione
             connessione.Open()
             transazione = connessione.BeginTransaction
@@ -991,7 +1018,6 @@ Public Class manager_tabella_tipo_documenti
             command.Connection = connessione
             command.CommandText = query
             command.Transaction = transazione
-            Dim reader As OleDbDataReader
             reader = command.ExecuteReader
             Dim valore_contatore As Integer = 0
             reader.Read()
@@ -1024,9 +1050,17 @@ Public Class manager_tabella_tipo_documenti
             ' restituisce il valore da restituire
             result = valore_contatore
         Catch ex As Exception
-            transazione.Rollback()
-            transazione.Dispose()
-            transazione = Nothing
+            If reader IsNot Nothing Then
+                reader.Close()
+            End If
+            If transazione IsNot Nothing Then
+                transazione.Rollback()
+                transazione.Dispose()
+                transazione = Nothing
+            End If
+            If connessione IsNot Nothing Then
+                connessione.Close()
+            End If
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Contatore record")
             result = -1
         End Try
