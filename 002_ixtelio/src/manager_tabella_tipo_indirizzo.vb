@@ -45,11 +45,12 @@ Public Class manager_tabella_tipo_indirizzo
     ''' </summary>
     Public Function crea_tabella() As Boolean
         crea_tabella = False
+        Dim connessione_db As OleDb.OleDbConnection = Nothing
         Try
 
             query = "CREATE TABLE tipo_indirizzo (id_tipoindirizzo INTEGER PRIMARY KEY,descrizione_tipoindirizzo VARCHAR(50))"
             Dim cmddb As OleDb.OleDbCommand
-            Dim connessione_db As New OleDb.OleDbConnection
+            connessione_db = New OleDb.OleDbConnection
             connessione_db.ConnectionString = stringa_di_connesione
             connessione_db.Open()
             cmddb = New OleDb.OleDbCommand(query, connessione_db)
@@ -59,6 +60,7 @@ Public Class manager_tabella_tipo_indirizzo
             connessione_db = Nothing
             crea_tabella = True
         Catch ex As Exception
+            If connessione_db IsNot Nothing Then connessione_db.Close()
             crea_tabella = False
         End Try
         Return crea_tabella
@@ -71,11 +73,12 @@ Public Class manager_tabella_tipo_indirizzo
         End If
 
         Dim Transazione As OleDbTransaction = Nothing
+        Dim connessione_db As OleDbConnection = Nothing
 
 
         Try
             Dim cmddb As OleDbCommand
-            Dim connessione_db As New OleDbConnection
+            connessione_db = New OleDbConnection
             connessione_db.ConnectionString = stringa_di_connesione
             connessione_db.Open()
             Transazione = connessione_db.BeginTransaction()
@@ -108,6 +111,7 @@ Public Class manager_tabella_tipo_indirizzo
             ' Transazione is Nothing if Open failed, or after it was cleared at the end of the try
             ' block. In both cases no rollback is tried.
             If Transazione IsNot Nothing Then Transazione.Rollback()
+            If connessione_db IsNot Nothing Then connessione_db.Close()
             inserimento_record = False
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Inserimento record")
         End Try
@@ -127,9 +131,10 @@ Public Class manager_tabella_tipo_indirizzo
         End If
 
         Dim Transazione As OleDbTransaction = Nothing
+        Dim connessione_db As OleDbConnection = Nothing
         Try
             Dim cmddb As OleDbCommand
-            Dim connessione_db As New OleDbConnection
+            connessione_db = New OleDbConnection
             connessione_db.ConnectionString = stringa_di_connesione
             connessione_db.Open()
             Transazione = connessione_db.BeginTransaction()
@@ -158,6 +163,7 @@ Public Class manager_tabella_tipo_indirizzo
             conferma_aggiornamento()
         Catch ex As Exception
             If Transazione IsNot Nothing Then Transazione.Rollback()
+            If connessione_db IsNot Nothing Then connessione_db.Close()
             aggiornamento_record = False
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Aggiornamento record")
         End Try
@@ -179,9 +185,10 @@ Public Class manager_tabella_tipo_indirizzo
         End If
 
         Dim Transazione As OleDbTransaction = Nothing
+        Dim connessione_db As OleDbConnection = Nothing
         Try
             Dim cmddb As OleDbCommand
-            Dim connessione_db As New OleDbConnection
+            connessione_db = New OleDbConnection
             connessione_db.ConnectionString = stringa_di_connesione
             connessione_db.Open()
             Transazione = connessione_db.BeginTransaction()
@@ -207,6 +214,7 @@ Public Class manager_tabella_tipo_indirizzo
             elimina_record = True
         Catch ex As Exception
             If Transazione IsNot Nothing Then Transazione.Rollback()
+            If connessione_db IsNot Nothing Then connessione_db.Close()
             elimina_record = False
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Elimina record")
         End Try
@@ -219,10 +227,10 @@ Public Class manager_tabella_tipo_indirizzo
     ''' </summary>
     Public Function elenco_record() As Generic.List(Of tabella_tipo_indirizzo)
         elenco_record = Nothing
+        Dim connessione_db As OleDbConnection = Nothing
+        Dim GestioneRecord As OleDbDataReader = Nothing
         Try
             Dim cmddb As OleDbCommand
-            Dim connessione_db As OleDbConnection
-            Dim GestioneRecord As OleDbDataReader
             Dim elenco As Generic.List(Of tabella_tipo_indirizzo)
             Dim tabellatmp As tabella_tipo_indirizzo
 
@@ -258,6 +266,8 @@ Public Class manager_tabella_tipo_indirizzo
             connessione_db = Nothing
 
         Catch ex As Exception
+            If GestioneRecord IsNot Nothing Then GestioneRecord.Close()
+            If connessione_db IsNot Nothing Then connessione_db.Close()
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Errore elenco record")
             elenco_record = Nothing
         End Try
@@ -271,10 +281,10 @@ Public Class manager_tabella_tipo_indirizzo
     ''' </summary>
     Public Function dettagli_record(ByVal obj As tabella_tipo_indirizzo) As tabella_tipo_indirizzo
         dettagli_record = Nothing
+        Dim connessione_db As OleDbConnection = Nothing
+        Dim GestioneRecord As OleDbDataReader = Nothing
         Try
             Dim cmddb As OleDbCommand
-            Dim connessione_db As OleDbConnection
-            Dim GestioneRecord As OleDbDataReader
 
             query = "SELECT id_tipoindirizzo,descrizione_tipoindirizzo FROM tipo_indirizzo  WHERE id_tipoindirizzo=@id_tipoindirizzo"
             connessione_db = New OleDbConnection
@@ -307,6 +317,8 @@ Public Class manager_tabella_tipo_indirizzo
             connessione_db = Nothing
 
         Catch ex As Exception
+            If GestioneRecord IsNot Nothing Then GestioneRecord.Close()
+            If connessione_db IsNot Nothing Then connessione_db.Close()
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Errore dettagli record")
             dettagli_record = Nothing
         End Try
@@ -321,13 +333,13 @@ Public Class manager_tabella_tipo_indirizzo
     ''' </summary>
     Public Function contatore_record() As Integer
         Dim Transazione As OleDbTransaction = Nothing
+        Dim connessione_db As OleDbConnection = Nothing
+        Dim GestioneRecord As OleDbDataReader = Nothing
         Try
             contatore_record = -1
 
 
             Dim cmddb As OleDbCommand
-            Dim connessione_db As OleDbConnection
-            Dim GestioneRecord As OleDbDataReader
             Dim cmddb_update As OleDbCommand
             Dim VariInt As Integer
 
@@ -376,11 +388,13 @@ Public Class manager_tabella_tipo_indirizzo
             connessione_db = Nothing
             contatore_record = VariInt
         Catch ex As Exception
+            If GestioneRecord IsNot Nothing Then GestioneRecord.Close()
             If Transazione IsNot Nothing Then
                 Transazione.Rollback()
                 Transazione.Dispose()
                 Transazione = Nothing
             End If
+            If connessione_db IsNot Nothing Then connessione_db.Close()
             ' After the rollback the counter row keeps its old value.
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Contatore record")
             contatore_record = -1
