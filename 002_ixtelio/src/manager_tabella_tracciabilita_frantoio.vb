@@ -14,8 +14,8 @@ Public Class manager_tabella_tracciabilita_frantoio
     Public Function elimina_anno_esercizio(ByVal anno_esercizio As Integer) As Boolean
         Dim eseguito As Boolean = False
         Dim transazione As OleDb.OleDbTransaction = Nothing
+        Dim connessione As OleDb.OleDbConnection = Nothing
         Try
-            Dim connessione As OleDb.OleDbConnection
 
             connessione = New OleDb.OleDbConnection
             connessione.ConnectionString = Me.stringa_di_connesione
@@ -51,6 +51,11 @@ Public Class manager_tabella_tracciabilita_frantoio
         Catch ex As Exception
             If transazione IsNot Nothing Then
                 transazione.Rollback()
+            End If
+            If connessione IsNot Nothing Then
+                connessione.Close()
+                connessione.Dispose()
+                connessione = Nothing
             End If
             eseguito = False
             MsgBox(ex.Message, MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, "Elimina record")
@@ -103,8 +108,8 @@ Public Class manager_tabella_tracciabilita_frantoio
     Public Function inserimento_record(ByVal obj As List(Of tabella_tracciabilita_frantoio), ByVal idvendita As Integer, ByVal annovendita As Integer, ByVal stringadirif As String) As Boolean
         Dim eseguito As Boolean = False
         Dim transazione As OleDb.OleDbTransaction = Nothing
+        Dim connessione As OleDb.OleDbConnection = Nothing
         Try
-            Dim connessione As OleDb.OleDbConnection
             connessione = New OleDb.OleDbConnection
             connessione.ConnectionString = Me.stringa_di_connesione
             connessione.Open()
@@ -172,6 +177,11 @@ Public Class manager_tabella_tracciabilita_frantoio
             If transazione IsNot Nothing Then
                 transazione.Rollback()
             End If
+            If connessione IsNot Nothing Then
+                connessione.Close()
+                connessione.Dispose()
+                connessione = Nothing
+            End If
             eseguito = False
             MsgBox(ex.Message, MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, "DrateZo")
         End Try
@@ -193,8 +203,8 @@ Public Class manager_tabella_tracciabilita_frantoio
         End If
 
         Dim transazione As OleDb.OleDbTransaction = Nothing
+        Dim connessione As OleDb.OleDbConnection = Nothing
         Try
-            Dim connessione As OleDb.OleDbConnection
             connessione = New OleDb.OleDbConnection
             connessione.ConnectionString = Me.stringa_di_connesione
             connessione.Open()
@@ -249,6 +259,11 @@ Public Class manager_tabella_tracciabilita_frantoio
             If transazione IsNot Nothing Then
                 transazione.Rollback()
             End If
+            If connessione IsNot Nothing Then
+                connessione.Close()
+                connessione.Dispose()
+                connessione = Nothing
+            End If
             eseguito = False
             MsgBox(ex.Message, MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, "Elimina record")
         End Try
@@ -263,9 +278,9 @@ Public Class manager_tabella_tracciabilita_frantoio
     ''' </summary>
     Public Function elenco_record(ByVal stringaop As String) As List(Of tabella_movimenti_magazzino)
         Dim obj As List(Of tabella_movimenti_magazzino) = Nothing
-        Dim connessione As OleDb.OleDbConnection
-        Dim comando As OleDb.OleDbCommand
-        Dim tabella As OleDb.OleDbDataReader
+        Dim connessione As OleDb.OleDbConnection = Nothing
+        Dim comando As OleDb.OleDbCommand = Nothing
+        Dim tabella As OleDb.OleDbDataReader = Nothing
         Dim giacenza As Double
         Dim riferimento_recipiente As String = ""
         Try
@@ -391,6 +406,19 @@ Public Class manager_tabella_tracciabilita_frantoio
             connessione = Nothing
 
         Catch ex As Exception
+            If tabella IsNot Nothing Then
+                tabella.Close()
+                tabella = Nothing
+            End If
+            If comando IsNot Nothing Then
+                comando.Dispose()
+                comando = Nothing
+            End If
+            If connessione IsNot Nothing Then
+                connessione.Close()
+                connessione.Dispose()
+                connessione = Nothing
+            End If
             MsgBox(ex.Message, MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, "DrateZo")
             obj = Nothing
         End Try
