@@ -26,6 +26,8 @@ Public Class manager_tabella_unita_misura
         'variabili
         Dim result As Boolean = False
 
+        Dim cn As New OleDb.OleDbConnection
+
         ' Any failure, including a table that already exists, gives False with no message shown.
         Try
 
@@ -36,8 +38,6 @@ Public Class manager_tabella_unita_misura
             "pred YESNO)"
 
             Dim cmd As OleDb.OleDbCommand
-
-            Dim cn As New OleDb.OleDbConnection
 
             'apro la connessione
             cn.ConnectionString = Me.stringa_di_connesione
@@ -59,6 +59,7 @@ Public Class manager_tabella_unita_misura
         Catch ex As Exception
 
             result = False
+            If cn IsNot Nothing Then cn.Dispose()
 
         End Try
 
@@ -108,11 +109,10 @@ Public Class manager_tabella_unita_misura
         ' Declared outside the Try so the Catch can roll back. It stays Nothing if opening the
         ' connection fails.
         Dim trans As OleDb.OleDbTransaction = Nothing
+        Dim cmd As OleDb.OleDbCommand = Nothing
+        Dim cn As New OleDb.OleDbConnection
 
         Try
-
-            Dim cmd As OleDb.OleDbCommand
-            Dim cn As New OleDb.OleDbConnection
 
             'apro la connessione
             cn.ConnectionString = Me.stringa_di_connesione
@@ -170,6 +170,8 @@ Public Class manager_tabella_unita_misura
             'rollback
             If trans IsNot Nothing Then trans.Rollback()
             result = False
+            If cmd IsNot Nothing Then cmd.Dispose()
+            If cn IsNot Nothing Then cn.Dispose()
 
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Inserimento record")
 
@@ -192,11 +194,11 @@ Public Class manager_tabella_unita_misura
         End If
 
         Dim trans As OleDb.OleDbTransaction = Nothing
+        Dim cn As New OleDb.OleDbConnection
 
         Try
 
             Dim cmd As OleDb.OleDbCommand
-            Dim cn As New OleDb.OleDbConnection
 
             'apro la connessione
             cn.ConnectionString = Me.stringa_di_connesione
@@ -249,6 +251,7 @@ Public Class manager_tabella_unita_misura
             'rollback
             If trans IsNot Nothing Then trans.Rollback()
             result = False
+            If cn IsNot Nothing Then cn.Dispose()
 
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Aggiornamento record")
 
@@ -274,12 +277,11 @@ Public Class manager_tabella_unita_misura
         End If
 
         Dim trans As OleDb.OleDbTransaction = Nothing
+        Dim cn As New OleDb.OleDbConnection
 
         Try
 
             Dim cmd As OleDb.OleDbCommand
-
-            Dim cn As New OleDb.OleDbConnection
 
             'apro la connessione
             cn.ConnectionString = Me.stringa_di_connesione
@@ -320,6 +322,7 @@ Public Class manager_tabella_unita_misura
         Catch ex As Exception
             If trans IsNot Nothing Then trans.Rollback()
             result = False
+            If cn IsNot Nothing Then cn.Dispose()
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Elimina record")
         End Try
 
@@ -489,13 +492,13 @@ Public Class manager_tabella_unita_misura
         'var.
         Dim result As Integer
         Dim trans As OleDb.OleDbTransaction = Nothing
+        Dim cn As New OleDb.OleDbConnection
+        Dim dr As OleDb.OleDbDataReader = Nothing
 
         Try
 
             ' -1 is the failure value returned to callers.
             result = -1
-
-            Dim cn As New OleDb.OleDbConnection
 
             'apro la connessione
             cn.ConnectionString = Me.stringa_di_connesione
@@ -511,7 +514,7 @@ Public Class manager_tabella_unita_misura
             cmd.CommandText = query
             cmd.Transaction = trans
 
-            Dim dr As OleDb.OleDbDataReader = cmd.ExecuteReader
+            dr = cmd.ExecuteReader
 
             Dim risultato As Integer = 0
 
@@ -561,11 +564,13 @@ Public Class manager_tabella_unita_misura
         Catch ex As Exception
 
             'rollback
+            If dr IsNot Nothing Then dr.Close()
             If trans IsNot Nothing Then
                 trans.Rollback()
                 trans.Dispose()
                 trans = Nothing
             End If
+            If cn IsNot Nothing Then cn.Dispose()
 
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Contatore record")
 
