@@ -26,13 +26,13 @@ Public Class managergstionetipomanutenzioni
             Return False
         End If
         Dim transaction As OleDbTransaction = Nothing
+        Dim connessione As New OleDbConnection
+        Dim comando As New OleDbCommand
         Try
-            Dim connessione As New OleDbConnection
 
             connessione.ConnectionString = stringa_di_connesione
             connessione.Open()
             transaction = connessione.BeginTransaction
-            Dim comando As New OleDbCommand
 
             comando.Connection = connessione
 
@@ -66,6 +66,8 @@ Public Class managergstionetipomanutenzioni
             messaggi.conferma_inserimento()
         Catch ex As Exception
             If transaction IsNot Nothing Then transaction.Rollback()
+            If comando IsNot Nothing Then comando.Dispose()
+            If connessione IsNot Nothing Then connessione.Dispose()
             record_inserito = False
             MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
         End Try
@@ -183,10 +185,10 @@ Public Class managergstionetipomanutenzioni
     Public Function elenco_record(dal As Date, al As Date, obj As tabellagestionemanutenzioni) As List(Of tabellagestionemanutenzioni)
 
         Dim lista_record As List(Of tabellagestionemanutenzioni) = Nothing
+        Dim comando As OleDbCommand = Nothing
+        Dim connessione As OleDbConnection = Nothing
+        Dim dati As OleDbDataReader = Nothing
         Try
-            Dim comando As OleDbCommand
-            Dim connessione As OleDbConnection
-            Dim dati As OleDbDataReader
 
             Dim flag_where As Boolean = False
 
@@ -194,13 +196,13 @@ Public Class managergstionetipomanutenzioni
                 query = "SELECT idmanu,anno,datamanu,fkclientemanu,fktecnicomanu,fkarticolomanu,fktipomanu,clienti.denominazione AS dscliente,tecnici.denominazione AS dstecnico,articoli.descrizione AS dsarticolomanu,tipomanutenzioni.dstipomanutenzione AS dstipomanu,tipomanutenzioni.giorniscadenza AS grn,seriale,scadenza AS scd,gestionemanutenzioni.annotazioni AS annt FROM ((( gestionemanutenzioni  LEFT JOIN anagrafica AS clienti ON clienti.id_anagrafica=gestionemanutenzioni.fkclientemanu) LEFT JOIN anagrafica AS tecnici ON tecnici.id_anagrafica=gestionemanutenzioni.fktecnicomanu) LEFT JOIN articoli ON articoli.id_prodotto=gestionemanutenzioni.fkarticolomanu) LEFT JOIN tipomanutenzioni ON tipomanutenzioni.idtipomanutenzione=gestionemanutenzioni.fktipomanu"
             Else
                 query = "SELECT fkclientemanu,fktecnicomanu,fkarticolomanu,fktipomanu,clienti.denominazione AS dscliente,tecnici.denominazione AS dstecnico,articoli.descrizione AS dsarticolomanu,tipomanutenzioni.dstipomanutenzione AS dstipomanu,tipomanutenzioni.giorniscadenza AS grn,seriale,MAX(scadenza) AS scd,gestionemanutenzioni.annotazioni AS annt FROM ((( gestionemanutenzioni  LEFT JOIN anagrafica AS clienti ON clienti.id_anagrafica=gestionemanutenzioni.fkclientemanu) LEFT JOIN anagrafica AS tecnici ON tecnici.id_anagrafica=gestionemanutenzioni.fktecnicomanu) LEFT JOIN articoli ON articoli.id_prodotto=gestionemanutenzioni.fkarticolomanu) LEFT JOIN tipomanutenzioni ON tipomanutenzioni.idtipomanutenzione=gestionemanutenzioni.fktipomanu"
-                query = "SELECT fkclientemanu,fktecnicomanu,fkarticolomanu,fktipomanu,clienti.denominazione AS dscliente,tecnici.denominazione AS dstecnico,articoli.descrizione AS dsarticolomanu,tipomanutenzioni.dstipomanutenzione AS dstipomanu,tipomanutenzioni.giorniscadenza AS grn,seriale,MAX(datamanu) AS datamanu,gestionemanutenzioni.annotazioni AS annt FROM ((( gestionemanutenzioni  LEFT JOIN anagrafica AS clienti ON clienti.id_anagrafica=gestionemanutenzioni.fkclientemanu) LEFT JOIN anagrafica AS tecnici ON tecnici.id_anagrafica=gestionemanutenzioni.fktecnicomanu) LEFT JOIN articoli ON articoli.id_prodotto=gestionemanutenzioni.fkarticolomanu) LEFT JOIN tipomanutenzioni ON tipomanutenzioni.idtipomanutenzione=gestionemanutenzioni.fktipomanu"
+                query = "SELECT fkclientemanu,fktecnicomanu,fkarticolomanu,fktipomanu,clienti.denominazione AS dscliente,tecnici.denominazione AS dstecnico,articoli.descrizione AS dsarticolomanu,tipomanutenzioni.dstipomanutenzione AS dstipomanu,tipomanutenzioni.giorniscadenza AS grn,seriale,MAX(datamanu) AS ultimadata,gestionemanutenzioni.annotazioni AS annt FROM ((( gestionemanutenzioni  LEFT JOIN anagrafica AS clienti ON clienti.id_anagrafica=gestionemanutenzioni.fkclientemanu) LEFT JOIN anagrafica AS tecnici ON tecnici.id_anagrafica=gestionemanutenzioni.fktecnicomanu) LEFT JOIN articoli ON articoli.id_prodotto=gestionemanutenzioni.fkarticolomanu) LEFT JOIN tipomanutenzioni ON tipomanutenzioni.idtipomanutenzione=gestionemanutenzioni.fktipomanu"
             End If
 
 
             ' Access reads # date literals month first, hence MM/dd/yyyy whatever the local
             ' culture. BETWEEN includes both ends.
-            query &= " WHERE datamanu BETWEEN  #" & dal.ToString("MM/dd/yyyy") & " # AND #" & al.ToString("MM/dd/yyyy") & "#"
+            query &= " WHERE datamanu BETWEEN  #" & dal.ToString("MM'/'dd'/'yyyy") & " # AND #" & al.ToString("MM'/'dd'/'yyyy") & "#"
 
             flag_where = True
             ' A value of 0 or less turns this filter off. The ids are Integers, so they are
@@ -285,7 +287,7 @@ Public Class managergstionetipomanutenzioni
                     Dim record As New tabellagestionemanutenzioni
                     With record
                         ' In grouped mode this is MAX(datamanu), the most recent job of the group.
-                        .datamanu = dati("datamanu")
+                        .datamanu = If(obj.attivascadenze, dati("ultimadata"), dati("datamanu"))
                         ' The grouped query has no idmanu or anno, so they stay 0 there.
                         If obj.attivascadenze = False Then
                             .idmanu = dati("idmanu")
@@ -325,6 +327,9 @@ Public Class managergstionetipomanutenzioni
             connessione.Dispose()
             connessione = Nothing
         Catch ex As Exception
+            If dati IsNot Nothing Then dati.Close()
+            If comando IsNot Nothing Then comando.Dispose()
+            If connessione IsNot Nothing Then connessione.Dispose()
             MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
             lista_record = Nothing
         End Try
@@ -339,19 +344,22 @@ Public Class managergstionetipomanutenzioni
     ''' </summary>
     Public Function dettagli_record(obj As tabellagestionemanutenzioni) As tabellagestionemanutenzioni
         Dim record As tabellagestionemanutenzioni = Nothing
+        Dim connessione As OleDbConnection = Nothing
+        Dim comando As OleDbCommand = Nothing
+        Dim dati As OleDbDataReader = Nothing
         Try
             query = "SELECT idmanu,anno,datamanu,fkclientemanu,fktecnicomanu,fkarticolomanu,fktipomanu,clienti.denominazione AS dscliente,tecnici.denominazione AS dstecnico,articoli.descrizione AS dsarticolomanu,tipomanutenzioni.dstipomanutenzione AS dstipomanu,seriale,scadenza,gestionemanutenzioni.annotazioni AS annt FROM ((( gestionemanutenzioni  LEFT JOIN anagrafica AS clienti ON clienti.id_anagrafica=gestionemanutenzioni.fkclientemanu) LEFT JOIN anagrafica AS tecnici ON tecnici.id_anagrafica=gestionemanutenzioni.fktecnicomanu) LEFT JOIN articoli ON articoli.id_prodotto=gestionemanutenzioni.fkarticolomanu) LEFT JOIN tipomanutenzioni ON tipomanutenzioni.idtipomanutenzione=gestionemanutenzioni.fktipomanu WHERE idmanu=" & obj.idmanu & " AND anno=" & obj.anno
 
-            Dim connessione As New OleDbConnection
+            connessione = New OleDbConnection
             connessione.ConnectionString = stringa_di_connesione
             connessione.Open()
             'Il comando permette di inviare una query al database
-            Dim comando As New OleDbCommand
+            comando = New OleDbCommand
             comando.Connection = connessione
             comando.CommandText = query
 
             'L'oggetto dati rappresenta tutti i record che mi sono stati sputati fuori
-            Dim dati As OleDbDataReader = comando.ExecuteReader()
+            dati = comando.ExecuteReader()
             If dati.HasRows Then
                 ' Only the first row is read; the key pair is expected to match at most one.
                 dati.Read()
@@ -381,6 +389,9 @@ Public Class managergstionetipomanutenzioni
             connessione.Dispose()
             connessione = Nothing
         Catch ex As Exception
+            If dati IsNot Nothing Then dati.Close()
+            If comando IsNot Nothing Then comando.Dispose()
+            If connessione IsNot Nothing Then connessione.Dispose()
             MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
             record = Nothing
         End Try
@@ -396,9 +407,12 @@ Public Class managergstionetipomanutenzioni
 
         Dim indice As Integer = -1
         Dim transaction As OleDbTransaction = Nothing
+        Dim connessione As New OleDbConnection
+        Dim comando_lettura As New OleDbCommand
+        Dim comando_aggiornamento As New OleDbCommand
+        Dim dati As OleDbDataReader = Nothing
         Try
             indice = -1
-            Dim connessione As New OleDbConnection
             connessione.ConnectionString = stringa_di_connesione
             connessione.Open()
 
@@ -407,12 +421,11 @@ Public Class managergstionetipomanutenzioni
             ' if that insert fails.
             transaction = connessione.BeginTransaction()
 
-            Dim comando_lettura As New OleDbCommand
             query = "SELECT * FROM indici WHERE idindice=63"
             comando_lettura.Connection = connessione
             comando_lettura.CommandText = query
             comando_lettura.Transaction = transaction
-            Dim dati As OleDbDataReader = comando_lettura.ExecuteReader()
+            dati = comando_lettura.ExecuteReader()
             indice = 0
             dati.Read()
             indice = dati("numeroindice")
@@ -420,7 +433,6 @@ Public Class managergstionetipomanutenzioni
             dati.Close()
             dati = Nothing
 
-            Dim comando_aggiornamento As New OleDbCommand
             query = "UPDATE indici SET numeroindice=" & indice & " WHERE idindice=63"
             comando_aggiornamento.Connection = connessione
             comando_aggiornamento.CommandText = query
@@ -439,11 +451,15 @@ Public Class managergstionetipomanutenzioni
             connessione = Nothing
 
         Catch ex As Exception
+            If dati IsNot Nothing Then dati.Close()
             If transaction IsNot Nothing Then
                 transaction.Rollback()
                 transaction.Dispose()
             End If
             transaction = Nothing
+            If comando_lettura IsNot Nothing Then comando_lettura.Dispose()
+            If comando_aggiornamento IsNot Nothing Then comando_aggiornamento.Dispose()
+            If connessione IsNot Nothing Then connessione.Dispose()
             MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
             indice = -1
         End Try
