@@ -29,10 +29,10 @@ Public Class manager_tabella_nazioni
     ''' </summary>
     Public Function crea_tabella() As Boolean
         Dim risultato As Boolean = False
+        Dim connessione As New OleDb.OleDbConnection
         Try
             Me.query = "CREATE TABLE nazioni (id_nazione INTEGER PRIMARY KEY,denominazione_nazione VARCHAR(250))"
             Dim comando As OleDb.OleDbCommand
-            Dim connessione As New OleDb.OleDbConnection
             connessione.ConnectionString = Me.stringa_di_connesione
             connessione.Open()
             comando = New OleDb.OleDbCommand(Me.query, connessione)
@@ -42,6 +42,9 @@ Public Class manager_tabella_nazioni
             connessione = Nothing
             risultato = True
         Catch ex As Exception
+            If connessione IsNot Nothing Then
+                connessione.Dispose()
+            End If
             risultato = False
         End Try
         Return risultato
@@ -60,8 +63,8 @@ Public Class manager_tabella_nazioni
             Return risultato
         End If
         Dim transazione As OleDb.OleDbTransaction = Nothing
+        Dim connessione As New OleDb.OleDbConnection
         Try
-            Dim connessione As New OleDb.OleDbConnection
             connessione.ConnectionString = Me.stringa_di_connesione
             connessione.Open()
             transazione = connessione.BeginTransaction
@@ -92,6 +95,9 @@ Public Class manager_tabella_nazioni
             If transazione IsNot Nothing Then
                 transazione.Rollback()
             End If
+            If connessione IsNot Nothing Then
+                connessione.Dispose()
+            End If
             risultato = False
             MsgBox(ex.Message, MsgBoxStyle.Critical, titolo_libreria)
         End Try
@@ -108,8 +114,8 @@ Public Class manager_tabella_nazioni
             Return risultato
         End If
         Dim transazione As OleDb.OleDbTransaction = Nothing
+        Dim connessione As New OleDb.OleDbConnection
         Try
-            Dim connessione As New OleDb.OleDbConnection
             connessione.ConnectionString = Me.stringa_di_connesione
             connessione.Open()
             transazione = connessione.BeginTransaction
@@ -138,6 +144,9 @@ Public Class manager_tabella_nazioni
             If transazione IsNot Nothing Then
                 transazione.Rollback()
             End If
+            If connessione IsNot Nothing Then
+                connessione.Dispose()
+            End If
             risultato = False
             MsgBox(ex.Message, MsgBoxStyle.Critical, titolo_libreria)
         End Try
@@ -155,8 +164,8 @@ Public Class manager_tabella_nazioni
             Return risultato
         End If
         Dim transazione As OleDb.OleDbTransaction = Nothing
+        Dim connessione As New OleDb.OleDbConnection
         Try
-            Dim connessione As New OleDb.OleDbConnection
             connessione.ConnectionString = Me.stringa_di_connesione
             connessione.Open()
             transazione = connessione.BeginTransaction
@@ -180,6 +189,9 @@ Public Class manager_tabella_nazioni
             If transazione IsNot Nothing Then
                 transazione.Rollback()
             End If
+            If connessione IsNot Nothing Then
+                connessione.Dispose()
+            End If
             risultato = False
             MsgBox(ex.Message, MsgBoxStyle.Critical, titolo_libreria)
         End Try
@@ -192,15 +204,15 @@ Public Class manager_tabella_nazioni
     ''' </summary>
     Public Function elenco_record() As List(Of tabella_nazioni)
         Dim risultato As List(Of tabella_nazioni) = Nothing
+        Dim connessione As New OleDb.OleDbConnection
+        Dim reader As OleDb.OleDbDataReader = Nothing
         Try
             Me.query = "SELECT id_nazione,denominazione_nazione FROM nazioni "
-            Dim connessione As New OleDb.OleDbConnection
             connessione.ConnectionString = Me.stringa_di_connesione
             connessione.Open()
             Dim comando As New OleDb.OleDbCommand
             comando.Connection = connessione
             comando.CommandText = Me.query
-            Dim reader As OleDb.OleDbDataReader
             reader = comando.ExecuteReader
             If reader.HasRows() Then
                 Dim lista As New List(Of tabella_nazioni)
@@ -224,6 +236,12 @@ Public Class manager_tabella_nazioni
             connessione.Dispose()
             connessione = Nothing
         Catch ex As Exception
+            If reader IsNot Nothing Then
+                reader.Close()
+            End If
+            If connessione IsNot Nothing Then
+                connessione.Dispose()
+            End If
             MsgBox(ex.Message, MsgBoxStyle.Critical, titolo_libreria)
             risultato = Nothing
         End Try
@@ -235,16 +253,16 @@ Public Class manager_tabella_nazioni
     ''' </summary>
     Public Function dettagli_record(ByVal obj As tabella_nazioni) As tabella_nazioni
         Dim risultato As tabella_nazioni = Nothing
+        Dim connessione As New OleDb.OleDbConnection
+        Dim reader As OleDb.OleDbDataReader = Nothing
         Try
             Me.query = "SELECT id_nazione,denominazione_nazione FROM nazioni  WHERE id_nazione=@id_nazione"
-            Dim connessione As New OleDb.OleDbConnection
             connessione.ConnectionString = Me.stringa_di_connesione
             connessione.Open()
             Dim comando As New OleDb.OleDbCommand
             aggiungi_parametro(comando, "@id_nazione", OleDb.OleDbType.Integer, CStr(obj.id_nazione))
             comando.Connection = connessione
             comando.CommandText = Me.query
-            Dim reader As OleDb.OleDbDataReader
             reader = comando.ExecuteReader
             If reader.HasRows() Then
                 reader.Read()
@@ -264,6 +282,12 @@ Public Class manager_tabella_nazioni
             connessione.Dispose()
             connessione = Nothing
         Catch ex As Exception
+            If reader IsNot Nothing Then
+                reader.Close()
+            End If
+            If connessione IsNot Nothing Then
+                connessione.Dispose()
+            End If
             MsgBox(ex.Message, MsgBoxStyle.Critical, titolo_libreria)
             risultato = Nothing
         End Try
@@ -277,14 +301,14 @@ Public Class manager_tabella_nazioni
     ''' </summary>
     Public Function contatore_record() As Integer
         Dim transazione As OleDb.OleDbTransaction = Nothing
+        Dim connessione As New OleDb.OleDbConnection
+        Dim reader As OleDb.OleDbDataReader = Nothing
         Try
             Dim risultato As Integer = -1
-            Dim connessione As New OleDb.OleDbConnection
             connessione.ConnectionString = Me.stringa_di_connesione
             connessione.Open()
             transazione = connessione.BeginTransaction
             Dim comando, comando1 As OleDb.OleDbCommand
-            Dim reader As OleDb.OleDbDataReader
             comando = New OleDb.OleDbCommand
             Me.query = "SELECT * FROM indici WHERE idindice=31"
             comando.Connection = connessione
@@ -318,11 +342,17 @@ Public Class manager_tabella_nazioni
             risultato = contatore
             Return risultato
         Catch ex As Exception
+            If reader IsNot Nothing Then
+                reader.Close()
+            End If
             If transazione IsNot Nothing Then
                 transazione.Rollback()
                 transazione.Dispose()
             End If
             transazione = Nothing
+            If connessione IsNot Nothing Then
+                connessione.Dispose()
+            End If
             MsgBox(ex.Message, MsgBoxStyle.Critical, titolo_libreria)
             Return -1
         End Try
