@@ -16,12 +16,12 @@ Public Class manager_tabella_anno_esercizio
     ''' </summary>
     Public Function crea_tabella() As Boolean
         crea_tabella = False
+        Dim conn As New OleDbConnection
         Try
             'Definizione della query per creazione della tabella anno_esercizio
             query = "CREATE TABLE anno_esercizio (id_anno INTEGER PRIMARY KEY," &
-            "anno INTEGER)"
+            "anno INTEGER, predanno BIT)"
 
-            Dim conn As New OleDbConnection
             conn.ConnectionString = stringa_di_connesione
             conn.Open()
             Dim cmd As New OleDbCommand(query, conn)
@@ -32,15 +32,16 @@ Public Class manager_tabella_anno_esercizio
             crea_tabella = True
         Catch ex As Exception
             crea_tabella = False
+            If conn IsNot Nothing Then conn.Close()
         End Try
     End Function
 
     Public Function inserimento_record(ByVal obj As tabella_anno_esercizio) As Boolean
         inserimento_record = False
         Dim trans As OleDbTransaction = Nothing
+        Dim conn As OleDbConnection = New OleDbConnection
         Try
             Dim comm As OleDbCommand
-            Dim conn As OleDbConnection = New OleDbConnection
             conn.ConnectionString = stringa_di_connesione
             conn.Open()
             trans = conn.BeginTransaction()
@@ -69,7 +70,8 @@ Public Class manager_tabella_anno_esercizio
             conn = Nothing
             inserimento_record = True
         Catch ex As Exception
-            trans.Rollback()
+            If trans IsNot Nothing Then trans.Rollback()
+            If conn IsNot Nothing Then conn.Dispose()
             inserimento_record = False
             MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
         End Try
@@ -78,9 +80,9 @@ Public Class manager_tabella_anno_esercizio
     Public Function aggiornamento_record(ByVal obj As tabella_anno_esercizio) As Boolean
         aggiornamento_record = False
         Dim trans As OleDbTransaction = Nothing
+        Dim conn As OleDbConnection = New OleDbConnection
         Try
             Dim comm As OleDbCommand
-            Dim conn As OleDbConnection = New OleDbConnection
             conn.ConnectionString = stringa_di_connesione
             conn.Open()
             trans = conn.BeginTransaction()
@@ -106,7 +108,8 @@ Public Class manager_tabella_anno_esercizio
             conn = Nothing
             aggiornamento_record = True
         Catch ex As Exception
-            trans.Rollback()
+            If trans IsNot Nothing Then trans.Rollback()
+            If conn IsNot Nothing Then conn.Dispose()
             aggiornamento_record = False
             MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
         End Try
@@ -118,9 +121,9 @@ Public Class manager_tabella_anno_esercizio
     Public Function elimina_record(ByVal obj As tabella_anno_esercizio) As Boolean
         elimina_record = False
         Dim trans As OleDbTransaction = Nothing
+        Dim conn As OleDbConnection = New OleDbConnection
         Try
             Dim comm As OleDbCommand
-            Dim conn As OleDbConnection = New OleDbConnection
             conn.ConnectionString = stringa_di_connesione
             conn.Open()
             trans = conn.BeginTransaction()
@@ -142,7 +145,8 @@ Public Class manager_tabella_anno_esercizio
             elimina_record = True
 
         Catch ex As Exception
-            trans.Rollback()
+            If trans IsNot Nothing Then trans.Rollback()
+            If conn IsNot Nothing Then conn.Dispose()
             elimina_record = False
             MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
         End Try
@@ -154,16 +158,16 @@ Public Class manager_tabella_anno_esercizio
     ''' </summary>
     Public Function elenco_record() As List(Of tabella_anno_esercizio)
         elenco_record = Nothing
+        Dim conn As New OleDbConnection
+        Dim dr As OleDbDataReader = Nothing
         Try
 
             query = "SELECT id_anno,anno,predanno FROM anno_esercizio "
-            Dim conn As New OleDbConnection
             conn.ConnectionString = stringa_di_connesione
             conn.Open()
             Dim cmd As New OleDbCommand
             cmd.Connection = conn
             cmd.CommandText = query
-            Dim dr As OleDbDataReader
             dr = cmd.ExecuteReader
 
             If dr.HasRows Then
@@ -190,6 +194,8 @@ Public Class manager_tabella_anno_esercizio
             conn.Dispose()
             conn = Nothing
         Catch ex As Exception
+            If dr IsNot Nothing Then dr.Close()
+            If conn IsNot Nothing Then conn.Close()
             MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
             elenco_record = Nothing
         End Try

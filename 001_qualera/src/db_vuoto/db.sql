@@ -166,7 +166,6 @@ CREATE TABLE annata (
 CREATE TABLE anno_esercizio (
   id_anno INTEGER PRIMARY KEY,
   anno INTEGER,
-  -- created by no code; named by the queries, typed from the parameters that write them
   predanno BIT DEFAULT 0
 );
 
