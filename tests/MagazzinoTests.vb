@@ -135,6 +135,24 @@ Public Class MagazzinoTests
         Assert.True(mng.inserimento_record(Nothing, mov))
     End Sub
 
+    ''' <summary>The containers' list (Dismessi unticked, then ticked): a dismissed container without stock is
+    ''' listed only among the dismissed ones.</summary>
+    <Fact>
+    Public Sub Elenco_recipienti_il_dismesso_vuoto_compare_solo_tra_i_dismessi()
+        Dim cs = database()
+        Dim utente = rispondi_ai_messaggi()
+        anagrafiche(cs)
+        acquisto(cs)
+        Assert.True(New manager_tabella_recipienti(cs).inserimento_record(New tabella_recipienti With {.id_recipiente = 3,
+            .codice_recipiente = "S3", .fk_magazzino = 1, .capacita = 5000, .data_registrazione = Date.Today.AddDays(-30), .nascondi_recipiente = True}))
+        Dim man As New manager_tabella_recipienti(cs)
+        Dim in_uso = man.elenco_record(New tabella_recipienti With {.fk_magazzino = 1, .data_giacenza = Date.Today.AddHours(23)})
+        Assert.Equal({1, 2}, in_uso.Select(Function(r) r.id_recipiente).OrderBy(Function(id) id).ToArray())
+        Dim dismessi = man.elenco_record(New tabella_recipienti With {.fk_magazzino = 1, .data_giacenza = Date.Today.AddHours(23), .nascondi_recipiente = True})
+        Assert.Equal({3}, dismessi.Select(Function(r) r.id_recipiente).ToArray())
+        utente.Dispose()
+    End Sub
+
     ''' <summary>While the focus is in another window (as after a lookup has closed), a click on the Data Doc box
     ''' gives it the focus, so the typed date lands there.</summary>
     <Fact>
