@@ -93,6 +93,36 @@ Public Class ContabilitaTests
         Assert.DoesNotContain(Dialoghi.Messaggi, Function(m) m.Contains("Aggiornamento record"))
     End Sub
 
+    ''' <summary>A document's instalment of no amount, ticked paid in the list: the instalment and the document's amount due stay as they were.</summary>
+    <Fact>
+    Public Sub Scadenza_di_documento_senza_importo_segnata_saldata_resta_com_era()
+        Dim cs = nuovo_db()
+        qualera.My.MySettings.Default.anno_esercizio_incorso = 2024
+        Dim doc = documento(cs, 2, 1, New Date(2024, 12, 2), "ROSSI MARIO", 0)
+        Dim man As New manager_tabella_riepilogo_scadenza_pagamento_documenti(cs)
+        Assert.True(man.inserimento_record(New tabella_riepilogo_scadenza_pagamenti_documenti With {.id_riepilogo_scadenza = man.contatore_record(2024),
+            .fk_testata = doc.id_testata, .anno = 2024, .scadenza = New Date(2024, 12, 10), .fk_soggetto = 7, .annotazione = "Omaggio"}))
+        Dim dovuto = valore(cs, "SELECT totaledasaldare FROM testata_documenti")
+        qualera.Module1.infpag_generale = New tabella_riepilogo_scadenza_pagamenti_documenti
+        Dialoghi.Messaggi.Clear()
+
+        Dim lista As New qualera.view_lista_scadenziario_pagamenti
+        lista.Show()
+        lista.txtdal.Value = New Date(2024, 12, 1)
+        lista.txtal.Value = New Date(2024, 12, 31)
+        esegui(lista, "LinkLabel1_LinkClicked", lista.LinkLabel1, Nothing)
+        Assert.Equal(1, lista.dtgridpag.RowCount)
+        lista.dtgridpag.Item(12, 0).Value = True
+        esegui(lista, "dtgridpag_CellEndEdit", lista.dtgridpag, New DataGridViewCellEventArgs(12, 0))
+        lista.Dispose()
+
+        Assert.Empty(Dialoghi.Messaggi)
+        Assert.Equal(dovuto, valore(cs, "SELECT totaledasaldare FROM testata_documenti"))
+        Assert.Equal(doc.id_testata, CInt(valore(cs, "SELECT fk_testata FROM riepilogo_scadenza_pagamento_documenti")))
+        Assert.Equal(7, CInt(valore(cs, "SELECT fksogg FROM riepilogo_scadenza_pagamento_documenti")))
+        Assert.Equal("Omaggio", valore(cs, "SELECT commento FROM riepilogo_scadenza_pagamento_documenti"))
+    End Sub
+
     <Fact>
     Public Sub Pagamenti_di_un_soggetto_bloccato_salvati_uno_dopo_l_altro_col_soggetto()
         Dim cs = nuovo_db()
@@ -490,6 +520,19 @@ Public Class ContabilitaTests
         Assert.Equal("FP1", lista.dtgrid.Item(2, 0).Value)
         Assert.Contains("Totale Qta. 250", lista.Label8.Text)
         lista.Dispose()
+    End Sub
+
+    ''' <summary>The stock alignment of pending fruit rebuilds a delivery's load even when its article was deleted since.</summary>
+    <Fact>
+    Public Sub Frutti_pendenti_allineamento_magazzino_con_articolo_eliminato()
+        Dim cs = nuovo_db()
+        contratto_fondo(cs).Dispose()
+        sql(cs, "DELETE FROM articoli")
+        Dialoghi.Messaggi.Clear()
+
+        Assert.True(New manager_tabella_righe_fondi(cs).sistema_magazzino())
+        Assert.Empty(Dialoghi.Messaggi)
+        Assert.Equal(250.0, valore(cs, "SELECT carico FROM magazzino WHERE fk_articolo=3 AND fk_anagrafica=7 AND fk_nomeclatore=-7"))
     End Sub
 
     <Fact>
