@@ -100,4 +100,24 @@ Public Class IxtelioEntitiesTests
         Assert.False(rate.Single().saldata)
     End Sub
 
+    ''' <summary>A document line's new quantity in kilograms reaches its stock movement as typed, decimals included.</summary>
+    <Fact>
+    Public Sub quantita_con_decimali_aggiornata_sul_movimento_del_rigo()
+        Dim cn = TestDb.Connessione(TestDb.NuovaCopia())
+        Dim mov = carico(1, New Date(2026, 11, 3, 10, 30, 0), 100, 7, 0, 0)
+        mov.fk_testata_documento = 4
+        mov.fk_rigo_documento = 5
+        Dim mng As New manager_tabella_righe_documenti_righe_magazzino(cn)
+        Assert.True(mng.apri_connessione())
+        Assert.True(mng.esegui_transazione_inserisci_magazzino(mov))
+        Dim nuovo As New tabella_movimenti_magazzino With {.fk_testata_documento = 4, .fk_rigo_documento = 5, .anno = 2026, .carico = 1250.5, .prezzo_netto = 0.85}
+        Assert.True(mng.esegui_transazione_aggiorna_qta_prezzo_colli_magazzino(New List(Of tabella_movimenti_magazzino) From {nuovo}))
+        mng.conferma_transazione()
+        mng.chiudi_connessione()
+
+        Dim letto = New manager_tabella_movimenti_magazzino(cn).dettagli_record(New tabella_movimenti_magazzino With {.id_magazzino = 1, .anno = 2026})
+        Assert.NotNull(letto)
+        Assert.Equal(1250.5, letto.carico)
+    End Sub
+
 End Class
