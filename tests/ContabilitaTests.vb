@@ -584,4 +584,20 @@ Public Class ContabilitaTests
         f.Dispose()
     End Sub
 
+    ''' <summary>The upgrade copy of the pending-fruit headers: a row of testata_fondi, made by its crea_tabella, reaches testata_fondi1.</summary>
+    <Fact>
+    Public Sub Frutti_pendenti_copia_la_testata_creata_da_crea_tabella()
+        Dim cs = nuovo_db()
+        Dim m As New manager_tabella_testata_fondi(cs)
+        Assert.True(m.crea_tabella())
+        ' fkcul left NULL, as on a row stored before the column was added.
+        sql(cs, "INSERT INTO testata_fondi (idtestata,fk_soggetto,fk_prodotto,anno,stima,valore,numero_fattura,fk_tipopagamento,fk_banca,fk_lotto,particella,qta_totale,media,pagato,fatturato,nome_fondo,annota,fkfondo,contatore,fkmag1) " &
+                "VALUES (5,7,3,2024,0,500,'',0,0,0,'',250,2,0,0,'','',0,'FP9',2)")
+
+        Assert.True(CBool(m.crea_copia_tabella()))
+
+        Assert.Equal("FP9", valore(cs, "SELECT contatore FROM testata_fondi1 WHERE idtestata=5"))
+        Assert.Equal(2, CInt(valore(cs, "SELECT fkmag1 FROM testata_fondi1 WHERE idtestata=5")))
+    End Sub
+
 End Class
