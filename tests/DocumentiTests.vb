@@ -162,6 +162,20 @@ Public Class DocumentiTests
         f.Dispose()
     End Sub
 
+    ''' <summary>The menu's "Autofatture Sdi" notice counts only the self-invoices not yet sent to SDI.</summary>
+    <Fact>
+    Public Sub Autofatture_da_inviare_sdi_non_conta_quelle_gia_inviate()
+        Dim cs = TestDb.Connessione(TestDb.NuovaCopia())
+        qualera.Module1.stringa_di_connesione = cs
+        nuovo_documento(cs, 12, 1)
+        Dim inviata = nuovo_documento(cs, 12, 2)
+        inviata.inviata_sdi = True
+        Dim man As New manager_tabella_testata_documenti(cs)
+        Assert.True(man.aggiornamento_record_stato_fattura_elettronica(inviata))
+
+        Assert.Equal(1, man.conta_documenti_autofattura_da_inviare_sdi())
+    End Sub
+
     <Fact>
     Public Sub Elenco_documenti_filtrato_per_tipo()
         Dim cs = TestDb.Connessione(TestDb.NuovaCopia())
