@@ -187,6 +187,23 @@ Public Class PersonaleTests
         scheda.Dispose()
     End Sub
 
+    ''' <summary>J82: the period reaches the query as a month-first date literal on a machine whose date separator is not a slash.</summary>
+    <Fact>
+    Public Sub J82_l_elenco_delle_manutenzioni_trova_il_periodo_anche_col_separatore_di_data_punto()
+        Dim mng As New managergstionetipomanutenzioni(cs)
+        Assert.True(mng.inserimento_record(New tabellagestionemanutenzioni With {.idmanu = 1, .anno = 2026, .datamanu = New Date(2026, 3, 10), .seriale = "SN-123"}))
+        Dim cultura = Threading.Thread.CurrentThread.CurrentCulture
+        Dim elenco As List(Of tabellagestionemanutenzioni)
+        Try
+            Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("de-DE")
+            elenco = mng.elenco_record(New Date(2026, 1, 1), New Date(2026, 12, 31), New tabellagestionemanutenzioni)
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = cultura
+        End Try
+        Assert.True(elenco IsNot Nothing, String.Join(" | ", messaggi()))
+        Assert.Equal("SN-123", elenco.Single().seriale)
+    End Sub
+
     <Fact>
     Public Sub J83_la_email_col_documento_allegato_arriva_intera_a_ogni_destinatario()
         servers.Server_stand_in.Avvia(dati)
