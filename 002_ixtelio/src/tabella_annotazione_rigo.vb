@@ -17,12 +17,13 @@ Public Class manager_tabella_annotazione_rigo
     ''' </summary>
     Public Function crea_tabella() As Boolean
         Dim creato As Boolean = False
+        Dim connessione As OleDbConnection = Nothing
 
         Try
             query = "CREATE TABLE annotazioni_rigo " _
                     & "(id_annotazione INTEGER PRIMARY KEY" _
                     & ",descrizione_annotazione VARCHAR(250))"
-            Dim connessione As New OleDbConnection
+            connessione = New OleDbConnection
             connessione.ConnectionString = stringa_di_connesione
             connessione.Open()
             Dim comando As New OleDbCommand(query, connessione)
@@ -33,6 +34,7 @@ Public Class manager_tabella_annotazione_rigo
             creato = True
         Catch ex As Exception
             creato = False
+            If connessione IsNot Nothing Then connessione.Close()
         End Try
 
         Return creato
@@ -73,10 +75,11 @@ Public Class manager_tabella_annotazione_rigo
 
 
         Dim transazione As OleDbTransaction = Nothing
+        Dim comando As OleDbCommand = Nothing
+        Dim connessione As OleDbConnection = Nothing
 
         Try
-            Dim comando As OleDbCommand
-            Dim connessione As New OleDbConnection
+            connessione = New OleDbConnection
             connessione.ConnectionString = stringa_di_connesione
             connessione.Open()
             transazione = connessione.BeginTransaction
@@ -107,7 +110,9 @@ Public Class manager_tabella_annotazione_rigo
             connessione = Nothing
             inserito = True
         Catch ex As Exception
-            transazione.Rollback()
+            If transazione IsNot Nothing Then transazione.Rollback()
+            If comando IsNot Nothing Then comando.Dispose()
+            If connessione IsNot Nothing Then connessione.Close()
             inserito = False
             MsgBox(ex.Message, vbCritical, "Inserimento record")
         End Try
@@ -129,10 +134,11 @@ Public Class manager_tabella_annotazione_rigo
 
 
         Dim transazione As OleDbTransaction = Nothing
+        Dim connessione As OleDbConnection = Nothing
 
         Try
             Dim comando As OleDbCommand
-            Dim connessione As New OleDbConnection
+            connessione = New OleDbConnection
             connessione.ConnectionString = stringa_di_connesione
             connessione.Open()
             transazione = connessione.BeginTransaction
@@ -160,7 +166,8 @@ Public Class manager_tabella_annotazione_rigo
             connessione = Nothing
             aggiornato = True
         Catch ex As Exception
-            transazione.Rollback()
+            If transazione IsNot Nothing Then transazione.Rollback()
+            If connessione IsNot Nothing Then connessione.Close()
             aggiornato = False
             MsgBox(ex.Message, vbCritical, "Aggiornamento record")
         End Try
@@ -182,9 +189,10 @@ Public Class manager_tabella_annotazione_rigo
             Return eliminato
         End If
         Dim transazione As OleDbTransaction = Nothing
+        Dim connessione As OleDbConnection = Nothing
         Try
             Dim comando As OleDbCommand
-            Dim connessione As New OleDbConnection
+            connessione = New OleDbConnection
             connessione.ConnectionString = stringa_di_connesione
             connessione.Open()
             transazione = connessione.BeginTransaction
@@ -205,7 +213,8 @@ Public Class manager_tabella_annotazione_rigo
             connessione = Nothing
             eliminato = True
         Catch ex As Exception
-            transazione.Rollback()
+            If transazione IsNot Nothing Then transazione.Rollback()
+            If connessione IsNot Nothing Then connessione.Close()
             eliminato = False
             MsgBox(ex.Message, vbCritical, "Elimina record")
         End Try
@@ -218,10 +227,10 @@ Public Class manager_tabella_annotazione_rigo
     ''' </summary>
     Public Function elenco_record() As List(Of tabella_annotazione_rigo)
         Dim elenco As List(Of tabella_annotazione_rigo) = Nothing
+        Dim comando As OleDbCommand = Nothing
+        Dim connessione As OleDbConnection = Nothing
+        Dim da As OleDbDataReader = Nothing
         Try
-            Dim comando As OleDbCommand
-            Dim connessione As OleDbConnection
-            Dim da As OleDbDataReader
             query = "SELECT id_annotazione,descrizione_annotazione " _
                     & "FROM annotazioni_rigo "
             connessione = New OleDbConnection
@@ -252,6 +261,9 @@ Public Class manager_tabella_annotazione_rigo
             connessione.Dispose()
             connessione = Nothing
         Catch ex As Exception
+            If da IsNot Nothing Then da.Close()
+            If comando IsNot Nothing Then comando.Dispose()
+            If connessione IsNot Nothing Then connessione.Close()
             MsgBox(ex.Message, vbCritical, "Errore elenco record")
             elenco = Nothing
         End Try
@@ -311,10 +323,10 @@ Public Class manager_tabella_annotazione_rigo
         Dim contatore As Integer = -1
 
         Dim transazione As OleDbTransaction = Nothing
+        Dim da As OleDbDataReader = Nothing
+        Dim connessione As OleDbConnection = Nothing
         Try
-            Dim da As OleDbDataReader
             Dim comando, comando2 As OleDbCommand
-            Dim connessione As OleDbConnection
 
             connessione = New OleDbConnection
             connessione.ConnectionString = stringa_di_connesione
@@ -360,9 +372,13 @@ Public Class manager_tabella_annotazione_rigo
             contatore = ultimo_progressivo
 
         Catch ex As Exception
-            transazione.Rollback()
-            transazione.Dispose()
-            transazione = Nothing
+            If da IsNot Nothing Then da.Close()
+            If transazione IsNot Nothing Then
+                transazione.Rollback()
+                transazione.Dispose()
+                transazione = Nothing
+            End If
+            If connessione IsNot Nothing Then connessione.Close()
             MsgBox(ex.Message, vbCritical, "Contatore record")
             contatore = -1
         End Try
