@@ -39,12 +39,13 @@ Public Class manager_tabella_aromi
     ''' </summary>
     Public Function crea_tabella() As Boolean
         crea_tabella = False
+        Dim conn As OleDbConnection = Nothing
         Try
             'Definizione della query per creazione della tabella aromi
             query = "CREATE TABLE aromi (id_aroma INTEGER PRIMARY KEY," &
             "descrizione_aroma VARCHAR(50))"
 
-            Dim conn As New OleDbConnection
+            conn = New OleDbConnection
             conn.ConnectionString = stringa_di_connesione
             conn.Open()
             Dim cmd As New OleDbCommand(query, conn)
@@ -54,6 +55,7 @@ Public Class manager_tabella_aromi
             conn = Nothing
             crea_tabella = True
         Catch ex As Exception
+            If conn IsNot Nothing Then conn.Dispose()
             crea_tabella = False
         End Try
     End Function
@@ -73,9 +75,10 @@ Public Class manager_tabella_aromi
         End If
         'VADO AVANTI CON L'INSERIMENTO DEL RECORD
         Dim trans As OleDbTransaction = Nothing
+        Dim conn As OleDbConnection = Nothing
         Try
             Dim comm As OleDbCommand
-            Dim conn As OleDbConnection = New OleDbConnection
+            conn = New OleDbConnection
             conn.ConnectionString = stringa_di_connesione
             conn.Open()
             trans = conn.BeginTransaction()
@@ -103,7 +106,8 @@ Public Class manager_tabella_aromi
             ' The confirmation is shown only after the commit has succeeded.
             conferma_inserimento()
         Catch ex As Exception
-            trans.Rollback()
+            If trans IsNot Nothing Then trans.Rollback()
+            If conn IsNot Nothing Then conn.Dispose()
             inserimento_record = False
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Inserimento record")
         End Try
@@ -117,9 +121,10 @@ Public Class manager_tabella_aromi
             Return aggiornamento_record
         End If
         Dim trans As OleDbTransaction = Nothing
+        Dim conn As OleDbConnection = Nothing
         Try
             Dim comm As OleDbCommand
-            Dim conn As OleDbConnection = New OleDbConnection
+            conn = New OleDbConnection
             conn.ConnectionString = stringa_di_connesione
             conn.Open()
             trans = conn.BeginTransaction()
@@ -144,7 +149,8 @@ Public Class manager_tabella_aromi
             aggiornamento_record = True
             conferma_aggiornamento()
         Catch ex As Exception
-            trans.Rollback()
+            If trans IsNot Nothing Then trans.Rollback()
+            If conn IsNot Nothing Then conn.Dispose()
             aggiornamento_record = False
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Aggiornamento record")
         End Try
@@ -160,9 +166,10 @@ Public Class manager_tabella_aromi
             Return elimina_record
         End If
         Dim trans As OleDbTransaction = Nothing
+        Dim conn As OleDbConnection = Nothing
         Try
             Dim comm As OleDbCommand
-            Dim conn As OleDbConnection = New OleDbConnection
+            conn = New OleDbConnection
             conn.ConnectionString = stringa_di_connesione
             conn.Open()
             trans = conn.BeginTransaction()
@@ -184,7 +191,8 @@ Public Class manager_tabella_aromi
             elimina_record = True
 
         Catch ex As Exception
-            trans.Rollback()
+            If trans IsNot Nothing Then trans.Rollback()
+            If conn IsNot Nothing Then conn.Dispose()
             elimina_record = False
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Elimina record")
         End Try
@@ -284,9 +292,11 @@ Public Class manager_tabella_aromi
     ''' </summary>
     Public Function contatore_record() As Integer
         Dim trans As OleDbTransaction = Nothing
+        Dim conn As OleDbConnection = Nothing
+        Dim dr_indice As OleDbDataReader = Nothing
         Try
             contatore_record = -1
-            Dim conn As New OleDbConnection
+            conn = New OleDbConnection
             conn.ConnectionString = stringa_di_connesione
             conn.Open()
             trans = conn.BeginTransaction()
@@ -295,7 +305,6 @@ Public Class manager_tabella_aromi
             cmd_indice.Connection = conn
             cmd_indice.CommandText = query
             cmd_indice.Transaction = trans
-            Dim dr_indice As OleDbDataReader
             dr_indice = cmd_indice.ExecuteReader()
             Dim numero_contatore As Integer
             numero_contatore = 0
@@ -329,9 +338,13 @@ Public Class manager_tabella_aromi
             conn = Nothing
             contatore_record = numero_contatore
         Catch ex As Exception
-            trans.Rollback()
-            trans.Dispose()
+            If dr_indice IsNot Nothing Then dr_indice.Close()
+            If trans IsNot Nothing Then
+                trans.Rollback()
+                trans.Dispose()
+            End If
             trans = Nothing
+            If conn IsNot Nothing Then conn.Dispose()
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Contatore record")
             contatore_record = -1
         End Try
