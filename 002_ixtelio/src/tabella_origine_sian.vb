@@ -42,13 +42,14 @@ Public Class manager_tabella_origine_sian
     ''' </summary>
     Public Function crea_tabella() As Boolean
         crea_tabella = False
+        Dim conn As OleDbConnection = Nothing
         Try
 
             ' YESNO is the Access boolean type. The origine_specifica column maps to the
             ' carica_origine_specifica property.
             query = "CREATE TABLE origine_sian (id INTEGER PRIMARY KEY,descrizione VARCHAR(250),idsian INTEGER,origine_specifica YESNO)"
             Dim cmd As OleDbCommand
-            Dim conn As New OleDbConnection
+            conn = New OleDbConnection
             conn.ConnectionString = stringa_di_connesione
             conn.Open()
             cmd = New OleDbCommand(query, conn)
@@ -59,6 +60,7 @@ Public Class manager_tabella_origine_sian
             crea_tabella = True
 
         Catch ex As Exception
+            If conn IsNot Nothing Then conn.Dispose()
             crea_tabella = False
         End Try
         Return crea_tabella
@@ -77,10 +79,11 @@ Public Class manager_tabella_origine_sian
 
 
         Dim trans As OleDbTransaction = Nothing
+        Dim conn As OleDbConnection = Nothing
         Try
 
             Dim command As OleDbCommand
-            Dim conn As New OleDbConnection()
+            conn = New OleDbConnection()
             conn.ConnectionString = stringa_di_connesione
             conn.Open()
 
@@ -118,6 +121,7 @@ Public Class manager_tabella_origine_sian
             conferma_inserimento()
         Catch ex As Exception
             If trans IsNot Nothing Then trans.Rollback()
+            If conn IsNot Nothing Then conn.Dispose()
             inserimento_record = False
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Inserimento record")
         End Try
@@ -137,10 +141,11 @@ Public Class manager_tabella_origine_sian
 
 
         Dim trans As OleDbTransaction = Nothing
+        Dim conn As OleDbConnection = Nothing
         Try
 
             Dim command As OleDbCommand
-            Dim conn As New OleDbConnection()
+            conn = New OleDbConnection()
             conn.ConnectionString = stringa_di_connesione
             conn.Open()
 
@@ -175,6 +180,7 @@ Public Class manager_tabella_origine_sian
             conferma_aggiornamento()
         Catch ex As Exception
             If trans IsNot Nothing Then trans.Rollback()
+            If conn IsNot Nothing Then conn.Dispose()
             aggiornamento_record = False
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Aggiornamento record")
         End Try
@@ -192,9 +198,10 @@ Public Class manager_tabella_origine_sian
         End If
 
         Dim trans As OleDbTransaction = Nothing
+        Dim conn As OleDbConnection = Nothing
         Try
             Dim command As OleDbCommand
-            Dim conn As New OleDbConnection()
+            conn = New OleDbConnection()
             conn.ConnectionString = stringa_di_connesione
             conn.Open()
 
@@ -222,6 +229,7 @@ Public Class manager_tabella_origine_sian
 
         Catch ex As Exception
             If trans IsNot Nothing Then trans.Rollback()
+            If conn IsNot Nothing Then conn.Dispose()
             elimina_record = False
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Elimina record")
 
@@ -234,13 +242,14 @@ Public Class manager_tabella_origine_sian
         ' Stays Nothing, not an empty list, when the table has no rows or the read fails. Callers
         ' must test for Nothing.
         elenco_record = Nothing
+        Dim dr As OleDbDataReader = Nothing
+        Dim conn As OleDbConnection = Nothing
         Try
 
             query = "SELECT id,descrizione,origine_specifica,idsian FROM origine_sian "
 
             Dim cmd As OleDbCommand
-            Dim dr As OleDbDataReader
-            Dim conn As New OleDbConnection()
+            conn = New OleDbConnection()
             conn.ConnectionString = stringa_di_connesione
             conn.Open()
 
@@ -277,6 +286,8 @@ Public Class manager_tabella_origine_sian
             conn = Nothing
 
         Catch ex As Exception
+            If dr IsNot Nothing Then dr.Close()
+            If conn IsNot Nothing Then conn.Dispose()
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Errore elenco record")
             elenco_record = Nothing
         End Try
@@ -293,6 +304,8 @@ Public Class manager_tabella_origine_sian
         ' Returns Nothing when no row has the given id or the read fails. Only id_origine of the
         ' argument is used.
         dettagli_record = Nothing
+        Dim dr As OleDbDataReader = Nothing
+        Dim conn As OleDbConnection = Nothing
         Try
 
             ' id is the primary key, so at most one row matches and only the first is read.
@@ -300,8 +313,7 @@ Public Class manager_tabella_origine_sian
 
 
             Dim cmd As OleDbCommand
-            Dim dr As OleDbDataReader
-            Dim conn As New OleDbConnection()
+            conn = New OleDbConnection()
 
             conn.ConnectionString = stringa_di_connesione
             conn.Open()
@@ -332,6 +344,8 @@ Public Class manager_tabella_origine_sian
             conn.Dispose()
             conn = Nothing
         Catch ex As Exception
+            If dr IsNot Nothing Then dr.Close()
+            If conn IsNot Nothing Then conn.Dispose()
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Errore dettagli record")
             dettagli_record = Nothing
         End Try
@@ -346,10 +360,12 @@ Public Class manager_tabella_origine_sian
     ''' <returns>Nuovo valore del contatore, -1 in caso di errore</returns>
     Public Function contatore_record() As Integer
         Dim trans As OleDbTransaction = Nothing
+        Dim conn As OleDbConnection = Nothing
+        Dim dr As OleDbDataReader = Nothing
         Try
             contatore_record = -1
 
-            Dim conn As New OleDbConnection()
+            conn = New OleDbConnection()
             conn.ConnectionString = stringa_di_connesione
             conn.Open()
 
@@ -362,7 +378,7 @@ Public Class manager_tabella_origine_sian
             cmd.CommandText = query
             cmd.Transaction = trans
 
-            Dim dr As OleDbDataReader = cmd.ExecuteReader()
+            dr = cmd.ExecuteReader()
             Dim contatore As Integer = 0
             ' If that row is missing, Read returns False and reading numeroindice throws, so the
             ' result is -1.
@@ -399,11 +415,13 @@ Public Class manager_tabella_origine_sian
             ' value into id_origine.
             contatore_record = contatore
         Catch ex As Exception
+            If dr IsNot Nothing Then dr.Close()
             If trans IsNot Nothing Then
                 trans.Rollback()
                 trans.Dispose()
             End If
             trans = Nothing
+            If conn IsNot Nothing Then conn.Dispose()
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Contatore record")
 
             contatore_record = -1
