@@ -14,11 +14,11 @@ Public Class manager_tabella_origine_specifica_sian
     ''' </summary>
     Public Function crea_tabella() As Boolean
         crea_tabella = False
+        Dim conn As New OleDbConnection
         Try
 
             query = "CREATE TABLE origine_specifica_sian (id INTEGER PRIMARY KEY,descrizione VARCHAR(250),idsian INTEGER)"
             Dim cmd As OleDbCommand
-            Dim conn As New OleDbConnection
             conn.ConnectionString = stringa_di_connesione
             conn.Open()
             cmd = New OleDbCommand(query, conn)
@@ -30,6 +30,8 @@ Public Class manager_tabella_origine_specifica_sian
 
         Catch ex As Exception
             crea_tabella = False
+        Finally
+            If conn IsNot Nothing Then conn.Dispose()
         End Try
         Return crea_tabella
     End Function
@@ -73,10 +75,10 @@ Public Class manager_tabella_origine_specifica_sian
 
 
         Dim trans As OleDbTransaction = Nothing
+        Dim command As OleDbCommand = Nothing
+        Dim conn As New OleDbConnection()
         Try
 
-            Dim command As OleDbCommand
-            Dim conn As New OleDbConnection()
             conn.ConnectionString = stringa_di_connesione
             conn.Open()
 
@@ -115,6 +117,9 @@ Public Class manager_tabella_origine_specifica_sian
             If trans IsNot Nothing Then trans.Rollback()
             inserimento_record = False
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Inserimento record")
+        Finally
+            If command IsNot Nothing Then command.Dispose()
+            If conn IsNot Nothing Then conn.Dispose()
         End Try
         Return inserimento_record
     End Function
@@ -131,10 +136,10 @@ Public Class manager_tabella_origine_specifica_sian
         End If
 
         Dim trans As OleDbTransaction = Nothing
+        Dim command As OleDbCommand = Nothing
+        Dim conn As New OleDbConnection()
         Try
 
-            Dim command As OleDbCommand
-            Dim conn As New OleDbConnection()
             conn.ConnectionString = stringa_di_connesione
             conn.Open()
 
@@ -169,6 +174,9 @@ Public Class manager_tabella_origine_specifica_sian
             If trans IsNot Nothing Then trans.Rollback()
             aggiornamento_record = False
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Aggiornamento record")
+        Finally
+            If command IsNot Nothing Then command.Dispose()
+            If conn IsNot Nothing Then conn.Dispose()
         End Try
 
         Return aggiornamento_record
@@ -184,9 +192,9 @@ Public Class manager_tabella_origine_specifica_sian
         End If
 
         Dim trans As OleDbTransaction = Nothing
+        Dim command As OleDbCommand = Nothing
+        Dim conn As New OleDbConnection()
         Try
-            Dim command As OleDbCommand
-            Dim conn As New OleDbConnection()
             conn.ConnectionString = stringa_di_connesione
             conn.Open()
 
@@ -217,6 +225,9 @@ Public Class manager_tabella_origine_specifica_sian
             elimina_record = False
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Elimina record")
 
+        Finally
+            If command IsNot Nothing Then command.Dispose()
+            If conn IsNot Nothing Then conn.Dispose()
         End Try
         Return elimina_record
     End Function
@@ -226,15 +237,15 @@ Public Class manager_tabella_origine_specifica_sian
         ' Stays Nothing, not an empty list, when the table is empty or the read fails. Callers
         ' must test for Nothing.
         elenco_record = Nothing
+        Dim cmd As OleDbCommand = Nothing
+        Dim dr As OleDbDataReader = Nothing
+        Dim conn As New OleDbConnection()
         Try
 
             query = "SELECT id,descrizione,idsian FROM origine_specifica_sian "
             ' Columns are read by name below, so the column order of SELECT * does not matter.
             query = "SELECT *  FROM origine_specifica_sian "
 
-            Dim cmd As OleDbCommand
-            Dim dr As OleDbDataReader
-            Dim conn As New OleDbConnection()
             conn.ConnectionString = stringa_di_connesione
             conn.Open()
 
@@ -278,6 +289,10 @@ Public Class manager_tabella_origine_specifica_sian
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Errore elenco record")
             elenco_record = Nothing
+        Finally
+            If dr IsNot Nothing Then dr.Close()
+            If cmd IsNot Nothing Then cmd.Dispose()
+            If conn IsNot Nothing Then conn.Dispose()
         End Try
 
         Return elenco_record
@@ -292,15 +307,14 @@ Public Class manager_tabella_origine_specifica_sian
         ' Returns Nothing when no row has the given id or the read fails. Only
         ' id_origine_specifica of the argument is used.
         dettagli_record = Nothing
+        Dim cmd As OleDbCommand = Nothing
+        Dim dr As OleDbDataReader = Nothing
+        Dim conn As New OleDbConnection()
         Try
 
             ' id is the primary key, so at most one row matches and only the first is read.
             query = "SELECT id,descrizione,idsian FROM origine_specifica_sian  WHERE id=@id"
 
-
-            Dim cmd As OleDbCommand
-            Dim dr As OleDbDataReader
-            Dim conn As New OleDbConnection()
 
             conn.ConnectionString = stringa_di_connesione
             conn.Open()
@@ -341,6 +355,10 @@ Public Class manager_tabella_origine_specifica_sian
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Errore dettagli record")
             dettagli_record = Nothing
+        Finally
+            If dr IsNot Nothing Then dr.Close()
+            If cmd IsNot Nothing Then cmd.Dispose()
+            If conn IsNot Nothing Then conn.Dispose()
         End Try
 
         Return dettagli_record
@@ -353,10 +371,11 @@ Public Class manager_tabella_origine_specifica_sian
     ''' <returns>Nuovo valore del contatore, -1 in caso di errore</returns>
     Public Function contatore_record() As Integer
         Dim trans As OleDbTransaction = Nothing
+        Dim dr As OleDbDataReader = Nothing
+        Dim conn As New OleDbConnection()
         Try
             contatore_record = -1
 
-            Dim conn As New OleDbConnection()
             conn.ConnectionString = stringa_di_connesione
             conn.Open()
 
@@ -369,7 +388,7 @@ Public Class manager_tabella_origine_specifica_sian
             cmd.CommandText = query
             cmd.Transaction = trans
 
-            Dim dr As OleDbDataReader = cmd.ExecuteReader()
+            dr = cmd.ExecuteReader()
             Dim contatore As Integer = 0
             ' If that row is missing, Read returns False and reading numeroindice throws, so the
             ' result is -1.
@@ -404,6 +423,7 @@ Public Class manager_tabella_origine_specifica_sian
             ' id_origine_specifica, since inserimento_record does not call this method.
             contatore_record = contatore
         Catch ex As Exception
+            If dr IsNot Nothing Then dr.Close()
             If trans IsNot Nothing Then
                 trans.Rollback()
                 trans.Dispose()
@@ -412,6 +432,8 @@ Public Class manager_tabella_origine_specifica_sian
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Contatore record")
 
             contatore_record = -1
+        Finally
+            If conn IsNot Nothing Then conn.Dispose()
         End Try
         Return contatore_record
     End Function
