@@ -52,10 +52,10 @@ Public Class manager_tabella_riferimenti_ddt
     Public Function inserimento_record(obj As List(Of tabella_riferimenti_ddt), idtestata As Integer, anno As Integer) As Boolean
         Dim inserito As Boolean = False
         Dim transazione As OleDbTransaction = Nothing
+        Dim connessione As OleDbConnection = Nothing
 
         Try
             Dim comando As OleDbCommand
-            Dim connessione As OleDbConnection
 
             connessione = New OleDbConnection
             connessione.ConnectionString = stringa_di_connesione
@@ -103,7 +103,8 @@ Public Class manager_tabella_riferimenti_ddt
             connessione = Nothing
             inserito = True
         Catch ex As Exception
-            transazione.Rollback()
+            If transazione IsNot Nothing Then transazione.Rollback()
+            If connessione IsNot Nothing Then connessione.Dispose()
             inserito = False
             MsgBox(ex.Message, vbCritical, "Inserimento record")
         End Try
@@ -119,12 +120,12 @@ Public Class manager_tabella_riferimenti_ddt
     ''' </summary>
     Public Function elenco_record(obj As tabella_riferimenti_ddt) As List(Of tabella_riferimenti_ddt)
         Dim elenco As List(Of tabella_riferimenti_ddt) = Nothing
+        Dim connessione As OleDbConnection = Nothing
+        Dim da As OleDbDataReader = Nothing
 
         Try
 
             Dim comando As OleDbCommand
-            Dim connessione As OleDbConnection
-            Dim da As OleDbDataReader
 
 
             query = "SELECT idfattura,annofattura,ds " _
@@ -161,6 +162,8 @@ Public Class manager_tabella_riferimenti_ddt
             connessione = Nothing
 
         Catch ex As Exception
+            If da IsNot Nothing Then da.Close()
+            If connessione IsNot Nothing Then connessione.Dispose()
             MsgBox(ex.Message, vbCritical, "Errore elenco record")
             elenco = Nothing
         End Try
