@@ -33,12 +33,12 @@ Public Class manager_tabella_trasporti
     Public Function crea_tabella() As Boolean
         ' Any failure returns False with no message, including when the table already exists.
         crea_tabella = False
+        Dim connection As New OleDb.OleDbConnection
         Try
             query = "CREATE TABLE trasporti (id_trasporto INTEGER PRIMARY KEY,descrizione_trasporto VARCHAR(50),ppred YESNO)"
 
             Dim command As OleDb.OleDbCommand
 
-            Dim connection As New OleDb.OleDbConnection
             connection.ConnectionString = stringa_di_connesione
             connection.Open()
             command = New OleDb.OleDbCommand(query, connection)
@@ -54,6 +54,7 @@ Public Class manager_tabella_trasporti
             'restituisco valore
             crea_tabella = True
         Catch ex As Exception
+            If connection IsNot Nothing Then connection.Close()
             crea_tabella = False
         End Try
     End Function
@@ -64,9 +65,9 @@ Public Class manager_tabella_trasporti
         ' the database.
         If campi_obbligatori(obj) = True Then inserimento_record = False : Exit Function
         Dim transazione As OleDbTransaction = Nothing
+        Dim connessione As New OleDb.OleDbConnection
         Try
             Dim command As OleDb.OleDbCommand
-            Dim connessione As New OleDb.OleDbConnection
             connessione.ConnectionString = stringa_di_connesione
             connessione.Open()
             transazione = connessione.BeginTransaction
@@ -105,6 +106,7 @@ Public Class manager_tabella_trasporti
             ' Rollback only if BeginTransaction was reached. A failure while opening the
             ' connection leaves transazione as Nothing.
             If transazione IsNot Nothing Then transazione.Rollback()
+            If connessione IsNot Nothing Then connessione.Close() : connessione.Dispose()
             inserimento_record = False
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Inserimento record")
         End Try
@@ -114,9 +116,9 @@ Public Class manager_tabella_trasporti
         aggiornamento_record = False
         If campi_obbligatori(obj) = True Then aggiornamento_record = False : Exit Function
         Dim transazione As OleDbTransaction = Nothing
+        Dim connessione As New OleDb.OleDbConnection
         Try
             Dim command As OleDb.OleDbCommand
-            Dim connessione As New OleDb.OleDbConnection
             connessione.ConnectionString = stringa_di_connesione
             connessione.Open()
             transazione = connessione.BeginTransaction
@@ -152,6 +154,7 @@ Public Class manager_tabella_trasporti
             conferma_aggiornamento()
         Catch ex As Exception
             If transazione IsNot Nothing Then transazione.Rollback()
+            If connessione IsNot Nothing Then connessione.Close() : connessione.Dispose()
             aggiornamento_record = False
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Aggiornamento record")
         End Try
@@ -164,9 +167,9 @@ Public Class manager_tabella_trasporti
         Dim risposta As Integer = MsgBox("Sei sicuro di voler eliminare il record selezionato", MsgBoxStyle.YesNo, titolo_libreria)
         If risposta = risposta_no Then elimina_record = False : Exit Function
         Dim transazione As OleDbTransaction = Nothing
+        Dim connessione As New OleDb.OleDbConnection
         Try
             Dim command As OleDb.OleDbCommand
-            Dim connessione As New OleDb.OleDbConnection
             connessione.ConnectionString = stringa_di_connesione
             connessione.Open()
             transazione = connessione.BeginTransaction
@@ -196,6 +199,7 @@ Public Class manager_tabella_trasporti
             elimina_record = True
         Catch ex As Exception
             If transazione IsNot Nothing Then transazione.Rollback()
+            If connessione IsNot Nothing Then connessione.Close() : connessione.Dispose()
             elimina_record = False
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Elimina record")
         End Try
@@ -324,11 +328,12 @@ Public Class manager_tabella_trasporti
     End Function
     Public Function contatore_record() As Integer
         Dim transazione As OleDbTransaction = Nothing
+        Dim oleconnessione As New OleDb.OleDbConnection
+        Dim olereader0 As OleDb.OleDbDataReader = Nothing
         Try
             ' Reads numeroindice for idindice 52, stores it plus one, and returns the new value.
             ' For example, a stored 41 becomes 42 and 42 is returned. Any failure returns -1.
             contatore_record = -1
-            Dim oleconnessione As New OleDb.OleDbConnection
             oleconnessione.ConnectionString = stringa_di_connesione
             oleconnessione.Open()
             ' The read and the update share one transaction, so a failure between them rolls back
@@ -339,7 +344,7 @@ Public Class manager_tabella_trasporti
             olecommand0.Connection = oleconnessione
             olecommand0.CommandText = query
             olecommand0.Transaction = transazione
-            Dim olereader0 As OleDb.OleDbDataReader = olecommand0.ExecuteReader
+            olereader0 = olecommand0.ExecuteReader
             Dim codice As Integer = 0
             ' The result of Read is ignored. If no row exists, reading numeroindice throws and the
             ' method returns -1.
@@ -363,10 +368,12 @@ Public Class manager_tabella_trasporti
 
             contatore_record = codice
         Catch ex As Exception
+            If olereader0 IsNot Nothing Then olereader0.Close()
             If transazione IsNot Nothing Then
                 transazione.Rollback()
                 transazione.Dispose() : transazione = Nothing
             End If
+            If oleconnessione IsNot Nothing Then oleconnessione.Close() : oleconnessione.Dispose()
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Contatore record")
             Return -1
         End Try
