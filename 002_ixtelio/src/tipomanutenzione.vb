@@ -15,13 +15,13 @@ Public Class managertipomanutenzione
     ''' </summary>
     Public Function crea_tabella() As Boolean
         Dim resutl As Boolean = False
+        Dim connessione As New OleDbConnection
         Try
             query = "CREATE TABLE tipomanutenzioni (idtipomanutenzione INTEGER PRIMARY KEY," & _
                 "dstipomanutenzione VARCHAR(50)," & _
                 "giorniscadenza INTEGER" & _
                 ")"
             Dim command As OleDbCommand
-            Dim connessione As New OleDbConnection
             connessione.ConnectionString = stringa_di_connesione
             connessione.Open()
             command = New OleDbCommand(query, connessione)
@@ -32,15 +32,16 @@ Public Class managertipomanutenzione
             resutl = True
         Catch ex As Exception
             resutl = False
+            If connessione IsNot Nothing Then connessione.Close()
         End Try
         Return resutl
     End Function
     Public Function inserimento_record(ByVal obj As tabellatipomanutenzioni) As Boolean
         Dim risultato As Boolean = False
         Dim transazione As OleDbTransaction = Nothing
+        Dim strumenti_db As OleDbCommand = Nothing
+        Dim connessione As New OleDbConnection
         Try
-            Dim strumenti_db As OleDbCommand
-            Dim connessione As New OleDbConnection
             connessione.ConnectionString = stringa_di_connesione
             connessione.Open()
             transazione = connessione.BeginTransaction
@@ -77,6 +78,8 @@ Public Class managertipomanutenzione
             ' Rollback runs only if the transaction was started. A failure while opening the
             ' connection leaves it Nothing.
             If transazione IsNot Nothing Then transazione.Rollback()
+            If strumenti_db IsNot Nothing Then strumenti_db.Dispose()
+            If connessione IsNot Nothing Then connessione.Close()
             risultato = False
             MsgBox(ex.Message, vbCritical, "DrateZo")
         End Try
@@ -89,9 +92,9 @@ Public Class managertipomanutenzione
     Public Function aggiornamento_record(ByVal obj As tabellatipomanutenzioni) As Boolean
         Dim risultato As Boolean = False
         Dim transazione As OleDbTransaction = Nothing
+        Dim connessione As New OleDbConnection
         Try
             Dim strumenti_db As OleDbCommand
-            Dim connessione As New OleDbConnection
             connessione.ConnectionString = stringa_di_connesione
             connessione.Open()
             transazione = connessione.BeginTransaction
@@ -121,6 +124,7 @@ Public Class managertipomanutenzione
             messaggi.conferma_aggiornamento()
         Catch ex As Exception
             If transazione IsNot Nothing Then transazione.Rollback()
+            If connessione IsNot Nothing Then connessione.Close()
             risultato = False
             MsgBox(ex.Message, vbCritical, "DrateZo")
         End Try
@@ -174,15 +178,16 @@ Public Class managertipomanutenzione
     ''' </summary>
     Public Function elenco_record() As List(Of tabellatipomanutenzioni)
         Dim risultato As List(Of tabellatipomanutenzioni) = Nothing
+        Dim connessione As New OleDbConnection
+        Dim reader As OleDbDataReader = Nothing
         Try
             query = "SELECT idtipomanutenzione,dstipomanutenzione,giorniscadenza FROM tipomanutenzioni "
-            Dim connessione As New OleDbConnection
             connessione.ConnectionString = stringa_di_connesione
             connessione.Open()
             Dim strumenti_db As New OleDbCommand
             strumenti_db.Connection = connessione
             strumenti_db.CommandText = query
-            Dim reader As OleDbDataReader = strumenti_db.ExecuteReader
+            reader = strumenti_db.ExecuteReader
             If reader.HasRows Then
                 risultato = New List(Of tabellatipomanutenzioni)
                 While reader.Read
@@ -204,6 +209,8 @@ Public Class managertipomanutenzione
             connessione.Dispose()
             connessione = Nothing
         Catch ex As Exception
+            If reader IsNot Nothing Then reader.Close()
+            If connessione IsNot Nothing Then connessione.Close()
             MsgBox(ex.Message, vbCritical, "DrateZo")
             risultato = Nothing
         End Try
