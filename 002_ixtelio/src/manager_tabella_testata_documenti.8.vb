@@ -547,9 +547,7 @@ Partial Public Class manager_tabella_testata_documenti
             cmd.Transaction = transazione
             cmd.ExecuteNonQuery()
             query = "SELECT numeroindice-1 FROM indici WHERE idindice=47"
-            cmd.Connection = conn
             cmd.CommandText = query
-            cmd.Transaction = transazione
             ' If the counter row is missing, ExecuteScalar returns Nothing, which converts to 0.
             ' The function then returns 1 while the UPDATE changes no row. A NULL numeroindice
             ' cannot convert, so it throws and the transaction is rolled back.
@@ -558,16 +556,6 @@ Partial Public Class manager_tabella_testata_documenti
             inumero = inumero + 1
             cmd.Dispose()
             cmd = Nothing
-            'AGGIORNO
-            Dim cmd2 As New OleDbCommand
-            ' inumero is an Integer, so only its digit text is placed into the statement.
-            query = "UPDATE indici SET numeroindice=" & inumero & " WHERE idindice=47"
-            cmd2.Connection = conn
-            cmd2.CommandText = query
-            cmd2.Transaction = transazione
-            cmd2.ExecuteNonQuery()
-            cmd2.Dispose()
-            cmd2 = Nothing
             'CONFERMO INDICE
             transazione.Commit()
             transazione.Dispose()
