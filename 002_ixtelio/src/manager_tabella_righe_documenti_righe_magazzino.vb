@@ -1095,7 +1095,6 @@ Public Class manager_tabella_righe_documenti_righe_magazzino
         Try
             For x = 0 To objlist.Count - 1
                 If objlist(x).id_riepilogo_scadenza = -1 Then
-                    ritorno = False
                     MsgBox("Errore contatore", MsgBoxStyle.Critical, "DrateZo")
                     Return False
                 End If

@@ -427,7 +427,6 @@ Public Class manager_tabella_righe_fondi
         End Try
         ' crea_tabella is still called, but the value returned is the result of the CREATE TABLE above.
         crea_tabella()
-        crea_tabella_copia = crea_tabella_copia
     End Function
     Public Function elimina_record(ByVal obj As tabella_righe_fondi) As Boolean
         elimina_record = False
