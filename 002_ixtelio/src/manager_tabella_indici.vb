@@ -2035,7 +2035,6 @@ Public Class manager_tabella_indici
         Catch ex As Exception
             ' The error is passed on, so the configura_contatori methods roll back and show it
             ' instead of writing 0 into numeroindice.
-            ultimo_numero_inserito = 0
             Throw
 
         End Try
@@ -2141,7 +2140,6 @@ Public Class manager_tabella_indici
 
             aggiornamento_record = True
         Catch ex As Exception
-            aggiornamento_record = False
             Throw
         End Try
         Return aggiornamento_record
