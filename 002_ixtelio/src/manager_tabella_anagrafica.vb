@@ -2209,18 +2209,13 @@ Public Class manager_tabella_anagrafica
                 aggiungi_parametro(cmd, "@codice_fiscale", OleDb.OleDbType.VarChar, obj.codice_fiscale)
 
             End If
-            If filtro = "" Then
-                cmd = Nothing
-                cn.Close()
-                cn.Dispose()
-                cn = Nothing
-                controllo = True
-                Exit Function
+            ' With no code, VAT number or tax code there is nothing to look up.
+            Dim nr As Integer = 0
+            If filtro <> "" Then
+                query = "SELECT COUNT(id_anagrafica) FROM anagrafica  WHERE " & Mid(filtro, 5)
+                cmd.CommandText = query
+                nr = cmd.ExecuteScalar
             End If
-            query = "SELECT COUNT(id_anagrafica) FROM anagrafica  WHERE " & Mid(filtro, 5)
-            cmd.CommandText = query
-
-            Dim nr As Integer = cmd.ExecuteScalar
 
             If nr > 0 Then
                 MsgBox("Attenzione credenziali già inserite" _

@@ -359,16 +359,16 @@ Partial Public Class manager_tabella_articoli
             cmd = New OleDb.OleDbCommand
             cmd.Connection = cnn
             ' The code is passed as a parameter instead of being concatenated into the SQL text.
+            ' An empty code has no duplicate, so it is not looked up.
+            Dim tot As Integer = 0
             If obj.codice <> "" Then
                 query = "SELECT COUNT(id_prodotto) FROM articoli " & _
                         " WHERE codice=@codice"
                 function_dll.aggiungi_parametro(cmd, "@codice", OleDb.OleDbType.VarChar, obj.codice)
-            Else
-                query = "SELECT COUNT(id_prodotto) FROM articoli WHERE 1=0"
+                cmd.CommandText = query
+                ' ExecuteScalar returns the count as an Object, and it is converted to Integer here.
+                tot = cmd.ExecuteScalar
             End If
-            cmd.CommandText = query
-            ' ExecuteScalar returns the count as an Object, and it is converted to Integer here.
-            Dim tot As Integer = cmd.ExecuteScalar
             ' Any existing article with the same code counts as a duplicate, whatever its
             ' id_prodotto.
             If tot > 0 Then
