@@ -433,6 +433,8 @@ Public Class manager_tabella_riepilogo_scadenza_pagamento_documenti
 
     Function aggiornamento_totale_dovuto_in_testata_documenti(ByVal obj As tabella_riepilogo_scadenza_pagamenti_documenti) As Boolean
         Dim risultato As Boolean = False
+        ' With no amount there is nothing to add to or take from the document's total.
+        If obj.entrate = 0 AndAlso obj.uscite = 0 Then Return True
 
         Dim transazione As OleDb.OleDbTransaction = Nothing
         Dim Connection As OleDb.OleDbConnection
@@ -445,8 +447,6 @@ Public Class manager_tabella_riepilogo_scadenza_pagamento_documenti
             cmd.Connection = Connection
             Dim str_importo_entrate As String
             Dim str_importo_uscite As String
-
-            query = "UPDATE testata_documenti SET totaledasaldare=totaledasaldare WHERE id_testata=@id_testata AND anno=@anno"
 
             If obj.entrate <> 0 Then
                 str_importo_entrate = Replace(Convert.ToString(obj.entrate.ToString), ",", ".")
