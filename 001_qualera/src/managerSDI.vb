@@ -61,8 +61,6 @@ Public Class managerSDI
                 responseExtended.dataOraInizio = jsonRead.Item(".issued")
                 responseExtended.dataOraFine = jsonRead.Item(".expires")
                 responseExtended.user = jsonRead.Item("userName")
-
-                response.Close()
             End If
         Catch wEx As Net.WebException
             mostra_errore_accesso(wEx)
@@ -135,8 +133,6 @@ Public Class managerSDI
                 responseExtended.dataOraInizio = jsonRead.Item(".issued")
                 responseExtended.dataOraFine = jsonRead.Item(".expires")
                 responseExtended.user = jsonRead.Item("userName")
-
-                response.Close()
             End If
 
         Catch wEx As Net.WebException
@@ -225,8 +221,6 @@ Public Class managerSDI
 
             listaFatture = risultato
             risultato = Nothing
-
-            response.Close()
         Catch ex As Exception
             MsgBox(ex.Message, vbCritical, "DrateZo")
         Finally
@@ -391,7 +385,6 @@ Public Class managerSDI
                 fs.Close()
             End If
 
-            response.Close()
             result = True
         Catch ex As Exception
             MsgBox(ex.Message, vbCritical, "Errore")
@@ -437,8 +430,6 @@ Public Class managerSDI
 
             totPag = objects.SelectToken("totalPages")
             totFat = objects.SelectToken("totalElements")
-
-            response.Close()
 
         Catch ex As Exception
             MsgBox(ex.Message, vbCritical, "DrateZo")
