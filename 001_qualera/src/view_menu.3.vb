@@ -204,10 +204,7 @@ Partial Public Class view_menu
         Try
             Dim sql As String = "ALTER TABLE anagrafica ADD COLUMN dsdi VARCHAR(250)"
             Dim cmd As OleDbCommand = New OleDbCommand(sql, conn)
-            Try
-                cmd.ExecuteNonQuery()
-            Catch
-            End Try
+            esegui_comando_schema(cmd)
             cmd = Nothing
 
             ' Runs whether or not the dsdi statement above succeeded, since its failure is
@@ -283,10 +280,7 @@ Partial Public Class view_menu
         Try
             Dim sql As String = "ALTER TABLE testata_documenti ADD COLUMN usadi YESNO"
             Dim cmd As OleDbCommand = New OleDbCommand(sql, conn)
-            Try
-                cmd.ExecuteNonQuery()
-            Catch
-            End Try
+            esegui_comando_schema(cmd)
             cmd = Nothing
 
             ' Still attempted when adding usadi throws, because that statement is caught on its own.
