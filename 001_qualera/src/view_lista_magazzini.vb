@@ -34,7 +34,7 @@ Public Class view_lista_magazzini
         rec.denominazione = dtgrid.Item(1, dtgrid.CurrentCell.RowIndex).Value
         rec.id_sian = dtgrid.Item(2, dtgrid.CurrentCell.RowIndex).Value
         rec.predefinito = dtgrid.Item(3, dtgrid.CurrentCell.RowIndex).Value
-        Dim vecchio As ixtelio.tabella_magazzini = mng.record_predefinito()
+        Dim vecchio As ixtelio.tabella_magazzini = If(rec.predefinito, mng.record_predefinito(), Nothing)
         Dim salvato As Boolean
 
         ' An id of 0 marks a row added with Nuovo and never saved.
