@@ -558,13 +558,6 @@ Public Class AnagraficheTests
         Dim man As New manager_tabella_testata_documenti(cs)
         Assert.True(man.inserimento_record(New tabella_testata_documenti With {.id_testata = man.contatore_record(2025), .anno = 2025, .fk_tipodoc = 2,
                                                                               .data_documento = Date.Today, .data_operazione = Date.Now, .numero_documento = 1}))
-        Dim utente As New Timer With {.Interval = 100}
-        AddHandler utente.Tick,
-            Sub()
-                For Each m As Form In Application.OpenForms
-                    If m.GetType().Name = "MessageBoxForm" Then m.DialogResult = DialogResult.Yes : Exit For
-                Next
-            End Sub
         Dim amministratore = qualera.Module1.info_account.amministratore
         qualera.Module1.info_account.amministratore = True
         Dim f As New qualera.view_lista_anno_esercizio
@@ -572,18 +565,15 @@ Public Class AnagraficheTests
             f.Show()
             f.btnnuovo.PerformClick()
             f.dtgrid(1, 1).Value = "2025"
-            utente.Start()
-            f.btnelimina.PerformClick()
+            Using MagazzinoTests.rispondi_ai_messaggi()
+                f.btnelimina.PerformClick()
+            End Using
         Finally
-            utente.Dispose()
             qualera.Module1.info_account.amministratore = amministratore
             f.Dispose()
         End Try
 
-        Using cn As New System.Data.OleDb.OleDbConnection(cs)
-            cn.Open()
-            Assert.Equal(1, CInt(New System.Data.OleDb.OleDbCommand("SELECT COUNT(*) FROM testata_documenti WHERE anno=2025", cn).ExecuteScalar()))
-        End Using
+        Assert.Equal(1, CInt(TestDb.valore(cs, "SELECT COUNT(*) FROM testata_documenti WHERE anno=2025")))
     End Sub
 
 End Class

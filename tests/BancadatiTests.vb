@@ -58,10 +58,7 @@ Public Class BancadatiTests
     <Fact>
     Public Sub MovimentoSianSenzaNomenclatoreSiLegge()
         Dim cs = TestDb.Connessione(TestDb.NuovaCopia())
-        Using cn As New System.Data.OleDb.OleDbConnection(cs)
-            cn.Open()
-            Call New System.Data.OleDb.OleDbCommand("INSERT INTO magazzino (id_magazzino,anno,data,data_operazione) VALUES (1,2024,'2024-03-05 00:00:00','2024-03-05 00:00:00')", cn).ExecuteNonQuery()
-        End Using
+        TestDb.sql(cs, "INSERT INTO magazzino (id_magazzino,anno,data,data_operazione) VALUES (1,2024,'2024-03-05 00:00:00','2024-03-05 00:00:00')")
         Dim sian As New ixtelio.manager_sian(cs)
         sian.apriconnesione()
         Dim mov = sian.dettagli_magazzino_sian(New ixtelio.tabella_movimenti_magazzino With {.id_magazzino = 1, .anno = 2024, .svilupposian = True})

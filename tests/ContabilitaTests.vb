@@ -166,23 +166,29 @@ Public Class ContabilitaTests
         f.Dispose()
     End Sub
 
-    <Fact>
-    Public Sub Pedane_di_un_documento_sommate_per_tipo()
-        Dim cs = nuovo_db()
+    ''' <summary>Pallet type 1 and delivery note 4 of 20/05/2024 (type 6, id 1) with <paramref name="righe"/> lines on it,
+    ''' line n carrying n+1 pallets of type 1, saved as the document screen saves it.</summary>
+    Private Shared Sub bolla_con_pedane(cs As String, righe As Integer)
         Assert.True(New manager_tabella_pedane(cs).inserimento_record(New tabella_pedane With {.id = 1, .descrizione = "EPAL 80x120"}))
-        ' A delivery note with two lines on the same pallet type, saved as the document screen saves it.
         Dim testata As New qualera.model_testata_documento With {.id_testata = 1, .anno = 2024, .fk_tipodoc = 6, .data_documento = New Date(2024, 5, 20),
             .data_operazione = New Date(2024, 5, 20), .numero_documento = 4, .denominazione = "OLEIFICIO SUD", .totale_documento = 900}
         Dim mng As New qualera.manager_bancadati
         Assert.True(mng.apri_connessione())
         Assert.True(mng.inizia_transazione())
         Assert.True(mng.inserimento_record_tabella_testataDocumento(testata))
-        For riga = 1 To 2
+        For riga = 1 To righe
             Assert.True(mng.inserimento_record_tabella_righeDocumento(New qualera.model_righeDocumenti With {.fk_testata = 1, .anno = 2024, .id_riga = riga,
                 .descrizione_articolo = "Olio in latta", .fk_pedana = 1, .pedane = riga + 1}))
         Next
         Assert.True(mng.conferma_transazione())
         mng.chiudi_connessione()
+    End Sub
+
+    <Fact>
+    Public Sub Pedane_di_un_documento_sommate_per_tipo()
+        Dim cs = nuovo_db()
+        ' A delivery note with two lines on the same pallet type.
+        bolla_con_pedane(cs, 2)
         Dialoghi.Messaggi.Clear()
 
         Dim f As New qualera.view_lista_tipo_pedane
@@ -203,22 +209,8 @@ Public Class ContabilitaTests
     <Fact>
     Public Sub Pedane_documento_inviato_non_aperto_resta_sbloccato()
         Dim cs = nuovo_db()
-        Assert.True(New manager_tabella_pedane(cs).inserimento_record(New tabella_pedane With {.id = 1, .descrizione = "EPAL 80x120"}))
-        Dim testata As New qualera.model_testata_documento With {.id_testata = 1, .anno = 2024, .fk_tipodoc = 6, .data_documento = New Date(2024, 5, 20),
-            .data_operazione = New Date(2024, 5, 20), .numero_documento = 4, .denominazione = "OLEIFICIO SUD", .totale_documento = 900}
-        Dim mng As New qualera.manager_bancadati
-        Assert.True(mng.apri_connessione())
-        Assert.True(mng.inizia_transazione())
-        Assert.True(mng.inserimento_record_tabella_testataDocumento(testata))
-        Assert.True(mng.inserimento_record_tabella_righeDocumento(New qualera.model_righeDocumenti With {.fk_testata = 1, .anno = 2024, .id_riga = 1,
-            .descrizione_articolo = "Olio in latta", .fk_pedana = 1, .pedane = 2}))
-        Assert.True(mng.conferma_transazione())
-        mng.chiudi_connessione()
-        Using cn As New System.Data.OleDb.OleDbConnection(cs)
-            cn.Open()
-            Dim cmd As New System.Data.OleDb.OleDbCommand("UPDATE testata_documenti SET inviatasdi=true WHERE id_testata=1", cn)
-            cmd.ExecuteNonQuery()
-        End Using
+        bolla_con_pedane(cs, 1)
+        sql(cs, "UPDATE testata_documenti SET inviatasdi=true WHERE id_testata=1")
 
         Dim f As New qualera.view_lista_tipo_pedane
         f.Show()
@@ -367,16 +359,6 @@ Public Class ContabilitaTests
         f.Dispose()
     End Sub
 
-    ''' <summary>Runs SQL on the test database (data the program reads but this job does not write).</summary>
-    Private Shared Sub sql(cs As String, testo As String)
-        Using cn As New System.Data.OleDb.OleDbConnection(cs)
-            cn.Open()
-            Using cmd As New System.Data.OleDb.OleDbCommand(testo, cn)
-                cmd.ExecuteNonQuery()
-            End Using
-        End Using
-    End Sub
-
     ''' <summary>An invoice of March 2024 to a German customer, its line saved as the document editor saves it.</summary>
     Private Shared Sub cessione_intra(cs As String)
         sql(cs, "UPDATE azienda SET partita_iva='01234567890',prov='BA' WHERE id_azienda=1")
@@ -449,16 +431,6 @@ Public Class ContabilitaTests
         Assert.Empty(Dialoghi.Messaggi)
         f.Dispose()
     End Sub
-
-    ''' <summary>Reads one value from the test database.</summary>
-    Private Shared Function valore(cs As String, testo As String) As Object
-        Using cn As New System.Data.OleDb.OleDbConnection(cs)
-            cn.Open()
-            Using cmd As New System.Data.OleDb.OleDbCommand(testo, cn)
-                Return cmd.ExecuteScalar()
-            End Using
-        End Using
-    End Function
 
     ''' <summary>
     ''' A pending-fruit contract through its own form: the header saved first, then a delivery line

@@ -155,10 +155,7 @@ Public Class DocumentiTests
         f.dtgridpag.Rows.Add(0, Date.Today, Nothing, 24.4, False, "", "", "", 0)
 
         esegui(f, "salva_tutto")
-        Using cn As New System.Data.OleDb.OleDbConnection(cs)
-            cn.Open()
-            Assert.Equal("P7", New System.Data.OleDb.OleDbCommand("SELECT posz1 FROM riepilogo_scadenza_pagamento_documenti", cn).ExecuteScalar())
-        End Using
+        Assert.Equal("P7", TestDb.valore(cs, "SELECT posz1 FROM riepilogo_scadenza_pagamento_documenti"))
         f.Dispose()
     End Sub
 
@@ -206,24 +203,12 @@ Public Class DocumentiTests
         lista.Show()
         esegui(lista, "btnfiltra_Click", lista.btnfiltra, EventArgs.Empty)
         lista.dtgrid.CurrentCell = lista.dtgrid(2, 0)
-        Dim si As New Timer With {.Interval = 100}
-        AddHandler si.Tick,
-            Sub()
-                For Each m As Form In Application.OpenForms
-                    If m.GetType().Name = "MessageBoxForm" Then m.DialogResult = DialogResult.Yes : Exit For
-                Next
-            End Sub
-        si.Start()
-        Using annulla = scegli(Of qualera.view_lista_anagrafica)(-1)
+        Using si = MagazzinoTests.rispondi_ai_messaggi(), annulla = scegli(Of qualera.view_lista_anagrafica)(-1)
             esegui(lista, "DuplicaConCambioSoggettoToolStripMenuItem_Click", lista, EventArgs.Empty)
         End Using
-        si.Dispose()
         lista.Dispose()
 
-        Using cn As New System.Data.OleDb.OleDbConnection(cs)
-            cn.Open()
-            Assert.Equal(1, CInt(New System.Data.OleDb.OleDbCommand("SELECT COUNT(*) FROM testata_documenti", cn).ExecuteScalar()))
-        End Using
+        Assert.Equal(1, CInt(TestDb.valore(cs, "SELECT COUNT(*) FROM testata_documenti")))
     End Sub
 
     <Fact>
@@ -534,8 +519,8 @@ Public Class DocumentiTests
         Return Application.OpenForms.OfType(Of qualera.viewdocumentiGest)().Single()
     End Function
 
-    ''' <summary>Nuovo, Fattura di vendita (type 2) for the customer, each article on a new line at 10 x 5,00 (as tlsarticoli puts it once picked), Inserisci.</summary>
-    Private Shared Sub nuova_fattura(gestione As qualera.viewdocumentiGest, cliente As Integer, ParamArray articoli() As Integer)
+    ''' <summary>Nuovo, Fattura di vendita (type 2) for the customer, each article on a new line at 10 x 5,00 (as tlsarticoli puts it once picked); not yet inserted.</summary>
+    Private Shared Sub compila_fattura(gestione As qualera.viewdocumentiGest, cliente As Integer, ParamArray articoli() As Integer)
         gestione.tlsnuovo.PerformClick()
         Using scegli(Of qualera.view_tipodocumento)(2)
             esegui(gestione, "lnktipodocumento_LinkClicked", gestione.lnktipodocumento, Nothing)
@@ -556,6 +541,11 @@ Public Class DocumentiTests
             gestione.dtgridcorpo(26, r).Value = 5
             esegui(gestione, "dtgridcorpo_CellEndEdit", gestione.dtgridcorpo, New DataGridViewCellEventArgs(26, r))
         Next
+    End Sub
+
+    ''' <summary>The invoice compila_fattura fills in, then Inserisci.</summary>
+    Private Shared Sub nuova_fattura(gestione As qualera.viewdocumentiGest, cliente As Integer, ParamArray articoli() As Integer)
+        compila_fattura(gestione, cliente, articoli)
         gestione.tlsinserisci.PerformClick()
     End Sub
 
@@ -609,26 +599,7 @@ Public Class DocumentiTests
         Dim cliente As tabella_anagrafica = Nothing, articoli As Integer() = Nothing
         Dim gestione = gestione_da_menu(cliente, articoli)
         Dim menu = gestione.MdiParent
-        gestione.tlsnuovo.PerformClick()
-        Using scegli(Of qualera.view_tipodocumento)(2)
-            esegui(gestione, "lnktipodocumento_LinkClicked", gestione.lnktipodocumento, Nothing)
-        End Using
-        Using scegli(Of qualera.viewanagrafica)(cliente.id_anagrafica)
-            esegui(gestione, "lnksoggetto_LinkClicked", gestione.lnksoggetto, Nothing)
-        End Using
-        For Each articolo In articoli
-            gestione.dtgridcorpo.CurrentCell = gestione.dtgridcorpo(1, gestione.dtgridcorpo.NewRowIndex)
-            Dim r As Integer = esegui(gestione, "riga_corpo")
-            esegui(gestione, "avvia_connesione_database")
-            esegui(gestione, "crea_oggetto_infocercaArticolo")
-            membro(gestione, "infoartcerca").id_prodotto = articolo
-            esegui(gestione, "esegui_comandi_dettagli_articoli")
-            esegui(gestione, "carica_informazioni_articolo_su_griglia", r)
-            esegui(gestione, "avvia_chiusura_connesione_database")
-            gestione.dtgridcorpo(24, r).Value = 10
-            gestione.dtgridcorpo(26, r).Value = 5
-            esegui(gestione, "dtgridcorpo_CellEndEdit", gestione.dtgridcorpo, New DataGridViewCellEventArgs(26, r))
-        Next
+        compila_fattura(gestione, cliente.id_anagrafica, articoli)
         ' The second line was brought in from document 99 of this year, deleted since.
         gestione.dtgridcorpo(55, 1).Value = 99
         gestione.dtgridcorpo(56, 1).Value = Date.Today.Year

@@ -21,7 +21,7 @@ Public Class MagazzinoTests
 
     ''' <summary>Answers every message box (Mono's MessageBoxForm) with Yes/OK while it runs, well before
     ''' Dialoghi's watch (every 500 ms) would close it as Cancel.</summary>
-    Private Shared Function rispondi_ai_messaggi() As Timer
+    Friend Shared Function rispondi_ai_messaggi() As Timer
         Dim utente As New Timer With {.Interval = 10}
         AddHandler utente.Tick,
             Sub()
@@ -317,11 +317,7 @@ Public Class MagazzinoTests
         End Using
         form.txtqtascarico.Text = "100"
         esegui(form, "btnsalva_Click", form, EventArgs.Empty)
-        Dim carico As Integer
-        Using cn As New System.Data.OleDb.OleDbConnection(cs)
-            cn.Open()
-            carico = CInt(New System.Data.OleDb.OleDbCommand("SELECT id_magazzino FROM magazzino WHERE carico=100", cn).ExecuteScalar())
-        End Using
+        Dim carico = CInt(TestDb.valore(cs, "SELECT id_magazzino FROM magazzino WHERE carico=100"))
         ' Cerca picks the load row: "Specificare il rigo di scarico".
         Using DocumentiTests.scegli(Of qualera.view_lista_movimenti_magazzino)(carico)
             esegui(form, "btncerca_Click", form.btncerca, EventArgs.Empty)

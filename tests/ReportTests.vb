@@ -99,12 +99,7 @@ Public Class ReportTests
         Assert.True(mng.conferma_transazione())
         mng.chiudi_connessione()
         ' The fields the line list reads that this insert leaves empty.
-        Using cn As New System.Data.OleDb.OleDbConnection(cs)
-            cn.Open()
-            Using cmd As New System.Data.OleDb.OleDbCommand("UPDATE righe_documenti SET qta=0,fkregistro=0,fknomeclatore=0", cn)
-                cmd.ExecuteNonQuery()
-            End Using
-        End Using
+        TestDb.sql(cs, "UPDATE righe_documenti SET qta=0,fkregistro=0,fknomeclatore=0")
 
         qualera.Module1.stampa_cmr(doc.id_testata, 2024)
 

@@ -34,4 +34,24 @@ Public Module TestDb
         Return "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & percorso & ";Jet OLEDB:Database Password=<DB_PASSWORD>"
     End Function
 
+    ''' <summary>Runs SQL on the test database (data the program reads but the job under test does not write).</summary>
+    Public Sub sql(cs As String, testo As String)
+        Using cn As New System.Data.OleDb.OleDbConnection(cs)
+            cn.Open()
+            Using cmd As New System.Data.OleDb.OleDbCommand(testo, cn)
+                cmd.ExecuteNonQuery()
+            End Using
+        End Using
+    End Sub
+
+    ''' <summary>Reads one value from the test database.</summary>
+    Public Function valore(cs As String, testo As String) As Object
+        Using cn As New System.Data.OleDb.OleDbConnection(cs)
+            cn.Open()
+            Using cmd As New System.Data.OleDb.OleDbCommand(testo, cn)
+                Return cmd.ExecuteScalar()
+            End Using
+        End Using
+    End Function
+
 End Module
