@@ -131,8 +131,6 @@ Partial Public Class view_carico_olive
                 anagrafica = Nothing
             End If
             visualizzatore.Close()
-            visualizzatore.Dispose()
-            visualizzatore = Nothing
             txtsoggetto.Focus()
             If nuovo = True Then
                 suggerisci_contatore_generale()

@@ -52,8 +52,6 @@ Partial Public Class view_carico_olive
                     End If
                 End If
 
-                vista.Dispose()
-                vista = Nothing
             End If
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")

@@ -235,13 +235,10 @@ Public Class view_dettagli_corrispettivi
             End If
 
             visuale.Close()
-            visuale.Dispose()
-            visuale = Nothing
 
         Catch ex As Exception
-
+        Finally
             If Not IsNothing(visuale) Then visuale.Dispose()
-
         End Try
     End Sub
 

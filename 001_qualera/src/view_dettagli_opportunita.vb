@@ -166,11 +166,8 @@ Public Class view_dettagli_opportunita
                 End If
                 mng = Nothing
                 fdr.Close()
-                fdr.Dispose()
-                fdr = Nothing
-            Else
-                fdr.Dispose()
             End If
+            fdr.Dispose()
         End If
     End Sub
 

@@ -121,8 +121,6 @@ Partial Public Class view_dettagli_testata_documento
                     salva_rigo()
                 End If
                 apri_form_tabella_tipi_imballo.Close()
-                apri_form_tabella_tipi_imballo.Dispose()
-                apri_form_tabella_tipi_imballo = Nothing
             Catch ex As Exception
                 MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
             Finally

@@ -387,13 +387,12 @@ Partial Public Class view_dettagli_testata_documento
             ' above.
             Call conteggio_iva(False)
             frm.Close()
-            frm.Dispose()
-            frm = Nothing
 
         Catch ex As Exception
             ' An error stops the import partway. Rows already added to the grid and source headers
             ' already updated are kept.
             MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
+        Finally
             If frm IsNot Nothing Then frm.Dispose()
         End Try
 

@@ -118,10 +118,8 @@ Public Class view_lista_movimentazioni_imballi_posizione
                 Me.cmbsoggetti.Text = ana_seleziona.denominazione
 
                 lista_soggett.Close()
-                lista_soggett.Dispose()
-                lista_soggett = Nothing
             End If
-            If Not IsNothing(lista_soggett) Then lista_soggett.Dispose()
+            lista_soggett.Dispose()
         Catch ex As Exception
 
         End Try

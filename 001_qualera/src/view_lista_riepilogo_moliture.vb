@@ -322,8 +322,6 @@ Public Class view_lista_riepilogo_moliture
                 Me.cmbsoggetti.Text = a.denominazione
 
                 l.Close()
-                l.Dispose()
-                l = Nothing
             End If
         Catch ex As Exception
 

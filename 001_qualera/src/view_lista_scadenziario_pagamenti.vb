@@ -509,11 +509,8 @@ Public Class view_lista_scadenziario_pagamenti
                 inf_pag.fk_soggetto = inf.id_anagrafica
                 cmbsoggetti.Text = inf.denominazione
                 lista_anag.Close()
-                lista_anag.Dispose()
-                lista_anag = Nothing
-            Else
-                lista_anag.Dispose()
             End If
+            lista_anag.Dispose()
         Catch ex As Exception
 
         End Try

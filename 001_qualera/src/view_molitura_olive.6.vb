@@ -106,8 +106,6 @@ Partial Public Class view_molitura_olive
                 infanna = manannata.dettagli_record(infanna)
                 Me.txtannatacar.Text = infanna.descrizione_annata
             End If
-            lst_anna.Dispose()
-            lst_anna = Nothing
         Catch ex As Exception
 
         Finally

@@ -112,8 +112,6 @@ Public Class view_vista_riepilogo_fondi
                     RadioButton2.Checked = False
                     RadioButton3.Checked = True
                 End If
-                lst.Dispose()
-                lst = Nothing
             End If
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")

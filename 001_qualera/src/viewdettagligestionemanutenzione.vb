@@ -98,11 +98,9 @@ Public Class viewdettagligestionemanutenzione
                 info.fkclientemanu = infocliente.id_anagrafica
                 txtcliente.Text = infocliente.denominazione
                 selezionacliente.Close()
-                selezionacliente.Dispose()
-                selezionacliente = Nothing
                 
             End If
-            If selezionacliente IsNot Nothing Then selezionacliente.Dispose()
+            selezionacliente.Dispose()
         Catch ex As Exception
 
         End Try
@@ -126,11 +124,9 @@ Public Class viewdettagligestionemanutenzione
                 infocliente = manager_cliente.dettagli_record(infocliente)
                 info.fktecnicomanu = infocliente.id_anagrafica
                 txttecnico.Text = infocliente.denominazione
-                selezionacliente.Dispose()
-                selezionacliente = Nothing
 
             End If
-            If selezionacliente IsNot Nothing Then selezionacliente.Dispose()
+            selezionacliente.Dispose()
         Catch ex As Exception
 
         End Try
@@ -161,11 +157,9 @@ Public Class viewdettagligestionemanutenzione
                 infocliente = manager_cliente.dettagli_record(infocliente)
                 info.fkarticolomanu = infocliente.id_prodotto
                 txtarticolo.Text = infocliente.descrizione
-                selezionacliente.Dispose()
-                selezionacliente = Nothing
 
             End If
-            If selezionacliente IsNot Nothing Then selezionacliente.Dispose()
+            selezionacliente.Dispose()
         Catch ex As Exception
 
         End Try
@@ -191,11 +185,9 @@ Public Class viewdettagligestionemanutenzione
                 infocliente = manager_cliente.dettagli_record(infocliente)
                 info.fktipomanu = infocliente.idtipomanutenzione
                 txtmanutenzione.Text = infocliente.dstipomanutenzione
-                selezionacliente.Dispose()
-                selezionacliente = Nothing
 
             End If
-            If selezionacliente IsNot Nothing Then selezionacliente.Dispose()
+            selezionacliente.Dispose()
         Catch ex As Exception
 
         End Try

@@ -65,8 +65,6 @@ Public Class viewlistadocumenti_contotali
                 Me.cmbsoggetti.Text = tabella.denominazione
                 'chiudo il form
                 vista.Close()
-                vista.Dispose()
-                vista = Nothing
             End If
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
