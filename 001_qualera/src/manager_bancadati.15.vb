@@ -280,11 +280,11 @@ Partial Public Class manager_bancadati
                 msg_Errore_connesione_database()
             End If
         Catch ex As Exception
+            If data_reader IsNot Nothing AndAlso Not data_reader.IsClosed Then data_reader.Close()
             ' Errors are reported to the user here instead of being rethrown, and the method
             ' returns Nothing. Callers must check for Nothing before using the list.
             MsgBox(ex.Message + " - elenco_record_tabella_anagrafica", MsgBoxStyle.Critical, "DrateZo")
             lista_anagrafiche = Nothing
-            If data_reader IsNot Nothing AndAlso Not data_reader.IsClosed Then data_reader.Close()
         End Try
         lista_anagrafiche = lista_anagrafiche
         Return lista_anagrafiche
@@ -483,9 +483,9 @@ Partial Public Class manager_bancadati
                 msg_Errore_connesione_database()
             End If
         Catch ex As Exception
+            If data_reader IsNot Nothing AndAlso Not data_reader.IsClosed Then data_reader.Close()
             MsgBox(ex.Message + " - dettagli_record_tabella_anagrafica", MsgBoxStyle.Critical, "DrateZo")
             anagrafica = Nothing
-            If data_reader IsNot Nothing AndAlso Not data_reader.IsClosed Then data_reader.Close()
         End Try
         Return anagrafica
     End Function

@@ -101,9 +101,9 @@ Partial Public Class manager_bancadati
                 msg_Errore_connesione_database()
             End If
         Catch ex As Exception
+            If IsNothing(dbr) = False Then dbr.Close()
             ' The method name is appended to the message so the user can tell which query failed.
             MsgBox(ex.Message & " - elenco_record_tabella_tipodocumento", MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, "DrateZo")
-            If IsNothing(dbr) = False Then dbr.Close()
             elenco_record_tabella_tipodocumento = Nothing
         End Try
         Return elenco_record_tabella_tipodocumento
@@ -188,8 +188,8 @@ Partial Public Class manager_bancadati
                 msg_Errore_connesione_database()
             End If
         Catch ex As Exception
-            MsgBox(ex.Message & " - dettagli_record_tabella_tipodocumento", MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, "DrateZo")
             If IsNothing(dbr) = False Then dbr.Close()
+            MsgBox(ex.Message & " - dettagli_record_tabella_tipodocumento", MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, "DrateZo")
             dettagli_record_tabella_tipodocumento = Nothing
         End Try
         dettagli_record_tabella_tipodocumento = dettagli_record_tabella_tipodocumento
@@ -281,8 +281,8 @@ Partial Public Class manager_bancadati
                 msg_Errore_connesione_database()
             End If
         Catch ex As Exception
-            MsgBox(ex.Message & " - dettagli_record_tabella_tipodocumentoCodiceFatturaElettronica", MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, "DrateZo")
             If IsNothing(dbr) = False Then dbr.Close()
+            MsgBox(ex.Message & " - dettagli_record_tabella_tipodocumentoCodiceFatturaElettronica", MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, "DrateZo")
             dettagli_record_tabella_tipodocumentoCodiceFatturaElettronica = Nothing
         End Try
         dettagli_record_tabella_tipodocumentoCodiceFatturaElettronica = dettagli_record_tabella_tipodocumentoCodiceFatturaElettronica

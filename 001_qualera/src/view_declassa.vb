@@ -590,25 +590,14 @@ Partial Public Class view_declassa
         regole = controllo.elenco_record(regola)
         regola = Nothing
         controllo = Nothing
-        If Not IsNothing(regole) Then
-            If regole.Count > 0 Then
-                info_carico.fk_nomeclatore = regole(0).fknomeclatore1
-                info_scarico.fk_nomeclatore = regole(0).fknomeclatore1
-                regole = Nothing
-            Else
-                MsgBox("Attenzione operazione incompatibile", MsgBoxStyle.Critical, "DrateZo")
-                txtartcar.Text = ""
-                info_carico.fk_articolo = 0
-                regole = Nothing
-                Return
-            End If
-        Else
+        If IsNothing(regole) OrElse regole.Count = 0 Then
             MsgBox("Attenzione operazione incompatibile", MsgBoxStyle.Critical, "DrateZo")
             txtartcar.Text = ""
             info_carico.fk_articolo = 0
-            regole = Nothing
             Return
         End If
+        info_carico.fk_nomeclatore = regole(0).fknomeclatore1
+        info_scarico.fk_nomeclatore = regole(0).fknomeclatore1
         ' Only new operations get a suggested number, so an edited operation keeps the number it
         ' was saved with.
         If Me.nuovo Then suggerisci_contatore_generale()

@@ -232,15 +232,13 @@ Public Class view_elenco_invi_sian
                         If System.IO.File.Exists(percorso) = True Then
                           Try
                             Dim str As String
-                            Dim stream1 As System.IO.StreamReader
-                            stream1 = New System.IO.StreamReader(percorso)
                             str = ""
                             Dim risultato As New ArrayList
 
                             'ogni riga
                             Dim numero_di_movimenti As Integer = 0
                             Dim operazione_pr As String = ""
-                            Try
+                            Using stream1 As New System.IO.StreamReader(percorso)
                             Do
                                 str = stream1.ReadLine()
                                 If str IsNot Nothing Then
@@ -255,9 +253,7 @@ Public Class view_elenco_invi_sian
                                     operazione_pr = arr_mova2(48)
                                 End If
                             Loop While str IsNot Nothing
-                            Finally
-                            stream1.Close()
-                            End Try
+                            End Using
 
                             Dim s As Integer = 0
                             s = 0

@@ -461,8 +461,10 @@ Public Class view_lista_tipo_pagamento
     Private Sub dtgrid_KeyDown(sender As Object, e As KeyEventArgs) Handles dtgrid.KeyDown
         If dtgrid.RowCount > 0 Then
             If attivadoppoclick = True Then
-                If e.KeyCode = Keys.Enter Then e.Handled = True
-                If e.KeyCode = Keys.Enter Then Me.DialogResult = DialogResult.OK
+                If e.KeyCode = Keys.Enter Then
+                    e.Handled = True
+                    Me.DialogResult = DialogResult.OK
+                End If
             End If
 
         End If

@@ -437,8 +437,10 @@ Public Class view_nostrebanche
         If dtgrid.RowCount > 0 Then
             If attivadoppoclick = True Then
                 ' Enter does the same as a double-click, but only in picker mode.
-                If e.KeyCode = Keys.Enter Then e.Handled = True
-                If e.KeyCode = Keys.Enter Then Me.DialogResult = Windows.Forms.DialogResult.OK
+                If e.KeyCode = Keys.Enter Then
+                    e.Handled = True
+                    Me.DialogResult = Windows.Forms.DialogResult.OK
+                End If
             End If
         End If
     End Sub

@@ -631,8 +631,10 @@ Public Class viewnomeclatore
     Private Sub dtgrid_KeyDown(sender As Object, e As System.Windows.Forms.KeyEventArgs) Handles dtgrid.KeyDown
         If dtgrid.RowCount > 0 Then
             If attivadoppoclick = True Then
-                If e.KeyCode = Keys.Enter Then e.Handled = True
-                If e.KeyCode = Keys.Enter Then DialogResult = Windows.Forms.DialogResult.OK
+                If e.KeyCode = Keys.Enter Then
+                    e.Handled = True
+                    DialogResult = Windows.Forms.DialogResult.OK
+                End If
             End If
         End If
     End Sub

@@ -102,7 +102,6 @@ Public Class estrai_p7m
     ''' </summary>
     Public Sub riscrivi_xmlAruba(pt As String, nm As String, stampa As Boolean, stileAsso As Boolean)
         Dim fullname1, a, fullnameNew1 As String
-        Dim fileStream As FileStream
         Dim xmlDoc As XmlDocument = New XmlDocument
         Dim newStream As FileStream
         Dim objList1, objList2 As XmlNodeList
@@ -112,14 +111,11 @@ Public Class estrai_p7m
         Dim s3 As String
         fullname1 = pt & "\" & nm
 
-        fileStream = New FileStream(fullname1, FileMode.Open)
-        Try
-            ' With no resolver, loading never fetches external DTDs or entities.
-            xmlDoc.XmlResolver = Nothing
+        ' With no resolver, loading never fetches external DTDs or entities.
+        xmlDoc.XmlResolver = Nothing
+        Using fileStream As New FileStream(fullname1, FileMode.Open)
             xmlDoc.Load(fileStream) 'carico file XMl in memoria
-        Finally
-            fileStream.Close()
-        End Try
+        End Using
 
         '******butto dentro un unico file xml*****
         objList1 = xmlDoc.GetElementsByTagName("FatturaElettronicaHeader")
@@ -137,10 +133,8 @@ Public Class estrai_p7m
         s3 = s1 & vbCrLf & s2
 
         xmlDoc = Nothing
-        fileStream.Close()
-        fileStream = Nothing
 
-        ' The read stream was closed just above; deleting first and then recreating reuses the
+        ' The read stream was closed once loaded; deleting first and then recreating reuses the
         ' same name for the rewritten file.
         If File.Exists(pt & "\" & nm) = True Then File.Delete(pt & "\" & nm)
 
@@ -188,7 +182,6 @@ Public Class estrai_p7m
     ''' </summary>
     Public Sub riscrivi_xml(pt As String, nm As String, stampa As Boolean)
         Dim fullname1, a, fullnameNew1 As String
-        Dim fileStream As FileStream
         Dim xmlDoc As XmlDocument = New XmlDocument
         Dim newStream As FileStream
         Dim objList1, objList2 As XmlNodeList
@@ -198,13 +191,10 @@ Public Class estrai_p7m
         Dim s3 As String
         fullname1 = pt & "\" & nm
 
-        fileStream = New FileStream(fullname1, FileMode.Open)
-        Try
-            xmlDoc.XmlResolver = Nothing
+        xmlDoc.XmlResolver = Nothing
+        Using fileStream As New FileStream(fullname1, FileMode.Open)
             xmlDoc.Load(fileStream) 'carico file XMl in memoria
-        Finally
-            fileStream.Close()
-        End Try
+        End Using
 
         '******butto dentro un unico file xml*****
         objList1 = xmlDoc.GetElementsByTagName("FatturaElettronicaHeader")
@@ -220,8 +210,6 @@ Public Class estrai_p7m
         s3 = s1 & vbCrLf & s2
 
         xmlDoc = Nothing
-        fileStream.Close()
-        fileStream = Nothing
 
         If File.Exists(pt & "\" & nm) = True Then File.Delete(pt & "\" & nm)
 
@@ -267,20 +255,16 @@ Public Class estrai_p7m
         'apro l'xml e controllo se esiste l'anagrafica per quella partita iva altrimenti carico l'anagrafica nel sistema
         Dim x1 As XmlNode
         Dim fullname1 As String
-        Dim fileStream As FileStream
         Dim xmlDoc As XmlDocument = New XmlDocument
         Dim x As XmlElement
         Dim partita_iva_str As String
         Dim denominazione_str, indirizzo_str, cap_str, citta_str, prov_str As String
         fullname1 = pt & "\" & nm
 
-        fileStream = New FileStream(fullname1, FileMode.Open)
-        Try
-            xmlDoc.XmlResolver = Nothing
+        xmlDoc.XmlResolver = Nothing
+        Using fileStream As New FileStream(fullname1, FileMode.Open)
             xmlDoc.Load(fileStream) 'carico file XMl in memoria
-        Finally
-            fileStream.Close()
-        End Try
+        End Using
 
         x = xmlDoc.DocumentElement
         ' The leading * matches any child of the root, which is FatturaElettronicaHeader in a
@@ -304,8 +288,6 @@ Public Class estrai_p7m
             manager1 = Nothing
 
             xmlDoc = Nothing
-            fileStream.Close()
-            fileStream = Nothing
 
             If File.Exists(pt & "\" & nm) = True Then File.Delete(pt & "\" & nm)
         Else
@@ -372,8 +354,6 @@ Public Class estrai_p7m
             manager2 = Nothing
 
             xmlDoc = Nothing
-            fileStream.Close()
-            fileStream = Nothing
 
             If File.Exists(pt & "\" & nm) = True Then File.Delete(pt & "\" & nm)
         End If
