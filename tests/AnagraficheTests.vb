@@ -152,7 +152,7 @@ Public Class AnagraficheTests
     Public Sub Analitica_salva_e_compila_il_certificato()
         Dim cs = nuovo_database()
         IO.Directory.CreateDirectory("C:\dratezo_basedati")
-        IO.File.Copy(IO.Path.Combine(TestDb.CartellaProgetto(), "001_qualera", "src", "report", "Analitica.xlsx"), "C:\dratezo_basedati\Analitica.xlsx", True)
+        IO.File.Copy(IO.Path.Combine(TestDb.CartellaProgetto(), "qualera", "src", "report", "Analitica.xlsx"), "C:\dratezo_basedati\Analitica.xlsx", True)
         Dim f As New qualera.view_analitica(5, "OLIO EVO", "100", "ROSSI MARIO")
         f.Show()
         f.btnnuovo.PerformClick()

@@ -337,7 +337,7 @@ Public Class DocumentiTests
 
         ' The stylesheet the program copies beside the invoice, where it looks for it next to the running executable.
         Dim foglio = "Schema_del_file_xml_FatturaPA_versione_1.2.xsl"
-        File.Copy(Path.Combine(TestDb.CartellaProgetto(), "001_qualera", "src", "report", foglio), Application.StartupPath & "\report\" & foglio, True)
+        File.Copy(Path.Combine(TestDb.CartellaProgetto(), "qualera", "src", "report", foglio), Application.StartupPath & "\report\" & foglio, True)
         Assert.True(qualera.Module1.stampa_fattura_elettronica1(tst.id_testata, tst.anno, "IT01234567890_00001.xml", cartella, 1, ""))
 
         Assert.Empty(Dialoghi.Messaggi)
@@ -359,7 +359,7 @@ Public Class DocumentiTests
         tst.nome_fattura_elettronica = "IT_00001.xml"
         Assert.True(New manager_tabella_testata_documenti(cs).aggiornamento_record_file_fattura_elettronica(tst))
         Dim foglio = "Schema_del_file_xml_FatturaPA_versione_1.2.xsl"
-        File.Copy(Path.Combine(TestDb.CartellaProgetto(), "001_qualera", "src", "report", foglio), Application.StartupPath & "\report\" & foglio, True)
+        File.Copy(Path.Combine(TestDb.CartellaProgetto(), "qualera", "src", "report", foglio), Application.StartupPath & "\report\" & foglio, True)
         Dim cartella = Path.Combine(Path.GetTempPath(), "fe_" & Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(cartella)
 
@@ -394,7 +394,7 @@ Public Class DocumentiTests
             Assert.True(testate.aggiornamento_record_file_fattura_elettronica(tst))
         Next
         Dim foglio = "Schema_del_file_xml_FatturaPA_versione_1.2.xsl"
-        File.Copy(Path.Combine(TestDb.CartellaProgetto(), "001_qualera", "src", "report", foglio), Application.StartupPath & "\report\" & foglio, True)
+        File.Copy(Path.Combine(TestDb.CartellaProgetto(), "qualera", "src", "report", foglio), Application.StartupPath & "\report\" & foglio, True)
         Dim bozze = Path.Combine(Path.GetTempPath(), "outlook_bozze")
         Directory.CreateDirectory(bozze)
         Dim prima = Directory.GetFiles(bozze)
@@ -629,7 +629,7 @@ Public Class DocumentiTests
         Dim cartella = Path.Combine(Path.GetTempPath(), "fe_" & Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(cartella)
         Dim foglio = "Schema_del_file_xml_FatturaPA_versione_1.2.xsl"
-        File.Copy(Path.Combine(TestDb.CartellaProgetto(), "001_qualera", "src", "report", foglio), Application.StartupPath & "\report\" & foglio, True)
+        File.Copy(Path.Combine(TestDb.CartellaProgetto(), "qualera", "src", "report", foglio), Application.StartupPath & "\report\" & foglio, True)
 
         gestione.dtgrid.Item(0, 0).Value = True
         Using MagazzinoTests.rispondi_con_percorso(cartella, False)
@@ -737,8 +737,8 @@ Public Class DocumentiTests
                     .numero_documento = 42, .data_documento = Date.Today, .data_operazione = Date.Today, .pathfp = xml, .xmlfp = Path.GetFileName(xml)}))
         mng.chiudi_connessione()
         File.WriteAllText("C:\dratezo_basedati\xmlPassive\FP42.pdf", "%PDF-1.4")
-        File.Copy(Path.Combine(TestDb.CartellaProgetto(), "001_qualera", "src", "report", "Schema_del_file_xml_FatturaPA_versione_1.2.xsl"), Application.StartupPath & "\report\Schema_del_file_xml_FatturaPA_versione_1.2.xsl", True)
-        File.Copy(Path.Combine(TestDb.CartellaProgetto(), "001_qualera", "src", "report", "Schema_del_file_xml_FatturaPA_versione_1.2_1.xsl"), Application.StartupPath & "\report\Schema_del_file_xml_FatturaPA_versione_1.2_1.xsl", True)
+        File.Copy(Path.Combine(TestDb.CartellaProgetto(), "qualera", "src", "report", "Schema_del_file_xml_FatturaPA_versione_1.2.xsl"), Application.StartupPath & "\report\Schema_del_file_xml_FatturaPA_versione_1.2.xsl", True)
+        File.Copy(Path.Combine(TestDb.CartellaProgetto(), "qualera", "src", "report", "Schema_del_file_xml_FatturaPA_versione_1.2_1.xsl"), Application.StartupPath & "\report\Schema_del_file_xml_FatturaPA_versione_1.2_1.xsl", True)
         gestione.GetType().GetField("infoTestatadocumento", BindingFlags.Instance Or BindingFlags.NonPublic).SetValue(gestione, New qualera.model_testata_documento With {.dal = New Date(Date.Today.Year, 1, 1), .al = New Date(Date.Today.Year, 12, 31)})
         esegui(gestione, "carica_documenti")
         gestione.dtgrid.Item(0, 0).Value = True

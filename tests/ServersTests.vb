@@ -209,7 +209,7 @@ Public Class ServersTests
         Dim tst = DocumentiTests.documento_con_due_righe(cs, 2)
         ' The stylesheet the program copies beside the invoice, where it looks for it next to the running executable.
         Dim foglio = "Schema_del_file_xml_FatturaPA_versione_1.2.xsl"
-        File.Copy(Path.Combine(TestDb.CartellaProgetto(), "001_qualera", "src", "report", foglio), Application.StartupPath & "\report\" & foglio, True)
+        File.Copy(Path.Combine(TestDb.CartellaProgetto(), "qualera", "src", "report", foglio), Application.StartupPath & "\report\" & foglio, True)
 
         Dim lista As New view_lista_documenti
         esegui(lista, "view_lista_documenti_Load", lista, EventArgs.Empty)
@@ -265,7 +265,7 @@ Public Class ServersTests
         DocumentiTests.documento_con_due_righe(cs, 2)
         DocumentiTests.documento_con_due_righe(cs, 2)
         Dim foglio = "Schema_del_file_xml_FatturaPA_versione_1.2.xsl"
-        File.Copy(Path.Combine(TestDb.CartellaProgetto(), "001_qualera", "src", "report", foglio), Application.StartupPath & "\report\" & foglio, True)
+        File.Copy(Path.Combine(TestDb.CartellaProgetto(), "qualera", "src", "report", foglio), Application.StartupPath & "\report\" & foglio, True)
         Dim lista As New view_lista_documenti
         esegui(lista, "view_lista_documenti_Load", lista, EventArgs.Empty)
         esegui(lista, "btnfiltra_Click", lista.btnfiltra, EventArgs.Empty)
@@ -290,7 +290,7 @@ Public Class ServersTests
         AvvioTests.Menu_in_demo(percorso_db)
         Dim tst = DocumentiTests.documento_con_due_righe(cs, 2)
         Dim foglio = "Schema_del_file_xml_FatturaPA_versione_1.2.xsl"
-        File.Copy(Path.Combine(TestDb.CartellaProgetto(), "001_qualera", "src", "report", foglio), Application.StartupPath & "\report\" & foglio, True)
+        File.Copy(Path.Combine(TestDb.CartellaProgetto(), "qualera", "src", "report", foglio), Application.StartupPath & "\report\" & foglio, True)
 
         ' Stampa documento ▸ Stampa fattura elettronica per visione, then Invio fattura elettronica Sdi, both
         ' answered Yes. The preview's opening of its file fails under Mono once the file is written.

@@ -1,12 +1,12 @@
 ''' <summary>
 ''' Each test works on its own copy of the template database, made from the SQL that ships with the
-''' program (001_qualera/src/db_vuoto/db.sql), the same file the build turns into db_vuoto\db.mdb.
+''' program (qualera/src/db_vuoto/db.sql), the same file the build turns into db_vuoto\db.mdb.
 ''' </summary>
 Public Module TestDb
 
     Public Function CartellaProgetto() As String
         Dim d As New DirectoryInfo(AppDomain.CurrentDomain.BaseDirectory)
-        Do While d IsNot Nothing AndAlso Not Directory.Exists(Path.Combine(d.FullName, "001_qualera"))
+        Do While d IsNot Nothing AndAlso Not Directory.Exists(Path.Combine(d.FullName, "qualera"))
             d = d.Parent
         Loop
         Return d.FullName
@@ -18,7 +18,7 @@ Public Module TestDb
         Dim cartella = Path.Combine(Path.GetTempPath(), "qualera_test_" & Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(cartella)
         Dim percorso = Path.Combine(cartella, "db.mdb")
-        Dim sql = File.ReadAllText(Path.Combine(CartellaProgetto(), "001_qualera", "src", "db_vuoto", "db.sql"))
+        Dim sql = File.ReadAllText(Path.Combine(CartellaProgetto(), "qualera", "src", "db_vuoto", "db.sql"))
         Using cn As New Mono.Data.Sqlite.SqliteConnection("Data Source=" & percorso)
             cn.Open()
             Using cmd = cn.CreateCommand()

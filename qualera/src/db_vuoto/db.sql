@@ -1,8 +1,8 @@
 -- Template database db_vuoto\db.mdb (the file view_avvio copies to C:\dratezo_basedati\db.mdb on first
 -- start and for "Nuovo"). The .mdb is a SQLite file; the build makes it from this script with sqlite3.
 --
--- Schema: the current one, i.e. the result of every CREATE TABLE and ALTER TABLE in 001_qualera and
--- 002_ixtelio (managers' crea_tabella, struttura_database/database.vb, the upgrade steps in view_menu.*
+-- Schema: the current one, i.e. the result of every CREATE TABLE and ALTER TABLE in qualera and
+-- ixtelio (managers' crea_tabella, struttura_database/database.vb, the upgrade steps in view_menu.*
 -- and view_avvio), plus the tables and columns that queries use and no code creates, typed from the
 -- OleDbType of the parameters that write them. Each table names the files its columns come from.
 -- testata_fondi and righe_fondi are absent: the upgrade step aggiornamento_03 (view_menu.6.vb:512,517)
