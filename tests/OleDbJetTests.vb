@@ -92,7 +92,7 @@ Public Class OleDbJetTests
 
     <Fact>
     Public Sub Alter_che_aggiunge_una_colonna_esistente_fallisce()
-        ' qualera/view_menu.5.vb: the upgrade steps rely on this error; Jet adds none of the columns.
+        ' qualera/view_menu.aggiornamenti_281118_131218.vb: the upgrade steps rely on this error; Jet adds none of the columns.
         Assert.ThrowsAny(Of Exception)(Function() Esegui("ALTER TABLE righe_documenti ADD COLUMN rigoddt INTEGER,testataddt INTEGER,annoddt INTEGER"))
         Assert.ThrowsAny(Of Exception)(Function() Esegui("ALTER TABLE righe_documenti ADD COLUMN nuova1 INTEGER,annoddt INTEGER"))
         Assert.ThrowsAny(Of Exception)(Function() Scalare("SELECT nuova1 FROM righe_documenti"))

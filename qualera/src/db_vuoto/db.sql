@@ -5,7 +5,7 @@
 -- ixtelio (managers' crea_tabella, struttura_database/database.vb, the upgrade steps in view_menu.*
 -- and view_avvio), plus the tables and columns that queries use and no code creates, typed from the
 -- OleDbType of the parameters that write them. Each table names the files its columns come from.
--- testata_fondi and righe_fondi are absent: the upgrade step aggiornamento_03 (view_menu.6.vb:512,517)
+-- testata_fondi and righe_fondi are absent: the upgrade step aggiornamento_03 (view_menu.aggiornamenti_1_5.vb:512,517)
 -- drops them after copying them into testata_fondi1 and righe_fondi1. account is absent on purpose: on
 -- "Avvia" view_avvio (view_avvio.vb:1487-1490) creates it with its first accounts only when
 -- SELECT COUNT(id) FROM account fails, i.e. when the table does not exist.
@@ -16,13 +16,13 @@
 --   (stored 0/1; a Jet Yes/No column is False until set); DATE/DATETIME -> DATETIME (text
 --   'yyyy-MM-dd HH:mm:ss'); DOUBLE -> DOUBLE; the company logo (azienda.immagine) -> BLOB.
 --   Where an upgrade step changes a column's type (ALTER COLUMN), the final type is used
---   (righe_documenti.annota: VARCHAR(50) -> YESNO, view_menu.6.vb:653).
+--   (righe_documenti.annota: VARCHAR(50) -> YESNO, view_menu.aggiornamenti_1_5.vb:653).
 
 BEGIN TRANSACTION;
 
 -- ===================== SCHEMA =====================
 
--- 001/view_menu.8.vb, 002/prileviaTableManager.vb
+-- qualera/view_menu.aggiornamenti_117_126.vb, ixtelio/prileviaTableManager.vb
 CREATE TABLE agenti (
   id_agente INTEGER PRIMARY KEY,
   denominazione_agente TEXT COLLATE NOCASE,
@@ -32,13 +32,13 @@ CREATE TABLE agenti (
   predagente BIT DEFAULT 0
 );
 
--- 001/view_menu.6.vb
+-- qualera/view_menu.aggiornamenti_1_5.vb
 CREATE TABLE aggiornamenti (
   id INTEGER PRIMARY KEY,
   descrizione TEXT COLLATE NOCASE
 );
 
--- 001/view_menu.7.vb, 002/manager_tabella_aliquoteiva.vb
+-- qualera/view_menu.aggiornamenti_114_116.vb, ixtelio/manager_tabella_aliquoteiva.vb
 CREATE TABLE aliquote_iva (
   id_iva INTEGER PRIMARY KEY,
   codice_iva TEXT COLLATE NOCASE,
@@ -51,7 +51,7 @@ CREATE TABLE aliquote_iva (
   dit BIT DEFAULT 0
 );
 
--- 001/view_menu.8.vb, 002/manager_tabella_anagrafica.vb
+-- qualera/view_menu.aggiornamenti_117_126.vb, ixtelio/manager_tabella_anagrafica.vb
 CREATE TABLE anagrafica (
   id_anagrafica INTEGER PRIMARY KEY,
   codice TEXT COLLATE NOCASE,
@@ -121,7 +121,7 @@ CREATE TABLE anagrafica (
   tecnico BIT DEFAULT 0
 );
 
--- 002/manager_tabella_dipendenti.vb
+-- ixtelio/manager_tabella_dipendenti.vb
 CREATE TABLE anagrafica_dipendenti (
   id_dip INTEGER,
   denominazione_dip TEXT COLLATE NOCASE,
@@ -136,7 +136,7 @@ CREATE TABLE anagrafica_dipendenti (
   datafin_dip DATETIME
 );
 
--- 002/manager_tabella_analitica.vb
+-- ixtelio/manager_tabella_analitica.vb
 CREATE TABLE analitica (
   idanalitica INTEGER PRIMARY KEY,
   fkartc INTEGER,
@@ -156,38 +156,38 @@ CREATE TABLE analitica (
   alchilim TEXT COLLATE NOCASE
 );
 
--- 002/manager_tabella_annata.vb
+-- ixtelio/manager_tabella_annata.vb
 CREATE TABLE annata (
   id_annata INTEGER PRIMARY KEY,
   annata TEXT COLLATE NOCASE UNIQUE
 );
 
--- 002/tabella_anno_esercizio.vb
+-- ixtelio/tabella_anno_esercizio.vb
 CREATE TABLE anno_esercizio (
   id_anno INTEGER PRIMARY KEY,
   anno INTEGER,
   predanno BIT DEFAULT 0
 );
 
--- 002/prileviaTableManager.vb
+-- ixtelio/prileviaTableManager.vb
 CREATE TABLE annotazioni_documenti (
   id_annotazione INTEGER PRIMARY KEY,
   descrizione_annotazione TEXT COLLATE NOCASE
 );
 
--- 002/tabella_annotazione_rigo.vb
+-- ixtelio/tabella_annotazione_rigo.vb
 CREATE TABLE annotazioni_rigo (
   id_annotazione INTEGER PRIMARY KEY,
   descrizione_annotazione TEXT COLLATE NOCASE
 );
 
--- 002/tabella_aromi.vb
+-- ixtelio/tabella_aromi.vb
 CREATE TABLE aromi (
   id_aroma INTEGER PRIMARY KEY,
   descrizione_aroma TEXT COLLATE NOCASE
 );
 
--- 001/view_menu.8.vb, 002/manager_tabella_articoli.3.vb
+-- qualera/view_menu.aggiornamenti_117_126.vb, ixtelio/manager_tabella_articoli.giacenza_crea_tabella_inserimento.vb
 CREATE TABLE articoli (
   id_prodotto INTEGER PRIMARY KEY,
   codice TEXT COLLATE NOCASE,
@@ -259,7 +259,7 @@ CREATE TABLE articoli (
   tiplst TEXT COLLATE NOCASE
 );
 
--- 001/view_menu.5.vb
+-- qualera/view_menu.aggiornamenti_281118_131218.vb
 CREATE TABLE articoli_mancati (
   fktestata INTEGER,
   anno INTEGER,
@@ -267,20 +267,20 @@ CREATE TABLE articoli_mancati (
   descrizione TEXT COLLATE NOCASE
 );
 
--- 002/manager_tabella_aspetto.vb
+-- ixtelio/manager_tabella_aspetto.vb
 CREATE TABLE aspetto (
   id_aspetto INTEGER PRIMARY KEY,
   descrizione_aspetto TEXT COLLATE NOCASE,
   ppred BIT DEFAULT 0
 );
 
--- 002/manager_tabella_assegni.vb
+-- ixtelio/manager_tabella_assegni.vb
 CREATE TABLE assegni (
   idass INTEGER PRIMARY KEY,
   nmass TEXT COLLATE NOCASE
 );
 
--- 002/manager_tabella_azienda.vb
+-- ixtelio/manager_tabella_azienda.vb
 CREATE TABLE azienda (
   id_azienda INTEGER PRIMARY KEY,
   denominazione TEXT COLLATE NOCASE,
@@ -354,7 +354,7 @@ CREATE TABLE azienda (
   prezzomolitura DOUBLE
 );
 
--- 002/manager_tabella_banca.vb
+-- ixtelio/manager_tabella_banca.vb
 CREATE TABLE banca (
   id_banca INTEGER PRIMARY KEY,
   descrizione_banca TEXT COLLATE NOCASE,
@@ -362,27 +362,27 @@ CREATE TABLE banca (
   bic TEXT COLLATE NOCASE
 );
 
--- 002/manager_tabella_categorie.vb
+-- ixtelio/manager_tabella_categorie.vb
 CREATE TABLE categorie (
   id_categoria INTEGER PRIMARY KEY,
   descrizione_categoria TEXT COLLATE NOCASE
 );
 
--- 002/manager_tabella_categoria_sian.vb
+-- ixtelio/manager_tabella_categoria_sian.vb
 CREATE TABLE categorie_sian (
   id INTEGER PRIMARY KEY,
   descrizione TEXT COLLATE NOCASE,
   idsian INTEGER
 );
 
--- 002/manager_tabella_causali.vb
+-- ixtelio/manager_tabella_causali.vb
 CREATE TABLE causali (
   id_causale INTEGER PRIMARY KEY,
   descrizione_causale TEXT COLLATE NOCASE,
   ppred BIT DEFAULT 0
 );
 
--- 002/manager_causali_pagamento.vb
+-- ixtelio/manager_causali_pagamento.vb
 CREATE TABLE causali_pagamento (
   idcausale INTEGER PRIMARY KEY AUTOINCREMENT,
   descrizione_causale TEXT COLLATE NOCASE,
@@ -391,7 +391,7 @@ CREATE TABLE causali_pagamento (
   codcaus TEXT COLLATE NOCASE
 );
 
--- 002/manager_tabella_citta_comuni.vb
+-- ixtelio/manager_tabella_citta_comuni.vb
 CREATE TABLE citta_comuni (
   id_citta_comune INTEGER,
   cap TEXT COLLATE NOCASE,
@@ -418,7 +418,7 @@ CREATE TABLE contatori_codici (
   valore INTEGER
 );
 
--- 002/manager_tabella_contatti.vb
+-- ixtelio/manager_tabella_contatti.vb
 CREATE TABLE contatti (
   id_contatto INTEGER PRIMARY KEY,
   fk_anagrafica INTEGER,
@@ -431,7 +431,7 @@ CREATE TABLE contatti (
   seleziona BIT DEFAULT 0
 );
 
--- 002/manager_tabella_corrispettivi.vb
+-- ixtelio/manager_tabella_corrispettivi.vb
 CREATE TABLE corrispettivi (
   id_corr INTEGER,
   anno_corr INTEGER,
@@ -444,13 +444,13 @@ CREATE TABLE corrispettivi (
   fktipocorr INTEGER
 );
 
--- 002/manager_tabella_cultivar.vb
+-- ixtelio/manager_tabella_cultivar.vb
 CREATE TABLE cultivar (
   id_cultivar INTEGER PRIMARY KEY,
   descrizione_cultivar TEXT COLLATE NOCASE
 );
 
--- 002/manager_tabella_etichette.vb
+-- ixtelio/manager_tabella_etichette.vb
 CREATE TABLE etichette (
   id INTEGER,
   letic DOUBLE,
@@ -467,7 +467,7 @@ CREATE TABLE etichette (
   afgl DOUBLE
 );
 
--- 001/view_menu.8.vb
+-- qualera/view_menu.aggiornamenti_117_126.vb
 CREATE TABLE fatturapassive (
   id TEXT COLLATE NOCASE UNIQUE,
   idsdi TEXT COLLATE NOCASE,
@@ -483,7 +483,7 @@ CREATE TABLE fatturapassive (
   visualizzate BIT DEFAULT 0
 );
 
--- 001/view_menu.5.vb, 001/view_menu.8.vb, 002/manager_tabella_fondi.vb
+-- qualera/view_menu.aggiornamenti_281118_131218.vb, qualera/view_menu.aggiornamenti_117_126.vb, ixtelio/manager_tabella_fondi.vb
 CREATE TABLE fondi (
   id_terreno INTEGER PRIMARY KEY,
   fk_anagrafica INTEGER,
@@ -505,7 +505,7 @@ CREATE TABLE fondi (
   fkdop1 INTEGER
 );
 
--- 001/view_menu.8.vb
+-- qualera/view_menu.aggiornamenti_117_126.vb
 CREATE TABLE fondiarticoli (
   idfondo_art INTEGER,
   fkfondosog INTEGER,
@@ -528,7 +528,7 @@ CREATE TABLE gestionemanutenzioni (
   annotazioni TEXT COLLATE NOCASE
 );
 
--- 001/view_menu.8.vb, 002/manager_tabella_imballi.vb
+-- qualera/view_menu.aggiornamenti_117_126.vb, ixtelio/manager_tabella_imballi.vb
 CREATE TABLE imballi (
   id_imballo INTEGER PRIMARY KEY,
   descrizione_imballo TEXT COLLATE NOCASE,
@@ -546,7 +546,7 @@ CREATE TABLE imballi (
   scorta_imb DOUBLE
 );
 
--- 001/view_menu.8.vb
+-- qualera/view_menu.aggiornamenti_117_126.vb
 CREATE TABLE impostazionricerca (
   id INTEGER,
   dal TEXT COLLATE NOCASE,
@@ -554,7 +554,7 @@ CREATE TABLE impostazionricerca (
   path TEXT COLLATE NOCASE
 );
 
--- 002/manager_tabella_indici.vb
+-- ixtelio/manager_tabella_indici.vb
 CREATE TABLE indici (
   idindice INTEGER UNIQUE,
   tabellaindice TEXT COLLATE NOCASE,
@@ -563,7 +563,7 @@ CREATE TABLE indici (
   contperanno BIT DEFAULT 0
 );
 
--- 002/C2_Terreni_.vb
+-- ixtelio/C2_Terreni_.vb
 CREATE TABLE indirizzi_aggiuntivi (
   id_indirizzoaggiuntivo INTEGER PRIMARY KEY,
   fk_anagrafica INTEGER,
@@ -583,7 +583,7 @@ CREATE TABLE indirizzi_aggiuntivi (
   predind BIT DEFAULT 0
 );
 
--- 002/manager_tabella_invio_sian.vb
+-- ixtelio/manager_tabella_invio_sian.vb
 CREATE TABLE invio_sian (
   progr INTEGER,
   dataop DATETIME,
@@ -593,7 +593,7 @@ CREATE TABLE invio_sian (
   statofile BIT DEFAULT 0
 );
 
--- 002/tabella_lavorazioni.vb
+-- ixtelio/tabella_lavorazioni.vb
 CREATE TABLE lavorazioni (
   idlav INTEGER PRIMARY KEY,
   descrizionelav TEXT COLLATE NOCASE,
@@ -604,7 +604,7 @@ CREATE TABLE lavorazioni (
   resa DOUBLE
 );
 
--- 001/view_menu.10.vb, 002/manager_tabella_linea_lavorazione.vb
+-- qualera/view_menu.aggiornamenti_date_menu_tabelle.vb, ixtelio/manager_tabella_linea_lavorazione.vb
 CREATE TABLE linea_lavorazione (
   id_linea INTEGER PRIMARY KEY,
   descrizione_linea TEXT COLLATE NOCASE,
@@ -619,14 +619,14 @@ CREATE TABLE linea_lavorazione (
   plafonlav DOUBLE
 );
 
--- 002/manager_tabella_listinovendite.vb
+-- ixtelio/manager_tabella_listinovendite.vb
 CREATE TABLE listino_vendite (
   id_listino INTEGER PRIMARY KEY,
   descrizione_listino TEXT COLLATE NOCASE,
   ricarico DOUBLE
 );
 
--- 001/view_menu.8.vb, 002/manager_tabella_lotti.vb
+-- qualera/view_menu.aggiornamenti_117_126.vb, ixtelio/manager_tabella_lotti.vb
 CREATE TABLE lotti (
   id_lotto INTEGER,
   idlotto INTEGER UNIQUE,
@@ -654,7 +654,7 @@ CREATE TABLE lotti (
   ntlt TEXT COLLATE NOCASE
 );
 
--- 002/manager_tabella_magazzini.vb
+-- ixtelio/manager_tabella_magazzini.vb
 CREATE TABLE magazzini (
   id_magazzino INTEGER PRIMARY KEY,
   descrizione_magazzino TEXT COLLATE NOCASE,
@@ -663,7 +663,7 @@ CREATE TABLE magazzini (
   disattiva BIT DEFAULT 0
 );
 
--- 001/view_menu.8.vb, 002/manager_tabella_movimenti_magazzino.6.vb
+-- qualera/view_menu.aggiornamenti_117_126.vb, ixtelio/manager_tabella_movimenti_magazzino.crea_tabella_olive_vendute.vb
 CREATE TABLE magazzino (
   id_magazzino INTEGER,
   fk_anagrafica INTEGER,
@@ -789,13 +789,13 @@ CREATE TABLE magazzino (
   dataop1 DATETIME
 );
 
--- 002/nazioni.vb
+-- ixtelio/nazioni.vb
 CREATE TABLE nazioni (
   id_nazione INTEGER PRIMARY KEY,
   denominazione_nazione TEXT COLLATE NOCASE
 );
 
--- 001/view_menu.8.vb, 002/manager_tabella_nomeclatore_magazzino.vb
+-- qualera/view_menu.aggiornamenti_117_126.vb, ixtelio/manager_tabella_nomeclatore_magazzino.vb
 CREATE TABLE nomeclatore_sian (
   id_nomeclatore INTEGER PRIMARY KEY,
   descrizione_mov TEXT COLLATE NOCASE,
@@ -825,7 +825,7 @@ CREATE TABLE nomeclatore_sian (
   ndoc1 INTEGER
 );
 
--- 002/tabella_origine_sian.vb
+-- ixtelio/tabella_origine_sian.vb
 CREATE TABLE origine_sian (
   id INTEGER PRIMARY KEY,
   descrizione TEXT COLLATE NOCASE,
@@ -833,14 +833,14 @@ CREATE TABLE origine_sian (
   origine_specifica BIT DEFAULT 0
 );
 
--- 002/tabella_origine_specifica_sian.vb
+-- ixtelio/tabella_origine_specifica_sian.vb
 CREATE TABLE origine_specifica_sian (
   id INTEGER PRIMARY KEY,
   descrizione TEXT COLLATE NOCASE,
   idsian INTEGER
 );
 
--- 002/manager_tabella_email.vb
+-- ixtelio/manager_tabella_email.vb
 CREATE TABLE parametri_email (
   id_email INTEGER PRIMARY KEY,
   mittente TEXT COLLATE NOCASE,
@@ -851,21 +851,21 @@ CREATE TABLE parametri_email (
   credenziali BIT DEFAULT 0
 );
 
--- 002/manager_tabella_pedane.vb
+-- ixtelio/manager_tabella_pedane.vb
 CREATE TABLE pedane (
   id_pedane INTEGER PRIMARY KEY,
   ds_pedane TEXT COLLATE NOCASE,
   pred_pedane BIT DEFAULT 0
 );
 
--- 002/database.vb
+-- ixtelio/database.vb
 CREATE TABLE porto (
   id_porto INTEGER PRIMARY KEY,
   descrizione_porto TEXT COLLATE NOCASE,
   ppred BIT DEFAULT 0
 );
 
--- 001/view_menu.4.vb
+-- qualera/view_menu.aggiornamenti_riepilogo_scadenze.vb
 CREATE TABLE primanota (
   idpn INTEGER,
   annopn INTEGER,
@@ -877,7 +877,7 @@ CREATE TABLE primanota (
   fktestatadocpn INTEGER
 );
 
--- 001/view_menu.8.vb, 002/manager_tabella_recipienti.vb
+-- qualera/view_menu.aggiornamenti_117_126.vb, ixtelio/manager_tabella_recipienti.vb
 CREATE TABLE recipienti (
   idrecipiente INTEGER PRIMARY KEY,
   dataregistrazione DATETIME,
@@ -898,7 +898,7 @@ CREATE TABLE recipienti (
   nascrec BIT DEFAULT 0
 );
 
--- 002/manager_tabella_registro_imballaggi_primari.vb
+-- ixtelio/manager_tabella_registro_imballaggi_primari.vb
 CREATE TABLE registro_imballaggi_primari (
   id_registro INTEGER PRIMARY KEY,
   fk_lotto INTEGER,
@@ -910,7 +910,7 @@ CREATE TABLE registro_imballaggi_primari (
   datadoc TEXT COLLATE NOCASE
 );
 
--- 002/manager_tabella_registro_movimenti.vb
+-- ixtelio/manager_tabella_registro_movimenti.vb
 CREATE TABLE registro_movimenti (
   id_registro INTEGER PRIMARY KEY,
   descrizione_registro TEXT COLLATE NOCASE,
@@ -922,7 +922,7 @@ CREATE TABLE registro_movimenti (
   predr BIT DEFAULT 0
 );
 
--- 002/manager_regole_olio_sfuso.vb
+-- ixtelio/manager_regole_olio_sfuso.vb
 CREATE TABLE regoleoliosfuso (
   idregola INTEGER PRIMARY KEY,
   recipiente_destinazione TEXT COLLATE NOCASE,
@@ -937,7 +937,7 @@ CREATE TABLE regoleoliosfuso (
   fknomeclatore2 INTEGER
 );
 
--- 002/database.vb (iva: TEXT there, but every writer binds a Double and every reader takes a Double;
+-- ixtelio/database.vb (iva: TEXT there, but every writer binds a Double and every reader takes a Double;
 -- a number kept as text would read back in the it-IT culture as another number, so it is DOUBLE here)
 CREATE TABLE riepilogo_iva_documenti (
   fk_testata INTEGER,
@@ -950,7 +950,7 @@ CREATE TABLE riepilogo_iva_documenti (
   anno INTEGER
 );
 
--- 001/view_menu.8.vb, 002/manager_tabella_riepilogo_scadenza_pagamento_documenti.vb
+-- qualera/view_menu.aggiornamenti_117_126.vb, ixtelio/manager_tabella_riepilogo_scadenza_pagamento_documenti.vb
 CREATE TABLE riepilogo_scadenza_pagamento_documenti (
   id_riepilogo INTEGER,
   fk_testata INTEGER,
@@ -977,7 +977,7 @@ CREATE TABLE riepilogo_scadenza_pagamento_documenti (
   posz1 TEXT COLLATE NOCASE
 );
 
--- 002/tabella_riferimenti_ddt.vb
+-- ixtelio/tabella_riferimenti_ddt.vb
 CREATE TABLE riferimenti_ddt (
   idddt INTEGER,
   annoddt INTEGER,
@@ -986,7 +986,7 @@ CREATE TABLE riferimenti_ddt (
   ds TEXT COLLATE NOCASE
 );
 
--- 001/view_menu.4.vb, 001/view_menu.8.vb, 002/manager_tabella_righe_documenti.vb
+-- qualera/view_menu.aggiornamenti_riepilogo_scadenze.vb, qualera/view_menu.aggiornamenti_117_126.vb, ixtelio/manager_tabella_righe_documenti.vb
 CREATE TABLE righe_documenti (
   id_riga INTEGER,
   fk_testata INTEGER,
@@ -1059,7 +1059,7 @@ CREATE TABLE righe_documenti (
   ptgl TEXT COLLATE NOCASE
 );
 
--- 002/manager_tabella_righe_fondi.vb
+-- ixtelio/manager_tabella_righe_fondi.vb
 CREATE TABLE righe_fondi1 (
   idrighe INTEGER,
   anno INTEGER,
@@ -1081,7 +1081,7 @@ CREATE TABLE righe_fondi1 (
   fkmag INTEGER
 );
 
--- 001/view_menu.8.vb, 002/manager_tabella_righe_opportunita.vb
+-- qualera/view_menu.aggiornamenti_117_126.vb, ixtelio/manager_tabella_righe_opportunita.vb
 CREATE TABLE righe_opportunita (
   idrg INTEGER,
   annorg INTEGER,
@@ -1104,20 +1104,20 @@ CREATE TABLE risorsa (
   dsrisorsa TEXT COLLATE NOCASE
 );
 
--- 002/manager_tabella_scalarino.vb
+-- ixtelio/manager_tabella_scalarino.vb
 CREATE TABLE scalarino (
   id INTEGER PRIMARY KEY AUTOINCREMENT,
   descrizione TEXT COLLATE NOCASE
 );
 
--- 002/manager_tabella_sottocategoria.vb
+-- ixtelio/manager_tabella_sottocategoria.vb
 CREATE TABLE sottocategorie (
   id_sottocategoria INTEGER PRIMARY KEY,
   descrizione_sottocategoria TEXT COLLATE NOCASE,
   fk_categoria INTEGER
 );
 
--- 002/manager_tabella_sottoimballi.vb
+-- ixtelio/manager_tabella_sottoimballi.vb
 CREATE TABLE sottoimballo (
   id_sottoimballo INTEGER PRIMARY KEY,
   fk_idimballo INTEGER,
@@ -1126,7 +1126,7 @@ CREATE TABLE sottoimballo (
   qtalorda_sottoim DOUBLE
 );
 
--- 002/manager_tabella_taglie_colori.vb
+-- ixtelio/manager_tabella_taglie_colori.vb
 CREATE TABLE taglie_colori (
   fkart INTEGER,
   taglia TEXT COLLATE NOCASE,
@@ -1134,14 +1134,14 @@ CREATE TABLE taglie_colori (
   codbarre TEXT COLLATE NOCASE
 );
 
--- 002/manager_tabella_targa.vb
+-- ixtelio/manager_tabella_targa.vb
 CREATE TABLE targhe (
   idtarga INTEGER PRIMARY KEY,
   fksog INTEGER,
   targa1 TEXT COLLATE NOCASE
 );
 
--- 001/view_menu.8.vb, 002/manager_tabella_testata_documenti.vb
+-- qualera/view_menu.aggiornamenti_117_126.vb, ixtelio/manager_tabella_testata_documenti.vb
 CREATE TABLE testata_documenti (
   id_testata INTEGER,
   fk_tipodocumento INTEGER,
@@ -1280,7 +1280,7 @@ CREATE TABLE testata_documenti (
   totaledasaldare DOUBLE
 );
 
--- 001/view_menu.8.vb, 002/manager_tabella_testata_fondi.vb
+-- qualera/view_menu.aggiornamenti_117_126.vb, ixtelio/manager_tabella_testata_fondi.vb
 CREATE TABLE testata_fondi1 (
   idtestata INTEGER,
   data_acquisto DATETIME,
@@ -1308,7 +1308,7 @@ CREATE TABLE testata_fondi1 (
   disabilita BIT DEFAULT 0
 );
 
--- 001/view_menu.8.vb, 002/manager_tabella_testata_opprtunita.vb
+-- qualera/view_menu.aggiornamenti_117_126.vb, ixtelio/manager_tabella_testata_opprtunita.vb
 CREATE TABLE testata_opportunita (
   idtest_op INTEGER,
   anno_op INTEGER,
@@ -1318,7 +1318,7 @@ CREATE TABLE testata_opportunita (
   disabilita BIT DEFAULT 0
 );
 
--- 002/manager_tabella_timbratura_dipendenti.vb
+-- ixtelio/manager_tabella_timbratura_dipendenti.vb
 CREATE TABLE timbratura_dipendenti (
   id_timb INTEGER,
   anno_timb INTEGER,
@@ -1338,7 +1338,7 @@ CREATE TABLE timbratura_dipendenti (
   olv DATETIME
 );
 
--- 001/view_menu.8.vb, 002/manager_tabella_tipo_documenti.vb
+-- qualera/view_menu.aggiornamenti_117_126.vb, ixtelio/manager_tabella_tipo_documenti.vb
 CREATE TABLE tipi_documenti (
   id_tipodoc INTEGER PRIMARY KEY,
   descrizione_documento TEXT COLLATE NOCASE,
@@ -1372,7 +1372,7 @@ CREATE TABLE tipi_documenti (
   fknommag INTEGER
 );
 
--- 002/manager_tabella_tipi_pagamenti.vb
+-- ixtelio/manager_tabella_tipi_pagamenti.vb
 CREATE TABLE tipi_pagamenti (
   id_pagamento INTEGER PRIMARY KEY,
   descrizione_pagamento TEXT COLLATE NOCASE,
@@ -1397,26 +1397,26 @@ CREATE TABLE tipi_pagamenti (
   dsfe1 TEXT COLLATE NOCASE
 );
 
--- 002/manager_tabella_tipo_corrispettivo.vb
+-- ixtelio/manager_tabella_tipo_corrispettivo.vb
 CREATE TABLE tipo_corrispettivo (
   id_tipocorr INTEGER,
   descrizione_corr TEXT COLLATE NOCASE
 );
 
--- 002/manager_tabella_tipo_indirizzo.vb
+-- ixtelio/manager_tabella_tipo_indirizzo.vb
 CREATE TABLE tipo_indirizzo (
   id_tipoindirizzo INTEGER PRIMARY KEY,
   descrizione_tipoindirizzo TEXT COLLATE NOCASE
 );
 
--- 002/tipomanutenzione.vb
+-- ixtelio/tipomanutenzione.vb
 CREATE TABLE tipomanutenzioni (
   idtipomanutenzione INTEGER PRIMARY KEY,
   dstipomanutenzione TEXT COLLATE NOCASE,
   giorniscadenza INTEGER
 );
 
--- 002/manager_tabella_tracciabilita_frantoio.vb
+-- ixtelio/manager_tabella_tracciabilita_frantoio.vb
 CREATE TABLE tracciabilita_frantoio (
   fkidmag INTEGER,
   annomag INTEGER,
@@ -1425,21 +1425,21 @@ CREATE TABLE tracciabilita_frantoio (
   fkrecmagdest INTEGER
 );
 
--- 002/tabella_trasporti.vb
+-- ixtelio/tabella_trasporti.vb
 CREATE TABLE trasporti (
   id_trasporto INTEGER PRIMARY KEY,
   descrizione_trasporto TEXT COLLATE NOCASE,
   ppred BIT DEFAULT 0
 );
 
--- 002/manager_tabella_unita_misura.vb
+-- ixtelio/manager_tabella_unita_misura.vb
 CREATE TABLE unita_misura (
   id_um INTEGER PRIMARY KEY,
   descrizione_um TEXT COLLATE NOCASE,
   pred BIT DEFAULT 0
 );
 
--- view_menu.8.vb:202 (aggiornamento_121): ALTER TABLE taglie_colori ADD UNIQUE (codbarre)
+-- view_menu.aggiornamenti_117_126.vb:202 (aggiornamento_121): ALTER TABLE taglie_colori ADD UNIQUE (codbarre)
 CREATE UNIQUE INDEX taglie_colori_codbarre ON taglie_colori (codbarre);
 
 -- ===================== SEED ROWS =====================
@@ -1449,10 +1449,10 @@ CREATE UNIQUE INDEX taglie_colori_codbarre ON taglie_colori (codbarre);
 -- Document types (tipi_documenti). Ids 1-11: manager_tabella_tipo_documenti.configura_tabella, in its order
 -- (ids from the indici counter 49, starting at 1); 12-20: the upgrade steps that insert them with fixed ids.
 --   manager_tabella_tipo_documenti.vb configura_tabella: 1,2,3,4,5,6,7,8,9,10,11
---   view_menu.3.vb aggiungi_documento_autofattura: 12,13
---   view_menu.5.vb aggiungi_documento_carico_scarico: 14,15,16,17
---   view_menu.10.vb inserisci_fattura_proffesionisti: 18
---   view_menu.10.vb inserisci_fattura_acquisto_diferrita_e_ddt: 19,20
+--   view_menu.aggiornamenti_tabelle.vb aggiungi_documento_autofattura: 12,13
+--   view_menu.aggiornamenti_281118_131218.vb aggiungi_documento_carico_scarico: 14,15,16,17
+--   view_menu.aggiornamenti_date_menu_tabelle.vb inserisci_fattura_proffesionisti: 18
+--   view_menu.aggiornamenti_date_menu_tabelle.vb inserisci_fattura_acquisto_diferrita_e_ddt: 19,20
 INSERT INTO tipi_documenti (id_tipodoc,descrizione_documento,numero,scarico,magazzino,carico,lettera,annotazione_doc,disattiva_numerazione,report_stampa,negativo,clienti,fornitori,registroop,codsian,usapziv,copie,pag1,tpdcfe,usacontfat,attv,passv,vsbl,ndoc1,aggpzqta) VALUES
   (1,'Fattura acquisto',0,0,1,1,'','',0,'fattura',0,0,1,'','',0,0,1,'',0,0,0,0,0,0),
   (2,'Fattura vendita',0,1,1,0,'','',0,'fattura',0,1,0,'','',0,0,1,'',0,0,0,0,0,0),
@@ -1477,9 +1477,9 @@ INSERT INTO tipi_documenti (id_tipodoc,descrizione_documento,numero,scarico,maga
 
 -- Warehouse operation types (nomeclatore_sian) that the upgrade steps insert with fixed ids
 -- (through manager_tabella_nomeclatore_magazzino.inserimento_record, the 20-column INSERT).
---   view_menu.6.vb inserimento_lavorazione_mandorle: -1,-2,-3
---   view_menu.5.vb inserimento_causale_frantoio: -4,-5,-6
---   view_menu.5.vb inserimento_fondi_pendenti: -7
+--   view_menu.aggiornamenti_1_5.vb inserimento_lavorazione_mandorle: -1,-2,-3
+--   view_menu.aggiornamenti_281118_131218.vb inserimento_causale_frantoio: -4,-5,-6
+--   view_menu.aggiornamenti_281118_131218.vb inserimento_fondi_pendenti: -7
 INSERT INTO nomeclatore_sian (id_nomeclatore,descrizione_mov,scarico_mov,fk_registro_scarico,carico_mov,fk_registro_carico,codsian,sian_carico,sian_scarico,codice_nom,generalotto,confz,cmpdoc,fkartfl,opzrec,opzlotti,opzprod,annt,generaacquisto,generavendita) VALUES
   (-1,'Scarico articolo per avvio lavorazione',1,0,0,0,'',0,0,'SAL',0,0,0,0,0,0,1,'',0,0),
   (-2,'Carico prodotto 1 da lavorazione ',0,0,1,0,'',0,0,'CAL1',0,0,0,0,0,0,1,'Carico nocciolo ottenuto dalla lavorazione',0,0),
@@ -1490,7 +1490,7 @@ INSERT INTO nomeclatore_sian (id_nomeclatore,descrizione_mov,scarico_mov,fk_regi
   (-7,'Carico da fondi pendenti',0,0,1,0,'',0,0,'CFP',0,0,1,0,0,0,1,'',0,0);
 
 -- VAT rates (aliquote_iva): ids 1-10 from manager_tabella_aliquoteiva.configura_tabella1; ids 11-27 from
--- view_menu.7.vb aggiornamento_114 (numbered after the highest id; reparto '', dit False).
+-- view_menu.aggiornamenti_114_116.vb aggiornamento_114 (numbered after the highest id; reparto '', dit False).
 INSERT INTO aliquote_iva (id_iva,codice_iva,iva,descrizione_iva,pred) VALUES
   (1,'I22',22,'Aliquota iva al 22%',0),
   (2,'I10',10,'Aliquota iva al 10%',0),
@@ -1529,13 +1529,13 @@ INSERT INTO registro_movimenti (id_registro,descrizione_registro,usoum,rec,conf,
 -- Counters (indici): one row per idindice the code reads. Names, years and the per-year flag from
 -- manager_tabella_indici.configura_tabella (1-53, numero 0, anno 2019) and configura_contatori_per_nuovo_anno (54-67);
 -- id 28 is in neither list and nothing reads it. numeroindice is the last id used (the next is numero+1):
---   2: 28 (view_menu.7.vb aggiornamento_114 sets it to the first free id)
+--   2: 28 (view_menu.aggiornamenti_114_116.vb aggiornamento_114 sets it to the first free id)
 --   12: 1 (azienda row 1)
---   26: 9 (listino_vendite 1-9 (view_menu.4.vb))
+--   26: 9 (listino_vendite 1-9 (view_menu.aggiornamenti_riepilogo_scadenze.vb))
 --   29: 1 (default warehouse 1)
 --   40: 2 (registro_movimenti 1-2)
 --   49: 20 (tipi_documenti 1-20)
---   67: 1 (view_menu.8.vb:121 starts it at 1)
+--   67: 1 (view_menu.aggiornamenti_117_126.vb:121 starts it at 1)
 INSERT INTO indici (idindice,tabellaindice,numeroindice,annoindice,contperanno) VALUES
   (1,'agente',0,2019,0),
   (2,'aliquoteiva',28,2019,0),
@@ -1605,7 +1605,7 @@ INSERT INTO indici (idindice,tabellaindice,numeroindice,annoindice,contperanno) 
   (67,'fondiarticoli',1,2019,0);
 
 -- Changes the upgrade steps make to the seeded document types (in step order):
--- view_menu.5.vb:163-193, 361, 450 and view_menu.8.vb:23 (true written as 1).
+-- view_menu.aggiornamenti_281118_131218.vb:163-193, 361, 450 and view_menu.aggiornamenti_117_126.vb:23 (true written as 1).
 UPDATE tipi_documenti SET tpdcfe='TD01' WHERE id_tipodoc=2;
 UPDATE tipi_documenti SET tpdcfe='TD01' WHERE id_tipodoc=3;
 UPDATE tipi_documenti SET tpdcfe='TD01' WHERE id_tipodoc=4;
@@ -1616,13 +1616,13 @@ UPDATE tipi_documenti SET tpdcfe='TD20' WHERE id_tipodoc=12;
 UPDATE tipi_documenti SET carico=1 WHERE id_tipodoc=12;
 UPDATE tipi_documenti SET tpdcfe='TD01' WHERE id_tipodoc=1;
 UPDATE tipi_documenti SET tpdcfe='TD24' WHERE id_tipodoc=3;
--- manager_tabella_tipo_documenti.aggiorna_tipi_documenti_attive_e_passive (called by the step in view_menu.6.vb:367)
+-- manager_tabella_tipo_documenti.aggiorna_tipi_documenti_attive_e_passive (called by the step in view_menu.aggiornamenti_1_5.vb:367)
 UPDATE tipi_documenti SET attv=1 WHERE id_tipodoc=1 OR id_tipodoc=2 OR id_tipodoc=3 OR id_tipodoc=4 OR id_tipodoc=5 OR id_tipodoc=9 OR id_tipodoc=8 OR id_tipodoc=12;
 UPDATE tipi_documenti SET passv=1 WHERE id_tipodoc=18 OR id_tipodoc=19;
 
 -- Update-log markers (aggiornamenti): the template already holds the result of every upgrade step, so
--- every marker the code reads or writes is present and none of the steps runs (view_menu.9.vb Form1_Load
--- reads ids 1-53 and 56-124; view_menu.8.vb writes 125 and 126; view_menu.6.vb writes 0; view_avvio.vb
+-- every marker the code reads or writes is present and none of the steps runs (view_menu.caricamento_form.vb Form1_Load
+-- reads ids 1-53 and 56-124; view_menu.aggiornamenti_117_126.vb writes 125 and 126; view_menu.aggiornamenti_1_5.vb writes 0; view_avvio.vb
 -- aggiornamento_95 reads 95). Ids 54 and 55 are neither read nor written. Text as the steps write it: 'AGGn'.
 INSERT INTO aggiornamenti (id,descrizione) VALUES
   (0,'AGG0'),
@@ -1751,15 +1751,15 @@ INSERT INTO aggiornamenti (id,descrizione) VALUES
   (125,'AGG125'),
   (126,'AGG126');
 
--- The company row every screen reads (manager_tabella_azienda: id_azienda=1; view_menu.9.vb sets
+-- The company row every screen reads (manager_tabella_azienda: id_azienda=1; view_menu.caricamento_form.vb sets
 -- idaziendagenerale.id_azienda = 1). Everything else is filled in through Azienda; flags default to 0.
 INSERT INTO azienda (id_azienda) VALUES (1);
 
 -- Default warehouse (magazzini.pred), which Documenti, Frutti pendenti and the Frantoio menus require
--- ("Specificare prima un magazzino predefinito", view_menu.10.vb:480, view_menu.11.vb:55).
+-- ("Specificare prima un magazzino predefinito", view_menu.aggiornamenti_date_menu_tabelle.vb:480, view_menu.menu_magazzino_frantoio_utiliti.vb:55).
 INSERT INTO magazzini (id_magazzino,descrizione_magazzino,idsian,pred,disattiva) VALUES (1,'Magazzino','',1,0);
 
--- Sales price lists, as the upgrade step in view_menu.4.vb:367-407 inserts them.
+-- Sales price lists, as the upgrade step in view_menu.aggiornamenti_riepilogo_scadenze.vb:367-407 inserts them.
 INSERT INTO listino_vendite (id_listino,descrizione_listino,ricarico) VALUES (1,'LISTINO 1',0);
 INSERT INTO listino_vendite (id_listino,descrizione_listino,ricarico) VALUES (2,'LISTINO 2',0);
 INSERT INTO listino_vendite (id_listino,descrizione_listino,ricarico) VALUES (3,'LISTINO 3',0);
@@ -1770,13 +1770,13 @@ INSERT INTO listino_vendite (id_listino,descrizione_listino,ricarico) VALUES (7,
 INSERT INTO listino_vendite (id_listino,descrizione_listino,ricarico) VALUES (8,'LISTINO 8',0);
 INSERT INTO listino_vendite (id_listino,descrizione_listino,ricarico) VALUES (9,'LISTINO 9',0);
 
--- The single search-settings row (view_menu.8.vb:500).
+-- The single search-settings row (view_menu.aggiornamenti_117_126.vb:500).
 INSERT INTO impostazionricerca (id) VALUES (1);
 
 -- One-row counters that the code only reads and updates, never inserts:
 -- contatori_codici row idcon=1 (manager_tabella_testata_fondi.vb:968 contatore_record_codice),
--- contatorelottorec (manager_tabella_movimenti_magazzino.20.vb:74, UPDATE without WHERE),
--- codiceuscita (view_dettagli_movimenti_magazzino.13.vb:132, UPDATE codiceuscita SET id=id+1).
+-- contatorelottorec (manager_tabella_movimenti_magazzino.contatori_giacenza_articoli.vb:74, UPDATE without WHERE),
+-- codiceuscita (view_dettagli_movimenti_magazzino.certificato_collarini_lotto_manuale.vb:132, UPDATE codiceuscita SET id=id+1).
 INSERT INTO contatori_codici (idcon,valore) VALUES (1,0);
 INSERT INTO contatorelottorec (idcont) VALUES (0);
 INSERT INTO codiceuscita (id) VALUES (0);
@@ -1785,30 +1785,30 @@ INSERT INTO codiceuscita (id) VALUES (0);
 -- (New view_uscita_merce(id, caption), view_superi_e_cali_merce(id, caption), view_molitura_olive.idnomeclatore,
 -- view_carico_olive.idnomclatore, and the ids the milling/transfer forms write). No step that inserts them is
 -- in the code, so each description is the caption the code shows beside the id:
---   -8: view_menu.12.vb:63-64 (idnomeclatore, lblcaus)
---   -9: view_menu.12.vb:196
---   -10: view_menu.11.vb:309
---   -11: view_menu.11.vb:370
+--   -8: view_menu.menu_moliture_aiuto_manutenzioni.vb:63-64 (idnomeclatore, lblcaus)
+--   -9: view_menu.menu_moliture_aiuto_manutenzioni.vb:196
+--   -10: view_menu.menu_magazzino_frantoio_utiliti.vb:309
+--   -11: view_menu.menu_magazzino_frantoio_utiliti.vb:370
 --   -12: view_sposta (menu item TravasaToolStripMenuItem.Text, view_menu.Designer.vb:636)
 --   -13: view_declassa.Designer.vb:666, view_declassa.vb:1146
---   -14: view_menu.11.vb:361
+--   -14: view_menu.menu_magazzino_frantoio_utiliti.vb:361
 --   -15: view_declassa.Designer.vb:660, view_declassa.vb:1147
---   -16: view_molitura_olive.2.vb:263 (infcarsansa, the sansa load)
---   -17: view_molitura_olive.2.vb:300 (infcaracqua, the acqua load)
---   -18: view_menu.11.vb:324
+--   -16: view_molitura_olive.salva_molitura.vb:263 (infcarsansa, the sansa load)
+--   -17: view_molitura_olive.salva_molitura.vb:300 (infcaracqua, the acqua load)
+--   -18: view_menu.menu_magazzino_frantoio_utiliti.vb:324
 --   -19: view_avvio_per_lavorazioni.vb:822 (waste unload; column "Scarto", .Designer.vb:743)
---   -24: view_menu.11.vb:433
---   -25: view_menu.11.vb:460
---   -27: view_menu.11.vb:614
---   -28: view_menu.11.vb:653-654 (idnomclatore, lbltipoingesso)
---   -29: view_molitura_olive.2.vb:526 (infscarolive, the olive unload)
---   -30: view_menu.12.vb:120-121
---   -31: view_menu.12.vb:164-165
---   -32: view_menu.12.vb:296
---   -33: view_menu.12.vb:180
---   -34: view_menu.12.vb:210
---   -35: view_menu.12.vb:223
---   -36: view_menu.12.vb:310
+--   -24: view_menu.menu_magazzino_frantoio_utiliti.vb:433
+--   -25: view_menu.menu_magazzino_frantoio_utiliti.vb:460
+--   -27: view_menu.menu_magazzino_frantoio_utiliti.vb:614
+--   -28: view_menu.menu_magazzino_frantoio_utiliti.vb:653-654 (idnomclatore, lbltipoingesso)
+--   -29: view_molitura_olive.salva_molitura.vb:526 (infscarolive, the olive unload)
+--   -30: view_menu.menu_moliture_aiuto_manutenzioni.vb:120-121
+--   -31: view_menu.menu_moliture_aiuto_manutenzioni.vb:164-165
+--   -32: view_menu.menu_moliture_aiuto_manutenzioni.vb:296
+--   -33: view_menu.menu_moliture_aiuto_manutenzioni.vb:180
+--   -34: view_menu.menu_moliture_aiuto_manutenzioni.vb:210
+--   -35: view_menu.menu_moliture_aiuto_manutenzioni.vb:223
+--   -36: view_menu.menu_moliture_aiuto_manutenzioni.vb:310
 -- carico_mov/scarico_mov follow what the code writes under the id (unload, load, or both for the milling,
 -- transfer and reclassification pairs). The SIAN code (codsian) is the one the code looks a row up by: "M1",
 -- the causal view_sposta.carica_art finds for a transfer between containers of the same oil (-12); the
