@@ -89,12 +89,12 @@ Partial Public Class manager_bancadati
     ''' </summary>
     Private Sub aggiungi_parametro(ByRef pcommand As OleDbCommand, ByVal pnomeparametro As String, ByVal ptype As OleDbType, ByVal valore As String)
         Try
-            Dim ospedali_parameter As OleDbParameter = pcommand.CreateParameter()
-            ospedali_parameter.ParameterName = pnomeparametro
-            ospedali_parameter.OleDbType = ptype
-            ospedali_parameter.Value = valore
-            pcommand.Parameters.Add(ospedali_parameter)
-            ospedali_parameter = Nothing
+            Dim parametro As OleDbParameter = pcommand.CreateParameter()
+            parametro.ParameterName = pnomeparametro
+            parametro.OleDbType = ptype
+            parametro.Value = valore
+            pcommand.Parameters.Add(parametro)
+            parametro = Nothing
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Parametro anagrafica")
         End Try
@@ -105,7 +105,7 @@ Partial Public Class manager_bancadati
     ''' is not empty. It returns False when such a row exists or the query fails. The result is
     ''' always a Boolean, although the declared type is Object.
     ''' </summary>
-    Private Function verifica_indice(ByVal tabella As String, ByVal campoid As String, Optional ByVal campoanno As String = "", Optional ByVal id As Integer = 0, Optional ByVal anno As Integer = 0, Optional ByVal cccn As OleDbConnection = Nothing, Optional ByVal trrrr As OleDbTransaction = Nothing) As Object
+    Private Function verifica_indice(ByVal tabella As String, ByVal campoid As String, Optional ByVal campoanno As String = "", Optional ByVal id As Integer = 0, Optional ByVal anno As Integer = 0, Optional ByVal connessione As OleDbConnection = Nothing, Optional ByVal transazione As OleDbTransaction = Nothing) As Object
         Dim res As Object = False
         Try
             Dim sqlverifica As String
@@ -116,10 +116,10 @@ Partial Public Class manager_bancadati
             End If
 
             Dim cmverifica As OleDbCommand = New OleDbCommand()
-            cmverifica.Connection = cccn
+            cmverifica.Connection = connessione
             cmverifica.CommandText = sqlverifica
-            If Not IsNothing(trrrr) Then
-                cmverifica.Transaction = trrrr
+            If Not IsNothing(transazione) Then
+                cmverifica.Transaction = transazione
             End If
             ' ExecuteScalar gives Nothing when no row matches, and Nothing converts to 0 here. An
             ' existing record whose id is 0 also yields 0 and so counts as free.
@@ -227,11 +227,11 @@ Partial Public Class manager_bancadati
                     stream.Close()
                     ' This is added here, between @nome_immagine and @commerciante, because that
                     ' is where ",immagine=@immagine" was appended in the SQL text.
-                    Dim ospedali_parameter As New OleDbParameter()
-                    ospedali_parameter.ParameterName = "@immagine"
-                    ospedali_parameter.DbType = DbType.Binary
-                    ospedali_parameter.Value = jpeg
-                    cmUpdate.Parameters.Add(ospedali_parameter)
+                    Dim parametro As New OleDbParameter()
+                    parametro.ParameterName = "@immagine"
+                    parametro.DbType = DbType.Binary
+                    parametro.Value = jpeg
+                    cmUpdate.Parameters.Add(parametro)
                 End If
                 ' aggiungi_parametro takes a String, so Boolean, Integer and Double values are
                 ' converted to text here and then converted again by the provider to the OleDbType
