@@ -132,7 +132,7 @@ Public Class view_aspetto
     Private Function recordpredefinito_giainserito() As Boolean
 
         'funzione
-        Dim recordvaporeunico As Boolean = False
+        Dim gia_inserito As Boolean = False
 
         Try
 
@@ -143,32 +143,32 @@ Public Class view_aspetto
 
                     'visualizzo il messaggio di errore
                     function_dll.msg_Errore_campo_predefinito()
-                    recordvaporeunico = True
-                    Return recordvaporeunico
+                    gia_inserito = True
+                    Return gia_inserito
 
                 Case Is = 2
 
                     'non ci sono problemi non esiste nessun campo predefinito nella tabella
-                    recordvaporeunico = False
-                    Return recordvaporeunico
+                    gia_inserito = False
+                    Return gia_inserito
 
                 Case Is = 3
 
-                    recordvaporeunico = True
-                    Return recordvaporeunico
+                    gia_inserito = True
+                    Return gia_inserito
 
             End Select
 
         Catch ex As Exception
 
             MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
-            recordvaporeunico = True
+            gia_inserito = True
             Me.Dispose()
 
         End Try
         ' This is reached for any other result, so the caller goes on as if no default existed;
         ' after an exception it returns True and the save is blocked.
-        Return recordvaporeunico
+        Return gia_inserito
     End Function
     ''' <summary>
     ''' Order matters here. The key is reserved from counter 11 and confirmed before the default
