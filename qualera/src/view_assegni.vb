@@ -103,8 +103,8 @@ Public Class view_assegni
             ' Commits any pending cell edit so the number read below is the one typed.
             Me.Validate()
 
-            Dim chiione As Integer = MsgBox("Sei sicuro di voler eliminare l'assegno?", MsgBoxStyle.YesNo, "DrateZo")
-            If chiione = vbNo Then Exit Sub
+            Dim risposta As Integer = MsgBox("Sei sicuro di voler eliminare l'assegno?", MsgBoxStyle.YesNo, "DrateZo")
+            If risposta = vbNo Then Exit Sub
             Dim assegno As New tabella_numero_assegni()
             assegno.id_assegno = dtgrid.Item(0, e.RowIndex).Value
 
@@ -119,8 +119,8 @@ Public Class view_assegni
         If e.ColumnIndex = 3 Then
             Me.Validate()
 
-            Dim chiione As Integer = MsgBox("Sei sicuro di voler aggiornare il numero assegno?", MsgBoxStyle.YesNo, "DrateZo")
-            If chiione = vbNo Then Exit Sub
+            Dim risposta As Integer = MsgBox("Sei sicuro di voler aggiornare il numero assegno?", MsgBoxStyle.YesNo, "DrateZo")
+            If risposta = vbNo Then Exit Sub
 
             Dim assegno As New tabella_numero_assegni()
             assegno.id_assegno = CType(dtgrid.Item(0, e.RowIndex).Value, Integer)
