@@ -18,7 +18,7 @@ Partial Public Class view_lista_movimenti_magazzino
             Else
                 Exit Sub
             End If
-            Dim bloomfield As String = ""
+            Dim origine_specifica As String = ""
             Me.Cursor = Cursors.WaitCursor
             ' InputBox returns an empty string on Cancel, which IsNumeric rejects, so cancelling
             ' or typing text prints nothing and only resets the cursor.
@@ -53,10 +53,10 @@ Partial Public Class view_lista_movimenti_magazzino
                             articolo = manager.dettagli_articoli_sian(articolo)
                             ' The origin description is split on hyphens and only the second piece
                             ' is kept, so "AAA-BBB" gives "BBB" in cell (14, 9).
-                            bloomfield = ""
+                            origine_specifica = ""
                             If (articolo.descrizione_origine_specifica_sian <> "") Then
                                 Dim corr = Split(articolo.descrizione_origine_specifica_sian, "-")
-                                bloomfield = If(corr.Length > 1, corr(1), corr(0))
+                                origine_specifica = If(corr.Length > 1, corr(1), corr(0))
                             End If
                             articolo = Nothing
                             ' Outgoing quantity (scarico) marks a sale: the mill is the declarant
@@ -94,7 +94,7 @@ Partial Public Class view_lista_movimenti_magazzino
                                     xlWorkSheet.cells(14, 7) = "CORATINA"
                                     xlWorkSheet.cells(14, 4) = documento.descrizione_recipiente
                                     xlWorkSheet.cells(14, 6) = documento.scarico
-                                    xlWorkSheet.cells(14, 9) = bloomfield
+                                    xlWorkSheet.cells(14, 9) = origine_specifica
                                     xlWorkSheet.cells(15, 1) = ""
                                     xlWorkSheet.cells(16, 1) = "Olio stoccato presso: " & iazz.denominazione
                                     ' Cell (20, 7) is ticked on every form. Both branches write
@@ -150,7 +150,7 @@ Partial Public Class view_lista_movimenti_magazzino
                                     xlWorkSheet.cells(14, 3) = iazz.annata_lavorazione
                                     xlWorkSheet.cells(14, 7) = "CORATINA"
                                     xlWorkSheet.cells(14, 6) = documento.carico
-                                    xlWorkSheet.cells(14, 9) = bloomfield
+                                    xlWorkSheet.cells(14, 9) = origine_specifica
                                     ' Only the delivery form names the field of origin (fondo and
                                     ' particella). The sale form blanks this row.
                                     xlWorkSheet.cells(15, 1) = "Olive provenienti dalla località: " & documento.descrizione_fondo & " " & documento.particella
