@@ -363,12 +363,12 @@ Partial Public Class view_lista_movimenti_magazzino
 
         For cnt = 0 To dtgrid.Rows.Count - 1
             If dtgrid.Item(1, cnt).Value = True Then
-                Dim casta As New tabella_movimenti_magazzino()
-                casta.id_magazzino = dtgrid.Item(0, cnt).Value
-                casta.anno = dtgrid.Item(23, cnt).Value
-                casta.pagato = True
-                elenco_movimenti.Add(casta)
-                casta = Nothing
+                Dim movimento As New tabella_movimenti_magazzino()
+                movimento.id_magazzino = dtgrid.Item(0, cnt).Value
+                movimento.anno = dtgrid.Item(23, cnt).Value
+                movimento.pagato = True
+                elenco_movimenti.Add(movimento)
+                movimento = Nothing
 
             End If
 
@@ -397,12 +397,12 @@ Partial Public Class view_lista_movimenti_magazzino
 
         For cnt = 0 To dtgrid.Rows.Count - 1
             If dtgrid.Item(1, cnt).Value = True Then
-                Dim casta As New tabella_movimenti_magazzino()
-                casta.id_magazzino = dtgrid.Item(0, cnt).Value
-                casta.anno = dtgrid.Item(23, cnt).Value
-                casta.pagato = False
-                elenco_movimenti.Add(casta)
-                casta = Nothing
+                Dim movimento As New tabella_movimenti_magazzino()
+                movimento.id_magazzino = dtgrid.Item(0, cnt).Value
+                movimento.anno = dtgrid.Item(23, cnt).Value
+                movimento.pagato = False
+                elenco_movimenti.Add(movimento)
+                movimento = Nothing
 
             End If
 
