@@ -15,13 +15,13 @@ Partial Public Class view_lista_intrastat
         ' Lets the wait cursor appear before the query blocks the UI thread.
         Application.DoEvents()
 
-        Dim cliniche As New List(Of tabella_righe_documenti)
+        Dim righe As New List(Of tabella_righe_documenti)
         Dim manager As New manager_tabella_righe_documenti(stringa_di_connesione)
 
         If chkraggruppa.Checked = False Then
-            cliniche = manager.elenco_intrastat(txtdal.Text, txtal.Text, infcerca1)
+            righe = manager.elenco_intrastat(txtdal.Text, txtal.Text, infcerca1)
         Else
-            cliniche = manager.elenco_intrastat_raggruppato_attivo(txtdal.Text, txtal.Text, infcerca1)
+            righe = manager.elenco_intrastat_raggruppato_attivo(txtdal.Text, txtal.Text, infcerca1)
         End If
 
         ' Both grids are emptied, so the one not being filled shows no stale rows.
@@ -32,26 +32,26 @@ Partial Public Class view_lista_intrastat
 
         ' When the manager returns Nothing, the grids stay empty and Label5 keeps its previous
         ' text.
-        If Not IsNothing(cliniche) Then
+        If Not IsNothing(righe) Then
 
             Dim qta As Integer
             Dim importo As Integer
-            For i As Integer = 0 To cliniche.Count - 1
+            For i As Integer = 0 To righe.Count - 1
                 If chkraggruppa.Checked = False Then
-                    dtgrid.Rows.Add(cliniche(i).data, cliniche(i).numero, cliniche(i).lettera, cliniche(i).descrizione_anagrafica, cliniche(i).descrizione_articolo, cliniche(i).codice_nomeclatore, cliniche(i).colli, cliniche(i).peso_lordo, cliniche(i).peso_netto, cliniche(i).prezzo_netto, cliniche(i).codice_iva, cliniche(i).fk_articolo, cliniche(i).fk_anagrafica, cliniche(i).um, cliniche(i).importo_netto)
+                    dtgrid.Rows.Add(righe(i).data, righe(i).numero, righe(i).lettera, righe(i).descrizione_anagrafica, righe(i).descrizione_articolo, righe(i).codice_nomeclatore, righe(i).colli, righe(i).peso_lordo, righe(i).peso_netto, righe(i).prezzo_netto, righe(i).codice_iva, righe(i).fk_articolo, righe(i).fk_anagrafica, righe(i).um, righe(i).importo_netto)
                 Else
                     ' lststampa is assigned only in the grouped view, and only when at least one
                     ' row comes back.
-                    lststampa = cliniche
+                    lststampa = righe
                     periodo_lststampa = "Dal " & txtdal.Text & " al " & txtal.Text
                     ' Weight and amount are rounded to whole numbers for display in the grouped
                     ' grid.
-                    dtgrid_rag.Rows.Add(cliniche(i).tipo_documento, cliniche(i).partita_iva, cliniche(i).descrizione_anagrafica, cliniche(i).descrizione_articolo, cliniche(i).codice_nomeclatore, CInt(cliniche(i).peso_netto), CInt(cliniche(i).importo_netto), cliniche(i).fk_tipodoc, cliniche(i).provincia)
+                    dtgrid_rag.Rows.Add(righe(i).tipo_documento, righe(i).partita_iva, righe(i).descrizione_anagrafica, righe(i).descrizione_articolo, righe(i).codice_nomeclatore, CInt(righe(i).peso_netto), CInt(righe(i).importo_netto), righe(i).fk_tipodoc, righe(i).provincia)
                     ' CInt rounds each partial sum to the nearest integer, ties to even, so the
                     ' total is built from rounded steps: weights 1.4 and 1.4 give 1, then
                     ' CInt(2.4) = 2.
-                    qta = CInt(qta + cliniche(i).peso_netto)
-                    importo = CInt(importo + cliniche(i).importo_netto)
+                    qta = CInt(qta + righe(i).peso_netto)
+                    importo = CInt(importo + righe(i).importo_netto)
                 End If
             Next
             ' Totals are only accumulated in the grouped view, so the detail view always shows
