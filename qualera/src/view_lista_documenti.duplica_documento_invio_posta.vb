@@ -230,15 +230,15 @@ Partial Public Class view_lista_documenti
                         idoc_documenti_m_m = Nothing
 
                         If movimenti_magazzino = True Then
-                            Dim i_movimento_magazzino_male_male As New tabella_movimenti_magazzino
+                            Dim i_movimento_magazzino_m_m As New tabella_movimenti_magazzino
                             Dim isnote As Boolean = irigo.note
 
                             'Inserimento riga di magazzino
 
                             Dim manager_m_m As New manager_tabella_movimenti_magazzino(stringa_di_connesione)
-                            i_movimento_magazzino_male_male.id_magazzino = manager_m_m.contatore_record(infcerca.anno)
+                            i_movimento_magazzino_m_m.id_magazzino = manager_m_m.contatore_record(infcerca.anno)
                             manager_m_m = Nothing
-                            With i_movimento_magazzino_male_male
+                            With i_movimento_magazzino_m_m
                                 .fk_nomeclatore = infcerca.fk_registro
                                 .fkfondo = infcerca.fk_fondo_provenienza
                                 ' Movements created by duplication skip the stock availability
@@ -338,7 +338,7 @@ Partial Public Class view_lista_documenti
                             End With
 
                             'Eseguo instruzione di movimento magazzino
-                            If manager.esegui_transazione_inserisci_magazzino(i_movimento_magazzino_male_male) = False Then
+                            If manager.esegui_transazione_inserisci_magazzino(i_movimento_magazzino_m_m) = False Then
                                 manager.annulla_transazione()
                                 manager.chiudi_connessione()
                                 errore = True
