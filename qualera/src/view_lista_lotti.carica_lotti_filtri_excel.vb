@@ -333,11 +333,11 @@ Partial Public Class view_lista_lotti
             System.IO.File.Copy("C:\dratezo_basedati\Lotti.xlsx", "C:\dratezo_basedati\lotti_copia.xlsx")
         End If
         Dim myPathFile As String = "C:\dratezo_basedati\lotti_copia.xlsx"
-        Dim x1xapp, x1xbook, vfoglio As Object
-        x1xapp = CreateObject("Excel.Application")
+        Dim xlapp, xlbook, vfoglio As Object
+        xlapp = CreateObject("Excel.Application")
         Try
-        x1xbook = x1xapp.Workbooks.Open(myPathFile)
-        vfoglio = x1xbook.WorkSheets("lotticonf_leferre")
+        xlbook = xlapp.Workbooks.Open(myPathFile)
+        vfoglio = xlbook.WorkSheets("lotticonf_leferre")
         ' Data rows start at sheet row 4. Row 2 holds the header with the stock date and the
         ' export time.
         Dim linea As Integer = 4
@@ -376,10 +376,10 @@ Partial Public Class view_lista_lotti
         ' The total goes in column 10 on the row just after the last lot.
         vfoglio.cells(linea, 10) = tot_gnz
         Catch ex As Exception
-            If Not IsNothing(x1xbook) Then x1xbook.close(False)
-            x1xapp.quit()
-            x1xapp = Nothing
-            x1xbook = Nothing
+            If Not IsNothing(xlbook) Then xlbook.close(False)
+            xlapp.quit()
+            xlapp = Nothing
+            xlbook = Nothing
             vfoglio = Nothing
             Me.Cursor = Cursors.Default
             MsgBox(ex.Message)
@@ -387,10 +387,10 @@ Partial Public Class view_lista_lotti
         End Try
         ' The workbook is saved and the hidden Excel instance is quit before the file is reopened
         ' in a visible Excel window.
-        x1xbook.close(True)
-        x1xapp.quit()
-        x1xapp = Nothing
-        x1xbook = Nothing
+        xlbook.close(True)
+        xlapp.quit()
+        xlapp = Nothing
+        xlbook = Nothing
         vfoglio = Nothing
         Me.Cursor = Cursors.Default
 
