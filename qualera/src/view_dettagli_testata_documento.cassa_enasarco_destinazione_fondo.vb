@@ -227,19 +227,19 @@ Partial Public Class view_dettagli_testata_documento
             Using view As New view_fondi(fk_anagrafica_da_aprire)
             If view.ShowDialog = Windows.Forms.DialogResult.OK Then
                 Dim manager As manager_tabella_fondi = New manager_tabella_fondi(Module1.stringa_di_connesione)
-                Dim oggetto_in_oggetto As tabella_fondi = New tabella_fondi
+                Dim fondo As tabella_fondi = New tabella_fondi
                 ' The parcel lookup is keyed by both the parcel id and the document's customer or
                 ' supplier, so a parcel is found only under that owner.
-                oggetto_in_oggetto.id_terreno = view.dtgrid.Item(0, view.dtgrid.CurrentCell.RowIndex).Value
-                oggetto_in_oggetto.fkanagrafica = info_testata.fk_anagrafica
-                oggetto_in_oggetto = manager.dettagli_record(oggetto_in_oggetto)
-                If Not IsNothing(oggetto_in_oggetto) = True Then
-                    info_testata.fk_fondo_provenienza = oggetto_in_oggetto.id_terreno
-                    info_testata.descrizione_fondo = oggetto_in_oggetto.descrizione_fondo
-                    txtdsfondo.Text = oggetto_in_oggetto.descrizione_fondo
+                fondo.id_terreno = view.dtgrid.Item(0, view.dtgrid.CurrentCell.RowIndex).Value
+                fondo.fkanagrafica = info_testata.fk_anagrafica
+                fondo = manager.dettagli_record(fondo)
+                If Not IsNothing(fondo) = True Then
+                    info_testata.fk_fondo_provenienza = fondo.id_terreno
+                    info_testata.descrizione_fondo = fondo.descrizione_fondo
+                    txtdsfondo.Text = fondo.descrizione_fondo
                     ' The parcel number goes on a second line and only when one is recorded.
-                    If oggetto_in_oggetto.particella <> "" Then
-                        txtdsfondo.Text &= vbCrLf & "Particella n" & oggetto_in_oggetto.particella
+                    If fondo.particella <> "" Then
+                        txtdsfondo.Text &= vbCrLf & "Particella n" & fondo.particella
                     End If
                 End If
             End If
