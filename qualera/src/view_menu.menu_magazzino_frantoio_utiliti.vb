@@ -16,9 +16,9 @@ Partial Public Class view_menu
                 Exit Sub
             End If
         Next
-        Dim n_view_dettagli_capi_cantiere As New view_dettagli_movimenti_magazzino
+        Dim n_view_dettagli_movimenti_magazzino As New view_dettagli_movimenti_magazzino
 
-        n_view_dettagli_capi_cantiere.Show()
+        n_view_dettagli_movimenti_magazzino.Show()
     End Sub
 
     Private Sub RiepilogoToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles RiepilogoToolStripMenuItem.Click
@@ -46,8 +46,8 @@ Partial Public Class view_menu
                     End If
                 Next
                 ' ShowDialog returns only when the window closes.
-                Dim n_view_dettagli_capi_cantiere As New view_dettagli_fondi_pendenti
-                n_view_dettagli_capi_cantiere.ShowDialog()
+                Dim n_view_dettagli_fondi_pendenti As New view_dettagli_fondi_pendenti
+                n_view_dettagli_fondi_pendenti.ShowDialog()
 
 
             Else
@@ -63,8 +63,8 @@ Partial Public Class view_menu
     Private Sub RiepilogoToolStripMenuItem1_Click(sender As System.Object, e As System.EventArgs) Handles RiepilogoToolStripMenuItem1.Click
 
         ' No open-window check, so each click opens another summary.
-        Dim n_view_dettagli_capi_cantiere As New view_riepilogo_frutti_pendeti
-        n_view_dettagli_capi_cantiere.Show()
+        Dim n_view_riepilogo_frutti_pendeti As New view_riepilogo_frutti_pendeti
+        n_view_riepilogo_frutti_pendeti.Show()
 
     End Sub
 
