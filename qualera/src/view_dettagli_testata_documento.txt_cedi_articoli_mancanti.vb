@@ -191,23 +191,23 @@ Partial Public Class view_dettagli_testata_documento
                         ' For example, a purchase of 80 and a sale of 100 give a margin of 20 and
                         ' 25%. CInt rounds half to even, so 12.5% is stored as 12.
                         If .importo_netto > 0 And .importo_netto_acquisto > 0 Then
-                            Dim prezzo_32 As Double = .importo_netto_acquisto
-                            Dim ricavo_32 As Double = .importo_netto
-                            Dim utile As Double = ricavo_32 - prezzo_32
+                            Dim importo_acquisto As Double = .importo_netto_acquisto
+                            Dim ricavo As Double = .importo_netto
+                            Dim utile As Double = ricavo - importo_acquisto
                             ' The N2 text follows the current culture, including its thousands
                             ' separator.
                             .utile_rigo = utile.ToString("N2")
-                            Dim percentuale As Double = 100 * utile / prezzo_32
+                            Dim percentuale As Double = 100 * utile / importo_acquisto
                             .utile_percentuale = CInt(percentuale)
                         End If
                         ' Both negative: a purchase of -80 and a sale of -100 give a margin of
                         ' -20. The ratio is +25, and the sign flip stores -25.
                         If .importo_netto < 0 And .importo_netto_acquisto < 0 Then
-                            Dim prezzo_32 As Double = .importo_netto_acquisto
-                            Dim ricavo_32 As Double = .importo_netto
-                            Dim utile As Double = ricavo_32 - prezzo_32
+                            Dim importo_acquisto As Double = .importo_netto_acquisto
+                            Dim ricavo As Double = .importo_netto
+                            Dim utile As Double = ricavo - importo_acquisto
                             .utile_rigo = utile.ToString("N2")
-                            Dim percentuale As Double = 100 * utile / prezzo_32
+                            Dim percentuale As Double = 100 * utile / importo_acquisto
                             percentuale = percentuale * -1
                             .utile_percentuale = CInt(percentuale)
                         End If
