@@ -124,7 +124,7 @@ Public Module function_dll
         End If
     End Function
 
-    Public Function verifica_id(ByVal tabella As String, ByVal campoid As String, ByVal campoanno As String, ByVal id As Integer, ByVal anno As Integer, ByVal cccn As OleDb.OleDbConnection, ByVal trrrr As OleDb.OleDbTransaction)
+    Public Function verifica_id(ByVal tabella As String, ByVal campoid As String, ByVal campoanno As String, ByVal id As Integer, ByVal anno As Integer, ByVal connessione As OleDb.OleDbConnection, ByVal transazione As OleDb.OleDbTransaction)
         verifica_id = False
         Try
             Dim nscalar As Integer
@@ -136,12 +136,12 @@ Public Module function_dll
                 strqry = "SELECT " & campoid & " FROM " & tabella & " WHERE " & campoid & "=" & id
             End If
             mycommand2 = New OleDbCommand
-            mycommand2.Connection = cccn
+            mycommand2.Connection = connessione
             mycommand2.CommandText = strqry
             ' A command on a connection with a pending transaction must carry that transaction, or
             ' OleDb will not run it.
-            If Not IsNothing(trrrr) Then
-                mycommand2.Transaction = trrrr
+            If Not IsNothing(transazione) Then
+                mycommand2.Transaction = transazione
             End If
             ' With no matching row, ExecuteScalar returns Nothing, which converts to 0, so True
             ' means the id is free. A stored id of 0 also reads as free.
