@@ -1259,17 +1259,17 @@ Public Class manager_tabella_recipienti
     ''' Highest lot code among loads (carico &gt; 0) into the container up to the given date. Any
     ''' failure returns an empty string, and callers then leave the code unchanged.
     ''' </summary>
-    Private Function suggerisci_ultimo_lotto_caricato_al(idrec As Integer, datagc As Date, ccsn As OleDbConnection) As String
+    Private Function suggerisci_ultimo_lotto_caricato_al(idrec As Integer, datagc As Date, connessione As OleDbConnection) As String
         Try
-            Dim imposta_ultimo_lotto_caricato As OleDbCommand
-            imposta_ultimo_lotto_caricato = New OleDbCommand
-            imposta_ultimo_lotto_caricato.CommandText = "SELECT  MAX(lottorecipiente)" _
+            Dim cmd As OleDbCommand
+            cmd = New OleDbCommand
+            cmd.CommandText = "SELECT  MAX(lottorecipiente)" _
                 & " FROM magazzino" _
                 & " WHERE fk_recipiente=" & idrec _
                 & " AND carico > 0 AND data_operazione <=#" & datagc.ToString("MM/dd/yyyy HH:mm") & "#"
-            imposta_ultimo_lotto_caricato.Connection = ccsn
-            suggerisci_ultimo_lotto_caricato_al = imposta_ultimo_lotto_caricato.ExecuteScalar
-            imposta_ultimo_lotto_caricato = Nothing
+            cmd.Connection = connessione
+            suggerisci_ultimo_lotto_caricato_al = cmd.ExecuteScalar
+            cmd = Nothing
         Catch ex As Exception
             suggerisci_ultimo_lotto_caricato_al = ""
         End Try
