@@ -325,7 +325,7 @@ Public Class manager_tabella_categorie
 
             transazione = connessione.BeginTransaction
             Dim comando = New Data.OleDb.OleDbCommand
-            Dim comANDo_UPDATE As Data.OleDb.OleDbCommand
+            Dim comando_update As Data.OleDb.OleDbCommand
             query = "SELECT * FROM indici WHERE idindice=14"
             comando.Connection = connessione
             comando.CommandText = query
@@ -341,17 +341,17 @@ Public Class manager_tabella_categorie
             reader.Close()
             reader = Nothing
 
-            comANDo_UPDATE = New Data.OleDb.OleDbCommand
+            comando_update = New Data.OleDb.OleDbCommand
             query = "UPDATE indici SET numeroindice=@numeroindice WHERE idindice=14"
-            function_dll.aggiungi_parametro(comANDo_UPDATE, "@numeroindice", Data.OleDb.OleDbType.Integer, numero)
-            comANDo_UPDATE.Connection = connessione
-            comANDo_UPDATE.CommandText = query
-            comANDo_UPDATE.Transaction = transazione
-            comANDo_UPDATE.ExecuteNonQuery()
+            function_dll.aggiungi_parametro(comando_update, "@numeroindice", Data.OleDb.OleDbType.Integer, numero)
+            comando_update.Connection = connessione
+            comando_update.CommandText = query
+            comando_update.Transaction = transazione
+            comando_update.ExecuteNonQuery()
             comando.Dispose()
             comando = Nothing
-            comANDo_UPDATE.Dispose()
-            comANDo_UPDATE = Nothing
+            comando_update.Dispose()
+            comando_update = Nothing
             transazione.Commit()
             transazione.Dispose()
             transazione = Nothing

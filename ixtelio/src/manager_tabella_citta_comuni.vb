@@ -324,7 +324,7 @@ Public Class manager_tabella_citta_comuni
     Public Function contatore_record(ByVal anno As Integer) As Integer
         ' Declared outside Try so the Catch block can roll back a transaction begun before the
         ' failure.
-        Dim mytransition As OleDbTransaction = Nothing
+        Dim mytransaction As OleDbTransaction = Nothing
         Dim myconnection As New OleDbConnection
         Dim myreader As OleDbDataReader = Nothing
         Try
@@ -334,7 +334,7 @@ Public Class manager_tabella_citta_comuni
             myconnection.Open()
             ' The read and the update share one transaction, so the increment is committed or
             ' rolled back as a unit.
-            mytransition = myconnection.BeginTransaction
+            mytransaction = myconnection.BeginTransaction
             'creo una relazione di comando da associare alla transazione
             Dim mycommand As New OleDbCommand
             'creo la query di ricerca
@@ -342,7 +342,7 @@ Public Class manager_tabella_citta_comuni
             'associo la query alla connessione
             mycommand.Connection = myconnection
             mycommand.CommandText = query
-            mycommand.Transaction = mytransition
+            mycommand.Transaction = mytransaction
             'apro il recordset
             myreader = mycommand.ExecuteReader()
             Dim contatore As Integer = 0
@@ -362,15 +362,15 @@ Public Class manager_tabella_citta_comuni
             query = "UPDATE indici SET numeroindice=" & contatore & " WHERE idindice=17"
             myupdate.Connection = myconnection
             myupdate.CommandText = query
-            myupdate.Transaction = mytransition
+            myupdate.Transaction = mytransaction
             myupdate.ExecuteNonQuery()
             mycommand.Dispose()
             mycommand = Nothing
             myupdate.Dispose()
             myupdate = Nothing
-            mytransition.Commit()
-            mytransition.Dispose()
-            mytransition = Nothing
+            mytransaction.Commit()
+            mytransaction.Dispose()
+            mytransaction = Nothing
             myconnection.Dispose()
             myconnection.Close()
             myconnection = Nothing
@@ -378,11 +378,11 @@ Public Class manager_tabella_citta_comuni
             contatore_record = contatore
         Catch ex As Exception
             If myreader IsNot Nothing Then myreader.Close()
-            If mytransition IsNot Nothing Then
-                mytransition.Rollback()
-                mytransition.Dispose()
+            If mytransaction IsNot Nothing Then
+                mytransaction.Rollback()
+                mytransaction.Dispose()
             End If
-            mytransition = Nothing
+            mytransaction = Nothing
             If myconnection IsNot Nothing Then myconnection.Dispose()
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Contatore record")
             ' -1 tells callers such as inserimento_record that no counter was obtained.
