@@ -30,22 +30,22 @@ Public Class manager_tabella_aliquoteiva
     ''' </summary>
     Private Function campi_obbligatori(ByVal obj As ixtelio.tabella_aliquote_iva) As Boolean
 
-        Dim botta As Boolean = False
+        Dim errore As Boolean = False
 
         'controlli sui campi obbligatori
         If obj.id_iva = 0 Then
             MsgBox("Campo id obbligatorio", MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly, ixtelio.function_dll.titolo_libreria)
-            botta = True
-            Return botta
+            errore = True
+            Return errore
         Else
             If obj.codice_iva = "" Then
                 MsgBox("Campo codice iva obbligatorio", MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly, ixtelio.function_dll.titolo_libreria)
-                botta = True
-                Return botta
+                errore = True
+                Return errore
             End If
         End If
 
-        Return botta
+        Return errore
 
     End Function
 
@@ -325,11 +325,11 @@ Public Class manager_tabella_aliquoteiva
     ''' </summary>
     Public Function inserimento_record(ByVal obj As ixtelio.tabella_aliquote_iva) As Boolean
 
-        Dim botta As Boolean = False
+        Dim errore As Boolean = False
 
         'verifica campi obbligatori
-        botta = campi_obbligatori(obj)
-        If botta = True Then
+        errore = campi_obbligatori(obj)
+        If errore = True Then
             Return False
         End If
 
@@ -408,7 +408,7 @@ Public Class manager_tabella_aliquoteiva
             Return False
         End Try
 
-        Return botta
+        Return errore
 
     End Function
 
@@ -418,11 +418,11 @@ Public Class manager_tabella_aliquoteiva
     ''' </summary>
     Public Function aggiornamento_record(ByVal obj As ixtelio.tabella_aliquote_iva) As Boolean
 
-        Dim botta As Boolean = False
+        Dim errore As Boolean = False
 
         'verifica campi obbligatori
-        botta = campi_obbligatori(obj)
-        If botta = True Then
+        errore = campi_obbligatori(obj)
+        If errore = True Then
             Return False
         End If
 
@@ -488,7 +488,7 @@ Public Class manager_tabella_aliquoteiva
             Return False
         End Try
 
-        Return botta
+        Return errore
 
     End Function
 
@@ -498,7 +498,7 @@ Public Class manager_tabella_aliquoteiva
     ''' </summary>
     Public Function elimina_record(ByVal obj As ixtelio.tabella_aliquote_iva) As Boolean
 
-        Dim botta As Boolean = False
+        Dim errore As Boolean = False
 
         ' MsgBoxStyle.OkOnly is 0, so the dialog shows only Yes and No, and 7 is the value
         ' returned for No. Any other result goes on to the delete.
@@ -552,7 +552,7 @@ Public Class manager_tabella_aliquoteiva
 
         End Try
 
-        Return botta
+        Return errore
 
     End Function
 

@@ -256,8 +256,8 @@ Public Class manager_tabella_lavorazioni
             If reader.HasRows() = True Then
                 valore_ritorno = New List(Of tabella_lavorazioni)
                 Do While reader.Read()
-                    Dim pocket As New tabella_lavorazioni
-                    With pocket
+                    Dim lavorazione As New tabella_lavorazioni
+                    With lavorazione
                         .id = reader("idlav")
                         .descrizione_lavorazione = reader("descrizionelav").ToString
                         ' Integer and Double columns are assigned without a null check. Rows
@@ -273,8 +273,8 @@ Public Class manager_tabella_lavorazioni
                         .descrizione_articolo_prodotto_1 = reader("dspr1").ToString
                         .descrizione_articolo_prodotto_2 = reader("dspr2").ToString
                     End With
-                    valore_ritorno.Add(pocket)
-                    pocket = Nothing
+                    valore_ritorno.Add(lavorazione)
+                    lavorazione = Nothing
                 Loop
             End If
             reader.Close()
@@ -312,8 +312,8 @@ Public Class manager_tabella_lavorazioni
             ' read.
             If reader.HasRows() = True Then
                 reader.Read()
-                Dim pocket As New tabella_lavorazioni
-                With pocket
+                Dim lavorazione As New tabella_lavorazioni
+                With lavorazione
                     .id = reader("idlav")
                     .descrizione_lavorazione = reader("descrizionelav").ToString
                     .fkarticolo_grezzo = reader("fkartgr")
@@ -326,8 +326,8 @@ Public Class manager_tabella_lavorazioni
                     .descrizione_articolo_prodotto_1 = reader("dspr1").ToString
                     .descrizione_articolo_prodotto_2 = reader("dspr2").ToString
                 End With
-                valore_ritorno = pocket
-                pocket = Nothing
+                valore_ritorno = lavorazione
+                lavorazione = Nothing
             End If
             reader.Close()
             reader = Nothing

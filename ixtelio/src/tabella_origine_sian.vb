@@ -326,15 +326,15 @@ Public Class manager_tabella_origine_sian
 
             If dr.HasRows Then
                 dr.Read()
-                Dim some As New tabella_origine_sian
-                With some
+                Dim origine As New tabella_origine_sian
+                With origine
                     .id_origine = CInt(dr("id"))
                     .descrizione_origine = dr("descrizione").ToString
                     .carica_origine_specifica = CBool(dr("origine_specifica"))
                     .id_sian = CInt(dr("idsian"))
                 End With
-                dettagli_record = some
-                some = Nothing
+                dettagli_record = origine
+                origine = Nothing
             End If
             dr.Close()
             dr = Nothing

@@ -327,8 +327,8 @@ Public Class manager_tabella_origine_specifica_sian
 
             If dr.HasRows Then
                 dr.Read()
-                Dim some As New tabella_origine_specifica_sian
-                With some
+                Dim origine_specifica As New tabella_origine_specifica_sian
+                With origine_specifica
                     .id_origine_specifica = CInt(dr("id"))
                     .descrizione_origine_specifica = dr("descrizione").ToString
 
@@ -342,8 +342,8 @@ Public Class manager_tabella_origine_specifica_sian
 
 
                 End With
-                dettagli_record = some
-                some = Nothing
+                dettagli_record = origine_specifica
+                origine_specifica = Nothing
             End If
             dr.Close()
             dr = Nothing
