@@ -2,36 +2,35 @@ Imports System.Data.OleDb
 Partial Public Class manager_tabella_movimenti_magazzino
 
     ''' <summary>
-    ''' Builds the in-memory schema of dtgcrc. The variable names do not match the column names they
-    ''' carry, so go by ColumnName. A second call throws, because the column names are already
-    ''' present.
+    ''' Builds the in-memory schema of dtgcrc. A second call throws, because the column names are
+    ''' already present.
     ''' </summary>
     Private Sub configura_datatable()
         query = ""
-        Dim dcseleziona As New DataColumn
         Dim dcidrec As New DataColumn
         Dim dcidlottoconf As New DataColumn
         Dim dcidregistro As New DataColumn
         Dim dcidarticolo As New DataColumn
         Dim dcannata As New DataColumn
-        dcseleziona.ColumnName = "idrec"
-        dcseleziona.DataType = GetType(Integer)
-        dtgcrc.Columns.Add(dcseleziona)
-        dcidrec.ColumnName = "idlottoconf"
+        Dim dcgiacenza As New DataColumn
+        dcidrec.ColumnName = "idrec"
         dcidrec.DataType = GetType(Integer)
         dtgcrc.Columns.Add(dcidrec)
-        dcidlottoconf.ColumnName = "idregistro"
+        dcidlottoconf.ColumnName = "idlottoconf"
         dcidlottoconf.DataType = GetType(Integer)
         dtgcrc.Columns.Add(dcidlottoconf)
-        dcidregistro.ColumnName = "idarticolo"
+        dcidregistro.ColumnName = "idregistro"
         dcidregistro.DataType = GetType(Integer)
         dtgcrc.Columns.Add(dcidregistro)
-        dcidarticolo.ColumnName = "annata"
-        dcidarticolo.DataType = GetType(String)
+        dcidarticolo.ColumnName = "idarticolo"
+        dcidarticolo.DataType = GetType(Integer)
         dtgcrc.Columns.Add(dcidarticolo)
-        dcannata.ColumnName = "giacenza"
-        dcannata.DataType = GetType(Double)
+        dcannata.ColumnName = "annata"
+        dcannata.DataType = GetType(String)
         dtgcrc.Columns.Add(dcannata)
+        dcgiacenza.ColumnName = "giacenza"
+        dcgiacenza.DataType = GetType(Double)
+        dtgcrc.Columns.Add(dcgiacenza)
     End Sub
 
     ''' <summary>
