@@ -74,7 +74,7 @@ Partial Public Class view_menu
     End Sub
 
     ''' <summary>
-    ''' Step 7: no file shows what it changed, so it records its marker only.
+    ''' Step 7: records its marker only.
     ''' </summary>
     Private Sub settimo_step_di_aggiornamenti()
         Me.Cursor = Cursors.WaitCursor
@@ -83,7 +83,7 @@ Partial Public Class view_menu
     End Sub
 
     ''' <summary>
-    ''' Step 8: no file shows what it changed, so it records its marker only.
+    ''' Step 8: records its marker only.
     ''' </summary>
     Private Sub ottavo_step_di_aggiornamenti()
         Me.Cursor = Cursors.WaitCursor
@@ -92,7 +92,7 @@ Partial Public Class view_menu
     End Sub
 
     ''' <summary>
-    ''' Step 9: no file shows what it changed, so it records its marker only.
+    ''' Step 9: records its marker only.
     ''' </summary>
     Private Sub nono_step_di_aggiornamenti()
         Me.Cursor = Cursors.WaitCursor
@@ -101,7 +101,7 @@ Partial Public Class view_menu
     End Sub
 
     ''' <summary>
-    ''' Step 10: no file shows what it changed, so it records its marker only.
+    ''' Step 10: records its marker only.
     ''' </summary>
     Private Sub decimo_step_di_aggiornamenti()
         Me.Cursor = Cursors.WaitCursor
@@ -110,7 +110,7 @@ Partial Public Class view_menu
     End Sub
 
     ''' <summary>
-    ''' Step 11: no file shows what it changed, so it records its marker only.
+    ''' Step 11: records its marker only.
     ''' </summary>
     Private Sub undicesimo_step_di_aggiornamenti()
         Me.Cursor = Cursors.WaitCursor
@@ -119,7 +119,7 @@ Partial Public Class view_menu
     End Sub
 
     ''' <summary>
-    ''' Step 12: no file shows what it changed, so it records its marker only.
+    ''' Step 12: records its marker only.
     ''' </summary>
     Private Sub dodicecimo_step_di_aggiornamenti()
         Me.Cursor = Cursors.WaitCursor
@@ -128,7 +128,7 @@ Partial Public Class view_menu
     End Sub
 
     ''' <summary>
-    ''' Step 13: no file shows what it changed, so it records its marker only.
+    ''' Step 13: records its marker only.
     ''' </summary>
     Private Sub tredicesimo_step_di_aggiornamenti()
         Me.Cursor = Cursors.WaitCursor
@@ -137,7 +137,7 @@ Partial Public Class view_menu
     End Sub
 
     ''' <summary>
-    ''' Step 14: no file shows what it changed, so it records its marker only.
+    ''' Step 14: records its marker only.
     ''' </summary>
     Private Sub quartodicesimo_step_di_aggiornamenti()
         Me.Cursor = Cursors.WaitCursor
@@ -146,7 +146,7 @@ Partial Public Class view_menu
     End Sub
 
     ''' <summary>
-    ''' Step 15: no file shows what it changed, so it records its marker only.
+    ''' Step 15: records its marker only.
     ''' </summary>
     Private Sub quindicesimo_step_di_aggiornamenti()
         Me.Cursor = Cursors.WaitCursor
@@ -155,7 +155,7 @@ Partial Public Class view_menu
     End Sub
 
     ''' <summary>
-    ''' Step 16: no file shows what it changed, so it records its marker only.
+    ''' Step 16: records its marker only.
     ''' </summary>
     Private Sub sedicesimo_step_di_aggiornamenti()
         Me.Cursor = Cursors.WaitCursor
@@ -164,7 +164,7 @@ Partial Public Class view_menu
     End Sub
 
     ''' <summary>
-    ''' Step 17: no file shows what it changed, so it records its marker only.
+    ''' Step 17: records its marker only.
     ''' </summary>
     Private Sub diciasettesimo_step_di_aggiornamenti()
         Me.Cursor = Cursors.WaitCursor
@@ -173,7 +173,7 @@ Partial Public Class view_menu
     End Sub
 
     ''' <summary>
-    ''' Step 18: no file shows what it changed, so it records its marker only.
+    ''' Step 18: records its marker only.
     ''' </summary>
     Private Sub diciottesimo_step_di_aggiornamenti()
         Me.Cursor = Cursors.WaitCursor
@@ -182,7 +182,7 @@ Partial Public Class view_menu
     End Sub
 
     ''' <summary>
-    ''' Step 19: no file shows what it changed, so it records its marker only.
+    ''' Step 19: records its marker only.
     ''' </summary>
     Private Sub diciannovesimo_step_di_aggiornamenti()
         Me.Cursor = Cursors.WaitCursor
@@ -191,7 +191,7 @@ Partial Public Class view_menu
     End Sub
 
     ''' <summary>
-    ''' Step 20: no file shows what it changed, so it records its marker only.
+    ''' Step 20: records its marker only.
     ''' </summary>
     Private Sub ventesimo_step_di_aggiornamenti()
         Me.Cursor = Cursors.WaitCursor
@@ -200,7 +200,7 @@ Partial Public Class view_menu
     End Sub
 
     ''' <summary>
-    ''' Step 21: no file shows what it changed, so it records its marker only.
+    ''' Step 21: records its marker only.
     ''' </summary>
     Private Sub ventunesimo_step_di_aggiornamenti()
         Me.Cursor = Cursors.WaitCursor
@@ -209,7 +209,7 @@ Partial Public Class view_menu
     End Sub
 
     ''' <summary>
-    ''' Step 22: no file shows what it changed, so it records its marker only.
+    ''' Step 22: records its marker only.
     ''' </summary>
     Private Sub ventiduesimo_step_di_aggiornamenti()
         Me.Cursor = Cursors.WaitCursor
@@ -218,7 +218,7 @@ Partial Public Class view_menu
     End Sub
 
     ''' <summary>
-    ''' Step 23: no file shows what it changed, so it records its marker only.
+    ''' Step 23: records its marker only.
     ''' </summary>
     Private Sub ventitresimo_step_di_aggiornamenti()
         Me.Cursor = Cursors.WaitCursor
@@ -227,7 +227,7 @@ Partial Public Class view_menu
     End Sub
 
     ''' <summary>
-    ''' Step 24: no file shows what it changed, so it records its marker only.
+    ''' Step 24: records its marker only.
     ''' </summary>
     Private Sub ventiquattresimo_step_di_aggiornamenti()
         Me.Cursor = Cursors.WaitCursor
@@ -236,7 +236,7 @@ Partial Public Class view_menu
     End Sub
 
     ''' <summary>
-    ''' Step 25: no file shows what it changed, so it records its marker only.
+    ''' Step 25: records its marker only.
     ''' </summary>
     Private Sub venticinquesimo_step_di_aggiornamenti()
         Me.Cursor = Cursors.WaitCursor
@@ -245,7 +245,7 @@ Partial Public Class view_menu
     End Sub
 
     ''' <summary>
-    ''' Step 26: no file shows what it changed, so it records its marker only.
+    ''' Step 26: records its marker only.
     ''' </summary>
     Private Sub ventiseisimo_step_di_aggiornamenti()
         Me.Cursor = Cursors.WaitCursor
@@ -254,7 +254,7 @@ Partial Public Class view_menu
     End Sub
 
     ''' <summary>
-    ''' Step 27: no file shows what it changed, so it records its marker only.
+    ''' Step 27: records its marker only.
     ''' </summary>
     Private Sub ventisettesimo_step_di_aggiornamenti()
         Me.Cursor = Cursors.WaitCursor
@@ -263,7 +263,7 @@ Partial Public Class view_menu
     End Sub
 
     ''' <summary>
-    ''' Step 28: no file shows what it changed, so it records its marker only.
+    ''' Step 28: records its marker only.
     ''' </summary>
     Private Sub ventottesimo_step_di_aggiornamenti()
         Me.Cursor = Cursors.WaitCursor
@@ -272,7 +272,7 @@ Partial Public Class view_menu
     End Sub
 
     ''' <summary>
-    ''' Step 29: no file shows what it changed, so it records its marker only.
+    ''' Step 29: records its marker only.
     ''' </summary>
     Private Sub ventinovesimo_step_di_aggiornamenti()
         Me.Cursor = Cursors.WaitCursor
@@ -281,7 +281,7 @@ Partial Public Class view_menu
     End Sub
 
     ''' <summary>
-    ''' Step 30: no file shows what it changed, so it records its marker only.
+    ''' Step 30: records its marker only.
     ''' </summary>
     Private Sub trentesimo_step_di_aggiornamenti()
         Me.Cursor = Cursors.WaitCursor
@@ -290,7 +290,7 @@ Partial Public Class view_menu
     End Sub
 
     ''' <summary>
-    ''' Step 31: no file shows what it changed, so it records its marker only.
+    ''' Step 31: records its marker only.
     ''' </summary>
     Private Sub trentunesimo_step_di_aggiornamenti()
         Me.Cursor = Cursors.WaitCursor
@@ -299,7 +299,7 @@ Partial Public Class view_menu
     End Sub
 
     ''' <summary>
-    ''' Step 32: no file shows what it changed, so it records its marker only.
+    ''' Step 32: records its marker only.
     ''' </summary>
     Private Sub trentduesimo_step_di_aggiornamenti()
         Me.Cursor = Cursors.WaitCursor
@@ -308,7 +308,7 @@ Partial Public Class view_menu
     End Sub
 
     ''' <summary>
-    ''' Step 33: no file shows what it changed, so it records its marker only.
+    ''' Step 33: records its marker only.
     ''' </summary>
     Private Sub trentatreesimo_step_di_aggiornamenti()
         Me.Cursor = Cursors.WaitCursor
@@ -317,7 +317,7 @@ Partial Public Class view_menu
     End Sub
 
     ''' <summary>
-    ''' Step 36: no file shows what it changed, so it records its marker only.
+    ''' Step 36: records its marker only.
     ''' </summary>
     Private Sub trentasesimo_step_di_aggiornamenti()
         Me.Cursor = Cursors.WaitCursor
@@ -326,7 +326,7 @@ Partial Public Class view_menu
     End Sub
 
     ''' <summary>
-    ''' Step 37: no file shows what it changed, so it records its marker only.
+    ''' Step 37: records its marker only.
     ''' </summary>
     Private Sub trentasettesimo_step_di_aggiornamenti()
         Me.Cursor = Cursors.WaitCursor
@@ -335,7 +335,7 @@ Partial Public Class view_menu
     End Sub
 
     ''' <summary>
-    ''' Step 38: no file shows what it changed, so it records its marker only.
+    ''' Step 38: records its marker only.
     ''' </summary>
     Private Sub trentottesimo_step_di_aggiornamenti()
         Me.Cursor = Cursors.WaitCursor
@@ -344,7 +344,7 @@ Partial Public Class view_menu
     End Sub
 
     ''' <summary>
-    ''' Step 40: no file shows what it changed, so it records its marker only.
+    ''' Step 40: records its marker only.
     ''' </summary>
     Private Sub quarantesimo_step_di_aggiornamenti()
         Me.Cursor = Cursors.WaitCursor
@@ -353,7 +353,7 @@ Partial Public Class view_menu
     End Sub
 
     ''' <summary>
-    ''' Step 42: no file shows what it changed, so it records its marker only.
+    ''' Step 42: records its marker only.
     ''' </summary>
     Private Sub quarantaduesimo_step_di_aggiornamenti()
         Me.Cursor = Cursors.WaitCursor
@@ -362,7 +362,7 @@ Partial Public Class view_menu
     End Sub
 
     ''' <summary>
-    ''' Step 43: no file shows what it changed, so it records its marker only.
+    ''' Step 43: records its marker only.
     ''' </summary>
     Private Sub quarantatresimo_step_di_aggiornamenti()
         Me.Cursor = Cursors.WaitCursor
@@ -371,7 +371,7 @@ Partial Public Class view_menu
     End Sub
 
     ''' <summary>
-    ''' Step 44: no file shows what it changed, so it records its marker only.
+    ''' Step 44: records its marker only.
     ''' </summary>
     Private Sub quarantaquattresimo_step_di_aggiornamenti()
         Me.Cursor = Cursors.WaitCursor
@@ -380,7 +380,7 @@ Partial Public Class view_menu
     End Sub
 
     ''' <summary>
-    ''' Step 45: no file shows what it changed, so it records its marker only.
+    ''' Step 45: records its marker only.
     ''' </summary>
     Private Sub quarantacinquesimo_step_di_aggiornamenti()
         Me.Cursor = Cursors.WaitCursor
@@ -389,7 +389,7 @@ Partial Public Class view_menu
     End Sub
 
     ''' <summary>
-    ''' Step 46: no file shows what it changed, so it records its marker only.
+    ''' Step 46: records its marker only.
     ''' </summary>
     Private Sub quarantaseiesimo_step_di_aggiornamenti()
         Me.Cursor = Cursors.WaitCursor
@@ -398,7 +398,7 @@ Partial Public Class view_menu
     End Sub
 
     ''' <summary>
-    ''' Step 47: no file shows what it changed, so it records its marker only.
+    ''' Step 47: records its marker only.
     ''' </summary>
     Private Sub quarantasettesimo_step_di_aggiornamenti()
         Me.Cursor = Cursors.WaitCursor
@@ -407,7 +407,7 @@ Partial Public Class view_menu
     End Sub
 
     ''' <summary>
-    ''' Step 48: no file shows what it changed, so it records its marker only.
+    ''' Step 48: records its marker only.
     ''' </summary>
     Private Sub quarantottesimo_step_di_aggiornamenti()
         Me.Cursor = Cursors.WaitCursor
@@ -416,7 +416,7 @@ Partial Public Class view_menu
     End Sub
 
     ''' <summary>
-    ''' Step 49: no file shows what it changed, so it records its marker only.
+    ''' Step 49: records its marker only.
     ''' </summary>
     Private Sub quarantanovesimo_step_di_aggiornamenti()
         Me.Cursor = Cursors.WaitCursor
@@ -425,7 +425,7 @@ Partial Public Class view_menu
     End Sub
 
     ''' <summary>
-    ''' Step 51: no file shows what it changed, so it records its marker only.
+    ''' Step 51: records its marker only.
     ''' </summary>
     Private Sub cinquantunesimo_step_di_aggiornamenti()
         Me.Cursor = Cursors.WaitCursor
@@ -434,7 +434,7 @@ Partial Public Class view_menu
     End Sub
 
     ''' <summary>
-    ''' Step 52: no file shows what it changed, so it records its marker only.
+    ''' Step 52: records its marker only.
     ''' </summary>
     Private Sub cinquantaduesimo_step_di_aggiornamenti()
         Me.Cursor = Cursors.WaitCursor
@@ -443,7 +443,7 @@ Partial Public Class view_menu
     End Sub
 
     ''' <summary>
-    ''' Step 53: no file shows what it changed, so it records its marker only.
+    ''' Step 53: records its marker only.
     ''' </summary>
     Private Sub cinquantatreesimo_step_di_aggiornamenti()
         Me.Cursor = Cursors.WaitCursor
@@ -452,7 +452,7 @@ Partial Public Class view_menu
     End Sub
 
     ''' <summary>
-    ''' Step 56: no file shows what it changed, so it records its marker only.
+    ''' Step 56: records its marker only.
     ''' </summary>
     Private Sub cinquantaseisimostep_di_aggiornamenti()
         Me.Cursor = Cursors.WaitCursor
@@ -461,7 +461,7 @@ Partial Public Class view_menu
     End Sub
 
     ''' <summary>
-    ''' Step 57: no file shows what it changed, so it records its marker only.
+    ''' Step 57: records its marker only.
     ''' </summary>
     Private Sub cinquantasettesimo_step_di_aggiornamenti()
         Me.Cursor = Cursors.WaitCursor
@@ -470,7 +470,7 @@ Partial Public Class view_menu
     End Sub
 
     ''' <summary>
-    ''' Step 58: no file shows what it changed, so it records its marker only.
+    ''' Step 58: records its marker only.
     ''' </summary>
     Private Sub cinquantottesimo_step_di_aggiornamenti()
         Me.Cursor = Cursors.WaitCursor
@@ -479,7 +479,7 @@ Partial Public Class view_menu
     End Sub
 
     ''' <summary>
-    ''' Step 59: no file shows what it changed, so it records its marker only.
+    ''' Step 59: records its marker only.
     ''' </summary>
     Private Sub cinquantanovesimo_step_di_aggiornamenti()
         Me.Cursor = Cursors.WaitCursor
@@ -488,7 +488,7 @@ Partial Public Class view_menu
     End Sub
 
     ''' <summary>
-    ''' Step 60: no file shows what it changed, so it records its marker only.
+    ''' Step 60: records its marker only.
     ''' </summary>
     Private Sub sessantesimo_step_di_aggiornamenti()
         Me.Cursor = Cursors.WaitCursor
@@ -497,7 +497,7 @@ Partial Public Class view_menu
     End Sub
 
     ''' <summary>
-    ''' Step 61: no file shows what it changed, so it records its marker only.
+    ''' Step 61: records its marker only.
     ''' </summary>
     Private Sub sessantunesimo_step_di_aggiornamenti()
         Me.Cursor = Cursors.WaitCursor
@@ -506,7 +506,7 @@ Partial Public Class view_menu
     End Sub
 
     ''' <summary>
-    ''' Step 62: no file shows what it changed, so it records its marker only.
+    ''' Step 62: records its marker only.
     ''' </summary>
     Private Sub sessantaduesimo_step_di_aggiornamenti()
         Me.Cursor = Cursors.WaitCursor
@@ -515,7 +515,7 @@ Partial Public Class view_menu
     End Sub
 
     ''' <summary>
-    ''' Step 63: no file shows what it changed, so it records its marker only.
+    ''' Step 63: records its marker only.
     ''' </summary>
     Private Sub sessanttreismo_step_di_aggiornamenti()
         Me.Cursor = Cursors.WaitCursor
@@ -524,7 +524,7 @@ Partial Public Class view_menu
     End Sub
 
     ''' <summary>
-    ''' Step 64: no file shows what it changed, so it records its marker only.
+    ''' Step 64: records its marker only.
     ''' </summary>
     Private Sub sessanttaquattreismo_step_di_aggiornamenti()
         Me.Cursor = Cursors.WaitCursor
@@ -533,7 +533,7 @@ Partial Public Class view_menu
     End Sub
 
     ''' <summary>
-    ''' Step 65: no file shows what it changed, so it records its marker only.
+    ''' Step 65: records its marker only.
     ''' </summary>
     Private Sub sessanttacinquesimo_step_di_aggiornamenti()
         Me.Cursor = Cursors.WaitCursor
@@ -542,7 +542,7 @@ Partial Public Class view_menu
     End Sub
 
     ''' <summary>
-    ''' Step 66: no file shows what it changed, so it records its marker only.
+    ''' Step 66: records its marker only.
     ''' </summary>
     Private Sub sessanttaseiesimo_step_di_aggiornamenti()
         Me.Cursor = Cursors.WaitCursor
@@ -551,7 +551,7 @@ Partial Public Class view_menu
     End Sub
 
     ''' <summary>
-    ''' Step 67: no file shows what it changed, so it records its marker only.
+    ''' Step 67: records its marker only.
     ''' </summary>
     Private Sub sessanttasettesimo_step_di_aggiornamenti()
         Me.Cursor = Cursors.WaitCursor
@@ -560,7 +560,7 @@ Partial Public Class view_menu
     End Sub
 
     ''' <summary>
-    ''' Step 68: no file shows what it changed, so it records its marker only.
+    ''' Step 68: records its marker only.
     ''' </summary>
     Private Sub sessanttatottesim_step_di_aggiornamenti()
         Me.Cursor = Cursors.WaitCursor
@@ -569,7 +569,7 @@ Partial Public Class view_menu
     End Sub
 
     ''' <summary>
-    ''' Step 69: no file shows what it changed, so it records its marker only.
+    ''' Step 69: records its marker only.
     ''' </summary>
     Private Sub sessanttanovesimo_step_di_aggiornamenti()
         Me.Cursor = Cursors.WaitCursor
@@ -578,7 +578,7 @@ Partial Public Class view_menu
     End Sub
 
     ''' <summary>
-    ''' Step 70: no file shows what it changed, so it records its marker only.
+    ''' Step 70: records its marker only.
     ''' </summary>
     Private Sub settantesimo_step_di_aggiornamenti()
         Me.Cursor = Cursors.WaitCursor
@@ -587,7 +587,7 @@ Partial Public Class view_menu
     End Sub
 
     ''' <summary>
-    ''' Step 71: no file shows what it changed, so it records its marker only.
+    ''' Step 71: records its marker only.
     ''' </summary>
     Private Sub settantunesimo_step_di_aggiornamenti()
         Me.Cursor = Cursors.WaitCursor
@@ -596,7 +596,7 @@ Partial Public Class view_menu
     End Sub
 
     ''' <summary>
-    ''' Step 72: no file shows what it changed, so it records its marker only.
+    ''' Step 72: records its marker only.
     ''' </summary>
     Private Sub settantaduesimo_step_di_aggiornamenti()
         Me.Cursor = Cursors.WaitCursor
@@ -605,7 +605,7 @@ Partial Public Class view_menu
     End Sub
 
     ''' <summary>
-    ''' Step 73: no file shows what it changed, so it records its marker only.
+    ''' Step 73: records its marker only.
     ''' </summary>
     Private Sub settantresimo_step_di_aggiornamenti()
         Me.Cursor = Cursors.WaitCursor
@@ -614,7 +614,7 @@ Partial Public Class view_menu
     End Sub
 
     ''' <summary>
-    ''' Step 74: no file shows what it changed, so it records its marker only.
+    ''' Step 74: records its marker only.
     ''' </summary>
     Private Sub settanquattresimo_step_di_aggiornamenti()
         Me.Cursor = Cursors.WaitCursor
@@ -623,7 +623,7 @@ Partial Public Class view_menu
     End Sub
 
     ''' <summary>
-    ''' Step 75: no file shows what it changed, so it records its marker only.
+    ''' Step 75: records its marker only.
     ''' </summary>
     Private Sub settancinquesimo_step_di_aggiornamenti()
         Me.Cursor = Cursors.WaitCursor
@@ -632,7 +632,7 @@ Partial Public Class view_menu
     End Sub
 
     ''' <summary>
-    ''' Step 76: no file shows what it changed, so it records its marker only.
+    ''' Step 76: records its marker only.
     ''' </summary>
     Private Sub settantaseiesimo_step_di_aggiornamenti()
         Me.Cursor = Cursors.WaitCursor
@@ -641,7 +641,7 @@ Partial Public Class view_menu
     End Sub
 
     ''' <summary>
-    ''' Step 77: no file shows what it changed, so it records its marker only.
+    ''' Step 77: records its marker only.
     ''' </summary>
     Private Sub settantasettesimo_step_di_aggiornamenti()
         Me.Cursor = Cursors.WaitCursor
@@ -650,7 +650,7 @@ Partial Public Class view_menu
     End Sub
 
     ''' <summary>
-    ''' Step 78: no file shows what it changed, so it records its marker only.
+    ''' Step 78: records its marker only.
     ''' </summary>
     Private Sub settantatottesimo_step_di_aggiornamenti()
         Me.Cursor = Cursors.WaitCursor
@@ -659,7 +659,7 @@ Partial Public Class view_menu
     End Sub
 
     ''' <summary>
-    ''' Step 79: no file shows what it changed, so it records its marker only.
+    ''' Step 79: records its marker only.
     ''' </summary>
     Private Sub settantanovesimo_step_di_aggiornamenti()
         Me.Cursor = Cursors.WaitCursor
@@ -668,7 +668,7 @@ Partial Public Class view_menu
     End Sub
 
     ''' <summary>
-    ''' Step 80: no file shows what it changed, so it records its marker only.
+    ''' Step 80: records its marker only.
     ''' </summary>
     Private Sub ottantesimo_step_di_aggiornamenti()
         Me.Cursor = Cursors.WaitCursor
@@ -677,7 +677,7 @@ Partial Public Class view_menu
     End Sub
 
     ''' <summary>
-    ''' Step 81: no file shows what it changed, so it records its marker only.
+    ''' Step 81: records its marker only.
     ''' </summary>
     Private Sub ottantunesimo_step_di_aggiornamenti()
         Me.Cursor = Cursors.WaitCursor
@@ -686,7 +686,7 @@ Partial Public Class view_menu
     End Sub
 
     ''' <summary>
-    ''' Step 82: no file shows what it changed, so it records its marker only.
+    ''' Step 82: records its marker only.
     ''' </summary>
     Private Sub ottantaduesimo_step_di_aggiornamenti()
         Me.Cursor = Cursors.WaitCursor
@@ -695,7 +695,7 @@ Partial Public Class view_menu
     End Sub
 
     ''' <summary>
-    ''' Step 83: no file shows what it changed, so it records its marker only.
+    ''' Step 83: records its marker only.
     ''' </summary>
     Private Sub ottantresimo_step_di_aggiornamenti()
         Me.Cursor = Cursors.WaitCursor
@@ -704,7 +704,7 @@ Partial Public Class view_menu
     End Sub
 
     ''' <summary>
-    ''' Step 84: no file shows what it changed, so it records its marker only.
+    ''' Step 84: records its marker only.
     ''' </summary>
     Private Sub ottantaquattresimo_step_di_aggiornamenti()
         Me.Cursor = Cursors.WaitCursor
@@ -713,7 +713,7 @@ Partial Public Class view_menu
     End Sub
 
     ''' <summary>
-    ''' Step 85: no file shows what it changed, so it records its marker only.
+    ''' Step 85: records its marker only.
     ''' </summary>
     Private Sub ottantacinquesimo_step_di_aggiornamenti()
         Me.Cursor = Cursors.WaitCursor
@@ -722,63 +722,63 @@ Partial Public Class view_menu
     End Sub
 
     ''' <summary>
-    ''' Upgrade 86: no file shows what it changed, so it records its marker only.
+    ''' Upgrade 86: records its marker only.
     ''' </summary>
     Private Function aggiornamento_86() As Boolean
         Return INSERISCI_STEP_AGGIORNAMENTI(86)
     End Function
 
     ''' <summary>
-    ''' Upgrade 87: no file shows what it changed, so it records its marker only.
+    ''' Upgrade 87: records its marker only.
     ''' </summary>
     Private Function aggiornamento_87() As Boolean
         Return INSERISCI_STEP_AGGIORNAMENTI(87)
     End Function
 
     ''' <summary>
-    ''' Upgrade 88: no file shows what it changed, so it records its marker only.
+    ''' Upgrade 88: records its marker only.
     ''' </summary>
     Private Function aggiornamento_88() As Boolean
         Return INSERISCI_STEP_AGGIORNAMENTI(88)
     End Function
 
     ''' <summary>
-    ''' Upgrade 89: no file shows what it changed, so it records its marker only.
+    ''' Upgrade 89: records its marker only.
     ''' </summary>
     Private Function aggiornamento_89() As Boolean
         Return INSERISCI_STEP_AGGIORNAMENTI(89)
     End Function
 
     ''' <summary>
-    ''' Upgrade 90: no file shows what it changed, so it records its marker only.
+    ''' Upgrade 90: records its marker only.
     ''' </summary>
     Private Function aggiornamento_90() As Boolean
         Return INSERISCI_STEP_AGGIORNAMENTI(90)
     End Function
 
     ''' <summary>
-    ''' Upgrade 91: no file shows what it changed, so it records its marker only.
+    ''' Upgrade 91: records its marker only.
     ''' </summary>
     Private Function aggiornamento_91() As Boolean
         Return INSERISCI_STEP_AGGIORNAMENTI(91)
     End Function
 
     ''' <summary>
-    ''' Upgrade 92: no file shows what it changed, so it records its marker only.
+    ''' Upgrade 92: records its marker only.
     ''' </summary>
     Private Function aggiornamento_92() As Boolean
         Return INSERISCI_STEP_AGGIORNAMENTI(92)
     End Function
 
     ''' <summary>
-    ''' Upgrade 93: no file shows what it changed, so it records its marker only.
+    ''' Upgrade 93: records its marker only.
     ''' </summary>
     Private Function aggiornamento_93() As Boolean
         Return INSERISCI_STEP_AGGIORNAMENTI(93)
     End Function
 
     ''' <summary>
-    ''' Upgrade 94: no file shows what it changed, so it records its marker only.
+    ''' Upgrade 94: records its marker only.
     ''' </summary>
     Private Function aggiornamento_94() As Boolean
         Return INSERISCI_STEP_AGGIORNAMENTI(94)
@@ -793,119 +793,119 @@ Partial Public Class view_menu
     End Function
 
     ''' <summary>
-    ''' Upgrade 96: no file shows what it changed, so it records its marker only.
+    ''' Upgrade 96: records its marker only.
     ''' </summary>
     Private Function aggiornamento_96() As Boolean
         Return INSERISCI_STEP_AGGIORNAMENTI(96)
     End Function
 
     ''' <summary>
-    ''' Upgrade 97: no file shows what it changed, so it records its marker only.
+    ''' Upgrade 97: records its marker only.
     ''' </summary>
     Private Function aggiornamento_97() As Boolean
         Return INSERISCI_STEP_AGGIORNAMENTI(97)
     End Function
 
     ''' <summary>
-    ''' Upgrade 98: no file shows what it changed, so it records its marker only.
+    ''' Upgrade 98: records its marker only.
     ''' </summary>
     Private Function aggiornamento_98() As Boolean
         Return INSERISCI_STEP_AGGIORNAMENTI(98)
     End Function
 
     ''' <summary>
-    ''' Upgrade 99: no file shows what it changed, so it records its marker only.
+    ''' Upgrade 99: records its marker only.
     ''' </summary>
     Private Function aggiornamento_99() As Boolean
         Return INSERISCI_STEP_AGGIORNAMENTI(99)
     End Function
 
     ''' <summary>
-    ''' Upgrade 100: no file shows what it changed, so it records its marker only.
+    ''' Upgrade 100: records its marker only.
     ''' </summary>
     Private Function aggiornamento_100() As Boolean
         Return INSERISCI_STEP_AGGIORNAMENTI(100)
     End Function
 
     ''' <summary>
-    ''' Upgrade 101: no file shows what it changed, so it records its marker only.
+    ''' Upgrade 101: records its marker only.
     ''' </summary>
     Private Function aggiornamento_101() As Boolean
         Return INSERISCI_STEP_AGGIORNAMENTI(101)
     End Function
 
     ''' <summary>
-    ''' Upgrade 102: no file shows what it changed, so it records its marker only.
+    ''' Upgrade 102: records its marker only.
     ''' </summary>
     Private Function aggiornamento_102() As Boolean
         Return INSERISCI_STEP_AGGIORNAMENTI(102)
     End Function
 
     ''' <summary>
-    ''' Upgrade 103: no file shows what it changed, so it records its marker only.
+    ''' Upgrade 103: records its marker only.
     ''' </summary>
     Private Function aggiornamento_103() As Boolean
         Return INSERISCI_STEP_AGGIORNAMENTI(103)
     End Function
 
     ''' <summary>
-    ''' Upgrade 104: no file shows what it changed, so it records its marker only.
+    ''' Upgrade 104: records its marker only.
     ''' </summary>
     Private Function aggiornamento_104() As Boolean
         Return INSERISCI_STEP_AGGIORNAMENTI(104)
     End Function
 
     ''' <summary>
-    ''' Upgrade 105: no file shows what it changed, so it records its marker only.
+    ''' Upgrade 105: records its marker only.
     ''' </summary>
     Private Function aggiornamento_105() As Boolean
         Return INSERISCI_STEP_AGGIORNAMENTI(105)
     End Function
 
     ''' <summary>
-    ''' Upgrade 106: no file shows what it changed, so it records its marker only.
+    ''' Upgrade 106: records its marker only.
     ''' </summary>
     Private Function aggiornamento_106() As Boolean
         Return INSERISCI_STEP_AGGIORNAMENTI(106)
     End Function
 
     ''' <summary>
-    ''' Upgrade 107: no file shows what it changed, so it records its marker only.
+    ''' Upgrade 107: records its marker only.
     ''' </summary>
     Private Function aggiornamento_107() As Boolean
         Return INSERISCI_STEP_AGGIORNAMENTI(107)
     End Function
 
     ''' <summary>
-    ''' Upgrade 108: no file shows what it changed, so it records its marker only.
+    ''' Upgrade 108: records its marker only.
     ''' </summary>
     Private Function aggiornamento_108() As Boolean
         Return INSERISCI_STEP_AGGIORNAMENTI(108)
     End Function
 
     ''' <summary>
-    ''' Upgrade 109: no file shows what it changed, so it records its marker only.
+    ''' Upgrade 109: records its marker only.
     ''' </summary>
     Private Function aggiornamento_109() As Boolean
         Return INSERISCI_STEP_AGGIORNAMENTI(109)
     End Function
 
     ''' <summary>
-    ''' Upgrade 110: no file shows what it changed, so it records its marker only.
+    ''' Upgrade 110: records its marker only.
     ''' </summary>
     Private Function aggiornamento_110() As Boolean
         Return INSERISCI_STEP_AGGIORNAMENTI(110)
     End Function
 
     ''' <summary>
-    ''' Upgrade 111: no file shows what it changed, so it records its marker only.
+    ''' Upgrade 111: records its marker only.
     ''' </summary>
     Private Function aggiornamento_111() As Boolean
         Return INSERISCI_STEP_AGGIORNAMENTI(111)
     End Function
 
     ''' <summary>
-    ''' Upgrade 112: no file shows what it changed, so it records its marker only.
+    ''' Upgrade 112: records its marker only.
     ''' </summary>
     Private Function aggiornamento_112() As Boolean
         Return INSERISCI_STEP_AGGIORNAMENTI(112)
