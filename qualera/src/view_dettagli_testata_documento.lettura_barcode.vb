@@ -108,7 +108,7 @@ Partial Public Class view_dettagli_testata_documento
             ' the description text.
             DataGridView1(50, DataGridView1.CurrentCell.RowIndex).Value = tt.taglia
 
-            If Not (IsNumeric(DataGridView1(25, DataGridView1.CurrentCell.RowIndex).Value)) Then       '4f2d2c3
+            If Not (IsNumeric(DataGridView1(25, DataGridView1.CurrentCell.RowIndex).Value)) Then
               DataGridView1(25, DataGridView1.CurrentCell.RowIndex).Value = 0
             End If
 
@@ -446,14 +446,12 @@ Partial Public Class view_dettagli_testata_documento
                 End If
               End If
 
-              '4f5f
             Else
               ' Without scarico, column 19 gets the article's net purchase price, and no list
               ' lookup or gross price is computed.
               DataGridView1(19, DataGridView1.CurrentCell.RowIndex).Value = ar.prezzo_acquistonetto   'prezzo acquisto
             End If
 
-            ''5f_1
             DataGridView1(18, DataGridView1.CurrentCell.RowIndex).Value = 1
 
             ' salva_rigo runs only after every column of the new row is filled, including column
@@ -558,9 +556,8 @@ Partial Public Class view_dettagli_testata_documento
               DataGridView1(21, DataGridView1.CurrentCell.RowIndex).Value = tc.sconto
 
 
-              ' 4f_4
 
-              If Not (IsNumeric(DataGridView1(25, DataGridView1.CurrentCell.RowIndex).Value)) Then       '4f2d2c3
+              If Not (IsNumeric(DataGridView1(25, DataGridView1.CurrentCell.RowIndex).Value)) Then
                 DataGridView1(25, DataGridView1.CurrentCell.RowIndex).Value = 0
               End If
 
@@ -881,14 +878,12 @@ Partial Public Class view_dettagli_testata_documento
                   End If
                 End If
 
-                '4f5f
               Else
                 ' Without scarico, a plain article line gets price 0 in column 19, whereas the
                 ' size/colour branch uses the purchase price.
                 DataGridView1(19, DataGridView1.CurrentCell.RowIndex).Value = 0
               End If
 
-              ''5f_1
               DataGridView1(18, DataGridView1.CurrentCell.RowIndex).Value = 1
 
               salva_rigo()
