@@ -146,8 +146,7 @@ Public Class manager_causali_pagamento
     Public Function elimina_record(ByVal obj As tabella_causali_pagamenti) As Boolean
         Dim funzione_riuscita As Boolean = False
         Dim scelta As Integer = MsgBox("Sei sicuro di voler eliminare il record selezionato", MsgBoxStyle.YesNo, titolo_libreria)
-        ' 7 is the No result of a Yes/No message box.
-        If scelta = 7 Then
+        If scelta = MsgBoxResult.No Then
             funzione_riuscita = False
             Return funzione_riuscita
         End If

@@ -500,10 +500,10 @@ Public Class manager_tabella_aliquoteiva
 
         Dim errore As Boolean = False
 
-        ' MsgBoxStyle.OkOnly is 0, so the dialog shows only Yes and No, and 7 is the value
-        ' returned for No. Any other result goes on to the delete.
+        ' MsgBoxStyle.OkOnly is 0, so the dialog shows only Yes and No. Any result other than No
+        ' goes on to the delete.
         Dim test As Integer = MsgBox("Sei sicuro di voler eliminare il record selezionato", MsgBoxStyle.YesNo + MsgBoxStyle.OkOnly, ixtelio.function_dll.titolo_libreria)
-        If test = 7 Then
+        If test = MsgBoxResult.No Then
             Return False
         End If
 

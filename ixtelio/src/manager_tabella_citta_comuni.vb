@@ -136,8 +136,8 @@ Public Class manager_tabella_citta_comuni
         elimina_record = False
         Dim risposta As Integer
         risposta = MsgBox("Sei sicuro di voler eliminare il record selezionato", MsgBoxStyle.YesNo, titolo_libreria)
-        ' 7 is MsgBoxResult.No. Declining returns False without opening the database.
-        If risposta = 7 Then
+        ' Declining returns False without opening the database.
+        If risposta = MsgBoxResult.No Then
             elimina_record = False
             Return elimina_record
         End If

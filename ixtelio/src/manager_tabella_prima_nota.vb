@@ -155,9 +155,9 @@ Public Class manager_tabella_prima_nota
     Public Function elimina_record(ByVal obj As tabella_prima_nota) As Boolean
         Dim blnret As Boolean = False
         Dim ris As Integer = MsgBox("Sei sicuro di voler eliminare il record selezionato", MsgBoxStyle.YesNo, titolo_libreria)
-        ' 7 is the No answer; it returns False without touching the database, the same result a
+        ' The No answer returns False without touching the database, the same result a
         ' failed delete gives.
-        If ris = 7 Then
+        If ris = MsgBoxResult.No Then
             blnret = False
             Return blnret
         End If

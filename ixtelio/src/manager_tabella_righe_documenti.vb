@@ -1889,8 +1889,7 @@ Public Class manager_tabella_righe_documenti
     Public Function elimina_record(ByVal obj As tabella_righe_documenti) As Boolean
         Dim risultato As Boolean = False
         Dim domanda As Integer = MsgBox("Sei sicuro di voler eliminare il record selezionato", MsgBoxStyle.YesNo, titolo_libreria)
-        ' 7 is the value MsgBox returns for No.
-        If domanda = 7 Then
+        If domanda = MsgBoxResult.No Then
 
             elimina_record = False
             Return elimina_record

@@ -492,9 +492,8 @@ Public Class manager_tabella_testata_fondi
         Dim messaggio_di_risposta As Integer
         Dim test As Boolean = False
         messaggio_di_risposta = MsgBox("Sei sicuro di voler eliminare il record selezionato", MsgBoxStyle.YesNo, titolo_libreria)
-        ' 7 is the value MsgBox returns for No. Declining returns False without touching the
-        ' database.
-        If messaggio_di_risposta = 7 Then
+        ' Declining returns False without touching the database.
+        If messaggio_di_risposta = MsgBoxResult.No Then
             test = False
             Return test
         End If

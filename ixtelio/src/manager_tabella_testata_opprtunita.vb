@@ -277,8 +277,8 @@ Public Class manager_tabella_testata_opprtunita
     Function elimina_record(ByVal obj As tabella_testata_opportunita) As Boolean
         elimina_record = False
         Dim risposta As Integer = MsgBox("Sei sicuro di voler eliminare il record selezionato", MsgBoxStyle.YesNo, titolo_libreria)
-        ' 7 is MsgBoxResult.No. When the user declines, nothing is opened or deleted.
-        If risposta = 7 Then
+        ' When the user declines, nothing is opened or deleted.
+        If risposta = MsgBoxResult.No Then
             elimina_record = False
             Exit Function
         End If

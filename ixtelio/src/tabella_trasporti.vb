@@ -162,10 +162,9 @@ Public Class manager_tabella_trasporti
     'elimina record
     Public Function elimina_record(ByVal obj As tabella_trasporti) As Boolean
         elimina_record = False
-        ' 7 is the value MsgBox returns for No. Any other answer goes on to delete.
-        Const risposta_no As Integer = 7
+        ' Any answer other than No goes on to delete.
         Dim risposta As Integer = MsgBox("Sei sicuro di voler eliminare il record selezionato", MsgBoxStyle.YesNo, titolo_libreria)
-        If risposta = risposta_no Then elimina_record = False : Exit Function
+        If risposta = MsgBoxResult.No Then elimina_record = False : Exit Function
         Dim transazione As OleDbTransaction = Nothing
         Dim connessione As New OleDb.OleDbConnection
         Try

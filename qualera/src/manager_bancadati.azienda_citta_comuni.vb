@@ -466,7 +466,7 @@ Partial Public Class manager_bancadati
         ' The confirmation is asked here, so every caller of this delete shows the prompt.
         risposta = MsgBox("Sei sicuro di voler eliminare il record selezionato", MsgBoxStyle.YesNo, titolo_libreria)
         'se annulla
-        If risposta = 7 Then
+        If risposta = vbNo Then
             ris = ris
         Else
 

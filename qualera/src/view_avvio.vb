@@ -1680,7 +1680,7 @@ Public Class view_avvio
         scarica_aggiornamento = False
         Try
             Dim risp As Integer = MsgBox("Sei sicuro di voler scaricare l'aggiornamento?", MsgBoxStyle.YesNo, "DrateZo")
-            If risp = 7 Then
+            If risp = vbNo Then
                 scarica_aggiornamento = False
                 Me.Cursor = Cursors.Default
                 Exit Function

@@ -155,8 +155,7 @@ Partial Public Class view_dettagli_fondi_pendenti
                 If risposta = "" Then Exit Sub
                 Dim numerocopie As Integer = risposta
                 Dim risp As Integer = MsgBox("Vuoi confermare la tara di 700 gr?", MsgBoxStyle.YesNo, "Conferma")
-                ' 6 is the Yes result of MsgBox.
-                If risp = 6 Then
+                If risp = vbYes Then
                     tara = 700
                 Else
                     ' The tare is in grams. Non-numeric input sets it to 0, not back to 700.

@@ -155,8 +155,7 @@ Partial Public Class view_dettagli_fondi_pendenti
                 copie = risposta
                 Dim m As Integer
                 m = MsgBox("Vuoi confermare la tara di 700 gr?", MsgBoxStyle.YesNo, "Conferma")
-                ' 6 is the Yes result of MsgBox.
-                If m = 6 Then
+                If m = vbYes Then
                     tara = 700
                 Else
                     Dim valoretara As String
@@ -262,7 +261,7 @@ Partial Public Class view_dettagli_fondi_pendenti
 
                 Dim m As Integer
                 m = MsgBox("Vuoi confermare la tara di 700 gr?", MsgBoxStyle.YesNo, "DrateZo")
-                If m = 6 Then
+                If m = vbYes Then
                     tara = 700
                 Else
                     Dim valoretara As String

@@ -115,8 +115,8 @@ Partial Public Class view_dettagli_movimenti_magazzino
                 If Not IsNumeric(copie) Then Exit Sub
                 n_etichette = copie
                 Dim msg As Integer = MsgBox("Vuoi confermare la tara di 700 gr?", vbYesNo, "Conferma")
-                ' 6 is the vbYes result of MsgBox, so Yes keeps the 700 g default tare.
-                If msg = 6 Then
+                ' Yes keeps the 700 g default tare.
+                If msg = vbYes Then
                     tara = 700
                 Else
                     Dim valore_tara As String

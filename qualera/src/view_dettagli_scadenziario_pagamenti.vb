@@ -186,8 +186,8 @@ Public Class view_dettagli_scadenziario_pagamenti
         If eseguiop = False And tastiera = True Then
             MsgBox("Attenzione non è stato salvata l'operazione", MsgBoxStyle.Exclamation, "DrateZo")
             Dim ris As Integer = MsgBox("Vuoi chiudere lo stesso senza salvare?", MsgBoxStyle.YesNo, "DrateZo")
-            ' 7 is the No answer, which keeps the form open.
-            If ris = 7 Then
+            ' The No answer keeps the form open.
+            If ris = vbNo Then
                 e.Cancel = True
             End If
         End If

@@ -219,16 +219,16 @@ Partial Public Class view_dettagli_testata_documento
         info_tipo.id_tipodocumento = info_testata.fk_tipodoc  'passo id testata del tipo documento testata relativa per ricavare numerazione e modalità
         info_tipo = mng_tipodoc.dettagli_record(info_tipo) 'carico info
         Dim conferma_delete As Integer = MsgBox("Sei sicuro di voler eliminare il documento", MsgBoxStyle.YesNo, "DrateZo")
-        ' 7 is the No answer: the document is kept and nothing else happens.
-        If conferma_delete = 7 Then
+        ' On No the document is kept and nothing else happens.
+        If conferma_delete = vbNo Then
         Else
             Dim mng As New manager_tabella_testata_documenti(stringa_di_connesione)
             'CONTROLLO SE VOGLIO VISUALIZZARE IL DOCUMENTO ORIGINALE E RIMUOVERE COMUNQUE I RIFERIMENTI SL MAGAZZINO
             Dim elimina_righi_magazzino As Integer = MsgBox("Voui rimuovere i riferimenti Numero,Data,e Tipo documento dal magazzino", MsgBoxStyle.YesNo, "DrateZo")
             Dim visualizza_originale_elimina_doc As Boolean = False
-            ' 6 is Yes. Only then is rimuoviriferimenti set, asking the delete to also remove
+            ' Only on Yes is rimuoviriferimenti set, asking the delete to also remove
             ' number, date and type references from stock.
-            If elimina_righi_magazzino = 6 Then
+            If elimina_righi_magazzino = vbYes Then
                 visualizza_originale_elimina_doc = True
             Else
             End If
@@ -262,7 +262,7 @@ Partial Public Class view_dettagli_testata_documento
     Private Sub ToolStripButton10_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton10.Click
         Dim mng_test As manager_tabella_testata_documenti
         Dim conferma_exit As Integer = MsgBox("Sei sicuro di voler uscire dal documento", MsgBoxStyle.YesNo, "DrateZo")
-        If conferma_exit = 7 Then
+        If conferma_exit = vbNo Then
         Else
             ' VAT is recalculated and the document unlocked only after the user confirms leaving;
             ' answering No changes nothing.

@@ -396,9 +396,9 @@ Partial Public Class view_dettagli_testata_documento
                 End If
             End If
 
-            ' A result of 7 is MsgBoxResult.No; only an explicit "No" cancels closing.
+            ' Only an explicit "No" cancels closing.
             Dim risp As Integer = MsgBox("Sei sicuro di voler uscire", MsgBoxStyle.YesNo, "DrateZo")
-            If risp = 7 Then
+            If risp = vbNo Then
                 Exit Sub
             End If
 

@@ -437,8 +437,7 @@ Public Class view_elenco_invi_sian
 
     Private Sub LibaeraToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles LibaeraToolStripMenuItem.Click
         Dim messaggio As Integer = MsgBox("Sei sicuro di voler rimuovere tutti i file dalla cartella temporanea?", MsgBoxStyle.YesNo, "DrateZo")
-        ' 6 is MsgBoxResult.Yes.
-        If messaggio = 6 Then
+        If messaggio = vbYes Then
             Dim directory As String
             Dim tb_azi As New ixtelio.tabella_azienda
             Dim mtb_azi As New ixtelio.manager_tabella_azienda(stringa_di_connesione)

@@ -32,8 +32,7 @@ Public Class view_lista_account
 
             Dim procbox As Integer = MsgBox("Sei sicuro di voler eliminare il record selezionato?", MsgBoxStyle.YesNo, "DrateZo")
 
-            ' 6 is the value MsgBox returns for Yes.
-            If procbox = 6 Then
+            If procbox = vbYes Then
 
                 Dim record_da_eliminare As New tabella_account
                 ' Column 0 holds the hidden Id.

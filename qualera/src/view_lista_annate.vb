@@ -38,8 +38,7 @@ Public Class view_lista_annate
 
     Private Sub btnelimina_Click(sender As Object, e As EventArgs) Handles btnelimina.Click
         Dim scelta As Integer = MsgBox("Sei sicuro di voler eliminare tutte le operazioni", MsgBoxStyle.YesNo, "Conferma")
-        ' 6 is the value MsgBox returns for Yes.
-        If scelta = 6 Then
+        If scelta = vbYes Then
             If dtgrid.CurrentCell Is Nothing Then Exit Sub
             Dim tabella As New ixtelio.tabella_annata
             tabella.id_annata = dtgrid.Item(0, dtgrid.CurrentCell.RowIndex).Value
@@ -47,7 +46,7 @@ Public Class view_lista_annate
             If tabella.id_annata > 0 Then
 
                 scelta = MsgBox("Sei proprio sicuro di voler eliminare tutte le operazioni", MsgBoxStyle.YesNo, "Conferma")
-                If scelta = 6 Then
+                If scelta = vbYes Then
                     'eliminazione record
                     If mng.elimina_record(tabella) Then
                         carica_annate()

@@ -17,9 +17,8 @@ Partial Public Class view_lista_lotti
         End If
         Dim risp As New Integer
         risp = MsgBox("Sei sicuro di voler riportare le giacenze", MsgBoxStyle.YesNo, "Conferma")
-        ' MsgBox returns 6 for Yes, so only an explicit Yes carries the stock over; any other
-        ' answer leaves the movements untouched.
-        If risp = 6 Then
+        ' Only an explicit Yes carries the stock over; any other answer leaves the movements untouched.
+        If risp = MsgBoxResult.Yes Then
             Dim movmanager As New manager_tabella_movimenti_magazzino(stringa_di_connesione)
 
             Cursor = Cursors.WaitCursor
@@ -211,7 +210,7 @@ Partial Public Class view_lista_lotti
             ' and anything that is not numeric becomes 0.
             risp = MsgBox("Vuoi confermare la tara di 700 gr?", MsgBoxStyle.YesNo, "Conferma")
             Dim stringtara As String
-            If risp = 6 Then
+            If risp = MsgBoxResult.Yes Then
                 tara = 700
             Else
                 stringtara = InputBox("Inserisci tara cassette gr.", "Tara cassette")
@@ -467,8 +466,7 @@ Partial Public Class view_lista_lotti
         End If
         Dim ris As Integer
         ris = MsgBox("I lotti selezionati sono " & numerorighe & " vuoi proseguire?", MsgBoxStyle.YesNo, "DrateZo")
-        ' MsgBox returns 7 for No.
-        If ris = 7 Then Exit Sub
+        If ris = MsgBoxResult.No Then Exit Sub
 
         Dim connection As New OleDbConnection(stringa_di_connesione)
         connection.Open()

@@ -156,8 +156,7 @@ Public Class view_lista_lotto_per_imballi
             Exit Sub
         End If
         Dim risp As Integer = MsgBox("Sei sicuro di voler eliminare il record selezionato", MsgBoxStyle.YesNo, "DrateZo")
-        ' 7 is the No answer.
-        If risp = 7 Then
+        If risp = vbNo Then
             Exit Sub
         End If
 

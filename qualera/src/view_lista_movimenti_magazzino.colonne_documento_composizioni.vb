@@ -117,8 +117,7 @@ Partial Public Class view_lista_movimenti_magazzino
                             Dim risposta As Integer
                             MsgBox("Attenzione il documento selezionato è stato inviato allo Sdi", MsgBoxStyle.Exclamation, "Documenti")
                             risposta = MsgBox("Voui procedere lo stesso?", MsgBoxStyle.YesNo, "DrateZo")
-                            ' 7 is MsgBoxResult.No.
-                            If risposta = 7 Then
+                            If risposta = vbNo Then
                                 Exit Sub
                             End If
                         End If
@@ -126,7 +125,7 @@ Partial Public Class view_lista_movimenti_magazzino
                             Dim risposta As Integer
                             MsgBox("Attenzione il documento è stato evaso ", MsgBoxStyle.Exclamation, "Documenti")
                             risposta = MsgBox("Voui procedere lo stesso?", MsgBoxStyle.YesNo, "DrateZo")
-                            If risposta = 7 Then
+                            If risposta = vbNo Then
                                 Exit Sub
                             End If
                         End If
@@ -135,7 +134,7 @@ Partial Public Class view_lista_movimenti_magazzino
                             Dim risposta As Integer
                             MsgBox("Attenzione il documento selezionato è stato emesso", MsgBoxStyle.Exclamation, "Documenti")
                             risposta = MsgBox("Voui procedere lo stesso?", MsgBoxStyle.YesNo, "DrateZo")
-                            If risposta = 7 Then
+                            If risposta = vbNo Then
                                 Exit Sub
                             End If
                         End If

@@ -122,15 +122,14 @@ Partial Public Class view_lista_movimenti_magazzino
             End If
 
 
-            ' MsgBox returns 6 for Yes and 7 for No; any other answer falls through to the final
-            ' refresh.
+            ' Any answer other than Yes or No falls through to the final refresh.
             rispmsg = MsgBox("Sei sicuro di voler generare un documento", MsgBoxStyle.YesNo, "DrateZo")
 
-            If rispmsg = 7 Then
+            If rispmsg = vbNo Then
                 Return
             End If
 
-            If rispmsg = 6 Then
+            If rispmsg = vbYes Then
 
                 Dim sceltarighe As Boolean = False
 
@@ -661,7 +660,7 @@ Partial Public Class view_lista_movimenti_magazzino
 
                     ris = MsgBox("Vuoi aprire il documento", MsgBoxStyle.YesNo, "DrateZo")
 
-                    If ris = 6 Then
+                    If ris = vbYes Then
 
                         Dim frmdocumenti As New view_dettagli_testata_documento(inf_testa.id_testata, inf_testa.anno, False)
                         frmdocumenti.Name = "frmdocumenti"

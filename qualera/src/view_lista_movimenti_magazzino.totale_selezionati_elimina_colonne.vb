@@ -135,8 +135,7 @@ Partial Public Class view_lista_movimenti_magazzino
             ElseIf dtgrid.Item(39, dtgrid.CurrentCell.RowIndex).Value = True And info_account.amministratore = True Then
                 MsgBox("Attenzione non puoi modificare i dati perchè il prodotto è stato inviato al sian", MsgBoxStyle.Exclamation, "DrateZo")
                 risp = MsgBox("Vuoi procedere?", MsgBoxStyle.YesNo, "DrateZo")
-                ' 7 is the value MsgBox returns for No.
-                If risp = 7 Then
+                If risp = vbNo Then
                     Exit Sub
                 End If
 
@@ -198,7 +197,7 @@ Partial Public Class view_lista_movimenti_magazzino
 
 
             risp = MsgBox("Sei sicuro di voler eliminare i record selezionati", MsgBoxStyle.YesNo, "Elimina")
-            If risp = 7 Then
+            If risp = vbNo Then
                 Exit Sub
             End If
             trovato_rig = False
@@ -217,7 +216,7 @@ Partial Public Class view_lista_movimenti_magazzino
                 MsgBox("Attenzione sono stati trovati record agganciati ai documenti", MsgBoxStyle.exclamation, "DrateZo")
 
                 risp = MsgBox("Voui proseguire?", MsgBoxStyle.YesNo, "DrateZo")
-                If risp = 7 Then
+                If risp = vbNo Then
                     Exit Sub
                 End If
 

@@ -121,9 +121,8 @@ Partial Public Class view_lista_recipienti
         Dim choose As Integer = Nothing
         choose = MsgBox("Sei sicuro di voler riportare le giacenze", MsgBoxStyle.YesNo, "Conferma")
 
-        ' A value of 6 is the Yes answer of the YesNo message box. Any other answer leaves the
-        ' data untouched.
-        If choose = 6 Then
+        ' Any answer other than Yes leaves the data untouched.
+        If choose = vbYes Then
 
             Dim manmov As New manager_tabella_movimenti_magazzino(stringa_di_connesione)
 

@@ -555,8 +555,7 @@ Public Class view_lista_scadenziario_pagamenti
 
                     Dim risposta As Integer
                     risposta = MsgBox("Sei sicuro di voler visualizzare il documento", MsgBoxStyle.YesNo, "DrateZo")
-                    ' 6 is the Yes answer of MsgBox.
-                    If risposta = 6 Then
+                    If risposta = vbYes Then
                         Dim viewdettust As New view_dettagli_testata_documento(dtgridpag(14, e.RowIndex).Value, dtgridpag(13, e.RowIndex).Value, False)
                         viewdettust.Name = "frmdocumenti"
                         viewdettust.ShowDialog()
@@ -608,8 +607,7 @@ Public Class view_lista_scadenziario_pagamenti
             Dim calendario As New view_calendario
             Dim risposta As Integer
             risposta = MsgBox("Sei sicuro di voler eseguire questa operazione?", MsgBoxStyle.YesNo, "DrateZo")
-            ' 7 is the No answer of MsgBox.
-            If risposta = 7 Then
+            If risposta = vbNo Then
                 Exit Sub
             End If
             If calendario.ShowDialog = DialogResult.OK Then

@@ -292,8 +292,7 @@ Public Class view_lista_tracciabilità_frantoio
         Me.Validate()
         If infvendita.segna_come_vendita_tracciata Then
             Dim r As Integer = MsgBox("Attenzione uscita olio già tracciata. Vuoi proseguire?", MsgBoxStyle.YesNo, "DrateZo")
-            ' MsgBox returns 7 for No and 6 for Yes.
-            If r = 7 Then
+            If r = vbNo Then
                 Return
             End If
         End If
@@ -303,7 +302,7 @@ Public Class view_lista_tracciabilità_frantoio
             If Not rifdoctrac = "" Then
                 Dim r As Integer = MsgBox("Sei sicuro di voler associare la tracciabilità a questo documento", MsgBoxStyle.YesNo, "DrateZo")
                 Dim lst_tracciabilita As New List(Of tabella_tracciabilita_frantoio)
-                If r = 6 Then
+                If r = vbYes Then
                     For i As Integer = 0 To Me.dtgrid.Rows.Count - 1
                         ' Only ticked rows become links. Each one takes the sale's container as
                         ' source and the selected container as destination.
@@ -455,7 +454,7 @@ Public Class view_lista_tracciabilità_frantoio
             If Not rifdoctrac = "" Then
                 Dim r As Integer = MsgBox("Sei sicuro di voler annullare la tracciabilità salvata sù questo documento?", MsgBoxStyle.YesNo, "DrateZo")
                 Dim lst_tracciabilita As New List(Of tabella_tracciabilita_frantoio)
-                If r = 6 Then
+                If r = vbYes Then
                     ' Every row is sent for cancellation, not just ticked ones. In traced mode all
                     ' rows are loaded ticked.
                     For i As Integer = 0 To Me.dtgrid.Rows.Count - 1
@@ -519,7 +518,7 @@ Public Class view_lista_tracciabilità_frantoio
     End Sub
     Private Sub ToolStripButton4_Click(sender As Object, e As EventArgs) Handles ToolStripButton4.Click
         Dim r As Integer = MsgBox("Sei sicuro di voler deselezionare tutto", MsgBoxStyle.YesNo, "DrateZo")
-        If r = 7 Then
+        If r = vbNo Then
         Else
             For i = 0 To Me.dtgrid.RowCount - 1
                 dtgrid.Item(12, i).Value = False

@@ -32,9 +32,8 @@ Public Class view_logsistema
             MsgBox("Primda di eseguire questa procedura di allineamento si raccomanda si effettuare un backup dei dati", MsgBoxStyle.Exclamation, "DrateZo")
             risp = MsgBox("Sei sicuro di voler procedere?", MsgBoxStyle.YesNo, "DrateZo")
 
-            ' 6 is the Yes answer of a YesNo message box; any other answer skips the alignment
-            ' without further notice.
-            If risp = 6 Then
+            ' Any answer other than Yes skips the alignment without further notice.
+            If risp = vbYes Then
                 manager_righe = New ixtelio.manager_tabella_righe_documenti(stringa_di_connesione)
 
                 Me.Cursor = Cursors.WaitCursor
@@ -76,7 +75,7 @@ Public Class view_logsistema
             MsgBox("Primda di eseguire questa procedura di allineamento si raccomanda si effettuare un backup dei dati", MsgBoxStyle.Exclamation, "DrateZo")
             risp = MsgBox("Sei sicuro di voler procedere?", MsgBoxStyle.YesNo, "DrateZo")
 
-            If risp = 6 Then
+            If risp = vbYes Then
                 manager_fondi = New ixtelio.manager_tabella_righe_fondi(stringa_di_connesione)
 
                 Me.Cursor = Cursors.WaitCursor

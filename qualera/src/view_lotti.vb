@@ -44,9 +44,8 @@ Public Class view_lotti
 
             MsgBox("Attenzione non è stato salvata l'operazione", MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly, "DrateZo")
             Dim ireal As Integer = MsgBox("Vuoi chiudere lo stesso senza salvare?", MsgBoxStyle.YesNo, "DrateZo")
-            ' MsgBox returns 7 when the user answers No, so closing is cancelled only on No; any
-            ' other answer lets the form close.
-            If ireal = 7 Then
+            ' Closing is cancelled only on No; any other answer lets the form close.
+            If ireal = vbNo Then
                 e.Cancel = True
             End If
 
@@ -364,8 +363,8 @@ Public Class view_lotti
             End If
             Dim ire As Integer = MsgBox("Sei sicuro di volere generare un lotto di confezionamento", MsgBoxStyle.YesNo, "Lotti di confezionamento")
 
-            ' MsgBox returns 6 for Yes. Any other answer leaves txtcodice unchanged.
-            If ire = 6 Then
+            ' Any answer other than Yes leaves txtcodice unchanged.
+            If ire = vbYes Then
                 'genera un lotto di confezionamento
 
                 Dim tabella_prodotti As New tabella_articoli
@@ -607,7 +606,7 @@ Public Class view_lotti
             Dim mngp As New manager_tabella_articoli(stringa_di_connesione)
 
             Dim ire As Integer = MsgBox("Sei sicuro di volere generare un lotto di confezionamento", MsgBoxStyle.YesNo, "DrateZo")
-            If ire = 6 Then
+            If ire = vbYes Then
 
                 Dim tabella_prodotti As New tabella_articoli
                 Dim manager_Prodotti As New manager_tabella_articoli(stringa_di_connesione)

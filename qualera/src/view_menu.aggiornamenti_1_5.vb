@@ -108,8 +108,8 @@ Partial Public Class view_menu
             e.Cancel = True
         Else
             choice = MsgBox("Sei sicuro di voler uscire", MsgBoxStyle.YesNo, "DrateZo")
-            ' 7 is the value MsgBox returns for No, so answering No keeps the form open.
-            If choice = 7 Then
+            ' Answering No keeps the form open.
+            If choice = vbNo Then
                 e.Cancel = True
             Else
 

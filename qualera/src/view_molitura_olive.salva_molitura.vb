@@ -45,10 +45,10 @@ Partial Public Class view_molitura_olive
         End If
         Dim risp As Integer
         risp = MsgBox("Sei sicuro di voler procedere?", MsgBoxStyle.YesNo, "DrateZo")
-        ' MsgBox returns 7 (MsgBoxResult.No) when the user answers No; any other answer goes on.
+        ' Any answer other than No goes on.
         ' The checks below run after this question, so a user can confirm and still be stopped by
         ' one of them.
-        If risp = 7 Then
+        If risp = vbNo Then
             Exit Sub
         End If
         If IsNumeric(txtqtaolive.Text) = False Then
@@ -111,12 +111,12 @@ Partial Public Class view_molitura_olive
                     Dim gestione_azienda2 As New ixtelio.manager_tabella_azienda(stringa_di_connesione)
                     infazienda2 = gestione_azienda2.dettagli_record(infazienda2)
                     ' The question is asked only when the company works with container lots, a
-                    ' container is set and its lot text is empty. Answering No (7) stops the save;
+                    ' container is set and its lot text is empty. Answering No stops the save;
                     ' Yes goes on without a lot.
                     If infazienda2.lavora_lotti_recipiente = True And infcarolio.fk_recipiente <> 0 And infcarolio.lottorecipiente = "" Then
                         Dim dialog As Integer
                         dialog = MsgBox("Attenzione non hai assegnato il lotto al recipiente.Vuoi proseguire?", MsgBoxStyle.YesNo, "DrateZo")
-                        If dialog = 7 Then Exit Sub
+                        If dialog = vbNo Then Exit Sub
                     End If
                     ' The company's stock-check setting is copied onto infcarolio only, and it
                     ' reaches the insert or update with that record.

@@ -182,10 +182,10 @@ Partial Public Class view_prodotti
         Dim msgresult As Integer
         If eseguiop = False And tastiera = True Then
             MsgBox("Attenzione non è stato salvata l'operazione", 48, "DrateZo")
-            ' Style 4 shows Yes/No buttons. A return of 7 (No) cancels the close and keeps the
+            ' Style 4 shows Yes/No buttons. A No answer cancels the close and keeps the
             ' form open, and Yes lets it close unsaved.
             msgresult = MsgBox("Vuoi chiudere lo stesso senza salvare?", 4, "DrateZo")
-            If msgresult = 7 Then
+            If msgresult = MsgBoxResult.No Then
                 e.Cancel = True
             End If
         End If

@@ -692,14 +692,13 @@ Public Class view_sposta
             iaz = ml.dettagli_record(iaz)
             If iaz.lavora_lotti_recipiente = True And info_carico.lottorecipiente = "" Then
                 risp1 = MsgBox("Attenzione non hai assegnato il lotto al recipiente.Vuoi proseguire?", MsgBoxStyle.YesNo, "DrateZo")
-                ' 7 is the No answer of MsgBox.
-                If risp1 = 7 Then
+                If risp1 = vbNo Then
                     Exit Sub
                 End If
             End If
             If iaz.lavora_lotti_recipiente = True And info_scarico.lottorecipiente = "" Then
                 rispsca = MsgBox("Attenzione non hai assegnato il lotto al recipiente.Vuoi proseguire?", MsgBoxStyle.YesNo, "DrateZo")
-                If rispsca = 7 Then
+                If rispsca = vbNo Then
                     Exit Sub
                 End If
             End If

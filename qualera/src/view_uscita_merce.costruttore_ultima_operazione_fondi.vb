@@ -594,8 +594,7 @@ Partial Public Class view_uscita_merce
                         If Me.txtqta.Text > parametro_dfe.dtgrid.Item(8, parametro_dfe.dtgrid.CurrentCell.RowIndex).Value Then
                             Dim risp2 As Integer
                             risp2 = MsgBox("Attenzione la quantità supera la disponibilità vuoi proseguire?", MsgBoxStyle.YesNo, "Dratezo")
-                            ' 7 is MsgBoxResult.No.
-                            If risp2 = 7 Then
+                            If risp2 = vbNo Then
                                 Exit Sub
                             End If
                         End If
