@@ -90,7 +90,7 @@ Public Class manager_tabella_account
         ris = False
 
         If (obj.id = -1) Then
-            MsgBox("Errore contatore", 16, "DrateZo")
+            MsgBox("Errore contatore", MsgBoxStyle.Critical, "DrateZo")
             ris = False
         Else
             Dim trans As System.Data.OleDb.OleDbTransaction = Nothing
@@ -135,7 +135,7 @@ Public Class manager_tabella_account
                 If trans IsNot Nothing Then trans.Rollback()
                 If conn IsNot Nothing Then conn.Dispose()
                 ris = False
-                MsgBox(ex.Message, 16, "Inserimento record")
+                MsgBox(ex.Message, MsgBoxStyle.Critical, "Inserimento record")
             End Try
 
         End If
@@ -194,7 +194,7 @@ Public Class manager_tabella_account
 
 
             ris = False
-            MsgBox(ex.Message, 16, "DrateZo")
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
 
         End Try
 
@@ -251,7 +251,7 @@ Public Class manager_tabella_account
             If conn IsNot Nothing Then conn.Dispose()
 
             ris = False
-            MsgBox(ex.Message, 16, "Elimina record")
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "Elimina record")
 
 
         End Try
@@ -312,7 +312,7 @@ Public Class manager_tabella_account
         Catch ex As Exception
             If dr IsNot Nothing Then dr.Close()
             If conn IsNot Nothing Then conn.Dispose()
-            MsgBox(ex.Message, 16, "DrateZo")
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
             ris = Nothing
         End Try
 
@@ -365,7 +365,7 @@ Public Class manager_tabella_account
         Catch ex As Exception
             If dr IsNot Nothing Then dr.Close()
             If conn IsNot Nothing Then conn.Dispose()
-            MsgBox(ex.Message, 16, "DrateZo")
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
             ris = Nothing
 
         End Try

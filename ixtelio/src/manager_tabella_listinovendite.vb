@@ -15,18 +15,17 @@ Public Class manager_tabella_listinovendite
 
     ''' <summary>
     ''' Returns True when a required field is missing, so callers stop on True. An id of 0 counts as
-    ''' missing. A Nothing description also equals "" in VB, so it is rejected too. Style 48 shows
-    ''' the exclamation icon.
+    ''' missing. A Nothing description also equals "" in VB, so it is rejected too.
     ''' </summary>
     Private Function campi_obbligatori(ByVal obj As tabella_listino_vendite) As Boolean
         campi_obbligatori = False
         If obj.id_listino = 0 Then
-            MsgBox("Campo id obbligatorio", 48 + 0, titolo_libreria)
+            MsgBox("Campo id obbligatorio", MsgBoxStyle.Exclamation, titolo_libreria)
             campi_obbligatori = True
             Exit Function
         End If
         If obj.descrizione_listino = "" Then
-            MsgBox("Campo descrizione obbligatorio", 48 + 0, titolo_libreria)
+            MsgBox("Campo descrizione obbligatorio", MsgBoxStyle.Exclamation, titolo_libreria)
             campi_obbligatori = True
             Exit Function
         End If

@@ -89,7 +89,7 @@ Public Class manager_tabella_sottocategoria
         ' Only zero is rejected, so the -1 that contatore_record returns on failure passes this
         ' check.
         If obj.id_sottocategoria = 0 Then
-            MsgBox("Campo id obbligatorio", 48, titolo_libreria)
+            MsgBox("Campo id obbligatorio", MsgBoxStyle.Exclamation, titolo_libreria)
             campi_obbligatori = True
             Return campi_obbligatori
         End If
@@ -97,7 +97,7 @@ Public Class manager_tabella_sottocategoria
         ' In Visual Basic, comparing Nothing with "" gives True, so an unset description is caught
         ' here too.
         If obj.descrizione_sottocategoria = "" Then
-            MsgBox("Campo descrizione obbligatorio", 48, titolo_libreria)
+            MsgBox("Campo descrizione obbligatorio", MsgBoxStyle.Exclamation, titolo_libreria)
             campi_obbligatori = True
             Return campi_obbligatori
         End If
@@ -177,7 +177,7 @@ Public Class manager_tabella_sottocategoria
             If t IsNot Nothing Then t.Rollback()
             If cn IsNot Nothing Then cn.Dispose()
             inserimento_record = False
-            MsgBox(ex.Message, 16, "Inserimento record")
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "Inserimento record")
         End Try
         Return inserimento_record
     End Function
@@ -250,7 +250,7 @@ Public Class manager_tabella_sottocategoria
             If t IsNot Nothing Then t.Rollback()
             If cn IsNot Nothing Then cn.Dispose()
             aggiornamento_record = False
-            MsgBox(ex.Message, 16, "Aggiornamento record")
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "Aggiornamento record")
         End Try
         Return aggiornamento_record
     End Function
@@ -277,8 +277,8 @@ Public Class manager_tabella_sottocategoria
         elimina_record = False
 
         'conferma in caso di cancellazione
-        Dim inp As Integer = MsgBox("Sei sicuro di voler eliminare il record selezionato", 4, titolo_libreria)
-        ' Style 4 shows Yes and No buttons. Only No cancels; any other answer goes on to delete.
+        Dim inp As Integer = MsgBox("Sei sicuro di voler eliminare il record selezionato", MsgBoxStyle.YesNo, titolo_libreria)
+        ' Only No cancels; any other answer goes on to delete.
         If inp = MsgBoxResult.No Then
             elimina_record = False
             Return elimina_record
@@ -318,7 +318,7 @@ Public Class manager_tabella_sottocategoria
             If t IsNot Nothing Then t.Rollback()
             If cn IsNot Nothing Then cn.Dispose()
             elimina_record = False
-            MsgBox(ex.Message, 16, "Elimina record")
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "Elimina record")
         End Try
         Return elimina_record
     End Function
@@ -397,7 +397,7 @@ Public Class manager_tabella_sottocategoria
             ' Reported with a message, then Nothing is returned, the same as an empty result.
             If rs IsNot Nothing Then rs.Close()
             If cn IsNot Nothing Then cn.Dispose()
-            MsgBox(ex.Message, 16, "Errore elenco record")
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "Errore elenco record")
             ls = Nothing
         End Try
         Return ls
@@ -468,7 +468,7 @@ Public Class manager_tabella_sottocategoria
         Catch ex As Exception
             If rs IsNot Nothing Then rs.Close()
             If cn IsNot Nothing Then cn.Dispose()
-            MsgBox(ex.Message, 16, "Errore dettagli record")
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "Errore dettagli record")
             rec = Nothing
         End Try
         Return rec
@@ -546,7 +546,7 @@ Public Class manager_tabella_sottocategoria
             End If
             t = Nothing
             If cn IsNot Nothing Then cn.Dispose()
-            MsgBox(ex.Message, 16, "Contatore record")
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "Contatore record")
             ' Callers must treat -1 as failure before using it as an id.
             contatore_record = -1
         End Try

@@ -181,10 +181,9 @@ Partial Public Class view_prodotti
     Private Sub view_prodotti_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         Dim msgresult As Integer
         If eseguiop = False And tastiera = True Then
-            MsgBox("Attenzione non è stato salvata l'operazione", 48, "DrateZo")
-            ' Style 4 shows Yes/No buttons. A No answer cancels the close and keeps the
-            ' form open, and Yes lets it close unsaved.
-            msgresult = MsgBox("Vuoi chiudere lo stesso senza salvare?", 4, "DrateZo")
+            MsgBox("Attenzione non è stato salvata l'operazione", MsgBoxStyle.Exclamation, "DrateZo")
+            ' A No answer cancels the close and keeps the form open, and Yes lets it close unsaved.
+            msgresult = MsgBox("Vuoi chiudere lo stesso senza salvare?", MsgBoxStyle.YesNo, "DrateZo")
             If msgresult = MsgBoxResult.No Then
                 e.Cancel = True
             End If

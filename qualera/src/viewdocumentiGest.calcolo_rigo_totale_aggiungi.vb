@@ -175,7 +175,7 @@ Partial Public Class viewdocumentiGest
         Catch ex As Exception
             ' Any error shows the message and disposes the form, so unsaved edits on the document
             ' are lost.
-            MsgBox(ex.Message, 16, "DrateZo")
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
             Me.Dispose()
         End Try
     End Sub
@@ -336,7 +336,7 @@ Partial Public Class viewdocumentiGest
                 End If
             End If
         Catch ex As Exception
-            MsgBox(ex.Message, 16, "DrateZo")
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
             Me.Dispose()
         End Try
 
@@ -367,7 +367,7 @@ Partial Public Class viewdocumentiGest
 
 
         Catch ex As Exception
-            MsgBox(ex.Message, 16, "DrateZo")
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
             txtfilefe.Text = ""
             infoTestatadocumento.pathallegatofilefe = ""
         End Try
@@ -438,7 +438,7 @@ Partial Public Class viewdocumentiGest
             nascondi_bottone_modifica()
             visualizza_bottone_inserisci()
         Catch ex As Exception
-            MsgBox(ex.Message, 16, "DrateZo")
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
             Me.Dispose()
         End Try
 
