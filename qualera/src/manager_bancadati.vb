@@ -156,14 +156,14 @@ Partial Public Class manager_bancadati
                 If drverifica.Item(campoid) = id Then
                     res = 0
                 Else
-                    res = 1
+                    res = view_record_predefinito.predefinito_giainserito
                 End If
             End If
             drverifica.Close()
             drverifica = Nothing
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
-            res = 3
+            res = view_record_predefinito.errore
         End Try
         Return res
     End Function

@@ -84,14 +84,14 @@ Public Class viewTrasporti
             ' The return value blocks or allows the save. Code 1 shows the error and blocks it.
             ' Code 2 lets it proceed. Code 3 blocks it and disposes the form.
             Select Case Me.mng.record_predefinito("trasporti", "id_trasporto", Me.info.id_trasporto, "ppred")
-                Case 1
+                Case view_record_predefinito.predefinito_giainserito
                     msg_Errore_campo_predefinito()
                     result = True
                     Return result
-                Case 2
+                Case view_record_predefinito.nessun_record
                     result = False
                     Return result
-                Case 3
+                Case view_record_predefinito.errore
                     result = True
                     Me.Dispose()
                     Return result

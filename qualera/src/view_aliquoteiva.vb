@@ -143,7 +143,7 @@ Public Class view_aliquoteiva
             'visualizzo un messaggio per segnalare che è possibile inserire un solo campo predefinito
             Select Case mng.record_predefinito("aliquote_iva", "id_iva", info.id_iva, "pred")
 
-                Case 1
+                Case view_record_predefinito.predefinito_giainserito
 
                     'comunico allo'utente che ha precedentemente messo un record come predefinito
                     msg_Errore_campo_predefinito()
@@ -153,13 +153,13 @@ Public Class view_aliquoteiva
                     res = True
                     Return res
 
-                Case 2
+                Case view_record_predefinito.nessun_record
 
                     'restituisco FALSO se non esiste alcun record predefinito
                     res = False
                     Return res
 
-                Case 3
+                Case view_record_predefinito.errore
 
                     'restituisco VERO se il record che sto modificando è già predefinito
                     res = True

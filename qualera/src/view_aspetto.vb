@@ -139,20 +139,20 @@ Public Class view_aspetto
             'ricavo lo stato del record predefinito
             Select Case mng.record_predefinito("aspetto", "id_aspetto", info.id_aspetto, "ppred")
 
-                Case Is = 1
+                Case view_record_predefinito.predefinito_giainserito
 
                     'visualizzo il messaggio di errore
                     function_dll.msg_Errore_campo_predefinito()
                     gia_inserito = True
                     Return gia_inserito
 
-                Case Is = 2
+                Case view_record_predefinito.nessun_record
 
                     'non ci sono problemi non esiste nessun campo predefinito nella tabella
                     gia_inserito = False
                     Return gia_inserito
 
-                Case Is = 3
+                Case view_record_predefinito.errore
 
                     gia_inserito = True
                     Return gia_inserito

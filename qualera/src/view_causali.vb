@@ -98,14 +98,14 @@ Public Class view_causali
         Try
             Select Case mng.record_predefinito("causali", "id_causale", info.id_causale, "ppred")
                 'se il contatore è un record giainserito massaggio e esco dalla fnzione
-                Case 1
+                Case view_record_predefinito.predefinito_giainserito
                     function_dll.msg_Errore_campo_predefinito()
                     recordpredefinito_giainserito = True
                     Return recordpredefinito_giainserito
-                Case 2 'Nessun record predefinito
+                Case view_record_predefinito.nessun_record
                     recordpredefinito_giainserito = False
                     Return recordpredefinito_giainserito
-                Case 3
+                Case view_record_predefinito.errore
                     recordpredefinito_giainserito = True
                     Return recordpredefinito_giainserito
             End Select

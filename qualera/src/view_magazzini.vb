@@ -115,14 +115,14 @@ Public Class view_magazzini
         Try
 
             Select Case mng.record_predefinito("magazzini", "id_magazzino", Me.info.id_magazzino, "pred")
-                Case 1
+                Case view_record_predefinito.predefinito_giainserito
                     msg_Errore_campo_predefinito()
                     ret = True
                     Return ret
-                Case 2
+                Case view_record_predefinito.nessun_record
                     ret = False
                     Return ret
-                Case 3
+                Case view_record_predefinito.errore
                     ret = True
                     Return ret
             End Select

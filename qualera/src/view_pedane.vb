@@ -81,14 +81,14 @@ Public Class view_pedane
             ' Result 2 lets it proceed. Any other value also falls through and returns False, so
             ' the save goes ahead.
             Select Case mng.record_predefinito("pedane", "id_pedane", info.id, "pred_pedane")
-                Case 1
+                Case view_record_predefinito.predefinito_giainserito
                     function_dll.msg_Errore_campo_predefinito()
                     ok = True
                     Return ok
-                Case 2
+                Case view_record_predefinito.nessun_record
                     ok = False
                     Return ok
-                Case 3
+                Case view_record_predefinito.errore
                     ok = True
                     Return ok
             End Select

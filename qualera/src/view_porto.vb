@@ -136,16 +136,16 @@ Public Class view_porto
             ' 3 blocks without a message.
             Select Case mng.record_predefinito("porto", "id_porto", info.id_porto, "ppred")
 
-                Case = 1
+                Case view_record_predefinito.predefinito_giainserito
 
                     function_dll.msg_Errore_campo_predefinito()
                     Return True
 
-                Case = 2
+                Case view_record_predefinito.nessun_record
 
                     Return False
 
-                Case = 3
+                Case view_record_predefinito.errore
 
                     Return True
 

@@ -97,14 +97,14 @@ Public Class view_registro
             Dim errore As Byte
             errore = mng.record_predefinito("registro_movimenti", "id_registro", info.id_registro, "predr")
             Select Case errore
-                Case 1
+                Case view_record_predefinito.predefinito_giainserito
                     msg_Errore_campo_predefinito()
                     risultato = True
                     Return risultato
-                Case 2
+                Case view_record_predefinito.nessun_record
                     risultato = False
                     Return risultato
-                Case 3
+                Case view_record_predefinito.errore
                     risultato = True
                     Return risultato
             End Select

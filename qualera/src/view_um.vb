@@ -109,14 +109,14 @@ Public Class view_um
         Try
             ' Passes info.id_um, so the id must be assigned before this call.
             Select Case mng.record_predefinito("unita_misura", "id_um", info.id_um, "pred")
-                Case 1
+                Case view_record_predefinito.predefinito_giainserito
                     msg_Errore_campo_predefinito()
                     recordpredefinito_giainserito = True
                     Exit Function
-                Case 2
+                Case view_record_predefinito.nessun_record
                     recordpredefinito_giainserito = False
                     Exit Function
-                Case 3
+                Case view_record_predefinito.errore
                     recordpredefinito_giainserito = True
                     Exit Function
             End Select
