@@ -116,7 +116,7 @@ Public Class view_lista_riepilogo_moliture
         dal = txtdal.Value & " 00:00:00"
         al = txtal.Value & " 23:59:59"
 
-        list_movimenti = mgr.elenco_record_riepilogo_moliture(dal, al, infmagacerca, CType(0, manager_tabella_movimenti_magazzino.stato), False)
+        list_movimenti = mgr.elenco_record_riepilogo_moliture(dal, al, infmagacerca, manager_tabella_movimenti_magazzino.stato.tutti, False)
         dtgrid.Rows.Clear()
 
 
