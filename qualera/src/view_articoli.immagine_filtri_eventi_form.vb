@@ -421,8 +421,7 @@ Partial Public Class view_articoli
     End Sub
 
     Private Sub txtcerca_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtcerca.KeyDown
-        ' 13 is the key code of Enter.
-        If e.KeyCode = 13 Then
+        If e.KeyCode = Keys.Enter Then
             carica()
         End If
     End Sub
