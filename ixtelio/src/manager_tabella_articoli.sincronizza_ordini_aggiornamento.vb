@@ -34,7 +34,7 @@ Partial Public Class manager_tabella_articoli
             ' Identifiers are consecutive from this starting value. If contatore_record yields 500
             ' and obj holds 3 items, they get 500, 501 and 502. The id_prodotto already held by
             ' the items is never used.
-            Dim id_anagrafica As Integer = CInt(contatore_record)
+            Dim id_anagrafica As Integer = contatore_record()
             For i As Integer = 0 To obj.Count - 1
                 Dim cmm2 As New OleDbCommand
                 cmm2.Connection = cnn

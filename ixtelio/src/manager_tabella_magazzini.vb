@@ -288,8 +288,8 @@ Public Class manager_tabella_magazzini
                         .id_magazzino = CInt(oleDbcDataReader("id_magazzino"))
                         ' A null text column comes back as DBNull, whose ToString gives "". Null
                         ' descriptions and SIAN codes therefore arrive as empty strings.
-                        .denominazione = CStr(oleDbcDataReader("descrizione_magazzino").ToString)
-                        .id_sian = CStr(oleDbcDataReader("idsian").ToString)
+                        .denominazione = oleDbcDataReader("descrizione_magazzino").ToString
+                        .id_sian = oleDbcDataReader("idsian").ToString
                         .predefinito = CBool(oleDbcDataReader("pred"))
                         .disattiva = CBool(oleDbcDataReader("disattiva"))
                     End With
@@ -337,8 +337,8 @@ Public Class manager_tabella_magazzini
                 Dim record = New tabella_magazzini
                 With record
                     .id_magazzino = CInt(oleDbcDataReader("id_magazzino"))
-                    .denominazione = CStr(oleDbcDataReader("descrizione_magazzino").ToString)
-                    .id_sian = CStr(oleDbcDataReader("idsian").ToString)
+                    .denominazione = oleDbcDataReader("descrizione_magazzino").ToString
+                    .id_sian = oleDbcDataReader("idsian").ToString
                     .predefinito = CBool(oleDbcDataReader("pred"))
                     .disattiva = CBool(oleDbcDataReader("disattiva"))
                 End With
@@ -386,8 +386,8 @@ Public Class manager_tabella_magazzini
                 Dim record = New tabella_magazzini
                 With record
                     .id_magazzino = CInt(oleDbcDataReader("id_magazzino"))
-                    .denominazione = CStr(oleDbcDataReader("descrizione_magazzino").ToString)
-                    .id_sian = CStr(oleDbcDataReader("idsian").ToString)
+                    .denominazione = oleDbcDataReader("descrizione_magazzino").ToString
+                    .id_sian = oleDbcDataReader("idsian").ToString
                     .predefinito = CBool(oleDbcDataReader("pred"))
                     .disattiva = CBool(oleDbcDataReader("disattiva"))
                 End With

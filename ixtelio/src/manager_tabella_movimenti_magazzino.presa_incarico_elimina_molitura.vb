@@ -24,8 +24,8 @@ Partial Public Class manager_tabella_movimenti_magazzino
                 query = "UPDATE magazzino SET idop_causale=@idop_causale,nop=@nop,data_operazione=@data_operazione,resa_olio_1=@resa_olio_1,resa_sansa_1=@resa_sansa_1,resa_acqua_1=@resa_acqua_1,dataop1=@dataop1,prezzo_netto=@prezzo_netto WHERE idtracciamol=@idtracciamol AND anno=@anno AND fk_nomeclatore=@fk_nomeclatore"
 
                 With objscarico_olive
-                    aggiungi_parametro(command, "@idop_causale", OleDb.OleDbType.Integer, CStr(CInt(.cod_operazione_causale)))
-                    aggiungi_parametro(command, "@nop", OleDb.OleDbType.Integer, CStr(CInt(.numero_operazione)))
+                    aggiungi_parametro(command, "@idop_causale", OleDb.OleDbType.Integer, CStr(.cod_operazione_causale))
+                    aggiungi_parametro(command, "@nop", OleDb.OleDbType.Integer, CStr(.numero_operazione))
                     aggiungi_parametro(command, "@data_operazione", OleDb.OleDbType.Date, CStr(.data_operazione))
                     aggiungi_parametro(command, "@resa_olio_1", OleDb.OleDbType.Double, CStr(.resa_olio))
                     aggiungi_parametro(command, "@resa_sansa_1", OleDb.OleDbType.Double, CStr(.resa_sansa))
@@ -138,8 +138,8 @@ Partial Public Class manager_tabella_movimenti_magazzino
                 query = "UPDATE magazzino SET idop_causale=@idop_causale,nop=@nop,data_operazione=@data_operazione, carico=@carico,resa_olio_1=@resa_olio_1,resa_sansa_1=@resa_sansa_1,resa_acqua_1=@resa_acqua_1,dataop1=@dataop1,annata=@annata,prezzo_netto=@prezzo_netto WHERE id_magazzino=@id_magazzino AND anno=@anno"
 
                 With objcarico_olio
-                    aggiungi_parametro(command, "@idop_causale", OleDb.OleDbType.Integer, CStr(CInt(.cod_operazione_causale)))
-                    aggiungi_parametro(command, "@nop", OleDb.OleDbType.Integer, CStr(CInt(.numero_operazione)))
+                    aggiungi_parametro(command, "@idop_causale", OleDb.OleDbType.Integer, CStr(.cod_operazione_causale))
+                    aggiungi_parametro(command, "@nop", OleDb.OleDbType.Integer, CStr(.numero_operazione))
                     aggiungi_parametro(command, "@data_operazione", OleDb.OleDbType.Date, CStr(.data_operazione))
                     aggiungi_parametro(command, "@carico", OleDb.OleDbType.Double, CStr(.carico))
                     aggiungi_parametro(command, "@resa_olio_1", OleDb.OleDbType.Double, CStr(.resa_olio))
@@ -147,7 +147,7 @@ Partial Public Class manager_tabella_movimenti_magazzino
                     aggiungi_parametro(command, "@resa_acqua_1", OleDb.OleDbType.Double, CStr(.resa_acqua))
                     aggiungi_parametro(command, "@dataop1", OleDb.OleDbType.Date, CDate(.data_operazione).ToString("dd/MM/yyyy"))
                     ' Joining with "" stores empty text when annata is Nothing.
-                    aggiungi_parametro(command, "@annata", OleDb.OleDbType.VarChar, CStr(.annata) & "")
+                    aggiungi_parametro(command, "@annata", OleDb.OleDbType.VarChar, .annata & "")
                     aggiungi_parametro(command, "@prezzo_netto", OleDb.OleDbType.Double, CStr(.prezzo_netto))
                     aggiungi_parametro(command, "@id_magazzino", OleDb.OleDbType.Integer, CStr(.id_magazzino))
                     aggiungi_parametro(command, "@anno", OleDb.OleDbType.Integer, CStr(.anno))
@@ -168,8 +168,8 @@ Partial Public Class manager_tabella_movimenti_magazzino
                     query = "UPDATE magazzino SET idop_causale=@idop_causale,nop=@nop,data_operazione=@data_operazione,carico=@carico,dataop1=@dataop1 WHERE idtracciamol=@idtracciamol AND anno=@anno AND fk_nomeclatore=@fk_nomeclatore"
 
                     With objcarico_sansa
-                        aggiungi_parametro(command, "@idop_causale", OleDb.OleDbType.Integer, CStr(CInt(.cod_operazione_causale)))
-                        aggiungi_parametro(command, "@nop", OleDb.OleDbType.Integer, CStr(CInt(.numero_operazione)))
+                        aggiungi_parametro(command, "@idop_causale", OleDb.OleDbType.Integer, CStr(.cod_operazione_causale))
+                        aggiungi_parametro(command, "@nop", OleDb.OleDbType.Integer, CStr(.numero_operazione))
                         aggiungi_parametro(command, "@data_operazione", OleDb.OleDbType.Date, CStr(.data_operazione))
                         aggiungi_parametro(command, "@carico", OleDb.OleDbType.Double, CStr(.carico))
                         aggiungi_parametro(command, "@dataop1", OleDb.OleDbType.Date, CDate(.data_operazione).ToString("dd/MM/yyyy"))
@@ -192,8 +192,8 @@ Partial Public Class manager_tabella_movimenti_magazzino
                     query = "UPDATE magazzino SET idop_causale=@idop_causale,nop=@nop,data_operazione=@data_operazione,carico=@carico,dataop1=@dataop1 WHERE idtracciamol=@idtracciamol AND anno=@anno AND fk_nomeclatore=@fk_nomeclatore"
 
                     With objcarico_acqua
-                        aggiungi_parametro(command, "@idop_causale", OleDb.OleDbType.Integer, CStr(CInt(.cod_operazione_causale)))
-                        aggiungi_parametro(command, "@nop", OleDb.OleDbType.Integer, CStr(CInt(.numero_operazione)))
+                        aggiungi_parametro(command, "@idop_causale", OleDb.OleDbType.Integer, CStr(.cod_operazione_causale))
+                        aggiungi_parametro(command, "@nop", OleDb.OleDbType.Integer, CStr(.numero_operazione))
                         aggiungi_parametro(command, "@data_operazione", OleDb.OleDbType.Date, CStr(.data_operazione))
                         aggiungi_parametro(command, "@carico", OleDb.OleDbType.Double, CStr(.carico))
                         aggiungi_parametro(command, "@dataop1", OleDb.OleDbType.Date, CDate(.data_operazione).ToString("dd/MM/yyyy"))
@@ -228,7 +228,7 @@ Partial Public Class manager_tabella_movimenti_magazzino
                         command.Parameters.AddWithValue("@datamol", DBNull.Value)
                     End If
                     aggiungi_parametro(command, "@fkartmol", OleDb.OleDbType.Integer, CStr(obj(i).fkarticolo_molitura))
-                    aggiungi_parametro(command, "@annatamol", OleDb.OleDbType.VarChar, CStr(obj(i).annata_molitura) & "")
+                    aggiungi_parametro(command, "@annatamol", OleDb.OleDbType.VarChar, obj(i).annata_molitura & "")
                     aggiungi_parametro(command, "@id_magazzino", OleDb.OleDbType.Integer, CStr(obj(i).id_magazzino))
                     aggiungi_parametro(command, "@anno", OleDb.OleDbType.Integer, CStr(obj(i).anno))
 

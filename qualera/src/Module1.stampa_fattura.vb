@@ -156,11 +156,11 @@ Partial Module Module1
                 If IsNumeric(info_testata.ritenuta_enasarco) = True Then
                     ' The taxable total shown excludes the enasarco amount. For example,
                     ' totale_imponibile 1000 with ritenuta_enasarco 40 prints 960.
-                    Dim tot_impo_senza_re As New ReportParameter("totimponibile", CDbl(info_testata.totale_imponibile - info_testata.ritenuta_enasarco))
+                    Dim tot_impo_senza_re As New ReportParameter("totimponibile", info_testata.totale_imponibile - info_testata.ritenuta_enasarco)
                     .LocalReport.SetParameters(tot_impo_senza_re)
                     tot_impo_senza_re = Nothing
                 Else
-                    Dim totale_imponibile As New ReportParameter("totimponibile", CDbl(info_testata.totale_imponibile))
+                    Dim totale_imponibile As New ReportParameter("totimponibile", info_testata.totale_imponibile)
                     .LocalReport.SetParameters(totale_imponibile)
                     totale_imponibile = Nothing
                 End If
@@ -215,13 +215,13 @@ Partial Module Module1
                 End If
 
 
-                Dim tot_merce As New ReportParameter("totale", CDbl(info_testata.totale))
+                Dim tot_merce As New ReportParameter("totale", info_testata.totale)
                 .LocalReport.SetParameters(tot_merce)
                 tot_merce = Nothing
-                Dim tot_imposta As New ReportParameter("totimposta", CDbl(info_testata.totale_iva))
+                Dim tot_imposta As New ReportParameter("totimposta", info_testata.totale_iva)
                 .LocalReport.SetParameters(tot_imposta)
                 tot_imposta = Nothing
-                Dim tot_fattura As New ReportParameter("totapagare", CDbl(info_testata.totale_documento))
+                Dim tot_fattura As New ReportParameter("totapagare", info_testata.totale_documento)
                 .LocalReport.SetParameters(tot_fattura)
                 tot_fattura = Nothing
                 Dim annotazione As New ReportParameter("annotazione", info_testata.annotazione_documento & " ")

@@ -96,11 +96,11 @@ Partial Module Module1
             End If
             parametro("decimali", info_azienda.decimali)
             parametro("decimali_qta", info_azienda.decimali_qta)
-            parametro("totimponibile", CDbl(info_testata.totale_imponibile))
+            parametro("totimponibile", info_testata.totale_imponibile)
             parametro("scfatt", info_testata.totale_sconto.ToString("N2"))
-            parametro("totale", CDbl(info_testata.totale))
-            parametro("totimposta", CDbl(info_testata.totale_iva))
-            parametro("totapagare", CDbl(info_testata.totale_documento))
+            parametro("totale", info_testata.totale)
+            parametro("totimposta", info_testata.totale_iva)
+            parametro("totapagare", info_testata.totale_documento)
             parametro("pagamento", "Pagamento: " & info_testata.descrizione_tipo_pagamento & " ")
             Dim banca_p As New ixtelio.tabella_banche
             Dim manager_banca As New ixtelio.manager_tabella_banca(stringa_di_connesione)

@@ -386,11 +386,11 @@ Partial Public Class manager_bancadati
                 aggiungi_parametro(objCmd, "@id_citta_comune", OleDbType.Integer, CStr(obj.id_citta_comuni))
                 ' The & "" turns a Nothing property into an empty string, so an empty field is
                 ' stored as "" rather than NULL.
-                aggiungi_parametro(objCmd, "@cap", OleDbType.VarChar, CStr(obj.cap) & "")
-                aggiungi_parametro(objCmd, "@citta", OleDbType.VarChar, CStr(obj.citta) & "")
-                aggiungi_parametro(objCmd, "@prov", OleDbType.VarChar, CStr(obj.prov) & "")
-                aggiungi_parametro(objCmd, "@CodFisco", OleDbType.VarChar, CStr(obj.codice_fisco) & "")
-                aggiungi_parametro(objCmd, "@istat", OleDbType.VarChar, CStr(obj.codice_istat) & "")
+                aggiungi_parametro(objCmd, "@cap", OleDbType.VarChar, obj.cap & "")
+                aggiungi_parametro(objCmd, "@citta", OleDbType.VarChar, obj.citta & "")
+                aggiungi_parametro(objCmd, "@prov", OleDbType.VarChar, obj.prov & "")
+                aggiungi_parametro(objCmd, "@CodFisco", OleDbType.VarChar, obj.codice_fisco & "")
+                aggiungi_parametro(objCmd, "@istat", OleDbType.VarChar, obj.codice_istat & "")
 
                 If IsNothing(objTr) = False Then objCmd.Transaction = objTr
 
@@ -427,11 +427,11 @@ Partial Public Class manager_bancadati
                 Dim objCmd = New OleDbCommand(SQLSTRING, objcn)
 
                 'qui eseguo direttamnte tutti i parametri inseriti nel model alla tabella
-                aggiungi_parametro(objCmd, "@cap", OleDbType.VarChar, CStr(obj.cap) & "")
-                aggiungi_parametro(objCmd, "@citta", OleDbType.VarChar, CStr(obj.citta) & "")
-                aggiungi_parametro(objCmd, "@prov", OleDbType.VarChar, CStr(obj.prov) & "")
-                aggiungi_parametro(objCmd, "@CodFisco", OleDbType.VarChar, CStr(obj.codice_fisco) & "")
-                aggiungi_parametro(objCmd, "@istat", OleDbType.VarChar, CStr(obj.codice_istat) & "")
+                aggiungi_parametro(objCmd, "@cap", OleDbType.VarChar, obj.cap & "")
+                aggiungi_parametro(objCmd, "@citta", OleDbType.VarChar, obj.citta & "")
+                aggiungi_parametro(objCmd, "@prov", OleDbType.VarChar, obj.prov & "")
+                aggiungi_parametro(objCmd, "@CodFisco", OleDbType.VarChar, obj.codice_fisco & "")
+                aggiungi_parametro(objCmd, "@istat", OleDbType.VarChar, obj.codice_istat & "")
                 aggiungi_parametro(objCmd, "@id_citta_comune", OleDbType.Integer, CStr(obj.id_citta_comuni))
 
                 If IsNothing(objTr) = False Then objCmd.Transaction = objTr
@@ -617,7 +617,7 @@ Partial Public Class manager_bancadati
                 ' used.
                 If obj.cap <> "" Then
                     SQLSTRING = SQLSTRING & " WHERE cap=@cap"
-                    aggiungi_parametro(objcmd, "@cap", OleDbType.VarChar, CStr(obj.cap) & "")
+                    aggiungi_parametro(objcmd, "@cap", OleDbType.VarChar, obj.cap & "")
                     objcmd.CommandText = SQLSTRING
                 Else
                     SQLSTRING = SQLSTRING & " WHERE id_citta_comune=@id_citta_comune"

@@ -331,7 +331,7 @@ Public Class view_avvio_per_lavorazioni
             ' The lot key is the record counter followed by the exercise year as text, so id 12 in
             ' year 2024 gives 122024.
             .id_lotto_indice = CStr(.id_lotto) & CStr(My.Settings.anno_esercizio_incorso)
-            .anno = CInt(My.Settings.anno_esercizio_incorso)
+            .anno = My.Settings.anno_esercizio_incorso
             ' The target lot id is set before the insert and reset to 0 below if the insert fails,
             ' so a failed save leaves no target lot.
             info_magazzino_carico.fk_lotto_confezionato = .id_lotto_indice
@@ -463,7 +463,7 @@ Public Class view_avvio_per_lavorazioni
             With tabella_lotto
                 .id_lotto = manager_lotti.contatore_record(My.Settings.anno_esercizio_incorso)
                 .id_lotto_indice = CStr(.id_lotto) & CStr(My.Settings.anno_esercizio_incorso)
-                .anno = CInt(My.Settings.anno_esercizio_incorso)
+                .anno = My.Settings.anno_esercizio_incorso
                 info_magazzino_carico.fk_lotto_confezionato = .id_lotto_indice
                 .fk_imballo = info_magazzino_carico.fkimballo
                 ' The code is stored exactly as typed, without the upper-casing that generation

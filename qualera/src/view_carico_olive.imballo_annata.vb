@@ -124,8 +124,7 @@ Partial Public Class view_carico_olive
             Dim vista As New view_calendario
 
             If vista.ShowDialog = System.Windows.Forms.DialogResult.OK Then
-                ' CStr formats the date with the current culture, so it must fit the field's mask.
-                txtdatadoc.Text = CStr(vista.dataselezionata)
+                txtdatadoc.Text = vista.dataselezionata
             End If
 
             vista.Dispose()

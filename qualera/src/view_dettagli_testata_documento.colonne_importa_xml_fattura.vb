@@ -151,7 +151,7 @@ Partial Public Class view_dettagli_testata_documento
                         Dim piece As String() = numero_doc.Split("/")
                         If piece.Count > 1 Then
                             txtnum.Text = piece(0)
-                            txtlettera.Text = piece(1).ToString
+                            txtlettera.Text = piece(1)
                         Else
                             txtnum.Text = numero_doc
                         End If

@@ -57,7 +57,7 @@ Partial Public Class view_dettagli_testata_documento
                 .id_lotto_indice = CType(.id_lotto & My.Settings.anno_esercizio_incorso, Integer)
                 .anno = My.Settings.anno_esercizio_incorso
                 .codice_lotto = stringa_lotto
-                .data_creazione = CType(CType(txtdtop.Text, String), Date)
+                .data_creazione = CType(txtdtop.Text, Date)
                 .fk_fornitore = info_testata.fk_anagrafica
                 .fk_articolo = CType(DataGridView1.Item(11, DataGridView1.CurrentCell.RowIndex).Value, Integer)
                 .data_documento = txtdatadocumento.Text

@@ -350,7 +350,7 @@ Partial Public Class view_dettagli_testata_documento
                     .totale_enasarco = 0
                 End If
 
-                .contatti_telefonici = CObj(txtcontatti.Text)
+                .contatti_telefonici = txtcontatti.Text
 
                 .no_stampa_imballi = chknoimballi.Checked
 
@@ -1218,7 +1218,7 @@ Partial Public Class view_dettagli_testata_documento
                     ' Column 1 must hold a valid due date, because CDate raises an exception
                     ' otherwise.
                     tabella_pagamento_riga.scadenza = CDate(dtgridpag.Item(1, i).Value)
-                    tabella_pagamento_riga.data_incasso = CObj(dtgridpag.Item(2, i).Value)
+                    tabella_pagamento_riga.data_incasso = dtgridpag.Item(2, i).Value
 
                     ' Load-type (purchase) documents store the amount as outgoing, and all others
                     ' store it as incoming.

@@ -18,7 +18,7 @@ Public Class view_lista_corrispettivi
                 cmbpag.Items.Add(New With {.descrizione_pagamento = "", .value = 0})
                 Dim c As Integer
                 For c = 0 To listadb.Count - 1
-                    cmbpag.Items.Add(New With {.descrizione_pagamento = CStr(listadb(c).descrizione_pagamento), .value = listadb(c).id_pagamento})
+                    cmbpag.Items.Add(New With {.descrizione_pagamento = listadb(c).descrizione_pagamento, .value = listadb(c).id_pagamento})
                 Next
             Else
                 ' With no list the payment filter goes back to 0, so an earlier choice is not sent
@@ -43,7 +43,7 @@ Public Class view_lista_corrispettivi
                 cmbtipo.Items.Add(New With {.descrizione_corr = "", .value = 0})
                 Dim x As Integer
                 For x = 0 To listadb.Count - 1
-                    cmbtipo.Items.Add(New With {.descrizione_corr = CStr(listadb(x).descrizione), .value = listadb(x).id_tipocorrispettivo})
+                    cmbtipo.Items.Add(New With {.descrizione_corr = listadb(x).descrizione, .value = listadb(x).id_tipocorrispettivo})
                 Next
             Else
             End If

@@ -44,7 +44,7 @@ Partial Public Class view_lista_movimenti_magazzino
                         ' format that culture reads. A parse failure goes to the Catch, and the
                         ' method returns Nothing.
                         Dim data_doc As Date = DateTime.Parse(info_testata.data_documento)
-                        Dim giorni1 As Integer = Integer.Parse(pagamento.giorni1)
+                        Dim giorni1 As Integer = pagamento.giorni1
                         ' giorni1 is zero on this path, so the due date equals the document date.
                         Dim datascaden1 As Date = data_doc.AddDays(giorni1)
                         rigaRielogo.scadenza = datascaden1
@@ -105,7 +105,7 @@ Partial Public Class view_lista_movimenti_magazzino
                             Dim rigaRielogo1 As New tabella_riepilogo_scadenza_pagamenti_documenti
 
                             Dim data_doc As Date = DateTime.Parse(info_testata.data_documento)
-                            Dim giorni1 As Integer = Integer.Parse(pagamento.giorni1)
+                            Dim giorni1 As Integer = pagamento.giorni1
                             Dim datascaden1 As Date = data_doc.AddDays(giorni1)
                             rigaRielogo1.scadenza = datascaden1
                             If info_tipodoc.carico = True Then
@@ -152,7 +152,7 @@ Partial Public Class view_lista_movimenti_magazzino
                             Dim rigaRielogo2 As New tabella_riepilogo_scadenza_pagamenti_documenti
 
                             Dim data_doc As Date = DateTime.Parse(info_testata.data_documento)
-                            Dim giorni2 As Integer = Integer.Parse(pagamento.giorni2)
+                            Dim giorni2 As Integer = pagamento.giorni2
                             Dim datascaden2 As Date = data_doc.AddDays(giorni2)
                             rigaRielogo2.scadenza = datascaden2
                             If info_tipodoc.carico = True Then
@@ -190,7 +190,7 @@ Partial Public Class view_lista_movimenti_magazzino
                             Dim rigaRielogo3 As New tabella_riepilogo_scadenza_pagamenti_documenti
 
                             Dim data_doc As Date = DateTime.Parse(info_testata.data_documento)
-                            Dim giorni3 As Integer = Integer.Parse(pagamento.giorni3)
+                            Dim giorni3 As Integer = pagamento.giorni3
                             Dim datascaden3 As Date = data_doc.AddDays(giorni3)
                             rigaRielogo3.scadenza = datascaden3
                             If info_tipodoc.carico = True Then
@@ -229,7 +229,7 @@ Partial Public Class view_lista_movimenti_magazzino
                             Dim rigaRielogo4 As New tabella_riepilogo_scadenza_pagamenti_documenti
 
                             Dim data_doc As Date = DateTime.Parse(info_testata.data_documento)
-                            Dim giorni4 As Integer = Integer.Parse(pagamento.giorni4)
+                            Dim giorni4 As Integer = pagamento.giorni4
                             Dim datascaden4 As Date = data_doc.AddDays(giorni4)
                             rigaRielogo4.scadenza = datascaden4
                             If info_tipodoc.carico = True Then
@@ -267,7 +267,7 @@ Partial Public Class view_lista_movimenti_magazzino
                             Dim rigaRielogo5 As New tabella_riepilogo_scadenza_pagamenti_documenti
 
                             Dim data_doc As Date = DateTime.Parse(info_testata.data_documento)
-                            Dim giorni5 As Integer = Integer.Parse(pagamento.giorni5)
+                            Dim giorni5 As Integer = pagamento.giorni5
                             Dim datascaden5 As Date = data_doc.AddDays(giorni5)
                             rigaRielogo5.scadenza = datascaden5
                             If info_tipodoc.carico = True Then
@@ -305,7 +305,7 @@ Partial Public Class view_lista_movimenti_magazzino
                             Dim rigaRielogo6 As New tabella_riepilogo_scadenza_pagamenti_documenti
 
                             Dim data_doc As Date = DateTime.Parse(info_testata.data_documento)
-                            Dim giorni6 As Integer = Integer.Parse(pagamento.giorni6)
+                            Dim giorni6 As Integer = pagamento.giorni6
                             Dim datascaden6 As Date = data_doc.AddDays(giorni6)
                             rigaRielogo6.scadenza = datascaden6
                             If info_tipodoc.carico = True Then
@@ -378,7 +378,7 @@ Partial Public Class view_lista_movimenti_magazzino
                         Dim rigaRielogo As New tabella_riepilogo_scadenza_pagamenti_documenti
 
                         Dim data_doc As Date = DateTime.Parse(info_testata.data_documento)
-                        Dim giorni1 As Integer = Integer.Parse(pagamento.giorni1)
+                        Dim giorni1 As Integer = pagamento.giorni1
                         Dim datascaden1 As Date = data_doc.AddDays(giorni1)
                         rigaRielogo.scadenza = datascaden1
                         If info_tipodoc.carico = True Then
@@ -429,7 +429,7 @@ Partial Public Class view_lista_movimenti_magazzino
                             Dim rigaRielogo1 As New tabella_riepilogo_scadenza_pagamenti_documenti
 
                             Dim data_doc As Date = DateTime.Parse(info_testata.data_documento)
-                            Dim giorni1 As Integer = Integer.Parse(pagamento.giorni1)
+                            Dim giorni1 As Integer = pagamento.giorni1
                             Dim datascaden1 As Date = data_doc.AddDays(giorni1)
                             rigaRielogo1.scadenza = datascaden1
                             If info_tipodoc.carico = True Then
@@ -463,7 +463,7 @@ Partial Public Class view_lista_movimenti_magazzino
                             Dim rigaRielogo2 As New tabella_riepilogo_scadenza_pagamenti_documenti
 
                             Dim data_doc As Date = DateTime.Parse(info_testata.data_documento)
-                            Dim giorni2 As Integer = Integer.Parse(pagamento.giorni2)
+                            Dim giorni2 As Integer = pagamento.giorni2
                             Dim datascaden2 As Date = data_doc.AddDays(giorni2)
                             rigaRielogo2.scadenza = datascaden2
                             If info_tipodoc.carico = True Then
@@ -499,7 +499,7 @@ Partial Public Class view_lista_movimenti_magazzino
                             Dim rigaRielogo3 As New tabella_riepilogo_scadenza_pagamenti_documenti
 
                             Dim data_doc As Date = DateTime.Parse(info_testata.data_documento)
-                            Dim giorni3 As Integer = Integer.Parse(pagamento.giorni3)
+                            Dim giorni3 As Integer = pagamento.giorni3
                             Dim datascaden3 As Date = data_doc.AddDays(giorni3)
                             rigaRielogo3.scadenza = datascaden3
                             If info_tipodoc.carico = True Then
@@ -534,7 +534,7 @@ Partial Public Class view_lista_movimenti_magazzino
                             Dim rigaRielogo4 As New tabella_riepilogo_scadenza_pagamenti_documenti
 
                             Dim data_doc As Date = DateTime.Parse(info_testata.data_documento)
-                            Dim giorni4 As Integer = Integer.Parse(pagamento.giorni4)
+                            Dim giorni4 As Integer = pagamento.giorni4
                             Dim datascaden4 As Date = data_doc.AddDays(giorni4)
                             rigaRielogo4.scadenza = datascaden4
                             If info_tipodoc.carico = True Then
@@ -569,7 +569,7 @@ Partial Public Class view_lista_movimenti_magazzino
                             Dim rigaRielogo5 As New tabella_riepilogo_scadenza_pagamenti_documenti
 
                             Dim data_doc As Date = DateTime.Parse(info_testata.data_documento)
-                            Dim giorni5 As Integer = Integer.Parse(pagamento.giorni5)
+                            Dim giorni5 As Integer = pagamento.giorni5
                             Dim datascaden5 As Date = data_doc.AddDays(giorni5)
                             rigaRielogo5.scadenza = datascaden5
                             If info_tipodoc.carico = True Then
@@ -604,7 +604,7 @@ Partial Public Class view_lista_movimenti_magazzino
                             Dim rigaRielogo6 As New tabella_riepilogo_scadenza_pagamenti_documenti
 
                             Dim data_doc As Date = DateTime.Parse(info_testata.data_documento)
-                            Dim giorni6 As Integer = Integer.Parse(pagamento.giorni6)
+                            Dim giorni6 As Integer = pagamento.giorni6
                             Dim datascaden6 As Date = data_doc.AddDays(giorni6)
                             rigaRielogo6.scadenza = datascaden6
                             If info_tipodoc.carico = True Then

@@ -56,7 +56,7 @@ Partial Public Class view_molitura_olive
 
                 ' The counter is zero-padded to five digits, so 42 becomes "L00042". Values above
                 ' 99999 come out longer.
-                Me.infcarolio.lottorecipiente = "L" + CStr(numerolottotn.ToString("00000"))
+                Me.infcarolio.lottorecipiente = "L" + numerolottotn.ToString("00000")
                 Me.txtrec.Text = inforecipiente.codice_recipiente + " : " + Me.infcarolio.lottorecipiente
 
                 inforecipiente = Nothing

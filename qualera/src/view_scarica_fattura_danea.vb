@@ -84,7 +84,7 @@ Public Class view_scarica_fattura_danea
                         qtabot = CDbl(stren)
                     End If
                 Next
-                Dim cod_lotto As String = strlotto(0).ToString
+                Dim cod_lotto As String = strlotto(0)
                 Dim descr As String = ""
                 Dim anno As String = ""
                 Dim qta As Double
