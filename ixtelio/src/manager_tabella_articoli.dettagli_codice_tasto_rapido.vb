@@ -282,8 +282,7 @@ Partial Public Class manager_tabella_articoli
             ' has the flag set. Nothing becomes 0 here, so 0 means "no product on this key". If
             ' several products share the flag, which one is returned depends on the row order the
             ' database gives.
-            Dim result As Integer = sql_command.ExecuteScalar
-            fk_codice = result
+            fk_codice = sql_command.ExecuteScalar
             sql_command.Dispose()
             sql_command = Nothing
             conn.Close()

@@ -123,9 +123,7 @@ Public Class manager_tabella_articoli_mancanti
         Return ris
     End Function
     Public Function elimina_record(ByVal obj As tabella_aspetto) As Boolean
-        Dim ris As Boolean = False
-
-        Return ris
+        Return False
     End Function
     ''' <summary>
     ''' Only fktestata and anno of obj are used as filters. Both no matching rows and an error

@@ -67,8 +67,7 @@ Public Class manager_tabella_righe_opportunita
         ' A line number of -1 is the error value returned by contatore_record, so it is rejected
         ' here before any database work is done.
         If obj.idrigo = -1 Then
-            Dim messaggio = "Errore contatore"
-            MsgBox(messaggio, vbCritical, "DrateZo")
+            MsgBox("Errore contatore", vbCritical, "DrateZo")
             return_value = False
         Else
 

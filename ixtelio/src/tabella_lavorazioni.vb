@@ -79,10 +79,9 @@ Public Class manager_tabella_lavorazioni
             valore_ritorno = False
             Return valore_ritorno
         Else
-            Dim id_bene_individuo As Integer = obj.id
             ' -1 is the failure result of contatore_record; without this check a recipe would be
             ' stored under id -1.
-            If id_bene_individuo = -1 Then
+            If obj.id = -1 Then
                 MsgBox("Errore contatore", MsgBoxStyle.Critical, "DrateZo")
                 valore_ritorno = False
             Else

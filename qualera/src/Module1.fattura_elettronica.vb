@@ -427,9 +427,8 @@ Partial Module Module1
                 .WriteEndElement()  'chiude Divisa
 
                 .WriteStartElement("Data")
-                Dim data_fattura As Date = testata_documenti.data_documento
                 ' Dates are written as yyyy-MM-dd, whatever the culture.
-                .WriteString(data_fattura.ToString("yyyy-MM-dd"))
+                .WriteString(testata_documenti.data_documento.ToString("yyyy-MM-dd"))
                 .WriteEndElement()  'chiude Data
 
                 Dim numero_doc As String = testata_documenti.numero_documento
@@ -746,17 +745,14 @@ Partial Module Module1
 
                 If testata_documenti.note_ddt <> "" Then
                     Dim split_numero_data_ddt() As String
-                    Dim numero_data_ddt As String = testata_documenti.note_ddt
                     ' note_ddt holds entries joined by "}", and each entry is "number]date". An
                     ' entry with no "]", including an empty one left by a trailing "}", has no
                     ' index 1. That throws, and the whole export returns False.
-                    split_numero_data_ddt = numero_data_ddt.Split("}")
+                    split_numero_data_ddt = testata_documenti.note_ddt.Split("}")
                     If split_numero_data_ddt.Count > 0 Then
                         For Each numero_data_riga_ddt As String In split_numero_data_ddt
                             Dim split_numero_data_ddt_per_riga() As String
-                            Dim numero_data_ddt_per_ciascuna_riga As String = numero_data_riga_ddt
-
-                            split_numero_data_ddt_per_riga = numero_data_ddt_per_ciascuna_riga.Split("]")
+                            split_numero_data_ddt_per_riga = numero_data_riga_ddt.Split("]")
 
                             .WriteStartElement("DatiDDT")
                             .WriteStartElement("NumeroDDT")
@@ -865,10 +861,9 @@ Partial Module Module1
 
                     .WriteStartElement("PrezzoUnitario")
                     Dim prezzo_unitario As String = ""
-                    Dim prezzo_unitario_double As Double = lista_righe(i).prezzo_netto
                     ' The unit price keeps its sign and uses the company's decimals setting, not a
                     ' fixed N2.
-                    prezzo_unitario = prezzo_unitario_double.ToString("N" & idaziendagenerale.decimali)
+                    prezzo_unitario = lista_righe(i).prezzo_netto.ToString("N" & idaziendagenerale.decimali)
                     prezzo_unitario = Replace(prezzo_unitario, ".", "")
                     .WriteString(Replace(prezzo_unitario, ",", "."))
                     .WriteEndElement()  'chiude PrezzoUnitario
@@ -906,8 +901,7 @@ Partial Module Module1
                         lista_righe(i).importo_netto = lista_righe(i).importo_netto * -1
                     End If
 
-                    Dim prezzo_totale_double As Double = lista_righe(i).importo_netto
-                    prezzo_totale = prezzo_totale_double.ToString("N2")
+                    prezzo_totale = lista_righe(i).importo_netto.ToString("N2")
                     prezzo_totale = Replace(prezzo_totale, ".", "")
                     .WriteString(Replace(prezzo_totale, ",", "."))
                     .WriteEndElement()  'chiude PrezzoTotale
@@ -922,8 +916,7 @@ Partial Module Module1
                     End If
                     .WriteStartElement("AliquotaIVA")
                     Dim aliquota_iva As String = ""
-                    Dim aliquota_iva_double3 As Double = lista_righe(i).iva
-                    aliquota_iva = aliquota_iva_double3.ToString("N2")
+                    aliquota_iva = lista_righe(i).iva.ToString("N2")
                     aliquota_iva = Replace(aliquota_iva, ".", "")
                     .WriteString(Replace(aliquota_iva, ",", "."))
                     .WriteEndElement()  'chiude AliquotaIVA
@@ -948,8 +941,7 @@ Partial Module Module1
 
                         .WriteStartElement("RiferimentoNumero")
                         Dim totale_enasarco_riga As String = ""
-                        Dim totale_enasarco_riga_double As Double = testata_documenti.totale_enasarco
-                        totale_enasarco_riga = totale_enasarco_riga_double.ToString("N2")
+                        totale_enasarco_riga = testata_documenti.totale_enasarco.ToString("N2")
                         totale_enasarco_riga = Replace(totale_enasarco_riga, ".", "")
                         .WriteString(Replace(totale_enasarco_riga, ",", "."))
                         .WriteEndElement()
@@ -973,8 +965,7 @@ Partial Module Module1
                     .WriteStartElement("DatiRiepilogo")
                     .WriteStartElement("AliquotaIVA")
                     Dim aliquota_iva As String = ""
-                    Dim aliquota_iva_double2 As Double = lista_riepilogo_iva(x).iva
-                    aliquota_iva = aliquota_iva_double2.ToString("N2")
+                    aliquota_iva = lista_riepilogo_iva(x).iva.ToString("N2")
                     aliquota_iva = Replace(aliquota_iva, ".", "")
                     .WriteString(Replace(aliquota_iva, ",", "."))
                     .WriteEndElement()  'chiude da AliquotaIVA
@@ -994,8 +985,7 @@ Partial Module Module1
                     If lista_riepilogo_iva(x).totale_imponibile < 0 Then
                         lista_riepilogo_iva(x).totale_imponibile = lista_riepilogo_iva(x).totale_imponibile * -1
                     End If
-                    Dim totale_imponibile_iva_double As Double = lista_riepilogo_iva(x).totale_imponibile
-                    totale_imponibile_iva = totale_imponibile_iva_double.ToString("N2")
+                    totale_imponibile_iva = lista_riepilogo_iva(x).totale_imponibile.ToString("N2")
                     totale_imponibile_iva = Replace(totale_imponibile_iva, ".", "")
                     .WriteString(Replace(totale_imponibile_iva, ",", "."))
                     .WriteEndElement()  'chiude ImponibileImporto
@@ -1005,8 +995,7 @@ Partial Module Module1
                     If lista_riepilogo_iva(x).totale_imposta < 0 Then
                         lista_riepilogo_iva(x).totale_imposta = lista_riepilogo_iva(x).totale_imposta * -1
                     End If
-                    Dim totale_imposta_iva_double As Double = lista_riepilogo_iva(x).totale_imposta
-                    totale_imposta_iva = totale_imposta_iva_double.ToString("N2")
+                    totale_imposta_iva = lista_riepilogo_iva(x).totale_imposta.ToString("N2")
                     totale_imposta_iva = Replace(totale_imposta_iva, ".", "")
                     .WriteString(Replace(totale_imposta_iva, ",", "."))
                     .WriteEndElement()  'chiude Imposta
@@ -1149,14 +1138,12 @@ Partial Module Module1
                             .WriteEndElement()  'chiude ModalitaPagamento
 
                             .WriteStartElement("DataScadenzaPagamento")
-                            Dim data_scadenza As Date = lista_riepilogo_scadenza(j).scadenza
-                            .WriteString(data_scadenza.ToString("yyyy-MM-dd"))
+                            .WriteString(lista_riepilogo_scadenza(j).scadenza.ToString("yyyy-MM-dd"))
                             .WriteEndElement()  'chiude DataScadenzaPagamento
 
                             .WriteStartElement("ImportoPagamento")
                             Dim importo_pagamento As String = ""
-                            Dim importo_pagamento_double As Double = lista_riepilogo_scadenza(j).entrate
-                            importo_pagamento = importo_pagamento_double.ToString("N2")
+                            importo_pagamento = lista_riepilogo_scadenza(j).entrate.ToString("N2")
                             importo_pagamento = Replace(importo_pagamento, ".", "")
                             .WriteString(Replace(importo_pagamento, ",", "."))
                             .WriteEndElement()  'chiude ImportoPagamento
@@ -1205,15 +1192,13 @@ Partial Module Module1
 
                         ' NomeAttachment holds the file name only, without its folder.
                         File = My.Computer.FileSystem.GetFileInfo(testata_documenti.pathallegatofilefe)
-                        Dim name_file_allegato As String = File.Name
-                        .WriteString(name_file_allegato)
+                        .WriteString(File.Name)
                         .WriteEndElement()
                         .WriteStartElement("Attachment")
                         ' The whole file is read into memory and Base64 grows it by about 4/3, so
                         ' a 3 MB file adds roughly 4 MB of text.
                         Dim bytes As Byte() = System.IO.File.ReadAllBytes(testata_documenti.pathallegatofilefe)
-                        Dim base64String As String = System.Convert.ToBase64String(bytes)
-                        .WriteString(base64String)
+                        .WriteString(System.Convert.ToBase64String(bytes))
                         .WriteEndElement()
                         .WriteEndElement()
                     End If

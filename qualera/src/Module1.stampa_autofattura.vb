@@ -224,15 +224,13 @@ Partial Module Module1
                     ' report is produced. For "A]d1}B]d2" the result is "Rif.ddt A del d1 - B del
                     ' d2", with each date written as yyyy-MM-dd.
                     If info_testata.note_ddt <> "" Then
-                        Dim strsplit As String = info_testata.note_ddt
-                        Dim parole() As String = strsplit.Split(New [Char]() {"}"c})
+                        Dim parole() As String = info_testata.note_ddt.Split(New [Char]() {"}"c})
                         Dim wrd_parola As String
                         If parole.Count > 0 Then
                             dicituradi = "Rif.ddt "
                             Dim numero_do As Integer = 0
                             For Each wrd_parola In parole
-                                Dim wrd_parolax As String = wrd_parola
-                                Dim dati() As String = wrd_parolax.Split(New [Char]() {"]"c})
+                                Dim dati() As String = wrd_parola.Split(New [Char]() {"]"c})
                                 If numero_do = 0 Then
                                     dicituradi = dicituradi & dati(0)
                                 Else

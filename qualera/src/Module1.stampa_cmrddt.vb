@@ -82,8 +82,7 @@ Partial Module Module1
             .LocalReport.EnableExternalImages = True
             ' "dtsetcmr" and the column names above must match the dataset and fields declared in
             ' rptcmrddt.rdlc.
-            Dim rd As New Microsoft.Reporting.WinForms.ReportDataSource("dtsetcmr", dtdoc)
-            .LocalReport.DataSources.Add(rd)
+            .LocalReport.DataSources.Add(New Microsoft.Reporting.WinForms.ReportDataSource("dtsetcmr", dtdoc))
             Dim valore As String = dett.denominazione & vbCrLf & dett.indirizzo & vbCrLf & dett.cap & " " & dett.citta & " " & dett.prov & vbCrLf & "Tel: " & dett.telefono & " Fax: " & dett.fax & vbCrLf & "Email: " & dett.email & " web: " & dett.sito_web & vbCrLf & "C.F/P.Iva: " & dett.codice_fiscale & " " & dett.partita_iva
             ' Every parameter name set here must be declared in rptcmrddt.rdlc.
             Dim par1 As Microsoft.Reporting.WinForms.ReportParameter = New Microsoft.Reporting.WinForms.ReportParameter("a1", valore)
@@ -147,8 +146,7 @@ Partial Module Module1
             par1 = New Microsoft.Reporting.WinForms.ReportParameter("aclass", "I")
             .LocalReport.SetParameters(par1)
             par1 = Nothing
-            Dim descrimballo As String = testata.descrizione_cmr
-            par1 = New Microsoft.Reporting.WinForms.ReportParameter("a13", descrimballo)
+            par1 = New Microsoft.Reporting.WinForms.ReportParameter("a13", testata.descrizione_cmr)
             .LocalReport.SetParameters(par1)
             par1 = Nothing
 

@@ -141,8 +141,7 @@ Partial Module Module1
                 parametri_stampa(6) = New ReportParameter("dataora", info_testata.data_ora & " ")
                 .LocalReport.SetParameters(parametri_stampa(6))
                 'lavorazione sul campo
-                Dim note1 As String = "CONTATTI/ANNOTAZIONI" & vbCrLf & info_testata.contatti_telefonici
-                parametri_stampa(7) = New ReportParameter("contattitel", note1)
+                parametri_stampa(7) = New ReportParameter("contattitel", "CONTATTI/ANNOTAZIONI" & vbCrLf & info_testata.contatti_telefonici)
                 .LocalReport.SetParameters(parametri_stampa(7))
                 parametri_stampa(8) = New ReportParameter("agente", "AGENTE " & info_testata.denominazione_agente)
                 .LocalReport.SetParameters(parametri_stampa(8))
@@ -188,8 +187,7 @@ Partial Module Module1
                 If IsDate(info_testata.data_protocollo) Then
                     ' The protocol line always starts with vbCrLf, so when there are no references
                     ' and no annotation the text begins with an empty line.
-                    Dim pr_aggiungo As String = annota_di & vbCrLf & "Protocollo " & info_testata.data_protocollo & " N. " & info_testata.id_protocollo
-                    annota_di = pr_aggiungo
+                    annota_di = annota_di & vbCrLf & "Protocollo " & info_testata.data_protocollo & " N. " & info_testata.id_protocollo
                 End If
 
                 parametri_stampa(10) = New ReportParameter("annotadi", annota_di)

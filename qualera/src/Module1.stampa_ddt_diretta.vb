@@ -182,12 +182,11 @@ Partial Module Module1
                 Dim destianta As String = ""
                 If datitestata.stampa_riferimenti_ddt = True Then
                     If datitestata.note_ddt <> "" Then
-                        Dim rifddt As String = datitestata.note_ddt
                         ' note_ddt holds references as "number]date" entries separated by "}".
                         ' Each entry prints as "number del date", and entries after the first are
                         ' joined with " - ". An empty entry, such as one left by a trailing "}",
                         ' is skipped, and an entry without "]" prints without a date.
-                        Dim rif() As String = rifddt.Split("}")
+                        Dim rif() As String = datitestata.note_ddt.Split("}")
                         If rif.Count > 0 Then
                             destianta = "Rif.ddt "
                             Dim cnt As Integer = 0

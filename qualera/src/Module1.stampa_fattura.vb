@@ -230,19 +230,17 @@ Partial Module Module1
                 Dim annotadi As String = ""
                 If info_testata.stampa_riferimenti_ddt = True Then
                     If info_testata.note_ddt <> "" Then
-                        Dim m_note_ddt As String = info_testata.note_ddt
                         ' note_ddt holds entries separated by "}", each written as number]date.
                         ' For example, "12]d1}13]d2" prints "Rif.ddt 12 del d1 - 13 del d2", with
                         ' each date as yyyy-MM-dd. Every entry, including an empty one after a
                         ' trailing "}", must contain "]" followed by text convertible to a date.
                         ' Otherwise the whole print stops in the Catch block.
-                        Dim words() As String = m_note_ddt.Split("}")
+                        Dim words() As String = info_testata.note_ddt.Split("}")
                         If words.Count > 0 Then
                             annotadi = "Rif.ddt "
                             Dim d_a As Integer = 0
                             For Each word As String In words
-                                Dim garage = word
-                                Dim word2() As String = garage.Split("]")
+                                Dim word2() As String = word.Split("]")
                                 If d_a = 0 Then
                                     annotadi = annotadi & word2(0)
                                 Else

@@ -180,9 +180,7 @@ Partial Module Module1
 
                         info_prodotto = Nothing
                         info_man_prodotto = Nothing
-                        Dim peso_lordo_riga As Double
-                        peso_lordo_riga = righe_documento(item).peso_lordo
-                        .cells(riga_prodotto, 19) = peso_lordo_riga
+                        .cells(riga_prodotto, 19) = righe_documento(item).peso_lordo
 
                         riga_prodotto = riga_prodotto + 1
                     End If

@@ -80,8 +80,7 @@ Partial Module Module1
 
             'se devo inserire dei parametri li metto qui
 
-            Dim rprdsdoc As New Microsoft.Reporting.WinForms.ReportDataSource("dtsetdocumenti2", tb_doct)
-            .LocalReport.DataSources.Add(rprdsdoc)
+            .LocalReport.DataSources.Add(New Microsoft.Reporting.WinForms.ReportDataSource("dtsetdocumenti2", tb_doct))
 
             .RefreshReport()
 
@@ -198,8 +197,7 @@ Partial Module Module1
 
             'se devo inserire dei parametri li metto qui
 
-            Dim rprdsdoc As New Microsoft.Reporting.WinForms.ReportDataSource("dtsetfatt", tb_fatturato)
-            .LocalReport.DataSources.Add(rprdsdoc)
+            .LocalReport.DataSources.Add(New Microsoft.Reporting.WinForms.ReportDataSource("dtsetfatt", tb_fatturato))
 
             .RefreshReport()
 
@@ -261,8 +259,7 @@ Partial Module Module1
 
             'se devo inserire dei parametri li metto qui
 
-            Dim rprdsdoc As New Microsoft.Reporting.WinForms.ReportDataSource("dtsetfatt", tb_fatturato)
-            .LocalReport.DataSources.Add(rprdsdoc)
+            .LocalReport.DataSources.Add(New Microsoft.Reporting.WinForms.ReportDataSource("dtsetfatt", tb_fatturato))
 
             .RefreshReport()
 
@@ -343,8 +340,7 @@ Partial Module Module1
 
             'se devo inserire dei parametri li metto qui
 
-            Dim rprdsdoc As New Microsoft.Reporting.WinForms.ReportDataSource("dtsetintra", tb_rec)
-            .LocalReport.DataSources.Add(rprdsdoc)
+            .LocalReport.DataSources.Add(New Microsoft.Reporting.WinForms.ReportDataSource("dtsetintra", tb_rec))
 
             .RefreshReport()
 
@@ -403,8 +399,7 @@ Partial Module Module1
 
             'se devo inserire dei parametri li metto qui
 
-            Dim rprdsdoc As New Microsoft.Reporting.WinForms.ReportDataSource("dtsetartmanc", tb_doct)
-            .LocalReport.DataSources.Add(rprdsdoc)
+            .LocalReport.DataSources.Add(New Microsoft.Reporting.WinForms.ReportDataSource("dtsetartmanc", tb_doct))
 
             .RefreshReport()
 
@@ -494,8 +489,7 @@ Partial Module Module1
 
                 'se devo inserire dei parametri li metto qui
 
-                Dim rprdsdoc As New Microsoft.Reporting.WinForms.ReportDataSource("dtsetrec", tb_rec)
-                .LocalReport.DataSources.Add(rprdsdoc)
+                .LocalReport.DataSources.Add(New Microsoft.Reporting.WinForms.ReportDataSource("dtsetrec", tb_rec))
 
                 .RefreshReport()
 

@@ -162,8 +162,7 @@ Partial Module Module1
             Dim curRow As DataRow
             curRow = dt.NewRow()
             curRow("nmol") = objlst.Item(i).riferimento_codice_molitura
-            Dim datai As Date = objlst.Item(i).data_operazione
-            curRow("dataing") = datai
+            curRow("dataing") = objlst.Item(i).data_operazione
             Dim datam As Date = CDate(objlst.Item(i).data_molitura)
             curRow("datamol") = datam
             curRow("denominazione") = objlst.Item(i).denominazione_anagrafica

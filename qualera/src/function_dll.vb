@@ -865,8 +865,7 @@ Module function_dll
         calcola_scadenza_pagamento = Nothing
         Try
             If giorni <> 0 Then
-                Dim scadenza As Date = dataPartenza.AddDays(giorni)
-                calcola_scadenza_pagamento = scadenza
+                calcola_scadenza_pagamento = dataPartenza.AddDays(giorni)
             End If
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, "DrateZo")
@@ -1585,9 +1584,7 @@ Module function_dll
                     ' note_ddt holds entries separated by "}", each "number]date". Every entry
                     ' needs a "]" followed by a date the current culture can parse, otherwise
                     ' generation stops and returns False.
-                    Dim dtstringa As String
-                    dtstringa = infoTestata.note_ddt
-                    Dim ddt() As String = dtstringa.Split("}")
+                    Dim ddt() As String = infoTestata.note_ddt.Split("}")
 
                     If ddt.Count > 0 Then
 
@@ -1713,10 +1710,9 @@ Module function_dll
 
                     .WriteStartElement("PrezzoUnitario")
                     Dim numero As String = ""
-                    Dim prezzo As Double = lstRighedoc.Item(d).prezzo_netto
 
                     ' The unit price keeps its sign and uses the company's price decimals.
-                    numero = prezzo.ToString("N" & infoAzienda.decimali)
+                    numero = lstRighedoc.Item(d).prezzo_netto.ToString("N" & infoAzienda.decimali)
                     numero = Replace(numero, ".", "")
                     .WriteString(Replace(numero, ",", "."))
 
@@ -2091,25 +2087,20 @@ Module function_dll
 
                 'allegati
                 If Not infoTestata.pathallegatofilefe = "" Then
-                    Dim pathdoc As String
-                    pathdoc = infoTestata.pathallegatofilefe
-
                     ' A missing attachment file is skipped without notice. An existing one is read
                     ' whole into memory and embedded as base64.
-                    If System.IO.File.Exists(pathdoc) Then
+                    If System.IO.File.Exists(infoTestata.pathallegatofilefe) Then
 
                         .WriteStartElement("Allegati")
                         .WriteStartElement("NomeAttachment")
                         Dim infofile As System.IO.FileInfo = My.Computer.FileSystem.GetFileInfo(infoTestata.pathallegatofilefe)
 
-                        Dim filename = infofile.Name
-                        .WriteString(filename)
+                        .WriteString(infofile.Name)
                         .WriteEndElement()
 
                         .WriteStartElement("Attachment")
                         Dim bytedoc() As Byte = System.IO.File.ReadAllBytes(infoTestata.pathallegatofilefe)
-                        Dim base64 As String = Convert.ToBase64String(bytedoc)
-                        .WriteString(base64)
+                        .WriteString(Convert.ToBase64String(bytedoc))
                         .WriteEndElement()
 
                         .WriteEndElement()
@@ -2654,8 +2645,7 @@ Module function_dll
 
             ' Document total = taxable + cassa contribution + VAT − withholding + Arrotondamento.
             Dim totale As Double = importototale - importorenitenuteacconto
-            Dim bollo As Double = testata.arrotonda
-            totale = totale + bollo
+            totale = totale + testata.arrotonda
             testata.totale_documento = totale
 
             ' The ByRef outputs are assigned only on success. After a failure the caller's objects

@@ -31,8 +31,7 @@ Public Class managerSDI
 
             Dim request As Net.HttpWebRequest = Net.WebRequest.Create(url)
 
-            Dim postData As String = datiPost
-            byteData = Encoding.UTF8.GetBytes(postData)
+            byteData = Encoding.UTF8.GetBytes(datiPost)
 
             request.Method = "POST"
             request.ContentType = "application/x-www-form-urlencoded;charset=UTF-8"
@@ -108,8 +107,7 @@ Public Class managerSDI
 
             Dim request As Net.HttpWebRequest = Net.WebRequest.Create(url)
 
-            Dim postData As String = datiPost
-            Dim byteData() As Byte = Encoding.UTF8.GetBytes(postData)
+            Dim byteData() As Byte = Encoding.UTF8.GetBytes(datiPost)
 
             request.Method = "POST"
             request.ContentType = "application/x-www-form-urlencoded;charset=UTF-8"
@@ -161,7 +159,6 @@ Public Class managerSDI
         Dim response As HttpWebResponse = Nothing
         Dim reader As StreamReader
         Dim datapart As Stream
-        Dim dataStringa As String
         Dim jsonRead As List(Of invoices)
         Dim json As JToken
         Dim fattura As fattureSdi
@@ -190,8 +187,7 @@ Public Class managerSDI
             datapart = response.GetResponseStream()
             reader = New StreamReader(datapart, System.Text.Encoding.GetEncoding("utf-8"))
             result = reader.ReadToEnd()
-            dataStringa = result
-            objects = JObject.Parse(dataStringa)
+            objects = JObject.Parse(result)
             totalPag = objects.SelectToken("totalPages")
             risultato = New List(Of fattureSdi)
             For Each json In objects("content").ToList
@@ -241,7 +237,6 @@ Public Class managerSDI
         Dim response As HttpWebResponse
         Dim reader As StreamReader
         Dim datapart As Stream
-        Dim dataStringa As String
         Dim jsonRead As List(Of invoices)
         Dim json As JToken
         Dim fattura As fattureSdi
@@ -262,8 +257,7 @@ Public Class managerSDI
             datapart = response.GetResponseStream()
             reader = New StreamReader(datapart, System.Text.Encoding.GetEncoding("utf-8"))
             result = reader.ReadToEnd()
-            dataStringa = result
-            objects = JObject.Parse(dataStringa)
+            objects = JObject.Parse(result)
             risultato = New List(Of fattureSdi)
             For Each json In objects("content").ToList
                 fattura = New fattureSdi
@@ -409,7 +403,6 @@ Public Class managerSDI
         Dim response As HttpWebResponse = Nothing
         Dim reader As StreamReader
         Dim datapart As Stream
-        Dim dataStringa As String
         Dim objects As JObject
 
         Try
@@ -425,8 +418,7 @@ Public Class managerSDI
             datapart = response.GetResponseStream()
             reader = New StreamReader(datapart, System.Text.Encoding.GetEncoding("utf-8"))
             result = reader.ReadToEnd()
-            dataStringa = result
-            objects = JObject.Parse(dataStringa)
+            objects = JObject.Parse(result)
 
             totPag = objects.SelectToken("totalPages")
             totFat = objects.SelectToken("totalElements")
@@ -590,8 +582,7 @@ Public Class managerSDI
         Dim result2 As String = reader.ReadToEnd()
         reader.Close()
         response.Close()
-        Dim dataStringa As String = result2
-        objects = JObject.Parse(dataStringa)
+        objects = JObject.Parse(result2)
         MsgBox(objects.SelectToken("usageStatus.usedSpaceKB"))
 
         result = result

@@ -1057,8 +1057,7 @@ Public Class view_avvio_per_lavorazioni
         ' here stops that.
         Dim vget As Double : vget = dtgrid.Item(8, e.RowIndex).Value
         Dim vrcv As Double : vrcv = dtgrid.Item(16, e.RowIndex).Value
-        Dim ris As Double : ris = vget - vrcv
-        dtgrid.Item(17, e.RowIndex).Value = ris
+        dtgrid.Item(17, e.RowIndex).Value = vget - vrcv
         totale()
     End Sub
 

@@ -48,10 +48,9 @@ Public Class view_barcode_taglie_colori
 
             For i As Integer = 0 To arr_col.Count - 1
 
-                Dim rowgriglia1 As DataGridViewRowCollection = dtgri1.Rows
                 ' Adding a row with one value fills only the colour cell. The size cells start as
                 ' Nothing.
-                rowgriglia1.Add(arr_col(i))
+                dtgri1.Rows.Add(arr_col(i))
 
             Next
 

@@ -302,8 +302,7 @@ Partial Public Class view_carico_olive
         ' The harvest time defaults to one hour before now. For example, 10:20 gives "09:20", and
         ' 00:30 gives "23:30" of the day before (the harvest date is set below).
         Dim data_raccolta As Date = DateAdd("h", -1, Date.Now)
-        Dim oraraccolta As String = data_raccolta.Hour.ToString("00") & ":" & data_raccolta.Minute.ToString("00")
-        txtoraraccolta.Text = oraraccolta
+        txtoraraccolta.Text = data_raccolta.Hour.ToString("00") & ":" & data_raccolta.Minute.ToString("00")
         Me.Font = New Font("Arial", My.Settings.dimensione_font)
         carica_magazzino_predefinito()
         suggerisci_contatore_generale()

@@ -513,11 +513,9 @@ Partial Public Class view_dettagli_movimenti_magazzino
         ' carry them over.
         If e.Control And e.KeyCode = Keys.D Then
             Dim manager = New manager_tabella_movimenti_magazzino(stringa_di_connesione)
-            Dim ultimo As Integer
             ' The copy uses the current fiscal year from settings, not the year of any record
             ' already on screen.
-            ultimo = manager.ultimo_numero_id_da_magazzino1(My.Settings.anno_esercizio_incorso)
-            carica_copia_ultimo_movimento_totale(ultimo, My.Settings.anno_esercizio_incorso, True)
+            carica_copia_ultimo_movimento_totale(manager.ultimo_numero_id_da_magazzino1(My.Settings.anno_esercizio_incorso), My.Settings.anno_esercizio_incorso, True)
             nuovo_carico = True
             nuovo_scarico = True
             LinkLabel3.Enabled = True

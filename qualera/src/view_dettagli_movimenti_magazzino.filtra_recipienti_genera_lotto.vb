@@ -179,11 +179,9 @@ Partial Public Class view_dettagli_movimenti_magazzino
             My.Settings.visualizza_movimenti_dal = TextBox2.Text
             My.Settings.Save()
             My.Settings.Reload()
-            Dim pippo As Date
             ' Start date = today minus N days. For example 30 gives 30 days ago. A fraction such
             ' as 1.5 adds a time of day, and a negative value moves the date forward.
-            pippo = Date.Today.AddDays(-CDbl(TextBox2.Text))
-            txtdal.Text = pippo
+            txtdal.Text = Date.Today.AddDays(-CDbl(TextBox2.Text))
         Else
             ' Setting the text fires this handler again. The second pass takes the numeric branch
             ' with 0, saves 0 and sets the start date to today.
@@ -284,8 +282,7 @@ Partial Public Class view_dettagli_movimenti_magazzino
                     ' Packaging lot code = "L" + txtnopcaus + solorecperconfezionamento + article
                     ' lot code + ddMMyy. For example "12", "R3", "EV" on 05/03/2011 give
                     ' "L12R3EV050311".
-                    Dim codice_nuovo_lotto As String = "L" & txtnopcaus.Text & solorecperconfezionamento & info_articolo.codice_lotto & data.ToString("ddMMyy")
-                    txtlottocar.Text = codice_nuovo_lotto.ToUpper
+                    txtlottocar.Text = ("L" & txtnopcaus.Text & solorecperconfezionamento & info_articolo.codice_lotto & data.ToString("ddMMyy")).ToUpper
                     With inf_nuovo_lotto
                         .id_lotto = manager_lotto_conf.contatore_record(My.Settings.anno_esercizio_incorso)
                         ' This is string concatenation, not a sum. Counter 7 with year 2011 gives

@@ -405,11 +405,10 @@ Partial Public Class view_dettagli_movimenti_magazzino
 
         If IsNumeric(My.Settings.visualizza_movimenti_dal) Then
             TextBox2.Text = My.Settings.visualizza_movimenti_dal
-            Dim data_e_ora As DateTime = DateTime.Today
             ' The movements start date is today minus the configured number of days. For example,
             ' 30 gives today minus 30 days. A non-numeric setting falls back to 0 days, that is,
             ' today.
-            Dim data_e_ora_predente As DateTime = data_e_ora.AddDays(-My.Settings.visualizza_movimenti_dal)
+            Dim data_e_ora_predente As DateTime = DateTime.Today.AddDays(-My.Settings.visualizza_movimenti_dal)
             txtdal.Text = data_e_ora_predente
         Else
             TextBox2.Text = 0

@@ -195,10 +195,7 @@ Partial Public Class view_dettagli_testata_documento
 
     Private Sub Button11_Click(sender As Object, e As EventArgs) Handles Button11.Click
         Try
-            Dim fk_anagrafica_da_aprire As Integer
-            fk_anagrafica_da_aprire = info_testata.fk_anagrafica
-
-            Using view_indirizzi_aggiuntivi As New view_lista_indirizzi_aggiuntivi(fk_anagrafica_da_aprire)
+            Using view_indirizzi_aggiuntivi As New view_lista_indirizzi_aggiuntivi(info_testata.fk_anagrafica)
             If view_indirizzi_aggiuntivi.ShowDialog() = Windows.Forms.DialogResult.OK Then
 
                 Dim indirizzo_aggiuntivo As New tabella_indirizzi_aggiuntivi
@@ -222,9 +219,7 @@ Partial Public Class view_dettagli_testata_documento
 
     Private Sub Button12_Click(sender As Object, e As EventArgs) Handles Button12.Click
         Try
-            Dim fk_anagrafica_da_aprire As Integer
-            fk_anagrafica_da_aprire = info_testata.fk_anagrafica
-            Using view As New view_fondi(fk_anagrafica_da_aprire)
+            Using view As New view_fondi(info_testata.fk_anagrafica)
             If view.ShowDialog = Windows.Forms.DialogResult.OK Then
                 Dim manager As manager_tabella_fondi = New manager_tabella_fondi(Module1.stringa_di_connesione)
                 Dim fondo As tabella_fondi = New tabella_fondi

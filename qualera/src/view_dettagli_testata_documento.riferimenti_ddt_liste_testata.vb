@@ -164,9 +164,7 @@ Partial Public Class view_dettagli_testata_documento
         ' fills the first grid column and the text after it fills the second. An entry without "]"
         ' throws here.
         If info_testata.note_ddt.ToString <> "" Then
-            Dim stringa_riferimenti_ddt = info_testata.note_ddt
-
-            Dim array_ddt As String() = stringa_riferimenti_ddt.Split("}")
+            Dim array_ddt As String() = info_testata.note_ddt.Split("}")
             If array_ddt.Count > 0 Then
                 For Each str As String In array_ddt
                     Dim elemeto_str As String() = str.Split("]")

@@ -371,12 +371,10 @@ Partial Public Class view_dettagli_testata_documento
         info_ass.id_azienda = 1
         Dim mng_ass As New manager_tabella_azienda(stringa_di_connesione)
         info_ass = mng_ass.dettagli_record(info_ass)
-        Dim campo_lettera As String
-        campo_lettera = info_ass.lettera_documenti
         Dim array_lettera() As String
         ' Letters are stored space-separated. Consecutive spaces yield empty entries, which are
         ' added as empty choices.
-        array_lettera = campo_lettera.Split(" "c)
+        array_lettera = info_ass.lettera_documenti.Split(" "c)
         txtlettera.Items.Clear()
         For Each elemento As String In array_lettera
             txtlettera.Items.Add(elemento)

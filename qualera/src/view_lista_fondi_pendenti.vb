@@ -91,9 +91,7 @@ Public Class view_lista_fondi_pendenti
             End If
 
             rs = Nothing
-            Dim cc As Integer
-            cc = dtgrid.RowCount
-            Label8.Text = "Voci trovate " & cc & " - Totale Qta. " & tot_qta.ToString & " -  Totale valore " & tot_valore.ToString("N2") & " - Totale stimato " & tot_valore_stimato & " - Saldo " & tot_saldo & " - Media " & tot_media
+            Label8.Text = "Voci trovate " & dtgrid.RowCount & " - Totale Qta. " & tot_qta.ToString & " -  Totale valore " & tot_valore.ToString("N2") & " - Totale stimato " & tot_valore_stimato & " - Saldo " & tot_saldo & " - Media " & tot_media
 
         Else
             lststampa = New List(Of tabella_testata_fondi)

@@ -8,17 +8,14 @@ Public Class view_lista_imballi
     Private Sub view_lista_imballi_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Me.Font = New Font(Me.Font.FontFamily, My.Settings.dimensione_font)
 
-        Dim decimali_qta As Integer
-
         Dim dettagli_stampa = New tabella_azienda
         dettagli_stampa.id_azienda = 1
         Dim manager_dettagli_stampa = New manager_tabella_azienda(stringa_di_connesione)
         dettagli_stampa = manager_dettagli_stampa.dettagli_record(dettagli_stampa)
 
-        decimali_qta = dettagli_stampa.decimali_qta
         ' Column 2 is the stock column. With decimali_qta = 3 the format is "N3", so 1234.5 shows
         ' as 1,234.500 (group and decimal signs follow the current culture).
-        dtgrid.Columns(2).DefaultCellStyle.Format = "N" & decimali_qta
+        dtgrid.Columns(2).DefaultCellStyle.Format = "N" & dettagli_stampa.decimali_qta
 
         carica_imballi()
 

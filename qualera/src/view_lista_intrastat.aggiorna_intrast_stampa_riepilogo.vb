@@ -33,10 +33,8 @@ Partial Public Class view_lista_intrastat
 
         ' Printing silently does nothing until the document line list has been loaded.
         If Not IsNothing(lststampa) Then
-            Dim periodo As String
             ' The period label is the pickers' text when the printed list was loaded.
-            periodo = periodo_lststampa
-            stampa_riepilogo_intrastat(lststampa, periodo)
+            stampa_riepilogo_intrastat(lststampa, periodo_lststampa)
         End If
 
     End Sub

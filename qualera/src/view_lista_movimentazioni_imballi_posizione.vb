@@ -172,9 +172,7 @@ Public Class view_lista_movimentazioni_imballi_posizione
     Private Sub ToolStripButton1_Click(sender As System.Object, e As System.EventArgs) Handles ToolStripButton1.Click
         If Not IsNothing(lststampa) Then
             ' The period text is the one the printed list was loaded with.
-            Dim campo_stampa_periodo As String = periodo_lststampa
-
-            stampa_movimenti_imballaggi_per_posizione(lststampa, campo_stampa_periodo)
+            stampa_movimenti_imballaggi_per_posizione(lststampa, periodo_lststampa)
         End If
     End Sub
 

@@ -104,7 +104,6 @@ Partial Public Class view_lista_movimenti_magazzino
 
             Dim pdfTable As PdfPTable
             Dim doc As Document
-            Dim fecha As String
             Dim evt As Class1
             Dim tableWidths() As Single
             Dim subtitleColor As iTextSharp.text.BaseColor
@@ -131,9 +130,7 @@ Partial Public Class view_lista_movimenti_magazzino
 
             writer = PdfWriter.GetInstance(doc, file)
             evt = New Class1
-            fecha = "Magazzino: " & Me.cmblistamagazzini.Text & vbNewLine & "Movimenti dal " & Me.txtdal.Text & " al " & Me.txtal.Text
-
-            evt.descrizione = fecha
+            evt.descrizione = "Magazzino: " & Me.cmblistamagazzini.Text & vbNewLine & "Movimenti dal " & Me.txtdal.Text & " al " & Me.txtal.Text
 
             evt.pagato = chkpag.Checked
             evt.fatturato = chkattft.Checked

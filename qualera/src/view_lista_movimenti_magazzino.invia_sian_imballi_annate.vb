@@ -242,11 +242,10 @@ Partial Public Class view_lista_movimenti_magazzino
                                     ' before.
                                     ore_min_str = d_oper_nuova.Hour.ToString("00") & ":" & d_oper_nuova.Minute.ToString("00") & ":00"
 
-                                    Dim d_oper_finale As Date = d_oper_nuova
                                     ' CDate parses this text with the current culture, so the
                                     ' string only reads as day/month/year where that culture puts
                                     ' the day first.
-                                    d_oper = CDate(d_oper_finale.ToString("dd/MM/yyyy") & " " & ore_min_str)
+                                    d_oper = CDate(d_oper_nuova.ToString("dd/MM/yyyy") & " " & ore_min_str)
 
                                     d_raccolta = Replace(d_oper.ToString("dd/MM/yyyy-HH:mm:ss"), "/", "")
 

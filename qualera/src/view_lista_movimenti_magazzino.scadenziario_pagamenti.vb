@@ -669,10 +669,8 @@ Partial Public Class view_lista_movimenti_magazzino
         ' through validation before the rows are read.
         Me.Validate()
 
-        Dim conta As Integer = 0
 
-
-        For r As Integer = conta To dtgrid.RowCount - 1 Step 1
+        For r As Integer = 0 To dtgrid.RowCount - 1 Step 1
 
 
             Dim nuovo_documento As New tabella_movimenti_magazzino

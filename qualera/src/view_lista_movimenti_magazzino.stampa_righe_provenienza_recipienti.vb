@@ -7,7 +7,6 @@ Partial Public Class view_lista_movimenti_magazzino
         Try
             Dim document As iTextSharp.text.Document
             Dim writer As iTextSharp.text.pdf.PdfWriter
-            Dim nomefile As String
             document = New iTextSharp.text.Document(iTextSharp.text.PageSize.A4.Rotate, 5, 5, 10, 10)
             ' FileMode.Create overwrites the previous report. With FileShare.None, opening fails
             ' while another program still holds the file, and the catch below reports this.
@@ -16,8 +15,7 @@ Partial Public Class view_lista_movimenti_magazzino
             Dim headerfooter As Class1 = New Class1
             ' The header text spans two lines: the warehouse on the first, the date range on the
             ' second.
-            nomefile = "Magazzino: " & cmblistamagazzini.Text & vbNewLine & "Movimenti dal " & txtdal.Text & " al " & txtal.Text
-            headerfooter.descrizione = nomefile
+            headerfooter.descrizione = "Magazzino: " & cmblistamagazzini.Text & vbNewLine & "Movimenti dal " & txtdal.Text & " al " & txtal.Text
             headerfooter.pagato = chkpag.Checked
             headerfooter.fatturato = chkattft.Checked
             ' The page event is attached before Open, so the header and footer apply from the
@@ -311,8 +309,7 @@ Partial Public Class view_lista_movimenti_magazzino
         cmd.CommandText = sql
         cmd.Parameters.AddWithValue("?", idop)
         cmd.Parameters.AddWithValue("?", annoop)
-        Dim lotto As String = cmd.ExecuteScalar
-        Return lotto
+        Return cmd.ExecuteScalar
     End Function
     Private Function recupera_info_di_provenienza_del_lotto(ByVal dataop As Date, ByVal numeroopz As Integer, ByVal anno As Integer, ByVal lottorec As String, ByVal connesione As OleDbConnection) As List(Of info_provenienza_recipienti)
         ' Returns Nothing rather than an empty list when no rows match, and callers test for
@@ -348,8 +345,7 @@ Partial Public Class view_lista_movimenti_magazzino
                 ' The lot stored for a source is the lot of its previous operation
                 ' (id_operazione_precedente), not this row's lotto_carico. That previous lot is
                 ' what the next pass of the walk follows.
-                Dim lotto_recipiente As String = recupera_lotto_recipiente(o.id_magazzino, o.anno, connesione)
-                o.lotto_carico = lotto_recipiente
+                o.lotto_carico = recupera_lotto_recipiente(o.id_magazzino, o.anno, connesione)
                 elenco_origine.Add(o)
                 o = Nothing
             Loop

@@ -206,9 +206,7 @@ Public Class view_lista_riepilogo_magazzino
     ''' Prints the list from the last Filtra with the period it was loaded with.
     ''' </summary>
     Private Sub ToolStripButton1_Click(sender As System.Object, e As System.EventArgs) Handles ToolStripButton1.Click
-        Dim periodo As String
-        periodo = periodo_lslstampa
-        stampa_riepilogo_magazzino(lslstampa, periodo, chkimb.Checked)
+        stampa_riepilogo_magazzino(lslstampa, periodo_lslstampa, chkimb.Checked)
 
     End Sub
 

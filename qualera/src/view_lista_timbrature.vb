@@ -331,10 +331,8 @@ Public Class view_lista_timbrature
 
         ' The count is zero only when the grid has no rows.
         If info_lista_timbratura.Count > 0 Then
-            Dim intestazione As Date
-            intestazione = DateTimePicker1.Value
             ' The header reuses the totals as shown in the text boxes.
-            Dim datimese As String = "Mese: " & intestazione.ToString("MMMM/yy") & vbCrLf & "Dipendente: " & txtsoggetto.Text & vbCrLf & "Totale ordinarie: " & txttotord.Text & vbCrLf & "Totale straordinarie: " & txttotstrord.Text & vbCrLf & "Totale assenze: " & txttotass.Text
+            Dim datimese As String = "Mese: " & DateTimePicker1.Value.ToString("MMMM/yy") & vbCrLf & "Dipendente: " & txtsoggetto.Text & vbCrLf & "Totale ordinarie: " & txttotord.Text & vbCrLf & "Totale straordinarie: " & txttotstrord.Text & vbCrLf & "Totale assenze: " & txttotass.Text
 
             Module1.stampa_timbrature(info_lista_timbratura, datimese)
         End If

@@ -62,9 +62,7 @@ Public Class view_lista_tipocorrispettivo
         dtgrid.Rows.Clear()
         If Not IsNothing(list_tab) Then
             For i As Integer = 0 To list_tab.Count - 1
-                Dim id As Integer = list_tab(i).id_tipocorrispettivo
-                Dim codice As String = list_tab(i).descrizione
-                dtgrid.Rows.Add(id, codice)
+                dtgrid.Rows.Add(list_tab(i).id_tipocorrispettivo, list_tab(i).descrizione)
             Next
         End If
 

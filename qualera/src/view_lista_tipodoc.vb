@@ -10,10 +10,7 @@ Public Class view_lista_tipodoc
         ' A Nothing list leaves the grid empty.
         If Not IsNothing(list_tab) Then
             For i As Integer = 0 To list_tab.Count - 1
-                Dim id As Integer = list_tab(i).id_tipodocumento
-                Dim codice As String = list_tab(i).descrizione_documento
-
-                dtgrid.Rows.Add(id, codice)
+                dtgrid.Rows.Add(list_tab(i).id_tipodocumento, list_tab(i).descrizione_documento)
             Next
         End If
     End Sub

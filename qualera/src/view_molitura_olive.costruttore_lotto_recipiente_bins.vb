@@ -21,9 +21,7 @@ Partial Public Class view_molitura_olive
                 ' on the operation day itself are left out. For example, an operation on 15/11
                 ' lists bins up to 14/11 23:59.
                 Dim vardata1 As Date = CDate(Me.txtdtop.Text)
-                Dim vardatacomp As Date
-                vardatacomp = vardata1.AddDays(-1)
-                Me.txtal.Text = vardatacomp
+                Me.txtal.Text = vardata1.AddDays(-1)
                 Me.txtora1.Text = "23:59"
 
                 ' For operations -30 and -31 the window instead ends at the operation's own date

@@ -14,11 +14,9 @@ Public Class view_scarica_fattura_danea
     Private infoscar As ixtelio.tabella_movimenti_magazzino
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         Dim a As New OpenFileDialog
-        Dim filename As String
         If a.ShowDialog = Windows.Forms.DialogResult.OK Then
-            filename = a.FileName
             Dim dsimp As New DataSet
-            Dim fs As New FileStream(filename, FileMode.Open)
+            Dim fs As New FileStream(a.FileName, FileMode.Open)
             Dim xmlr As XmlReader
             Dim xmltr As XmlTextReader
             xmltr = New XmlTextReader(fs)

@@ -206,14 +206,12 @@ Partial Public Class view_uscita_merce
             ' Stock on hand is offered only while txtrecscarico is empty; otherwise F2 does
             ' nothing.
             If txtrecscarico.Text = "" Then
-                Dim dados As tabella_articoli
                 Try
                     Dim man As New manager_tabella_articoli(stringa_di_connesione)
                     ' The query uses the same joined date and time, plus the article, warehouse
                     ' and annata ids as text. Any failure, including a Nothing result, lands in
                     ' the Catch, which shows nothing and only returns focus to the article field.
-                    dados = man.dettagli_giacenza_al(txtdtopz.Text + " " + txtora.Text, txtidart.Text, txtidmag.Text, txtannata.Text, False)
-                    MsgBox(dados.giacenza, MsgBoxStyle.Information, "DrateZo")
+                    MsgBox(man.dettagli_giacenza_al(txtdtopz.Text + " " + txtora.Text, txtidart.Text, txtidmag.Text, txtannata.Text, False).giacenza, MsgBoxStyle.Information, "DrateZo")
                     txtarticolo.Focus()
                 Catch ex As Exception
                     txtarticolo.Focus()
@@ -274,10 +272,9 @@ Partial Public Class view_uscita_merce
             MsgBox("Specificare una data corretta", MsgBoxStyle.Exclamation, "DrateZo")
             Exit Sub
         End If
-        Dim dt_af As String = txtdtdoc.Text
         ' The document date is checked on its own, with no time part, and is not compared with the
         ' operation date.
-        If IsDate(dt_af) = False Then
+        If IsDate(txtdtdoc.Text) = False Then
             MsgBox("Specificare una data corretta", MsgBoxStyle.Exclamation, "DrateZo")
             Exit Sub
         End If

@@ -202,12 +202,8 @@ Partial Public Class viewdocumentiGest
                 ' Format is entries separated by "}" and two parts separated by "]". For example
                 ' "A]1}B]2" gives the rows (A, 1) and (B, 2).
                 For Each stringa In str.Split("}")
-                    Dim card As String
-                    Dim card1 As String
-                    card = stringa
-                    card1 = card
                     Dim listacard As String()
-                    listacard = card1.Split("]")
+                    listacard = stringa.Split("]")
                     dtgridddt.Rows.Add(listacard(0), listacard(1))
                 Next stringa
             End If

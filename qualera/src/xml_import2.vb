@@ -475,10 +475,9 @@ Public Class estrai_p7m
             Dim numero_str = x1.InnerText
 
             x1 = x.SelectSingleNode("*/DatiGenerali/DatiGeneraliDocumento/Data")
-            Dim data_ius = x1.InnerText
             ' FatturaPA dates are yyyy-MM-dd; they are reformatted to dd/MM/yyyy for the
             ' description and the due dates.
-            Dim datadocumento_ard = Convert.ToDateTime(data_ius)
+            Dim datadocumento_ard = Convert.ToDateTime(x1.InnerText)
             x1 = x.SelectSingleNode("*/CedentePrestatore/DatiAnagrafici/Anagrafica/Denominazione")
             Dim denominazione_fornitore_str As String
             denominazione_fornitore_str = ""
