@@ -618,7 +618,6 @@ Public Class manager_tabella_lotti
 
 
             serv_aperto = New OleDbCommand
-            Dim inserito_aperto As Boolean = True
 
             query &= " GROUP BY idlotto,magazzino.annata,magazzino.fk_articolo"
 

@@ -178,7 +178,6 @@ Partial Public Class manager_tabella_movimenti_magazzino
                 Dim command_update_record As New OleDbCommand
                 command_update_record.Connection = conn
                 query = "UPDATE magazzino SET autofattura1=@autofattura1 WHERE id_magazzino=@id_magazzino AND anno=@anno"
-                Dim objj As List(Of tabella_movimenti_magazzino) = obj
                 ' Parameters are positional for OLE DB, so the flag must be added first, then
                 ' id_magazzino, then anno, as in the SQL text.
                 aggiungi_parametro(command_update_record, "@autofattura1", OleDbType.Boolean, obj(a).autofattura)
@@ -189,7 +188,6 @@ Partial Public Class manager_tabella_movimenti_magazzino
                 command_update_record.ExecuteNonQuery()
                 command_update_record.Dispose()
                 command_update_record = Nothing
-                objj = Nothing
             Next
             transaction.Commit()
             transaction.Dispose()
@@ -226,7 +224,6 @@ Partial Public Class manager_tabella_movimenti_magazzino
                 Dim command_update_record As New OleDbCommand
                 command_update_record.Connection = conn
                 query = "UPDATE magazzino SET emricv=@emricv WHERE id_magazzino=@id_magazzino AND anno=@anno"
-                Dim objj As List(Of tabella_movimenti_magazzino) = obj
                 aggiungi_parametro(command_update_record, "@emricv", OleDbType.Boolean, obj(a).emette_ricevuta)
                 aggiungi_parametro(command_update_record, "@id_magazzino", OleDbType.Integer, obj(a).id_magazzino)
                 aggiungi_parametro(command_update_record, "@anno", OleDbType.Integer, obj(a).anno)
@@ -235,7 +232,6 @@ Partial Public Class manager_tabella_movimenti_magazzino
                 command_update_record.ExecuteNonQuery()
                 command_update_record.Dispose()
                 command_update_record = Nothing
-                objj = Nothing
             Next
             transaction.Commit()
             transaction.Dispose()
@@ -274,7 +270,6 @@ Partial Public Class manager_tabella_movimenti_magazzino
                 command_update_record.Connection = conn
                 query = "UPDATE magazzino SET fattura1=@fattura1 WHERE id_magazzino=@id_magazzino AND anno=@anno" 'query da eseguire 
 
-                Dim objj As List(Of tabella_movimenti_magazzino) = obj
                 aggiungi_parametro(command_update_record, "@fattura1", OleDbType.Boolean, obj(a).fattura)
                 aggiungi_parametro(command_update_record, "@id_magazzino", OleDbType.Integer, obj(a).id_magazzino)
                 aggiungi_parametro(command_update_record, "@anno", OleDbType.Integer, obj(a).anno)
@@ -285,7 +280,6 @@ Partial Public Class manager_tabella_movimenti_magazzino
                 command_update_record.ExecuteNonQuery()
                 command_update_record.Dispose()
                 command_update_record = Nothing
-                objj = Nothing
             Next
             transaction.Commit()
             transaction.Dispose()
@@ -321,7 +315,6 @@ Partial Public Class manager_tabella_movimenti_magazzino
             Dim command_update_record As New OleDbCommand
             command_update_record.Connection = conn
             query = "UPDATE magazzino SET annotazione=@annotazione WHERE id_magazzino=@id_magazzino AND anno=@anno"
-            Dim objj As tabella_movimenti_magazzino = obj
             ' Concatenating with "" turns Nothing into an empty string, so a missing note is
             ' stored as empty text rather than bound as a null parameter.
             aggiungi_parametro(command_update_record, "@annotazione", OleDbType.LongVarChar, obj.annotazioni & "")
@@ -332,7 +325,6 @@ Partial Public Class manager_tabella_movimenti_magazzino
             command_update_record.ExecuteNonQuery()
             command_update_record.Dispose()
             command_update_record = Nothing
-            objj = Nothing
             transaction.Commit()
             transaction.Dispose()
             transaction = Nothing
@@ -371,7 +363,6 @@ Partial Public Class manager_tabella_movimenti_magazzino
                 command_update_record.Connection = conn
                 query = "UPDATE magazzino SET moltrac=@moltrac,rifdoctrac=@rifdoctrac,fkcodrectracc=@fkcodrectracc WHERE id_magazzino=@id_magazzino AND anno=@anno" 'query da eseguire 
 
-                Dim objj As List(Of tabella_movimenti_magazzino) = obj
                 aggiungi_parametro(command_update_record, "@moltrac", OleDbType.Boolean, obj(a).molitura_tracciata)
                 aggiungi_parametro(command_update_record, "@rifdoctrac", OleDbType.VarChar, obj(a).riferimento_documento_tracciabilità & "")
                 aggiungi_parametro(command_update_record, "@id_magazzino", OleDbType.Integer, obj(a).id_magazzino)
@@ -383,7 +374,6 @@ Partial Public Class manager_tabella_movimenti_magazzino
                 command_update_record.ExecuteNonQuery()
                 command_update_record.Dispose()
                 command_update_record = Nothing
-                objj = Nothing
             Next
             Dim command_update_vendittracc As New OleDbCommand
             command_update_vendittracc.Connection = conn

@@ -73,8 +73,6 @@ Partial Public Class manager_tabella_movimenti_magazzino
             Dim lista_movimenti As New List(Of tabella_movimenti_magazzino)
 
             Dim last_lotto As String = ""
-            Dim carico As Double = 0
-            Dim ha_inserito As Boolean = False
             While dr.Read = True
 
                 dataObj = New tabella_movimenti_magazzino

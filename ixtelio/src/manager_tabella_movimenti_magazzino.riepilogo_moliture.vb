@@ -544,8 +544,6 @@ Partial Public Class manager_tabella_movimenti_magazzino
             elenco = New List(Of tabella_movimenti_magazzino)
             de = ""
 
-            Dim recupera_annata As Boolean = False
-
             ' contatore_ripetizione counts every row handled, skipped ones excluded; 0 marks the
             ' first row.
             contatore_ripetizione = 0

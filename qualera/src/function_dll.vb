@@ -1614,7 +1614,6 @@ Module function_dll
                 ' dati beni servizi
                 .WriteStartElement("DatiBeniServizi")
 
-                Dim numerorigo As Integer = 0
                 Dim codice_iva As String = ""
                 Dim descrizione_iva As String = ""
                 Dim aliquota_iva As Double

@@ -1721,10 +1721,8 @@ Public Class view_avvio
     ByVal deleteAfterDownload As Boolean, ByVal attiva As Boolean) As Boolean
 
         DownloadSingleFile = False
-        Dim statusLabelBackup As Boolean = False
 
 
-        Dim success As Boolean = False
         Try
 
             If attiva = True Then
@@ -1786,7 +1784,6 @@ Public Class view_avvio
 
                 ftpResponse1.Close()
                 ftpRequest1 = Nothing
-                statusLabelBackup = True
             End If
 
             Me.Cursor = Cursors.Default

@@ -297,8 +297,6 @@ Partial Public Class view_carico_olive
         Dim adesso As Date = Date.Now
         ' Hours and minutes are padded to two digits, so 9:05 shows as "09:05".
         txtora.Text = adesso.Hour.ToString("00") & ":" & adesso.Minute.ToString("00")
-        Dim datacaccolta As Date
-        datacaccolta = Date.Now
         ' The harvest time defaults to one hour before now. For example, 10:20 gives "09:20", and
         ' 00:30 gives "23:30" of the day before (the harvest date is set below).
         Dim data_raccolta As Date = DateAdd("h", -1, Date.Now)

@@ -108,8 +108,6 @@ Partial Public Class view_dettagli_movimenti_magazzino
         dtgridmovimenti.Rows.Clear()
 
         If Not IsNothing(lista_mov) Then
-            Dim giac_iniziale As Integer = 0
-            Dim giac_finale As Integer = 0
 
             For i As Integer = 0 To lista_mov.Count - 1
 

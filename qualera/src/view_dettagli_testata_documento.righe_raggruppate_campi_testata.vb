@@ -24,8 +24,6 @@ Partial Public Class view_dettagli_testata_documento
             Dim note_allegate_documenti As String
             note_allegate = ""
             note_allegate_documenti = ""
-            Dim lista_righe_finale As New List(Of tabella_righe_documenti)
-            Dim lista_righe As New List(Of tabella_righe_documenti)
             Dim info_rigo As New tabella_righe_documenti
 
 

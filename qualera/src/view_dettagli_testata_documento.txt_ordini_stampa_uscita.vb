@@ -469,7 +469,6 @@ Partial Public Class view_dettagli_testata_documento
         openFileDialog1.RestoreDirectory = True
 
         If openFileDialog1.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
-            Dim path_file As String = openFileDialog1.FileName
             ' The chosen path goes into txtfilefe and is later handed to the print view.
             txtfilefe.Text = openFileDialog1.FileName
 

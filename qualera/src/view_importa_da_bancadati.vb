@@ -146,7 +146,6 @@ Public Class view_importa_da_bancadati
 
         If IsNothing(anagrafica) = False Then
             ''inserimento 
-            Dim id_anagrafica_inserito As Integer = anagrafica.id_anagrafica
             Dim a_c_inserimento As tabella_anagrafica
             a_c_inserimento = anagrafica
             ''inserimento id

@@ -231,7 +231,6 @@ Partial Public Class view_lista_documenti
 
                         If movimenti_magazzino = True Then
                             Dim i_movimento_magazzino_m_m As New tabella_movimenti_magazzino
-                            Dim isnote As Boolean = irigo.note
 
                             'Inserimento riga di magazzino
 

@@ -54,7 +54,6 @@ Public Class view_lista_fondi_pendenti
             Dim tot_valore_media As Double = 0
             Dim tot_qta_media As Double = 0
             Dim tot_media As Double = 0
-            Dim tot_r As Double = 0
             For i = 0 To rsp.Count - 1
                 ' These appends change the objects in lststampa, so the printout shows the
                 ' extended name too. Each run loads a fresh list, so the text is never appended

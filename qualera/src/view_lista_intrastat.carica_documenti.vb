@@ -28,8 +28,6 @@ Partial Public Class view_lista_intrastat
     ''' </summary>
     Private Sub carica_documenti()
 
-        Dim totale_importo As Double = 0
-
 
         ' DoEvents lets the wait cursor show before the loads below block the UI thread.
         Me.Cursor = Cursors.WaitCursor

@@ -28,8 +28,6 @@ Partial Public Class view_lista_intrastat
         dtgrid.Rows.Clear()
         dtgrid_rag.Rows.Clear()
 
-        Dim importo_output As Double = 0
-
         ' When the manager returns Nothing, the grids stay empty and Label5 keeps its previous
         ' text.
         If Not IsNothing(righe) Then

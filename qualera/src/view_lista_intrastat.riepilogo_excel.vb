@@ -174,7 +174,6 @@ Partial Public Class view_lista_intrastat
             shtsp = Nothing
 
             Dim cont_row As Integer = 1
-            Dim id_soggetto_excel As String = ""
             Dim total_totale As Double = 0
             Dim total_netto As Double = 0
             Dim total_lordo As Double = 0

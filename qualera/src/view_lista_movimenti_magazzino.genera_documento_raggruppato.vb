@@ -40,7 +40,6 @@ Partial Public Class view_lista_movimenti_magazzino
 
 
             'controllo se il riferimento al documento interno è già presente nei movimenti
-            Dim trovato As Boolean = False
 
 
 
@@ -51,7 +50,6 @@ Partial Public Class view_lista_movimenti_magazzino
                     If Me.TextBox1.Text <> "" Then
                         If Me.TextBox1.Text <> dtgrid.Item(31, t).Value Then
                             MsgBox("Attenzione il documento specificato è diverso da quello specificato nei movimenti", MsgBoxStyle.Critical, "DrateZo")
-                            trovato = True
                             Return
                         End If
                     End If

@@ -15,7 +15,6 @@ Public Class view_lista_movimenti_update
         If IsNothing(_lista) = False Then
 
 
-            Dim simbolo As Byte = 0
             Dim ap As Boolean = False
             Dim app As String
             Dim idop As Integer

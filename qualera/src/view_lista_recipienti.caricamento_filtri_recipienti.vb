@@ -131,8 +131,6 @@ Partial Public Class view_lista_recipienti
         dtgridmovimenti.Rows.Clear()
 
         If Not IsNothing(lista_movimenti) Then
-            Dim carico As Double = 0
-            Dim scarico As Double = 0
             For i = 0 To lista_movimenti.Count - 1
                 Dim agg_rec_giac As Boolean = False
                 Dim Dettaglio_nomeclatore As New tabella_nomeclatore_magazzino

@@ -125,11 +125,8 @@ Public Class view_lista_riepilogo_moliture
             Dim qtasans As Double = 0
             Dim qtaacqua As Double = 0
             Dim pesatamed As Double = 0
-            Dim conta As Integer = 0
-            Dim contamed As Integer = 0
             Dim dataraccolta As Date
             For i = 0 To list_movimenti.Count - 1
-                Dim modifica As Boolean = False
                 Dim descrizionecausale As String = ""
                 descrizionecausale = list_movimenti.Item(i).denominazione_anagrafica
                 If Not list_movimenti.Item(i).descrizione_fondo = "" Then
@@ -168,7 +165,6 @@ Public Class view_lista_riepilogo_moliture
                     carico = list_movimenti.Item(i).qta_molita
                 End If
                 Dim beni As Double = list_movimenti.Item(i).carico - carico
-                Dim scaricobene As Boolean = True
                 ' The order of these values must match the grid's column order (id, codice, data,
                 ' datamol, pes, denominazione, qta, qtaolio, qtasans, Qtaaq, anno). The print
                 ' handler reads the row back by these same positions, so reordering columns breaks

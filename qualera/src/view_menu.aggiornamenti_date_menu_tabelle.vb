@@ -205,7 +205,6 @@ Partial Public Class view_menu
                 sqlstringa = "UPDATE magazzino SET orariocarico=@orariocarico" & " WHERE id_magazzino=" & id_movimento & " AND anno=" & anno
 
                 cmd_aggiorna.CommandText = sqlstringa
-                Dim a As Object = ww.ToString("HH:mm")
 
                 ' orariocarico receives the full date plus time built above, not only the time.
                 ' For example, 12/03/2019 with 08:45 stores 12/03/2019 08:45.

@@ -674,8 +674,6 @@ Public Class view_sposta
                 Exit Sub
             End If
         End If
-        Dim registra_carico As Boolean = False
-        Dim info_codice_scarico_id_nomeclatore_interno As Boolean = False
         ''''''controllo se l'articolo in carico o scarico sia oil e nel caso 
         ''''''che ci sia un recipiente di stoccaggio visualizzo l'id del records
         ''''''relativo e predispongo sia lo scarico che il carico della merce
@@ -726,7 +724,6 @@ Public Class view_sposta
                     If IsNothing(dirol) = False Then
                         If dirol.Count = 1 Then
                             If dirol(0).cambiagiacenzaprima = True Then
-                                registra_carico = True
                                 Dim info_carico_A As New tabella_movimenti_magazzino
                                 ' info_carico_A takes the load container's current stock out as
                                 ' the old article. info_scarico_A puts the same quantity back into
@@ -782,7 +779,6 @@ Public Class view_sposta
                                 info_carico_A.id_operazione_precedente = info_scarico_A.id_magazzino
                                 info_scarico_A.id_operazione_precedente = info_carico_A.id_magazzino
                                 If con_mag_a_B.inserimento_record(info_carico_A, info_scarico_A) = True Then
-                                    info_codice_scarico_id_nomeclatore_interno = True
                                     ' From here on, the main load is recorded as the obtained
                                     ' article.
                                     info_carico.fk_articolo = dirol(0).fkarticoloottenuto

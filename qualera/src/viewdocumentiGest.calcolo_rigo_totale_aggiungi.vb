@@ -355,7 +355,6 @@ Partial Public Class viewdocumentiGest
 
             If filepdf.ShowDialog() = DialogResult.OK Then
 
-                Dim PathBig As String = filepdf.FileName
                 txtfilefe.Text = filepdf.FileName
                 ' The header keeps the same path as the text box. On failure both are cleared
                 ' together.
