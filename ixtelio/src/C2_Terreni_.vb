@@ -582,7 +582,6 @@ Public Class manager_tabella_indirizzi_aggiuntivi
 
                     End While
 
-                    elenco = elenco
 
                 End With
 
@@ -657,7 +656,6 @@ Public Class manager_tabella_indirizzi_aggiuntivi
                     .descrizione_tipoindirizzo = reader("ds_tipo_ind").ToString
                     .predefinisci_indirizzo = reader("predind")
                 End With
-                dettaglio = dettaglio
 
             End If
 
@@ -732,7 +730,6 @@ Public Class manager_tabella_indirizzi_aggiuntivi
                     .descrizione_tipoindirizzo = reader("ds_tipo_ind").ToString
                     .predefinisci_indirizzo = reader("predind")
                 End With
-                dettaglio = dettaglio
 
             End If
 

@@ -221,7 +221,6 @@ Public Class manager_causali_pagamento
                     End With
                     lista_record.Add(rec)
                 End While
-                lista_record = lista_record
             End If
             tabella_record.Close()
             tabella_record = Nothing

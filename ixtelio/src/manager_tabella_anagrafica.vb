@@ -974,7 +974,6 @@ Public Class manager_tabella_anagrafica
                 cn.Dispose()
                 cn = Nothing
 
-                elimina_record = elimina_record
                 Exit Function
             End If
             Dim cmd As New OleDb.OleDbCommand

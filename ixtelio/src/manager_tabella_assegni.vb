@@ -143,7 +143,6 @@ Public Class manager_tabella_assegni
                     End With
                     lista_record.Add(rec)
                 End While
-                lista_record = lista_record
             End If
             tabella_record.Close()
             tabella_record = Nothing
@@ -266,7 +265,6 @@ Public Class manager_tabella_assegni
                     End With
                     lista_record.Add(rec)
                 End While
-                lista_record = lista_record
             End If
             tabella_record.Close()
             tabella_record = Nothing

@@ -250,7 +250,6 @@ Public Class manager_tabella_etichette
             MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
             dettagli_record = Nothing
         End Try
-        dettagli_record = dettagli_record
         Return dettagli_record
     End Function
 

@@ -2038,7 +2038,6 @@ Public Class manager_tabella_indici
             Throw
 
         End Try
-        ultimo_numero_inserito = ultimo_numero_inserito
     End Function
 
     ''' <summary>

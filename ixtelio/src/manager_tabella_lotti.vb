@@ -108,7 +108,6 @@ Public Class manager_tabella_lotti
             ' callers receive Nothing as well as 0.
             dettagli_giacenza_al = Nothing
         End Try
-        dettagli_giacenza_al = dettagli_giacenza_al
     End Function
     ''' <summary>
     ''' Returns True when the record is not valid. The first missing field among id_lotto_indice,
@@ -134,7 +133,6 @@ Public Class manager_tabella_lotti
             campi_obbligatori = True
             Exit Function
         End If
-        campi_obbligatori = campi_obbligatori
     End Function
     ''' <summary>
     ''' Creates the lotti table and returns True on success. Any error, including the table already
@@ -159,7 +157,6 @@ Public Class manager_tabella_lotti
             If connessione IsNot Nothing Then connessione.Close()
             crea_tabella = False
         End Try
-        crea_tabella = crea_tabella
     End Function
     ''' <summary>
     ''' Deletes every lot whose anno equals anno_esercizio in a single DELETE inside a transaction.
@@ -359,7 +356,6 @@ Public Class manager_tabella_lotti
         If campi_obbligatori(obj) = True Then
 
             aggiornamento_record = False
-            aggiornamento_record = aggiornamento_record
             Exit Function
 
         End If
@@ -412,7 +408,6 @@ Public Class manager_tabella_lotti
                 conn = Nothing
                 transact = Nothing
 
-                aggiornamento_record = aggiornamento_record
                 Exit Function
             End If
 
@@ -477,7 +472,6 @@ Public Class manager_tabella_lotti
 
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Aggiornamento record")
         End Try
-        aggiornamento_record = aggiornamento_record
     End Function
     ''' <summary>
     ''' Asks for confirmation before opening the connection; answering No returns False with nothing
@@ -678,7 +672,6 @@ Public Class manager_tabella_lotti
             connessione_aperta.Close()
             connessione_aperta = Nothing
         End Try
-        elenco_record_1 = elenco_record_1
     End Function
     ''' <summary>
     ''' Filtered lot list with stock or package counts, shaped by three flags on obj. With
@@ -1774,7 +1767,6 @@ Public Class manager_tabella_lotti
             connessione_aperta.Dispose()
             connessione_aperta = Nothing
         End Try
-        elenco_record_22 = elenco_record_22
     End Function
     ''' <summary>
     ''' Uses the same filters and reading as elenco_record_22, with the SELECT, FROM and GROUP BY
@@ -2274,7 +2266,6 @@ Public Class manager_tabella_lotti
             connessione_aperta.Dispose()
             connessione_aperta = Nothing
         End Try
-        elenco_record_2 = elenco_record_2
     End Function
     ''' <summary>
     ''' Loads one lot by its exact stored code. The packaging comes from the lot's own fkimballo_1,
@@ -2369,7 +2360,6 @@ Public Class manager_tabella_lotti
             MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
             dettagli_record_per_codice_lotto = Nothing
         End Try
-        dettagli_record_per_codice_lotto = dettagli_record_per_codice_lotto
     End Function
     ''' <summary>
     ''' Loads one lot by id_lotto_indice, matched on idlotto, with every stored field and the lookup
@@ -2480,7 +2470,6 @@ Public Class manager_tabella_lotti
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Errore dettagli record")
             dettagli_record = Nothing
         End Try
-        dettagli_record = dettagli_record
     End Function
     ''' <summary>
     ''' Hands out the next lot number from the indici row with idindice 27. It reads numeroindice,
@@ -2553,7 +2542,6 @@ Public Class manager_tabella_lotti
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Contatore record")
             contatore_record = -1
         End Try
-        contatore_record = contatore_record
     End Function
     ''' <summary>
     ''' Gives the next operation number for a creation date: the highest noop among lots whose
@@ -2618,7 +2606,6 @@ Public Class manager_tabella_lotti
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Contatore record")
             contatore_numero_operazione = -1
         End Try
-        contatore_numero_operazione = contatore_numero_operazione
     End Function
 
     ''' <summary>
@@ -2932,6 +2919,5 @@ Public Class manager_tabella_lotti
             connessione_aperta.Dispose()
             connessione_aperta = Nothing
         End Try
-        elenco_record_3 = elenco_record_3
     End Function
 End Class

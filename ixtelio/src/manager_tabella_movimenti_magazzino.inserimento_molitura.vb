@@ -236,7 +236,6 @@ Partial Public Class manager_tabella_movimenti_magazzino
                                         transazione.Rollback()
                                         connessione.Close()
                                         connessione = Nothing
-                                        inserimento_riuscito = inserimento_riuscito
                                         GoTo end_function
                                     End If
                                 End If
@@ -255,7 +254,6 @@ Partial Public Class manager_tabella_movimenti_magazzino
                                             transazione.Rollback()
                                             connessione.Close()
                                             connessione = Nothing
-                                            inserimento_riuscito = inserimento_riuscito
                                             GoTo end_function
                                         End If
                                     End If
@@ -273,7 +271,6 @@ Partial Public Class manager_tabella_movimenti_magazzino
                                     transazione.Rollback()
                                     connessione.Close()
                                     connessione = Nothing
-                                    inserimento_riuscito = inserimento_riuscito
                                     GoTo end_function
                                 End If
                             End If

@@ -60,7 +60,6 @@ Public Class manager_tabella_righe_documenti
             cn = Nothing
             MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
         End Try
-        _risultato = _risultato
         Return _risultato
     End Function
     ''' <summary>
@@ -99,7 +98,6 @@ Public Class manager_tabella_righe_documenti
             cn = Nothing
             MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
         End Try
-        _risultato = _risultato
         Return _risultato
     End Function
 
@@ -780,7 +778,6 @@ Public Class manager_tabella_righe_documenti
         End Try
 
 
-        blReturn = blReturn
         Return blReturn
     End Function
 
@@ -1074,7 +1071,6 @@ Public Class manager_tabella_righe_documenti
             cn.Close()
             cn = Nothing
         End Try
-        elenco_righe_movimenti = elenco_righe_movimenti
         Return elenco_righe_movimenti
     End Function
     ''' <summary>
@@ -1473,7 +1469,6 @@ Public Class manager_tabella_righe_documenti
 
         End Try
 
-        risultato = risultato
         Return risultato
     End Function
     ''' <summary>
@@ -1676,7 +1671,6 @@ Public Class manager_tabella_righe_documenti
             cn = Nothing
             risultato = False
         End Try
-        risultato = risultato
         Return risultato
     End Function
     ''' <summary>

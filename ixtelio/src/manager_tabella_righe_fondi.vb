@@ -64,7 +64,6 @@ Public Class manager_tabella_righe_fondi
 
             MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
         End Try
-        log_fondipendenti = log_fondipendenti
     End Function
     ''' <summary>
     ''' Rebuilds every movement generated from delivery rows. It deletes them all, then inserts one
@@ -249,7 +248,6 @@ Public Class manager_tabella_righe_fondi
             sistema_magazzino = False
             MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
         End Try
-        sistema_magazzino = sistema_magazzino
     End Function
 
 
@@ -258,7 +256,6 @@ Public Class manager_tabella_righe_fondi
         campi_obbligatori = False
 
 
-        campi_obbligatori = campi_obbligatori
     End Function
 
     ''' <summary>
@@ -306,7 +303,6 @@ Public Class manager_tabella_righe_fondi
 
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Elimina record")
         End Try
-        elimina_anno_esercizio = elimina_anno_esercizio
     End Function
     ''' <summary>
     ''' Copies every righe_fondi row into righe_fondi1 with one INSERT per row and no transaction. A
@@ -375,7 +371,6 @@ Public Class manager_tabella_righe_fondi
             MsgBox(ex.Message)
             crea_copia_tabella = False
         End Try
-        crea_copia_tabella = crea_copia_tabella
     End Function
 
     ''' <summary>
@@ -403,7 +398,6 @@ Public Class manager_tabella_righe_fondi
             connessione = Nothing
             crea_tabella = False
         End Try
-        crea_tabella = crea_tabella
     End Function
 
     ''' <summary>
@@ -436,7 +430,6 @@ Public Class manager_tabella_righe_fondi
         If risposta = vbNo Then
             elimina_record = False
 
-            elimina_record = elimina_record
             Exit Function
         End If
 
@@ -491,7 +484,6 @@ Public Class manager_tabella_righe_fondi
 
             MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
         End Try
-        elimina_record = elimina_record
     End Function
     ''' <summary>
     ''' Lists the rows of one header and year, ordered by date. It returns Nothing, not an empty
@@ -579,7 +571,6 @@ Public Class manager_tabella_righe_fondi
             connessione = Nothing
 
         End Try
-        elenco_record = elenco_record
     End Function
 
     ''' <summary>
@@ -668,7 +659,6 @@ Public Class manager_tabella_righe_fondi
             elenco_record_per_lettera = Nothing
 
         End Try
-        elenco_record_per_lettera = elenco_record_per_lettera
     End Function
     ''' <summary>
     ''' Increments the shared counter in indici row 45 and returns the new value, or -1 on failure.
@@ -725,6 +715,5 @@ Public Class manager_tabella_righe_fondi
             contatore_record = -1
 
         End Try
-        contatore_record = contatore_record
     End Function
 End Class

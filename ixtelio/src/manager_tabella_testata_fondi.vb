@@ -22,7 +22,6 @@ Public Class manager_tabella_testata_fondi
     Private Function campi_obbligatori(ByVal obj As tabella_testata_fondi) As Boolean
         'qui i controlli sui campi obbligatori
         Dim test As Boolean = False
-        test = test
         Return test
     End Function
     ''' <summary>
@@ -63,7 +62,6 @@ Public Class manager_tabella_testata_fondi
             test = False
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Elimina record")
         End Try
-        test = test
         Return test
     End Function
     ''' <summary>
@@ -143,7 +141,6 @@ Public Class manager_tabella_testata_fondi
             connessione.Close()
             connessione = Nothing
         End Try
-        test = test
         Return test
     End Function
     ''' <summary>

@@ -380,7 +380,6 @@ Public Class manager_tabella_tipo_documenti
                 connessione.Dispose()
                 connessione = Nothing
             End Try
-            result = result
         End If
         Return result
     End Function
@@ -619,7 +618,6 @@ Public Class manager_tabella_tipo_documenti
                 connessione.Close()
                 connessione.Dispose()
                 connessione = Nothing
-                result = result
                 Exit Function
             End If
             '
@@ -640,7 +638,6 @@ Public Class manager_tabella_tipo_documenti
                 connessione.Close()
                 connessione.Dispose()
                 connessione = Nothing
-                result = result
                 Exit Function
             End If
             '
@@ -661,7 +658,6 @@ Public Class manager_tabella_tipo_documenti
                 connessione.Close()
                 connessione.Dispose()
                 connessione = Nothing
-                result = result
                 Exit Function
             End If
             '

@@ -386,7 +386,6 @@ Public Class managerSDI
         Finally
             If response IsNot Nothing Then response.Close()
         End Try
-        result = result
         Return result
     End Function
 
@@ -585,7 +584,6 @@ Public Class managerSDI
         objects = JObject.Parse(result2)
         MsgBox(objects.SelectToken("usageStatus.usedSpaceKB"))
 
-        result = result
         Return result
     End Function
 

@@ -275,7 +275,6 @@ Partial Public Class manager_bancadati
                 End If
                 data_reader.Close()
                 data_reader = Nothing
-                lista_anagrafiche = lista_anagrafiche
             Else
                 msg_Errore_connesione_database()
             End If
@@ -286,7 +285,6 @@ Partial Public Class manager_bancadati
             MsgBox(ex.Message + " - elenco_record_tabella_anagrafica", MsgBoxStyle.Critical, "DrateZo")
             lista_anagrafiche = Nothing
         End Try
-        lista_anagrafiche = lista_anagrafiche
         Return lista_anagrafiche
     End Function
 

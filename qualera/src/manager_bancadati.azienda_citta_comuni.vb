@@ -467,7 +467,6 @@ Partial Public Class manager_bancadati
         risposta = MsgBox("Sei sicuro di voler eliminare il record selezionato", MsgBoxStyle.YesNo, titolo_libreria)
         'se annulla
         If risposta = vbNo Then
-            ris = ris
         Else
 
             'se continua

@@ -58,7 +58,6 @@ Partial Public Class manager_bancadati
             aggiornamento_record_tabella_testataDocumentoDopoInvioSdi = False
             MsgBox(ex.Message + " - aggiornamento_record_tabella_testataDocumentoDopoInvioSdi", MsgBoxStyle.Critical, "DrateZo")
         End Try
-        aggiornamento_record_tabella_testataDocumentoDopoInvioSdi = aggiornamento_record_tabella_testataDocumentoDopoInvioSdi
     End Function
     ''' <summary>
     ''' Links a header to the document it refers to, through fkrifdoc and annorifdoc, and sets the
@@ -296,7 +295,6 @@ Partial Public Class manager_bancadati
             aggiornamento_record_tabella_rigDocumento = False
             MsgBox(ex.Message + " - aggiornamento_record_tabella_rigDocumento", MsgBoxStyle.Critical, "DrateZo")
         End Try
-        aggiornamento_record_tabella_rigDocumento = aggiornamento_record_tabella_rigDocumento
     End Function
     ''' <summary>
     ''' Physically removes one line, found by id_riga and anno. It returns False without a message
@@ -333,7 +331,6 @@ Partial Public Class manager_bancadati
             elimina_record_tabella_rigoDocumento = False
             MsgBox(ex.Message + " - elimina_record_tabella_rigoDocumento", MsgBoxStyle.Critical, "DrateZo")
         End Try
-        elimina_record_tabella_rigoDocumento = elimina_record_tabella_rigoDocumento
     End Function
     ''' <summary>
     ''' Despite the name, the header's lines are not deleted. Every line with this fk_testata and
@@ -372,7 +369,6 @@ Partial Public Class manager_bancadati
             elimina_record_tabella_righeDocumentoperTestata = False
             MsgBox(ex.Message + " - elimina_record_tabella_righeDocumentoperTestata", MsgBoxStyle.Critical, "DrateZo")
         End Try
-        elimina_record_tabella_righeDocumentoperTestata = elimina_record_tabella_righeDocumentoperTestata
     End Function
 #End Region
 

@@ -192,7 +192,6 @@ Partial Public Class manager_bancadati
             MsgBox(ex.Message & " - dettagli_record_tabella_tipodocumento", MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, "DrateZo")
             dettagli_record_tabella_tipodocumento = Nothing
         End Try
-        dettagli_record_tabella_tipodocumento = dettagli_record_tabella_tipodocumento
     End Function
     ''' <summary>
     ''' Finds an active document type by its e-invoice type code (tpdcfe), optionally narrowed to
@@ -285,7 +284,6 @@ Partial Public Class manager_bancadati
             MsgBox(ex.Message & " - dettagli_record_tabella_tipodocumentoCodiceFatturaElettronica", MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, "DrateZo")
             dettagli_record_tabella_tipodocumentoCodiceFatturaElettronica = Nothing
         End Try
-        dettagli_record_tabella_tipodocumentoCodiceFatturaElettronica = dettagli_record_tabella_tipodocumentoCodiceFatturaElettronica
     End Function
 
 #End Region
@@ -351,7 +349,6 @@ Partial Public Class manager_bancadati
             inserimento_record_tabella_nomeclatore_magazzino = False
             MsgBox(ex.Message & " - inserimento_record_tabella_nomeclatore_magazzino", MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, "DrateZo")
         End Try
-        inserimento_record_tabella_nomeclatore_magazzino = inserimento_record_tabella_nomeclatore_magazzino
     End Function
     ''' <summary>
     ''' Rewrites every field of the movement code identified by obj.id_nomeclatore. Returns False
@@ -405,7 +402,6 @@ Partial Public Class manager_bancadati
             aggiornamento_record_tabella_nomeclatore_magazzino = False
             MsgBox(ex.Message & " - aggiornamento_record_tabella_nomeclatore_magazzino", MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, "DrateZo")
         End Try
-        aggiornamento_record_tabella_nomeclatore_magazzino = aggiornamento_record_tabella_nomeclatore_magazzino
     End Function
     ''' <summary>
     ''' Deactivates the movement code rather than deleting it. The row stays, so document types that
@@ -436,7 +432,6 @@ Partial Public Class manager_bancadati
             elimina_record_tabella_nomeclatore_magazzino = False
             MsgBox(ex.Message & " - elimina_record_tabella_nomeclatore_magazzino", MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, "DrateZo")
         End Try
-        elimina_record_tabella_nomeclatore_magazzino = elimina_record_tabella_nomeclatore_magazzino
     End Function
 
 #End Region

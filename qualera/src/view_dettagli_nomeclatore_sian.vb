@@ -304,11 +304,9 @@ Public Class view_dettagli_nomeclatore_sian
 
                 txtds.Text = info.descrizione
                 chkcar.Checked = info.carico
-                info.fk_registro_carico = info.fk_registro_carico
                 cmbregcar.Text = info.descrizione_registro_carico
                 chkscar.Checked = info.scarico
 
-                info.fk_registro_scarico = info.fk_registro_scarico
                 cmbregscar.Text = info.descrizione_registro_scarico
 
                 txtcodsian.Text = info.codice_sian

@@ -398,7 +398,6 @@ Public Class view_um
             MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
             Me.Dispose()
         End Try
-        setta_oggetto = setta_oggetto
     End Function
 
     Private Sub visualizza_form_griglia()
