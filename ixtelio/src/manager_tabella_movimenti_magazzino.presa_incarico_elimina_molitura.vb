@@ -31,7 +31,7 @@ Partial Public Class manager_tabella_movimenti_magazzino
                     aggiungi_parametro(command, "@resa_sansa_1", OleDb.OleDbType.Double, CStr(.resa_sansa))
                     aggiungi_parametro(command, "@resa_acqua_1", OleDb.OleDbType.Double, CStr(.resa_acqua))
                     ' dataop1 keeps only the day of the operation. The time of day is dropped.
-                    aggiungi_parametro(command, "@dataop1", OleDb.OleDbType.Date, CDate(.data_operazione).ToString("dd/MM/yyyy"))
+                    aggiungi_parametro(command, "@dataop1", OleDb.OleDbType.Date, .data_operazione.ToString("dd/MM/yyyy"))
                     aggiungi_parametro(command, "@prezzo_netto", OleDb.OleDbType.Double, CStr(.prezzo_netto))
                     aggiungi_parametro(command, "@idtracciamol", OleDb.OleDbType.Integer, CStr(.id_traccia_molitura))
                     aggiungi_parametro(command, "@anno", OleDb.OleDbType.Integer, CStr(.anno))
@@ -56,9 +56,8 @@ Partial Public Class manager_tabella_movimenti_magazzino
                         ' A load stamped exactly at 00:00 means the whole day. The container is
                         ' then read at 23:59 of the same day, so the day's other movements are
                         ' counted. Any other time is used as it is.
-                        If CDate(objcarico_olio.data_operazione).ToString("HH:mm") = "00:00" Then
-                            Dim data_recipiente As Date = objcarico_olio.data_operazione
-                            data_carico_maggiore_di_una_certa_ora = CDate(CDate(data_recipiente).ToString("dd/MM/yyyy") & " " & "23:59")
+                        If objcarico_olio.data_operazione.ToString("HH:mm") = "00:00" Then
+                            data_carico_maggiore_di_una_certa_ora = CDate(objcarico_olio.data_operazione.ToString("dd/MM/yyyy") & " " & "23:59")
                         Else
                             data_carico_maggiore_di_una_certa_ora = objcarico_olio.data_operazione
                         End If
@@ -145,7 +144,7 @@ Partial Public Class manager_tabella_movimenti_magazzino
                     aggiungi_parametro(command, "@resa_olio_1", OleDb.OleDbType.Double, CStr(.resa_olio))
                     aggiungi_parametro(command, "@resa_sansa_1", OleDb.OleDbType.Double, CStr(.resa_sansa))
                     aggiungi_parametro(command, "@resa_acqua_1", OleDb.OleDbType.Double, CStr(.resa_acqua))
-                    aggiungi_parametro(command, "@dataop1", OleDb.OleDbType.Date, CDate(.data_operazione).ToString("dd/MM/yyyy"))
+                    aggiungi_parametro(command, "@dataop1", OleDb.OleDbType.Date, .data_operazione.ToString("dd/MM/yyyy"))
                     ' Joining with "" stores empty text when annata is Nothing.
                     aggiungi_parametro(command, "@annata", OleDb.OleDbType.VarChar, .annata & "")
                     aggiungi_parametro(command, "@prezzo_netto", OleDb.OleDbType.Double, CStr(.prezzo_netto))
@@ -172,7 +171,7 @@ Partial Public Class manager_tabella_movimenti_magazzino
                         aggiungi_parametro(command, "@nop", OleDb.OleDbType.Integer, CStr(.numero_operazione))
                         aggiungi_parametro(command, "@data_operazione", OleDb.OleDbType.Date, CStr(.data_operazione))
                         aggiungi_parametro(command, "@carico", OleDb.OleDbType.Double, CStr(.carico))
-                        aggiungi_parametro(command, "@dataop1", OleDb.OleDbType.Date, CDate(.data_operazione).ToString("dd/MM/yyyy"))
+                        aggiungi_parametro(command, "@dataop1", OleDb.OleDbType.Date, .data_operazione.ToString("dd/MM/yyyy"))
                         aggiungi_parametro(command, "@idtracciamol", OleDb.OleDbType.Integer, CStr(.id_traccia_molitura))
                         aggiungi_parametro(command, "@anno", OleDb.OleDbType.Integer, CStr(.anno))
                         aggiungi_parametro(command, "@fk_nomeclatore", OleDb.OleDbType.Integer, CStr(.fk_nomeclatore))
@@ -196,7 +195,7 @@ Partial Public Class manager_tabella_movimenti_magazzino
                         aggiungi_parametro(command, "@nop", OleDb.OleDbType.Integer, CStr(.numero_operazione))
                         aggiungi_parametro(command, "@data_operazione", OleDb.OleDbType.Date, CStr(.data_operazione))
                         aggiungi_parametro(command, "@carico", OleDb.OleDbType.Double, CStr(.carico))
-                        aggiungi_parametro(command, "@dataop1", OleDb.OleDbType.Date, CDate(.data_operazione).ToString("dd/MM/yyyy"))
+                        aggiungi_parametro(command, "@dataop1", OleDb.OleDbType.Date, .data_operazione.ToString("dd/MM/yyyy"))
                         aggiungi_parametro(command, "@idtracciamol", OleDb.OleDbType.Integer, CStr(.id_traccia_molitura))
                         aggiungi_parametro(command, "@anno", OleDb.OleDbType.Integer, CStr(.anno))
                         aggiungi_parametro(command, "@fk_nomeclatore", OleDb.OleDbType.Integer, CStr(.fk_nomeclatore))
