@@ -3,7 +3,7 @@ Imports ixtelio
 Imports Xunit
 
 ''' <summary>
-''' Master-data jobs (J15-J30) driven through their forms as the menu opens them: fill the
+''' Master-data jobs driven through their forms as the menu opens them: fill the
 ''' controls, press the form's own button, read the record back through the manager.
 ''' </summary>
 Public Class AnagraficheTests
@@ -34,7 +34,7 @@ Public Class AnagraficheTests
         Return New manager_tabella_azienda(cs).dettagli_record(New tabella_azienda With {.id_azienda = 1})
     End Function
 
-    ''' <summary>J15: the company settings are saved on the azienda row 1.</summary>
+    ''' <summary>The company settings are saved on the azienda row 1.</summary>
     <Fact>
     Public Sub Azienda_salva_denominazione_e_cartella_sian()
         Dim cs = nuovo_database()
@@ -56,7 +56,7 @@ Public Class AnagraficheTests
         f.Dispose()
     End Sub
 
-    ''' <summary>J16: a new subject typed in view_anagrafica is stored with its flags and SIAN codes.</summary>
+    ''' <summary>A new subject typed in view_anagrafica is stored with its flags and SIAN codes.</summary>
     <Fact>
     Public Sub Anagrafica_inserisce_un_nuovo_soggetto()
         Dim cs = nuovo_database()
@@ -108,7 +108,7 @@ Public Class AnagraficheTests
         f.Dispose()
     End Sub
 
-    ''' <summary>J17: the subjects still to export are written to the SIAN ANAGFCTO file and marked exported.</summary>
+    ''' <summary>The subjects still to export are written to the SIAN ANAGFCTO file and marked exported.</summary>
     <Fact>
     Public Sub Esporta_sian_scrive_il_file_anagfcto()
         Dim cs = nuovo_database()
@@ -145,7 +145,7 @@ Public Class AnagraficheTests
     End Sub
 
     ''' <summary>
-    ''' J19: an analysis row of the product is saved, and its certificate is filled in the copy of the
+    ''' An analysis row of the product is saved, and its certificate is filled in the copy of the
     ''' Analitica.xlsx template the menu puts in the data folder (opening it in Excel is left to the host).
     ''' </summary>
     <Fact>
@@ -177,7 +177,7 @@ Public Class AnagraficheTests
         f.Dispose()
     End Sub
 
-    ''' <summary>J20: a bin with its sub-packaging rows is stored and reopened by Cerca's loader.</summary>
+    ''' <summary>A bin with its sub-packaging rows is stored and reopened by Cerca's loader.</summary>
     <Fact>
     Public Sub Imballo_salva_bins_con_sotto_imballi()
         Dim cs = nuovo_database()
@@ -222,7 +222,7 @@ Public Class AnagraficheTests
         f.Dispose()
     End Sub
 
-    ''' <summary>J21: a new container is stored with its code and capacity.</summary>
+    ''' <summary>A new container is stored with its code and capacity.</summary>
     <Fact>
     Public Sub Recipiente_nuovo_salvato()
         Dim cs = nuovo_database()
@@ -241,7 +241,7 @@ Public Class AnagraficheTests
         f.Dispose()
     End Sub
 
-    ''' <summary>J22: a packaging lot opened from the menu is stored with its upper-case code in the current year.</summary>
+    ''' <summary>A packaging lot opened from the menu is stored with its upper-case code in the current year.</summary>
     <Fact>
     Public Sub Lotto_confezionamento_salvato_in_maiuscolo()
         Dim cs = nuovo_database()
@@ -259,7 +259,7 @@ Public Class AnagraficheTests
         f.Dispose()
     End Sub
 
-    ''' <summary>J23: a warehouse operation (nomenclature) is stored with its SIAN code.</summary>
+    ''' <summary>A warehouse operation (nomenclature) is stored with its SIAN code.</summary>
     <Fact>
     Public Sub Nomeclatore_sian_salvato()
         Dim cs = nuovo_database()
@@ -282,7 +282,7 @@ Public Class AnagraficheTests
         f.Dispose()
     End Sub
 
-    ''' <summary>J26: a new warehouse ticked as default becomes the default the other forms load.</summary>
+    ''' <summary>A new warehouse ticked as default becomes the default the other forms load.</summary>
     <Fact>
     Public Sub Magazzino_predefinito_salvato()
         Dim cs = nuovo_database()
@@ -367,7 +367,7 @@ Public Class AnagraficheTests
         f.Dispose()
     End Sub
 
-    ''' <summary>J27: a bank typed in Ns. Banche is inserted and listed again.</summary>
+    ''' <summary>A bank typed in Ns. Banche is inserted and listed again.</summary>
     <Fact>
     Public Sub Banca_inserita_e_in_elenco()
         nuovo_database()
@@ -386,7 +386,7 @@ Public Class AnagraficheTests
         lista.Dispose()
     End Sub
 
-    ''' <summary>J28: an edited counter number is written back to indici.</summary>
+    ''' <summary>An edited counter number is written back to indici.</summary>
     <Fact>
     Public Sub Indice_modificato_salvato()
         Dim cs = nuovo_database()
@@ -403,7 +403,7 @@ Public Class AnagraficheTests
         f.Dispose()
     End Sub
 
-    ''' <summary>J24: the letter typed in a document type's row is written when the cell is left.</summary>
+    ''' <summary>The letter typed in a document type's row is written when the cell is left.</summary>
     <Fact>
     Public Sub Tipo_documento_lettera_modificata()
         Dim cs = nuovo_database()
@@ -420,7 +420,7 @@ Public Class AnagraficheTests
         f.Dispose()
     End Sub
 
-    ''' <summary>J24: a letter typed in a row reached with the keyboard after a click on another row is written to its own type.</summary>
+    ''' <summary>A letter typed in a row reached with the keyboard after a click on another row is written to its own type.</summary>
     <Fact>
     Public Sub Tipo_documento_lettera_modificata_in_un_altro_rigo()
         Dim cs = nuovo_database()
@@ -441,7 +441,7 @@ Public Class AnagraficheTests
         f.Dispose()
     End Sub
 
-    ''' <summary>J25: a 25% markup on price list 1 sets the articles' first sale price from their net cost.</summary>
+    ''' <summary>A 25% markup on price list 1 sets the articles' first sale price from their net cost.</summary>
     <Fact>
     Public Sub Listino_elabora_prezzi_di_vendita()
         Dim cs = nuovo_database()
@@ -470,7 +470,7 @@ Public Class AnagraficheTests
         f.Dispose()
     End Sub
 
-    ''' <summary>J29: a milling line with its oil article and yield is stored.</summary>
+    ''' <summary>A milling line with its oil article and yield is stored.</summary>
     <Fact>
     Public Sub Linea_lavorazione_salvata()
         Dim cs = nuovo_database()
@@ -491,7 +491,7 @@ Public Class AnagraficheTests
         f.Dispose()
     End Sub
 
-    ''' <summary>J30: a bulk-oil blend rule is stored and listed again.</summary>
+    ''' <summary>A bulk-oil blend rule is stored and listed again.</summary>
     <Fact>
     Public Sub Regola_olio_sfuso_salvata()
         Dim cs = nuovo_database()

@@ -1257,7 +1257,7 @@ Public Class MagazzinoTests
     End Sub
 
     <Fact>
-    Public Sub J51_accesso_sian_apre_il_portale_con_utente_e_pin_dell_azienda()
+    Public Sub accesso_sian_apre_il_portale_con_utente_e_pin_dell_azienda()
         Dim cs = database()
         Using cn As New OleDb.OleDbConnection(cs)
             cn.Open()

@@ -4,7 +4,7 @@ Imports qualera
 
 ''' <summary>
 ''' Staff, clock-ins, opportunities, maintenance, e-mail, accounts, vendor messages and the Help
-''' utilities (jobs J78-J88), run through the program's own forms as the menu opens them, each on
+''' utilities, run through the program's own forms as the menu opens them, each on
 ''' its own copy of the template database. The program's message boxes are closed by Dialoghi; a
 ''' modal form the code opens is handled by al_dialogo as a user would fill it.
 ''' </summary>
@@ -72,7 +72,7 @@ Public Class PersonaleTests
         Return New DataGridViewCellEventArgs(1, riga)
     End Function
 
-    ''' <summary>An employee saved through the staff-record form, as J78 does.</summary>
+    ''' <summary>An employee saved through the staff-record form.</summary>
     Private Sub salva_dipendente(nome As String, ore As String)
         Dim scheda As New view_dettagli_dipendenti
         scheda.Show()
@@ -84,7 +84,7 @@ Public Class PersonaleTests
     End Sub
 
     <Fact>
-    Public Sub J78_il_dipendente_salvato_senza_data_fine_si_ritrova_nell_elenco_e_si_riapre()
+    Public Sub il_dipendente_salvato_senza_data_fine_si_ritrova_nell_elenco_e_si_riapre()
         salva_dipendente("MARIO BIANCHI", "08:00")
 
         Dim scheda As New view_dettagli_dipendenti
@@ -108,7 +108,7 @@ Public Class PersonaleTests
     End Sub
 
     <Fact>
-    Public Sub J79_le_timbrature_inserite_dal_giorno_si_elencano_e_si_sommano()
+    Public Sub le_timbrature_inserite_dal_giorno_si_elencano_e_si_sommano()
         salva_dipendente("MARIO BIANCHI", "08:00")
         Dim lista As New view_lista_timbrature
         lista.Show()
@@ -150,7 +150,7 @@ Public Class PersonaleTests
     End Sub
 
     <Fact>
-    Public Sub J82_la_manutenzione_salvata_col_suo_tipo_si_trova_nell_elenco_con_la_scadenza()
+    Public Sub la_manutenzione_salvata_col_suo_tipo_si_trova_nell_elenco_con_la_scadenza()
         Dim scheda As New viewdettagligestionemanutenzione
         scheda.Show()
         ' The type is made and picked in the plan form the type button opens.
@@ -187,9 +187,9 @@ Public Class PersonaleTests
         scheda.Dispose()
     End Sub
 
-    ''' <summary>J82: the period reaches the query as a month-first date literal on a machine whose date separator is not a slash.</summary>
+    ''' <summary>The period reaches the query as a month-first date literal on a machine whose date separator is not a slash.</summary>
     <Fact>
-    Public Sub J82_l_elenco_delle_manutenzioni_trova_il_periodo_anche_col_separatore_di_data_punto()
+    Public Sub l_elenco_delle_manutenzioni_trova_il_periodo_anche_col_separatore_di_data_punto()
         Dim mng As New managergstionetipomanutenzioni(cs)
         Assert.True(mng.inserimento_record(New tabellagestionemanutenzioni With {.idmanu = 1, .anno = 2026, .datamanu = New Date(2026, 3, 10), .seriale = "SN-123"}))
         Dim cultura = Threading.Thread.CurrentThread.CurrentCulture
@@ -205,7 +205,7 @@ Public Class PersonaleTests
     End Sub
 
     <Fact>
-    Public Sub J83_la_email_col_documento_allegato_arriva_intera_a_ogni_destinatario()
+    Public Sub la_email_col_documento_allegato_arriva_intera_a_ogni_destinatario()
         servers.Server_stand_in.Avvia(dati)
         Dim mng As New manager_tabella_email(cs)
         Assert.True(mng.inserimento_record(New tabella_email With {.id_email = 1, .mittente = "frantoio@example.it", .password = "pw", .porta = CStr(servers.Server_stand_in.porta_smtp),
@@ -213,7 +213,7 @@ Public Class PersonaleTests
         Directory.CreateDirectory("C:\dratezo_basedati")
         File.WriteAllText("C:\dratezo_basedati\documento.pdf", "%PDF-1.4 fattura 7")
 
-        ' As the document preview opens it (J62): the generated PDF comes attached.
+        ' As the document preview opens it: the generated PDF comes attached.
         Dim invio As New view_invio_email(True)
         invio.Show()
         Assert.Equal("documento.pdf;", invio.txtallegato.Text)
@@ -238,7 +238,7 @@ Public Class PersonaleTests
     End Sub
 
     <Fact>
-    Public Sub J84_l_account_creato_dall_amministratore_accede_al_sistema()
+    Public Sub l_account_creato_dall_amministratore_accede_al_sistema()
         Dim conti As New manager_tabella_account(cs)
         If conti.conta_account() = -1 Then conti.crea_tabella()
         qualera.Module1.info_account = New tabella_account With {.user = "admin", .amministratore = True}
@@ -261,7 +261,7 @@ Public Class PersonaleTests
     End Sub
 
     <Fact>
-    Public Sub J80_il_riepilogo_elenca_le_timbrature_di_tutti_i_dipendenti_nel_periodo()
+    Public Sub il_riepilogo_elenca_le_timbrature_di_tutti_i_dipendenti_nel_periodo()
         salva_dipendente("MARIO BIANCHI", "08:00")
         salva_dipendente("ANNA VERDI", "06:00")
         Dim mng As New manager_tabella_timbratura_dipendenti(cs)
@@ -287,7 +287,7 @@ Public Class PersonaleTests
     End Sub
 
     <Fact>
-    Public Sub J81_l_opportunita_salvata_si_rilegge_alla_riapertura()
+    Public Sub l_opportunita_salvata_si_rilegge_alla_riapertura()
         Dim lista As New view_lista_opportunita
         lista.Show()
         esegui(lista, "btnnuovo_Click", lista.btnnuovo, EventArgs.Empty)
@@ -309,7 +309,7 @@ Public Class PersonaleTests
     End Sub
 
     <Fact>
-    Public Sub J81_il_volantino_cedi_con_un_prezzo_promo_vuoto_si_importa_e_si_salva()
+    Public Sub il_volantino_cedi_con_un_prezzo_promo_vuoto_si_importa_e_si_salva()
         Assert.True(New manager_tabella_articoli(cs).inserimento_record(New tabella_articoli With {.id_prodotto = 1, .codice = "101", .descrizione = "OLIO EVO", .fk_idiva = 1, .prezzo_acquistonetto = 5}))
         ' The sheet as the Ce.Di. sends it: name in F2, code in column 21, description in 24; the promo price (column 2) left empty.
         Dim foglio = dati & "_volantino.xlsx"
@@ -335,7 +335,7 @@ Public Class PersonaleTests
     End Sub
 
     <Fact>
-    Public Sub J86_i_messaggi_al_fornitore_si_rifiutano_in_demo_e_si_aprono_con_la_licenza_in_abbonamento()
+    Public Sub i_messaggi_al_fornitore_si_rifiutano_in_demo_e_si_aprono_con_la_licenza_in_abbonamento()
         Dim menu As New view_menu
         qualera.Module1.demo_licenza = "SI"
         esegui(menu, "ScriviMessaggioToolStripMenuItem_Click", menu, EventArgs.Empty)
@@ -360,7 +360,7 @@ Public Class PersonaleTests
     End Sub
 
     <Fact>
-    Public Sub J88_la_situazione_duplicati_indici_mostra_l_indice_ripetuto_nell_anno()
+    Public Sub la_situazione_duplicati_indici_mostra_l_indice_ripetuto_nell_anno()
         Using cn As New Mono.Data.Sqlite.SqliteConnection("Data Source=" & percorso_db)
             cn.Open()
             Using cmd = cn.CreateCommand()
@@ -380,7 +380,7 @@ Public Class PersonaleTests
     End Sub
 
     <Fact>
-    Public Sub J88_l_offerta_di_aggiornamento_scarica_ed_estrae_il_pacchetto_dal_server()
+    Public Sub l_offerta_di_aggiornamento_scarica_ed_estrae_il_pacchetto_dal_server()
         servers.Server_stand_in.Avvia(dati)
         Dim cartella As String = Path.Combine(dati, "aggiornamenti", "app")
         Directory.CreateDirectory(cartella)
@@ -405,7 +405,7 @@ Public Class PersonaleTests
     End Sub
 
     <Fact>
-    Public Sub J85_il_rilevamento_anomalie_conta_i_movimenti_senza_riga_di_documento_o_di_fondo()
+    Public Sub il_rilevamento_anomalie_conta_i_movimenti_senza_riga_di_documento_o_di_fondo()
         Using cn As New Mono.Data.Sqlite.SqliteConnection("Data Source=" & percorso_db)
             cn.Open()
             Using cmd = cn.CreateCommand()
