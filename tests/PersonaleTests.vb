@@ -257,6 +257,9 @@ Public Class PersonaleTests
         Assert.NotNull(trovato)
         Assert.False(trovato.amministratore)
         Assert.Null(accesso.verifica_account("oleificio", "olio2024x"))
+        ' A second account may pick the same password.
+        Assert.True(conti.inserimento_record(New tabella_account With {.user = "frantoio", .password = "Olio2024"}))
+        Assert.NotNull(accesso.verifica_account("frantoio", "Olio2024"))
         accesso.Dispose()
     End Sub
 

@@ -43,7 +43,7 @@ Public Class manager_tabella_account
         conn.ConnectionString = stringa_di_connesione
         conn.Open()
         Try
-            query = "CREATE TABLE account (id AUTOINCREMENT PRIMARY KEY,user1 VARCHAR(50) UNIQUE,password1 VARCHAR(50) UNIQUE,amministratore1 YESNO)"
+            query = "CREATE TABLE account (id AUTOINCREMENT PRIMARY KEY,user1 VARCHAR(50) UNIQUE,password1 VARCHAR(50),amministratore1 YESNO)"
 
             Dim cmd1 As System.Data.OleDb.OleDbCommand
             cmd1 = New System.Data.OleDb.OleDbCommand(query, conn)
