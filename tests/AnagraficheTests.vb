@@ -514,6 +514,12 @@ Public Class AnagraficheTests
         Assert.Equal(1, lista.dtgrid.RowCount)
         Assert.Equal(carico, CInt(lista.dtgrid.Item(7, 0).Value))
         lista.Dispose()
+
+        ' A database that cannot be opened: the error is shown and the call fails, it does not crash.
+        Dim assente As New manager_regole_olio_sfuso(TestDb.Connessione(Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N"), "db.mdb")))
+        Assert.Equal(-1, assente.contatore_record())
+        Assert.False(assente.inserimento_record(New tabella_regole_olio_sfuso With {.idregola = 2}))
+        Assert.Contains(Dialoghi.Messaggi, Function(m) m.Contains("Could not find file"))
     End Sub
 
     ''' <summary>

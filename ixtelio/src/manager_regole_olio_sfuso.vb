@@ -123,7 +123,7 @@ Public Class manager_regole_olio_sfuso
             conferma_inserimento()
 
         Catch ex As Exception
-            tr_query.Rollback()
+            If tr_query IsNot Nothing Then tr_query.Rollback()
             ok_query = False
             MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
 
@@ -182,7 +182,7 @@ Public Class manager_regole_olio_sfuso
             conferma_aggiornamento()
 
         Catch ex As Exception
-            tr_query.Rollback()
+            If tr_query IsNot Nothing Then tr_query.Rollback()
             ok_query = False
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Aggiornamento record")
         End Try
@@ -449,7 +449,7 @@ Public Class manager_regole_olio_sfuso
 
 
         Catch ex As Exception
-            tr_ins.Rollback()
+            If tr_ins IsNot Nothing Then tr_ins.Rollback()
             ok = False
             MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
 
@@ -530,9 +530,11 @@ Public Class manager_regole_olio_sfuso
 
 
         Catch ex As Exception
-            tr_cnt.Rollback()
-            tr_cnt.Dispose()
-            tr_cnt = Nothing
+            If tr_cnt IsNot Nothing Then
+                tr_cnt.Rollback()
+                tr_cnt.Dispose()
+                tr_cnt = Nothing
+            End If
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Contatore record")
             numero_contatore = -1
 
