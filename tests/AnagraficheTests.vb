@@ -282,6 +282,19 @@ Public Class AnagraficheTests
         f.Dispose()
     End Sub
 
+    ''' <summary>A table made by its manager's crea_tabella takes the rows the same manager writes and reads.</summary>
+    <Fact>
+    Public Sub Tabelle_create_da_crea_tabella_salvano_e_rileggono()
+        Dim cs = nuovo_database()
+        TestDb.sql(cs, "DROP TABLE citta_comuni")
+        Dim comuni As New manager_tabella_citta_comuni(cs)
+        Assert.True(comuni.crea_tabella())
+        Dim comune As New tabella_citta_comuni With {.id_citta_comuni = comuni.contatore_record(0), .cap = "70032", .citta = "BITONTO", .prov = "BA", .codice_fisco = "A893", .codice_istat = "072011"}
+        Assert.True(comuni.inserimento_record(comune))
+        Dim letto = comuni.dettagli_record(comune)
+        Assert.Equal({"BITONTO", "A893", "072011"}, {letto.citta, letto.codice_fisco, letto.codice_istat})
+    End Sub
+
     ''' <summary>A new warehouse ticked as default becomes the default the other forms load.</summary>
     <Fact>
     Public Sub Magazzino_predefinito_salvato()

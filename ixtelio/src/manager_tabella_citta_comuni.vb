@@ -21,7 +21,7 @@ Public Class manager_tabella_citta_comuni
         crea_tabella = False
         Dim myconnection As New OleDbConnection
         Try
-            query = "CREATE TABLE citta_comuni (id_citta_comune INTEGER,cap VARCHAR(50),citta VARCHAR(250),prov VARCHAR(50))"
+            query = "CREATE TABLE citta_comuni (id_citta_comune INTEGER,cap VARCHAR(50),citta VARCHAR(250),prov VARCHAR(50),CodFisco VARCHAR(255),istat VARCHAR(255))"
             myconnection.ConnectionString = stringa_di_connesione
             myconnection.Open()
             Dim mycommand As New OleDbCommand(query, myconnection)

@@ -397,7 +397,6 @@ CREATE TABLE citta_comuni (
   cap TEXT COLLATE NOCASE,
   citta TEXT COLLATE NOCASE,
   prov TEXT COLLATE NOCASE,
-  -- created by no code; named by the queries, typed from the parameters that write them
   codfisco TEXT COLLATE NOCASE,
   istat TEXT COLLATE NOCASE
 );
