@@ -293,6 +293,15 @@ Public Class AnagraficheTests
         Assert.True(comuni.inserimento_record(comune))
         Dim letto = comuni.dettagli_record(comune)
         Assert.Equal({"BITONTO", "A893", "072011"}, {letto.citta, letto.codice_fisco, letto.codice_istat})
+
+        TestDb.sql(cs, "DROP TABLE agenti")
+        Dim agenti As New manager_tabella_agenti(cs)
+        Assert.True(agenti.crea_tabella())
+        Dim agente As New tabella_agenti With {.id_gente = agenti.contatore_record(), .denominazione_agente = "MARIO ROSSI", .codice_agente = "AG1", .predefinito = True}
+        Assert.True(agenti.inserimento_record(agente))
+        Dim letto_agente = agenti.dettagli_record(agente)
+        Assert.Equal({"MARIO ROSSI", "AG1"}, {letto_agente.denominazione_agente, letto_agente.codice_agente})
+        Assert.True(letto_agente.predefinito)
     End Sub
 
     ''' <summary>A new warehouse ticked as default becomes the default the other forms load.</summary>

@@ -99,7 +99,7 @@ Public Class manager_tabella_agenti
         c.Open()
         Try
             query = "CREATE TABLE agenti (id_agente INTEGER PRIMARY KEY," &
-                        "denominazione_agente VARCHAR(250)" &
+                        "denominazione_agente VARCHAR(250),codiceagente VARCHAR(255),predagente YESNO" &
                         ")"
             Dim comando As OleDbCommand
             comando = New OleDbCommand(query, c)

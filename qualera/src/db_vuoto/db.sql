@@ -27,7 +27,6 @@ CREATE TABLE agenti (
   id_agente INTEGER PRIMARY KEY,
   denominazione_agente TEXT COLLATE NOCASE,
   disattivaag BIT DEFAULT 0,
-  -- created by no code; named by the queries, typed from the parameters that write them
   codiceagente TEXT COLLATE NOCASE,
   predagente BIT DEFAULT 0
 );
