@@ -262,7 +262,9 @@ Public Class AnagraficheTests
     ''' <summary>A warehouse operation (nomenclature) is stored with its SIAN code.</summary>
     <Fact>
     Public Sub Nomeclatore_sian_salvato()
-        Dim cs = nuovo_database()
+        Dim percorso = TestDb.NuovaCopia()
+        Dim cs = TestDb.Connessione(percorso)
+        qualera.Module1.stringa_di_connesione = cs
         Dim f As New qualera.view_dettagli_nomeclatore_sian
         f.Show()
         f.txtds.Text = "CARICO PROVA"
@@ -280,6 +282,12 @@ Public Class AnagraficheTests
         Assert.True(letto.sian_carico)
         Assert.Contains(Dialoghi.Messaggi, Function(m) m.Contains("Inserimento avvenuto con successo"))
         f.Dispose()
+
+        ' The next number, once taken, is in the database file itself: a copy of it (the backup) holds it.
+        Dim prossimo = New manager_tabella_nomeclatore_magazzino(cs).contatore_record()
+        Dim copia = Path.Combine(Path.GetDirectoryName(percorso), "copia.mdb")
+        File.Copy(percorso, copia)
+        Assert.Equal(prossimo, CInt(TestDb.valore(TestDb.Connessione(copia), "SELECT numeroindice FROM indici WHERE idindice=32")))
     End Sub
 
     ''' <summary>A table made by its manager's crea_tabella takes the rows the same manager writes and reads.</summary>

@@ -880,6 +880,9 @@ Public Class manager_tabella_nomeclatore_magazzino
             trans.Commit()
             trans.Dispose()
             trans = Nothing
+            conn.Close()
+            conn.Dispose()
+            conn = Nothing
             contatore_record = valore
         Catch ex As Exception
             conn.Dispose()
