@@ -1236,6 +1236,30 @@ Public Class MagazzinoTests
         form.Dispose()
     End Sub
 
+    ''' <summary>The traceability update marks the listed milling as traced with the sale's reference, then the sale.</summary>
+    <Fact>
+    Public Sub Tracciabilita_aggiornamento_movimenti_segna_molitura_e_vendita()
+        Dim cs = database()
+        anagrafiche(cs)
+        Dim mng As New manager_tabella_movimenti_magazzino(cs)
+        Dim molitura As New tabella_movimenti_magazzino With {.fk_nomeclatore = -4, .fk_magazzino = 1, .fk_articolo = 1, .fk_anagrafica = 1,
+            .fk_recipiente = 1, .anno = Date.Today.Year, .data_operazione = Date.Today, .carico = 1500, .qta_olio = 300}
+        molitura.id_magazzino = mng.contatore_record(Date.Today.Year)
+        Assert.True(mng.inserimento_record(Nothing, molitura))
+        Dim vendita As New tabella_movimenti_magazzino With {.fk_nomeclatore = -9, .fk_magazzino = 1, .fk_articolo = 1, .fk_anagrafica = 1,
+            .fk_recipiente = 1, .anno = Date.Today.Year, .data_operazione = Date.Today, .scarico = 200, .numero_documento = "15"}
+        vendita.id_magazzino = mng.contatore_record(Date.Today.Year)
+        Assert.True(mng.inserimento_record(Nothing, vendita))
+        Dialoghi.Messaggi.Clear()
+
+        Dim tracciata As New tabella_movimenti_magazzino With {.id_magazzino = molitura.id_magazzino, .anno = Date.Today.Year,
+            .molitura_tracciata = True, .riferimento_documento_tracciabilità = "0@15"}
+        Assert.True(mng.aggiornamento_movimenti_tracciatabilita(New List(Of tabella_movimenti_magazzino) From {tracciata}, vendita.id_magazzino, Date.Today.Year, True))
+        Assert.Empty(Dialoghi.Messaggi)
+        Assert.Equal("0@15", TestDb.valore(cs, "SELECT rifdoctrac FROM magazzino WHERE moltrac=True AND id_magazzino=" & molitura.id_magazzino))
+        Assert.Equal(1L, CLng(TestDb.valore(cs, "SELECT COUNT(*) FROM magazzino WHERE vendittracc=True AND id_magazzino=" & vendita.id_magazzino)))
+    End Sub
+
     <Fact>
     Public Sub Situazione_codici_di_uscita_elenca_i_movimenti_con_codice()
         Dim cs = database()
