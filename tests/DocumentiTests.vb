@@ -211,6 +211,21 @@ Public Class DocumentiTests
         Assert.Equal(1, CInt(TestDb.valore(cs, "SELECT COUNT(*) FROM testata_documenti")))
     End Sub
 
+    ''' <summary>A document line duplicated with warehouse use writes its warehouse entry with the client and flags in their own columns.</summary>
+    <Fact>
+    Public Sub Duplica_documento_scrive_committente_e_conto_terzi_nelle_loro_colonne()
+        Dim cs = TestDb.Connessione(TestDb.NuovaCopia())
+        qualera.Module1.stringa_di_connesione = cs
+        Dim tst = nuovo_documento(cs, 2, 1)
+        Dim rigo As New tabella_righe_documenti With {.id_riga = 1, .fk_testata = tst.id_testata, .anno = tst.anno, .fk_articolo = 1, .qta = 10}
+        Dim mov As New tabella_movimenti_magazzino With {.usa_magazzino_da_documenti = True, .anno = tst.anno, .data_operazione = Date.Today,
+            .fk_testata_documento = tst.id_testata, .fk_rigo_documento = 1, .fk_articolo = 1, .fk_magazzino = 1, .scarico = 10,
+            .fkcommittente = 7, .conto_terzi = True, .in_conversione = False}
+        Assert.True(New manager_tabella_righe_documenti(cs).duplica_documento(rigo, mov))
+
+        Assert.Equal("7 1 0", CStr(TestDb.valore(cs, "SELECT fkcommittente || ' ' || ctz || ' ' || incvz FROM magazzino WHERE fk_rigo_documento=1")))
+    End Sub
+
     <Fact>
     Public Sub Registro_movimenti_filtrato_per_trasportatore_scelto()
         Dim cs = TestDb.Connessione(TestDb.NuovaCopia())
