@@ -494,17 +494,20 @@ Public Class ContabilitaTests
         lista.Dispose()
     End Sub
 
-    ''' <summary>The stock alignment of pending fruit rebuilds a delivery's load even when its article was deleted since.</summary>
+    ''' <summary>The stock alignment of pending fruit rebuilds a delivery's load, numbered from the movement counter, even when its article was deleted since.</summary>
     <Fact>
     Public Sub Frutti_pendenti_allineamento_magazzino_con_articolo_eliminato()
         Dim cs = nuovo_db()
         contratto_fondo(cs).Dispose()
         sql(cs, "DELETE FROM articoli")
         Dialoghi.Messaggi.Clear()
+        Dim id_consegna = CInt(valore(cs, "SELECT id_magazzino FROM magazzino WHERE fkfondipendenti>0"))
 
         Assert.True(New manager_tabella_righe_fondi(cs).sistema_magazzino())
         Assert.Empty(Dialoghi.Messaggi)
         Assert.Equal(250.0, valore(cs, "SELECT carico FROM magazzino WHERE fk_articolo=3 AND fk_anagrafica=7 AND fk_nomeclatore=-7"))
+        Assert.Equal(id_consegna + 1, CInt(valore(cs, "SELECT id_magazzino FROM magazzino WHERE fkfondipendenti>0")))
+        Assert.Equal(id_consegna + 1, CInt(valore(cs, "SELECT numeroindice FROM indici WHERE idindice=30")))
     End Sub
 
     <Fact>

@@ -109,6 +109,14 @@ Public Class manager_tabella_righe_fondi
             reader_generico = comando_gestione.ExecuteReader
             comando_gestione.Dispose()
             comando_gestione = Nothing
+            ' Each rebuilt movement takes the next number of the movement counter (indici 30).
+            query = "SELECT numeroindice FROM indici WHERE idindice=30"
+            Dim comando_contatore As New OleDbCommand
+            comando_contatore.Connection = connessione
+            comando_contatore.CommandText = query
+            comando_contatore.Transaction = transazione
+            Dim contatore_magazzino As Integer = comando_contatore.ExecuteScalar
+            comando_contatore = Nothing
             Dim documenti_da_cessare As Integer = 0
             If reader_generico.HasRows Then
                 While reader_generico.Read
@@ -170,7 +178,8 @@ Public Class manager_tabella_righe_fondi
                     comando1.Connection = connessione
                     comando1.CommandText = query
                     comando1.Transaction = transazione
-                    aggiungi_parametro(comando1, "@id_magazzino", OleDbType.Integer, obj_te.fk_magazzino)
+                    contatore_magazzino = contatore_magazzino + 1
+                    aggiungi_parametro(comando1, "@id_magazzino", OleDbType.Integer, contatore_magazzino)
                     Dim data_documento As Date = obj_te.data_documento
                     aggiungi_parametro(comando1, "@data", OleDbType.Date, data_documento)
                     aggiungi_parametro(comando1, "@data_operazione", OleDbType.Date, data_documento)
@@ -231,6 +240,14 @@ Public Class manager_tabella_righe_fondi
             End If
             reader_generico.Close()
             reader_generico = Nothing
+            query = "UPDATE indici SET numeroindice=@numeroindice WHERE idindice=30"
+            comando_contatore = New OleDbCommand
+            comando_contatore.Connection = connessione
+            comando_contatore.CommandText = query
+            comando_contatore.Transaction = transazione
+            aggiungi_parametro(comando_contatore, "@numeroindice", OleDbType.Integer, contatore_magazzino)
+            comando_contatore.ExecuteNonQuery()
+            comando_contatore = Nothing
 
             ' The commit comes only after every insert. Any failure rolls back the inserts and the
             ' initial delete together, so the old movements remain.
