@@ -211,7 +211,7 @@ Public Class DocumentiTests
         Assert.Equal(1, CInt(TestDb.valore(cs, "SELECT COUNT(*) FROM testata_documenti")))
     End Sub
 
-    ''' <summary>A document line duplicated with warehouse use writes its warehouse entry with the client and flags in their own columns.</summary>
+    ''' <summary>A document line duplicated with warehouse use writes its warehouse entry under the id it carries, with the client and flags in their own columns.</summary>
     <Fact>
     Public Sub Duplica_documento_scrive_committente_e_conto_terzi_nelle_loro_colonne()
         Dim cs = TestDb.Connessione(TestDb.NuovaCopia())
@@ -221,9 +221,10 @@ Public Class DocumentiTests
         Dim mov As New tabella_movimenti_magazzino With {.usa_magazzino_da_documenti = True, .anno = tst.anno, .data_operazione = Date.Today,
             .fk_testata_documento = tst.id_testata, .fk_rigo_documento = 1, .fk_articolo = 1, .fk_magazzino = 1, .scarico = 10,
             .fkcommittente = 7, .conto_terzi = True, .in_conversione = False}
+        mov.id_magazzino = New manager_tabella_movimenti_magazzino(cs).contatore_record(tst.anno)
         Assert.True(New manager_tabella_righe_documenti(cs).duplica_documento(rigo, mov))
 
-        Assert.Equal("7 1 0", CStr(TestDb.valore(cs, "SELECT fkcommittente || ' ' || ctz || ' ' || incvz FROM magazzino WHERE fk_rigo_documento=1")))
+        Assert.Equal("7 1 0", CStr(TestDb.valore(cs, "SELECT fkcommittente || ' ' || ctz || ' ' || incvz FROM magazzino WHERE fk_rigo_documento=1 AND id_magazzino=" & mov.id_magazzino)))
     End Sub
 
     <Fact>

@@ -1563,9 +1563,8 @@ Public Class manager_tabella_righe_documenti
                 cmdI = New OleDbCommand
                 cmdI.Connection = cn
                 query = "INSERT INTO magazzino (id_magazzino,data,data_operazione,ndoc,fktipodoc,fk_anagrafica,denominazione_anagrafica,codice_anagrafica,fk_articolo,codice_articolo,descrizione_articolo,um,carico,scarico,prezzo_netto,iva,causale_documento,fk_testata_documento,fk_rigo_documento,anno,fk_listino,annotazione,fk_magazzino,cod_lotto,fk_catsian,fk_orsian,fk_orspecsian,ps,ef,bio,fk_cultivar,fk_registro,fk_recipiente,annata,lotto_carico,fk_nomeclatore,id_operazione_precedente,fk_lotto_confezionato,nop,fk_recdest,fk_magdest,fk_lotto_confezionamento_dest,nopsian,ctz,incvz,fkcommittente,fatturato,pagato,fkimballo,collic,collis,pdne,collitot,fkivart,poszn,targa,fkfd,idltrec,idop_causale,dataop1) VALUES (@id_magazzino,@data,@data_operazione,@ndoc,@fktipodoc,@fk_anagrafica,@denominazione_anagrafica,@codice_anagrafica,@fk_articolo,@codice_articolo,@descrizione_articolo,@um,@carico,@scarico,@prezzo_netto,@iva,@causale_documento,@fk_testata_documento,@fk_rigo_documento,@anno,@fk_listino,@annotazione,@fk_magazzino,@cod_lotto,@fk_catsian,@fk_orsian,@fk_orspecsian,@ps,@ef,@bio,@fk_cultivar,@fk_registro,@fk_recipiente,@annata,@lotto_carico,@fk_nomeclatore,@id_operazione_precedente,@fk_lotto_confezionato,@nop,@fk_recdest,@fk_magdest,@fk_lotto_confezionamento_dest,@nopsian,@ctz,@incvz,@fkcommittente,@fatturato,@pagato,@fkimballo,@collic,@collis,@pdne,@collitot,@fkivart,@poszn,@targa,@fkfd,@idltrec,@idop_causale,@dataop1)"
-                ' The entry is written with id_magazzino 0, unlike sistema_magazzino, which
-                ' numbers entries from its counter.
-                aggiungi_parametro(cmdI, "@id_magazzino", OleDbType.Integer, 0)
+                ' The entry takes the id_magazzino objmag carries, as the line takes its id_riga.
+                aggiungi_parametro(cmdI, "@id_magazzino", OleDbType.Integer, objmag.id_magazzino)
                 If IsDate(objmag.data_documento) Then
                     aggiungi_parametro(cmdI, "@data", OleDbType.Date, objmag.data_documento)
                 Else
