@@ -508,6 +508,34 @@ Public Class MagazzinoTests
         form.Dispose()
     End Sub
 
+    ''' <summary>With an unloading container chosen, F1 on the unloading article takes bulk oil (its register requires
+    ''' a container), whatever the loading side holds.</summary>
+    <Fact>
+    Public Sub Movimentazione_generale_articolo_di_scarico_con_il_recipiente_di_scarico()
+        Dim cs = database()
+        anagrafiche(cs)
+        Dim form As New qualera.view_dettagli_movimenti_magazzino
+        form.Show()
+        form.picscarico.Visible = True
+        membro(form, "info_magazzino_scarico").fk_recipiente = 1
+        Dim utente As New Timer With {.Interval = 10}
+        AddHandler utente.Tick,
+            Sub()
+                For Each f As Form In Application.OpenForms
+                    If TypeOf f Is qualera.view_lista_prodotti_sian AndAlso CType(f, qualera.view_lista_prodotti_sian).dtgrid.CurrentCell IsNot Nothing Then
+                        f.DialogResult = DialogResult.OK
+                        Exit For
+                    End If
+                Next
+            End Sub
+        utente.Start()
+        esegui(form, "cercaprodotto__sacricoF7")
+        utente.Dispose()
+
+        Assert.True(1 = membro(form, "info_magazzino_scarico").fk_articolo, String.Join(" | ", Dialoghi.Messaggi))
+        form.Dispose()
+    End Sub
+
     ''' <summary>Ultima op. reopens a saved movement with no certificate date whole: the empty date reaches the masked box as "".</summary>
     <Fact>
     Public Sub Ultima_operazione_riapre_il_movimento_senza_data_certificato()

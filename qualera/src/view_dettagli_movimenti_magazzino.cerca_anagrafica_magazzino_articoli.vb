@@ -379,13 +379,13 @@ Partial Public Class view_dettagli_movimenti_magazzino
                         ' greater than 0). With False none may be chosen. The lot check below
                         ' follows the same pattern with fk_lotto_confezionato.
                         If info_registro.recipienti = True Then
-                            If info_magazzino_carico.fk_recipiente = 0 Then ' Devi specificare il recipiente
+                            If info_magazzino_scarico.fk_recipiente = 0 Then ' Devi specificare il recipiente
                                 MsgBox("Specificare il recipiente", MsgBoxStyle.Exclamation, "DrateZo")
                                 info_registro = Nothing
                                 Exit Sub
                             End If
                         Else
-                            If info_magazzino_carico.fk_recipiente > 0 Then 'Però qui se non c è il recipiente non puoi specificarlo
+                            If info_magazzino_scarico.fk_recipiente > 0 Then 'Però qui se non c è il recipiente non puoi specificarlo
                                 MsgBox("Attenzione non puoi specificare un recipiente", MsgBoxStyle.Exclamation, "DrateZo")
                                 info_registro = Nothing
                                 Exit Sub
@@ -393,13 +393,13 @@ Partial Public Class view_dettagli_movimenti_magazzino
                         End If
 
                         If info_registro.lotto_confezionamento = True Then
-                            If info_magazzino_carico.fk_lotto_confezionato = 0 Then ' Devi specificare il lotto
+                            If info_magazzino_scarico.fk_lotto_confezionato = 0 Then ' Devi specificare il lotto
                                 MsgBox("Specificare il lotto di confezionamento", MsgBoxStyle.Exclamation, "DrateZo")
                                 info_registro = Nothing
                                 Exit Sub
                             End If
                         Else
-                            If info_magazzino_carico.fk_lotto_confezionato > 0 Then ' Però qui se non c è il lotto non puoi specificarlo
+                            If info_magazzino_scarico.fk_lotto_confezionato > 0 Then ' Però qui se non c è il lotto non puoi specificarlo
                                 MsgBox("Attenzione non puoi specificare un lotto", MsgBoxStyle.Exclamation, "DrateZo")
                                 info_registro = Nothing
                                 Exit Sub
