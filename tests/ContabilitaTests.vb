@@ -428,6 +428,12 @@ Public Class ContabilitaTests
         Assert.Equal("EUROY01234567890000001100001DEDE123456789 0000000001000115091020000000009200000000000000000000000 0DEBA", righe(1))
         Assert.Equal("1", f.txtintra.Text)
         Assert.Equal(1, New manager_tabella_azienda(cs).dettagli_intra())
+        ' A credit note of 7 euro as well: the one-digit adjustment leaves 0 and the letter of 7 ("w").
+        f.dtgrid_rag.Rows.Add("Nota accredito", "DE123456789", "OELMUEHLE GMBH", "Olio extravergine", "15091020", 6, 7, 8, "DE")
+        scelta.Start()
+        f.ToolStripButton1.PerformClick()
+        Assert.Equal("EUROY01234567890000002000000C24M03012345678900000000000000000010000000001000" & "00001000000000000w000000000000000000000000000000000000",
+                     File.ReadAllLines(cartella & "/scambi.cee")(0))
         Assert.Empty(Dialoghi.Messaggi)
         f.Dispose()
     End Sub

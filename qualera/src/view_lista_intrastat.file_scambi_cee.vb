@@ -142,9 +142,9 @@ Partial Public Class view_lista_intrastat
                     ' The last digit of the credit total is cut off here and becomes the letter
                     ' after the 12-digit amount. Digit 0 gives "p", 1 gives "q", and so on up to
                     ' 9, which gives "y". For example, -1234 becomes 1234: reso_testata is 4, the
-                    ' field holds "000000000123" and the letter is "t".
+                    ' field holds "000000000123" and the letter is "t". A single digit, -7, leaves 0.
                     reso_testata = CByte(Mid(importo_totnc, importo_totnc.ToString.Length))
-                    importo_totnc = CStr(importo_totnc).Substring(0, CStr(importo_totnc).Length - 1)
+                    importo_totnc = importo_totnc \ 10
 
                     Select Case reso_testata
                         Case 0
