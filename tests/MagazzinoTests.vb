@@ -648,6 +648,38 @@ Public Class MagazzinoTests
         form.Dispose()
     End Sub
 
+    ''' <summary>Numerazione operazioni from 100: the two milling rows (-8) share a number, and a third row that is not
+    ''' the pomace load (-16) is numbered on its own; with the pomace load the three share one.</summary>
+    <Fact>
+    Public Sub Registro_movimenti_numera_le_operazioni_dopo_una_molitura_senza_sansa()
+        database()
+        Dim lista As New qualera.view_lista_movimenti_magazzino
+        esegui(lista, "view_lista_magazzino_Load", lista, EventArgs.Empty)
+        For Each nomeclatore In {-8, -8, -17, -9, -8, -8, -16, -9}
+            Dim riga = lista.dtgrid.Rows.Add()
+            lista.dtgrid.Item(27, riga).Value = 0
+            lista.dtgrid.Item(37, riga).Value = nomeclatore
+        Next
+        Dim utente As New Timer With {.Interval = 10}
+        AddHandler utente.Tick,
+            Sub()
+                For Each f As Form In Application.OpenForms
+                    ' The input box: the starting number typed, then OK.
+                    If f.GetType() Is GetType(Form) AndAlso f.AcceptButton IsNot Nothing Then
+                        f.Controls.OfType(Of TextBox)().First().Text = "100"
+                        f.AcceptButton.PerformClick()
+                        Exit For
+                    End If
+                Next
+            End Sub
+        utente.Start()
+        esegui(lista, "NumerazioneOperazioniToolStripMenuItem_Click", lista, EventArgs.Empty)
+        utente.Dispose()
+
+        Assert.Equal({"101", "101", "102", "103", "104", "104", "104", "105"}, lista.dtgrid.Rows.Cast(Of DataGridViewRow)().Select(Function(r) CStr(r.Cells(2).Value)).ToArray())
+        lista.Dispose()
+    End Sub
+
     <Fact>
     Public Sub Registro_movimenti_esporta_la_lista_in_pdf()
         Dim cs = database()

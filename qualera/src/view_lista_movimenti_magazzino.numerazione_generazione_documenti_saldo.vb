@@ -23,7 +23,12 @@ Partial Public Class view_lista_movimenti_magazzino
                 Dim cnt_corriere As Integer = 0
                 For i = 0 To dtgrid.Rows.Count - 1
                     ' Once a row has column 37 at -8, this mode stays on for the following rows
-                    ' until the reset below.
+                    ' until the reset below, or until a third row that is not -16, which is then
+                    ' numbered as any other row.
+                    If cnt_corriere = 2 And dtgrid.Item(37, i).Value <> -16 Then
+                        cnt_corriere = 0
+                        modifica_trasp_proprio_mezzo = False
+                    End If
                     If dtgrid.Item(37, i).Value = -8 Then modifica_trasp_proprio_mezzo = True
                     If modifica_trasp_proprio_mezzo = False Then
                         If dtgrid.Item(27, i).Value = 0 Then
