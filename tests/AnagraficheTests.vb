@@ -538,11 +538,15 @@ Public Class AnagraficheTests
 
         f.btnsalva.PerformClick()
         f.Dispose()
+        ' Vintages of the loaded and the obtained article (the grid has no picker for them).
+        sql(cs, "UPDATE regoleoliosfuso SET annatacarico='2023/2024',annataottenuto='2024/2025'")
 
         Dim lista As New qualera.view_lista_regole_olio_sfuso
         lista.Show()
         Assert.Equal(1, lista.dtgrid.RowCount)
         Assert.Equal(carico, CInt(lista.dtgrid.Item(7, 0).Value))
+        Assert.Equal("2023/2024", lista.dtgrid.Item(10, 0).Value)
+        Assert.Equal("2024/2025", lista.dtgrid.Item(19, 0).Value)
         lista.Dispose()
 
         ' A database that cannot be opened: the error is shown and the call fails, it does not crash.

@@ -259,7 +259,7 @@ Public Class view_lista_regole_olio_sfuso
             For i As Integer = 0 To elenco_regole.Count - 1
 
                 ' Values must stay in column order, the same as the row built in btnnuovo_Click.
-                dtgrid.Rows.Add(elenco_regole.Item(i).idregola, elenco_regole.Item(i).recipiente_destinazione, elenco_regole.Item(i).fkarticoloscarico, elenco_regole.Item(i).articolo_scarico, "...", elenco_regole.Item(i).annatascarico, "...", elenco_regole.Item(i).fkarticolocarico, elenco_regole.Item(i).articolo_carico, "...", elenco_regole.Item(i).annatacarico, "...", elenco_regole.Item(i).fknomeclatore1, elenco_regole.Item(i).descrizione_nomeclatore1, "...", elenco_regole.Item(i).cambiagiacenzaprima, elenco_regole.Item(i).fkarticoloottenuto, elenco_regole.Item(i).articolo_ottenuto, "...", elenco_regole.Item(i).annatacarico, "...", elenco_regole.Item(i).fknomeclatore2, elenco_regole.Item(i).descrizione_nomeclatore2, "...")
+                dtgrid.Rows.Add(elenco_regole.Item(i).idregola, elenco_regole.Item(i).recipiente_destinazione, elenco_regole.Item(i).fkarticoloscarico, elenco_regole.Item(i).articolo_scarico, "...", elenco_regole.Item(i).annatascarico, "...", elenco_regole.Item(i).fkarticolocarico, elenco_regole.Item(i).articolo_carico, "...", elenco_regole.Item(i).annatacarico, "...", elenco_regole.Item(i).fknomeclatore1, elenco_regole.Item(i).descrizione_nomeclatore1, "...", elenco_regole.Item(i).cambiagiacenzaprima, elenco_regole.Item(i).fkarticoloottenuto, elenco_regole.Item(i).articolo_ottenuto, "...", elenco_regole.Item(i).annataottenuto, "...", elenco_regole.Item(i).fknomeclatore2, elenco_regole.Item(i).descrizione_nomeclatore2, "...")
 
             Next
 
