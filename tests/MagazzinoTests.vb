@@ -1364,6 +1364,19 @@ Public Class MagazzinoTests
         menu.Dispose()
     End Sub
 
+    ''' <summary>Magazzino ▸ Uscita acqua di vegetazione while a biogas exit is open opens the water exit beside it.</summary>
+    <Fact>
+    Public Sub Uscita_acqua_si_apre_anche_con_l_uscita_biogas_aperta()
+        database()
+        Dim menu As New qualera.view_menu
+        esegui(menu, "tlsuscitabiogas_Click", menu, EventArgs.Empty)
+        esegui(menu, "tlsuscitaacua_Click", menu, EventArgs.Empty)
+        Dim uscite = Application.OpenForms.OfType(Of qualera.view_uscita_merce)().ToList()
+        Assert.Equal({"Uscita acqua di vegetazione", "Uscita biogas"}, uscite.Select(Function(f) f.Label10.Text).OrderBy(Function(t) t).ToArray())
+        uscite.ForEach(Sub(f) f.Dispose())
+        menu.Dispose()
+    End Sub
+
     <Fact>
     Public Sub Aggiornamento_41_lascia_vuota_dataop1_di_un_movimento_senza_data()
         ' An older database: upgrade 41 (dataop1 from data_operazione) not applied yet, one movement without a date.
