@@ -252,6 +252,8 @@ Public Class view_fondi_soggetto
             End If
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
+            ' Closing the connection also rolls back a transaction still pending.
+            mng.chiudi_connessione()
             Me.Dispose()
             Exit Sub
         End Try
