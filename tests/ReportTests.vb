@@ -110,4 +110,27 @@ Public Class ReportTests
         End Using
     End Sub
 
+    ''' <summary>The price list prints each article's price of the list asked for (listino 2: prezzo2).</summary>
+    <Fact>
+    Public Sub Listino_stampa_il_prezzo_del_listino_chiesto()
+        Dialoghi.Avvia()
+        Dim articoli As New List(Of tabella_articoli) From {New tabella_articoli With {.codice = "OL1", .descrizione = "OLIO EVO", .prezzo1 = 10, .prezzo2 = 12}}
+        Dim stampato As Object = Nothing
+        Dim anteprima As New System.Windows.Forms.Timer With {.Interval = 200}
+        AddHandler anteprima.Tick, Sub()
+                                       Dim v = System.Windows.Forms.Application.OpenForms.OfType(Of qualera.view_anteprima)().FirstOrDefault()
+                                       If v Is Nothing Then Return
+                                       anteprima.Stop()
+                                       Dim rapporto = v.Controls.OfType(Of Microsoft.Reporting.WinForms.ReportViewer)().First().LocalReport
+                                       stampato = CType(rapporto.DataSources(0).Value, DataTable).Rows(0)("prezzo")
+                                       v.Close()
+                                   End Sub
+        anteprima.Start()
+
+        qualera.Module1.stampa_listino(articoli, "Listino 2", 2)
+
+        anteprima.Dispose()
+        Assert.Equal(12.0, stampato)
+    End Sub
+
 End Class

@@ -142,7 +142,8 @@ Partial Module Module1
     ''' <summary>
     ''' Prints a price list through rptlistino_vendita.rdlc. Each row carries the picture file's
     ''' bytes, so large image files increase memory use for the whole list. dettagli is passed to
-    ''' the report as the "dettagli" parameter.
+    ''' the report as the "dettagli" parameter. listino 1 to 9 prints that list's price (prezzo1 to
+    ''' prezzo9); any other value prints prezzo1.
     ''' </summary>
     Public Sub stampa_listino(ByVal lst_documenti As List(Of ixtelio.tabella_articoli), ByVal dettagli As String, ByVal listino As Integer)
         Dim dtset As New System.Data.DataTable
@@ -173,7 +174,7 @@ Partial Module Module1
             End If
             row.Item("codice") = lst_documenti(i).codice
             row.Item("barcode") = lst_documenti(i).barcode
-            row.Item("prezzo") = lst_documenti(i).prezzo1
+            row.Item("prezzo") = If(listino >= 1 And listino <= 9, CallByName(lst_documenti(i), "prezzo" & listino, CallType.Get), lst_documenti(i).prezzo1)
             row.Item("iva") = lst_documenti(i).iva
             row.Item("categoria") = lst_documenti(i).descrizione_categoria_sian
             dtset.Rows.Add(row)
