@@ -348,6 +348,8 @@ Public Class DocumentiTests
         Assert.True(aziende.aggiornamento_record(azienda))
         AvvioTests.Menu_in_demo(percorso)
         Dim tst = documento_con_due_righe(cs, 2)
+        ' A pension fund (cassa) whose contribution is VAT exempt (N4).
+        TestDb.sql(cs, "UPDATE testata_documenti SET tipocassa='TC22 - INPS',perccassa=4,perciva_1=0,codiva_1='N4',rifammcassa='esenti' WHERE id_testata=" & tst.id_testata)
         Dim cartella = Path.Combine(Path.GetTempPath(), "fe_" & Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(cartella)
 
@@ -363,6 +365,15 @@ Public Class DocumentiTests
         Assert.Equal({"50.00", "7.00"}, righe.Select(Function(r) r.Element("PrezzoTotale").Value))
         Assert.Equal("68.70", x.Descendants("ImportoTotaleDocumento").Single().Value)
         Assert.Equal("RF01", x.Descendants("RegimeFiscale").Single().Value)
+        ' The pension fund block holds only the schema's elements, in its order.
+        Assert.Equal({"TipoCassa", "AlCassa", "ImportoContributoCassa", "ImponibileCassa", "AliquotaIVA", "Natura"},
+                     x.Descendants("DatiCassaPrevidenziale").Single().Elements().Select(Function(e) e.Name.LocalName))
+        ' The same from the documents' management (viewdocumentiGest).
+        Dim gestione As New qualera.viewdocumentiGest
+        Assert.True(esegui(gestione, "scrivi_fattura_elettronica", tst.id_testata, tst.anno, "IT01234567890_00002.xml", cartella, False))
+        gestione.Dispose()
+        Assert.Equal({"TipoCassa", "AlCassa", "ImportoContributoCassa", "ImponibileCassa", "AliquotaIVA", "Natura"},
+                     XDocument.Load(Path.Combine(cartella, "IT01234567890_00002.xml")).Descendants("DatiCassaPrevidenziale").Single().Elements().Select(Function(e) e.Name.LocalName))
     End Sub
 
     <Fact>

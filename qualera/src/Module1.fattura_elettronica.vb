@@ -552,15 +552,11 @@ Partial Module Module1
                     .WriteString(Replace(totale_percentuale_iva_cassa, ",", "."))
                     .WriteEndElement()
 
-                    ' Natura and RiferimentoNormativo are written only for a zero VAT rate on the
-                    ' contribution.
+                    ' Natura is written only for a zero VAT rate on the contribution. The schema allows
+                    ' no RiferimentoNormativo in this block (only in DatiRiepilogo).
                     If testata_documenti.percentuale_iva_cassa = 0 Then
                         .WriteStartElement("Natura")
                         .WriteString(testata_documenti.codiva_cassa)
-                        .WriteEndElement()
-
-                        .WriteStartElement("RiferimentoNormativo")
-                        .WriteString(testata_documenti.rif_normativo_cassa)
                         .WriteEndElement()
                     End If
 

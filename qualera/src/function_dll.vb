@@ -1432,15 +1432,12 @@ Module function_dll
                     .WriteString(Replace(numero, ",", "."))
 
                     .WriteEndElement()
-                    ' Natura and RiferimentoNormativo belong only to a zero cassa VAT rate.
+                    ' Natura belongs only to a zero cassa VAT rate. The schema allows no
+                    ' RiferimentoNormativo in this block (only in DatiRiepilogo).
                     If infoTestata.percentuale_iva_cassa = 0 Then
 
                         .WriteStartElement("Natura")
                         .WriteString(infoTestata.codiva_cassa)
-                        .WriteEndElement()
-
-                        .WriteStartElement("RiferimentoNormativo")
-                        .WriteString(infoTestata.rif_normativo_cassa)
                         .WriteEndElement()
                     End If
 
