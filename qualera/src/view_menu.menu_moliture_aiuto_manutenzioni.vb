@@ -398,7 +398,7 @@ Partial Public Class view_menu
             AddHandler _ftpfile.UploadFileCompleted, AddressOf UploadFileCompletedCallback
 
             With _ftpfile
-                .Credentials = New NetworkCredential("FTP_USER", "FTP_PASSWORD")
+                .Credentials = New NetworkCredential(My.Settings.ftp_user, My.Settings.ftp_password)
                 ' UploadFileAsync returns at once and the upload continues in the background. The
                 ' local path here must match the one used by zip.Save, because both are built from
                 ' the same partita_iva.

@@ -1411,6 +1411,30 @@ Namespace My
                 Me("nasccodcollidoc") = value
             End Set
         End Property
+        
+        <Global.System.Configuration.UserScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("FTP_USER")>  _
+        Public Property ftp_user() As String
+            Get
+                Return CType(Me("ftp_user"),String)
+            End Get
+            Set
+                Me("ftp_user") = value
+            End Set
+        End Property
+        
+        <Global.System.Configuration.UserScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("FTP_PASSWORD")>  _
+        Public Property ftp_password() As String
+            Get
+                Return CType(Me("ftp_password"),String)
+            End Get
+            Set
+                Me("ftp_password") = value
+            End Set
+        End Property
     End Class
 End Namespace
 
