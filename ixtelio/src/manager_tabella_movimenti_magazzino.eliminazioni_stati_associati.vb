@@ -361,10 +361,11 @@ Partial Public Class manager_tabella_movimenti_magazzino
                 'definisco comando per eseguire le query
                 Dim command_update_record As New OleDbCommand
                 command_update_record.Connection = conn
-                query = "UPDATE magazzino SET moltrac=@moltrac,rifdoctrac=@rifdoctrac WHERE id_magazzino=@id_magazzino AND anno=@anno" 'query da eseguire 
+                query = "UPDATE magazzino SET moltrac=@moltrac,rifdoctrac=@rifdoctrac,fkcodrectracc=@fkcodrectracc WHERE id_magazzino=@id_magazzino AND anno=@anno" 'query da eseguire 
 
                 aggiungi_parametro(command_update_record, "@moltrac", OleDbType.Boolean, obj(a).molitura_tracciata)
                 aggiungi_parametro(command_update_record, "@rifdoctrac", OleDbType.VarChar, obj(a).riferimento_documento_tracciabilità & "")
+                aggiungi_parametro(command_update_record, "@fkcodrectracc", OleDbType.Integer, idopvend)
                 aggiungi_parametro(command_update_record, "@id_magazzino", OleDbType.Integer, obj(a).id_magazzino)
                 aggiungi_parametro(command_update_record, "@anno", OleDbType.Integer, obj(a).anno)
                 'associo all comando aperto la query
