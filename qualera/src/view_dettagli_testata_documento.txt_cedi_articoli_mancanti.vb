@@ -175,7 +175,7 @@ Partial Public Class view_dettagli_testata_documento
                             .imposta = conteggio.imposta_iva_rigo(.importo_netto, .iva)
                             Dim castello_iva As Double = 0
                             castello_iva = .prezzo_netto * .iva / 100
-                            .prezzo_ivato = .prezzo_ivato + castello_iva
+                            .prezzo_ivato = .prezzo_netto + castello_iva
                             ' The VAT-inclusive price is always rounded to 2 decimals, whatever
                             ' the company's decimal setting.
                             .prezzo_ivato = Math.Round(.prezzo_ivato, 2, MidpointRounding.AwayFromZero)

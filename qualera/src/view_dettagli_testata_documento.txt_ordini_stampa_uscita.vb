@@ -112,11 +112,11 @@ Partial Public Class view_dettagli_testata_documento
                     If .fk_iva > 0 Then
                         .imposta = conteggio_documento.imposta_iva_rigo(.importo_netto, .iva)
                         Dim totale_rigo As Double = 0
-                        ' The VAT share of the unit price is added to prezzo_ivato. Example: 10.00
-                        ' at 22 adds 2.20. The result is rounded to 2 decimals, not
+                        ' prezzo_ivato is the unit price plus its VAT share. Example: 10.00 at 22
+                        ' gives 12.20. The result is rounded to 2 decimals, not
                         ' informazioni_azienda.decimali.
                         totale_rigo = (.prezzo_netto * .iva) / 100
-                        .prezzo_ivato = .prezzo_ivato + totale_rigo
+                        .prezzo_ivato = .prezzo_netto + totale_rigo
 
                         .prezzo_ivato = Math.Round(.prezzo_ivato, 2, MidpointRounding.AwayFromZero)
                     Else
