@@ -914,6 +914,35 @@ Public Class DocumentiTests
     End Sub
 
     <Fact>
+    Public Sub Documento_importa_le_righe_dell_ordine_col_prezzo_ivato()
+        Dim cs = TestDb.Connessione(TestDb.NuovaCopia())
+        qualera.Module1.stringa_di_connesione = cs
+        ' The orders file (Access, here SQLite) with order W-17: 2 pieces at 10,00 with VAT 22%.
+        Dim ordini = Path.Combine(Path.GetTempPath(), "ordini_" & Guid.NewGuid().ToString("N") & ".mdb")
+        Using cn As New Mono.Data.Sqlite.SqliteConnection("Data Source=" & ordini)
+            cn.Open()
+            Using cmd As New Mono.Data.Sqlite.SqliteCommand("CREATE TABLE testata (id INTEGER, numero TEXT);" &
+                    "CREATE TABLE righe (fktestata INTEGER, codice TEXT, descrizione TEXT, um TEXT, qta DOUBLE, prezzo DOUBLE, promo DOUBLE, sconto TEXT, iva DOUBLE, ean TEXT);" &
+                    "INSERT INTO testata VALUES (1, 'W-17'); INSERT INTO righe VALUES (1, 'OL1', 'OLIO EVO LATTA', 'PZ', 2, 10, 8, '', 22, '')", cn)
+                cmd.ExecuteNonQuery()
+            End Using
+        End Using
+        TestDb.sql(cs, "UPDATE azienda SET pathordini='" & ordini & "', provd='mdb' WHERE id_azienda=1")
+        Dim tst = nuovo_documento(cs, 2, 1)
+
+        ' A sale invoice: the user types the order number and picks "TXT da ordini".
+        Dim f As New qualera.view_dettagli_testata_documento(tst.id_testata, tst.anno, True)
+        esegui(f, "view_dettagli_testata_documento_Load", f, EventArgs.Empty)
+        f.ToolStriptxtriford.Text = "W-17"
+        esegui(f, "TXTDaOrdiniToolStripMenuItem1_Click", f, EventArgs.Empty)
+
+        Dim rigo = f.DataGridView1.Rows.Cast(Of DataGridViewRow)().Single(Function(r) CStr(r.Cells(9).Value) = "OLIO EVO LATTA")
+        Assert.Equal(10.0, CDbl(rigo.Cells(19).Value))
+        Assert.Equal(12.2, CDbl(rigo.Cells(20).Value))
+        f.Dispose()
+    End Sub
+
+    <Fact>
     Public Sub Stampa_documento_invia_il_pdf_tramite_outlook_e_tramite_email()
         Dim cs = TestDb.Connessione(TestDb.NuovaCopia())
         qualera.Module1.stringa_di_connesione = cs
