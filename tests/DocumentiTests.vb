@@ -736,6 +736,29 @@ Public Class DocumentiTests
     End Sub
 
     <Fact>
+    Public Sub Documento_importa_e_salva_le_righe_della_fattura_xml()
+        Dim cs = TestDb.Connessione(TestDb.NuovaCopia())
+        qualera.Module1.stringa_di_connesione = cs
+        Dim tst = nuovo_documento(cs, 2, 1)
+        ' The same two-line invoice (TD01, as the sale invoice type), sent by an intermediary.
+        Dim xml = fattura_passiva()
+        File.WriteAllText(xml, File.ReadAllText(xml).Replace("<FatturaElettronicaHeader>", "<FatturaElettronicaHeader><DatiTrasmissione><IdTrasmittente><IdPaese>IT</IdPaese><IdCodice>RSSMRA80A01H501U</IdCodice></IdTrasmittente></DatiTrasmissione>"))
+
+        ' In the document the user picks "XML (Dati fattura e Articoli)" and the file.
+        Dim f As New qualera.view_dettagli_testata_documento(tst.id_testata, tst.anno, True)
+        esegui(f, "view_dettagli_testata_documento_Load", f, EventArgs.Empty)
+        Using MagazzinoTests.rispondi_con_percorso(xml, False)
+            esegui(f, "XMLDatiFatturaEArticoliToolStripMenuItem_Click", f, EventArgs.Empty)
+        End Using
+
+        Dim righe = New manager_tabella_righe_documenti(cs).elenco_record(New tabella_righe_documenti With {.fk_testata = tst.id_testata, .anno = tst.anno})
+        Assert.Equal({"MOLITURA OLIVE", "TRASPORTO"}, righe.Select(Function(r) r.descrizione_articolo))
+        Assert.Equal({"MOLITURA OLIVE", "TRASPORTO"}, f.DataGridView1.Rows.Cast(Of DataGridViewRow)().Where(Function(r) Not r.IsNewRow).Select(Function(r) CStr(r.Cells(9).Value)))
+        Assert.Equal(100.0, CDbl(f.txttotimponibile.Text))
+        f.Dispose()
+    End Sub
+
+    <Fact>
     Public Sub La_fattura_passiva_xml_con_cassa_esente_non_conta_il_contributo_come_iva()
         qualera.Module1.stringa_di_connesione = TestDb.Connessione(TestDb.NuovaCopia())
         ' The same invoice (100,00 at 22%) with a 4% pension fund contribution exempt from VAT (N4).

@@ -290,9 +290,14 @@ Partial Public Class view_dettagli_testata_documento
                     .anno = info_testata.anno
                     .prezzo_acquisto = 0
                 End With
+                Dim manager_rigo As New manager_tabella_righe_documenti_righe_magazzino(stringa_di_connesione)
+                If manager_rigo.apri_connessione = True Then
+                    If manager_rigo.esegui_transazione_inserisci_rigo(info_rigo) = True Then manager_rigo.conferma_transazione()
+                    manager_rigo.chiudi_connessione()
+                End If
             Next
-            ' The grid is reloaded and the VAT totals are recomputed once, after all invoice lines
-            ' have been processed.
+            ' Each invoice line was saved above; the grid is reloaded from the saved lines and the
+            ' VAT totals are recomputed once, after all invoice lines have been processed.
             carica_righe()
             conteggio_iva(False)
         End If
