@@ -49,7 +49,7 @@ Partial Public Class view_lista_movimenti_magazzino
                     ds.ReadXml(xmlFile)
                     Dim manager_magazzino As New manager_tabella_movimenti_magazzino(stringa_di_connesione)
                     Dim id_max As Integer
-                    id_max = manager_magazzino.contatore_record(stringa_di_connesione)
+                    id_max = manager_magazzino.contatore_record(My.Settings.anno_esercizio_incorso)
 
                     ' Only the first table of each file is read, and any other tables ReadXml
                     ' builds are ignored. A file whose first table has no rows inserts nothing and
