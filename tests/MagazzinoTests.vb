@@ -821,6 +821,42 @@ Public Class MagazzinoTests
         lista.Dispose()
     End Sub
 
+    <Fact>
+    Public Sub Importa_movimenti_xml_come_nuovi_aggiunge_le_righe_esportate()
+        Dim cs = database()
+        anagrafiche(cs)
+        acquisto(cs)
+        acquisto(cs)
+        Dim cartella = IO.Path.Combine(IO.Path.GetTempPath(), "xml_" & Guid.NewGuid().ToString("N"))
+        IO.Directory.CreateDirectory(cartella)
+        Dim utente = rispondi_con_percorso(cartella)
+        Dim lista As New qualera.view_lista_movimenti_magazzino
+        esegui(lista, "view_lista_magazzino_Load", lista, EventArgs.Empty)
+        lista.dtgrid.Item(1, 0).Value = True
+        lista.dtgrid.Item(1, 1).Value = True
+        esegui(lista, "EsportaInXmlToolStripMenuItem_Click", lista, EventArgs.Empty)
+
+        ' "Importa in formato xml dati", "Come nuovi", from the folder of the exported file.
+        esegui(lista, "ComeNuovioToolStripMenuItem_Click", lista, EventArgs.Empty)
+        ' Then a new movement, numbered by the counter.
+        acquisto(cs)
+
+        ' The two purchases, their two copies and the new movement, each with an id of its own.
+        Dim id As New List(Of Integer)
+        Using cn As New OleDb.OleDbConnection(cs)
+            cn.Open()
+            Using dr = New OleDb.OleDbCommand("SELECT id_magazzino FROM magazzino WHERE carico=1000 AND fk_recipiente=1 AND fk_nomeclatore=-36", cn).ExecuteReader()
+                Do While dr.Read()
+                    id.Add(CInt(dr(0)))
+                Loop
+            End Using
+        End Using
+        Assert.True(id.Count = 5, String.Join(" | ", Dialoghi.Messaggi))
+        Assert.Equal(5, id.Distinct().Count())
+        utente.Dispose()
+        lista.Dispose()
+    End Sub
+
     ''' <summary>Saves movement <paramref name="id"/> of <paramref name="anno"/>, dated today, in container S1.</summary>
     Private Shared Sub movimento(cs As String, id As Integer, anno As Integer, nomeclatore As Integer, carico As Double, scarico As Double, prezzo As Double)
         Dim mov As New tabella_movimenti_magazzino With {.id_magazzino = id, .fk_nomeclatore = nomeclatore, .fk_magazzino = 1, .fk_articolo = 1, .fk_anagrafica = 1,

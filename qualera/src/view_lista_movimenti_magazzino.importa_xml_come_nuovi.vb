@@ -596,6 +596,10 @@ Partial Public Class view_lista_movimenti_magazzino
                 transazione.Commit()
                 connessione.Close()
                 connessione = Nothing
+                ' Only the first row of each file took its id from the counter, so the counters
+                ' are set again from the saved rows, as after "Importa": later movements get new ids.
+                Dim man_tab_idx As New manager_tabella_indici(stringa_di_connesione)
+                man_tab_idx.configura_contatori_per_nuovo_anno(My.Settings.anno_esercizio_incorso)
                 MsgBox("Importazione terminata con successo", MsgBoxStyle.Information, "DrateZo")
             Else
                 ' The dialog was cancelled, so nothing was inserted. The rollback only ends the
