@@ -167,11 +167,26 @@ Namespace ServiceReference1
         End Sub
 
         Public Function crea_notifica(ByVal piva As String, ByVal az As String, ByVal mess As String, ByVal data As Date) As Boolean Implements qualera.ServiceReference1.primoaccessoSoap.crea_notifica
-            Return MyBase.Channel.crea_notifica(piva, az, mess, data)
+            Return senza_contesto(Function() Channel.crea_notifica(piva, az, mess, data))
         End Function
 
         Public Function elenco_notifiche(ByVal piva As String) As System.Data.DataSet Implements qualera.ServiceReference1.primoaccessoSoap.elenco_notifiche
-            Return MyBase.Channel.elenco_notifiche(piva)
+            Return senza_contesto(Function() Channel.elenco_notifiche(piva))
+        End Function
+
+        ''' <summary>
+        ''' Makes the call with no synchronization context on the thread, as a synchronous call on .NET
+        ''' does. Mono's HTTP channel, called from a window's thread, at times hands the reply to that
+        ''' window's context, which the waiting call itself blocks, so the call waited out its timeout.
+        ''' </summary>
+        Private Shared Function senza_contesto(Of T)(ByVal chiamata As Func(Of T)) As T
+            Dim contesto As Threading.SynchronizationContext = Threading.SynchronizationContext.Current
+            Threading.SynchronizationContext.SetSynchronizationContext(Nothing)
+            Try
+                Return chiamata()
+            Finally
+                Threading.SynchronizationContext.SetSynchronizationContext(contesto)
+            End Try
         End Function
 
         ''' <summary>
