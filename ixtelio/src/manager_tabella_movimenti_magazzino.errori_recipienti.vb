@@ -296,6 +296,7 @@ Partial Public Class manager_tabella_movimenti_magazzino
                         m.giacenza_prima = giacenza_prima_recipiente(conn, x)
 
                         'CALCOLO LA GIACENZA DOPO
+                        m.giacenza_dopo = m.giacenza_prima
                         If m.carico > 0 Then
                             m.giacenza_dopo = m.giacenza_prima + m.carico
 
@@ -331,6 +332,7 @@ Partial Public Class manager_tabella_movimenti_magazzino
 
                             ' Example: previous stock 50 and carico 20 gives 70. With scarico 20
                             ' instead it gives 30.
+                            m.giacenza_dopo = m.giacenza_prima
                             If m.carico > 0 Then
                                 m.giacenza_dopo = m.giacenza_prima + m.carico
 
@@ -371,6 +373,7 @@ Partial Public Class manager_tabella_movimenti_magazzino
                             m.giacenza_prima = giacenza_prima_recipiente(conn, x)
 
                             'CALCOLO LA GIACENZA DOPO
+                            m.giacenza_dopo = m.giacenza_prima
                             If m.carico > 0 Then
                                 m.giacenza_dopo = m.giacenza_prima + m.carico
 
