@@ -343,6 +343,11 @@ Partial Public Class manager_tabella_movimenti_magazzino
                             End If
 
                             giacenza_dopo = m.giacenza_dopo
+
+                            If m.giacenza_dopo < 0 Then
+                                errore_giacenza = True
+
+                            End If
                         Else
 
                             ' SE SONO DIVERSI CALCOLO LA GIACENZA PRIMA
