@@ -74,7 +74,17 @@ Public Class FrantoioTests
 
         Dim form As New qualera.view_carico_olive With {.idnomclatore = -4}
         esegui(form, "Form1_Load", form, EventArgs.Empty)
+        ' A plot that is both DOP and organic: one row for each, each with its own product, ceiling and key.
+        Dim dop = nuovo_articolo(cs, "Olive DOP")
+        Dim bio = nuovo_articolo(cs, "Olive bio")
+        Assert.True(New manager_tabella_fondi(cs).inserimento_record(New tabella_fondi With {.id_terreno = 1, .fkanagrafica = soggetto.id_anagrafica,
+            .descrizione_fondo = "Fondo Nord", .particella = "12", .fkdop = dop.id_prodotto, .plafon_dop = 500, .fkbio = bio.id_prodotto, .plafon_bio = 300}))
         esegui(form, "carica_anagrafica_da_bins", soggetto.id_anagrafica)
+        Assert.Equal(2, form.dtgrid.RowCount)
+        Assert.Equal({"Fondo Nord" & vbCrLf & "Prodotto: Olive DOP", "500", "500", CStr(dop.id_prodotto)},
+                     {form.dtgrid.Item(2, 0).Value, CStr(form.dtgrid.Item(4, 0).Value), CStr(form.dtgrid.Item(5, 0).Value), CStr(form.dtgrid.Item(7, 0).Value)})
+        Assert.Equal({"Fondo Nord" & vbCrLf & "Prodotto: Olive bio", "300", "300", CStr(bio.id_prodotto)},
+                     {form.dtgrid.Item(2, 1).Value, CStr(form.dtgrid.Item(4, 1).Value), CStr(form.dtgrid.Item(5, 1).Value), CStr(form.dtgrid.Item(7, 1).Value)})
         Dim info = membro(form, "info_magazzino")
         info.fk_articolo = olive.id_prodotto
         form.txtqta.Text = "1250"

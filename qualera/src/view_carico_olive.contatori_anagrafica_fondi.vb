@@ -238,14 +238,14 @@ Partial Public Class view_carico_olive
             Dim MOVMAG As New ixtelio.manager_tabella_movimenti_magazzino(stringa_di_connesione)
             For i As Integer = 0 To listafondi.Count - 1
                 If listafondi(i).fkdop > 0 Then
-                    listafondi(i).descrizione_fondo = listafondi(i).descrizione_fondo & vbCrLf & "Prodotto: " & listafondi(i).dsdop
+                    Dim descrizione As String = listafondi(i).descrizione_fondo & vbCrLf & "Prodotto: " & listafondi(i).dsdop
                     ' The column order matters: column 0 holds the plot id matched below, and
                     ' column 6 is the loaded quantity, left empty here.
-                    dtgrid.Rows.Add(listafondi(i).id_terreno, listafondi(i).fkanagrafica, listafondi(i).descrizione_fondo, listafondi(i).particella, listafondi(i).plafon_dop, listafondi(i).disp_dop, "", listafondi(i).fkdop)
+                    dtgrid.Rows.Add(listafondi(i).id_terreno, listafondi(i).fkanagrafica, descrizione, listafondi(i).particella, listafondi(i).plafon_dop, listafondi(i).disp_dop, "", listafondi(i).fkdop)
                 End If
                 If listafondi(i).fkbio > 0 Then
-                    listafondi(i).descrizione_fondo = listafondi(i).descrizione_fondo & vbCrLf & "Prodotto: " & listafondi(i).dsdop
-                    dtgrid.Rows.Add(listafondi(i).id_terreno, listafondi(i).fkanagrafica, listafondi(i).descrizione_fondo, listafondi(i).particella, listafondi(i).plafon_dop, listafondi(i).disp_dop, "", listafondi(i).fkdop)
+                    Dim descrizione As String = listafondi(i).descrizione_fondo & vbCrLf & "Prodotto: " & listafondi(i).dsbio
+                    dtgrid.Rows.Add(listafondi(i).id_terreno, listafondi(i).fkanagrafica, descrizione, listafondi(i).particella, listafondi(i).plafon_bio, listafondi(i).disp_bio, "", listafondi(i).fkbio)
                 End If
             Next
             ' When editing, the saved plot's row shows the saved load and is highlighted. The
