@@ -434,6 +434,17 @@ Public Class ContabilitaTests
         f.ToolStripButton1.PerformClick()
         Assert.Equal("EUROY01234567890000002000000C24M03012345678900000000000000000010000000001000" & "00001000000000000w000000000000000000000000000000000000",
                      File.ReadAllLines(cartella & "/scambi.cee")(0))
+        ' Declared for January, the credit note adjusts December of the year before (month 12, no quarter, 23).
+        f.txtdal.Text = "01/01/2024"
+        scelta.Start()
+        f.ToolStripButton1.PerformClick()
+        Assert.Equal("EUROY01234567890000003200001" & "12" & "0" & "23" & "DEDE123456789 -0000000000007100000000" & "0000000000000", File.ReadAllLines(cartella & "/scambi.cee")(2))
+        ' Quarterly, first quarter: it adjusts the fourth quarter of the year before.
+        f.chktrim.Checked = True
+        f.txttrimestre.SelectedIndex = 1
+        scelta.Start()
+        f.ToolStripButton1.PerformClick()
+        Assert.Equal("EUROY01234567890000004200001" & "00" & "4" & "23" & "DEDE123456789 -0000000000007100000000", File.ReadAllLines(cartella & "/scambi.cee")(2))
         Assert.Empty(Dialoghi.Messaggi)
         f.Dispose()
     End Sub

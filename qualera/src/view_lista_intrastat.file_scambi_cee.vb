@@ -123,8 +123,11 @@ Partial Public Class view_lista_intrastat
             Dim mese As String
 
 
-            anno = data_f.ToString("yy")
-            mese = data_f.ToString("MM")
+            ' The adjustment records refer to the period before the declared one, and to its year:
+            ' the month before, or in quarterly mode the quarter before. January, or the first
+            ' quarter, thus refers to December, or the fourth quarter, of the year before.
+            anno = data_f.AddMonths(If(chktrim.Checked, -3, -1)).ToString("yy")
+            mese = data_f.AddMonths(-1).ToString("MM")
             ' testata
             If totale_resi = 0 Then
                 If chktrim.Checked = False Then
@@ -294,10 +297,10 @@ Partial Public Class view_lista_intrastat
                         End If
                         Dim mese_reso_intra As Integer
                         ' Adjustment records refer to the month before the declaration date. For
-                        ' example, a date in March gives "02" and January gives "00". In quarterly
+                        ' example, a date in March gives "02" and January gives "12". In quarterly
                         ' mode this is forced to 00 and the previous quarter number is written
-                        ' after it instead.
-                        mese_reso_intra = CInt(mese) - 1
+                        ' after it instead, 4 for the first quarter.
+                        mese_reso_intra = CInt(mese)
                         If chktrim.Checked = True Then
                             mese_reso_intra = 0
                         End If
@@ -310,7 +313,7 @@ Partial Public Class view_lista_intrastat
                         If chktrim.Checked = True Then
                             ' Convert.ToInt16 throws if the quarter text is not a whole number.
                             ' The empty check at the top is the only validation before this point.
-                            data_scambi = data_scambi & Convert.ToInt16(txttrimestre.Text) - 1
+                            data_scambi = data_scambi & If(Convert.ToInt16(txttrimestre.Text) = 1, 4, Convert.ToInt16(txttrimestre.Text) - 1)
                         Else
                             data_scambi = data_scambi & "0"
 
@@ -334,7 +337,7 @@ Partial Public Class view_lista_intrastat
                             importo_reso = Math.Abs(importo_reso)
                         End If
                         Dim mese_reso_intra As Integer
-                        mese_reso_intra = CDbl(mese) - 1
+                        mese_reso_intra = CDbl(mese)
                         If chktrim.Checked = True Then
                             mese_reso_intra = 0
                         End If
@@ -342,7 +345,7 @@ Partial Public Class view_lista_intrastat
                         data_scambi = data_scambi & "EUROY" & tabella_az.partita_iva & tabella_az.idintrasta.ToString("000000") & "2" & progressivo_killer.ToString("00000") & mese_reso_intra.ToString("00")
 
                         If chktrim.Checked = True Then
-                            data_scambi = data_scambi & Convert.ToInt16(txttrimestre.Text) - 1
+                            data_scambi = data_scambi & If(Convert.ToInt16(txttrimestre.Text) = 1, 4, Convert.ToInt16(txttrimestre.Text) - 1)
                         Else
                             data_scambi = data_scambi & "0"
 
