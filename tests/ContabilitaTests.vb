@@ -445,6 +445,11 @@ Public Class ContabilitaTests
         scelta.Start()
         f.ToolStripButton1.PerformClick()
         Assert.Equal("EUROY01234567890000004200001" & "00" & "4" & "23" & "DEDE123456789 -0000000000007100000000", File.ReadAllLines(cartella & "/scambi.cee")(2))
+        ' Without adjustments the quarterly header has the quarter in two digits as well, so every later field keeps its place.
+        f.dtgrid_rag.Rows.RemoveAt(1)
+        scelta.Start()
+        f.ToolStripButton1.PerformClick()
+        Assert.Equal("EUROY01234567890000005000000C24T01012345678900000000000000000010000000001000" & New String("0"c, 54), File.ReadAllLines(cartella & "/scambi.cee")(0))
         Assert.Empty(Dialoghi.Messaggi)
         f.Dispose()
     End Sub

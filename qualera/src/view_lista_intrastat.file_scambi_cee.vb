@@ -133,7 +133,7 @@ Partial Public Class view_lista_intrastat
                 If chktrim.Checked = False Then
                     data_scambi = "EUROY" & tabella_az.partita_iva & tabella_az.idintrasta.ToString("000000") & "000000C" & data_f.ToString("yy") & "M" & data_f.ToString("MM") & tabella_az.partita_iva & "0000000000000" & somme_fatture.ToString("00000") & importo_totafatture.ToString("0000000000000") & "000000000000000000000000000000000000000000000000000000"
                 Else
-                    data_scambi = "EUROY" & tabella_az.partita_iva & tabella_az.idintrasta.ToString("000000") & "000000C" & data_f.ToString("yy") & "T" & Convert.ToInt16(txttrimestre.Text) & tabella_az.partita_iva & "0000000000000" & somme_fatture.ToString("00000") & importo_totafatture.ToString("0000000000000") & "000000000000000000000000000000000000000000000000000000"
+                    data_scambi = "EUROY" & tabella_az.partita_iva & tabella_az.idintrasta.ToString("000000") & "000000C" & data_f.ToString("yy") & "T" & txttrimestre.Text & tabella_az.partita_iva & "0000000000000" & somme_fatture.ToString("00000") & importo_totafatture.ToString("0000000000000") & "000000000000000000000000000000000000000000000000000000"
 
                 End If
             Else
