@@ -312,6 +312,24 @@ Public Class AnagraficheTests
         Assert.True(letto_agente.predefinito)
     End Sub
 
+    ''' <summary>Agents and document notes on a database that cannot be opened: the error is shown and the call fails, it does not crash.</summary>
+    <Fact>
+    Public Sub Agenti_e_annotazioni_su_database_assente_mostrano_l_errore()
+        nuovo_database()
+        Dim assente = TestDb.Connessione(Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N"), "db.mdb"))
+        Dim agenti As New manager_tabella_agenti(assente)
+        Dim agente As New tabella_agenti With {.id_gente = 1, .denominazione_agente = "MARIO ROSSI"}
+        Assert.False(agenti.inserimento_record(agente))
+        Assert.False(agenti.aggiornamento_record(agente))
+        Assert.Equal(-1, agenti.contatore_record())
+        Dim annotazioni As New manager_tabella_annotazioni_documenti(assente)
+        Dim nota As New tabella_annotazioni_documenti With {.id_annotazione = 1, .descrizione_annotazione = "FRAGILE"}
+        Assert.False(annotazioni.inserimento_record(nota))
+        Assert.False(annotazioni.aggiornamento_record(nota))
+        Assert.Equal(-1, annotazioni.contatore_record())
+        Assert.Equal(6, Dialoghi.Messaggi.Where(Function(m) m.Contains("Could not find file")).Count())
+    End Sub
+
     ''' <summary>A new warehouse ticked as default becomes the default the other forms load.</summary>
     <Fact>
     Public Sub Magazzino_predefinito_salvato()

@@ -186,7 +186,7 @@ Public Class manager_tabella_agenti
             ' appears only for a row that was actually written.
             conferma_inserimento()
         Catch ex As Exception
-            transazione.Rollback()
+            If transazione IsNot Nothing Then transazione.Rollback()
             esito = False
             MsgBox(ex.Message, vbCritical, "Inserimento record")
         End Try
@@ -230,7 +230,7 @@ Public Class manager_tabella_agenti
 
             conferma_aggiornamento()
         Catch ex As Exception
-            transazione.Rollback()
+            If transazione IsNot Nothing Then transazione.Rollback()
             esito = False
             MsgBox(ex.Message, vbCritical, "Aggiornamento record")
         End Try
@@ -273,7 +273,7 @@ Public Class manager_tabella_agenti
             connessione = Nothing
             esito = True
         Catch ex As Exception
-            transazione.Rollback()
+            If transazione IsNot Nothing Then transazione.Rollback()
             esito = False
             MsgBox(ex.Message, vbCritical, "Elimina record")
         End Try
@@ -470,9 +470,11 @@ Public Class manager_tabella_agenti
             connessione = Nothing
             esito = numero
         Catch ex As Exception
-            transazione.Rollback()
-            transazione.Dispose()
-            transazione = Nothing
+            If transazione IsNot Nothing Then
+                transazione.Rollback()
+                transazione.Dispose()
+                transazione = Nothing
+            End If
             MsgBox(ex.Message, vbCritical, "Contatore record")
             esito = -1
         End Try
@@ -623,7 +625,7 @@ Public Class manager_tabella_annotazioni_documenti
 
             conferma_inserimento()
         Catch ex As Exception
-            transazione.Rollback()
+            If transazione IsNot Nothing Then transazione.Rollback()
             esito = False
             MsgBox(ex.Message, vbCritical, "Inserimento record")
         End Try
@@ -665,7 +667,7 @@ Public Class manager_tabella_annotazioni_documenti
             esito = True
             conferma_aggiornamento()
         Catch ex As Exception
-            transazione.Rollback()
+            If transazione IsNot Nothing Then transazione.Rollback()
             esito = False
             MsgBox(ex.Message, vbCritical, "Aggiornamento record")
         End Try
@@ -711,7 +713,7 @@ Public Class manager_tabella_annotazioni_documenti
             connessione = Nothing
             esito = True
         Catch ex As Exception
-            transazione.Rollback()
+            If transazione IsNot Nothing Then transazione.Rollback()
             esito = False
             MsgBox(ex.Message, vbCritical, "Elimina record")
         End Try
@@ -811,9 +813,11 @@ Public Class manager_tabella_annotazioni_documenti
             connessione = Nothing
             esito = numero
         Catch ex As Exception
-            transazione.Rollback()
-            transazione.Dispose()
-            transazione = Nothing
+            If transazione IsNot Nothing Then
+                transazione.Rollback()
+                transazione.Dispose()
+                transazione = Nothing
+            End If
             MsgBox(ex.Message, vbCritical, "Contatore record")
             esito = -1
         End Try
