@@ -310,6 +310,20 @@ Public Class AnagraficheTests
         Dim letto_agente = agenti.dettagli_record(agente)
         Assert.Equal({"MARIO ROSSI", "AG1"}, {letto_agente.denominazione_agente, letto_agente.codice_agente})
         Assert.True(letto_agente.predefinito)
+
+        TestDb.sql(cs, "DROP TABLE nomeclatore_sian")
+        Dim nomeclatori As New manager_tabella_nomeclatore_magazzino(cs)
+        Assert.True(nomeclatori.crea_tabella())
+        Dim operazione As New tabella_nomeclatore_magazzino With {.id_nomeclatore = 1, .descrizione = "CARICO PROVA", .codice = "CP", .carico = True, .genera_acquisto = True}
+        Assert.True(nomeclatori.inserimento_record(operazione))
+        operazione.numero_documento = 4
+        operazione.lettera_doc = "B"
+        Assert.True(nomeclatori.aggiornamento_record_aggiornato(operazione))
+        Dim letta = nomeclatori.dettagli_record(New tabella_nomeclatore_magazzino With {.id_nomeclatore = 1})
+        Assert.Equal({"CARICO PROVA", "B"}, {letta.descrizione, letta.lettera_doc})
+        Assert.Equal(4, letta.numero_documento)
+        Assert.True(letta.genera_acquisto)
+        Assert.Equal(4, nomeclatori.elenco_record(New tabella_nomeclatore_magazzino).Single().numero_documento)
     End Sub
 
     ''' <summary>Agents and document notes on a database that cannot be opened: the error is shown and the call fails, it does not crash.</summary>

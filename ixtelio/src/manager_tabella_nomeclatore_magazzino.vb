@@ -102,7 +102,7 @@ Public Class manager_tabella_nomeclatore_magazzino
         Try
             ' codice_nom is UNIQUE, so a second row with the same code fails at the database.
             ' id_nomeclatore is the primary key and is supplied by the caller, not generated.
-            query = "CREATE TABLE nomeclatore_sian (id_nomeclatore INTEGER PRIMARY KEY,descrizione_mov MEMO,scarico_mov YESNO,fk_registro_scarico INTEGER,carico_mov YESNO,fk_registro_carico INTEGER,codsian VARCHAR(50),sian_carico YESNO,sian_scarico YESNO,codice_nom VARCHAR(50) UNIQUE,generalotto YESNO,confz YESNO,cmpdoc YESNO,fkartfl INTEGER,opzrec YESNO,opzlotti YESNO,opzprod YESNO,annt MEMO)"
+            query = "CREATE TABLE nomeclatore_sian (id_nomeclatore INTEGER PRIMARY KEY,descrizione_mov MEMO,scarico_mov YESNO,fk_registro_scarico INTEGER,carico_mov YESNO,fk_registro_carico INTEGER,codsian VARCHAR(50),sian_carico YESNO,sian_scarico YESNO,codice_nom VARCHAR(50) UNIQUE,generalotto YESNO,confz YESNO,cmpdoc YESNO,fkartfl INTEGER,opzrec YESNO,opzlotti YESNO,opzprod YESNO,annt MEMO,idoperazione1 INTEGER,ndoc1 INTEGER,ldoc1 VARCHAR(255),generaacquisto YESNO,generavendita YESNO,fktipodocnm INTEGER)"
             Dim conn As OleDbConnection = New OleDbConnection
             conn.ConnectionString = stringa_di_connesione
             conn.Open()

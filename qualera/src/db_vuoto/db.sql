@@ -814,7 +814,6 @@ CREATE TABLE nomeclatore_sian (
   opzprod BIT DEFAULT 0,
   annt TEXT COLLATE NOCASE,
   disattivans BIT DEFAULT 0,
-  -- created by no code; named by the queries, typed from the parameters that write them
   fktipodocnm INTEGER,
   generaacquisto BIT DEFAULT 0,
   generavendita BIT DEFAULT 0,
