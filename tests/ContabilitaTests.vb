@@ -532,6 +532,26 @@ Public Class ContabilitaTests
         Assert.Equal(id_consegna + 1, CInt(valore(cs, "SELECT numeroindice FROM indici WHERE idindice=30")))
     End Sub
 
+    ''' <summary>The stock alignment of documents rebuilds a packaged packaging-only line as a packaging load on a carico document and as a packaging unload on a scarico one.</summary>
+    <Fact>
+    Public Sub Allineamento_magazzino_documenti_imballi_confezionati_in_carico_e_scarico()
+        Dim cs = nuovo_db()
+        ' Types 14 (Carico) and 15 (Scarico), each with one line of 10 packed boxes of packaging 1 and no article.
+        Dim documenti = {documento(cs, 14, 1, New Date(2024, 5, 2), "ROSSI MARIO", 0), documento(cs, 15, 1, New Date(2024, 5, 2), "ROSSI MARIO", 0)}
+        Dim mng As New manager_tabella_righe_documenti_righe_magazzino(cs)
+        Assert.True(mng.apri_connessione())
+        For Each doc In documenti
+            Assert.True(mng.esegui_transazione_inserisci_rigo(New tabella_righe_documenti With {.id_riga = doc.fk_tipodoc, .fk_testata = doc.id_testata, .anno = 2024,
+                .fk_imballo = 1, .descrizione_imballo = "CASSETTA", .colli = 10, .confezionato = True}))
+        Next
+        mng.conferma_transazione()
+        mng.chiudi_connessione()
+
+        Assert.True(New manager_tabella_righe_documenti(cs).sistema_magazzino())
+        Assert.Equal({10.0, 0.0}, {CDbl(valore(cs, "SELECT caricoimb FROM magazzino WHERE fktipodoc=14")), CDbl(valore(cs, "SELECT scaricoimb FROM magazzino WHERE fktipodoc=14"))})
+        Assert.Equal({0.0, 10.0}, {CDbl(valore(cs, "SELECT caricoimb FROM magazzino WHERE fktipodoc=15")), CDbl(valore(cs, "SELECT scaricoimb FROM magazzino WHERE fktipodoc=15"))})
+    End Sub
+
     <Fact>
     Public Sub Riepilogo_frutti_pendenti_somma_casse_e_quantita_del_periodo()
         Dim cs = nuovo_db()

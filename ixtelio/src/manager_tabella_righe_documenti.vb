@@ -716,8 +716,8 @@ Public Class manager_tabella_righe_documenti
                     aggiungi_parametro(cmdinserisci, "@confezionato", OleDbType.Boolean, obj.confezionato)
                     If rd2("sr") = True Then
                         If obj.confezionato = True Then
-                            aggiungi_parametro(cmdinserisci, "@scaricoimb", OleDbType.Double, obj.colli)
                             aggiungi_parametro(cmdinserisci, "@caricoimb", OleDbType.Double, 0)
+                            aggiungi_parametro(cmdinserisci, "@scaricoimb", OleDbType.Double, obj.colli)
                         Else
                             aggiungi_parametro(cmdinserisci, "@scaricoimb", OleDbType.Double, 0)
                             aggiungi_parametro(cmdinserisci, "@caricoimb", OleDbType.Double, 0)
@@ -725,8 +725,8 @@ Public Class manager_tabella_righe_documenti
                     End If
                     If rd2("cr") = True Then
                         If obj.confezionato = True Then
-                            aggiungi_parametro(cmdinserisci, "@scaricoimb", OleDbType.Double, 0)
                             aggiungi_parametro(cmdinserisci, "@caricoimb", OleDbType.Double, obj.colli)
+                            aggiungi_parametro(cmdinserisci, "@scaricoimb", OleDbType.Double, 0)
                         Else
                             aggiungi_parametro(cmdinserisci, "@caricoimb", OleDbType.Double, 0)
                             aggiungi_parametro(cmdinserisci, "@caricoimb", OleDbType.Double, 0)
