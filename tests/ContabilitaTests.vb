@@ -335,6 +335,13 @@ Public Class ContabilitaTests
         Assert.Equal(183.0, CDbl(f.dtgrid.Item(15, 1).Value))
         Assert.Equal("Totale ivato: " & FormatNumber(183, 2) & "   ", f.lbltotale.Text)
         Assert.Empty(Dialoghi.Messaggi)
+
+        ' A line whose VAT amount is not stored is still listed; it adds nothing to the balance.
+        sql(cs, "UPDATE righe_documenti SET imposta=NULL WHERE id_riga=2")
+        f.tlsfiltra.PerformClick()
+        Assert.Equal(2, f.dtgrid.RowCount)
+        Assert.Equal(122.0, CDbl(f.dtgrid.Item(15, 1).Value))
+        Assert.Empty(Dialoghi.Messaggi)
         f.Dispose()
     End Sub
 

@@ -1021,7 +1021,7 @@ Public Class manager_tabella_righe_documenti
                         If rd("attive") = True Then
                             If rd("fktpdc") = 8 Then
 
-                                If IsNumeric(rd("importo_netto") And rd("imposta")) Then
+                                If IsNumeric(rd("importo_netto")) And IsNumeric(rd("imposta")) Then
                                     obji.importo_ivato = rd("importo_netto") + rd("imposta")
                                     _saldo = _saldo - obji.importo_ivato
                                     obji.importo_ivato = obji.importo_ivato * -1
@@ -1029,7 +1029,7 @@ Public Class manager_tabella_righe_documenti
                                     obji.peso_netto = obji.peso_netto * -1
                                 End If
                             Else
-                                If IsNumeric(rd("importo_netto") And rd("imposta")) Then
+                                If IsNumeric(rd("importo_netto")) And IsNumeric(rd("imposta")) Then
                                     obji.importo_ivato = rd("importo_netto") + rd("imposta")
                                     _saldo = _saldo + obji.importo_ivato
                                     _saldoqta = _saldoqta + obji.peso_netto
@@ -1038,7 +1038,7 @@ Public Class manager_tabella_righe_documenti
                         End If
                         If rd("passive") = True Then
                             'qua sottrai
-                            If IsNumeric(rd("importo_netto") And rd("imposta")) Then
+                            If IsNumeric(rd("importo_netto")) And IsNumeric(rd("imposta")) Then
                                 obji.importo_ivato = rd("importo_netto") + rd("imposta")
                                 _saldo = _saldo - obji.importo_ivato
                                 obji.importo_ivato = obji.importo_ivato * -1
