@@ -288,6 +288,16 @@ Public Class AnagraficheTests
         Dim copia = Path.Combine(Path.GetDirectoryName(percorso), "copia.mdb")
         File.Copy(percorso, copia)
         Assert.Equal(prossimo, CInt(TestDb.valore(TestDb.Connessione(copia), "SELECT numeroindice FROM indici WHERE idindice=32")))
+
+        ' A database that cannot be opened: the error is shown and the call fails, it does not crash.
+        Dim assente As New manager_tabella_nomeclatore_magazzino(TestDb.Connessione(Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N"), "db.mdb")))
+        Assert.False(assente.aggiornamento_record(letto))
+        Assert.False(assente.aggiornamento_record_aggiornato(letto))
+        Assert.False(assente.aggiorna_numero_operazione(id, 2))
+        Assert.False(assente.aggiorna_numero_documento(id, 2))
+        Assert.Equal(1, assente.contatore_numero_operazione(id))
+        Assert.Equal(1, assente.contatore_numero_documenti(id))
+        Assert.Equal(6, Dialoghi.Messaggi.Where(Function(m) m.Contains("Could not find file")).Count())
     End Sub
 
     ''' <summary>A table made by its manager's crea_tabella takes the rows the same manager writes and reads.</summary>

@@ -89,6 +89,12 @@ Public Class DocumentiTests
         Assert.Equal(11.7, letto.totale_iva, 2)
         Assert.Equal(2, New manager_tabella_righe_documenti(cs).elenco_record(New tabella_righe_documenti With {.fk_testata = tst.id_testata, .anno = tst.anno}).Count)
         f.Dispose()
+
+        ' A database that cannot be opened: the error is shown and the call fails, it does not crash.
+        Dim assente As New manager_tabella_righe_documenti(TestDb.Connessione(Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N"), "db.mdb")))
+        Assert.Equal(-1, assente.contatore_record(tst.anno))
+        Assert.False(assente.rimuovi_righe_movimenti_da_magazzino(New tabella_righe_documenti With {.fk_testata = tst.id_testata, .anno = tst.anno, .id_riga = 1}))
+        Assert.Equal(2, Dialoghi.Messaggi.Where(Function(m) m.Contains("Could not find file")).Count())
     End Sub
 
     <Fact>

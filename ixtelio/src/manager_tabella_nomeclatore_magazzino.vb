@@ -354,7 +354,7 @@ Public Class manager_tabella_nomeclatore_magazzino
             conferma = True
             conferma_aggiornamento()
         Catch ex As Exception
-            trans.Rollback()
+            If trans IsNot Nothing Then trans.Rollback()
             conferma = False
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Aggiornamento record")
         End Try
@@ -421,7 +421,7 @@ Public Class manager_tabella_nomeclatore_magazzino
             conferma = True
             conferma_aggiornamento()
         Catch ex As Exception
-            trans.Rollback()
+            If trans IsNot Nothing Then trans.Rollback()
             conferma = False
             MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
         End Try
@@ -483,7 +483,7 @@ Public Class manager_tabella_nomeclatore_magazzino
             conn = Nothing
             conferma = True
         Catch ex As Exception
-            trans.Rollback()
+            If trans IsNot Nothing Then trans.Rollback()
             conferma = False
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Elimina record")
         End Try
@@ -926,9 +926,11 @@ Public Class manager_tabella_nomeclatore_magazzino
             conn = Nothing
             aggiorna_numero_operazione = True
         Catch ex As Exception
-            trans.Rollback()
-            trans.Dispose()
-            trans = Nothing
+            If trans IsNot Nothing Then
+                trans.Rollback()
+                trans.Dispose()
+                trans = Nothing
+            End If
             MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
             aggiorna_numero_operazione = False
         End Try
@@ -963,9 +965,11 @@ Public Class manager_tabella_nomeclatore_magazzino
             conn = Nothing
             aggiorna_numero_documento = True
         Catch ex As Exception
-            trans.Rollback()
-            trans.Dispose()
-            trans = Nothing
+            If trans IsNot Nothing Then
+                trans.Rollback()
+                trans.Dispose()
+                trans = Nothing
+            End If
             MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
             aggiorna_numero_documento = False
         End Try
@@ -1014,9 +1018,11 @@ Public Class manager_tabella_nomeclatore_magazzino
             conn = Nothing
             contatore_numero_operazione = valore
         Catch ex As Exception
-            trans.Rollback()
-            trans.Dispose()
-            trans = Nothing
+            If trans IsNot Nothing Then
+                trans.Rollback()
+                trans.Dispose()
+                trans = Nothing
+            End If
             MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
             contatore_numero_operazione = 1
         End Try
@@ -1061,9 +1067,11 @@ Public Class manager_tabella_nomeclatore_magazzino
             conn = Nothing
             contatore_numero_documenti = valore
         Catch ex As Exception
-            trans.Rollback()
-            trans.Dispose()
-            trans = Nothing
+            If trans IsNot Nothing Then
+                trans.Rollback()
+                trans.Dispose()
+                trans = Nothing
+            End If
             MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
             contatore_numero_documenti = 1
         End Try

@@ -1463,7 +1463,7 @@ Public Class manager_tabella_righe_documenti
             cn = Nothing
             risultato = True
         Catch ex As Exception
-            objTransaction.Rollback()
+            If objTransaction IsNot Nothing Then objTransaction.Rollback()
             risultato = False
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Elimina record")
 
@@ -1926,7 +1926,7 @@ Public Class manager_tabella_righe_documenti
             cn = Nothing
             risultato = True
         Catch ex As Exception
-            objTransaction.Rollback()
+            If objTransaction IsNot Nothing Then objTransaction.Rollback()
             risultato = False
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Elimina record")
 
@@ -2197,9 +2197,11 @@ Public Class manager_tabella_righe_documenti
             cn = Nothing
             risultato = _numero
         Catch ex As Exception
-            objTransaction.Rollback()
-            objTransaction.Dispose()
-            objTransaction = Nothing
+            If objTransaction IsNot Nothing Then
+                objTransaction.Rollback()
+                objTransaction.Dispose()
+                objTransaction = Nothing
+            End If
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Contatore record")
             risultato = -1
         End Try
