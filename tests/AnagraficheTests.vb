@@ -589,6 +589,13 @@ Public Class AnagraficheTests
         Assert.Equal(carico, CInt(lista.dtgrid.Item(7, 0).Value))
         Assert.Equal("2023/2024", lista.dtgrid.Item(10, 0).Value)
         Assert.Equal("2024/2025", lista.dtgrid.Item(19, 0).Value)
+        ' Saved again from the list, an edited vintage is stored and the other one is kept.
+        lista.dtgrid.CurrentCell = lista.dtgrid.Item(1, 0)
+        lista.dtgrid.Item(5, 0).Value = "2022/2023"
+        lista.btnsalva.PerformClick()
+        Dim salvata = New manager_regole_olio_sfuso(cs).dettagli_record(New tabella_regole_olio_sfuso With {.idregola = CInt(lista.dtgrid.Item(0, 0).Value)})
+        Assert.Equal("2022/2023", salvata.annatascarico)
+        Assert.Equal("2023/2024", salvata.annatacarico)
         lista.Dispose()
 
         ' A database that cannot be opened: the error is shown and the call fails, it does not crash.

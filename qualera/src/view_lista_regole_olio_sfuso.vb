@@ -319,6 +319,11 @@ Public Class view_lista_regole_olio_sfuso
 
         End If
 
+        ' Vintages of the unloaded, loaded and obtained article (hidden columns 5, 10 and 19).
+        tab.annatascarico = dtgrid.Item(5, dtgrid.CurrentCell.RowIndex).Value
+        tab.annatacarico = dtgrid.Item(10, dtgrid.CurrentCell.RowIndex).Value
+        tab.annataottenuto = dtgrid.Item(19, dtgrid.CurrentCell.RowIndex).Value
+
         tab.cambiagiacenzaprima = dtgrid.Item(15, dtgrid.CurrentCell.RowIndex).Value
 
         If tab.fkarticoloscarico = 0 Then
