@@ -571,6 +571,9 @@ Public Class AnagraficheTests
         Dim carico = articolo(cs, "OLIO B", 0)
         Dim f As New qualera.view_lista_regole_olio_sfuso
         f.Show()
+        ' No rule yet, so no current cell: Salva and Elimina do nothing.
+        f.btnsalva.PerformClick()
+        f.btnelimina.PerformClick()
         f.btnnuovo.PerformClick()
         Dim r = f.dtgrid.RowCount - 1
         f.dtgrid.Item(1, r).Value = "="

@@ -273,6 +273,9 @@ Public Class view_lista_regole_olio_sfuso
         ' Validate commits a value still being edited in the grid before the cells below are read.
         Me.Validate()
 
+        ' With no rows there is no current cell, and nothing to save.
+        If IsNothing(dtgrid.CurrentCell) Then Exit Sub
+
         Dim tab As New tabella_regole_olio_sfuso
 
         ' Only the row holding the current cell is saved. Edits to other rows stay in the grid
@@ -429,6 +432,8 @@ Public Class view_lista_regole_olio_sfuso
 
     Private Sub btnelimina_Click(sender As System.Object, e As System.EventArgs) Handles btnelimina.Click
         Dim tab As New tabella_regole_olio_sfuso
+
+        If IsNothing(dtgrid.CurrentCell) Then Exit Sub
 
         ' A row with id 0 was never stored, so nothing is deleted and the row stays in the grid.
         tab.idregola = dtgrid.Item(0, dtgrid.CurrentCell.RowIndex).Value
