@@ -219,6 +219,10 @@ Public Class AnagraficheTests
         esegui(f, "dtgri1_CellEndEdit", f.dtgri1, New DataGridViewCellEventArgs(1, 0))
 
         Assert.Equal("800123", f.dtgri1.Item(1, 0).Value)
+        ' The only barcode cleared and saved is no longer stored.
+        f.dtgri1.Item(1, 0).Value = ""
+        f.Button3.PerformClick()
+        Assert.Null(New manager_tabella_taglie_colori(cs).elenco_record(id))
         f.Dispose()
     End Sub
 

@@ -373,12 +373,9 @@ Public Class view_taglie_colori
         Next
 
 
-        ' When no cell holds a barcode, inserimento_record is not called and the stored records
-        ' stay as they are.
-        If elenco_taglie_colori.Count > 0 Then
-            If gestione_taglie_colori.inserimento_record(elenco_taglie_colori, idarticolo) Then
-                MsgBox("Salvataggio avvenuto con successo", MsgBoxStyle.Information, "DrateZo")
-            End If
+        ' When no cell holds a barcode, the empty list removes the article's stored barcodes.
+        If gestione_taglie_colori.inserimento_record(elenco_taglie_colori, idarticolo) Then
+            MsgBox("Salvataggio avvenuto con successo", MsgBoxStyle.Information, "DrateZo")
         End If
     End Sub
 
