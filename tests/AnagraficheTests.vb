@@ -142,6 +142,20 @@ Public Class AnagraficheTests
         Assert.True(man.dettagli_record(New tabella_anagrafica With {.id_anagrafica = soggetto.id_anagrafica}).esportato)
         IO.File.Delete(nome)
         IO.Directory.Delete(cartella)
+
+        ' The folder gone: no file is written, so the next subject is not marked exported.
+        Dim secondo As New tabella_anagrafica With {.codice = "43", .denominazione = "BIANCHI LUCA", .indirizzo = "VIA BARI 2", .partita_iva = "09876543210", .stato_ditta = "IT", .id_paese = "IT", .codice_provincia = "072", .codice_comune = "006", .cliente = True}
+        secondo.id_anagrafica = man.contatore_record()
+        Assert.True(man.inserimento_record(secondo))
+        Dim lista2 As New qualera.view_lista_anagrafica
+        lista2.Show()
+        lista2.rbdaexsp.Checked = True
+        esegui(lista2, "carica_anagrafica")
+        Assert.Equal(1, lista2.dtgrid.RowCount)
+        lista2.Button1.PerformClick()
+        Assert.Contains(Dialoghi.Messaggi, Function(m) m.Contains(cartella))
+        Assert.False(man.dettagli_record(New tabella_anagrafica With {.id_anagrafica = secondo.id_anagrafica}).esportato)
+        lista2.Dispose()
     End Sub
 
     ''' <summary>

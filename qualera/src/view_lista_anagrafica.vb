@@ -291,15 +291,6 @@ Public Class view_lista_anagrafica
                     rigo &= ";" & dtgrid.Item(14, i).Value.ToString.PadRight(3)
                     rigo &= ";"
                     ccontenuto &= rigo & vbNewLine
-                    Dim myanagrafica As New manager_tabella_anagrafica(stringa_di_connesione)
-                    Dim tanagrafica As New tabella_anagrafica
-                    tanagrafica.id_anagrafica = dtgrid.Item(0, i).Value
-                    ' The row is flagged as exported in the database as soon as its line is built,
-                    ' before the file is written.
-                    myanagrafica.aggiornamento_record_esportato(tanagrafica)
-
-                    myanagrafica = Nothing
-                    tanagrafica = Nothing
                 End If
 
             Next
@@ -325,6 +316,18 @@ Public Class view_lista_anagrafica
             Dim info As Byte() = New System.Text.UTF8Encoding(True).GetBytes(nuovocontenuto)
             fs.Write(info, 0, info.Length)
             fs.Close()
+            For i = 0 To dtgrid.RowCount - 1
+                If dtgrid.Item(15, i).Value = True Then
+                    Dim myanagrafica As New manager_tabella_anagrafica(stringa_di_connesione)
+                    Dim tanagrafica As New tabella_anagrafica
+                    tanagrafica.id_anagrafica = dtgrid.Item(0, i).Value
+                    ' The row is flagged as exported in the database only once the file is written.
+                    myanagrafica.aggiornamento_record_esportato(tanagrafica)
+
+                    myanagrafica = Nothing
+                    tanagrafica = Nothing
+                End If
+            Next
             Me.Dispose()
             Me.Cursor = Cursors.Default
         Catch ex As Exception
