@@ -54,6 +54,14 @@ Public Class MenuSecondoTests
         Next
 
         Assert.Empty(esiti)
+
+        ' Gestione first, then Dowload: Dowload shows a window that downloads.
+        frm.GestioneToolStripMenuItem.PerformClick()
+        frm.DowloadToolStripMenuItem.PerformClick()
+        Application.DoEvents()
+        Dim aperte = Application.OpenForms.OfType(Of qualera.downloadFatturepassiveSdi)().ToList()
+        Assert.Contains(aperte, Function(f) f.abilitaAruba)
+        aperte.ForEach(Sub(f) f.Close())
         frm.Close()
     End Sub
 

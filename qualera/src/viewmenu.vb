@@ -1,6 +1,7 @@
 ''' <summary>
 ''' Main MDI window. Each carica_* or gestione_* routine keeps at most one open copy of its form
-''' type: if one exists it is brought forward, otherwise a new child is created.
+''' type: if one exists it is brought forward, otherwise a new child is created. The Download entry
+''' of the passive invoices reuses only a copy opened with the download enabled.
 ''' </summary>
 Public Class viewmenu
     Private Sub carica_anagrafica()
@@ -253,16 +254,15 @@ Public Class viewmenu
     Private Sub carica_fatture_passive_sdi()
         Try
             For Each modulo As Form In Application.OpenForms
-                If TypeOf modulo Is downloadFatturepassiveSdi Then
+                If TypeOf modulo Is downloadFatturepassiveSdi AndAlso CType(modulo, downloadFatturepassiveSdi).abilitaAruba Then
                     modulo.WindowState = FormWindowState.Normal
                     modulo.BringToFront()
                     Exit Sub
                 End If
             Next
             Dim documentiFatpasSdi As New downloadFatturepassiveSdi
-            ' Only the Download entry sets abilitaAruba. Both Download and Gestione look for the
-            ' same downloadFatturepassiveSdi type, so an already open copy is reused with whatever
-            ' abilitaAruba it was opened with.
+            ' Only the Download entry sets abilitaAruba, so it reuses only an open copy opened with it:
+            ' a copy opened from Gestione has no download, and a new one is opened beside it.
             documentiFatpasSdi.abilitaAruba = True
             documentiFatpasSdi.StartPosition = FormStartPosition.CenterScreen
             documentiFatpasSdi.MdiParent = Me
