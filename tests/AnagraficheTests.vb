@@ -127,6 +127,10 @@ Public Class AnagraficheTests
 
         Dim lista As New qualera.view_lista_anagrafica
         lista.Show()
+        ' Nothing listed yet, so no current cell: Elimina and the grid's menu do nothing.
+        lista.ToolStripButton3.PerformClick()
+        lista.SituazionePedaneToolStripMenuItem.PerformClick()
+        lista.AssociaTargheToolStripMenuItem.PerformClick()
         lista.rbdaexsp.Checked = True
         Assert.True(lista.Button1.Visible)
         esegui(lista, "carica_anagrafica")

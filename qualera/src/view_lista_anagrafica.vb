@@ -350,7 +350,8 @@ Public Class view_lista_anagrafica
     End Sub
 
     Private Sub SituazionePedaneToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SituazionePedaneToolStripMenuItem.Click
-        ' Uses the id of the row holding the current cell.
+        ' Uses the id of the row holding the current cell; with no rows there is none.
+        If IsNothing(dtgrid.CurrentCell) Then Exit Sub
         Dim view As New view_lista_anagrafica_pedane(dtgrid(0, dtgrid.CurrentCell.RowIndex).Value)
         view.Show()
     End Sub
@@ -367,6 +368,7 @@ Public Class view_lista_anagrafica
     End Sub
 
     Private Sub AssociaTargheToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AssociaTargheToolStripMenuItem.Click
+        If IsNothing(dtgrid.CurrentCell) Then Exit Sub
         Dim view_targa As New view_targhe(dtgrid(0, dtgrid.CurrentCell.RowIndex).Value)
         view_targa.ShowDialog()
     End Sub
@@ -381,7 +383,8 @@ Public Class view_lista_anagrafica
 
     Private Sub ToolStripButton3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton3.Click
         ' Only rows with a positive id are deleted. The grid row is removed only when the database
-        ' delete reports success.
+        ' delete reports success. With no rows there is no current cell, and nothing to delete.
+        If IsNothing(dtgrid.CurrentCell) Then Exit Sub
         If dtgrid(0, dtgrid.CurrentCell.RowIndex).Value > 0 Then
             Dim manager As New manager_tabella_anagrafica(stringa_di_connesione)
             Dim r As New tabella_anagrafica
