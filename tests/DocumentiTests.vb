@@ -531,6 +531,84 @@ Public Class DocumentiTests
         End SyncLock
     End Sub
 
+    ''' <summary>Nuova testata: the user picks OLEIFICIO ROSSI (price list 2, payment 3, bank 4, a plafond) from the list, then
+    ''' the portal order W-17 of FRANTOIO VERDI, whose reference ORD-01234567890-17 holds its VAT number and a number that
+    ''' is no VAT number: the document is saved for FRANTOIO VERDI with its own terms.</summary>
+    <Fact>
+    Public Sub Nuova_testata_dall_ordine_del_portale_prende_il_cliente_dell_ordine_con_le_sue_condizioni()
+        Dim cs = TestDb.Connessione(TestDb.NuovaCopia())
+        qualera.Module1.stringa_di_connesione = cs
+        Dim anagrafiche As New manager_tabella_anagrafica(cs)
+        Dim rossi As New tabella_anagrafica With {.codice = "C1", .denominazione = "OLEIFICIO ROSSI", .cliente = True, .partita_iva = "11111111111",
+                                                  .fk_listino = 2, .fk_pagamento = 3, .fk_banca = 4, .plafon = 1000, .descrizione_dichiarazione_intendo = "DICHIARAZIONE 1/2026"}
+        rossi.id_anagrafica = anagrafiche.contatore_record()
+        Assert.True(anagrafiche.inserimento_record(rossi))
+        Dim verdi As New tabella_anagrafica With {.codice = "C2", .denominazione = "FRANTOIO VERDI", .cliente = True, .partita_iva = "01234567890"}
+        verdi.id_anagrafica = anagrafiche.contatore_record()
+        Assert.True(anagrafiche.inserimento_record(verdi))
+        Dim ordini = Path.Combine(Path.GetTempPath(), "ordini_" & Guid.NewGuid().ToString("N") & ".mdb")
+        Using cn As New Mono.Data.Sqlite.SqliteConnection("Data Source=" & ordini)
+            cn.Open()
+            Using cmd As New Mono.Data.Sqlite.SqliteCommand("CREATE TABLE testata (id INTEGER, data DATETIME, numero TEXT, idfiscale TEXT, denominazione TEXT, totfattura DOUBLE, indirizzo TEXT, cap TEXT, citta TEXT, prov TEXT);" &
+                    "INSERT INTO testata VALUES (1, '" & Date.Today.ToString("yyyy-MM-dd") & " 00:00:00', 'W-17', 'ORD-01234567890-17', 'FRANTOIO VERDI', 122.5, 'VIA ULIVI 1', '70100', 'BARI', 'BA')", cn)
+                cmd.ExecuteNonQuery()
+            End Using
+        End Using
+        TestDb.sql(cs, "UPDATE azienda SET pathordini='" & ordini & "' WHERE id_azienda=1")
+
+        Dim menu As New qualera.view_menu
+        esegui(menu, "btndocumenti_Click", menu.btndocumenti, EventArgs.Empty)
+        Dim testata = Application.OpenForms.OfType(Of qualera.view_testata_documento)().Single()
+        testata.cmbtipodoc.SelectedIndex = Enumerable.Range(0, testata.cmbtipodoc.Items.Count).First(Function(i) testata.cmbtipodoc.Items(i).value = 2)
+        esegui(testata, "cmbtipodoc_SelectionChangeCommitted", testata.cmbtipodoc, EventArgs.Empty)
+        ' The customer is looked up and double-clicked, the order filtered and double-clicked; Salva opens the document, left with Esci.
+        Dim utente As New Timer With {.Interval = 200}
+        AddHandler utente.Tick,
+            Sub()
+                utente.Stop()
+                Dim scelta = Application.OpenForms.OfType(Of qualera.view_lista_anagrafica)().FirstOrDefault(Function(f) f.Visible)
+                Dim ordine = Application.OpenForms.OfType(Of qualera.view_lista_ordini_portale)().FirstOrDefault(Function(f) f.Visible)
+                Dim editor = Application.OpenForms.OfType(Of qualera.view_dettagli_testata_documento)().FirstOrDefault(Function(f) f.Visible)
+                If scelta IsNot Nothing Then
+                    scelta.rbentrambi.Checked = True
+                    scelta.rbdenominazione.Checked = True
+                    scelta.txtcerca.Text = "OLEIFICIO ROSSI"
+                    esegui(scelta, "carica_anagrafica")
+                    If scelta.dtgrid.RowCount > 0 Then esegui(scelta, "dtgrid_CellDoubleClick", scelta.dtgrid, New DataGridViewCellEventArgs(1, 0))
+                    If scelta.DialogResult <> DialogResult.OK Then scelta.DialogResult = DialogResult.Cancel
+                ElseIf ordine IsNot Nothing Then
+                    esegui(ordine, "btnfiltra_Click", ordine, EventArgs.Empty)
+                    If ordine.dtgrid.RowCount > 0 Then ordine.dtgrid.CurrentCell = ordine.dtgrid(2, 0)
+                    esegui(ordine, "dtgrid_CellDoubleClick", ordine.dtgrid, New DataGridViewCellEventArgs(2, 0))
+                ElseIf editor IsNot Nothing Then
+                    esegui(editor, "ToolStripButton10_Click", editor.ToolStripButton10, EventArgs.Empty)
+                    Return
+                End If
+                utente.Start()
+            End Sub
+        utente.Start()
+        esegui(testata, "btnlista_listino_Click", testata.btnlista_listino, EventArgs.Empty)
+        esegui(testata, "Button4_Click", testata.Button4, EventArgs.Empty)
+        esegui(testata, "btnsalva_Click", testata.btnsalva, EventArgs.Empty)
+        utente.Dispose()
+        menu.Dispose()
+
+        Using cn As New OleDb.OleDbConnection(cs)
+            cn.Open()
+            Using dr = New OleDb.OleDbCommand("SELECT fk_anagrafica, denominazione, riford, fk_listino, fk_pagamento, fk_banca, usadi, annotazione_anag FROM testata_documenti", cn).ExecuteReader()
+                Assert.True(dr.Read())
+                Assert.Equal({CStr(verdi.id_anagrafica), "FRANTOIO VERDI", "W-17"}, {CStr(dr(0)), CStr(dr(1)), CStr(dr(2))})
+                Assert.Equal({0, 0, 0}, {CInt(dr(3)), CInt(dr(4)), CInt(dr(5))})
+                Assert.False(CBool(dr(6)))
+                Assert.Equal("", CStr(dr(7)))
+                Assert.False(dr.Read())
+            End Using
+        End Using
+        SyncLock Dialoghi.Messaggi
+            Assert.Contains("Sei sicuro di voler uscire dal documento", Assert.Single(Dialoghi.Messaggi))
+        End SyncLock
+    End Sub
+
     ''' <summary>Gestione documenti as the second menu opens it, on a database with a customer and two articles (OL1, SA2).</summary>
     Private Shared Function gestione_da_menu(ByRef cliente As tabella_anagrafica, ByRef articoli As Integer()) As qualera.viewdocumentiGest
         Dim cs = TestDb.Connessione(TestDb.NuovaCopia())

@@ -570,8 +570,9 @@ Public Class view_testata_documento
                 vostro_ord = Replace(vostro_ord, "-", "/")
                 txtord.Text = frord.dtgrid.Item(2, frord.dtgrid.CurrentCell.RowIndex).Value
                 ' Dashes become slashes before splitting, so both separators work. Each numeric
-                ' piece is looked up as a VAT number and overwrites the customer fields. Example:
-                ' "ABC-123-45" gives "123" then "45", and the lookup for "45" decides the result.
+                ' piece is looked up as a VAT number; a piece that is no customer's VAT number is
+                ' skipped. Example: "ABC-123-45" gives "123" then "45", and when only "123" is a
+                ' VAT number its customer is the result.
                 Dim splitvostro_ord() As String = Split(vostro_ord, "/")
                 For x = 0 To splitvostro_ord.Count - 1
                     If IsNumeric(splitvostro_ord(x)) Then
@@ -580,10 +581,21 @@ Public Class view_testata_documento
                         info.partita_iva = splitvostro_ord(x)
                         info.anno = My.Settings.anno_esercizio_incorso
                         info = tb.dettagli_record(info)
-                        ' Unlike the customer list path, this path does not clear the fields
-                        ' first. It does not set listino, payment, bank or usa_di, and it always
-                        ' replaces the agent, even with 0.
+                        If IsNothing(info) Then Continue For
+                        ' As on the customer list path, the previous customer's fields are cleared
+                        ' and the customer's own terms are set. The declaration of intent is left
+                        ' off (the user can tick it in the document), and the agent is always
+                        ' replaced, even with 0.
+                        azzera_campi_anagrafica()
                         infotestata.fk_anagrafica = info.id_anagrafica
+                        infotestata.fk_listino = info.fk_listino
+                        infotestata.fk_pagamento = info.fk_pagamento
+                        infotestata.fk_banca = info.fk_banca
+                        infotestata.nazione_destinazione = info.annotazione
+                        infotestata.contatti_telefonici = info.telefono
+                        infotestata.annotazione_per_contratto = info.annotazione_contratto
+                        infotestata.annotazione_anagrafica = info.descrizione_dichiarazione_intendo
+                        infotestata.usa_di = False
                         txtcodice.Text = info.codice
                         txtdenominazione.Text = info.denominazione
                         txtindirizzo.Text = info.indirizzo
