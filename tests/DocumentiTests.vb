@@ -1049,6 +1049,33 @@ Public Class DocumentiTests
         f.Dispose()
     End Sub
 
+    ''' <summary>Stampa documento, Crea fattura elettronica: the first export fails (the folder picked is not there yet), the
+    ''' second succeeds. The invoice is IT_00001.xml and the company counter is saved at 1, so the next invoice takes 2.</summary>
+    <Fact>
+    Public Sub Stampa_documento_dopo_un_esportazione_fallita_salva_il_contatore_della_fattura_elettronica()
+        Dim percorso = TestDb.NuovaCopia()
+        Dim cs = TestDb.Connessione(percorso)
+        AvvioTests.Menu_in_demo(percorso)
+        Dim tst = documento_con_due_righe(cs, 2)
+        Dim foglio = "Schema_del_file_xml_FatturaPA_versione_1.2.xsl"
+        File.Copy(Path.Combine(TestDb.CartellaProgetto(), "qualera", "src", "report", foglio), Application.StartupPath & "\report\" & foglio, True)
+        Dim cartella = Path.Combine(Path.GetTempPath(), "fe_" & Guid.NewGuid().ToString("N"))
+
+        Dim f As New qualera.view_stampa_documento(tst.id_testata, tst.anno, "")
+        f.Show()
+        Using MagazzinoTests.rispondi_con_percorso(cartella)
+            esegui(f, "Button3_Click", f.Button3, EventArgs.Empty)
+            Directory.CreateDirectory(cartella)
+            ' Answered Yes, the opening of the file written fails under Mono.
+            Record.Exception(Sub() esegui(f, "Button3_Click", f.Button3, EventArgs.Empty))
+        End Using
+        f.Dispose()
+
+        Assert.True(File.Exists(Path.Combine(cartella, "IT_00001.xml")))
+        Assert.Equal("IT_00001.xml", New manager_tabella_testata_documenti(cs).dettagli_record(tst).nome_fattura_elettronica)
+        Assert.Equal(1, New manager_tabella_azienda(cs).dettagli_record(New tabella_azienda With {.id_azienda = 1}).numerazione_fattura_elettronica)
+    End Sub
+
     <Fact>
     Public Sub Stampa_documento_invia_il_pdf_tramite_outlook_e_tramite_email()
         Dim cs = TestDb.Connessione(TestDb.NuovaCopia())

@@ -95,7 +95,6 @@ Public Class view_stampa_documento
                 Else
                     nome = "IT" & itc.partita_iva & "_" & itc.numerazione_fattura_elettronica.ToString("0000") & itc.lettera_numero_fattura_elettronica & ".xml"
                 End If
-                itst.nome_fattura_elettronica = nome
             Else
                 nome = itst.nome_fattura_elettronica
             End If
@@ -104,8 +103,10 @@ Public Class view_stampa_documento
             If folderDialog1.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
                 If stampa_fattura_elettronica1(itst.id_testata, itst.anno, nome, folderDialog1.SelectedPath, numero_fattura_elettronica(itc, nome), pathallegato) = True Then
                     MsgBox("Fattura elettronica esportata", MsgBoxStyle.Information, "Fatture elettroiche")
-                    ' Both records are written only after a successful export. A cancelled folder
-                    ' dialog or a failed export leaves the stored counter and file name unchanged.
+                    ' Both records are written only after a successful export, and only then does
+                    ' the document keep the name. A cancelled folder dialog or a failed export
+                    ' leaves the counter and file name unchanged, so the next try advances it again.
+                    itst.nome_fattura_elettronica = nome
                     mngdc.aggiornamento_record_file_fattura_elettronica(itst)
                     mngt.aggiornamento_record(itc)
                     Dim r As Integer = MsgBox("Vuoi visualizzare il documento?", MsgBoxStyle.YesNo, "Documenti")
@@ -216,7 +217,6 @@ Public Class view_stampa_documento
                     Else
                         nome = "IT" & itc.partita_iva & "_" & itc.numerazione_fattura_elettronica.ToString("0000") & itc.lettera_numero_fattura_elettronica & ".xml"
                     End If
-                    itst.nome_fattura_elettronica = nome
                 Else
                     nome = itst.nome_fattura_elettronica
                 End If
@@ -235,8 +235,10 @@ Public Class view_stampa_documento
                     Dim path1 As String = path & "\" & nome
                     If josn.invia_fattura(tokenid, path1, itst.id_testata, itst.anno, nome) = True Then
                         MsgBox("Invio avvenuto con successo", MsgBoxStyle.Information, "Invio fatture")
-                        ' The file name and the counter are saved only after the service accepts the
-                        ' invoice. On a send error they are not saved and the exported file stays in the folder.
+                        ' The file name and the counter are saved, and the document keeps the name, only
+                        ' after the service accepts the invoice. On a send error they are not saved and
+                        ' the exported file stays in the folder.
+                        itst.nome_fattura_elettronica = nome
                         mngdc.aggiornamento_record_file_fattura_elettronica(itst)
                         mngt.aggiornamento_record(itc)
                         If System.IO.File.Exists(path & "\" & nome) Then
