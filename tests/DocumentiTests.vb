@@ -217,6 +217,35 @@ Public Class DocumentiTests
         Assert.Equal(1, CInt(TestDb.valore(cs, "SELECT COUNT(*) FROM testata_documenti")))
     End Sub
 
+    ''' <summary>Elenco documenti: a document without VAT number, exported in xml and imported again "Come copia", is not
+    ''' saved; the import says so instead of reporting success.</summary>
+    <Fact>
+    Public Sub Importa_xml_come_copia_non_dice_riuscito_il_documento_non_salvato()
+        Dim cs = TestDb.Connessione(TestDb.NuovaCopia())
+        qualera.Module1.stringa_di_connesione = cs
+        documento_con_due_righe(cs, 2)
+        Dim cartella = Path.Combine(Path.GetTempPath(), "xml_" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(cartella)
+        Dim lista As New qualera.view_lista_documenti
+        esegui(lista, "view_lista_documenti_Load", lista, EventArgs.Empty)
+        esegui(lista, "btnfiltra_Click", lista.btnfiltra, EventArgs.Empty)
+        lista.dtgrid.Item(1, 0).Value = True
+        Using MagazzinoTests.rispondi_con_percorso(cartella)
+            esegui(lista, "EsportaInFormatoXmlDatiToolStripMenuItem_Click", lista, EventArgs.Empty)
+        End Using
+        Using MagazzinoTests.rispondi_con_percorso(cartella, False)
+            esegui(lista, "ComeCopiaToolStripMenuItem_Click", lista, EventArgs.Empty)
+        End Using
+        lista.Dispose()
+
+        Assert.Equal(1, CInt(TestDb.valore(cs, "SELECT COUNT(*) FROM testata_documenti")))
+        SyncLock Dialoghi.Messaggi
+            Assert.Contains(Dialoghi.Messaggi, Function(m) m.Contains("non è presente la partita Iva"))
+            Assert.DoesNotContain(Dialoghi.Messaggi, Function(m) m.Contains("Importazione terminata con successo"))
+            Assert.Contains(Dialoghi.Messaggi, Function(m) m.Contains("1 documenti non salvati"))
+        End SyncLock
+    End Sub
+
     ''' <summary>A document line duplicated with warehouse use writes its warehouse entry under the id it carries, with the client and flags in their own columns.</summary>
     <Fact>
     Public Sub Duplica_documento_scrive_committente_e_conto_terzi_nelle_loro_colonne()

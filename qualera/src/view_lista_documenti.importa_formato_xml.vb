@@ -47,6 +47,8 @@ Partial Public Class view_lista_documenti
                 ' file that is not.
                 Dim elencofile() As IO.FileInfo = diri.GetFiles
                 Dim filex As IO.FileInfo
+                ' Documents whose save returned False, so they are not in the database.
+                Dim non_salvati As Integer = 0
                 For Each filex In elencofile
                     Dim set1 As New DataSet
                     Dim xmlFile As XmlReader
@@ -724,6 +726,8 @@ Partial Public Class view_lista_documenti
 
                         End If
 
+                    Else
+                        non_salvati += 1
                     End If
 
                     ' These assignments only release references at the end of each file's pass.
@@ -740,8 +744,13 @@ Partial Public Class view_lista_documenti
                 Next
 
                 ' This message appears only when every file went through without an exception.
-                ' That includes the case of an empty folder.
-                MsgBox("Importazione terminata con successo", MsgBoxStyle.Information, "DrateZo")
+                ' That includes the case of an empty folder. It reports success only when every
+                ' document was saved.
+                If non_salvati > 0 Then
+                    MsgBox("Importazione terminata: " & non_salvati & " documenti non salvati", MsgBoxStyle.Exclamation, "DrateZo")
+                Else
+                    MsgBox("Importazione terminata con successo", MsgBoxStyle.Information, "DrateZo")
+                End If
 
             End If
 
