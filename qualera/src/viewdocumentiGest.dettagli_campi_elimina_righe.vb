@@ -368,6 +368,8 @@ Partial Public Class viewdocumentiGest
             End If
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
+            ' Closing the connection also rolls back a transaction still pending.
+            mng.chiudi_connessione()
             Me.Dispose()
         End Try
     End Sub

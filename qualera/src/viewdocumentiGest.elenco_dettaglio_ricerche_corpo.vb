@@ -352,6 +352,8 @@ Partial Public Class viewdocumentiGest
             visualizza_bottone_modifica()
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
+            ' Closing the connection also rolls back a transaction still pending.
+            mng.chiudi_connessione()
         End Try
     End Sub
 
