@@ -311,6 +311,11 @@ Public Class AnagraficheTests
         File.Copy(percorso, copia)
         Assert.Equal(prossimo, CInt(TestDb.valore(TestDb.Connessione(copia), "SELECT numeroindice FROM indici WHERE idindice=32")))
 
+        ' Without its counter row the next number fails with the error shown, it does not crash.
+        TestDb.sql(cs, "DELETE FROM indici WHERE idindice=32")
+        Assert.Equal(-1, New manager_tabella_nomeclatore_magazzino(cs).contatore_record())
+        Assert.Contains(Dialoghi.Messaggi, Function(m) m.StartsWith("Contatore record"))
+
         ' A database that cannot be opened: the error is shown and the call fails, it does not crash.
         Dim assente As New manager_tabella_nomeclatore_magazzino(TestDb.Connessione(Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N"), "db.mdb")))
         Assert.False(assente.aggiornamento_record(letto))

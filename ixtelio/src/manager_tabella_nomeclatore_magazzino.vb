@@ -885,12 +885,14 @@ Public Class manager_tabella_nomeclatore_magazzino
             conn = Nothing
             contatore_record = valore
         Catch ex As Exception
+            If trans IsNot Nothing Then
+                trans.Rollback()
+                trans.Dispose()
+                trans = Nothing
+            End If
             conn.Dispose()
             conn.Close()
             conn = Nothing
-            trans.Rollback()
-            trans.Dispose()
-            trans = Nothing
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Contatore record")
             contatore_record = -1
         End Try
