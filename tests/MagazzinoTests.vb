@@ -920,6 +920,8 @@ Public Class MagazzinoTests
         movimento(cs, 1, Date.Today.Year, -36, 100, 0, 0)
         movimento(cs, 2, Date.Today.Year, -36, 0, 0, 0)
         movimento(cs, 3, Date.Today.Year, -9, 0, 30, 0)
+        ' Movements without a packaged lot or a vintage (the columns left empty).
+        TestDb.sql(cs, "UPDATE magazzino SET fk_lotto_confezionato=NULL,annata=NULL")
         Dim lista As New qualera.view_lista_movimenti_magazzino
         esegui(lista, "view_lista_magazzino_Load", lista, EventArgs.Empty)
         lista.chktrac.Checked = True

@@ -1016,7 +1016,7 @@ Partial Public Class manager_tabella_movimenti_magazzino
                                 Dim richiesta As New tabella_movimenti_magazzino
                                 With richiesta
                                     .fk_recipiente = lettore_op("fk_recipiente")
-                                    .fk_lotto_confezionato = lettore_op("fk_lotto_confezionato")
+                                    If IsNumeric(lettore_op("fk_lotto_confezionato")) = True Then .fk_lotto_confezionato = lettore_op("fk_lotto_confezionato")
                                     .fk_registro = lettore_op("fk_registro")
                                     .fk_articolo = lettore_op("fkart")
                                     If IsNumeric(lettore_op("fkartmol")) = True Then

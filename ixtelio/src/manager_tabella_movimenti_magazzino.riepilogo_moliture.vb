@@ -1027,11 +1027,11 @@ Partial Public Class manager_tabella_movimenti_magazzino
                             If contatore_ripetizione = 0 Then
                                 Dim classe_giacenza_prima As New tabella_movimenti_magazzino
                                 With classe_giacenza_prima
-                                    ' The seed needs fk_recipiente, fk_lotto_confezionato,
-                                    ' fk_registro, fkart and nop to be non-NULL on the first row;
-                                    ' a NULL raises and ends the call in the Catch.
+                                    ' The seed needs fk_recipiente, fk_registro, fkart and nop to be
+                                    ' non-NULL on the first row; a NULL raises and ends the call in
+                                    ' the Catch. A NULL packaged lot is read as 0 (no lot filter).
                                     .fk_recipiente = Reader("fk_recipiente")
-                                    .fk_lotto_confezionato = Reader("fk_lotto_confezionato")
+                                    If IsNumeric(Reader("fk_lotto_confezionato")) Then .fk_lotto_confezionato = Reader("fk_lotto_confezionato")
                                     .fk_registro = Reader("fk_registro")
                                     .fk_articolo = Reader("fkart")
                                     If IsNumeric(Reader("fkartmol")) Then
