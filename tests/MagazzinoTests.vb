@@ -930,6 +930,11 @@ Public Class MagazzinoTests
         Assert.True(lista.dtgrid.RowCount = 3, String.Join(" | ", Dialoghi.Messaggi))
         Assert.Equal({100.0, 100.0, 70.0}, Enumerable.Range(0, 3).Select(Function(i) CDbl(lista.dtgrid.Item(21, i).Value)))
         lista.Dispose()
+
+        ' The container check cannot run on a database from before the packaging table, and says so.
+        TestDb.sql(cs, "DROP TABLE imballi")
+        Call New manager_tabella_movimenti_magazzino(cs).aggiorna_errori_recipienti(Date.Today, Date.Today, 1)
+        Assert.Contains(Dialoghi.Messaggi, Function(m) m.Contains("imballi"))
     End Sub
 
     ''' <summary>A milled olive load shows its milling's yield in percent: 160 of oil from 1000 of olives is 16,00%.</summary>

@@ -428,11 +428,12 @@ Partial Public Class manager_tabella_movimenti_magazzino
             conn = Nothing
 
         Catch ex As Exception
-            ' The normal close above was skipped, so the connection is closed here. The exception
-            ' is not rethrown, and the caller gets no sign that the run failed.
+            ' The normal close above was skipped, so the connection is closed here, and the error
+            ' is shown, so a check that did not complete does not pass for one that did.
             conn.Close()
             conn.Dispose()
             conn = Nothing
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "DrateZo")
 
 
         End Try
