@@ -931,6 +931,10 @@ Public Class MagazzinoTests
         Assert.Equal({100.0, 100.0, 70.0}, Enumerable.Range(0, 3).Select(Function(i) CDbl(lista.dtgrid.Item(21, i).Value)))
         lista.Dispose()
 
+        ' The container check runs through the same rows (no packaged lot, no vintage) without an error.
+        Dim visti = Dialoghi.Messaggi.Count
+        Call New manager_tabella_movimenti_magazzino(cs).aggiorna_errori_recipienti(Date.Today, Date.Today, 1)
+        Assert.Equal(visti, Dialoghi.Messaggi.Count)
         ' The container check cannot run on a database from before the packaging table, and says so.
         TestDb.sql(cs, "DROP TABLE imballi")
         Call New manager_tabella_movimenti_magazzino(cs).aggiorna_errori_recipienti(Date.Today, Date.Today, 1)

@@ -279,7 +279,7 @@ Partial Public Class manager_tabella_movimenti_magazzino
 
                             .fk_recipiente = ds(i)("fk_recipiente")
 
-                            .fk_lotto_confezionato = ds(i)("fk_lotto_confezionato")
+                            If IsNumeric(ds(i)("fk_lotto_confezionato")) = True Then .fk_lotto_confezionato = ds(i)("fk_lotto_confezionato")
 
                             .fk_registro = ds(i)("fk_registro")
 
@@ -325,7 +325,7 @@ Partial Public Class manager_tabella_movimenti_magazzino
                         ' QUINDI SE L'ARTICOLO E L'ANNATA SONO QUELLI DEL PRECEDENTE
                         ' LA LA GIACENZA PRIMA E' QUELLA CALCOLATA PRECEDENTEMENTE
 
-                        If id_articolo = ds(i)("fkart") And annata = ds(i)("annata") Then
+                        If id_articolo = ds(i)("fkart") And annata = ds(i)("annata").ToString Then
                             'he seconde volte in poi la giacenza prima è uguale perchè è ordinato per data
                             'e calcolato il totale
                             m.giacenza_prima = giacenza_dopo
@@ -360,7 +360,7 @@ Partial Public Class manager_tabella_movimenti_magazzino
 
                                 .fk_recipiente = ds(i)("fk_recipiente")
 
-                                .fk_lotto_confezionato = ds(i)("fk_lotto_confezionato")
+                                If IsNumeric(ds(i)("fk_lotto_confezionato")) = True Then .fk_lotto_confezionato = ds(i)("fk_lotto_confezionato")
 
                                 .fk_registro = ds(i)("fk_registro")
 
@@ -406,7 +406,7 @@ Partial Public Class manager_tabella_movimenti_magazzino
                     ' PER IL PROSSIMO GIRO
                     id_articolo = ds(i)("fkart")
                     ' These are set after each row so the next row compares against this one.
-                    annata = ds(i)("annata")
+                    annata = ds(i)("annata").ToString
 
                 End With
 
