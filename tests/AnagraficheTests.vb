@@ -373,12 +373,14 @@ Public Class AnagraficheTests
         Assert.False(agenti.inserimento_record(agente))
         Assert.False(agenti.aggiornamento_record(agente))
         Assert.Equal(-1, agenti.contatore_record())
+        Assert.False(agenti.elimina_record(agente))
         Dim annotazioni As New manager_tabella_annotazioni_documenti(assente)
         Dim nota As New tabella_annotazioni_documenti With {.id_annotazione = 1, .descrizione_annotazione = "FRAGILE"}
         Assert.False(annotazioni.inserimento_record(nota))
         Assert.False(annotazioni.aggiornamento_record(nota))
         Assert.Equal(-1, annotazioni.contatore_record())
-        Assert.Equal(6, Dialoghi.Messaggi.Where(Function(m) m.Contains("Could not find file")).Count())
+        Assert.False(annotazioni.elimina_record(nota))
+        Assert.Equal(8, Dialoghi.Messaggi.Where(Function(m) m.Contains("Could not find file")).Count())
     End Sub
 
     ''' <summary>A new warehouse ticked as default becomes the default the other forms load.</summary>
