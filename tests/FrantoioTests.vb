@@ -99,6 +99,19 @@ Public Class FrantoioTests
         Assert.Equal(olive.id_prodotto, letto.fk_articolo)
         Assert.Equal(1250.0, letto.carico)
         Assert.Equal(0.55, letto.prezzo_netto)
+
+        ' 120 kg of organic olives and the whole DOP ceiling (500 kg) saved from the plot's rows: the rows and the plot's details agree.
+        For Each consegna In {Tuple.Create(1, bio.id_prodotto, "120"), Tuple.Create(0, dop.id_prodotto, "500")}
+            esegui(form, "carica_anagrafica_da_bins", soggetto.id_anagrafica)
+            Dim nuova = membro(form, "info_magazzino")
+            nuova.fk_articolo = consegna.Item2
+            form.dtgrid.Item(6, consegna.Item1).Value = consegna.Item3
+            esegui(form, "dtgrid_CellContentClick", form.dtgrid, New DataGridViewCellEventArgs(9, consegna.Item1))
+        Next
+        esegui(form, "carica_anagrafica_da_bins", soggetto.id_anagrafica)
+        Assert.Equal({"0", "180"}, {CStr(form.dtgrid.Item(5, 0).Value), CStr(form.dtgrid.Item(5, 1).Value)})
+        Dim fondo = New manager_tabella_fondi(cs).dettagli_record(New tabella_fondi With {.id_terreno = 1})
+        Assert.Equal({0.0, 180.0}, {fondo.disp_dop, fondo.disp_bio})
         utente.Dispose()
         form.Dispose()
     End Sub

@@ -364,8 +364,8 @@ Public Class manager_tabella_fondi
                             .disp_acqua = 0
                         End If
 
-                        ' The DOP quota is measured against loads (carico), while the water and
-                        ' organic quotas are measured against unloads (scarico).
+                        ' The DOP and organic quotas are measured against loads (carico), while
+                        ' the water quota is measured against unloads (scarico).
                         If IsNumeric(dr.Item("fkdop1")) Then
                             .fkdop = dr.Item("fkdop1")
                             If .plafon_dop > 0 Then
@@ -381,7 +381,7 @@ Public Class manager_tabella_fondi
                         If IsNumeric(dr.Item("fkbio1")) Then
                             .fkbio = dr.Item("fkbio1")
                             If .plafon_bio > 0 Then
-                                .disp_bio = .plafon_bio - giacenza_fondo(.id_terreno, .fkbio, True, .anno, cnn)
+                                .disp_bio = .plafon_bio - giacenza_fondo(.id_terreno, .fkbio, False, .anno, cnn)
                             Else
                                 .disp_bio = .plafon_bio
                             End If
@@ -524,11 +524,11 @@ Public Class manager_tabella_fondi
                     If IsNumeric(dr.Item("fkacqua1")) Then
                         .fkacqua = dr.Item("fkacqua1")
 
-                        ' The used quantity is subtracted even when the quota is 0.
                         .disp_acqua = .plafon_acqua - giacenza_fondo(.id_terreno, .fkacqua, True, .anno, cnnn)
-                        ' A result of exactly 0 is replaced by the full quota. Example: quota 50
-                        ' and 50 used gives 0, which is then reported as 50.
-                        If .disp_acqua = 0 Then
+                        ' As in elenco_record, a zero or negative quota is reported unchanged and
+                        ' only a positive one is lowered by the used quantity. Example: quota 50
+                        ' and 50 used gives 0 available.
+                        If .plafon_acqua <= 0 Then
                             .disp_acqua = .plafon_acqua
                         End If
                     Else
@@ -538,7 +538,7 @@ Public Class manager_tabella_fondi
                     If IsNumeric(dr.Item("fkdop1")) Then
                         .fkdop = dr.Item("fkdop1")
                         .disp_dop = .plafon_dop - giacenza_fondo(.id_terreno, .fkdop, False, .anno, cnnn)
-                        If .disp_dop = 0 Then
+                        If .plafon_dop <= 0 Then
                             .disp_dop = .plafon_dop
                         End If
                     Else
@@ -548,10 +548,9 @@ Public Class manager_tabella_fondi
 
                     If IsNumeric(dr.Item("fkbio1")) Then
                         .fkbio = dr.Item("fkbio1")
-                        ' Here the organic quota is measured against loads, whereas elenco_record
-                        ' uses unloads for it.
+                        ' The organic quota is measured against loads, as in elenco_record.
                         .disp_bio = .plafon_bio - giacenza_fondo(.id_terreno, .fkbio, False, .anno, cnnn)
-                        If .disp_bio = 0 Then
+                        If .plafon_bio <= 0 Then
                             .disp_bio = .plafon_bio
                         End If
                     Else
