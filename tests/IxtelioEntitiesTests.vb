@@ -118,6 +118,11 @@ Public Class IxtelioEntitiesTests
         Dim letto = New manager_tabella_movimenti_magazzino(cn).dettagli_record(New tabella_movimenti_magazzino With {.id_magazzino = 1, .anno = 2026})
         Assert.NotNull(letto)
         Assert.Equal(1250.5, letto.carico)
+
+        ' The document form's update of its lines' movements keeps the decimals too.
+        nuovo.carico = 980.75
+        Call New manager_tabella_righe_documenti(cn).aggiorna_qta_prezzo_colli_magazzino(New List(Of tabella_movimenti_magazzino) From {nuovo})
+        Assert.Equal(980.75, New manager_tabella_movimenti_magazzino(cn).dettagli_record(New tabella_movimenti_magazzino With {.id_magazzino = 1, .anno = 2026}).carico)
     End Sub
 
 End Class

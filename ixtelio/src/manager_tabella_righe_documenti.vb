@@ -1736,8 +1736,8 @@ Public Class manager_tabella_righe_documenti
                 ' The ten parameters below follow the SET placeholders and then the WHERE
                 ' placeholders, in that order.
                 query = "UPDATE magazzino SET carico=@carico,scarico=@scarico,collic=@collic,collis=@collis,prezzo_netto=@prezzo_netto,pdne=@pdne,collitot=@collitot WHERE fk_testata_documento=@fk_testata_documento AND fk_rigo_documento=@fk_rigo_documento AND anno=@anno"
-                aggiungi_parametro(cmd, "@carico", OleDbType.Integer, lst_righe(i).carico)
-                aggiungi_parametro(cmd, "@scarico", OleDbType.Integer, lst_righe(i).scarico)
+                aggiungi_parametro(cmd, "@carico", OleDbType.Double, lst_righe(i).carico)
+                aggiungi_parametro(cmd, "@scarico", OleDbType.Double, lst_righe(i).scarico)
                 aggiungi_parametro(cmd, "@collic", OleDbType.Double, lst_righe(i).colli_carico)
                 aggiungi_parametro(cmd, "@collis", OleDbType.Double, lst_righe(i).colli_scarico)
                 aggiungi_parametro(cmd, "@prezzo_netto", OleDbType.Double, lst_righe(i).prezzo_netto)
