@@ -102,7 +102,7 @@ Public Class manager_tabella_timbratura_dipendenti
 
             ' If the table already exists, CREATE TABLE throws. The Catch then returns False
             ' without a message, and the index row is not inserted again.
-            query = "CREATE TABLE timbratura_dipendenti (id_timb INTEGER,anno_timb INTEGER,fkdip_timb INTEGER ,data_timb VARCHAR(250),e1 DATE,u1 DATE,e2 DATE,u2 DATE,e3 DATE,u3 DATE,e4 DATE,u4 DATE,ord_timb DATE,strord_timb DATE,ass_timb DATE,olv DATE)"
+            query = "CREATE TABLE timbratura_dipendenti (id_timb INTEGER,anno_timb INTEGER,fkdip_timb INTEGER ,data_timb DATE,e1 DATE,u1 DATE,e2 DATE,u2 DATE,e3 DATE,u3 DATE,e4 DATE,u4 DATE,ord_timb DATE,strord_timb DATE,ass_timb DATE,olv DATE)"
             Dim comando As New System.Data.OleDb.OleDbCommand(query, connessione)
             comando.ExecuteNonQuery()
             comando = Nothing

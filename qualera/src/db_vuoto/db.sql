@@ -1320,7 +1320,7 @@ CREATE TABLE timbratura_dipendenti (
   id_timb INTEGER,
   anno_timb INTEGER,
   fkdip_timb INTEGER,
-  data_timb TEXT COLLATE NOCASE,
+  data_timb DATETIME,
   e1 DATETIME,
   u1 DATETIME,
   e2 DATETIME,
