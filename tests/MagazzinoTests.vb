@@ -1443,4 +1443,20 @@ Public Class MagazzinoTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub Aggiornamento_5_aggiunge_le_colonne_dei_tipi_documento_anche_se_annota_non_cambia_tipo()
+        ' An older database: step 5 not applied, tipi_documenti without its two columns, and a change of
+        ' righe_documenti.annota that fails (here the column is not there).
+        Dim cs = database()
+        For Each testo In {"DELETE FROM aggiornamenti WHERE id=5", "ALTER TABLE tipi_documenti DROP COLUMN aggpzqta",
+                           "ALTER TABLE tipi_documenti DROP COLUMN ndoc1", "ALTER TABLE righe_documenti DROP COLUMN annota"}
+            TestDb.sql(cs, testo)
+        Next
+        Dim menu As New qualera.view_menu
+        esegui(menu, "quinto_step_di_aggiornamenti")
+        menu.Dispose()
+        Assert.Equal(0, CInt(TestDb.valore(cs, "SELECT COUNT(*) FROM tipi_documenti WHERE aggpzqta=True OR ndoc1 IS NOT NULL")))
+        Assert.Equal(1, CInt(TestDb.valore(cs, "SELECT COUNT(*) FROM aggiornamenti WHERE id=5")))
+    End Sub
+
 End Class

@@ -649,11 +649,14 @@ Partial Public Class view_menu
         connessione = New OleDbConnection(stringa_di_connesione)
         connessione.Open()
         Try
-            ' Changes the type of annota to YESNO. The two tipi_documenti columns are added only
-            ' if this change succeeds.
-            str = "ALTER TABLE righe_documenti ALTER COLUMN annota YESNO"
-            comando = New OleDbCommand(str, connessione)
-            comando.ExecuteNonQuery()
+            ' Changes the type of annota to YESNO. A failure here is caught on its own, so the two
+            ' tipi_documenti columns are still added.
+            Try
+                str = "ALTER TABLE righe_documenti ALTER COLUMN annota YESNO"
+                comando = New OleDbCommand(str, connessione)
+                comando.ExecuteNonQuery()
+            Catch ex As Exception
+            End Try
             comando = Nothing
 
             str = "ALTER TABLE tipi_documenti ADD COLUMN aggpzqta YESNO"
