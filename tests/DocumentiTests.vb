@@ -165,6 +165,39 @@ Public Class DocumentiTests
         f.Dispose()
     End Sub
 
+    <Fact>
+    Public Sub Fattura_con_rate_che_fanno_il_totale_si_stampa_e_si_salva()
+        Dim cs = TestDb.Connessione(TestDb.NuovaCopia())
+        qualera.Module1.stringa_di_connesione = cs
+        ' Type 3 with two lines of 10,00 at 22%: 24,40 in three paid instalments of 8,13 + 8,13 + 8,14,
+        ' whose sum as doubles is 24,400000000000002.
+        Dim tst = nuovo_documento(cs, 3, 1)
+        Dim f As New qualera.view_dettagli_testata_documento(tst.id_testata, tst.anno, True)
+        esegui(f, "view_dettagli_testata_documento_Load", f, EventArgs.Empty)
+        For Each descrizione In {"OLIO EVO LATTA", "OLIO EVO BOTTIGLIA"}
+            esegui(f, "RigoToolStripMenuItem1_Click", f, EventArgs.Empty)
+            Dim r = f.DataGridView1.CurrentCell.RowIndex
+            f.DataGridView1(9, r).Value = descrizione
+            f.DataGridView1(18, r).Value = 1.0
+            f.DataGridView1(19, r).Value = 10.0
+            f.DataGridView1(24, r).Value = 1
+            f.DataGridView1(25, r).Value = 22.0
+            esegui(f, "DataGridView1_CellEndEdit", f.DataGridView1, New DataGridViewCellEventArgs(19, r))
+        Next
+        For Each rata In {8.13, 8.13, 8.14}
+            f.dtgridpag.Rows.Add(0, Date.Today, Date.Today, rata, True, "", "", "", 0)
+        Next
+
+        esegui(f, "btnstampa_Click", f, EventArgs.Empty)
+        Application.OpenForms.OfType(Of qualera.view_stampa_documento)().Single().Dispose()
+        esegui(f, "ToolStripButton2_Click", f, EventArgs.Empty)
+        Assert.True(f.IsDisposed)
+        Assert.Equal(3, CInt(TestDb.valore(cs, "SELECT COUNT(*) FROM riepilogo_scadenza_pagamento_documenti")))
+        ' Salva finds the three saved instalments paid: nothing is due, the invoice is paid.
+        Assert.True(CBool(TestDb.valore(cs, "SELECT pagato FROM testata_documenti")))
+        Assert.DoesNotContain(Dialoghi.Messaggi, Function(m) m.Contains("non coincide"))
+    End Sub
+
     ''' <summary>The menu's "Autofatture Sdi" notice counts only the self-invoices not yet sent to SDI.</summary>
     <Fact>
     Public Sub Autofatture_da_inviare_sdi_non_conta_quelle_gia_inviate()

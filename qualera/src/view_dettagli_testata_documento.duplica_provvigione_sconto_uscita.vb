@@ -331,10 +331,10 @@ Partial Public Class view_dettagli_testata_documento
                         End If
                     End If
                 End If
-                ' When payment rows exist, the flag follows whether mng.totdovuto returns exactly
-                ' 0.
+                ' When payment rows exist, the flag follows whether mng.totdovuto, rounded to 2
+                ' decimals, is 0.
                 If dtgridpag.RowCount > 0 Then
-                    If mng.totdovuto(info_testata.fk_tipodoc, info_testata.id_testata, info_testata.anno, info_testata.totale_documento) = 0 Then
+                    If Math.Round(mng.totdovuto(info_testata.fk_tipodoc, info_testata.id_testata, info_testata.anno, info_testata.totale_documento), 2) = 0 Then
                         chkpgm.Checked = True
                     Else
                         chkpgm.Checked = False

@@ -274,13 +274,14 @@ Partial Public Class view_dettagli_testata_documento
 
             Dim i As Integer
             Dim difpag As Double
-            ' Column 3 of the payment grid must add up to exactly the document total shown in
-            ' txttotale_documento. With no payment rows, this check is skipped.
+            ' Column 3 of the payment grid must add up to the document total shown in
+            ' txttotale_documento, both rounded to 2 decimals. With no payment rows, this check is
+            ' skipped.
             If dtgridpag.RowCount > 0 Then
                 For i = 0 To dtgridpag.RowCount - 1
                     difpag = difpag + dtgridpag.Item(3, i).Value
                 Next
-                If difpag <> CDbl(txttotale_documento.Text) Then
+                If Math.Round(difpag, 2) <> Math.Round(CDbl(txttotale_documento.Text), 2) Then
                     MsgBox("Attenzione è impossibile uscire o stampare documento " & vbNewLine & _
                            "perchè il totale fattura non coincide con quello dei pagamenti", MsgBoxStyle.Exclamation, "Messaggio")
                     Exit Sub
@@ -303,7 +304,7 @@ Partial Public Class view_dettagli_testata_documento
                 End If
                 ' With instalments present, chkpgm reflects whether the amount still due is zero.
                 If dtgridpag.RowCount > 0 Then
-                    If mng.totdovuto(info_testata.fk_tipodoc, info_testata.id_testata, info_testata.anno, info_testata.totale_documento) = 0 Then
+                    If Math.Round(mng.totdovuto(info_testata.fk_tipodoc, info_testata.id_testata, info_testata.anno, info_testata.totale_documento), 2) = 0 Then
                         chkpgm.Checked = True
                     Else
                         chkpgm.Checked = False
@@ -408,7 +409,7 @@ Partial Public Class view_dettagli_testata_documento
                 For i = 0 To dtgridpag.RowCount - 1
                     difpag = difpag + dtgridpag.Item(3, i).Value
                 Next
-                If difpag <> CDbl(txttotale_documento.Text) Then
+                If Math.Round(difpag, 2) <> Math.Round(CDbl(txttotale_documento.Text), 2) Then
                     MsgBox("Attenzione è impossibile uscire o stampare documento " & vbNewLine & _
                            "perchè il totale fattura non coincide con quello dei pagamenti", MsgBoxStyle.Exclamation, "Messaggio")
                     Exit Sub
@@ -434,7 +435,7 @@ Partial Public Class view_dettagli_testata_documento
                 End If
                 If dtgridpag.RowCount > 0 Then
 
-                    If mng.totdovuto(info_testata.fk_tipodoc, info_testata.id_testata, info_testata.anno, info_testata.totale_documento) = 0 Then
+                    If Math.Round(mng.totdovuto(info_testata.fk_tipodoc, info_testata.id_testata, info_testata.anno, info_testata.totale_documento), 2) = 0 Then
                         chkpgm.Checked = True
                     Else
                         chkpgm.Checked = False
