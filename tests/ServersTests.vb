@@ -299,7 +299,10 @@ Public Class ServersTests
         Using MagazzinoTests.rispondi_con_percorso(dati)
             Record.Exception(Sub() esegui(f, "Button8_Click", f.Button8, EventArgs.Empty))
             esegui(f, "Button7_Click", f.Button7, EventArgs.Empty)
+            ' A second send from the same window is refused: the invoice reaches the service once.
+            esegui(f, "Button7_Click", f.Button7, EventArgs.Empty)
         End Using
+        Assert.Single(Directory.GetFiles(Path.Combine(dati, "sdi", "inviate"), "*.xml"))
 
         ' The send takes the document's own number, not the preview's 00000.
         Dim nome As String = "IT" & piva & "_00001.xml"

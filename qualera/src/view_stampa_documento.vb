@@ -239,6 +239,7 @@ Public Class view_stampa_documento
                         ' after the service accepts the invoice. On a send error they are not saved and
                         ' the exported file stays in the folder.
                         itst.nome_fattura_elettronica = nome
+                        itst.inviata_sdi = True
                         mngdc.aggiornamento_record_file_fattura_elettronica(itst)
                         mngt.aggiornamento_record(itc)
                         If System.IO.File.Exists(path & "\" & nome) Then
