@@ -311,6 +311,23 @@ Public Class PersonaleTests
         riaperta.Dispose()
     End Sub
 
+    ''' <summary>Opportunity lines: a sale price typed that cannot be read is not saved, and the user is told so.</summary>
+    <Fact>
+    Public Sub il_prezzo_di_una_riga_dell_opportunita_non_leggibile_non_si_salva_e_lo_dice()
+        qualera.Module1.info_account = New tabella_account With {.user = "admin", .amministratore = True}
+        Dim righe As New view_dettagli_opportunita(1, Date.Today.Year)
+        righe.Show()
+        esegui(righe, "btnnuovo_Click", righe.btnnuovo, EventArgs.Empty)
+        ' Article 1 at purchase price 10, as the product button fills them; then the sale price typed.
+        righe.dtgrid.Item(3, 0).Value = 1
+        righe.dtgrid.Item(11, 0).Value = 10.0
+        righe.dtgrid.Item(9, 0).Value = "12 euro"
+        esegui(righe, "dtgrid_CellEndEdit", righe.dtgrid, New DataGridViewCellEventArgs(9, 0))
+        Assert.Equal(0, CInt(righe.dtgrid.Item(0, 0).Value))
+        Assert.Contains(messaggi(), Function(m) m.StartsWith("MellaDex"))
+        righe.Dispose()
+    End Sub
+
     <Fact>
     Public Sub il_volantino_cedi_con_un_prezzo_promo_vuoto_si_importa_e_si_salva()
         Assert.True(New manager_tabella_articoli(cs).inserimento_record(New tabella_articoli With {.id_prodotto = 1, .codice = "101", .descrizione = "OLIO EVO", .fk_idiva = 1, .prezzo_acquistonetto = 5}))

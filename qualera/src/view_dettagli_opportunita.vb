@@ -173,7 +173,7 @@ Public Class view_dettagli_opportunita
 
     ''' <summary>
     ''' Each editable price column derives the other two values of the row and then saves the row. A
-    ''' non-numeric purchase price counts as 0. Any exception ends the step with no message.
+    ''' non-numeric purchase price counts as 0. Any exception ends the step and shows its message.
     ''' </summary>
     Private Sub dtgrid_CellEndEdit(sender As Object, e As DataGridViewCellEventArgs) Handles dtgrid.CellEndEdit
         If e.ColumnIndex = 13 Then
@@ -224,7 +224,7 @@ Public Class view_dettagli_opportunita
                     mng.aggiornamento_record(row_scelt)
                 End If
             Catch EX As Exception
-
+                MsgBox(EX.Message, MsgBoxStyle.Critical, "MellaDex")
             End Try
         End If
         ' Editing the money margin sets sale = purchase + margin, and then recomputes the percent.
@@ -272,7 +272,7 @@ Public Class view_dettagli_opportunita
                     mng.aggiornamento_record(row_scelt)
                 End If
             Catch ex As Exception
-
+                MsgBox(ex.Message, MsgBoxStyle.Critical, "MellaDex")
             End Try
 
 
@@ -328,7 +328,7 @@ Public Class view_dettagli_opportunita
                     mng.aggiornamento_record(row_scelt)
                 End If
             Catch ex As Exception
-
+                MsgBox(ex.Message, MsgBoxStyle.Critical, "MellaDex")
             End Try
 
 
@@ -380,7 +380,7 @@ Public Class view_dettagli_opportunita
                     mng.aggiornamento_record(row_scelt)
                 End If
             Catch ex As Exception
-
+                MsgBox(ex.Message, MsgBoxStyle.Critical, "MellaDex")
             End Try
 
 
