@@ -1411,16 +1411,23 @@ Public Class MagazzinoTests
         menu.Dispose()
     End Sub
 
-    ''' <summary>Magazzino ▸ Uscita acqua di vegetazione while a biogas exit is open opens the water exit beside it.</summary>
+    ''' <summary>Magazzino ▸ Uscita biogas while an olive exit is open, then Uscita acqua di vegetazione, open each exit
+    ''' beside the others; Superi di sansa while an oil losses window is open opens the pomace window beside it.</summary>
     <Fact>
     Public Sub Uscita_acqua_si_apre_anche_con_l_uscita_biogas_aperta()
         database()
         Dim menu As New qualera.view_menu
+        esegui(menu, "tlsvenditaolive_Click", menu, EventArgs.Empty)
         esegui(menu, "tlsuscitabiogas_Click", menu, EventArgs.Empty)
         esegui(menu, "tlsuscitaacua_Click", menu, EventArgs.Empty)
         Dim uscite = Application.OpenForms.OfType(Of qualera.view_uscita_merce)().ToList()
-        Assert.Equal({"Uscita acqua di vegetazione", "Uscita biogas"}, uscite.Select(Function(f) f.Label10.Text).OrderBy(Function(t) t).ToArray())
+        Assert.Equal({"Uscita acqua di vegetazione", "Uscita biogas", "Uscita olive"}, uscite.Select(Function(f) f.Label10.Text).OrderBy(Function(t) t).ToArray())
         uscite.ForEach(Sub(f) f.Dispose())
+        esegui(menu, "toolstripperditecalioli_Click", menu, EventArgs.Empty)
+        esegui(menu, "toolstripsuperidisansa_Click", menu, EventArgs.Empty)
+        Dim superi = Application.OpenForms.OfType(Of qualera.view_superi_e_cali_merce)().ToList()
+        Assert.Equal({"Perdite e cali olio", "Superi di sansa"}, superi.Select(Function(f) f.Text).OrderBy(Function(t) t).ToArray())
+        superi.ForEach(Sub(f) f.Dispose())
         menu.Dispose()
     End Sub
 
