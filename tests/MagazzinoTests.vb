@@ -1411,8 +1411,8 @@ Public Class MagazzinoTests
         menu.Dispose()
     End Sub
 
-    ''' <summary>Magazzino ▸ Uscita biogas while an olive exit is open, then Uscita acqua di vegetazione, open each exit
-    ''' beside the others; Superi di sansa while an oil losses window is open opens the pomace window beside it.</summary>
+    ''' <summary>Magazzino ▸ Uscita biogas while an olive exit is open, then Uscita acqua di vegetazione and Uscita olio,
+    ''' open each exit beside the others; Superi di sansa while an oil losses window is open opens the pomace window beside it.</summary>
     <Fact>
     Public Sub Uscita_acqua_si_apre_anche_con_l_uscita_biogas_aperta()
         database()
@@ -1420,8 +1420,9 @@ Public Class MagazzinoTests
         esegui(menu, "tlsvenditaolive_Click", menu, EventArgs.Empty)
         esegui(menu, "tlsuscitabiogas_Click", menu, EventArgs.Empty)
         esegui(menu, "tlsuscitaacua_Click", menu, EventArgs.Empty)
+        esegui(menu, "tlsvendol_Click", menu, EventArgs.Empty)
         Dim uscite = Application.OpenForms.OfType(Of qualera.view_uscita_merce)().ToList()
-        Assert.Equal({"Uscita acqua di vegetazione", "Uscita biogas", "Uscita olive"}, uscite.Select(Function(f) f.Label10.Text).OrderBy(Function(t) t).ToArray())
+        Assert.Equal({"Uscita acqua di vegetazione", "Uscita biogas", "Uscita olio", "Uscita olive"}, uscite.Select(Function(f) f.Label10.Text).OrderBy(Function(t) t).ToArray())
         uscite.ForEach(Sub(f) f.Dispose())
         esegui(menu, "toolstripperditecalioli_Click", menu, EventArgs.Empty)
         esegui(menu, "toolstripsuperidisansa_Click", menu, EventArgs.Empty)

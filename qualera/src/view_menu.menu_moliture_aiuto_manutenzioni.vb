@@ -167,10 +167,10 @@ Partial Public Class view_menu
     End Sub
 
     Private Sub tsltrasfsansa_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsltrasfsansa.Click
-        ' All six oil and pomace movements share view_uscita_merce. If one is open, it is brought
-        ' forward, whatever causale it was opened with.
+        ' All six oil and pomace movements share view_uscita_merce. Only an open window of the same
+        ' movement (its caption) is brought forward.
         For Each ofrm As System.Windows.Forms.Form In My.Application.OpenForms
-            If TypeOf ofrm Is view_uscita_merce Then
+            If TypeOf ofrm Is view_uscita_merce AndAlso CType(ofrm, view_uscita_merce).Label10.Text = "Trasferimento sansa" Then
                 ofrm.WindowState = FormWindowState.Normal
                 ofrm.BringToFront()
                 Exit Sub
@@ -186,7 +186,7 @@ Partial Public Class view_menu
 
     Private Sub tlsvendol_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tlsvendol.Click
         For Each ofrm As System.Windows.Forms.Form In My.Application.OpenForms
-            If TypeOf ofrm Is view_uscita_merce Then
+            If TypeOf ofrm Is view_uscita_merce AndAlso CType(ofrm, view_uscita_merce).Label10.Text = "Uscita olio" Then
                 ofrm.WindowState = FormWindowState.Normal
                 ofrm.BringToFront()
                 Exit Sub
@@ -201,7 +201,7 @@ Partial Public Class view_menu
 
     Private Sub tlstsferimentoterz_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tlstsferimentoterz.Click
         For Each ofrm As System.Windows.Forms.Form In My.Application.OpenForms
-            If TypeOf ofrm Is view_uscita_merce Then
+            If TypeOf ofrm Is view_uscita_merce AndAlso CType(ofrm, view_uscita_merce).Label10.Text = "Trasferimento olio a terzista" Then
                 ofrm.WindowState = FormWindowState.Normal
                 ofrm.BringToFront()
                 Exit Sub
@@ -214,7 +214,7 @@ Partial Public Class view_menu
 
     Private Sub tlstrassansaterz_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tlstrassansaterz.Click
         For Each ofrm As System.Windows.Forms.Form In My.Application.OpenForms
-            If TypeOf ofrm Is view_uscita_merce Then
+            If TypeOf ofrm Is view_uscita_merce AndAlso CType(ofrm, view_uscita_merce).Label10.Text = "Trasferimento sansa a terzista" Then
                 ofrm.WindowState = FormWindowState.Normal
                 ofrm.BringToFront()
                 Exit Sub
@@ -286,7 +286,7 @@ Partial Public Class view_menu
 
     Private Sub tlsrestituzioneoliocontoterzi_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tlsrestituzioneoliocontoterzi.Click
         For Each ofrm As System.Windows.Forms.Form In My.Application.OpenForms
-            If TypeOf ofrm Is view_uscita_merce Then
+            If TypeOf ofrm Is view_uscita_merce AndAlso CType(ofrm, view_uscita_merce).Label10.Text = "Restituzione olio conto terzi" Then
                 ofrm.WindowState = FormWindowState.Normal
                 ofrm.BringToFront()
                 Exit Sub
@@ -301,7 +301,7 @@ Partial Public Class view_menu
 
     Private Sub tlsacqolio_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tlsacqolio.Click
         For Each ofrm As System.Windows.Forms.Form In My.Application.OpenForms
-            If TypeOf ofrm Is view_uscita_merce Then
+            If TypeOf ofrm Is view_uscita_merce AndAlso CType(ofrm, view_uscita_merce).Label10.Text = "Acquisto olio da ditta italiana" Then
                 ofrm.WindowState = FormWindowState.Normal
                 ofrm.BringToFront()
                 Exit Sub
