@@ -835,13 +835,15 @@ Public Class MagazzinoTests
         lista.dtgrid.Item(1, 0).Value = True
         lista.dtgrid.Item(1, 1).Value = True
         esegui(lista, "EsportaInXmlToolStripMenuItem_Click", lista, EventArgs.Empty)
+        ' A second file in the folder, a copy of the exported one.
+        IO.File.Copy(cartella & "/Movimenti_magazzino.xml", cartella & "/Movimenti_magazzino_2.xml")
 
-        ' "Importa in formato xml dati", "Come nuovi", from the folder of the exported file.
+        ' "Importa in formato xml dati", "Come nuovi", from the folder of the exported files.
         esegui(lista, "ComeNuovioToolStripMenuItem_Click", lista, EventArgs.Empty)
         ' Then a new movement, numbered by the counter.
         acquisto(cs)
 
-        ' The two purchases, their two copies and the new movement, each with an id of its own.
+        ' The two purchases, their four copies and the new movement, each with an id of its own.
         Dim id As New List(Of Integer)
         Using cn As New OleDb.OleDbConnection(cs)
             cn.Open()
@@ -851,8 +853,8 @@ Public Class MagazzinoTests
                 Loop
             End Using
         End Using
-        Assert.True(id.Count = 5, String.Join(" | ", Dialoghi.Messaggi))
-        Assert.Equal(5, id.Distinct().Count())
+        Assert.True(id.Count = 7, String.Join(" | ", Dialoghi.Messaggi))
+        Assert.Equal(7, id.Where(Function(n) n > 0).Distinct().Count())
         utente.Dispose()
         lista.Dispose()
     End Sub

@@ -38,6 +38,12 @@ Partial Public Class view_lista_movimenti_magazzino
                 ' ReadXml cannot load raises an exception and cancels the whole import.
                 Dim aryFi As IO.FileInfo() = di.GetFiles()
                 Dim fi As IO.FileInfo
+                ' The counter is read once, before the first file: it moves on by one a call, while
+                ' the rows of a file take their ids by counting on here, so a read per file would
+                ' give the next file ids that earlier rows already have.
+                Dim manager_magazzino As New manager_tabella_movimenti_magazzino(stringa_di_connesione)
+                Dim id_max As Integer
+                id_max = manager_magazzino.contatore_record(My.Settings.anno_esercizio_incorso)
                 For Each fi In aryFi
                     Dim ds As New DataSet
                     Dim xmlFile As System.Xml.XmlReader
@@ -47,9 +53,6 @@ Partial Public Class view_lista_movimenti_magazzino
                     ' IsNumeric and IsDate rather than straight to the parameter. A file that
                     ' yields no table makes Tables(0) throw, and the import is rolled back.
                     ds.ReadXml(xmlFile)
-                    Dim manager_magazzino As New manager_tabella_movimenti_magazzino(stringa_di_connesione)
-                    Dim id_max As Integer
-                    id_max = manager_magazzino.contatore_record(My.Settings.anno_esercizio_incorso)
 
                     ' Only the first table of each file is read, and any other tables ReadXml
                     ' builds are ignored. A file whose first table has no rows inserts nothing and
@@ -578,9 +581,9 @@ Partial Public Class view_lista_movimenti_magazzino
                         ' Catch, which undoes the rows of this file and of every earlier file.
                         comando.ExecuteNonQuery()
                         comando = Nothing
-                        ' Advances the value bound to @id_magazzino so the rows of one file get
+                        ' Advances the value bound to @id_magazzino so the rows of every file get
                         ' consecutive values. For example, starting from 120, a file of three rows
-                        ' uses 120, 121 and 122.
+                        ' uses 120, 121 and 122, and the next file goes on from 123.
                         id_max = id_max + 1
 
 
@@ -596,7 +599,7 @@ Partial Public Class view_lista_movimenti_magazzino
                 transazione.Commit()
                 connessione.Close()
                 connessione = Nothing
-                ' Only the first row of each file took its id from the counter, so the counters
+                ' Only the first row took its id from the counter, so the counters
                 ' are set again from the saved rows, as after "Importa": later movements get new ids.
                 Dim man_tab_idx As New manager_tabella_indici(stringa_di_connesione)
                 man_tab_idx.configura_contatori_per_nuovo_anno(My.Settings.anno_esercizio_incorso)
