@@ -859,6 +859,26 @@ Public Class MagazzinoTests
         lista.Dispose()
     End Sub
 
+    <Fact>
+    Public Sub Importa_movimenti_xml_legge_le_pedane_col_punto_decimale()
+        Dim cs = database()
+        Dim cartella = IO.Path.Combine(IO.Path.GetTempPath(), "xml_" & Guid.NewGuid().ToString("N"))
+        IO.Directory.CreateDirectory(cartella)
+        ' A movement written as the export writes it, with the decimals after a point.
+        IO.File.WriteAllText(cartella & "/Movimenti_magazzino.xml", "<dtsetmagazzino><magazzino><id_magazzino>7</id_magazzino><anno>" &
+            Date.Today.Year & "</anno><carico>12.5</carico><pdne>2.5</pdne></magazzino></dtsetmagazzino>")
+        Dim utente = rispondi_con_percorso(cartella)
+        Dim lista As New qualera.view_lista_movimenti_magazzino
+
+        ' "Importa in formato xml dati", from the folder of the file.
+        esegui(lista, "ImportaDaXmlToolStripMenuItem_Click", lista, EventArgs.Empty)
+
+        Assert.Equal(12.5, CDbl(TestDb.valore(cs, "SELECT carico FROM magazzino WHERE id_magazzino=7")))
+        Assert.Equal(2.5, CDbl(TestDb.valore(cs, "SELECT pdne FROM magazzino WHERE id_magazzino=7")))
+        utente.Dispose()
+        lista.Dispose()
+    End Sub
+
     ''' <summary>Saves movement <paramref name="id"/> of <paramref name="anno"/>, dated today, in container S1.</summary>
     Private Shared Sub movimento(cs As String, id As Integer, anno As Integer, nomeclatore As Integer, carico As Double, scarico As Double, prezzo As Double)
         Dim mov As New tabella_movimenti_magazzino With {.id_magazzino = id, .fk_nomeclatore = nomeclatore, .fk_magazzino = 1, .fk_articolo = 1, .fk_anagrafica = 1,

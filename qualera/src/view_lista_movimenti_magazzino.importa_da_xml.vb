@@ -530,11 +530,11 @@ Partial Public Class view_lista_movimenti_magazzino
                         End If
 
 
-                        ' pdne is checked with IsNumeric but bound without the point-to-comma
-                        ' replacement that the other decimal fields get.
+                        ' pdne is checked with IsNumeric and bound with the point-to-comma
+                        ' replacement, as the other decimal fields.
                         If di_prodotto.Tables(0).Columns.Contains("pdne") Then
                             If IsNumeric(di_prodotto.Tables(0).Rows(i1)("pdne")) Then
-                                aggiungi_parametro(cmd, "@pdne", OleDbType.Double, di_prodotto.Tables(0).Rows(i1)("pdne"))
+                                aggiungi_parametro(cmd, "@pdne", OleDbType.Double, Replace(di_prodotto.Tables(0).Rows(i1)("pdne"), ".", ","))
                             Else
                                 aggiungi_parametro(cmd, "@pdne", OleDbType.Double, 0)
                             End If
