@@ -827,6 +827,7 @@ Public Class MagazzinoTests
         anagrafiche(cs)
         acquisto(cs)
         acquisto(cs)
+        TestDb.sql(cs, "UPDATE magazzino SET prezzo_netto=4.5")
         Dim cartella = IO.Path.Combine(IO.Path.GetTempPath(), "xml_" & Guid.NewGuid().ToString("N"))
         IO.Directory.CreateDirectory(cartella)
         Dim utente = rispondi_con_percorso(cartella)
@@ -855,6 +856,8 @@ Public Class MagazzinoTests
         End Using
         Assert.True(id.Count = 7, String.Join(" | ", Dialoghi.Messaggi))
         Assert.Equal(7, id.Where(Function(n) n > 0).Distinct().Count())
+        ' The copies keep the price of 4.5 the file writes as "4.5".
+        Assert.Equal(4.5, CDbl(TestDb.valore(cs, "SELECT MAX(prezzo_netto) FROM magazzino")))
         utente.Dispose()
         lista.Dispose()
     End Sub
@@ -872,6 +875,25 @@ Public Class MagazzinoTests
 
         ' "Importa in formato xml dati", from the folder of the file.
         esegui(lista, "ImportaDaXmlToolStripMenuItem_Click", lista, EventArgs.Empty)
+
+        Assert.Equal(12.5, CDbl(TestDb.valore(cs, "SELECT carico FROM magazzino WHERE id_magazzino=7")))
+        Assert.Equal(2.5, CDbl(TestDb.valore(cs, "SELECT pdne FROM magazzino WHERE id_magazzino=7")))
+        utente.Dispose()
+        lista.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub Importa_movimenti_xml_come_copia_legge_i_decimali_col_punto()
+        Dim cs = database()
+        Dim cartella = IO.Path.Combine(IO.Path.GetTempPath(), "xml_" & Guid.NewGuid().ToString("N"))
+        IO.Directory.CreateDirectory(cartella)
+        IO.File.WriteAllText(cartella & "/Movimenti_magazzino.xml", "<dtsetmagazzino><magazzino><id_magazzino>7</id_magazzino><anno>" &
+            Date.Today.Year & "</anno><carico>12.5</carico><pdne>2.5</pdne></magazzino></dtsetmagazzino>")
+        Dim utente = rispondi_con_percorso(cartella)
+        Dim lista As New qualera.view_lista_movimenti_magazzino
+
+        ' "Importa in formato xml dati", "Come copia", from the folder of the file.
+        esegui(lista, "ComeCopiaToolStripMenuItem_Click", lista, EventArgs.Empty)
 
         Assert.Equal(12.5, CDbl(TestDb.valore(cs, "SELECT carico FROM magazzino WHERE id_magazzino=7")))
         Assert.Equal(2.5, CDbl(TestDb.valore(cs, "SELECT pdne FROM magazzino WHERE id_magazzino=7")))

@@ -160,27 +160,27 @@ Partial Public Class view_lista_movimenti_magazzino
                         If tabella_da_scrivere.Tables(0).Columns.Contains("carico") Then
                             ' carico, scarico, prezzo_netto and iva have no IsNumeric guard,
                             ' unlike the later numeric fields. The cell goes to aggiungi_parametro
-                            ' as read, DBNull included, and 0 is used only when the file has no
-                            ' such column.
-                            aggiungi_parametro(mycommand, "@carico", OleDb.OleDbType.Double, tabella_da_scrivere.Tables(0).Rows(x).Item("carico"))
+                            ' as read, DBNull included, with its decimal point made a comma as in
+                            ' "Importa", and 0 is used only when the file has no such column.
+                            aggiungi_parametro(mycommand, "@carico", OleDb.OleDbType.Double, Replace(tabella_da_scrivere.Tables(0).Rows(x).Item("carico"), ".", ","))
                         Else
                             aggiungi_parametro(mycommand, "@carico", OleDb.OleDbType.Double, 0)
                         End If
 
                         If tabella_da_scrivere.Tables(0).Columns.Contains("scarico") Then
-                            aggiungi_parametro(mycommand, "@scarico", OleDb.OleDbType.Double, tabella_da_scrivere.Tables(0).Rows(x).Item("scarico"))
+                            aggiungi_parametro(mycommand, "@scarico", OleDb.OleDbType.Double, Replace(tabella_da_scrivere.Tables(0).Rows(x).Item("scarico"), ".", ","))
                         Else
                             aggiungi_parametro(mycommand, "@scarico", OleDb.OleDbType.Double, 0)
                         End If
 
                         If tabella_da_scrivere.Tables(0).Columns.Contains("prezzo_netto") Then
-                            aggiungi_parametro(mycommand, "@prezzo_netto", OleDb.OleDbType.Double, tabella_da_scrivere.Tables(0).Rows(x).Item("prezzo_netto"))
+                            aggiungi_parametro(mycommand, "@prezzo_netto", OleDb.OleDbType.Double, Replace(tabella_da_scrivere.Tables(0).Rows(x).Item("prezzo_netto"), ".", ","))
                         Else
                             aggiungi_parametro(mycommand, "@prezzo_netto", OleDb.OleDbType.Double, 0)
                         End If
 
                         If tabella_da_scrivere.Tables(0).Columns.Contains("iva") Then
-                            aggiungi_parametro(mycommand, "@iva", OleDb.OleDbType.Double, tabella_da_scrivere.Tables(0).Rows(x).Item("iva"))
+                            aggiungi_parametro(mycommand, "@iva", OleDb.OleDbType.Double, Replace(tabella_da_scrivere.Tables(0).Rows(x).Item("iva"), ".", ","))
                         Else
                             aggiungi_parametro(mycommand, "@iva", OleDb.OleDbType.Double, 0)
                         End If
@@ -524,10 +524,10 @@ Partial Public Class view_lista_movimenti_magazzino
 
                         If tabella_da_scrivere.Tables(0).Columns.Contains("pdne") Then
                             If IsNumeric(tabella_da_scrivere.Tables(0).Rows(x).Item("pdne")) Then
-                                ' pdne is bound as Double, and IsNumeric accepts decimals. Both
-                                ' that check and the later conversion follow the current culture's
-                                ' number format.
-                                aggiungi_parametro(mycommand, "@pdne", OleDb.OleDbType.Double, tabella_da_scrivere.Tables(0).Rows(x).Item("pdne"))
+                                ' pdne is bound as Double, and IsNumeric accepts decimals. The
+                                ' file's decimal point is made a comma, as for every Double here,
+                                ' so that the culture's conversion reads it as a decimal.
+                                aggiungi_parametro(mycommand, "@pdne", OleDb.OleDbType.Double, Replace(tabella_da_scrivere.Tables(0).Rows(x).Item("pdne"), ".", ","))
                             Else
                                 aggiungi_parametro(mycommand, "@pdne", OleDb.OleDbType.Double, 0)
                             End If
@@ -539,7 +539,7 @@ Partial Public Class view_lista_movimenti_magazzino
                         ' fractional values in the file are kept.
                         If tabella_da_scrivere.Tables(0).Columns.Contains("collitot") Then
                             If IsNumeric(tabella_da_scrivere.Tables(0).Rows(x).Item("collitot")) Then
-                                aggiungi_parametro(mycommand, "@collitot", OleDb.OleDbType.Double, tabella_da_scrivere.Tables(0).Rows(x).Item("collitot"))
+                                aggiungi_parametro(mycommand, "@collitot", OleDb.OleDbType.Double, Replace(tabella_da_scrivere.Tables(0).Rows(x).Item("collitot"), ".", ","))
                             Else
                                 aggiungi_parametro(mycommand, "@collitot", OleDb.OleDbType.Double, 0)
                             End If
@@ -581,7 +581,7 @@ Partial Public Class view_lista_movimenti_magazzino
 
                         If tabella_da_scrivere.Tables(0).Columns.Contains("collic") Then
                             If IsNumeric(tabella_da_scrivere.Tables(0).Rows(x).Item("collic")) Then
-                                aggiungi_parametro(mycommand, "@collic", OleDb.OleDbType.Double, tabella_da_scrivere.Tables(0).Rows(x).Item("collic"))
+                                aggiungi_parametro(mycommand, "@collic", OleDb.OleDbType.Double, Replace(tabella_da_scrivere.Tables(0).Rows(x).Item("collic"), ".", ","))
                             Else
                                 aggiungi_parametro(mycommand, "@collic", OleDb.OleDbType.Double, 0)
                             End If
@@ -591,7 +591,7 @@ Partial Public Class view_lista_movimenti_magazzino
 
                         If tabella_da_scrivere.Tables(0).Columns.Contains("collis") Then
                             If IsNumeric(tabella_da_scrivere.Tables(0).Rows(x).Item("collis")) Then
-                                aggiungi_parametro(mycommand, "@collis", OleDb.OleDbType.Double, tabella_da_scrivere.Tables(0).Rows(x).Item("collis"))
+                                aggiungi_parametro(mycommand, "@collis", OleDb.OleDbType.Double, Replace(tabella_da_scrivere.Tables(0).Rows(x).Item("collis"), ".", ","))
                             Else
                                 aggiungi_parametro(mycommand, "@collis", OleDb.OleDbType.Double, 0)
                             End If
@@ -668,7 +668,7 @@ Partial Public Class view_lista_movimenti_magazzino
                             ' numeric, so a zero quantity and an absent one look the same in the
                             ' table.
                             If IsNumeric(tabella_da_scrivere.Tables(0).Rows(x).Item("qtaolio")) Then
-                                aggiungi_parametro(mycommand, "@qtaolio", OleDb.OleDbType.Double, tabella_da_scrivere.Tables(0).Rows(x).Item("qtaolio"))
+                                aggiungi_parametro(mycommand, "@qtaolio", OleDb.OleDbType.Double, Replace(tabella_da_scrivere.Tables(0).Rows(x).Item("qtaolio"), ".", ","))
                             Else
                                 aggiungi_parametro(mycommand, "@qtaolio", OleDb.OleDbType.Double, 0)
                             End If
@@ -678,7 +678,7 @@ Partial Public Class view_lista_movimenti_magazzino
 
                         If tabella_da_scrivere.Tables(0).Columns.Contains("qtasansa") Then
                             If IsNumeric(tabella_da_scrivere.Tables(0).Rows(x).Item("qtasansa")) Then
-                                aggiungi_parametro(mycommand, "@qtasansa", OleDb.OleDbType.Double, tabella_da_scrivere.Tables(0).Rows(x).Item("qtasansa"))
+                                aggiungi_parametro(mycommand, "@qtasansa", OleDb.OleDbType.Double, Replace(tabella_da_scrivere.Tables(0).Rows(x).Item("qtasansa"), ".", ","))
                             Else
                                 aggiungi_parametro(mycommand, "@qtasansa", OleDb.OleDbType.Double, 0)
                             End If
@@ -688,7 +688,7 @@ Partial Public Class view_lista_movimenti_magazzino
 
                         If tabella_da_scrivere.Tables(0).Columns.Contains("qtaacqua") Then
                             If IsNumeric(tabella_da_scrivere.Tables(0).Rows(x).Item("qtaacqua")) Then
-                                aggiungi_parametro(mycommand, "@qtaacqua", OleDb.OleDbType.Double, tabella_da_scrivere.Tables(0).Rows(x).Item("qtaacqua"))
+                                aggiungi_parametro(mycommand, "@qtaacqua", OleDb.OleDbType.Double, Replace(tabella_da_scrivere.Tables(0).Rows(x).Item("qtaacqua"), ".", ","))
                             Else
                                 aggiungi_parametro(mycommand, "@qtaacqua", OleDb.OleDbType.Double, 0)
                             End If
@@ -710,7 +710,7 @@ Partial Public Class view_lista_movimenti_magazzino
                         ' quantities above.
                         If tabella_da_scrivere.Tables(0).Columns.Contains("qtamol") Then
                             If IsNumeric(tabella_da_scrivere.Tables(0).Rows(x).Item("qtamol")) Then
-                                aggiungi_parametro(mycommand, "@qtamol", OleDb.OleDbType.Double, tabella_da_scrivere.Tables(0).Rows(x).Item("qtamol"))
+                                aggiungi_parametro(mycommand, "@qtamol", OleDb.OleDbType.Double, Replace(tabella_da_scrivere.Tables(0).Rows(x).Item("qtamol"), ".", ","))
                             Else
                                 aggiungi_parametro(mycommand, "@qtamol", OleDb.OleDbType.Double, 0)
                             End If
@@ -720,7 +720,7 @@ Partial Public Class view_lista_movimenti_magazzino
 
                         If tabella_da_scrivere.Tables(0).Columns.Contains("qtadamol") Then
                             If IsNumeric(tabella_da_scrivere.Tables(0).Rows(x).Item("qtadamol")) Then
-                                aggiungi_parametro(mycommand, "@qtadamol", OleDb.OleDbType.Double, tabella_da_scrivere.Tables(0).Rows(x).Item("qtadamol"))
+                                aggiungi_parametro(mycommand, "@qtadamol", OleDb.OleDbType.Double, Replace(tabella_da_scrivere.Tables(0).Rows(x).Item("qtadamol"), ".", ","))
                             Else
                                 aggiungi_parametro(mycommand, "@qtadamol", OleDb.OleDbType.Double, 0)
                             End If
@@ -800,7 +800,7 @@ Partial Public Class view_lista_movimenti_magazzino
                         ' not numeric.
                         If tabella_da_scrivere.Tables(0).Columns.Contains("resa_olio_1") Then
                             If IsNumeric(tabella_da_scrivere.Tables(0).Rows(x).Item("resa_olio_1")) Then
-                                aggiungi_parametro(mycommand, "@resa_olio_1", OleDb.OleDbType.Double, tabella_da_scrivere.Tables(0).Rows(x).Item("resa_olio_1"))
+                                aggiungi_parametro(mycommand, "@resa_olio_1", OleDb.OleDbType.Double, Replace(tabella_da_scrivere.Tables(0).Rows(x).Item("resa_olio_1"), ".", ","))
                             Else
                                 aggiungi_parametro(mycommand, "@resa_olio_1", OleDb.OleDbType.Double, 0)
                             End If
@@ -810,7 +810,7 @@ Partial Public Class view_lista_movimenti_magazzino
 
                         If tabella_da_scrivere.Tables(0).Columns.Contains("resa_sansa_1") Then
                             If IsNumeric(tabella_da_scrivere.Tables(0).Rows(x).Item("resa_sansa_1")) Then
-                                aggiungi_parametro(mycommand, "@resa_sansa_1", OleDb.OleDbType.Double, tabella_da_scrivere.Tables(0).Rows(x).Item("resa_sansa_1"))
+                                aggiungi_parametro(mycommand, "@resa_sansa_1", OleDb.OleDbType.Double, Replace(tabella_da_scrivere.Tables(0).Rows(x).Item("resa_sansa_1"), ".", ","))
                             Else
                                 aggiungi_parametro(mycommand, "@resa_sansa_1", OleDb.OleDbType.Double, 0)
                             End If
@@ -821,7 +821,7 @@ Partial Public Class view_lista_movimenti_magazzino
 
                         If tabella_da_scrivere.Tables(0).Columns.Contains("resa_acqua_1") Then
                             If IsNumeric(tabella_da_scrivere.Tables(0).Rows(x).Item("resa_acqua_1")) Then
-                                aggiungi_parametro(mycommand, "@resa_acqua_1", OleDb.OleDbType.Double, tabella_da_scrivere.Tables(0).Rows(x).Item("resa_acqua_1"))
+                                aggiungi_parametro(mycommand, "@resa_acqua_1", OleDb.OleDbType.Double, Replace(tabella_da_scrivere.Tables(0).Rows(x).Item("resa_acqua_1"), ".", ","))
                             Else
                                 aggiungi_parametro(mycommand, "@resa_acqua_1", OleDb.OleDbType.Double, 0)
                             End If
@@ -931,7 +931,7 @@ Partial Public Class view_lista_movimenti_magazzino
 
                         If tabella_da_scrivere.Tables(0).Columns.Contains("caricoimb") Then
                             If IsNumeric(tabella_da_scrivere.Tables(0).Rows(x).Item("caricoimb")) Then
-                                aggiungi_parametro(mycommand, "@caricoimb", OleDb.OleDbType.Double, tabella_da_scrivere.Tables(0).Rows(x).Item("caricoimb"))
+                                aggiungi_parametro(mycommand, "@caricoimb", OleDb.OleDbType.Double, Replace(tabella_da_scrivere.Tables(0).Rows(x).Item("caricoimb"), ".", ","))
                             Else
                                 aggiungi_parametro(mycommand, "@caricoimb", OleDb.OleDbType.Double, 0)
                             End If
@@ -941,7 +941,7 @@ Partial Public Class view_lista_movimenti_magazzino
 
                         If tabella_da_scrivere.Tables(0).Columns.Contains("scaricoimb") Then
                             If IsNumeric(tabella_da_scrivere.Tables(0).Rows(x).Item("scaricoimb")) Then
-                                aggiungi_parametro(mycommand, "@scaricoimb", OleDb.OleDbType.Double, tabella_da_scrivere.Tables(0).Rows(x).Item("scaricoimb"))
+                                aggiungi_parametro(mycommand, "@scaricoimb", OleDb.OleDbType.Double, Replace(tabella_da_scrivere.Tables(0).Rows(x).Item("scaricoimb"), ".", ","))
                             Else
                                 aggiungi_parametro(mycommand, "@scaricoimb", OleDb.OleDbType.Double, 0)
                             End If
@@ -993,7 +993,7 @@ Partial Public Class view_lista_movimenti_magazzino
                         ' capctconf is a guarded Double: non-numeric text becomes 0.
                         If tabella_da_scrivere.Tables(0).Columns.Contains("capctconf") Then
                             If IsNumeric(tabella_da_scrivere.Tables(0).Rows(x).Item("capctconf")) Then
-                                aggiungi_parametro(mycommand, "@capctconf", OleDb.OleDbType.Double, tabella_da_scrivere.Tables(0).Rows(x).Item("capctconf"))
+                                aggiungi_parametro(mycommand, "@capctconf", OleDb.OleDbType.Double, Replace(tabella_da_scrivere.Tables(0).Rows(x).Item("capctconf"), ".", ","))
                             Else
                                 aggiungi_parametro(mycommand, "@capctconf", OleDb.OleDbType.Double, 0)
                             End If
@@ -1022,7 +1022,7 @@ Partial Public Class view_lista_movimenti_magazzino
                         ' fields hold.
                         If tabella_da_scrivere.Tables(0).Columns.Contains("valoretotale") Then
                             If IsNumeric(tabella_da_scrivere.Tables(0).Rows(x).Item("valoretotale")) Then
-                                aggiungi_parametro(mycommand, "@valoretotale", OleDb.OleDbType.Double, tabella_da_scrivere.Tables(0).Rows(x).Item("valoretotale"))
+                                aggiungi_parametro(mycommand, "@valoretotale", OleDb.OleDbType.Double, Replace(tabella_da_scrivere.Tables(0).Rows(x).Item("valoretotale"), ".", ","))
                             Else
                                 aggiungi_parametro(mycommand, "@valoretotale", OleDb.OleDbType.Double, 0)
                             End If

@@ -76,8 +76,10 @@ Partial Public Class view_lista_movimenti_magazzino
                         If ds.Tables(0).Columns.Contains("id_magazzino") Then aggiungi_parametro(comando, "@id_magazzino", OleDb.OleDbType.Integer, id_max)
                         ' A column absent from the file gets a default: 0 for integers and
                         ' doubles, "" for text, False for booleans, DBNull for dates. In this
-                        ' group the cell itself is passed as read. The default covers an absent
-                        ' column, not an empty or non-numeric cell in a column that is present.
+                        ' group the cell itself is passed as read, a decimal with its point made a
+                        ' comma as in "Importa" (the file writes "12.5", the culture reads "12,5").
+                        ' The default covers an absent column, not an empty or non-numeric cell
+                        ' in a column that is present.
                         If ds.Tables(0).Columns.Contains("fk_anagrafica") Then aggiungi_parametro(comando, "@fk_anagrafica", OleDb.OleDbType.Integer, ds.Tables(0).Rows(i)("fk_anagrafica")) Else aggiungi_parametro(comando, "@fk_anagrafica", OleDb.OleDbType.Integer, 0)
                         ' Concatenating with "" turns a DBNull cell into an empty string. A row
                         ' that lacks this element therefore stores "" rather than null.
@@ -87,10 +89,10 @@ Partial Public Class view_lista_movimenti_magazzino
                         If ds.Tables(0).Columns.Contains("codice_articolo") Then aggiungi_parametro(comando, "@codice_articolo", OleDb.OleDbType.VarChar, ds.Tables(0).Rows(i)("codice_articolo") & "") Else aggiungi_parametro(comando, "@codice_articolo", OleDb.OleDbType.VarChar, "")
                         If ds.Tables(0).Columns.Contains("descrizione_articolo") Then aggiungi_parametro(comando, "@descrizione_articolo", OleDb.OleDbType.VarChar, ds.Tables(0).Rows(i)("descrizione_articolo") & "") Else aggiungi_parametro(comando, "@descrizione_articolo", OleDb.OleDbType.VarChar, "")
                         If ds.Tables(0).Columns.Contains("um") Then aggiungi_parametro(comando, "@um", OleDb.OleDbType.VarChar, ds.Tables(0).Rows(i)("um") & "") Else aggiungi_parametro(comando, "@um", OleDb.OleDbType.VarChar, "")
-                        If ds.Tables(0).Columns.Contains("carico") Then aggiungi_parametro(comando, "@carico", OleDb.OleDbType.Double, ds.Tables(0).Rows(i)("carico")) Else aggiungi_parametro(comando, "@carico", OleDb.OleDbType.Double, 0)
-                        If ds.Tables(0).Columns.Contains("scarico") Then aggiungi_parametro(comando, "@scarico", OleDb.OleDbType.Double, ds.Tables(0).Rows(i)("scarico")) Else aggiungi_parametro(comando, "@scarico", OleDb.OleDbType.Double, 0)
-                        If ds.Tables(0).Columns.Contains("prezzo_netto") Then aggiungi_parametro(comando, "@prezzo_netto", OleDb.OleDbType.Double, ds.Tables(0).Rows(i)("prezzo_netto")) Else aggiungi_parametro(comando, "@prezzo_netto", OleDb.OleDbType.Double, 0)
-                        If ds.Tables(0).Columns.Contains("iva") Then aggiungi_parametro(comando, "@iva", OleDb.OleDbType.Double, ds.Tables(0).Rows(i)("iva")) Else aggiungi_parametro(comando, "@iva", OleDb.OleDbType.Double, 0)
+                        If ds.Tables(0).Columns.Contains("carico") Then aggiungi_parametro(comando, "@carico", OleDb.OleDbType.Double, Replace(ds.Tables(0).Rows(i)("carico"), ".", ",")) Else aggiungi_parametro(comando, "@carico", OleDb.OleDbType.Double, 0)
+                        If ds.Tables(0).Columns.Contains("scarico") Then aggiungi_parametro(comando, "@scarico", OleDb.OleDbType.Double, Replace(ds.Tables(0).Rows(i)("scarico"), ".", ",")) Else aggiungi_parametro(comando, "@scarico", OleDb.OleDbType.Double, 0)
+                        If ds.Tables(0).Columns.Contains("prezzo_netto") Then aggiungi_parametro(comando, "@prezzo_netto", OleDb.OleDbType.Double, Replace(ds.Tables(0).Rows(i)("prezzo_netto"), ".", ",")) Else aggiungi_parametro(comando, "@prezzo_netto", OleDb.OleDbType.Double, 0)
+                        If ds.Tables(0).Columns.Contains("iva") Then aggiungi_parametro(comando, "@iva", OleDb.OleDbType.Double, Replace(ds.Tables(0).Rows(i)("iva"), ".", ",")) Else aggiungi_parametro(comando, "@iva", OleDb.OleDbType.Double, 0)
                         If ds.Tables(0).Columns.Contains("causale_documento") Then aggiungi_parametro(comando, "@causale_documento", OleDb.OleDbType.VarChar, ds.Tables(0).Rows(i)("causale_documento") & "") Else aggiungi_parametro(comando, "@causale_documento", OleDb.OleDbType.VarChar, "")
                         If ds.Tables(0).Columns.Contains("fk_testata_documento") Then aggiungi_parametro(comando, "@fk_testata_documento", OleDb.OleDbType.Integer, ds.Tables(0).Rows(i)("fk_testata_documento")) Else aggiungi_parametro(comando, "@fk_testata_documento", OleDb.OleDbType.Integer, 0)
                         If ds.Tables(0).Columns.Contains("fk_rigo_documento") Then aggiungi_parametro(comando, "@fk_rigo_documento", OleDb.OleDbType.Integer, ds.Tables(0).Rows(i)("fk_rigo_documento")) Else aggiungi_parametro(comando, "@fk_rigo_documento", OleDb.OleDbType.Integer, 0)
@@ -199,7 +201,7 @@ Partial Public Class view_lista_movimenti_magazzino
                         ' integer keys. A missing or blank quantity is stored as 0, not null.
                         If ds.Tables(0).Columns.Contains("pdne") Then
                             If IsNumeric(ds.Tables(0).Rows(i)("pdne")) Then
-                                aggiungi_parametro(comando, "@pdne", OleDb.OleDbType.Double, ds.Tables(0).Rows(i)("pdne"))
+                                aggiungi_parametro(comando, "@pdne", OleDb.OleDbType.Double, Replace(ds.Tables(0).Rows(i)("pdne"), ".", ","))
                             Else
                                 aggiungi_parametro(comando, "@pdne", OleDb.OleDbType.Double, 0)
                             End If
@@ -209,7 +211,7 @@ Partial Public Class view_lista_movimenti_magazzino
                         End If
                         If ds.Tables(0).Columns.Contains("collitot") Then
                             If IsNumeric(ds.Tables(0).Rows(i)("collitot")) Then
-                                aggiungi_parametro(comando, "@collitot", OleDb.OleDbType.Double, ds.Tables(0).Rows(i)("collitot"))
+                                aggiungi_parametro(comando, "@collitot", OleDb.OleDbType.Double, Replace(ds.Tables(0).Rows(i)("collitot"), ".", ","))
                             Else
                                 aggiungi_parametro(comando, "@collitot", OleDb.OleDbType.Double, 0)
                             End If
@@ -238,7 +240,7 @@ Partial Public Class view_lista_movimenti_magazzino
                         End If
                         If ds.Tables(0).Columns.Contains("collic") Then
                             If IsNumeric(ds.Tables(0).Rows(i)("collic")) Then
-                                aggiungi_parametro(comando, "@collic", OleDb.OleDbType.Double, ds.Tables(0).Rows(i)("collic"))
+                                aggiungi_parametro(comando, "@collic", OleDb.OleDbType.Double, Replace(ds.Tables(0).Rows(i)("collic"), ".", ","))
                             Else
                                 aggiungi_parametro(comando, "@collic", OleDb.OleDbType.Double, 0)
                             End If
@@ -249,7 +251,7 @@ Partial Public Class view_lista_movimenti_magazzino
                         If ds.Tables(0).Columns.Contains("collis") Then
 
                             If IsNumeric(ds.Tables(0).Rows(i)("collis")) Then
-                                aggiungi_parametro(comando, "@collis", OleDb.OleDbType.Double, ds.Tables(0).Rows(i)("collis"))
+                                aggiungi_parametro(comando, "@collis", OleDb.OleDbType.Double, Replace(ds.Tables(0).Rows(i)("collis"), ".", ","))
                             Else
                                 aggiungi_parametro(comando, "@collis", OleDb.OleDbType.Double, 0)
                             End If
@@ -298,7 +300,7 @@ Partial Public Class view_lista_movimenti_magazzino
                         ' cannot be told apart from a genuine zero in the file.
                         If ds.Tables(0).Columns.Contains("qtaolio") Then
                             If IsNumeric(ds.Tables(0).Rows(i)("qtaolio")) Then
-                                aggiungi_parametro(comando, "@qtaolio", OleDb.OleDbType.Double, ds.Tables(0).Rows(i)("qtaolio"))
+                                aggiungi_parametro(comando, "@qtaolio", OleDb.OleDbType.Double, Replace(ds.Tables(0).Rows(i)("qtaolio"), ".", ","))
                             Else
                                 aggiungi_parametro(comando, "@qtaolio", OleDb.OleDbType.Double, 0)
                             End If
@@ -307,7 +309,7 @@ Partial Public Class view_lista_movimenti_magazzino
                         End If
                         If ds.Tables(0).Columns.Contains("qtasansa") Then
                             If IsNumeric(ds.Tables(0).Rows(i)("qtasansa")) Then
-                                aggiungi_parametro(comando, "@qtasansa", OleDb.OleDbType.Double, ds.Tables(0).Rows(i)("qtasansa"))
+                                aggiungi_parametro(comando, "@qtasansa", OleDb.OleDbType.Double, Replace(ds.Tables(0).Rows(i)("qtasansa"), ".", ","))
                             Else
                                 aggiungi_parametro(comando, "@qtasansa", OleDb.OleDbType.Double, 0)
                             End If
@@ -316,7 +318,7 @@ Partial Public Class view_lista_movimenti_magazzino
                         End If
                         If ds.Tables(0).Columns.Contains("qtaacqua") Then
                             If IsNumeric(ds.Tables(0).Rows(i)("qtaacqua")) Then
-                                aggiungi_parametro(comando, "@qtaacqua", OleDb.OleDbType.Double, ds.Tables(0).Rows(i)("qtaacqua"))
+                                aggiungi_parametro(comando, "@qtaacqua", OleDb.OleDbType.Double, Replace(ds.Tables(0).Rows(i)("qtaacqua"), ".", ","))
                             Else
                                 aggiungi_parametro(comando, "@qtaacqua", OleDb.OleDbType.Double, 0)
                             End If
@@ -334,7 +336,7 @@ Partial Public Class view_lista_movimenti_magazzino
                         End If
                         If ds.Tables(0).Columns.Contains("qtamol") Then
                             If IsNumeric(ds.Tables(0).Rows(i)("qtamol")) Then
-                                aggiungi_parametro(comando, "@qtamol", OleDb.OleDbType.Double, ds.Tables(0).Rows(i)("qtamol"))
+                                aggiungi_parametro(comando, "@qtamol", OleDb.OleDbType.Double, Replace(ds.Tables(0).Rows(i)("qtamol"), ".", ","))
                             Else
                                 aggiungi_parametro(comando, "@qtamol", OleDb.OleDbType.Double, 0)
                             End If
@@ -343,7 +345,7 @@ Partial Public Class view_lista_movimenti_magazzino
                         End If
                         If ds.Tables(0).Columns.Contains("qtadamol") Then
                             If IsNumeric(ds.Tables(0).Rows(i)("qtadamol")) Then
-                                aggiungi_parametro(comando, "@qtadamol", OleDb.OleDbType.Double, ds.Tables(0).Rows(i)("qtadamol"))
+                                aggiungi_parametro(comando, "@qtadamol", OleDb.OleDbType.Double, Replace(ds.Tables(0).Rows(i)("qtadamol"), ".", ","))
                             Else
                                 aggiungi_parametro(comando, "@qtadamol", OleDb.OleDbType.Double, 0)
                             End If
@@ -402,7 +404,7 @@ Partial Public Class view_lista_movimenti_magazzino
                         End If
                         If ds.Tables(0).Columns.Contains("resa_olio_1") Then
                             If IsNumeric(ds.Tables(0).Rows(i)("resa_olio_1")) Then
-                                aggiungi_parametro(comando, "@resa_olio_1", OleDb.OleDbType.Double, ds.Tables(0).Rows(i)("resa_olio_1"))
+                                aggiungi_parametro(comando, "@resa_olio_1", OleDb.OleDbType.Double, Replace(ds.Tables(0).Rows(i)("resa_olio_1"), ".", ","))
                             Else
                                 aggiungi_parametro(comando, "@resa_olio_1", OleDb.OleDbType.Double, 0)
                             End If
@@ -411,7 +413,7 @@ Partial Public Class view_lista_movimenti_magazzino
                         End If
                         If ds.Tables(0).Columns.Contains("resa_sansa_1") Then
                             If IsNumeric(ds.Tables(0).Rows(i)("resa_sansa_1")) Then
-                                aggiungi_parametro(comando, "@resa_sansa_1", OleDb.OleDbType.Double, ds.Tables(0).Rows(i)("resa_sansa_1"))
+                                aggiungi_parametro(comando, "@resa_sansa_1", OleDb.OleDbType.Double, Replace(ds.Tables(0).Rows(i)("resa_sansa_1"), ".", ","))
                             Else
                                 aggiungi_parametro(comando, "@resa_sansa_1", OleDb.OleDbType.Double, 0)
                             End If
@@ -420,7 +422,7 @@ Partial Public Class view_lista_movimenti_magazzino
                         End If
                         If ds.Tables(0).Columns.Contains("resa_acqua_1") Then
                             If IsNumeric(ds.Tables(0).Rows(i)("resa_acqua_1")) Then
-                                aggiungi_parametro(comando, "@resa_acqua_1", OleDb.OleDbType.Double, ds.Tables(0).Rows(i)("resa_acqua_1"))
+                                aggiungi_parametro(comando, "@resa_acqua_1", OleDb.OleDbType.Double, Replace(ds.Tables(0).Rows(i)("resa_acqua_1"), ".", ","))
                             Else
                                 aggiungi_parametro(comando, "@resa_acqua_1", OleDb.OleDbType.Double, 0)
                             End If
@@ -485,7 +487,7 @@ Partial Public Class view_lista_movimenti_magazzino
                         If ds.Tables(0).Columns.Contains("confezionato") Then aggiungi_parametro(comando, "@confezionato", OleDb.OleDbType.Boolean, ds.Tables(0).Rows(i)("confezionato")) Else aggiungi_parametro(comando, "@confezionato", OleDb.OleDbType.Boolean, False)
                         If ds.Tables(0).Columns.Contains("caricoimb") Then
                             If IsNumeric(ds.Tables(0).Rows(i)("caricoimb")) Then
-                                aggiungi_parametro(comando, "@caricoimb", OleDb.OleDbType.Double, ds.Tables(0).Rows(i)("caricoimb"))
+                                aggiungi_parametro(comando, "@caricoimb", OleDb.OleDbType.Double, Replace(ds.Tables(0).Rows(i)("caricoimb"), ".", ","))
                             Else
                                 aggiungi_parametro(comando, "@caricoimb", OleDb.OleDbType.Double, 0)
                             End If
@@ -494,7 +496,7 @@ Partial Public Class view_lista_movimenti_magazzino
                         End If
                         If ds.Tables(0).Columns.Contains("scaricoimb") Then
                             If IsNumeric(ds.Tables(0).Rows(i)("scaricoimb")) Then
-                                aggiungi_parametro(comando, "@scaricoimb", OleDb.OleDbType.Double, ds.Tables(0).Rows(i)("scaricoimb"))
+                                aggiungi_parametro(comando, "@scaricoimb", OleDb.OleDbType.Double, Replace(ds.Tables(0).Rows(i)("scaricoimb"), ".", ","))
                             Else
                                 aggiungi_parametro(comando, "@scaricoimb", OleDb.OleDbType.Double, 0)
                             End If
@@ -526,7 +528,7 @@ Partial Public Class view_lista_movimenti_magazzino
                         If ds.Tables(0).Columns.Contains("colal") Then aggiungi_parametro(comando, "@colal", OleDb.OleDbType.VarChar, ds.Tables(0).Rows(i)("colal") & "") Else aggiungi_parametro(comando, "@colal", OleDb.OleDbType.VarChar, "")
                         If ds.Tables(0).Columns.Contains("capctconf") Then
                             If IsNumeric(ds.Tables(0).Rows(i)("capctconf")) Then
-                                aggiungi_parametro(comando, "@capctconf", OleDb.OleDbType.Double, ds.Tables(0).Rows(i)("capctconf"))
+                                aggiungi_parametro(comando, "@capctconf", OleDb.OleDbType.Double, Replace(ds.Tables(0).Rows(i)("capctconf"), ".", ","))
                             Else
                                 aggiungi_parametro(comando, "@capctconf", OleDb.OleDbType.Double, 0)
                             End If
@@ -547,7 +549,7 @@ Partial Public Class view_lista_movimenti_magazzino
                         If ds.Tables(0).Columns.Contains("codusc") Then aggiungi_parametro(comando, "@codusc", OleDb.OleDbType.VarChar, ds.Tables(0).Rows(i)("codusc") & "") Else aggiungi_parametro(comando, "@codusc", OleDb.OleDbType.VarChar, "")
                         If ds.Tables(0).Columns.Contains("valoretotale") Then
                             If IsNumeric(ds.Tables(0).Rows(i)("valoretotale")) Then
-                                aggiungi_parametro(comando, "@valoretotale", OleDb.OleDbType.Double, ds.Tables(0).Rows(i)("valoretotale"))
+                                aggiungi_parametro(comando, "@valoretotale", OleDb.OleDbType.Double, Replace(ds.Tables(0).Rows(i)("valoretotale"), ".", ","))
                             Else
                                 aggiungi_parametro(comando, "@valoretotale", OleDb.OleDbType.Double, 0)
                             End If
