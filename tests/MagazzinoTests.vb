@@ -901,6 +901,39 @@ Public Class MagazzinoTests
         lista.Dispose()
     End Sub
 
+    <Fact>
+    Public Sub Importa_movimenti_xml_dopo_una_scelta_annullata_salva_le_righe()
+        Dim cs = database()
+        Dim cartella = IO.Path.Combine(IO.Path.GetTempPath(), "xml_" & Guid.NewGuid().ToString("N"))
+        IO.Directory.CreateDirectory(cartella)
+        IO.File.WriteAllText(cartella & "/Movimenti_magazzino.xml", "<dtsetmagazzino><magazzino><id_magazzino>7</id_magazzino><anno>" &
+            Date.Today.Year & "</anno></magazzino></dtsetmagazzino>")
+        Dim lista As New qualera.view_lista_movimenti_magazzino
+        ' "Importa in formato xml dati": Yes, then Annulla in the folder dialog.
+        Dim annulla As New Timer With {.Interval = 10}
+        AddHandler annulla.Tick,
+            Sub()
+                For Each f As Form In Application.OpenForms
+                    If f.GetType().Name = "MessageBoxForm" Then f.DialogResult = DialogResult.Yes : Exit For
+                    If f.GetType().Name = "DialogForm" Then f.DialogResult = DialogResult.Cancel : Exit For
+                Next
+            End Sub
+        annulla.Start()
+        esegui(lista, "ImportaDaXmlToolStripMenuItem_Click", lista, EventArgs.Empty)
+        annulla.Dispose()
+        ' Then again, choosing the folder.
+        Dim utente = rispondi_con_percorso(cartella)
+        esegui(lista, "ImportaDaXmlToolStripMenuItem_Click", lista, EventArgs.Empty)
+
+        ' The row is committed in the database file, as another program (or the next start) reads it.
+        Using cn As New Mono.Data.Sqlite.SqliteConnection(cs.Split(";"c)(1) & ";Journal Mode=WAL")
+            cn.Open()
+            Assert.Equal(1L, New Mono.Data.Sqlite.SqliteCommand("SELECT COUNT(*) FROM magazzino WHERE id_magazzino=7", cn).ExecuteScalar())
+        End Using
+        utente.Dispose()
+        lista.Dispose()
+    End Sub
+
     ''' <summary>Saves movement <paramref name="id"/> of <paramref name="anno"/>, dated today, in container S1.</summary>
     Private Shared Sub movimento(cs As String, id As Integer, anno As Integer, nomeclatore As Integer, carico As Double, scarico As Double, prezzo As Double)
         Dim mov As New tabella_movimenti_magazzino With {.id_magazzino = id, .fk_nomeclatore = nomeclatore, .fk_magazzino = 1, .fk_articolo = 1, .fk_anagrafica = 1,

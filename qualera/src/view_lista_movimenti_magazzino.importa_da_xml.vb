@@ -1127,6 +1127,11 @@ Partial Public Class view_lista_movimenti_magazzino
                 ' Shown only when a folder was chosen. Cancelling the folder dialog ends the
                 ' handler with no message and no commit.
                 MsgBox("Importazione terminata con successo", vbInformation, "DrateZo")
+            Else
+                ' The dialog was cancelled: the rollback ends the transaction begun before it, and
+                ' the connection is closed, so no open transaction is left behind.
+                tr.Rollback()
+                cn.Close()
             End If
         Catch ex As Exception
             ' Undoes every row inserted so far, from every file. No partial import remains.
