@@ -863,42 +863,25 @@ Public Class MagazzinoTests
     End Sub
 
     <Fact>
-    Public Sub Importa_movimenti_xml_legge_le_pedane_col_punto_decimale()
-        Dim cs = database()
-        Dim cartella = IO.Path.Combine(IO.Path.GetTempPath(), "xml_" & Guid.NewGuid().ToString("N"))
-        IO.Directory.CreateDirectory(cartella)
-        ' A movement written as the export writes it, with the decimals after a point.
-        IO.File.WriteAllText(cartella & "/Movimenti_magazzino.xml", "<dtsetmagazzino><magazzino><id_magazzino>7</id_magazzino><anno>" &
-            Date.Today.Year & "</anno><carico>12.5</carico><pdne>2.5</pdne></magazzino></dtsetmagazzino>")
-        Dim utente = rispondi_con_percorso(cartella)
-        Dim lista As New qualera.view_lista_movimenti_magazzino
+    Public Sub Importa_movimenti_xml_legge_i_decimali_col_punto()
+        ' "Importa in formato xml dati" and its "Come copia", each from the folder of the file.
+        For Each voce In {"ImportaDaXmlToolStripMenuItem_Click", "ComeCopiaToolStripMenuItem_Click"}
+            Dim cs = database()
+            Dim cartella = IO.Path.Combine(IO.Path.GetTempPath(), "xml_" & Guid.NewGuid().ToString("N"))
+            IO.Directory.CreateDirectory(cartella)
+            ' A movement written as the export writes it, with the decimals after a point.
+            IO.File.WriteAllText(cartella & "/Movimenti_magazzino.xml", "<dtsetmagazzino><magazzino><id_magazzino>7</id_magazzino><anno>" &
+                Date.Today.Year & "</anno><carico>12.5</carico><pdne>2.5</pdne></magazzino></dtsetmagazzino>")
+            Dim utente = rispondi_con_percorso(cartella)
+            Dim lista As New qualera.view_lista_movimenti_magazzino
 
-        ' "Importa in formato xml dati", from the folder of the file.
-        esegui(lista, "ImportaDaXmlToolStripMenuItem_Click", lista, EventArgs.Empty)
+            esegui(lista, voce, lista, EventArgs.Empty)
 
-        Assert.Equal(12.5, CDbl(TestDb.valore(cs, "SELECT carico FROM magazzino WHERE id_magazzino=7")))
-        Assert.Equal(2.5, CDbl(TestDb.valore(cs, "SELECT pdne FROM magazzino WHERE id_magazzino=7")))
-        utente.Dispose()
-        lista.Dispose()
-    End Sub
-
-    <Fact>
-    Public Sub Importa_movimenti_xml_come_copia_legge_i_decimali_col_punto()
-        Dim cs = database()
-        Dim cartella = IO.Path.Combine(IO.Path.GetTempPath(), "xml_" & Guid.NewGuid().ToString("N"))
-        IO.Directory.CreateDirectory(cartella)
-        IO.File.WriteAllText(cartella & "/Movimenti_magazzino.xml", "<dtsetmagazzino><magazzino><id_magazzino>7</id_magazzino><anno>" &
-            Date.Today.Year & "</anno><carico>12.5</carico><pdne>2.5</pdne></magazzino></dtsetmagazzino>")
-        Dim utente = rispondi_con_percorso(cartella)
-        Dim lista As New qualera.view_lista_movimenti_magazzino
-
-        ' "Importa in formato xml dati", "Come copia", from the folder of the file.
-        esegui(lista, "ComeCopiaToolStripMenuItem_Click", lista, EventArgs.Empty)
-
-        Assert.Equal(12.5, CDbl(TestDb.valore(cs, "SELECT carico FROM magazzino WHERE id_magazzino=7")))
-        Assert.Equal(2.5, CDbl(TestDb.valore(cs, "SELECT pdne FROM magazzino WHERE id_magazzino=7")))
-        utente.Dispose()
-        lista.Dispose()
+            Assert.Equal(12.5, CDbl(TestDb.valore(cs, "SELECT carico FROM magazzino WHERE id_magazzino=7")))
+            Assert.Equal(2.5, CDbl(TestDb.valore(cs, "SELECT pdne FROM magazzino WHERE id_magazzino=7")))
+            utente.Dispose()
+            lista.Dispose()
+        Next
     End Sub
 
     <Fact>
